@@ -1,0 +1,13 @@
+Imports Microsoft.Practices.Prism.Events
+
+Namespace AlbeTec.Events
+
+    ''' <summary>
+    ''' Prism aggregator event; publishers pass one Integer to every subscriber.
+    ''' </summary>
+    Public Class ExportTitleGridToExcel
+        Inherits CompositePresentationEvent(Of Integer)
+
+    End Class
+
+End Namespace

@@ -1,0 +1,18 @@
+Imports AlbeTec.POCO.Lookups
+
+Namespace AlbeTec.POCO.InitializationInfo
+  Public Class EditFeeInputInitializationInfo
+
+#Region "Properties"
+
+    Public Property CustomFields As List(Of StandardComboBoxItem)
+    ''' <summary>
+    ''' IsNew defaults to False. FeeInput and CustomFields are Nothing until assigned.
+    ''' </summary>
+    Public Property IsNew As Boolean
+    Public Property FeeInput As FeeInput
+
+#End Region
+
+  End Class
+End Namespace

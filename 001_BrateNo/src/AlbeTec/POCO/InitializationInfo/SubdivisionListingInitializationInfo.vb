@@ -1,0 +1,17 @@
+Imports AlbeTec.POCO
+
+Namespace AlbeTec.POCO.InitializationInfo
+  Public Class SubdivisionListingInitializationInfo
+
+#Region "Properties"
+
+    ''' <summary>
+    ''' Subdivisions is not created here, so it is Nothing until assigned.
+    ''' </summary>
+    Public Property Subdivisions As List(Of SubdivisionEditItem)
+
+#End Region
+
+  End Class
+
+End Namespace

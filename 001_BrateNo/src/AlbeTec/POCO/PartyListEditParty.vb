@@ -1,0 +1,17 @@
+Namespace AlbeTec.POCO
+''' <summary>
+''' Serializable covers only this class; inherited Party fields need Party serializable too.
+''' </summary>
+<Serializable>
+Public Class PartyListEditParty
+    Inherits AlbeTec.POCO.Party
+
+    Public Sub New()
+
+    End Sub
+
+    Property FirstName As String
+    Property LastName As String
+    Property ReKeyValid As Boolean
+End Class
+End Namespace

@@ -1,0 +1,12 @@
+Imports AlbeTec.Entities
+Imports AlbeTec.Entities.iDocMaster
+
+Namespace AlbeTec.POCO.iDocMaster
+Public Class DocumentAlert
+    Public Property AlertSetting As UserDocumentAlertSettingEntity
+    ''' <summary>
+    ''' Left Nothing until assigned; no empty list is created here.
+    ''' </summary>
+    Public Property AlertSettingFields As List(Of UserDocumentAlertSettingFieldEntity)
+End Class
+End Namespace

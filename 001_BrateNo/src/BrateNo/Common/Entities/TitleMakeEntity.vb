@@ -1,0 +1,23 @@
+Namespace BrateNo.Common.Entities
+
+    ''' <summary>
+    ''' Make lookup; shares the ITitleLookup members with the body type, color, model and odometer
+    ''' flag entities.
+    ''' </summary>
+    Public Class TitleMakeEntity
+        Implements BrateNo.Common.Interfaces.ITitleLookup
+#Region "Public Property"
+
+        Public Property Id As Integer Implements BrateNo.Common.Interfaces.ITitleLookup.Id
+
+        Public Property Code As String Implements BrateNo.Common.Interfaces.ITitleLookup.Code
+
+        Public Property Name As String Implements BrateNo.Common.Interfaces.ITitleLookup.Name
+
+        Public Property Active As Boolean? Implements BrateNo.Common.Interfaces.ITitleLookup.Active
+
+#End Region
+
+    End Class
+
+End Namespace

@@ -1,0 +1,5 @@
+Namespace BrateNo.Common
+    Public Class PDFColorToBlackAndWhiteImageSource
+
+    End Class
+End Namespace

@@ -1,0 +1,31 @@
+Imports System.CodeDom.Compiler
+Imports System.Data.Entity.Migrations
+Imports System.Data.Entity.Migrations.Infrastructure
+Imports System.Resources
+
+Namespace Migrations
+    <GeneratedCodeAttribute("EntityFramework.Migrations", "6.4.4")>
+    Partial Public NotInheritable Class AddManageERequestRejectionsKey
+        Implements IMigrationMetadata
+
+        Private ReadOnly Resources As ResourceManager = New ResourceManager(GetType(AddManageERequestRejectionsKey))
+
+        Private ReadOnly Property IMigrationMetadata_Id As String Implements IMigrationMetadata.Id
+            Get
+                Return "202308082142537_2023_4_3_0_1"
+            End Get
+        End Property
+
+        Private ReadOnly Property IMigrationMetadata_Source As String Implements IMigrationMetadata.Source
+            Get
+                Return Nothing
+            End Get
+        End Property
+
+        Private ReadOnly Property IMigrationMetadata_Target As String Implements IMigrationMetadata.Target
+            Get
+                Return Resources.GetString("Target")
+            End Get
+        End Property
+    End Class
+End Namespace

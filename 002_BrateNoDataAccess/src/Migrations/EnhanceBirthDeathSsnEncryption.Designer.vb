@@ -1,0 +1,33 @@
+Imports System.CodeDom.Compiler
+Imports System.Data.Entity.Migrations.Infrastructure
+Imports System.Resources
+
+Namespace Migrations
+
+    <GeneratedCode("EntityFramework.Migrations", "6.4.4")>
+    Partial Public NotInheritable Class EnhanceBirthDeathSsnEncryption
+        Implements IMigrationMetadata
+
+        Private ReadOnly Resources As ResourceManager = New ResourceManager(GetType(EnhanceBirthDeathSsnEncryption))
+
+        Private ReadOnly Property IMigrationMetadata_Id() As String Implements IMigrationMetadata.Id
+            Get
+                Return "202206101739588_2022_3_5_0"
+            End Get
+        End Property
+
+        Private ReadOnly Property IMigrationMetadata_Source() As String Implements IMigrationMetadata.Source
+            Get
+                Return Nothing
+            End Get
+        End Property
+
+        Private ReadOnly Property IMigrationMetadata_Target() As String Implements IMigrationMetadata.Target
+            Get
+                Return Resources.GetString("Target")
+            End Get
+        End Property
+
+    End Class
+
+End Namespace

@@ -1,0 +1,30 @@
+Imports System.CodeDom.Compiler
+Imports System.Data.Entity.Migrations.Infrastructure
+Imports System.Resources
+
+Namespace Migrations
+    <GeneratedCode("EntityFramework.Migrations", "6.5.1")>
+    Partial Public NotInheritable Class RemoveUnusedMelriBexFields
+        Implements IMigrationMetadata
+
+        Private ReadOnly Resources As ResourceManager = New ResourceManager(GetType(RemoveUnusedMelriBexFields))
+
+        Private ReadOnly Property IMigrationMetadata_Id As String Implements IMigrationMetadata.Id
+            Get
+                Return "202411251749437_2025_1_4_0_6"
+            End Get
+        End Property
+
+        Private ReadOnly Property IMigrationMetadata_Source As String Implements IMigrationMetadata.Source
+            Get
+                Return Nothing
+            End Get
+        End Property
+
+        Private ReadOnly Property IMigrationMetadata_Target As String Implements IMigrationMetadata.Target
+            Get
+                Return Resources.GetString("Target")
+            End Get
+        End Property
+    End Class
+End Namespace

@@ -1,0 +1,55 @@
+Imports System.CodeDom.Compiler
+Imports System.Data.Entity.Migrations
+Imports System.Data.Entity.Migrations.Infrastructure
+Imports System.Resources
+Imports BrateNo.Common.POCO
+
+Namespace Migrations
+    
+    <GeneratedCodeAttribute("EntityFramework.Migrations", "6.4.4")>  _
+    Public NotInheritable Class _2022_4_4_1
+        Inherits DbMigration
+        Implements IMigrationMetadata, IDBUpdate
+        
+        Private ReadOnly Resources As ResourceManager = New ResourceManager(GetType(_2022_4_4_1))
+        
+        Private ReadOnly Property IMigrationMetadata_Id() As String Implements IMigrationMetadata.Id
+            Get
+                Return "202208232047311_2022_4_4_1"
+            End Get
+        End Property
+        
+        Private ReadOnly Property IMigrationMetadata_Source() As String Implements IMigrationMetadata.Source
+            Get
+                Return Nothing
+            End Get
+        End Property
+        
+        Private ReadOnly Property IMigrationMetadata_Target() As String Implements IMigrationMetadata.Target
+            Get
+                Return Resources.GetString("Target")
+            End Get
+        End Property
+        
+        Const RELEASE_VERSION As String = "2022.4.0.0"
+        
+        ReadOnly Property UpdateDescriptions As List(Of DBUpdate) Implements IDBUpdate.UpdateDescriptions
+            Get
+                Dim updates As New List(Of DBUpdate)
+                updates.Add(New DBUpdate("Added new security key for deleting PT55 report entries.", RELEASE_VERSION))
+                Return updates
+            End Get
+        End Property
+        
+        Public Overrides Sub Up()
+            Sql("DELETE FROM [dbo].[RoleKeys] WHERE KeyID = 'rep_delete_pt55'")
+            Sql("DELETE FROM [dbo].[KEYS] WHERE KeyID = 'rep_delete_pt55'")
+            Sql("INSERT INTO [dbo].[Keys] ([KeyID], [KeyGroupID], [KeyName], [Description], [Warning]) SELECT 'rep_delete_pt55', KeyGroupID, 'Delete Documents from PT-55 Report', '', 0 FROM KeyGroups WHERE GroupName = 'Documents'")
+        End Sub
+        
+        Public Overrides Sub Down()
+            Sql("DELETE FROM [dbo].[RoleKeys] WHERE KeyID = 'rep_delete_pt55'")
+            Sql("DELETE FROM [dbo].[KEYS] WHERE KeyID = 'rep_delete_pt55'")
+        End Sub
+    End Class
+End Namespace

@@ -1,0 +1,45 @@
+Imports System.CodeDom.Compiler
+Imports System.Data.Entity.Infrastructure
+Imports System.Data.Entity.Migrations
+Imports System.Data.Entity.Migrations.Infrastructure
+Imports System.Resources
+
+Namespace Migrations
+
+<GeneratedCode("EntityFramework.Migrations", "6.4.4")>
+Public NotInheritable Class _2024_1_2_0_2
+    Inherits DbMigration
+    Implements IMigrationMetadata
+    Implements IDBUpdate
+
+    Private ReadOnly Resources As ResourceManager = New ResourceManager(GetType(_2024_1_2_0_2))
+
+    Const RELEASE_VERSION As String = "2024.1.0.0"
+
+    Public ReadOnly Property UpdateDescriptions As System.Collections.Generic.List(Of Common.POCO.DBUpdate) Implements IDBUpdate.UpdateDescriptions
+        Get
+            Return New List(Of Common.POCO.DBUpdate) From {
+                New Common.POCO.DBUpdate("Added column to TitleLiens table to keep track of the customer SelectionName for the selected LienHolder customer.", RELEASE_VERSION)
+            }
+        End Get
+    End Property
+
+    Private ReadOnly Property IMigrationMetadata_Id() As String Implements IMigrationMetadata.Id
+        Get
+            Return "202310242148496_2024_1_2_0_2"
+        End Get
+    End Property
+
+    Private ReadOnly Property IMigrationMetadata_Source() As String Implements IMigrationMetadata.Source
+        Get
+            Return Nothing
+        End Get
+    End Property
+
+    Private ReadOnly Property IMigrationMetadata_Target() As String Implements IMigrationMetadata.Target
+        Get
+            Return Resources.GetString("Target")
+        End Get
+    End Property
+End Class
+End Namespace

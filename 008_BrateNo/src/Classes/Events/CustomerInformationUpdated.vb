@@ -1,0 +1,10 @@
+Namespace BrateNo.Classes.Events
+Public Class CustomerInformationUpdated
+
+    ''' <summary>
+    ''' Only the id is carried, not the changed fields; unset means 0.
+    ''' </summary>
+    Public Property CustomerId As Integer
+
+End Class
+End Namespace

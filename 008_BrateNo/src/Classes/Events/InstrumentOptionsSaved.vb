@@ -1,0 +1,10 @@
+Namespace BrateNo.Classes.Events
+Public Class InstrumentOptionsSaved
+
+    ''' <summary>
+    ''' Only the id is carried, not the saved options; unset means 0.
+    ''' </summary>
+    Public Property InstrumentTypeId As Integer
+
+End Class
+End Namespace

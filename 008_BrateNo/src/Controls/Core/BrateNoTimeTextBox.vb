@@ -1,0 +1,16 @@
+Imports AlbeTec.Core
+Imports System.Windows.Forms
+
+Namespace BrateNo.Controls.Core
+	Public Class BrateNoTimeTextBox
+		Inherits TextBox
+
+		Public Property UseLongTimeFormat As Boolean
+
+		Private Sub BrateNoTimeTextBox_Leave(sender As Object, e As System.EventArgs) Handles Me.Leave
+			' On leaving, the text is rewritten as a time, in the long form when UseLongTimeFormat
+			' is set.
+			Me.Text = FormatHelpers.FormatTime(Me.Text, Me.UseLongTimeFormat)
+		End Sub
+	End Class
+End Namespace

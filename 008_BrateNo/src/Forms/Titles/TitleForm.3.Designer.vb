@@ -1,0 +1,72 @@
+Namespace BrateNo.Forms.Titles
+Partial Class TitleForm
+    Inherits BratenoFormTemplate
+
+    Friend WithEvents ModelCombo As System.Windows.Forms.ComboBox
+    Friend WithEvents Label34 As System.Windows.Forms.Label
+    Friend WithEvents OdometerFlagCombo As System.Windows.Forms.ComboBox
+    Friend WithEvents OdometerFlagLabel As System.Windows.Forms.Label
+    Friend WithEvents PriorStateCombo As System.Windows.Forms.ComboBox
+    Friend WithEvents Label32 As System.Windows.Forms.Label
+    Friend WithEvents OdometerText As System.Windows.Forms.TextBox
+    Friend WithEvents OdometerLabel As System.Windows.Forms.Label
+    Friend WithEvents PriorTitleNumberTextBox As System.Windows.Forms.TextBox
+    Friend WithEvents Label30 As System.Windows.Forms.Label
+    Friend WithEvents VINText As System.Windows.Forms.TextBox
+    Friend WithEvents VINLabel As System.Windows.Forms.Label
+    Friend WithEvents Label28 As System.Windows.Forms.Label
+    Friend WithEvents ComboBox7 As System.Windows.Forms.ComboBox
+    Friend WithEvents Label27 As System.Windows.Forms.Label
+    Friend WithEvents SecondaryColorCombo As System.Windows.Forms.ComboBox
+    Friend WithEvents Label26 As System.Windows.Forms.Label
+    Friend WithEvents PrimaryColorCombo As System.Windows.Forms.ComboBox
+    Friend WithEvents Label25 As System.Windows.Forms.Label
+    Friend WithEvents WeightText As System.Windows.Forms.TextBox
+    Friend WithEvents WeightLabel As System.Windows.Forms.Label
+    Friend WithEvents TextBox18 As System.Windows.Forms.TextBox
+    Friend WithEvents Label22 As System.Windows.Forms.Label
+    Friend WithEvents BodyTypeCombo As System.Windows.Forms.ComboBox
+    Friend WithEvents YearText As System.Windows.Forms.TextBox
+    Friend WithEvents SecondaryMakeCombo As System.Windows.Forms.ComboBox
+    Friend WithEvents MakeCombo As System.Windows.Forms.ComboBox
+    Friend WithEvents IssueTimeTextBox As System.Windows.Forms.TextBox
+    Friend WithEvents TitleNumberTextBox As AlbeTec.Core.UI.DocumentNumberTextBox
+    Friend WithEvents BodyTypeLabel As System.Windows.Forms.Label
+    Friend WithEvents Label7 As System.Windows.Forms.Label
+    Friend WithEvents SecondaryMakeLabel As System.Windows.Forms.Label
+    Friend WithEvents Label5 As System.Windows.Forms.Label
+    Friend WithEvents Label3 As System.Windows.Forms.Label
+    Friend WithEvents Label2 As System.Windows.Forms.Label
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents TitleBinding As System.Windows.Forms.BindingSource
+    Friend WithEvents SaveTool As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents CancelTool As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents PrintTool As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents PreviewTool As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents VinInspectionCheckBox As System.Windows.Forms.CheckBox
+    Friend WithEvents BrandedTextBox As System.Windows.Forms.TextBox
+    Friend WithEvents Label47 As System.Windows.Forms.Label
+    Friend WithEvents BrandCodeCombo As System.Windows.Forms.ComboBox
+    Friend WithEvents Label46 As System.Windows.Forms.Label
+    Friend WithEvents FactoryPriceText As System.Windows.Forms.TextBox
+    Friend WithEvents Label45 As System.Windows.Forms.Label
+    Friend WithEvents CheckBox3 As System.Windows.Forms.CheckBox
+    Friend WithEvents GroupBox3 As System.Windows.Forms.GroupBox
+    Friend WithEvents TrustLine4TextBox As System.Windows.Forms.TextBox
+    Friend WithEvents TrustLine3TextBox As System.Windows.Forms.TextBox
+    Friend WithEvents TrustLine2TextBox As System.Windows.Forms.TextBox
+    Friend WithEvents TrustLine1TextBox As System.Windows.Forms.TextBox
+    Friend WithEvents CommentsTextBox As System.Windows.Forms.TextBox
+    Friend WithEvents Label48 As System.Windows.Forms.Label
+    Friend WithEvents TextBox44 As System.Windows.Forms.TextBox
+    Friend WithEvents TextBox43 As System.Windows.Forms.TextBox
+    Friend WithEvents Label49 As System.Windows.Forms.Label
+    Friend WithEvents StatusLabel As System.Windows.Forms.Label
+    Friend WithEvents TextBox20 As System.Windows.Forms.TextBox
+    Friend WithEvents EngineCombo As System.Windows.Forms.ComboBox
+    Friend WithEvents Label29 As System.Windows.Forms.Label
+    Friend WithEvents PropulsionCombo As System.Windows.Forms.ComboBox
+    Friend WithEvents Label24 As System.Windows.Forms.Label
+    Friend WithEvents HullCombo As System.Windows.Forms.ComboBox
+End Class
+End Namespace

@@ -1,0 +1,21 @@
+Namespace BrateNo.SearchPatterns
+Public Module Extensions
+#Region "AdditionalCharacterType"
+    ''' <summary>
+    ''' Values other than Hyphen and Revers give an empty string, so adding them to text adds
+    ''' nothing.
+    ''' </summary>
+    Public Function ToString(additionalCharacter As AdditionalCharacterType) As String
+        Select Case additionalCharacter
+            Case AdditionalCharacterType.Hyphen
+                Return "-"
+            Case AdditionalCharacterType.Revers
+                Return "%"
+            Case Else
+                Return String.Empty
+        End Select
+    End Function
+#End Region
+
+End Module
+End Namespace

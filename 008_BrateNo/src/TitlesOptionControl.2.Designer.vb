@@ -1,0 +1,72 @@
+Namespace BrateNo
+Partial Class TitlesOptionControl
+    Inherits System.Windows.Forms.UserControl
+
+    Friend WithEvents CreateTermOnReleaseCheckBox As System.Windows.Forms.CheckBox
+    Friend WithEvents TerminationDocTypeComboBox As System.Windows.Forms.ComboBox
+    Friend WithEvents Label153 As System.Windows.Forms.Label
+    Friend WithEvents TitlesReturnSameAsComboBox As System.Windows.Forms.ComboBox
+    Friend WithEvents TitlesCreateDocForDirectIndexCheckBox As System.Windows.Forms.CheckBox
+    Friend WithEvents TitlesRequirePriorTitleNumberCheckBox As System.Windows.Forms.CheckBox
+    Friend WithEvents TitlesRequireMakeCheckBox As System.Windows.Forms.CheckBox
+    Friend WithEvents TitlesRequireIssueDateCheckBox As System.Windows.Forms.CheckBox
+    Friend WithEvents TitlesOwnerToSellerCheckBox As System.Windows.Forms.CheckBox
+    Friend WithEvents TitlesPrintReceiptCheckBox As System.Windows.Forms.CheckBox
+    Friend WithEvents TitlesSameAsOwnerCheckBox As System.Windows.Forms.CheckBox
+    Friend WithEvents TitlesPriorStateComboBox As System.Windows.Forms.ComboBox
+    Friend WithEvents Label109 As System.Windows.Forms.Label
+    Friend WithEvents TitlesFtpOptionGroupBox As System.Windows.Forms.GroupBox
+    Friend WithEvents TitlesFTPServerText As System.Windows.Forms.TextBox
+    Friend WithEvents TitlesExportFTPTest As System.Windows.Forms.LinkLabel
+    Friend WithEvents Label90 As System.Windows.Forms.Label
+    Friend WithEvents TitlesFTPPasswordText As System.Windows.Forms.TextBox
+    Friend WithEvents Label93 As System.Windows.Forms.Label
+    Friend WithEvents Label91 As System.Windows.Forms.Label
+    Friend WithEvents TitlesFTPUsernameText As System.Windows.Forms.TextBox
+    Friend WithEvents TitlesFTPDirectoryText As System.Windows.Forms.TextBox
+    Friend WithEvents Label92 As System.Windows.Forms.Label
+    Friend WithEvents Panel3 As System.Windows.Forms.Panel
+    Friend WithEvents Label106 As System.Windows.Forms.Label
+    Friend WithEvents TitlesExportFileRadioButton As System.Windows.Forms.RadioButton
+    Friend WithEvents TitlesExportFtpRadioButton As System.Windows.Forms.RadioButton
+    Friend WithEvents TitlesWarnTransferOdometerCheckBox As System.Windows.Forms.CheckBox
+    Friend WithEvents TitlesAllowFuturePurchaseCheckBox As System.Windows.Forms.CheckBox
+    Friend WithEvents TitlesWarnHINUnder12CheckBox As System.Windows.Forms.CheckBox
+    Friend WithEvents TitlesApplyNextNumberCheckBox As System.Windows.Forms.CheckBox
+    Friend WithEvents TitlesRequireOdometerReadingCheckBox As System.Windows.Forms.CheckBox
+    Friend WithEvents TitlesRequireVehicleYearCheckBox As System.Windows.Forms.CheckBox
+    Friend WithEvents TitlesLienHolderAsDebtorCheckBox As System.Windows.Forms.CheckBox
+    Friend WithEvents TitlesPrintLabelsForOldTitlesCheckBox As System.Windows.Forms.CheckBox
+    Friend WithEvents TitlesWarnPurchaseDateMonthsTextBox As System.Windows.Forms.TextBox
+    Friend WithEvents TitlesWarnOldPurchaseDateCheckBox As System.Windows.Forms.CheckBox
+    Friend WithEvents Label103 As System.Windows.Forms.Label
+    Friend WithEvents TitlesRequirePurchaseDateCheckBox As System.Windows.Forms.CheckBox
+    Friend WithEvents TitlesRequireVinCheckBox As System.Windows.Forms.CheckBox
+    Friend WithEvents TitlesRequireVesselLengthCheckBox As System.Windows.Forms.CheckBox
+    Friend WithEvents TitlesRequireSellerNameCheckBox As System.Windows.Forms.CheckBox
+    Friend WithEvents TitlesRequireBodyTypeCheckBox As System.Windows.Forms.CheckBox
+    Friend WithEvents TitlesRequireUsedPriorStateCheckBox As System.Windows.Forms.CheckBox
+    Friend WithEvents TitlesRequireOdometerFlagCheckBox As System.Windows.Forms.CheckBox
+    Friend WithEvents OptionHeader26 As BrateNo.OptionHeader
+    Friend WithEvents Label101 As System.Windows.Forms.Label
+    Friend WithEvents TitlesLienLine4FormatText As System.Windows.Forms.TextBox
+    Friend WithEvents TitlesIndexPriorTitleCheckBox As System.Windows.Forms.CheckBox
+    Friend WithEvents TitlesIndexLienDocumentCheckBox As System.Windows.Forms.CheckBox
+    Friend WithEvents TitlesAutoReleaseLiensCheckbox As System.Windows.Forms.CheckBox
+    Friend WithEvents Label98 As System.Windows.Forms.Label
+    Friend WithEvents Label97 As System.Windows.Forms.Label
+    Friend WithEvents TitlesLienLine3FormatText As System.Windows.Forms.TextBox
+    Friend WithEvents Label96 As System.Windows.Forms.Label
+    Friend WithEvents TitlesLienLine2FormatText As System.Windows.Forms.TextBox
+    Friend WithEvents Label95 As System.Windows.Forms.Label
+    Friend WithEvents TitlesLienLine1FormatText As System.Windows.Forms.TextBox
+    Friend WithEvents OptionHeader24 As BrateNo.OptionHeader
+    Friend WithEvents TitlesDefaultPagesText As System.Windows.Forms.TextBox
+    Friend WithEvents Label94 As System.Windows.Forms.Label
+    Friend WithEvents TitlesRecordSalesTaxCheckbox As System.Windows.Forms.CheckBox
+    Friend WithEvents TitlesRecordSellerCheckbox As System.Windows.Forms.CheckBox
+    Friend WithEvents OptionHeader23 As BrateNo.OptionHeader
+    Friend WithEvents OptionHeader22 As BrateNo.OptionHeader
+    Friend WithEvents Label63 As System.Windows.Forms.Label
+End Class
+End Namespace

@@ -1,0 +1,70 @@
+Namespace BrateNo
+Partial Class eRecordingManagementForm
+    Inherits BratenoFormTemplate
+
+    Friend WithEvents ItemTreeView As System.Windows.Forms.TreeView
+    Friend WithEvents imlSmall As System.Windows.Forms.ImageList
+    Friend WithEvents imlButtons As System.Windows.Forms.ImageList
+    Friend WithEvents btnOK As System.Windows.Forms.Button
+    Friend WithEvents NodesTabControl As DevExpress.XtraTab.XtraTabControl
+    Friend WithEvents TaskTabPage As DevExpress.XtraTab.XtraTabPage
+    Friend WithEvents SchemaTabPage As DevExpress.XtraTab.XtraTabPage
+    Friend WithEvents UserTabPage As DevExpress.XtraTab.XtraTabPage
+    Friend WithEvents ActionItemTabPage As DevExpress.XtraTab.XtraTabPage
+    Private WithEvents GradientCaption1 As Ascend.Windows.Forms.GradientCaption
+    Friend WithEvents TaskSaveButton As System.Windows.Forms.Button
+    Friend WithEvents TaskTabControl As DevExpress.XtraTab.XtraTabControl
+    Friend WithEvents TaskActionItemsTabPage As DevExpress.XtraTab.XtraTabPage
+    Friend WithEvents TaskStepsTabPage As DevExpress.XtraTab.XtraTabPage
+    Friend WithEvents TaskGroupTextBox As System.Windows.Forms.TextBox
+    Friend WithEvents Label3 As System.Windows.Forms.Label
+    Friend WithEvents TaskSortTextBox As System.Windows.Forms.TextBox
+    Friend WithEvents Label2 As System.Windows.Forms.Label
+    Friend WithEvents TaskNameTextBox As System.Windows.Forms.TextBox
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents Label4 As System.Windows.Forms.Label
+    Friend WithEvents TaskActionItemsListView As System.Windows.Forms.ListView
+    Friend WithEvents ColumnHeader1 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents TaskStepsListView As System.Windows.Forms.ListView
+    Friend WithEvents ColumnHeader2 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents TaskDeleteButton As System.Windows.Forms.Button
+    Friend WithEvents SchemaSaveButton As System.Windows.Forms.Button
+    Friend WithEvents SchemaNameTextBox As System.Windows.Forms.TextBox
+    Friend WithEvents SchemaDeleteButton As System.Windows.Forms.Button
+    Friend WithEvents Label5 As System.Windows.Forms.Label
+    Friend WithEvents SchemaTasksListView As System.Windows.Forms.ListView
+    Friend WithEvents ColumnHeader3 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents Label9 As System.Windows.Forms.Label
+    Friend WithEvents UserSaveButton As System.Windows.Forms.Button
+    Friend WithEvents UserTabControl As DevExpress.XtraTab.XtraTabControl
+    Friend WithEvents UserStampsTabPage As DevExpress.XtraTab.XtraTabPage
+    Friend WithEvents UserStampsListView As System.Windows.Forms.ListView
+    Friend WithEvents ColumnHeader4 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents Label7 As System.Windows.Forms.Label
+    Friend WithEvents UserTasksTabPage As DevExpress.XtraTab.XtraTabPage
+    Friend WithEvents Label8 As System.Windows.Forms.Label
+    Friend WithEvents UserTasksListView As System.Windows.Forms.ListView
+    Friend WithEvents ColumnHeader5 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents Label6 As System.Windows.Forms.Label
+    Friend WithEvents Label10 As System.Windows.Forms.Label
+    Friend WithEvents UserDefaultViewComboBox As System.Windows.Forms.ComboBox
+    Friend WithEvents Label11 As System.Windows.Forms.Label
+    Friend WithEvents UserNameTextBox As System.Windows.Forms.TextBox
+    Friend WithEvents UserLabel As System.Windows.Forms.Label
+    Friend WithEvents ActionItemSaveButton As System.Windows.Forms.Button
+    Friend WithEvents ActionItemSortTextBox As System.Windows.Forms.TextBox
+    Friend WithEvents Label13 As System.Windows.Forms.Label
+    Friend WithEvents ActionItemNameTextBox As System.Windows.Forms.TextBox
+    Friend WithEvents Label14 As System.Windows.Forms.Label
+    Friend WithEvents ActionItemDeleteButton As System.Windows.Forms.Button
+    Friend WithEvents GroupBox1 As System.Windows.Forms.GroupBox
+    Friend WithEvents StatusLabel As System.Windows.Forms.Label
+    Friend WithEvents Label12 As System.Windows.Forms.Label
+    Friend WithEvents ActionItemTypeComboBox As System.Windows.Forms.ComboBox
+    Friend WithEvents SchemaTabControl As DevExpress.XtraTab.XtraTabControl
+    Friend WithEvents SchemaTaskTabPage As DevExpress.XtraTab.XtraTabPage
+    Friend WithEvents SchemaInstrumentsTabPage As DevExpress.XtraTab.XtraTabPage
+    Friend WithEvents Label15 As System.Windows.Forms.Label
+    Friend WithEvents ClearInstumentsLinkButton As System.Windows.Forms.LinkLabel
+End Class
+End Namespace

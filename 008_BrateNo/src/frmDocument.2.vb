@@ -1,0 +1,6 @@
+Namespace BrateNo
+Partial Public Class frmDocument
+    Inherits BratenoFormTemplate
+
+End Class
+End Namespace

@@ -1,0 +1,75 @@
+Namespace BrateNo
+Partial Class frmDocument
+    Inherits BratenoFormTemplate
+
+    Friend WithEvents AbstractNumberTextBox As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents AbstractNumberColumnHeader As System.Windows.Forms.ColumnHeader
+    Friend WithEvents SurveyNameColumnHeader As System.Windows.Forms.ColumnHeader
+    Friend WithEvents tabBirth As DevExpress.XtraTab.XtraTabPage
+    Friend WithEvents tabDeath As DevExpress.XtraTab.XtraTabPage
+    Friend WithEvents Label37 As System.Windows.Forms.Label
+    Friend WithEvents BirthFathersNameTextBox As System.Windows.Forms.TextBox
+    Friend WithEvents Label36 As System.Windows.Forms.Label
+    Friend WithEvents BirthMothersNameTextBox As System.Windows.Forms.TextBox
+    Friend WithEvents Label26 As System.Windows.Forms.Label
+    Friend WithEvents Panel2 As System.Windows.Forms.Panel
+    Friend WithEvents BirthFemaleRadioButton As System.Windows.Forms.RadioButton
+    Friend WithEvents BirthMaleRadioButton As System.Windows.Forms.RadioButton
+    Friend WithEvents Label35 As System.Windows.Forms.Label
+    Friend WithEvents BirthCountyTextBox As System.Windows.Forms.TextBox
+    Friend WithEvents Label34 As System.Windows.Forms.Label
+    Friend WithEvents BirthCityTextBox As System.Windows.Forms.TextBox
+    Friend WithEvents BirthDatePicker As BrateNo.CustomDatePicker
+    Friend WithEvents Label20 As System.Windows.Forms.Label
+    Friend WithEvents BirthFirstNameTextBox As System.Windows.Forms.TextBox
+    Friend WithEvents Label19 As System.Windows.Forms.Label
+    Friend WithEvents Label40 As System.Windows.Forms.Label
+    Friend WithEvents DeathDeathDatePicker As BrateNo.CustomDatePicker
+    Friend WithEvents Label45 As System.Windows.Forms.Label
+    Friend WithEvents Label38 As System.Windows.Forms.Label
+    Friend WithEvents DeathFathersNameTextBox As System.Windows.Forms.TextBox
+    Friend WithEvents Label39 As System.Windows.Forms.Label
+    Friend WithEvents DeathMothersNameTextBox As System.Windows.Forms.TextBox
+    Friend WithEvents Panel3 As System.Windows.Forms.Panel
+    Friend WithEvents DeathFemaleRadioButton As System.Windows.Forms.RadioButton
+    Friend WithEvents DeathMaleRadioButton As System.Windows.Forms.RadioButton
+    Friend WithEvents DeathBirthDatePicker As BrateNo.CustomDatePicker
+    Friend WithEvents Label43 As System.Windows.Forms.Label
+    Friend WithEvents GroupBox4 As System.Windows.Forms.GroupBox
+    Friend WithEvents DeathReturnEditButton As System.Windows.Forms.Button
+    Friend WithEvents DeathReturnToLabel As System.Windows.Forms.Label
+    Friend WithEvents Label46 As System.Windows.Forms.Label
+    Friend WithEvents DeathSSNTextBox As System.Windows.Forms.MaskedTextBox
+    Friend WithEvents SearchGovernmentLotsButton As System.Windows.Forms.Button
+    Friend WithEvents FlagForDeletionBarButton As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents RestartIDocSyncBarButton As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents BirthCopiesListView As System.Windows.Forms.ListView
+    Friend WithEvents ColumnHeader2 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents ColumnHeader3 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents ColumnHeader6 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents Label41 As System.Windows.Forms.Label
+    Friend WithEvents BirthNotesTextBox As System.Windows.Forms.TextBox
+    Friend WithEvents Label10 As System.Windows.Forms.Label
+    Friend WithEvents DeathNotesTextBox As System.Windows.Forms.TextBox
+    Friend WithEvents Label11 As System.Windows.Forms.Label
+    Friend WithEvents BirthCopyDisplayLabel As System.Windows.Forms.Label
+    Friend WithEvents ColumnHeader7 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents ColumnHeader14 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents ColumnHeader15 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents ColumnHeader16 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents BirthCopyVoidButton As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents BirthCopyEditButton As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents BirthCopyAddButton As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents BirthLastNameTextBox As System.Windows.Forms.TextBox
+    Friend WithEvents BirthMiddleNameTextBox As System.Windows.Forms.TextBox
+    Friend WithEvents Label47 As System.Windows.Forms.Label
+    Friend WithEvents Label42 As System.Windows.Forms.Label
+    Friend WithEvents BirthNameTextBox As System.Windows.Forms.TextBox
+    Friend WithEvents TextBox1 As System.Windows.Forms.TextBox
+    Friend WithEvents TextBox2 As System.Windows.Forms.TextBox
+    Friend WithEvents DeathLastNameTextBox As System.Windows.Forms.TextBox
+    Friend WithEvents DeathMiddleNameTextBox As System.Windows.Forms.TextBox
+    Friend WithEvents DeathFirstNameTextBox As System.Windows.Forms.TextBox
+    Friend WithEvents Label44 As System.Windows.Forms.Label
+End Class
+End Namespace

@@ -1,0 +1,77 @@
+Namespace BrateNo
+Partial Class frmOptions
+    Inherits BratenoFormTemplate
+
+    Friend WithEvents lblBxLot As System.Windows.Forms.Label
+    Friend WithEvents Label41 As System.Windows.Forms.Label
+    Friend WithEvents txtBxLegalFormat As System.Windows.Forms.TextBox
+    Friend WithEvents btnDeleteHoliday As System.Windows.Forms.Button
+    Friend WithEvents btnAddHoliday As System.Windows.Forms.Button
+    Friend WithEvents lvwHolidays As System.Windows.Forms.ListView
+    Friend WithEvents ColumnHeader1 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents ColumnHeader2 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents Label5 As System.Windows.Forms.Label
+    Friend WithEvents Label59 As System.Windows.Forms.Label
+    Friend WithEvents GroupControl2 As System.Windows.Forms.GroupBox
+    Friend WithEvents chkAllowAddingTRS As System.Windows.Forms.CheckBox
+    Friend WithEvents radLegalModeMetes As System.Windows.Forms.RadioButton
+    Friend WithEvents radLegalModeTRS As System.Windows.Forms.RadioButton
+    Friend WithEvents chkUseSTR As System.Windows.Forms.CheckBox
+    Friend WithEvents chkUseTRSPrefix As System.Windows.Forms.CheckBox
+    Friend WithEvents chkUseTRSSuffix As System.Windows.Forms.CheckBox
+    Friend WithEvents GroupBox4 As System.Windows.Forms.GroupBox
+    Friend WithEvents radSubOnly As System.Windows.Forms.RadioButton
+    Friend WithEvents radCitySub As System.Windows.Forms.RadioButton
+    Friend WithEvents chkShowDeptInTitle As System.Windows.Forms.CheckBox
+    Friend WithEvents chkShowUserInTitle As System.Windows.Forms.CheckBox
+    Friend WithEvents txtZip As System.Windows.Forms.TextBox
+    Friend WithEvents Label26 As System.Windows.Forms.Label
+    Friend WithEvents txtState As System.Windows.Forms.TextBox
+    Friend WithEvents Label25 As System.Windows.Forms.Label
+    Friend WithEvents txtCity As System.Windows.Forms.TextBox
+    Friend WithEvents Label24 As System.Windows.Forms.Label
+    Friend WithEvents txtAddress2 As System.Windows.Forms.TextBox
+    Friend WithEvents Label23 As System.Windows.Forms.Label
+    Friend WithEvents txtAddress1 As System.Windows.Forms.TextBox
+    Friend WithEvents Label22 As System.Windows.Forms.Label
+    Friend WithEvents txtOfficeName As System.Windows.Forms.TextBox
+    Friend WithEvents txtClerkName As System.Windows.Forms.TextBox
+    Friend WithEvents txtCountySeat As System.Windows.Forms.TextBox
+    Friend WithEvents txtCountyName As System.Windows.Forms.TextBox
+    Friend WithEvents Label20 As System.Windows.Forms.Label
+    Friend WithEvents Label18 As System.Windows.Forms.Label
+    Friend WithEvents Label17 As System.Windows.Forms.Label
+    Friend WithEvents Label16 As System.Windows.Forms.Label
+    Friend WithEvents GroupControl1 As System.Windows.Forms.GroupBox
+    Friend WithEvents chkDisplayLegal3 As System.Windows.Forms.CheckBox
+    Friend WithEvents chkDisplayLegal2 As System.Windows.Forms.CheckBox
+    Friend WithEvents chkDisplayLegal1 As System.Windows.Forms.CheckBox
+    Friend WithEvents txtCustom3Label As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents txtCustom2Label As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents txtCustom1Label As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents chkWarnDuplicateRecordTime As System.Windows.Forms.CheckBox
+    Friend WithEvents GroupBox5 As System.Windows.Forms.GroupBox
+    Friend WithEvents txtDefaultRecTime As System.Windows.Forms.TextBox
+    Friend WithEvents chkDIDefaultRecTime As System.Windows.Forms.CheckBox
+    Friend WithEvents chkWorkflowBypass As System.Windows.Forms.CheckBox
+    Friend WithEvents chkDIPrintLabels As System.Windows.Forms.CheckBox
+    Friend WithEvents Label67 As System.Windows.Forms.Label
+    Friend WithEvents radBatchScanningLabelPerPage As System.Windows.Forms.RadioButton
+    Friend WithEvents radBatchScanningLabelPerDocument As System.Windows.Forms.RadioButton
+    Friend WithEvents GroupBox10 As System.Windows.Forms.GroupBox
+    Friend WithEvents radDIRecTimeNow As System.Windows.Forms.RadioButton
+    Friend WithEvents radDIDefaultRecTime As System.Windows.Forms.RadioButton
+    Friend WithEvents radDINoDefault As System.Windows.Forms.RadioButton
+    Friend WithEvents XtraTabPage1 As DevExpress.XtraTab.XtraTabPage
+    Friend WithEvents tpReports As DevExpress.XtraTab.XtraTabPage
+    Friend WithEvents chkSendLabelSize As System.Windows.Forms.CheckBox
+    Friend WithEvents cboDefaultReturnLabel As System.Windows.Forms.ComboBox
+    Friend WithEvents cboDefaultDocLabel As System.Windows.Forms.ComboBox
+    Friend WithEvents Label19 As System.Windows.Forms.Label
+    Friend WithEvents Label14 As System.Windows.Forms.Label
+    Friend WithEvents txtStatementMemo As System.Windows.Forms.TextBox
+    Friend WithEvents Label54 As System.Windows.Forms.Label
+    Friend WithEvents txtFNRDisclaimer As System.Windows.Forms.TextBox
+    Friend WithEvents Label28 As System.Windows.Forms.Label
+End Class
+End Namespace

@@ -1,0 +1,77 @@
+Namespace BrateNo
+Partial Class frmOptions
+    Inherits BrateNo.BratenoFormTemplate
+
+    Friend WithEvents tpTitles As DevExpress.XtraTab.XtraTabPage
+    Friend WithEvents navTitles As PureComponents.ActionSet.Navigators.Items.NavigatorGroupSubitem
+    Friend WithEvents chkVerifyLotsAndBlocks As System.Windows.Forms.CheckBox
+    Friend WithEvents eRecordingDepartmentLookupRadioButton As System.Windows.Forms.RadioButton
+    Friend WithEvents ReceiptApplyNextPoaNumberCheckBox As System.Windows.Forms.CheckBox
+    Friend WithEvents ReceiptApplyNextReceiptNumberCheckBox As System.Windows.Forms.CheckBox
+    Friend WithEvents Pt55ApplyNextIncrementalCheckBox As System.Windows.Forms.CheckBox
+    Friend WithEvents txtNextAvailableTrackingNumber As System.Windows.Forms.TextBox
+    Friend WithEvents Label102 As System.Windows.Forms.Label
+    Friend WithEvents ReceiptApplyNextTrackingNumberCheckBox As System.Windows.Forms.CheckBox
+    Friend WithEvents chkTrackSuspendedReceipts As System.Windows.Forms.CheckBox
+    Friend WithEvents chkAllowQQQDescriptions As System.Windows.Forms.CheckBox
+    Friend WithEvents CapitalizeOCRCheckBox As System.Windows.Forms.CheckBox
+    Friend WithEvents OptionHeader28 As BrateNo.OptionHeader
+    Friend WithEvents SetCapsOnCheckBox As System.Windows.Forms.CheckBox
+    Friend WithEvents iDocDatesGrid As System.Windows.Forms.DataGridView
+    Friend WithEvents Column1 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents Column2 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents Column3 As System.Windows.Forms.DataGridViewComboBoxColumn
+    Friend WithEvents OptionHeader29 As BrateNo.OptionHeader
+    Friend WithEvents EmailDisclaimerTextBox As System.Windows.Forms.TextBox
+    Friend WithEvents EmailDisclaimerCheckBox As System.Windows.Forms.CheckBox
+    Friend WithEvents EmailDefaultBodyTextBox As System.Windows.Forms.TextBox
+    Friend WithEvents Label108 As System.Windows.Forms.Label
+    Friend WithEvents EmailDefaultSubjectTextBox As System.Windows.Forms.TextBox
+    Friend WithEvents Label107 As System.Windows.Forms.Label
+    Friend WithEvents Label110 As System.Windows.Forms.Label
+    Friend WithEvents cboDateTimeDefaults As System.Windows.Forms.ComboBox
+    Friend WithEvents HideRuralLotSearchCheckBox As System.Windows.Forms.CheckBox
+    Friend WithEvents OptionHeader30 As BrateNo.OptionHeader
+    Friend WithEvents chkAllowDuplicateDirectIndexTimes As System.Windows.Forms.CheckBox
+    Friend WithEvents IndexVolCertCheckBox As System.Windows.Forms.CheckBox
+    Friend WithEvents VolCertDisplayTextEdit As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents IndexVolCertLabel As System.Windows.Forms.Label
+    Friend WithEvents txtCustom3Header As System.Windows.Forms.TextBox
+    Friend WithEvents Label113 As System.Windows.Forms.Label
+    Friend WithEvents txtCustom2Header As System.Windows.Forms.TextBox
+    Friend WithEvents Label112 As System.Windows.Forms.Label
+    Friend WithEvents txtCustom1Header As System.Windows.Forms.TextBox
+    Friend WithEvents Label111 As System.Windows.Forms.Label
+    Friend WithEvents GroupBox14 As System.Windows.Forms.GroupBox
+    Friend WithEvents Label117 As System.Windows.Forms.Label
+    Friend WithEvents Label118 As System.Windows.Forms.Label
+    Friend WithEvents BookLabelTextEdit As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents PageLabelTextEdit As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents LegalPageRecallCheckBox As System.Windows.Forms.CheckBox
+    Friend WithEvents ReceiptEndorsementTextBox As System.Windows.Forms.TextBox
+    Friend WithEvents Label119 As System.Windows.Forms.Label
+    Friend WithEvents GroupBox15 As System.Windows.Forms.GroupBox
+    Friend WithEvents Label128 As System.Windows.Forms.Label
+    Friend WithEvents Label129 As System.Windows.Forms.Label
+    Friend WithEvents Label130 As System.Windows.Forms.Label
+    Friend WithEvents Label131 As System.Windows.Forms.Label
+    Friend WithEvents Label132 As System.Windows.Forms.Label
+    Friend WithEvents Label133 As System.Windows.Forms.Label
+    Friend WithEvents Label126 As System.Windows.Forms.Label
+    Friend WithEvents Label127 As System.Windows.Forms.Label
+    Friend WithEvents Label124 As System.Windows.Forms.Label
+    Friend WithEvents Label125 As System.Windows.Forms.Label
+    Friend WithEvents Label123 As System.Windows.Forms.Label
+    Friend WithEvents Label122 As System.Windows.Forms.Label
+    Friend WithEvents TestButton As System.Windows.Forms.Button
+    Friend WithEvents OptionHeader33 As BrateNo.OptionHeader
+    Friend WithEvents IntegrationServicePasswordSiteTextBox As System.Windows.Forms.TextBox
+    Friend WithEvents IntegrationServiceUserTextBox As System.Windows.Forms.TextBox
+    Friend WithEvents IntegrationPasswordLabel As System.Windows.Forms.Label
+    Friend WithEvents IntegrationUserLabel As System.Windows.Forms.Label
+    Friend WithEvents Label120 As System.Windows.Forms.Label
+    Friend WithEvents EaServiceUrlTextBox As System.Windows.Forms.TextBox
+    Friend WithEvents Label145 As System.Windows.Forms.Label
+    Friend WithEvents LegalSearchGroupSortListView As System.Windows.Forms.ListView
+End Class
+End Namespace

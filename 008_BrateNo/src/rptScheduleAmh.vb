@@ -1,0 +1,15 @@
+Imports BrateNo.DataAccessLayer
+
+Namespace BrateNo
+Public Class rptScheduleAmh
+
+    Private Sub PageHeader1_BeforePrint(sender As Object, _
+ByVal e As EventArgs) Handles PageHeader1.BeforePrint
+
+        ' The box cannot grow or wrap, so both names must fit one line.
+        txtCounty.Text = AppOptions.GetOption("county_name") + " " + AppOptions.GetOption("office_name")
+
+    End Sub
+
+End Class
+End Namespace
