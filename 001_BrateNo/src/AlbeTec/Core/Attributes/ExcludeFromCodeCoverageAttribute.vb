@@ -1,6 +1,6 @@
-Imports AlbeTec.Enums
+Imports BrateNo.Common.Enums
 
-Namespace AlbeTec.Core.Attributes
+Namespace BrateNo.Common.Core.Attributes
 ''' <summary>
 ''' used by the Code Coverage extension in VS
 ''' </summary>

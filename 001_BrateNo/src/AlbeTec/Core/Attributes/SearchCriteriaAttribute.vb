@@ -1,4 +1,4 @@
-Namespace AlbeTec.Core.Attributes
+Namespace BrateNo.Common.Core.Attributes
 ''' <summary>
 ''' This is a marker with no data, and it is allowed at most once per property.
 ''' </summary>

@@ -1,4 +1,4 @@
-Namespace AlbeTec.Core.Extensions
+Namespace BrateNo.Common.Core.Extensions
 
 Public Module StringExtensions
 

@@ -4,7 +4,7 @@ Imports System.Text
 Imports System.Xml
 Imports System.Xml.Serialization
 
-Namespace AlbeTec.Core.Extensions
+Namespace BrateNo.Common.Core.Extensions
 
 Public Module XmlSerializerExtensions
 
