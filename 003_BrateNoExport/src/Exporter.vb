@@ -2,9 +2,9 @@ Imports System.Data.OleDb
 Imports System.Xml
 Imports System.IO
 Imports System.Windows.Forms
-Imports AlbeTec
-Imports AlbeTec.Criteria
-Imports AlbeTec.POCO
+Imports BrateNo.Common
+Imports BrateNo.Common.Criteria
+Imports BrateNo.Common.POCO
 Imports System.Text
 
 ''' <summary>
