@@ -10,12 +10,6 @@ Imports System.Text
 
 Partial Public Class DataIntegrationProcessor
 
-  ''' <summary>
-  ''' The hex literal is typed Integer, so after widening to Int64 this holds -2147483648, the
-  ''' lowest SQL Server int, not +2147483648.
-  ''' </summary>
-  Private Const sql_server_min_int_value As Int64 = &H80000000
-  Private Const sql_server_max_int_value As Int64 = &H7FFFFFFF
 
   <ExcludeFromCodeCoverage(ExcludeFromCodeCoverageReasons.RequiresIntegrationTest)>
   Private Sub _SetPropertyValue(args As IterateMappedFieldArgs, mappedField As DataIntegrationWizardMappedField, fieldValue As String, objectType As Type, ByRef results As DataIntegrationWorkerReadFileResults, ByRef document As DataIntegrationWizardDocument, isValidating As Boolean, cityNameMapped As Boolean, subdivisionNameMapped As Boolean, subdivisionCodeMapped As Boolean)

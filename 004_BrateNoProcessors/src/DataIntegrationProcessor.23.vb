@@ -10,7 +10,6 @@ Imports MoreLinq
 
 Partial Public Class DataIntegrationProcessor
 
-    Private Property StartTime As DateTime
 
 
     Private Sub _WriteDataDocumentsWithNoImages(args As DataIntegrationWizardDataArgs, results As DataIntegrationWorkerReadFileResults)

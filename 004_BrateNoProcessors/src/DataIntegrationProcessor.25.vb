@@ -25,8 +25,6 @@ Partial Public Class DataIntegrationProcessor
 
 #Region " VARIABLES "
 
-    Private ReadOnly _wizardData As DataIntegrationWizardData
-    Private _utilitiesDal As Lazy(Of UtilitiesDal)
 
 #End Region
 

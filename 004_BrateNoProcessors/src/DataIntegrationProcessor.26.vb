@@ -21,12 +21,6 @@ Imports BrateNo.Common.Events
 Partial Public Class DataIntegrationProcessor
 #Region " Private Members "
 
-	''' <summary>
-	''' The SQL Server int limits, the same as Int32.MinValue and Int32.MaxValue. They are printed
-	''' as the valid range for int fields in the invalid-data report.
-	''' </summary>
-	Private Const sql_server_min_int_value As Int64 = -2147483648L
-	Private Const sql_server_max_int_value As Int64 = 2147483647L
 
 #End Region
 

@@ -23,7 +23,7 @@ Partial Public Class DataIntegrationProcessor
 
         ' SingleOrDefault throws if two result entries share this instrument number, so results
         ' must hold at most one entry per number.
-        Dim instrument = results.Instruments.SingleOrDefault(Function(s) s.InstrumentNumber = instrumentIdentifier)
+        Dim instrument = results.Instruments.SingleOrDefault(Function(s) s.Identifier = instrumentIdentifier)
 
         'import validation
         'check that while iterating, the data matches the mapped data types/max lengths

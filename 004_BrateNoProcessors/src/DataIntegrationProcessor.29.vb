@@ -24,8 +24,6 @@ Partial Public Class DataIntegrationProcessor
 
 #Region "Properties"
 
-    Private Property IsCancelling As Boolean
-    Private Property StartTime As Date
 
 #End Region 'Properties
 

@@ -19,9 +19,7 @@ Partial Public Class DataIntegrationProcessor
 
 #Region "Properties"
 
-    Private Property IsCancelling As Boolean
 
-    Private Property StartTime As DateTime
 
 
 #End Region 'Properties

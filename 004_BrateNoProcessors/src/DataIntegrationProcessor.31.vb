@@ -18,12 +18,6 @@ Imports System.Reflection
 
 Partial Public Class DataIntegrationProcessor
 
-    ''' <summary>
-    ''' Held as Long so a value parsed into a Long can be compared against the SQL Server int
-    ''' range without overflowing Integer.
-    ''' </summary>
-    Private Const sql_server_min_int_value As Long = Integer.MinValue
-    Private Const sql_server_max_int_value As Long = Integer.MaxValue
 
     ''' <summary>
     ''' Only records problems in results and never changes lineParts. lineParts must hold an

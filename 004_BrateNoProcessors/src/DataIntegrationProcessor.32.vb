@@ -19,7 +19,6 @@ Partial Public Class DataIntegrationProcessor
 #Region " Member Variables "
 #End Region
 #Region " Properties "
-    Private Property StartTime As DateTime
 #End Region
 #Region " Methods "
 #Region " Helper "

@@ -22,18 +22,10 @@ Partial Public Class DataIntegrationProcessor
 
 #Region "Exposed Properties"
 #Region "CBP"
-    Public Property MinimumTownshipDigits As Integer
-    Public Property MinimumRangeDigits As Integer
 #End Region
 #End Region
 
 #Region "Private Properties"
-    Private Property StartTime As Date
-    ''' <summary>
-    ''' Temporarily used when assigning a legal description based on instrument reference number
-    ''' </summary>
-    ''' <returns></returns>
-    Private Property ResourcePath As String
 #End Region
 
 #Region "Methods"

@@ -22,11 +22,6 @@ Imports IxroliaAtalasoft
 
 Partial Public Class DataIntegrationProcessor
 
-    ''' <summary>
-    ''' Every report of a run is named with this one stamp. That is how a writer that rebuilds a
-    ''' file name finds the file another step wrote earlier in the same run.
-    ''' </summary>
-    Private Property StartTime As DateTime
 
 #Region "Non-Sequential Pages Result Log Files"
 

@@ -18,8 +18,6 @@ Partial Public Class DataIntegrationProcessor
 #Region "== Constant Variables =="
 
 
-    ' SQL Server min and max values for integer
-    Private Const sql_server_min_int_value As Long = -2147483647 - 1
 
 #End Region
 
