@@ -1,4 +1,4 @@
-Namespace BrateNo
+Namespace BrateNo.Common.POCO
     ''' <summary>
     ''' Plain data holder with no logic; Book and Page are text while the counters are integers.
     ''' </summary>
