@@ -1,0 +1,300 @@
+' Stands in for SQL Server's T-SQL dialect: the built-ins and spellings that the program's own SQL
+' uses, handed to SQLite. Functions SQLite can run as they are (GETDATE, GETUTCDATE, LEN) are
+' registered on every SQLite connection; what SQLite cannot parse is rewritten, token by token, so
+' string literals and bracketed names are never touched.
+Imports System.Data.SQLite
+Imports System.Text
+Imports System.Text.RegularExpressions
+
+Public Module TSql
+
+    Private _registered As Boolean
+
+    ''' <summary>Registers the T-SQL functions for every SQLite connection opened after this call.</summary>
+    Public Sub RegisterFunctions()
+        If _registered Then Return
+        _registered = True
+        SQLiteFunction.RegisterFunction(GetType(GetDateFunction))
+        SQLiteFunction.RegisterFunction(GetType(GetUtcDateFunction))
+        SQLiteFunction.RegisterFunction(GetType(LenFunction))
+    End Sub
+
+    ''' <summary>Opens a SQLite connection with the T-SQL functions registered.</summary>
+    Public Function OpenConnection(connectionString As String) As SQLiteConnection
+        RegisterFunctions()
+        Dim connection As New SQLiteConnection(connectionString)
+        connection.Open()
+        Return connection
+    End Function
+
+    ' GETDATE(): local time, written the way the provider stores datetime columns.
+    <SQLiteFunction(Name:="GETDATE", Arguments:=0, FuncType:=FunctionType.Scalar)>
+    Private Class GetDateFunction
+        Inherits SQLiteFunction
+        Public Overrides Function Invoke(args() As Object) As Object
+            Return Date.Now.ToString("yyyy-MM-dd HH:mm:ss.fff")
+        End Function
+    End Class
+
+    <SQLiteFunction(Name:="GETUTCDATE", Arguments:=0, FuncType:=FunctionType.Scalar)>
+    Private Class GetUtcDateFunction
+        Inherits SQLiteFunction
+        Public Overrides Function Invoke(args() As Object) As Object
+            Return Date.UtcNow.ToString("yyyy-MM-dd HH:mm:ss.fff")
+        End Function
+    End Class
+
+    ' LEN(x): the length without trailing spaces, as SQL Server counts it.
+    <SQLiteFunction(Name:="LEN", Arguments:=1, FuncType:=FunctionType.Scalar)>
+    Private Class LenFunction
+        Inherits SQLiteFunction
+        Public Overrides Function Invoke(args() As Object) As Object
+            If args(0) Is Nothing OrElse TypeOf args(0) Is DBNull Then Return DBNull.Value
+            Return Convert.ToString(args(0)).TrimEnd(" "c).Length
+        End Function
+    End Class
+
+#Region "Rewrite"
+
+    Private ReadOnly TokenPattern As New Regex(
+        "(?<s>[Nn]?'(?:[^']|'')*')|(?<c>--[^\n]*|/\*.*?\*/)|(?<b>\[[^\]]*\])|(?<q>""[^""]*"")|(?<w>@@\w+|[@#:$]?[A-Za-z_][\w$]*)|(?<n>\d+(?:\.\d+)?)|(?<sp>\s+)|(?<p>.)",
+        RegexOptions.Singleline Or RegexOptions.Compiled)
+
+    Private Class Token
+        Public Text As String
+        Public Kind As String
+        Public ReadOnly Property Upper As String
+            Get
+                Return Text.ToUpperInvariant()
+            End Get
+        End Property
+        Public Sub New(text As String, kind As String)
+            Me.Text = text
+            Me.Kind = kind
+        End Sub
+    End Class
+
+    ''' <summary>Rewrites T-SQL text into SQL that SQLite runs with the same meaning.</summary>
+    Public Function Rewrite(sql As String) As String
+        If String.IsNullOrEmpty(sql) Then Return sql
+        Dim statements As New List(Of String)
+        For Each statement In SplitStatements(Tokenize(sql))
+            Dim text = RewriteStatement(statement)
+            If text IsNot Nothing AndAlso text.Trim().Length > 0 Then statements.Add(text.Trim())
+        Next
+        ' A batch that only switched SQL Server settings still has to be a statement.
+        If statements.Count = 0 Then Return "SELECT 0"
+        Return String.Join("; ", statements)
+    End Function
+
+    Private Function Tokenize(sql As String) As List(Of Token)
+        Dim tokens As New List(Of Token)
+        For Each m As Match In TokenPattern.Matches(sql)
+            For Each kind In {"s", "c", "b", "q", "w", "n", "sp", "p"}
+                If m.Groups(kind).Success Then
+                    If kind <> "c" Then tokens.Add(New Token(m.Value, kind))
+                    Exit For
+                End If
+            Next
+        Next
+        Return tokens
+    End Function
+
+    Private Function SplitStatements(tokens As List(Of Token)) As List(Of List(Of Token))
+        Dim result As New List(Of List(Of Token))
+        Dim current As New List(Of Token)
+        Dim depth = 0
+        For Each t In tokens
+            If t.Text = "(" Then depth += 1
+            If t.Text = ")" Then depth -= 1
+            If t.Text = ";" AndAlso depth = 0 Then
+                result.Add(current)
+                current = New List(Of Token)
+            Else
+                current.Add(t)
+            End If
+        Next
+        result.Add(current)
+        Return result
+    End Function
+
+    Private Function Words(tokens As List(Of Token)) As List(Of Token)
+        Return tokens.Where(Function(t) t.Kind <> "sp").ToList()
+    End Function
+
+    Private Function Unbracket(name As String) As String
+        Return name.Trim("["c, "]"c, """"c)
+    End Function
+
+    Private Function RewriteStatement(statement As List(Of Token)) As String
+        Dim w = Words(statement)
+        If w.Count = 0 Then Return Nothing
+        Dim first = w(0).Upper
+        ' Settings and identity bookkeeping that SQLite has no need of: SQLite accepts explicit values
+        ' in an INTEGER PRIMARY KEY column at any time, and with no AUTOINCREMENT an emptied table
+        ' numbers from 1 again, as DBCC CHECKIDENT(..., RESEED, 0) asks.
+        If first = "SET" AndAlso w.Count > 1 AndAlso {"IDENTITY_INSERT", "NOCOUNT", "ANSI_NULLS", "QUOTED_IDENTIFIER"}.Contains(w(1).Upper) Then Return Nothing
+        If first = "DBCC" AndAlso w.Count > 1 AndAlso w(1).Upper = "CHECKIDENT" Then Return Nothing
+        ' Constraints cannot be altered in SQLite; the schema declares no enforced foreign keys.
+        If first = "ALTER" AndAlso w.Any(Function(t) t.Upper = "CONSTRAINT") Then Return Nothing
+        If first = "TRUNCATE" AndAlso w.Count > 2 Then
+            statement = New List(Of Token) From {New Token("DELETE FROM ", "w")}
+            statement.AddRange(w.Skip(2))
+        End If
+
+        Dim tokens = RewriteTokens(statement)
+        Dim text = String.Concat(tokens.Select(Function(t) t.Text))
+        Return RewriteUpdatableCte(text)
+    End Function
+
+    Private Function RewriteTokens(input As List(Of Token)) As List(Of Token)
+        Dim tokens As New List(Of Token)(input)
+        Dim i = 0
+        While i < tokens.Count
+            Dim t = tokens(i)
+            Dim nextIndex = NextWord(tokens, i)
+            Dim nextText = If(nextIndex >= 0, tokens(nextIndex).Text, "")
+            Select Case t.Kind
+                Case "s"
+                    If t.Text.StartsWith("N", StringComparison.OrdinalIgnoreCase) Then t.Text = t.Text.Substring(1)
+                Case "w", "b"
+                    Dim name = Unbracket(t.Upper)
+                    If name = "DBO" AndAlso nextText = "." Then
+                        tokens.RemoveRange(i, nextIndex - i + 1)
+                        Continue While
+                    ElseIf t.Kind = "w" AndAlso name = "ISNULL" AndAlso nextText = "(" Then
+                        t.Text = "IFNULL"
+                    ElseIf t.Kind = "w" AndAlso name = "LAST_ROWS_AFFECTED" AndAlso nextText = "(" Then
+                        t.Text = "changes"
+                    ElseIf t.Kind = "w" AndAlso name = "SCOPE_IDENTITY" AndAlso nextText = "(" Then
+                        t.Text = "last_insert_rowid"
+                    ElseIf t.Kind = "w" AndAlso name = "@@IDENTITY" Then
+                        t.Text = "last_insert_rowid()"
+                    ElseIf t.Kind = "w" AndAlso name = "TOP" Then
+                        If RewriteTop(tokens, i) Then Continue While
+                    ElseIf t.Kind = "w" AndAlso name = "CONVERT" AndAlso nextText = "(" Then
+                        RewriteConvert(tokens, i, nextIndex)
+                    End If
+                Case "p"
+                    ' + next to a string literal joins strings, as || does in SQLite.
+                    If t.Text = "+" AndAlso (nextIndex >= 0 AndAlso tokens(nextIndex).Kind = "s" OrElse PreviousWordKind(tokens, i) = "s") Then t.Text = "||"
+            End Select
+            i += 1
+        End While
+        Return tokens
+    End Function
+
+    Private Function NextWord(tokens As List(Of Token), i As Integer) As Integer
+        For j = i + 1 To tokens.Count - 1
+            If tokens(j).Kind <> "sp" Then Return j
+        Next
+        Return -1
+    End Function
+
+    Private Function PreviousWordKind(tokens As List(Of Token), i As Integer) As String
+        For j = i - 1 To 0 Step -1
+            If tokens(j).Kind <> "sp" Then Return tokens(j).Kind
+        Next
+        Return ""
+    End Function
+
+    ' Index of the ")" that closes the "(" at openIndex.
+    Private Function ClosingParen(tokens As List(Of Token), openIndex As Integer) As Integer
+        Dim depth = 0
+        For j = openIndex To tokens.Count - 1
+            If tokens(j).Text = "(" Then depth += 1
+            If tokens(j).Text = ")" Then
+                depth -= 1
+                If depth = 0 Then Return j
+            End If
+        Next
+        Return tokens.Count - 1
+    End Function
+
+    ' SELECT TOP n ... / SELECT TOP (n) ... becomes SELECT ... LIMIT n, the LIMIT placed at the end
+    ' of the (sub)query that TOP belongs to.
+    Private Function RewriteTop(tokens As List(Of Token), i As Integer) As Boolean
+        Dim countIndex = NextWord(tokens, i)
+        If countIndex < 0 Then Return False
+        Dim limitTokens As List(Of Token)
+        Dim lastIndex As Integer
+        If tokens(countIndex).Text = "(" Then
+            lastIndex = ClosingParen(tokens, countIndex)
+            limitTokens = tokens.GetRange(countIndex, lastIndex - countIndex + 1)
+        ElseIf tokens(countIndex).Kind = "n" OrElse tokens(countIndex).Text.StartsWith("@") Then
+            lastIndex = countIndex
+            limitTokens = New List(Of Token) From {tokens(countIndex)}
+        Else
+            Return False
+        End If
+        ' The end of this query: the ")" that closes the level TOP stands at, or the end.
+        Dim depth = 0
+        Dim endIndex = tokens.Count
+        For j = lastIndex + 1 To tokens.Count - 1
+            If tokens(j).Text = "(" Then depth += 1
+            If tokens(j).Text = ")" Then
+                If depth = 0 Then
+                    endIndex = j
+                    Exit For
+                End If
+                depth -= 1
+            End If
+        Next
+        Dim limit As New List(Of Token) From {New Token(" LIMIT ", "w")}
+        limit.AddRange(limitTokens)
+        tokens.InsertRange(endIndex, limit)
+        tokens.RemoveRange(i, lastIndex - i + 1)
+        Return True
+    End Function
+
+    ' CONVERT(type, value[, style]) becomes CAST(value AS type); dates keep SQLite's date text.
+    Private Sub RewriteConvert(tokens As List(Of Token), i As Integer, openIndex As Integer)
+        Dim closeIndex = ClosingParen(tokens, openIndex)
+        Dim args As New List(Of List(Of Token)) From {New List(Of Token)}
+        Dim depth = 0
+        For j = openIndex + 1 To closeIndex - 1
+            Dim t = tokens(j)
+            If t.Text = "(" Then depth += 1
+            If t.Text = ")" Then depth -= 1
+            If t.Text = "," AndAlso depth = 0 Then
+                args.Add(New List(Of Token))
+            Else
+                args.Last().Add(t)
+            End If
+        Next
+        If args.Count < 2 Then Return
+        Dim typeName = String.Concat(args(0).Select(Function(t) t.Text)).Trim().ToLowerInvariant()
+        Dim value = String.Concat(RewriteTokens(args(1)).Select(Function(t) t.Text)).Trim()
+        Dim replacement As String
+        If typeName = "date" Then
+            replacement = "date(" & value & ")"
+        ElseIf typeName.StartsWith("datetime") OrElse typeName = "smalldatetime" Then
+            replacement = "datetime(" & value & ")"
+        ElseIf typeName.Contains("char") OrElse typeName.Contains("text") Then
+            replacement = "CAST(" & value & " AS TEXT)"
+        ElseIf typeName.Contains("int") OrElse typeName = "bit" Then
+            replacement = "CAST(" & value & " AS INTEGER)"
+        Else
+            replacement = "CAST(" & value & " AS REAL)"
+        End If
+        tokens.RemoveRange(i, closeIndex - i + 1)
+        tokens.Insert(i, New Token(replacement, "w"))
+    End Sub
+
+    ' WITH c AS (SELECT Key, ... FROM T ...) UPDATE c SET Col = Other: SQLite cannot update through
+    ' a CTE, so the update goes to T, matched on the CTE's first column (the key).
+    Private ReadOnly UpdatableCte As New Regex(
+        "^\s*WITH\s+(?<cte>\w+)\s+AS\s*\(\s*SELECT\s+(?<key>\w+)\b(?<body>.*\bFROM\s+(?<table>\w+)\b.*)\)\s*UPDATE\s+\k<cte>\s+SET\s+(?<col>\w+)\s*=\s*(?<val>\w+)\s*$",
+        RegexOptions.IgnoreCase Or RegexOptions.Singleline)
+
+    Private Function RewriteUpdatableCte(text As String) As String
+        Dim m = UpdatableCte.Match(text)
+        If Not m.Success Then Return text
+        Dim cte = m.Groups("cte").Value, key = m.Groups("key").Value, table = m.Groups("table").Value
+        Return $"WITH {cte} AS (SELECT {key}{m.Groups("body").Value}) UPDATE {table} SET {m.Groups("col").Value} = " &
+               $"(SELECT {cte}.{m.Groups("val").Value} FROM {cte} WHERE {cte}.{key} = {table}.{key}) WHERE {key} IN (SELECT {key} FROM {cte})"
+    End Function
+
+#End Region
+
+End Module
