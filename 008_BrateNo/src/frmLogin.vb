@@ -208,5 +208,42 @@ Partial Public Class frmLogin
         End If
     End Sub
 
+    Private Sub btnOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOK.Click
+        SetEnabledState(False)
+        Dim user As CurrentUserInfo = CurrentUserInfo.Login(txtUsername.Text.Trim(), txtPassword.Text)
+        If user Is Nothing Then
+            _failedLogin = True
+            ShowAlerts()
+            SetEnabledState(True)
+            txtPassword.SelectAll()
+            txtPassword.Focus()
+            Return
+        End If
+
+        CurrentUser = user
+        LoggedIn = True
+        _updateWorkstationDetailsWorker.RunWorkerAsync()
+        _checkConfigurationWorker.RunWorkerAsync()
+        Me.DialogResult = System.Windows.Forms.DialogResult.OK
+        Me.Close()
+    End Sub
+
+    ''' <summary>
+    ''' Compares the install path the server holds (the UNC_Install_Path option) with the one this
+    ''' workstation last used, and takes the server's when they differ.
+    ''' </summary>
+    Private Sub _checkConfigurationWorker_DoWork(sender As Object, e As DoWorkEventArgs)
+        Dim change As New PathChange
+        Dim serverPath As String = AppOptions.GetOption("UNC_Install_Path")
+        Dim workstationPath As String = AppOptions.GetOptionByWorkstation("UNC_Install_Path")
+        If serverPath <> "" AndAlso Not String.Equals(serverPath, workstationPath, StringComparison.OrdinalIgnoreCase) Then
+            AppOptions.SetOptionByWorkstation("UNC_Install_Path", serverPath)
+            change.Changed = True
+            change.OldPath = workstationPath
+            change.NewPath = serverPath
+        End If
+        e.Result = change
+    End Sub
+
 End Class
 End Namespace

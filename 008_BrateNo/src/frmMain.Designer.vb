@@ -1,0 +1,117 @@
+Namespace BrateNo
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> Partial Class frmMain
+    Inherits System.Windows.Forms.Form
+
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        If disposing AndAlso components IsNot Nothing Then
+            components.Dispose()
+        End If
+        MyBase.Dispose(disposing)
+    End Sub
+
+    Private components As System.ComponentModel.IContainer
+
+    Friend WithEvents MainMenu As System.Windows.Forms.MenuStrip
+    Friend WithEvents FileMenu As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents StartPageMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ExitMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents WindowMenu As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents CascadeMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TileMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents HelpMenu As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents AboutMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MainStatus As System.Windows.Forms.StatusStrip
+    Friend WithEvents UserStatusLabel As System.Windows.Forms.ToolStripStatusLabel
+    Friend WithEvents DatabaseStatusLabel As System.Windows.Forms.ToolStripStatusLabel
+
+    <System.Diagnostics.DebuggerStepThrough()>
+    Private Sub InitializeComponent()
+        Me.MainMenu = New System.Windows.Forms.MenuStrip()
+        Me.FileMenu = New System.Windows.Forms.ToolStripMenuItem()
+        Me.StartPageMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.ExitMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.WindowMenu = New System.Windows.Forms.ToolStripMenuItem()
+        Me.CascadeMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.TileMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.HelpMenu = New System.Windows.Forms.ToolStripMenuItem()
+        Me.AboutMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.MainStatus = New System.Windows.Forms.StatusStrip()
+        Me.UserStatusLabel = New System.Windows.Forms.ToolStripStatusLabel()
+        Me.DatabaseStatusLabel = New System.Windows.Forms.ToolStripStatusLabel()
+        Me.MainMenu.SuspendLayout()
+        Me.MainStatus.SuspendLayout()
+        Me.SuspendLayout()
+        '
+        'MainMenu
+        '
+        Me.MainMenu.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.FileMenu, Me.WindowMenu, Me.HelpMenu})
+        Me.MainMenu.MdiWindowListItem = Me.WindowMenu
+        Me.MainMenu.Name = "MainMenu"
+        '
+        'FileMenu
+        '
+        Me.FileMenu.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.StartPageMenuItem, Me.ExitMenuItem})
+        Me.FileMenu.Name = "FileMenu"
+        Me.FileMenu.Text = "&File"
+        '
+        'StartPageMenuItem
+        '
+        Me.StartPageMenuItem.Name = "StartPageMenuItem"
+        Me.StartPageMenuItem.Text = "&Start Page"
+        '
+        'ExitMenuItem
+        '
+        Me.ExitMenuItem.Name = "ExitMenuItem"
+        Me.ExitMenuItem.Text = "E&xit"
+        '
+        'WindowMenu
+        '
+        Me.WindowMenu.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.CascadeMenuItem, Me.TileMenuItem})
+        Me.WindowMenu.Name = "WindowMenu"
+        Me.WindowMenu.Text = "&Window"
+        '
+        'CascadeMenuItem
+        '
+        Me.CascadeMenuItem.Name = "CascadeMenuItem"
+        Me.CascadeMenuItem.Text = "&Cascade"
+        '
+        'TileMenuItem
+        '
+        Me.TileMenuItem.Name = "TileMenuItem"
+        Me.TileMenuItem.Text = "&Tile"
+        '
+        'HelpMenu
+        '
+        Me.HelpMenu.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.AboutMenuItem})
+        Me.HelpMenu.Name = "HelpMenu"
+        Me.HelpMenu.Text = "&Help"
+        '
+        'AboutMenuItem
+        '
+        Me.AboutMenuItem.Name = "AboutMenuItem"
+        Me.AboutMenuItem.Text = "&About BrateNo"
+        '
+        'MainStatus
+        '
+        Me.MainStatus.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.UserStatusLabel, Me.DatabaseStatusLabel})
+        Me.MainStatus.Name = "MainStatus"
+        '
+        'frmMain
+        '
+        Me.ClientSize = New System.Drawing.Size(1024, 700)
+        Me.Controls.Add(Me.MainStatus)
+        Me.Controls.Add(Me.MainMenu)
+        Me.IsMdiContainer = True
+        Me.MainMenuStrip = Me.MainMenu
+        Me.Name = "frmMain"
+        Me.Text = "BrateNo"
+        Me.WindowState = System.Windows.Forms.FormWindowState.Maximized
+        Me.MainMenu.ResumeLayout(False)
+        Me.MainMenu.PerformLayout()
+        Me.MainStatus.ResumeLayout(False)
+        Me.MainStatus.PerformLayout()
+        Me.ResumeLayout(False)
+        Me.PerformLayout()
+    End Sub
+End Class
+End Namespace

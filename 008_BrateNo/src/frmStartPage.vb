@@ -1,0 +1,69 @@
+Imports System.Data.OleDb
+
+Namespace BrateNo
+    ''' <summary>
+    ''' The start page (frmMain.fStart): the user's workflow tasks and the receipts of the day.
+    ''' </summary>
+    Public Class frmStartPage
+
+        Private _receiptsValid As Boolean = False
+
+        Private Sub frmStartPage_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+            LoadWorkflowTasks()
+            LoadReceipts()
+        End Sub
+
+        ''' <summary>Fills the task tree with the workflow tasks the user works.</summary>
+        Public Sub LoadWorkflowTasks()
+            tvwWorkflowTasks.Nodes.Clear()
+            Using cmd As New OleDbCommand("SELECT WorkflowTasks.TaskID, WorkflowTasks.TaskName FROM UserWorkflowTasks INNER JOIN WorkflowTasks ON UserWorkflowTasks.TaskID = WorkflowTasks.TaskID " &
+                                          "WHERE UserWorkflowTasks.UserID = ? ORDER BY WorkflowTasks.ReportSort, WorkflowTasks.TaskName", SharedConnection)
+                cmd.Parameters.AddWithValue("@UserID", CurrentUser.UserID)
+                Using rdr As OleDbDataReader = cmd.ExecuteReader()
+                    While rdr.Read()
+                        tvwWorkflowTasks.Nodes.Add(New TreeNode(rdr("TaskName").ToString()) With {.Tag = CInt(rdr("TaskID"))})
+                    End While
+                End Using
+            End Using
+        End Sub
+
+        ''' <summary>Selects the task in the tree (and so shows its documents).</summary>
+        Public Sub LoadWorkflow(ByVal taskId As Integer)
+            For Each node As TreeNode In tvwWorkflowTasks.Nodes
+                If TypeOf node.Tag Is Integer AndAlso CInt(node.Tag) = taskId Then tvwWorkflowTasks.SelectedNode = node
+            Next
+        End Sub
+
+        ''' <summary>Marks the receipts as changed; they reload when the start page shows next.</summary>
+        Public Sub InvalidateReceipts()
+            _receiptsValid = False
+            If Me.Visible Then LoadReceipts()
+        End Sub
+
+        Private Sub frmStartPage_Activated(sender As Object, e As EventArgs) Handles Me.Activated
+            If Not _receiptsValid Then LoadReceipts()
+        End Sub
+
+        Private Sub ReceiptsGridSelectorTreeView_AfterSelect(sender As Object, e As TreeViewEventArgs) Handles ReceiptsGridSelectorTreeView.AfterSelect
+            LoadReceipts()
+        End Sub
+
+        ''' <summary>Shows the day's receipts: the user's own, or everyone's.</summary>
+        Public Sub LoadReceipts()
+            Dim mine As Boolean = ReceiptsGridSelectorTreeView.SelectedNode Is Nothing OrElse ReceiptsGridSelectorTreeView.SelectedNode.Name = "MyReceipts"
+            Dim sql As String = "SELECT ReceiptNumber AS [Receipt #], ReceiptDateTime AS [Date/Time], CustomerName AS Customer, Void FROM Receipts " &
+                                "WHERE ReceiptDateTime >= ?" & If(mine, " AND UserID = ?", "") & " ORDER BY ReceiptDateTime DESC"
+            Using cmd As New OleDbCommand(sql, SharedConnection)
+                cmd.Parameters.AddWithValue("@Today", Today)
+                If mine Then cmd.Parameters.AddWithValue("@UserID", CurrentUser.UserID)
+                Dim receipts As New DataTable
+                Using da As New OleDbDataAdapter(cmd)
+                    da.Fill(receipts)
+                End Using
+                ReceiptsGrid.DataSource = receipts
+            End Using
+            _receiptsValid = True
+        End Sub
+
+    End Class
+End Namespace

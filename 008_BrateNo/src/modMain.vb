@@ -1,0 +1,149 @@
+Imports System.Data.OleDb
+Imports System.Data.SqlClient
+Imports BrateNo
+
+''' <summary>
+''' The program's start and the globals the forms share: the logged in user, the options, the
+''' connections to the selected database and the small SQL and formatting helpers.
+''' </summary>
+Public Module modMain
+
+    Public Const SQL_TRUE As String = "1"
+    Public Const SQL_FALSE As String = "0"
+
+    Public LoggedIn As Boolean = False
+    Public MainForm As Form
+    Public CurrentUser As New CurrentUserInfo
+    Public AppOptions As New ApplicationOptions
+    Public CurrentConnectionInfo As DatabaseConnectionInfo
+    ''' <summary>The selected database for the services (SQL Server form).</summary>
+    Public SqlConnectionString As String = String.Empty
+    ''' <summary>The selected database for the OleDb code.</summary>
+    Public DBConStr As String = String.Empty
+    ''' <summary>An open connection to the selected database, shared by the OleDb code.</summary>
+    Public SharedConnection As OleDbConnection
+    Public ProcessesRunning As New List(Of BackgroundProcess)
+    Public ApplicationId As Guid = Guid.NewGuid()
+
+    Public BookLabel As String = "Book"
+    Public PageLabel As String = "Page"
+    Public VolCertLabel As String = "Vol/Cert"
+    Public ShowVolCert As Boolean = False
+    Public LabelResourcePath As String = String.Empty
+
+    ''' <summary>
+    ''' Shows the login; when a user logged in, runs the main window until it closes.
+    ''' </summary>
+    Public Sub Main()
+        Application.EnableVisualStyles()
+        Application.SetCompatibleTextRenderingDefault(False)
+
+        Using login As New frmLogin
+            login.ShowDialog()
+        End Using
+        If Not LoggedIn Then Return
+
+        MainForm = New frmMain
+        Application.Run(MainForm)
+    End Sub
+
+    ''' <summary>
+    ''' Points the connection globals at the database on the server and opens the shared
+    ''' connection. Returns False when the database can't be opened.
+    ''' </summary>
+    Public Function SetDatabase(ByVal server As String, ByVal database As String) As Boolean
+        Dim sql As New SqlConnectionStringBuilder With {.DataSource = server, .InitialCatalog = database, .IntegratedSecurity = True}
+        Dim ole As New System.Data.Common.DbConnectionStringBuilder
+        ole("Provider") = "SQLOLEDB"
+        ole("Data Source") = server
+        ole("Initial Catalog") = database
+        ole("Integrated Security") = "SSPI"
+
+        Dim connection As New OleDbConnection(ole.ConnectionString)
+        Try
+            connection.Open()
+        Catch ex As Exception
+            connection.Dispose()
+            Return False
+        End Try
+
+        If SharedConnection IsNot Nothing Then SharedConnection.Close()
+        SharedConnection = connection
+        SqlConnectionString = sql.ConnectionString
+        DBConStr = ole.ConnectionString
+        LoadLabels()
+        Return True
+    End Function
+
+    Private Sub LoadLabels()
+        LabelResourcePath = System.IO.Path.Combine(AppOptions.GetOption("resource_path"), "Labels")
+        ShowVolCert = AppOptions.GetOption("show_volcert").Equals("true", StringComparison.OrdinalIgnoreCase)
+        If AppOptions.GetOption("volcert_display") <> "" Then VolCertLabel = AppOptions.GetOption("volcert_display")
+    End Sub
+
+    ''' <summary>
+    ''' Turns the program's portable SQL into the database's: the &lt;TRUE /&gt; and &lt;FALSE /&gt;
+    ''' tokens become SQL_TRUE and SQL_FALSE.
+    ''' </summary>
+    Public Function SQLCompat(ByVal sql As String) As String
+        Return sql.Replace("<TRUE />", SQL_TRUE).Replace("<FALSE />", SQL_FALSE)
+    End Function
+
+    ''' <summary>
+    ''' Doubles the single quotes of a value put into SQL text; with quote, also wraps it in quotes.
+    ''' </summary>
+    Public Function SQLSafe(ByVal value As String, Optional ByVal quote As Boolean = False) As String
+        Dim safe As String = If(value, String.Empty).Replace("'", "''")
+        Return If(quote, "'" & safe & "'", safe)
+    End Function
+
+    Public Function GetMachineName() As String
+        Return Environment.MachineName
+    End Function
+
+    ''' <summary>
+    ''' The 32 hex digits of the MD5 hash of the text, as passwords are stored.
+    ''' </summary>
+    Public Function GetMD5Hash(ByVal text As String) As String
+        Using md5 As System.Security.Cryptography.MD5 = System.Security.Cryptography.MD5.Create()
+            Dim hash As Byte() = md5.ComputeHash(System.Text.Encoding.UTF8.GetBytes(text))
+            Return String.Concat(hash.Select(Function(b) b.ToString("x2")))
+        End Using
+    End Function
+
+    ''' <summary>
+    ''' Reads what was typed as a date ("3/4", "030415", "3-4-2015") and returns it as a short
+    ''' date; text that is no date comes back as typed.
+    ''' </summary>
+    Public Function AutoFormatDate(ByVal text As String) As String
+        Dim value As String = If(text, String.Empty).Trim()
+        If value = "" Then Return value
+        If IsNumeric(value) AndAlso (value.Length = 6 OrElse value.Length = 8) Then
+            value = value.Substring(0, 2) & "/" & value.Substring(2, 2) & "/" & value.Substring(4)
+        End If
+        Dim parts = value.Split("/"c, "-"c, "."c)
+        If parts.Length = 2 Then value = parts(0) & "/" & parts(1) & "/" & Today.Year
+        Dim d As Date
+        If Date.TryParse(value, d) Then Return d.ToShortDateString()
+        Return text
+    End Function
+
+    ''' <summary>
+    ''' Reads what was typed as a time ("130", "1:30p", "13:30") and returns it as a long or short
+    ''' time; text that is no time comes back as typed.
+    ''' </summary>
+    Public Function AutoFormatTime(ByVal text As String, ByVal longTime As Boolean) As String
+        Dim value As String = If(text, String.Empty).Trim().ToUpper()
+        If value = "" Then Return value
+        If value.EndsWith("A") OrElse value.EndsWith("P") Then value &= "M"
+        Dim digits As String = value.Replace("AM", "").Replace("PM", "").Trim()
+        If IsNumeric(digits) AndAlso digits.Length <= 4 Then
+            Dim number = digits.PadLeft(3, "0"c)
+            value = number.Substring(0, number.Length - 2) & ":" & number.Substring(number.Length - 2) & value.Substring(digits.Length)
+        End If
+        Dim t As Date
+        If Date.TryParse(value, t) Then Return If(longTime, t.ToLongTimeString(), t.ToShortTimeString())
+        Return text
+    End Function
+
+End Module

@@ -1,0 +1,158 @@
+' Stands in for System.Data.OleDb.OleDbCommand: runs the program's T-SQL on the SQLite connection
+' behind its OleDbConnection, rewritten by the SQL Server stand-in (SqlServer.TSql.Rewrite); the
+' parameters fill the ? marks in order, as OLE DB does.
+Imports System.ComponentModel
+Imports System.Data.Common
+Imports System.Data.SQLite
+
+Namespace Global.System.Data.OleDb
+
+    Public NotInheritable Class OleDbCommand
+        Inherits DbCommand
+        Implements ICloneable
+
+        Private _connection As OleDbConnection
+        Private _transaction As OleDbTransaction
+        Private ReadOnly _parameters As New OleDbParameterCollection
+
+        Public Sub New()
+        End Sub
+
+        Public Sub New(ByVal cmdText As String)
+            CommandText = cmdText
+        End Sub
+
+        Public Sub New(ByVal cmdText As String, ByVal connection As OleDbConnection)
+            CommandText = cmdText
+            _connection = connection
+        End Sub
+
+        Public Sub New(ByVal cmdText As String, ByVal connection As OleDbConnection, ByVal transaction As OleDbTransaction)
+            Me.New(cmdText, connection)
+            _transaction = transaction
+        End Sub
+
+        Public Overrides Property CommandText As String = String.Empty
+        Public Overrides Property CommandTimeout As Integer = 30
+        Public Overrides Property CommandType As CommandType = CommandType.Text
+        Public Overrides Property DesignTimeVisible As Boolean
+        Public Overrides Property UpdatedRowSource As UpdateRowSource = UpdateRowSource.Both
+
+        Public Shadows Property Connection As OleDbConnection
+            Get
+                Return _connection
+            End Get
+            Set(value As OleDbConnection)
+                _connection = value
+            End Set
+        End Property
+
+        Protected Overrides Property DbConnection As DbConnection
+            Get
+                Return _connection
+            End Get
+            Set(value As DbConnection)
+                _connection = CType(value, OleDbConnection)
+            End Set
+        End Property
+
+        Public Shadows Property Transaction As OleDbTransaction
+            Get
+                Return _transaction
+            End Get
+            Set(value As OleDbTransaction)
+                _transaction = value
+            End Set
+        End Property
+
+        Protected Overrides Property DbTransaction As DbTransaction
+            Get
+                Return _transaction
+            End Get
+            Set(value As DbTransaction)
+                _transaction = CType(value, OleDbTransaction)
+            End Set
+        End Property
+
+        Public Shadows ReadOnly Property Parameters As OleDbParameterCollection
+            Get
+                Return _parameters
+            End Get
+        End Property
+
+        Protected Overrides ReadOnly Property DbParameterCollection As DbParameterCollection
+            Get
+                Return _parameters
+            End Get
+        End Property
+
+        Protected Overrides Function CreateDbParameter() As DbParameter
+            Return New OleDbParameter()
+        End Function
+
+        Public Shadows Function CreateParameter() As OleDbParameter
+            Return New OleDbParameter()
+        End Function
+
+        ''' <summary>The SQLite command that runs this one: the text rewritten, the parameters unnamed and in order.</summary>
+        Private Function _ToSqlite() As SQLiteCommand
+            If _connection Is Nothing OrElse _connection.Inner Is Nothing Then
+                Throw New InvalidOperationException("The command needs an open connection.")
+            End If
+            Dim command As SQLiteCommand = _connection.Inner.CreateCommand()
+            command.CommandText = SqlServer.TSql.Rewrite(CommandText)
+            command.CommandTimeout = CommandTimeout
+            If _transaction IsNot Nothing Then command.Transaction = _transaction.Inner
+            For Each p As OleDbParameter In _parameters
+                Dim value As Object = If(p.Value, DBNull.Value)
+                Dim parameter As New SQLiteParameter()
+                If p.TypeSet Then parameter.DbType = p.DbType
+                parameter.Value = value
+                command.Parameters.Add(parameter)
+            Next
+            Return command
+        End Function
+
+        Public Overrides Function ExecuteNonQuery() As Integer
+            Using command = _ToSqlite()
+                Return command.ExecuteNonQuery()
+            End Using
+        End Function
+
+        Public Overrides Function ExecuteScalar() As Object
+            Using command = _ToSqlite()
+                Return command.ExecuteScalar()
+            End Using
+        End Function
+
+        Public Shadows Function ExecuteReader() As OleDbDataReader
+            Return ExecuteReader(CommandBehavior.Default)
+        End Function
+
+        Public Shadows Function ExecuteReader(ByVal behavior As CommandBehavior) As OleDbDataReader
+            Dim command = _ToSqlite()
+            Dim closeConnection As OleDbConnection = If((behavior And CommandBehavior.CloseConnection) <> 0, _connection, Nothing)
+            Return New OleDbDataReader(command, command.ExecuteReader(behavior And Not CommandBehavior.CloseConnection), closeConnection)
+        End Function
+
+        Protected Overrides Function ExecuteDbDataReader(ByVal behavior As CommandBehavior) As DbDataReader
+            Return ExecuteReader(behavior)
+        End Function
+
+        Public Overrides Sub Prepare()
+        End Sub
+
+        Public Overrides Sub Cancel()
+        End Sub
+
+        Public Function Clone() As Object Implements ICloneable.Clone
+            Dim copy As New OleDbCommand(CommandText, _connection, _transaction) With {.CommandTimeout = CommandTimeout, .CommandType = CommandType}
+            For Each p As OleDbParameter In _parameters
+                Dim parameter = copy.Parameters.Add(New OleDbParameter(p.ParameterName, p.Value) With {.Direction = p.Direction, .Size = p.Size, .SourceColumn = p.SourceColumn, .SourceVersion = p.SourceVersion})
+                If p.TypeSet Then parameter.DbType = p.DbType
+            Next
+            Return copy
+        End Function
+    End Class
+
+End Namespace

@@ -1,0 +1,122 @@
+' Stands in for System.Data.OleDb.OleDbConnection (Mono has no OLE DB): the program's OleDb code
+' reaches the SQLite database of the SQL Server stand-in (stubs/SqlServer). The OLE DB connection
+' string ("Provider=SQLOLEDB;Data Source=server;Initial Catalog=BrateNo;...") names the database
+' file by its catalog. Linked as source into the projects that use it.
+Imports System.ComponentModel
+Imports System.Data.Common
+Imports System.Data.SQLite
+
+Namespace Global.System.Data.OleDb
+
+    Public NotInheritable Class OleDbConnection
+        Inherits DbConnection
+        Implements ICloneable
+
+        Private _connectionString As String = String.Empty
+        Friend Inner As SQLiteConnection
+
+        Public Sub New()
+        End Sub
+
+        Public Sub New(ByVal connectionString As String)
+            _connectionString = connectionString
+        End Sub
+
+        Public Overrides Property ConnectionString As String
+            Get
+                Return _connectionString
+            End Get
+            Set(value As String)
+                _connectionString = value
+            End Set
+        End Property
+
+        Private Function _Part(ByVal key As String) As String
+            Dim csb As New DbConnectionStringBuilder With {.ConnectionString = _connectionString}
+            Dim value As Object = Nothing
+            Return If(csb.TryGetValue(key, value), value.ToString(), String.Empty)
+        End Function
+
+        Public Overrides ReadOnly Property Database As String
+            Get
+                Return _Part("Initial Catalog")
+            End Get
+        End Property
+
+        Public Overrides ReadOnly Property DataSource As String
+            Get
+                Return _Part("Data Source")
+            End Get
+        End Property
+
+        Public ReadOnly Property Provider As String
+            Get
+                Return _Part("Provider")
+            End Get
+        End Property
+
+        Public Overrides ReadOnly Property ServerVersion As String
+            Get
+                Return If(Inner Is Nothing, String.Empty, Inner.ServerVersion)
+            End Get
+        End Property
+
+        Public Overrides ReadOnly Property State As ConnectionState
+            Get
+                Return If(Inner Is Nothing, ConnectionState.Closed, Inner.State)
+            End Get
+        End Property
+
+        Public Overrides Sub Open()
+            If State = ConnectionState.Open Then Throw New InvalidOperationException("The connection is already open.")
+            Inner = SqlServer.SqliteFiles.OpenConnection(_connectionString)
+        End Sub
+
+        Public Overrides Sub Close()
+            If Inner IsNot Nothing Then
+                Inner.Dispose()
+                Inner = Nothing
+            End If
+        End Sub
+
+        Public Overrides Sub ChangeDatabase(ByVal databaseName As String)
+            Dim csb As New DbConnectionStringBuilder With {.ConnectionString = _connectionString}
+            csb("Initial Catalog") = databaseName
+            _connectionString = csb.ConnectionString
+            If Inner IsNot Nothing Then
+                Close()
+                Open()
+            End If
+        End Sub
+
+        Public Shadows Function BeginTransaction() As OleDbTransaction
+            Return New OleDbTransaction(Me, Inner.BeginTransaction())
+        End Function
+
+        Public Shadows Function BeginTransaction(ByVal isolationLevel As IsolationLevel) As OleDbTransaction
+            Return New OleDbTransaction(Me, Inner.BeginTransaction(isolationLevel))
+        End Function
+
+        Protected Overrides Function BeginDbTransaction(ByVal isolationLevel As IsolationLevel) As DbTransaction
+            Return BeginTransaction(isolationLevel)
+        End Function
+
+        Public Shadows Function CreateCommand() As OleDbCommand
+            Return New OleDbCommand(String.Empty, Me)
+        End Function
+
+        Protected Overrides Function CreateDbCommand() As DbCommand
+            Return CreateCommand()
+        End Function
+
+        Public Function Clone() As Object Implements ICloneable.Clone
+            Return New OleDbConnection(_connectionString)
+        End Function
+
+        Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+            If disposing Then Close()
+            MyBase.Dispose(disposing)
+        End Sub
+    End Class
+
+End Namespace
