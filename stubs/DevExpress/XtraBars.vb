@@ -1,0 +1,500 @@
+' Stands in for DevExpress.XtraBars (the vendor's menus and tool bars): a BarManager turns its bars into a
+' MenuStrip or ToolStrips in the top dock control, and each item raises ItemClick when clicked.
+Imports DevExpress.XtraEditors.Repository
+
+Namespace DevExpress.XtraBars
+    Public Enum BarDockStyle
+        None
+        Left
+        Top
+        Right
+        Bottom
+        Standalone
+    End Enum
+
+    Public Enum BarItemPaintStyle
+        Standard
+        Caption
+        CaptionInMenu
+        CaptionGlyph
+    End Enum
+
+    Public Enum BarItemVisibility
+        Always
+        Never
+        OnlyInCustomizing
+        OnlyInRuntime
+    End Enum
+
+    Public Enum BarButtonStyle
+        [Default]
+        Check
+        DropDown
+        CheckDropDown
+    End Enum
+
+    Public Enum BarMenuMerge
+        Add
+        Replace
+        MergeItems
+        Remove
+    End Enum
+
+    <Flags>
+    Public Enum BarLinkUserDefines
+        None = 0
+        Caption = 1
+        Glyph = 2
+        PaintStyle = 4
+        Width = 8
+        KeyTip = 16
+    End Enum
+
+    Public Class BarShortcut
+        Public Sub New(key As Keys)
+            Me.Key = key
+        End Sub
+        Public ReadOnly Property Key As Keys
+    End Class
+
+    Public Class ItemClickEventArgs
+        Inherits EventArgs
+        Public Sub New(item As BarItem, link As LinkPersistInfo)
+            Me.Item = item
+            Me.Link = link
+        End Sub
+        Public ReadOnly Property Item As BarItem
+        Public ReadOnly Property Link As LinkPersistInfo
+    End Class
+    Public Delegate Sub ItemClickEventHandler(sender As Object, e As ItemClickEventArgs)
+
+    ''' <summary>The place of an item on a bar or in a sub menu.</summary>
+    Public Class LinkPersistInfo
+        Public Sub New(item As BarItem)
+            Me.Item = item
+        End Sub
+        Public Sub New(item As BarItem, beginGroup As Boolean)
+            Me.Item = item
+            Me.BeginGroup = beginGroup
+        End Sub
+        Public Sub New(userDefine As BarLinkUserDefines, item As BarItem, paintStyle As BarItemPaintStyle)
+            Me.Item = item
+            Me.UserDefine = userDefine
+            Me.PaintStyle = paintStyle
+        End Sub
+        Public Sub New(userDefine As BarLinkUserDefines, item As BarItem, keyTip As String, beginGroup As Boolean, visible As Boolean, mostRecentlyUsed As Boolean, width As Integer)
+            Me.Item = item
+            Me.UserDefine = userDefine
+            Me.BeginGroup = beginGroup
+            Me.Visible = visible
+            Me.Width = width
+        End Sub
+        Public Sub New(userDefine As BarLinkUserDefines, item As BarItem, keyTip As String, beginGroup As Boolean, visible As Boolean, mostRecentlyUsed As Boolean, width As Integer, glyph As Image, paintStyle As BarItemPaintStyle)
+            Me.New(userDefine, item, keyTip, beginGroup, visible, mostRecentlyUsed, width)
+            Me.Glyph = glyph
+            Me.PaintStyle = paintStyle
+        End Sub
+        Public Property Item As BarItem
+        Public Property BeginGroup As Boolean
+        Public Property UserDefine As BarLinkUserDefines
+        Public Property PaintStyle As BarItemPaintStyle
+        Public Property Visible As Boolean = True
+        Public Property Width As Integer
+        Public Property Glyph As Image
+    End Class
+
+    Public Class LinksInfo
+        Inherits List(Of LinkPersistInfo)
+    End Class
+
+    ''' <summary>Something a bar or menu shows; the strip items made for it follow its caption, state and visibility.</summary>
+    Public MustInherit Class BarItem
+        Inherits Component
+
+        Private ReadOnly _stripItems As New List(Of ToolStripItem)
+        Private _caption As String = ""
+        Private _enabled As Boolean = True
+        Private _visibility As BarItemVisibility
+
+        Public Property Name As String = ""
+        Public Property Id As Integer
+        Public Property Glyph As Image
+        Public Property LargeGlyph As Image
+        Public Property Hint As String
+        Public Property ItemShortcut As BarShortcut
+        Public Property MergeOrder As Integer
+        Public Property MergeType As BarMenuMerge
+        Public Property PaintStyle As BarItemPaintStyle
+        Public Property Tag As Object
+        Public Property Manager As BarManager
+        Public Event ItemClick As ItemClickEventHandler
+
+        Public Property Caption As String
+            Get
+                Return _caption
+            End Get
+            Set(value As String)
+                _caption = value
+                For Each s In _stripItems
+                    s.Text = value
+                Next
+            End Set
+        End Property
+
+        Public Property Enabled As Boolean
+            Get
+                Return _enabled
+            End Get
+            Set(value As Boolean)
+                _enabled = value
+                For Each s In _stripItems
+                    s.Enabled = value
+                Next
+            End Set
+        End Property
+
+        Public Property Visibility As BarItemVisibility
+            Get
+                Return _visibility
+            End Get
+            Set(value As BarItemVisibility)
+                _visibility = value
+                For Each s In _stripItems
+                    s.Visible = IsShown
+                Next
+            End Set
+        End Property
+
+        Friend ReadOnly Property IsShown As Boolean
+            Get
+                Return _visibility = BarItemVisibility.Always OrElse _visibility = BarItemVisibility.OnlyInRuntime
+            End Get
+        End Property
+
+        ''' <summary>Raises ItemClick here and on the manager.</summary>
+        Public Sub PerformClick()
+            PerformClick(Nothing)
+        End Sub
+
+        Friend Sub PerformClick(link As LinkPersistInfo)
+            If Not _enabled Then Return
+            Dim e As New ItemClickEventArgs(Me, link)
+            OnClicked()
+            RaiseEvent ItemClick(Me, e)
+            If Manager IsNot Nothing Then Manager.RaiseItemClick(e)
+        End Sub
+
+        Protected Overridable Sub OnClicked()
+        End Sub
+
+        ''' <summary>Makes the strip item that shows this item in a menu or on a tool bar.</summary>
+        Friend Function CreateStripItem(link As LinkPersistInfo, inMenu As Boolean) As ToolStripItem
+            Dim s = NewStripItem(inMenu)
+            s.Text = _caption
+            s.Name = Name
+            s.Enabled = _enabled
+            s.Visible = IsShown AndAlso (link Is Nothing OrElse link.Visible)
+            s.ToolTipText = Hint
+            s.Image = If(If(link Is Nothing, Nothing, link.Glyph), Glyph)
+            Dim style = If(link IsNot Nothing AndAlso (link.UserDefine And BarLinkUserDefines.PaintStyle) <> 0, link.PaintStyle, PaintStyle)
+            If Not inMenu AndAlso Not TypeOf s Is ToolStripControlHost Then
+                s.DisplayStyle = If(s.Image Is Nothing OrElse style = BarItemPaintStyle.Caption, ToolStripItemDisplayStyle.Text,
+                                    If(style = BarItemPaintStyle.CaptionGlyph, ToolStripItemDisplayStyle.ImageAndText, ToolStripItemDisplayStyle.Image))
+            End If
+            If link IsNot Nothing AndAlso link.Width > 0 Then
+                s.AutoSize = False
+                s.Width = link.Width
+            End If
+            If inMenu AndAlso ItemShortcut IsNot Nothing AndAlso TypeOf s Is ToolStripMenuItem Then
+                Try
+                    DirectCast(s, ToolStripMenuItem).ShortcutKeys = ItemShortcut.Key
+                Catch ex As ComponentModel.InvalidEnumArgumentException
+                End Try
+            End If
+            If Not TypeOf Me Is BarSubItem Then AddHandler s.Click, Sub(sender, e) PerformClick(link)
+            _stripItems.Add(s)
+            Return s
+        End Function
+
+        Protected Overridable Function NewStripItem(inMenu As Boolean) As ToolStripItem
+            If inMenu Then Return New ToolStripMenuItem()
+            Return New ToolStripButton()
+        End Function
+
+        Friend Sub ForgetStripItems()
+            _stripItems.Clear()
+        End Sub
+    End Class
+
+    Public Class BarButtonItem
+        Inherits BarItem
+
+        Public Sub New()
+        End Sub
+
+        Public Sub New(manager As BarManager, caption As String)
+            Me.Manager = manager
+            Me.Caption = caption
+        End Sub
+
+        Public Property ButtonStyle As BarButtonStyle
+        Public Property DropDownControl As Object
+        Public Property Down As Boolean
+
+        Protected Overrides Sub OnClicked()
+            If ButtonStyle = BarButtonStyle.Check OrElse ButtonStyle = BarButtonStyle.CheckDropDown Then Down = Not Down
+        End Sub
+
+        Protected Overrides Function NewStripItem(inMenu As Boolean) As ToolStripItem
+            Dim s = MyBase.NewStripItem(inMenu)
+            If ButtonStyle = BarButtonStyle.Check OrElse ButtonStyle = BarButtonStyle.CheckDropDown Then
+                If TypeOf s Is ToolStripButton Then DirectCast(s, ToolStripButton).CheckOnClick = True : DirectCast(s, ToolStripButton).Checked = Down
+                If TypeOf s Is ToolStripMenuItem Then DirectCast(s, ToolStripMenuItem).CheckOnClick = True : DirectCast(s, ToolStripMenuItem).Checked = Down
+            ElseIf ButtonStyle = BarButtonStyle.DropDown AndAlso TypeOf DropDownControl Is PopupMenu AndAlso Not inMenu Then
+                Dim split As New ToolStripSplitButton()
+                split.DropDown = DirectCast(DropDownControl, PopupMenu).CreateDropDown()
+                Return split
+            End If
+            Return s
+        End Function
+    End Class
+
+    ''' <summary>A sub menu: its links drop down under it.</summary>
+    Public Class BarSubItem
+        Inherits BarItem
+
+        Public ReadOnly Property LinksPersistInfo As New LinksInfo
+
+        Public Sub AddItem(item As BarItem)
+            LinksPersistInfo.Add(New LinkPersistInfo(item))
+        End Sub
+
+        Protected Overrides Function NewStripItem(inMenu As Boolean) As ToolStripItem
+            Dim s As ToolStripDropDownItem = If(inMenu, CType(New ToolStripMenuItem(), ToolStripDropDownItem), New ToolStripDropDownButton())
+            BarManager.AddLinks(s.DropDownItems, LinksPersistInfo, True)
+            Return s
+        End Function
+    End Class
+
+    Public Class BarStaticItem
+        Inherits BarItem
+        Public Property TextAlignment As StringAlignment
+        Protected Overrides Function NewStripItem(inMenu As Boolean) As ToolStripItem
+            Return New ToolStripLabel()
+        End Function
+    End Class
+
+    ''' <summary>An editor on a bar: a text box holding EditValue.</summary>
+    Public Class BarEditItem
+        Inherits BarItem
+        Private _editValue As Object
+        Private _box As ToolStripTextBox
+        Public Property Edit As RepositoryItem
+        Public Property Width As Integer = 100
+        Public Event EditValueChanged As EventHandler
+        Public Property EditValue As Object
+            Get
+                Return _editValue
+            End Get
+            Set(value As Object)
+                _editValue = value
+                If _box IsNot Nothing Then _box.Text = If(value, "").ToString()
+                RaiseEvent EditValueChanged(Me, EventArgs.Empty)
+            End Set
+        End Property
+        Protected Overrides Function NewStripItem(inMenu As Boolean) As ToolStripItem
+            _box = New ToolStripTextBox With {.Width = Width}
+            _box.Text = If(_editValue, "").ToString()
+            AddHandler _box.TextChanged, Sub(s, e)
+                                             _editValue = _box.Text
+                                             RaiseEvent EditValueChanged(Me, EventArgs.Empty)
+                                         End Sub
+            Return _box
+        End Function
+    End Class
+
+    Public Class BarListItem
+        Inherits BarItem
+        Public ReadOnly Property Strings As New List(Of String)
+        Public Property ItemIndex As Integer = -1
+    End Class
+
+    Public Class BarOptions
+        Public Property AllowRename As Boolean
+        Public Property MultiLine As Boolean
+        Public Property UseWholeRow As Boolean
+        Public Property DrawDragBorder As Boolean = True
+        Public Property AllowQuickCustomization As Boolean = True
+    End Class
+
+    Public Class Bar
+        Public Property BarName As String = ""
+        Public Property Text As String = ""
+        Public Property DockCol As Integer
+        Public Property DockRow As Integer
+        Public Property DockStyle As BarDockStyle = BarDockStyle.Top
+        Public Property OptionsBar As New BarOptions
+        Public Property Visible As Boolean = True
+        Public ReadOnly Property LinksPersistInfo As New LinksInfo
+        Public Property Manager As BarManager
+    End Class
+
+    Public Class BarDockControl
+        Inherits Panel
+        Public Sub New()
+            CausesValidation = False
+        End Sub
+    End Class
+
+    Public Class BarProperties
+        Public Property AllowLinkLighting As Boolean = True
+        Public Property DefaultGlyphSize As Size = New Size(16, 16)
+        Public Property DefaultLargeGlyphSize As Size = New Size(32, 32)
+    End Class
+
+    Public Class BarAndDockingController
+        Inherits Component
+        Implements ISupportInitialize
+        Public Sub New()
+        End Sub
+        Public Sub New(container As IContainer)
+            container.Add(Me)
+        End Sub
+        Public Property PropertiesBar As New BarProperties
+        Public Sub BeginInit() Implements ISupportInitialize.BeginInit
+        End Sub
+        Public Sub EndInit() Implements ISupportInitialize.EndInit
+        End Sub
+    End Class
+
+    ''' <summary>A context menu of bar items, shown by ShowPopup.</summary>
+    Public Class PopupMenu
+        Inherits Component
+        Implements ISupportInitialize
+        Public Sub New()
+        End Sub
+        Public Sub New(container As IContainer)
+            container.Add(Me)
+        End Sub
+        Public Property Name As String = ""
+        Public Property Manager As BarManager
+        Public ReadOnly Property LinksPersistInfo As New LinksInfo
+
+        Public Sub AddItem(item As BarItem)
+            LinksPersistInfo.Add(New LinkPersistInfo(item))
+        End Sub
+
+        Friend Function CreateDropDown() As ContextMenuStrip
+            Dim strip As New ContextMenuStrip()
+            BarManager.AddLinks(strip.Items, LinksPersistInfo, True)
+            Return strip
+        End Function
+
+        Public Sub ShowPopup(screenPoint As Point)
+            CreateDropDown().Show(screenPoint)
+        End Sub
+
+        Public Sub BeginInit() Implements ISupportInitialize.BeginInit
+        End Sub
+        Public Sub EndInit() Implements ISupportInitialize.EndInit
+        End Sub
+    End Class
+
+    ''' <summary>Holds a form's bars and items and shows the bars as strips at the top of the form.</summary>
+    Public Class BarManager
+        Inherits Component
+        Implements ISupportInitialize
+
+        Private ReadOnly _strips As New List(Of ToolStrip)
+        Private _form As Control
+
+        Public Sub New()
+        End Sub
+
+        Public Sub New(container As IContainer)
+            container.Add(Me)
+        End Sub
+
+        Public ReadOnly Property Bars As New List(Of Bar)
+        Public ReadOnly Property Items As New List(Of BarItem)
+        Public ReadOnly Property DockControls As New List(Of BarDockControl)
+        Public ReadOnly Property RepositoryItems As New RepositoryItemCollection
+        Public Property Controller As BarAndDockingController
+        Public Property MainMenu As Bar
+        Public Property StatusBar As Bar
+        Public Property MaxItemId As Integer
+        Public Property ShowFullMenus As Boolean
+        Public Event ItemClick As ItemClickEventHandler
+
+        Public Property Form As Control
+            Get
+                Return _form
+            End Get
+            Set(value As Control)
+                If _form IsNot Nothing Then RemoveHandler _form.KeyDown, AddressOf OnFormKeyDown
+                _form = value
+                If TypeOf value Is Form Then DirectCast(value, Form).KeyPreview = True
+                If value IsNot Nothing Then AddHandler value.KeyDown, AddressOf OnFormKeyDown
+            End Set
+        End Property
+
+        Friend Sub RaiseItemClick(e As ItemClickEventArgs)
+            RaiseEvent ItemClick(Me, e)
+        End Sub
+
+        ''' <summary>Item shortcuts work from anywhere on the form.</summary>
+        Private Sub OnFormKeyDown(sender As Object, e As KeyEventArgs)
+            For Each item In Items
+                If item.ItemShortcut IsNot Nothing AndAlso item.ItemShortcut.Key = e.KeyData AndAlso item.Enabled AndAlso item.IsShown Then
+                    item.PerformClick()
+                    e.Handled = True
+                    Return
+                End If
+            Next
+        End Sub
+
+        Friend Shared Sub AddLinks(target As ToolStripItemCollection, links As LinksInfo, inMenu As Boolean)
+            For Each link In links
+                If link.Item Is Nothing Then Continue For
+                If link.BeginGroup AndAlso target.Count > 0 Then target.Add(New ToolStripSeparator())
+                target.Add(link.Item.CreateStripItem(link, inMenu))
+            Next
+        End Sub
+
+        ''' <summary>Builds the strips of the bars into the top dock control (or the form).</summary>
+        Public Sub RebuildBars()
+            For Each s In _strips
+                If s.Parent IsNot Nothing Then s.Parent.Controls.Remove(s)
+                s.Dispose()
+            Next
+            _strips.Clear()
+            For Each item In Items
+                item.Manager = Me
+                item.ForgetStripItems()
+            Next
+            Dim host As Control = DockControls.FirstOrDefault(Function(d) d.Dock = DockStyle.Top)
+            If host Is Nothing Then host = _form
+            If host Is Nothing Then Return
+            Dim height = 0
+            For Each bar In Bars.Where(Function(b) b.Visible AndAlso b.DockStyle <> BarDockStyle.None).OrderByDescending(Function(b) b.DockRow)
+                bar.Manager = Me
+                Dim strip As ToolStrip = If(bar Is MainMenu, New MenuStrip(), New ToolStrip())
+                strip.Dock = If(bar.DockStyle = BarDockStyle.Bottom, DockStyle.Bottom, DockStyle.Top)
+                strip.GripStyle = ToolStripGripStyle.Hidden
+                strip.Text = bar.Text
+                AddLinks(strip.Items, bar.LinksPersistInfo, bar Is MainMenu)
+                _strips.Add(strip)
+                host.Controls.Add(strip)
+                height += strip.PreferredSize.Height
+            Next
+            If TypeOf host Is BarDockControl Then host.Height = height
+        End Sub
+
+        Public Sub BeginInit() Implements ISupportInitialize.BeginInit
+        End Sub
+
+        Public Sub EndInit() Implements ISupportInitialize.EndInit
+            RebuildBars()
+        End Sub
+    End Class
+End Namespace
