@@ -248,8 +248,22 @@ Namespace Atalasoft.Imaging.WinControls
         Inherits ImageViewer
 
         Public ReadOnly Property Images As New ImageCollection
-        Public ReadOnly Property Undos As New List(Of AtalaImage)
         Public ReadOnly Property UndoManager As New UndoManager
+
+        Private _undos As UndoCollection
+        Public ReadOnly Property Undos As UndoCollection
+            Get
+                If _undos Is Nothing Then _undos = New UndoCollection(Me)
+                Return _undos
+            End Get
+        End Property
+
+        ''' <summary>Shows another page in place of the shown one (in the page list too).</summary>
+        Friend Sub ReplaceImage(image As AtalaImage)
+            Dim i = Images.IndexOf(Me.Image)
+            If i >= 0 Then Images(i) = image
+            Me.Image = image
+        End Sub
 
         Public Property UndoLevels As Integer
             Get
@@ -274,12 +288,7 @@ Namespace Atalasoft.Imaging.WinControls
         ''' <summary>Runs a command on the shown image and shows the result (the page before goes on the undo list).</summary>
         Public Sub ApplyCommand(command As ImageProcessing.ImageCommand)
             If Image Is Nothing Then Return
-            Dim before = Image
-            If UndoManager.Levels > 0 Then Undos.Add(before.Clone())
-            Dim result = command.Apply(before)
-            Dim i = Images.IndexOf(before)
-            If i >= 0 Then Images(i) = result.Image
-            Image = result.Image
+            ReplaceImage(command.Apply(Image).Image)
         End Sub
 
         ''' <summary>Saves every page in the list (or the shown image when the list is empty).</summary>
@@ -295,6 +304,37 @@ Namespace Atalasoft.Imaging.WinControls
             ElseIf Image IsNot Nothing Then
                 encoder.Save(stream, Image, Nothing)
             End If
+        End Sub
+    End Class
+
+    ''' <summary>Copies of the page taken before edits; Undo puts the last one back.</summary>
+    Public Class UndoCollection
+        Private ReadOnly _viewer As WorkspaceViewer
+        Private ReadOnly _steps As New List(Of KeyValuePair(Of String, AtalaImage))
+
+        Friend Sub New(viewer As WorkspaceViewer)
+            _viewer = viewer
+        End Sub
+
+        Public ReadOnly Property Count As Integer
+            Get
+                Return _steps.Count
+            End Get
+        End Property
+
+        Public Sub Add(description As String, storeImage As Boolean)
+            _steps.Add(New KeyValuePair(Of String, AtalaImage)(description, If(storeImage AndAlso _viewer.Image IsNot Nothing, _viewer.Image.Clone(), Nothing)))
+        End Sub
+
+        Public Sub Undo()
+            If _steps.Count = 0 Then Return
+            Dim last = _steps(_steps.Count - 1)
+            _steps.RemoveAt(_steps.Count - 1)
+            If last.Value IsNot Nothing Then _viewer.ReplaceImage(last.Value)
+        End Sub
+
+        Public Sub Clear()
+            _steps.Clear()
         End Sub
     End Class
 
@@ -454,6 +494,7 @@ Namespace Atalasoft.Imaging.WinControls
         Public Property SelectionRectangleLineColor As Color
         Public Property ThumbnailBackground As Image
         Public Property ThumbnailOffset As Point
+        Public Property CaptionLines As Integer
 
         Public Property SelectionMode As ThumbnailSelectionMode
             Get

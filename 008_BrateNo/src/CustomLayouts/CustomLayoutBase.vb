@@ -236,7 +236,7 @@ Namespace BrateNo.CustomLayouts
             'Write background image
             If Not _Background Is Nothing Then
                 Using imageStream As New IO.MemoryStream
-                    _Background.Save(imageStream, Drawing.Imaging.ImageFormat.Png)
+                    _Background.Save(imageStream, System.Drawing.Imaging.ImageFormat.Png)
 
                     Dim buffer As Byte() = imageStream.ToArray
                     w.WriteStartElement("Background")
@@ -345,7 +345,7 @@ Namespace BrateNo.CustomLayouts
             ' 1700 pixels, which is 8.5 inches. Render then scales by this bitmap's 200 dpi.
             Dim b As New Drawing.Bitmap(CInt(_Width * 2), CInt(_Height * 2))
             b.SetResolution(200, 200)
-            Using g As Drawing.Graphics = Drawing.Graphics.FromImage(b)
+            Using g As System.Drawing.Graphics = System.Drawing.Graphics.FromImage(b)
                 Render(g)
                 Dim pdfEncoder As New Atalasoft.Imaging.Codec.Pdf.PdfEncoder
                 Dim imageStream As New IO.MemoryStream
@@ -389,7 +389,7 @@ Namespace BrateNo.CustomLayouts
             Dim b As New Bitmap(CInt(e.Graphics.VisibleClipBounds.Width), CInt(e.Graphics.VisibleClipBounds.Height))
             Dim pdfEnCoder As Atalasoft.Imaging.Codec.Pdf.PdfEncoder = New Atalasoft.Imaging.Codec.Pdf.PdfEncoder()
             e.Graphics.DrawImage(b, 0, 0)
-            b.Save(outStream, Drawing.Imaging.ImageFormat.Bmp)
+            b.Save(outStream, System.Drawing.Imaging.ImageFormat.Bmp)
             RaiseEvent ImageCreated(outStream)
             e.Cancel = True
         End Sub
@@ -413,7 +413,7 @@ Namespace BrateNo.CustomLayouts
                 g.DrawImage(_Background, X, Y)
             End If
 
-            g.TextRenderingHint = Drawing.Text.TextRenderingHint.AntiAlias
+            g.TextRenderingHint = System.Drawing.Text.TextRenderingHint.AntiAlias
 
             ' This replaces the list behind SubSections with a new list sorted by Top, so any
             ' reference a caller kept to the old list stops tracking this layout after each
@@ -484,7 +484,7 @@ Namespace BrateNo.CustomLayouts
                 myGraphics.DrawImage(_Background, X, Y)
             End If
 
-            myGraphics.TextRenderingHint = Drawing.Text.TextRenderingHint.AntiAlias
+            myGraphics.TextRenderingHint = System.Drawing.Text.TextRenderingHint.AntiAlias
 
             _subSections = SortSubsectionList(_subSections)
 
