@@ -1467,7 +1467,7 @@ Public Class ReceiptProcessor
       transaction.ReceiptVoid = False
       transaction.Void = False
 
-      _receiptDal.AddTransaction(transaction)
+      _transactionDal.AddTransaction(transaction)
     End If
 
     Return validationItems
@@ -1573,7 +1573,7 @@ Public Class ReceiptProcessor
   End Function
 
   <ExcludeFromCodeCoverage(ExcludeFromCodeCoverageReasons.PassThroughMethod)>
-  Public Function GetReceiptItemReturnTo(receiptItemReturnToId As Integer) As ReceiptItemReturnTo
+  Public Function GetReceiptItemReturnTo(receiptItemReturnToId As Integer) As ReceiptItemReturnToEntity
     Return _receiptDal.GetReceiptItemReturnTo(receiptItemReturnToId)
   End Function
 
