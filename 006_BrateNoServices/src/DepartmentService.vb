@@ -131,7 +131,7 @@ Public Class DepartmentService
   ''' </summary>
   <ExcludeFromCodeCoverage(ExcludeFromCodeCoverageReasons.ExecutesSQLCommands)>
   Public Function GetNextDocumentNumber(args As GetNextDocNumberArgs, ByRef autoBook As AutoBookInfo) As String
-    Return _departmentProcessor.Value.GetNextDocumentNumberNoContext(args, autoBook)
+    Return _departmentProcessor.Value.GetNextDocumentNumber(args, autoBook)
   End Function
 
   <ExcludeFromCodeCoverage(ExcludeFromCodeCoverageReasons.ExecutesSQLCommands)>

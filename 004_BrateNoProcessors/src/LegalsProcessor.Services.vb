@@ -1,0 +1,42 @@
+Imports BrateNo.Common.Entities
+Imports BrateNo.DataAccess.Data
+
+''' <summary>
+''' The city and subdivision lookups LegalsService hands on.
+''' </summary>
+Partial Public Class LegalsProcessor
+
+    Private ReadOnly _connectionString As String
+
+    Public Sub AddCityEntity(cityEntity As CityEntity, Optional insertIdentity As Boolean = False)
+        _legalsDal.AddCityEntity(cityEntity, insertIdentity)
+    End Sub
+
+    Public Sub AddSubdivisionEntity(subdivisionEntity As SubdivisionEntity)
+        _legalsDal.AddSubdivisionEntity(subdivisionEntity)
+    End Sub
+
+    Public Function GetAllSubdivisionEntities() As List(Of SubdivisionEntity)
+        Using context As New BrateNoDataContext(_connectionString)
+            Return context.SubdivisionEntities.OrderBy(Function(s) s.Name).ToList
+        End Using
+    End Function
+
+    ''' <summary>
+    ''' 0 when the city has no subdivision of that name.
+    ''' </summary>
+    Public Function GetSubdivisionIDByCityAndName(cityId As Integer, subdivisionName As String) As Integer
+        Using context As New BrateNoDataContext(_connectionString)
+            Return context.SubdivisionEntities.Where(Function(s) s.CityId = cityId AndAlso s.Name = subdivisionName) _
+                .Select(Function(s) s.SubdivisionId).ToList.FirstOrDefault
+        End Using
+    End Function
+
+    Public Function GetSubdivisionIdByCode(fieldValue As String) As Integer?
+        Using context As New BrateNoDataContext(_connectionString)
+            Return context.SubdivisionEntities.Where(Function(s) s.Code = fieldValue) _
+                .Select(Function(s) CType(s.SubdivisionId, Integer?)).ToList.FirstOrDefault
+        End Using
+    End Function
+
+End Class

@@ -1,0 +1,221 @@
+Imports BrateNo.Common.Criteria
+Imports BrateNo.Common.Entities
+Imports BrateNo.Common.POCO.Results
+Imports BrateNo.DataAccess.Data
+
+''' <summary>
+''' The document lookups DocumentService hands on that the other pieces of this class lack:
+''' check-in, documents by id, the search drop-downs, the DALDADEX export selection, pages and
+''' the document's user.
+''' </summary>
+Partial Public Class MelriBexcessor
+
+    ''' <summary>
+    ''' Checks in the user's open check-outs of the document; False when there was none.
+    ''' </summary>
+    Public Function CheckInDocument(documentId As Integer, userID As Integer) As Boolean
+        Using context As New BrateNoDataContext(_connectionString)
+            Dim checkouts = context.DocumentCheckoutEntities.Where(Function(c) c.DocumentID = documentId AndAlso c.UserID = userID AndAlso Not c.CheckedIn).ToList
+            For Each checkout In checkouts
+                checkout.CheckedIn = True
+            Next
+            context.SaveChanges()
+            Return checkouts.Count > 0
+        End Using
+    End Function
+
+    Public Function GetDocuments(documentIds As List(Of Integer)) As List(Of DocumentEntity)
+        Using context As New BrateNoDataContext(_connectionString)
+            Return context.DocumentEntities.Where(Function(d) documentIds.Contains(d.DocumentId)).ToList
+        End Using
+    End Function
+
+    ''' <summary>
+    ''' The documents' primary instruments narrowed by the search form's filters; 0 or blank means
+    ''' no filter.
+    ''' </summary>
+    Private Function _SearchDocumentInstruments(context As BrateNoDataContext, departmentFilters As List(Of Integer), instrumentId As Integer, instrumentGroupId As Integer, bookTypeId As Integer, bookFilter As String, volCertFilter As String) As IQueryable(Of DocumentInstrumentEntity)
+        Dim query = From di In context.DocumentInstrumentEntities Where di.IsPrimary Select di
+        If departmentFilters IsNot Nothing AndAlso departmentFilters.Count > 0 Then
+            query = From di In query Join d In context.DocumentEntities On di.DocumentId Equals d.DocumentId
+                    Where departmentFilters.Contains(d.DepartmentId) Select di
+        End If
+        If instrumentId > 0 Then query = query.Where(Function(di) di.InstrumentId = instrumentId)
+        If instrumentGroupId > 0 Then
+            query = From di In query
+                    Where context.InstrumentGroupInstrumentEntities.Any(Function(g) g.InstrumentGroupId = instrumentGroupId AndAlso g.InstrumentId = di.InstrumentId)
+                    Select di
+        End If
+        If bookTypeId > 0 Then
+            query = From di In query Join i In context.InstrumentEntities On di.InstrumentId Equals i.InstrumentId
+                    Where i.BookTypeId = bookTypeId Select di
+        End If
+        If Not String.IsNullOrWhiteSpace(bookFilter) Then query = query.Where(Function(di) di.Book = bookFilter)
+        If Not String.IsNullOrWhiteSpace(volCertFilter) Then query = query.Where(Function(di) di.VolCert = volCertFilter)
+        Return query
+    End Function
+
+    Private Function _SortedSearchValues(values As List(Of String), includeAdditionalItemFirst As Boolean, additionalItemText As String) As List(Of String)
+        Dim result = values.Where(Function(v) Not String.IsNullOrWhiteSpace(v)).Distinct.OrderBy(Function(v) v.PadLeft(20)).ToList
+        If includeAdditionalItemFirst Then result.Insert(0, additionalItemText)
+        Return result
+    End Function
+
+    Public Function GetBooksForSearch(departmentFilters As List(Of Integer), instrumentId As Integer, instrumentGroupId As Integer, bookTypeId As Integer, volCertFilter As String, includeAdditionalItemFirst As Boolean, additionalItemText As String) As List(Of String)
+        Using context As New BrateNoDataContext(_connectionString)
+            Dim books = _SearchDocumentInstruments(context, departmentFilters, instrumentId, instrumentGroupId, bookTypeId, Nothing, volCertFilter).Select(Function(di) di.Book).Distinct.ToList
+            Return _SortedSearchValues(books, includeAdditionalItemFirst, additionalItemText)
+        End Using
+    End Function
+
+    Public Function GetVolCertsForSearch(departmentFilters As List(Of Integer), instrumentIdFilter As Integer, instrumentGroupIdFilter As Integer, bookTypeFilter As Integer, includeAdditionalItemFirst As Boolean, additionalItemText As String) As List(Of String)
+        Using context As New BrateNoDataContext(_connectionString)
+            Dim volCerts = _SearchDocumentInstruments(context, departmentFilters, instrumentIdFilter, instrumentGroupIdFilter, bookTypeFilter, Nothing, Nothing).Select(Function(di) di.VolCert).Distinct.ToList
+            Return _SortedSearchValues(volCerts, includeAdditionalItemFirst, additionalItemText)
+        End Using
+    End Function
+
+    Public Function GetPagesForSearch(departmentFilters As List(Of Integer), instrumentId As Integer, instrumentGroupId As Integer, bookTypeId As Integer, bookFilter As String, volCertFilter As String, includeAdditionalItemFirst As Boolean, additionalItemText As String) As List(Of String)
+        Using context As New BrateNoDataContext(_connectionString)
+            Dim pages = _SearchDocumentInstruments(context, departmentFilters, instrumentId, instrumentGroupId, bookTypeId, bookFilter, volCertFilter).Select(Function(di) di.Page).Distinct.ToList
+            Return _SortedSearchValues(pages, includeAdditionalItemFirst, additionalItemText)
+        End Using
+    End Function
+
+    ''' <summary>
+    ''' Without the right to see protected information, documents of a protected instrument are
+    ''' left out.
+    ''' </summary>
+    Public Function GetClassesForDocuments(documentIds As List(Of Integer), canViewProtectedInformation As Boolean) As List(Of BrateNo.Common.iDocSync.DocumentClass)
+        Dim allowedIds As List(Of Integer) = documentIds
+        If Not canViewProtectedInformation Then
+            Using context As New BrateNoDataContext(_connectionString)
+                Dim protectedIds = (From di In context.DocumentInstrumentEntities
+                                    Join i In context.InstrumentEntities On di.InstrumentId Equals i.InstrumentId
+                                    Where documentIds.Contains(di.DocumentId) AndAlso i.IsProtected
+                                    Select di.DocumentId).ToList
+                allowedIds = documentIds.Except(protectedIds).ToList
+            End Using
+        End If
+        Return _idocSyncDal.Value.GetClassesForDocuments(allowedIds)
+    End Function
+
+    Public Function GetDocumentEntityWithChildren(documentId As Integer) As DocumentEntity
+        Return _documentDal.Value.GetDocumentEntityWithChildren(documentId, True)
+    End Function
+
+    ''' <summary>
+    ''' The e-package the document came in with; 0 when it was not e-recorded.
+    ''' </summary>
+    Public Function GetEPackageIDFromDocumentId(documentId As Integer) As Long
+        Using context As New BrateNoDataContext(_connectionString)
+            Return context.EPackageDocumentEntities.Where(Function(e) e.DocumentID = documentId).Select(Function(e) e.EPackageID).ToList.FirstOrDefault
+        End Using
+    End Function
+
+    Public Function GetRecordDateTimeExcludingReceiptId(recordDate As Date, receiptId As Integer) As Date?
+        Return _documentDal.Value.GetRecordDateTimeExcludingReceiptId(recordDate, receiptId)
+    End Function
+
+    ''' <summary>
+    ''' Documents of the departments marked for DALDADEX: all of them, those changed (or logged)
+    ''' since DALDADEXExportStartDate, or those changed within the range; the documents they relate
+    ''' to and from go in RelatedDocumentIds.
+    ''' </summary>
+    Public Function GetDocumentIdsForDALDADEXExport(criteria As GetDocumentIdsCriteria) As DALDADEXExportGetDocumentIdsResult
+        Dim result As New DALDADEXExportGetDocumentIdsResult
+        Using context As New BrateNoDataContext(_connectionString)
+            Dim departmentIds = context.DepartmentEntities.Where(Function(d) d.ExportToDALDADEX).Select(Function(d) d.DepartmentId).ToList
+            If criteria.DepartmentFilter.HasValue Then departmentIds = departmentIds.Where(Function(id) id = criteria.DepartmentFilter.Value).ToList
+            Dim documents = context.DocumentEntities.Where(Function(d) departmentIds.Contains(d.DepartmentId))
+            Dim fromDate As Date? = Nothing
+            Dim toDate As Date? = Nothing
+            If criteria.ShouldQueryByRange Then
+                fromDate = criteria.RangeStartDate
+                toDate = criteria.RangeEndDate
+            ElseIf criteria.ShouldQueryFromDate Then
+                fromDate = criteria.DALDADEXExportStartDate
+            End If
+            If fromDate.HasValue OrElse toDate.HasValue Then
+                Dim lowest As Date = If(fromDate, Date.MinValue)
+                Dim highest As Date = If(toDate, Date.MaxValue)
+                Dim changed = documents.Where(Function(d) (d.LastModifiedDateTime >= lowest AndAlso d.LastModifiedDateTime <= highest) OrElse
+                                                          (d.CreateDateTime >= lowest AndAlso d.CreateDateTime <= highest)).Select(Function(d) d.DocumentId)
+                Dim logged = From ev In context.EventLogEntities
+                             Join d In documents On ev.ItemId Equals d.DocumentId
+                             Where ev.ItemType = 2 AndAlso ev.EventDateTime >= lowest AndAlso ev.EventDateTime <= highest
+                             Select d.DocumentId
+                result.DocumentIds = changed.Union(logged).OrderBy(Function(id) id).ToList
+            Else
+                result.DocumentIds = documents.OrderBy(Function(d) d.DateRecorded).Select(Function(d) d.DocumentId).ToList
+            End If
+
+            Dim ids = result.DocumentIds
+            Dim related As New List(Of Integer)
+            If criteria.ShouldIncludeRelatedToDocumentIds OrElse criteria.ShouldIncludeRelatedToIds Then
+                related.AddRange(context.RelatedDocumentEntities.Where(Function(r) ids.Contains(r.DocumentId)).Select(Function(r) r.RelatedDocumentId).ToList)
+            End If
+            If criteria.ShouldIncludeRelatedFromDocumentIds OrElse criteria.ShouldIncludeRelatedFromIds Then
+                related.AddRange(context.RelatedDocumentEntities.Where(Function(r) ids.Contains(r.RelatedDocumentId)).Select(Function(r) r.DocumentId).ToList)
+            End If
+            result.RelatedDocumentIds = related.Where(Function(id) id > 0 AndAlso Not ids.Contains(id)).Distinct.ToList
+        End Using
+        Return result
+    End Function
+
+    ''' <summary>
+    ''' The export rows of the chosen documents and of the related documents, with the DALDADEX
+    ''' parties loaded.
+    ''' </summary>
+    Public Function GetDocumentsForDALDADEXExport(criteria As DALDADEXDocumentExportCriteria) As List(Of DocumentExportResult)
+        criteria.IsForDALDADEXExport = True
+        For Each relatedId As Integer In criteria.RelatedDocumentIds
+            If Not criteria.DocumentIds.Contains(relatedId) Then criteria.DocumentIds.Add(relatedId)
+        Next
+        Return GetDocumentsForExport(criteria)
+    End Function
+
+    ''' <summary>
+    ''' 0 when the department or the document is not found.
+    ''' </summary>
+    Public Function GetDocumentIdByNumberAndDepartmentName(documentNumber As String, departmentName As String) As Long
+        Dim departmentId As Integer
+        Using context As New BrateNoDataContext(_connectionString)
+            departmentId = context.DepartmentEntities.Where(Function(d) d.DepartmentName = departmentName).Select(Function(d) d.DepartmentId).ToList.FirstOrDefault
+        End Using
+        If departmentId = 0 Then Return 0
+        Return _documentDal.Value.GetDocumentIdByNumberAndDepartment(documentNumber, departmentId)
+    End Function
+
+    ''' <summary>
+    ''' The user who created the document.
+    ''' </summary>
+    Public Function GetUserForDocument(documentId As Integer) As UserEntity
+        Using context As New BrateNoDataContext(_connectionString)
+            Return (From d In context.DocumentEntities
+                    Join u In context.UserEntities On d.CreatorId Equals u.UserId
+                    Where d.DocumentId = documentId
+                    Select u).ToList.FirstOrDefault
+        End Using
+    End Function
+
+    Public Function IsDocumentRelatedToProtectedDocument(documentId As Integer) As Boolean
+        Return _documentDal.Value.IsDocumentRelatedToProtectedDocument(documentId)
+    End Function
+
+    Public Function DoesPageExist(documentId As Integer, pageNumber As Integer?) As Boolean
+        If Not pageNumber.HasValue Then Return False
+        Return _documentDal.Value.DoesPageExist(documentId, pageNumber.Value)
+    End Function
+
+    Public Function DoesPageExist(documentNumber As String, departmentId As Integer, pageNumber As Integer) As Boolean
+        Dim documentId As Long = _documentDal.Value.GetDocumentIdByNumberAndDepartment(documentNumber, departmentId)
+        If documentId = 0 Then Return False
+        Return _documentDal.Value.DoesPageExist(CInt(documentId), pageNumber)
+    End Function
+
+    Public Function RemoveExistingImagesAndAddNew(documentId As Integer, resourcePath As String, imagesToAdd As List(Of DataIntegrationWizardImageToAdd)) As String
+        Return _documentDal.Value.RemoveExistingImagesAndAddNew(documentId, resourcePath, imagesToAdd)
+    End Function
+
+End Class
