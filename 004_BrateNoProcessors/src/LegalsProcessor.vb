@@ -26,6 +26,7 @@ Public Class LegalsProcessor
 
     <ExcludeFromCodeCoverage(ExcludeFromCodeCoverageReasons.SimpleTypeProperty)>
     Public Sub New(connectionString As String)
+        _connectionString = connectionString
         _legalsDal = New LegalsDal(connectionString)
         _utilitiesDal = New UtilitiesDal(connectionString)
     End Sub

@@ -24,6 +24,7 @@ Public Class UserProcessor
 
 	<ExcludeFromCodeCoverage(ExcludeFromCodeCoverageReasons.DependencyInjection)>
 	Public Sub New(connectionString As String)
+		_connectionString = connectionString
 		_userDal = New UserDal(connectionString)
 		_customerDal = New CustomerDal(connectionString)
 	End Sub
