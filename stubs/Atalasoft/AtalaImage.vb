@@ -100,10 +100,27 @@ Namespace Atalasoft.Imaging
 
         ''' <summary>Reads one frame of an image stream into a bitmap that no longer needs the stream.</summary>
         Friend Shared Function LoadFrame(stream As Stream, frame As Integer) As Bitmap
-            Using src As Image = Image.FromStream(stream)
-                If frame > 0 Then src.SelectActiveFrame(FrameDimension.Page, frame)
-                Return CopyOf(CType(src, Bitmap))
+            Dim bytes As Byte()
+            Using ms As New MemoryStream()
+                stream.CopyTo(ms)
+                bytes = ms.ToArray()
             End Using
+            Dim result As Bitmap
+            Using ms As New MemoryStream(bytes), src As Image = Image.FromStream(ms)
+                If frame > 0 Then src.SelectActiveFrame(FrameDimension.Page, frame)
+                result = CopyOf(CType(src, Bitmap))
+            End Using
+            ' A bitonal TIFF page comes back from the framework in colour; it is made 1-bit again.
+            Dim pages = Metadata.TiffStructure.ReadDirectories(bytes)
+            If frame < pages.Count AndAlso result.PixelFormat <> Global.System.Drawing.Imaging.PixelFormat.Format1bppIndexed Then
+                Dim bits = pages(frame).FirstOrDefault(Function(t) t.ID = Metadata.TiffTagID.BitsPerSample)
+                If bits IsNot Nothing AndAlso TypeOf bits.Data Is Integer AndAlso CInt(bits.Data) = 1 Then
+                    Dim bitonal = Convert(result, PixelFormat.Pixel1bppIndexed)
+                    result.Dispose()
+                    result = bitonal
+                End If
+            End If
+            Return result
         End Function
 
         Friend Shared Function CopyOf(src As Bitmap) As Bitmap

@@ -1,5 +1,6 @@
-' Stand-in for Atalasoft dotImage's codecs (Atalasoft.Imaging.Codec): TIFF reading and writing go through the
-' framework's TIFF codec (pages added with SaveAdd); XMP and extra tags are written into the first page's tag list.
+' Stand-in for Atalasoft dotImage's codecs (Atalasoft.Imaging.Codec): TIFF pages are read through the framework's
+' TIFF codec (bitonal pages come back 1-bit) and written by TiffWriter; XMP and extra tags go into the first
+' page's tag list.
 Imports System.Drawing.Imaging
 Imports Atalasoft.Imaging.Metadata
 
@@ -49,57 +50,21 @@ Namespace Atalasoft.Imaging.Codec
         Public Property TiffTags As TiffTagCollection
 
         Public Overrides Sub Save(stream As Stream, images As ImageCollection, progress As ProgressEventHandler)
-            Dim codec = ImageCodecInfo.GetImageEncoders().First(Function(c) c.MimeType = "image/tiff")
-            Using ms As New MemoryStream()
-                Dim first As Bitmap = Nothing
-                For i = 0 To images.Count - 1
-                    Dim page As Bitmap = images(i).Bitmap
-                    If IsFax() AndAlso page.PixelFormat <> Global.System.Drawing.Imaging.PixelFormat.Format1bppIndexed Then
-                        page = AtalaImage.Convert(page, PixelFormat.Pixel1bppIndexed)
-                    End If
-                    Dim ps As New List(Of EncoderParameter)
-                    ps.Add(New EncoderParameter(Encoder.Compression, CLng(CompressionValue(page))))
-                    If images.Count > 1 Then ps.Add(New EncoderParameter(Encoder.SaveFlag, CLng(If(i = 0, EncoderValue.MultiFrame, EncoderValue.FrameDimensionPage))))
-                    Using eps As New EncoderParameters(ps.Count)
-                        For k = 0 To ps.Count - 1 : eps.Param(k) = ps(k) : Next
-                        If i = 0 Then
-                            first = page
-                            page.Save(ms, codec, eps)
-                        Else
-                            first.SaveAdd(page, eps)
-                        End If
-                    End Using
-                Next
-                If first IsNot Nothing AndAlso images.Count > 1 Then
-                    Using eps As New EncoderParameters(1)
-                        eps.Param(0) = New EncoderParameter(Encoder.SaveFlag, CLng(EncoderValue.Flush))
-                        first.SaveAdd(eps)
-                    End Using
-                End If
-                Dim bytes = ms.ToArray()
-                Dim extra As New List(Of TiffTag)
-                If TiffTags IsNot Nothing Then extra.AddRange(TiffTags)
-                If Xmp IsNot Nothing Then extra.Add(New TiffTag(TiffTagID.Xmp, Xmp))
-                If extra.Count > 0 Then bytes = TiffStructure.WithTags(bytes, extra)
-                stream.Write(bytes, 0, bytes.Length)
-            End Using
+            Dim pages As New List(Of AtalaImage)
+            For Each page In images
+                If IsFax() AndAlso page.PixelFormat <> PixelFormat.Pixel1bppIndexed Then page = page.GetChangedPixelFormat(PixelFormat.Pixel1bppIndexed)
+                pages.Add(page)
+            Next
+            Dim bytes = TiffWriter.Write(pages, Compression)
+            Dim extra As New List(Of TiffTag)
+            If TiffTags IsNot Nothing Then extra.AddRange(TiffTags)
+            If Xmp IsNot Nothing Then extra.Add(New TiffTag(TiffTagID.Xmp, Xmp))
+            If extra.Count > 0 Then bytes = TiffStructure.WithTags(bytes, extra)
+            stream.Write(bytes, 0, bytes.Length)
         End Sub
 
         Private Function IsFax() As Boolean
             Return Compression = TiffCompression.Group4FaxEncoding OrElse Compression = TiffCompression.Group3FaxEncoding OrElse Compression = TiffCompression.Modified
-        End Function
-
-        Private Function CompressionValue(page As Bitmap) As EncoderValue
-            If page.PixelFormat = Global.System.Drawing.Imaging.PixelFormat.Format1bppIndexed Then
-                Select Case Compression
-                    Case TiffCompression.Group3FaxEncoding : Return EncoderValue.CompressionCCITT3
-                    Case TiffCompression.Modified : Return EncoderValue.CompressionRle
-                    Case TiffCompression.NoCompression : Return EncoderValue.CompressionNone
-                    Case TiffCompression.Lzw, TiffCompression.Deflate : Return EncoderValue.CompressionLZW
-                    Case Else : Return EncoderValue.CompressionCCITT4
-                End Select
-            End If
-            Return If(Compression = TiffCompression.NoCompression, EncoderValue.CompressionNone, EncoderValue.CompressionLZW)
         End Function
     End Class
 

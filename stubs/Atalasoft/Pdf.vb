@@ -3,6 +3,7 @@
 ' image's resolution. The decoder reads PDFs whose pages are scanned images (Flate, DCT/JPEG or CCITT G4 image
 ' objects, taken in file order as pages); a PDF without such images (drawn text) has no reader here and is refused.
 Imports System.IO.Compression
+Imports Atalasoft.Imaging.Codec
 Imports System.Text.RegularExpressions
 
 Namespace Atalasoft.Imaging.Codec.Pdf
@@ -64,7 +65,7 @@ Namespace Atalasoft.Imaging.Codec.Pdf
                 beginObj(contentObj)
                 write("<< /Length " & content.Length & " >>" & vbLf & "stream" & vbLf) : out.Write(content, 0, content.Length) : write(vbLf & "endstream" & vbLf & "endobj" & vbLf)
                 Dim bitonal = img.PixelFormat = PixelFormat.Pixel1bppIndexed
-                Dim data = Zlib(PagePixels(img, bitonal))
+                Dim data = TiffWriter.Zlib(PagePixels(img, bitonal))
                 beginObj(imageObj)
                 write("<< /Type /XObject /Subtype /Image /Width " & img.Width & " /Height " & img.Height & If(bitonal, " /ColorSpace /DeviceGray /BitsPerComponent 1", " /ColorSpace /DeviceRGB /BitsPerComponent 8") &
                       " /Filter /FlateDecode /Length " & data.Length & " >>" & vbLf & "stream" & vbLf)
@@ -98,22 +99,6 @@ Namespace Atalasoft.Imaging.Codec.Pdf
                 rgb(i * 3) = CByte((px(i) >> 16) And 255) : rgb(i * 3 + 1) = CByte((px(i) >> 8) And 255) : rgb(i * 3 + 2) = CByte(px(i) And 255)
             Next
             Return rgb
-        End Function
-
-        Private Shared Function Zlib(data As Byte()) As Byte()
-            Using ms As New MemoryStream()
-                ms.WriteByte(&H78) : ms.WriteByte(&H9C)
-                Using z As New DeflateStream(ms, CompressionLevel.Optimal, True)
-                    z.Write(data, 0, data.Length)
-                End Using
-                Dim a As Long = 1, b As Long = 0
-                For Each d In data
-                    a = (a + d) Mod 65521 : b = (b + a) Mod 65521
-                Next
-                Dim adler = (b << 16) Or a
-                For shift = 24 To 0 Step -8 : ms.WriteByte(CByte((adler >> shift) And 255)) : Next
-                Return ms.ToArray()
-            End Using
         End Function
     End Class
 
