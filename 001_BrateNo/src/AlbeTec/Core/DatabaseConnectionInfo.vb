@@ -1,6 +1,6 @@
 Imports System.Data.SqlClient
 
-Namespace AlbeTec.Core
+Namespace BrateNo.Common.Core
 Public Class DatabaseConnectionInfo
     Public Sub New()
 
