@@ -11,7 +11,7 @@ Imports BrateNo.DataAccess.Data
 Partial Public Class DepartmentProcessor
 
   Public Function GetDepartmentNameByDocumentId(documentId As Integer) As String
-    Using context As New BrateNoDataContext(_connectionString)
+    Using context = _NewDataContext()
       Return _departmentDal.Value.GetDepartmentNameByDocumentId(documentId, context)
     End Using
   End Function
@@ -20,13 +20,14 @@ Partial Public Class DepartmentProcessor
   ''' 0 when the document is not found.
   ''' </summary>
   Public Function GetDepartmentIdByDocumentId(documentId As Integer) As Integer
-    Using context As New BrateNoDataContext(_connectionString)
+    Using context = _NewDataContext()
       Return context.DocumentEntities.Where(Function(d) d.DocumentId = documentId).Select(Function(d) d.DepartmentId).ToList.FirstOrDefault
     End Using
   End Function
 
   Public Function GetAutoBook(args As AutoBookArgs) As AutoBookInfo
-    Return New BookTypeDal(_connectionString).GetAutoBook(args)
+    Dim bookTypeDal As BookTypeDal = If(String.IsNullOrWhiteSpace(_connectionString), New BookTypeDal(), New BookTypeDal(_connectionString))
+    Return bookTypeDal.GetAutoBook(args)
   End Function
 
   ''' <summary>
@@ -35,7 +36,7 @@ Partial Public Class DepartmentProcessor
   ''' </summary>
   Public Function GetBookTypesForDepartments(departmentFilters As List(Of Integer), includeAdditionalItemFirst As Boolean, additionalFirstItemText As String) As List(Of StandardComboBoxItem)
     Dim bookTypes As List(Of StandardComboBoxItem)
-    Using context As New BrateNoDataContext(_connectionString)
+    Using context = _NewDataContext()
       Dim query = From bt In context.BookTypeEntities Select bt
       If departmentFilters IsNot Nothing AndAlso departmentFilters.Count > 0 Then
         query = From bt In query
@@ -51,6 +52,15 @@ Partial Public Class DepartmentProcessor
       bookTypes.Insert(0, New StandardComboBoxItem(0, additionalFirstItemText))
     End If
     Return bookTypes
+  End Function
+
+  ''' <summary>
+  ''' A context on this processor's database; a blank connection string means the default one, as
+  ''' the DAL loaders do.
+  ''' </summary>
+  Private Function _NewDataContext() As BrateNoDataContext
+    If String.IsNullOrWhiteSpace(_connectionString) Then Return New BrateNoDataContext()
+    Return New BrateNoDataContext(_connectionString)
   End Function
 
 End Class

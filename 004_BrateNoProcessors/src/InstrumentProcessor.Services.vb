@@ -22,7 +22,7 @@ Partial Public Class InstrumentProcessor
     ''' </summary>
     Public Function GetInstrumentGroupsForDepartments(departmentFilters As List(Of Integer), includeAdditionalItemFirst As Boolean, additionalFirstItemText As String) As List(Of StandardComboBoxItem)
         Dim groupList As List(Of StandardComboBoxItem)
-        Using context As New BrateNoDataContext(_connectionString)
+        Using context = _NewDataContext()
             Dim groups = From g In context.InstrumentGroupEntities Select g
             If departmentFilters IsNot Nothing AndAlso departmentFilters.Count > 0 Then
                 groups = From g In groups
@@ -54,7 +54,7 @@ Partial Public Class InstrumentProcessor
     ''' The fee structure the department uses for the instrument; 0 when it has none.
     ''' </summary>
     Public Function GetFeeStructureId(instrumentID As Long, deptID As Integer) As Integer
-        Using context As New BrateNoDataContext(_connectionString)
+        Using context = _NewDataContext()
             Return If(context.DepartmentInstrumentEntities _
                 .Where(Function(di) di.InstrumentID = instrumentID AndAlso di.DepartmentId = deptID) _
                 .Select(Function(di) di.FeeStructureID).ToList.FirstOrDefault, 0)
@@ -65,7 +65,7 @@ Partial Public Class InstrumentProcessor
     ''' Label locations of the document's instruments whose HasLabelsDefined matches.
     ''' </summary>
     Public Function GetInstrumentData(documentId As Integer, hasLabelsDefined As Boolean) As List(Of InstrumentData)
-        Using context As New BrateNoDataContext(_connectionString)
+        Using context = _NewDataContext()
             Dim instruments = (From di In context.DocumentInstrumentEntities
                                Join i In context.InstrumentEntities On di.InstrumentId Equals i.InstrumentId
                                Where di.DocumentId = documentId AndAlso i.HasLabelsDefined = hasLabelsDefined
@@ -75,13 +75,13 @@ Partial Public Class InstrumentProcessor
     End Function
 
     Public Function GetAlternateLabelsForInstrument(instrumentId As Integer, hasLabelsDefined As Boolean) As List(Of InstrumentData)
-        Using context As New BrateNoDataContext(_connectionString)
+        Using context = _NewDataContext()
             Return _ToInstrumentData(context.InstrumentEntities.Where(Function(i) i.InstrumentId = instrumentId AndAlso i.HasLabelsDefined = hasLabelsDefined).ToList)
         End Using
     End Function
 
     Public Function GetAllInstrumentsWithLabelDefinitions() As List(Of InstrumentData)
-        Using context As New BrateNoDataContext(_connectionString)
+        Using context = _NewDataContext()
             Return _ToInstrumentData(context.InstrumentEntities.Where(Function(i) i.HasLabelsDefined).ToList)
         End Using
     End Function
@@ -91,6 +91,15 @@ Partial Public Class InstrumentProcessor
                                                                       .DocLabelPrimaryLocation = i.DocLabel,
                                                                       .DocLabelSecondaryLocation = i.DocumentLabel2,
                                                                       .HasLabelDefined = i.HasLabelsDefined}).ToList
+    End Function
+
+    ''' <summary>
+    ''' A context on this processor's database; a blank connection string means the default one, as
+    ''' the DAL loaders do.
+    ''' </summary>
+    Private Function _NewDataContext() As BrateNoDataContext
+        If String.IsNullOrWhiteSpace(_connectionString) Then Return New BrateNoDataContext()
+        Return New BrateNoDataContext(_connectionString)
     End Function
 
 End Class

@@ -17,7 +17,7 @@ Partial Public Class LegalsProcessor
     End Sub
 
     Public Function GetAllSubdivisionEntities() As List(Of SubdivisionEntity)
-        Using context As New BrateNoDataContext(_connectionString)
+        Using context = _NewDataContext()
             Return context.SubdivisionEntities.OrderBy(Function(s) s.Name).ToList
         End Using
     End Function
@@ -26,17 +26,26 @@ Partial Public Class LegalsProcessor
     ''' 0 when the city has no subdivision of that name.
     ''' </summary>
     Public Function GetSubdivisionIDByCityAndName(cityId As Integer, subdivisionName As String) As Integer
-        Using context As New BrateNoDataContext(_connectionString)
+        Using context = _NewDataContext()
             Return context.SubdivisionEntities.Where(Function(s) s.CityId = cityId AndAlso s.Name = subdivisionName) _
                 .Select(Function(s) s.SubdivisionId).ToList.FirstOrDefault
         End Using
     End Function
 
     Public Function GetSubdivisionIdByCode(fieldValue As String) As Integer?
-        Using context As New BrateNoDataContext(_connectionString)
+        Using context = _NewDataContext()
             Return context.SubdivisionEntities.Where(Function(s) s.Code = fieldValue) _
                 .Select(Function(s) CType(s.SubdivisionId, Integer?)).ToList.FirstOrDefault
         End Using
+    End Function
+
+    ''' <summary>
+    ''' A context on this processor's database; a blank connection string means the default one, as
+    ''' the DAL loaders do.
+    ''' </summary>
+    Private Function _NewDataContext() As BrateNoDataContext
+        If String.IsNullOrWhiteSpace(_connectionString) Then Return New BrateNoDataContext()
+        Return New BrateNoDataContext(_connectionString)
     End Function
 
 End Class

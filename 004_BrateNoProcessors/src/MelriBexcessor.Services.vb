@@ -14,7 +14,7 @@ Partial Public Class MelriBexcessor
     ''' Checks in the user's open check-outs of the document; False when there was none.
     ''' </summary>
     Public Function CheckInDocument(documentId As Integer, userID As Integer) As Boolean
-        Using context As New BrateNoDataContext(_connectionString)
+        Using context = _NewDataContext()
             Dim checkouts = context.DocumentCheckoutEntities.Where(Function(c) c.DocumentID = documentId AndAlso c.UserID = userID AndAlso Not c.CheckedIn).ToList
             For Each checkout In checkouts
                 checkout.CheckedIn = True
@@ -25,7 +25,7 @@ Partial Public Class MelriBexcessor
     End Function
 
     Public Function GetDocuments(documentIds As List(Of Integer)) As List(Of DocumentEntity)
-        Using context As New BrateNoDataContext(_connectionString)
+        Using context = _NewDataContext()
             Return context.DocumentEntities.Where(Function(d) documentIds.Contains(d.DocumentId)).ToList
         End Using
     End Function
@@ -62,21 +62,21 @@ Partial Public Class MelriBexcessor
     End Function
 
     Public Function GetBooksForSearch(departmentFilters As List(Of Integer), instrumentId As Integer, instrumentGroupId As Integer, bookTypeId As Integer, volCertFilter As String, includeAdditionalItemFirst As Boolean, additionalItemText As String) As List(Of String)
-        Using context As New BrateNoDataContext(_connectionString)
+        Using context = _NewDataContext()
             Dim books = _SearchDocumentInstruments(context, departmentFilters, instrumentId, instrumentGroupId, bookTypeId, Nothing, volCertFilter).Select(Function(di) di.Book).Distinct.ToList
             Return _SortedSearchValues(books, includeAdditionalItemFirst, additionalItemText)
         End Using
     End Function
 
     Public Function GetVolCertsForSearch(departmentFilters As List(Of Integer), instrumentIdFilter As Integer, instrumentGroupIdFilter As Integer, bookTypeFilter As Integer, includeAdditionalItemFirst As Boolean, additionalItemText As String) As List(Of String)
-        Using context As New BrateNoDataContext(_connectionString)
+        Using context = _NewDataContext()
             Dim volCerts = _SearchDocumentInstruments(context, departmentFilters, instrumentIdFilter, instrumentGroupIdFilter, bookTypeFilter, Nothing, Nothing).Select(Function(di) di.VolCert).Distinct.ToList
             Return _SortedSearchValues(volCerts, includeAdditionalItemFirst, additionalItemText)
         End Using
     End Function
 
     Public Function GetPagesForSearch(departmentFilters As List(Of Integer), instrumentId As Integer, instrumentGroupId As Integer, bookTypeId As Integer, bookFilter As String, volCertFilter As String, includeAdditionalItemFirst As Boolean, additionalItemText As String) As List(Of String)
-        Using context As New BrateNoDataContext(_connectionString)
+        Using context = _NewDataContext()
             Dim pages = _SearchDocumentInstruments(context, departmentFilters, instrumentId, instrumentGroupId, bookTypeId, bookFilter, volCertFilter).Select(Function(di) di.Page).Distinct.ToList
             Return _SortedSearchValues(pages, includeAdditionalItemFirst, additionalItemText)
         End Using
@@ -89,7 +89,7 @@ Partial Public Class MelriBexcessor
     Public Function GetClassesForDocuments(documentIds As List(Of Integer), canViewProtectedInformation As Boolean) As List(Of BrateNo.Common.iDocSync.DocumentClass)
         Dim allowedIds As List(Of Integer) = documentIds
         If Not canViewProtectedInformation Then
-            Using context As New BrateNoDataContext(_connectionString)
+            Using context = _NewDataContext()
                 Dim protectedIds = (From di In context.DocumentInstrumentEntities
                                     Join i In context.InstrumentEntities On di.InstrumentId Equals i.InstrumentId
                                     Where documentIds.Contains(di.DocumentId) AndAlso i.IsProtected
@@ -108,7 +108,7 @@ Partial Public Class MelriBexcessor
     ''' The e-package the document came in with; 0 when it was not e-recorded.
     ''' </summary>
     Public Function GetEPackageIDFromDocumentId(documentId As Integer) As Long
-        Using context As New BrateNoDataContext(_connectionString)
+        Using context = _NewDataContext()
             Return context.EPackageDocumentEntities.Where(Function(e) e.DocumentID = documentId).Select(Function(e) e.EPackageID).ToList.FirstOrDefault
         End Using
     End Function
@@ -124,7 +124,7 @@ Partial Public Class MelriBexcessor
     ''' </summary>
     Public Function GetDocumentIdsForDALDADEXExport(criteria As GetDocumentIdsCriteria) As DALDADEXExportGetDocumentIdsResult
         Dim result As New DALDADEXExportGetDocumentIdsResult
-        Using context As New BrateNoDataContext(_connectionString)
+        Using context = _NewDataContext()
             Dim departmentIds = context.DepartmentEntities.Where(Function(d) d.ExportToDALDADEX).Select(Function(d) d.DepartmentId).ToList
             If criteria.DepartmentFilter.HasValue Then departmentIds = departmentIds.Where(Function(id) id = criteria.DepartmentFilter.Value).ToList
             Dim documents = context.DocumentEntities.Where(Function(d) departmentIds.Contains(d.DepartmentId))
@@ -180,7 +180,7 @@ Partial Public Class MelriBexcessor
     ''' </summary>
     Public Function GetDocumentIdByNumberAndDepartmentName(documentNumber As String, departmentName As String) As Long
         Dim departmentId As Integer
-        Using context As New BrateNoDataContext(_connectionString)
+        Using context = _NewDataContext()
             departmentId = context.DepartmentEntities.Where(Function(d) d.DepartmentName = departmentName).Select(Function(d) d.DepartmentId).ToList.FirstOrDefault
         End Using
         If departmentId = 0 Then Return 0
@@ -191,7 +191,7 @@ Partial Public Class MelriBexcessor
     ''' The user who created the document.
     ''' </summary>
     Public Function GetUserForDocument(documentId As Integer) As UserEntity
-        Using context As New BrateNoDataContext(_connectionString)
+        Using context = _NewDataContext()
             Return (From d In context.DocumentEntities
                     Join u In context.UserEntities On d.CreatorId Equals u.UserId
                     Where d.DocumentId = documentId
@@ -216,6 +216,15 @@ Partial Public Class MelriBexcessor
 
     Public Function RemoveExistingImagesAndAddNew(documentId As Integer, resourcePath As String, imagesToAdd As List(Of DataIntegrationWizardImageToAdd)) As String
         Return _documentDal.Value.RemoveExistingImagesAndAddNew(documentId, resourcePath, imagesToAdd)
+    End Function
+
+    ''' <summary>
+    ''' A context on this processor's database; a blank connection string means the default one, as
+    ''' the DAL loaders do.
+    ''' </summary>
+    Private Function _NewDataContext() As BrateNoDataContext
+        If String.IsNullOrWhiteSpace(_connectionString) Then Return New BrateNoDataContext()
+        Return New BrateNoDataContext(_connectionString)
     End Function
 
 End Class

@@ -15,7 +15,7 @@ Partial Public Class ReceiptProcessor
   ''' </summary>
   Public Function AddReceipt(receiptEntity As ReceiptEntity, receiptItemEntity As ReceiptItemEntity,
                              transactionEntities As List(Of TransactionEntity), documentId As Integer) As String
-    Using dbContext = New BrateNoDataContext(_connectionString), transaction = dbContext.Database.BeginTransaction
+    Using dbContext = _NewDataContext(), transaction = dbContext.Database.BeginTransaction
       dbContext.ReceiptEntities.Add(receiptEntity)
       dbContext.SaveChanges()
 
@@ -41,7 +41,7 @@ Partial Public Class ReceiptProcessor
   ''' document. A protected document's receipt is only handed to a user who may view it.
   ''' </summary>
   Public Function GetReceiptForDocument(docId As Integer, receiptId As Integer, canViewProtectedDocuments As Boolean) As ReceiptEntity
-    Using dbContext = New BrateNoDataContext(_connectionString)
+    Using dbContext = _NewDataContext()
       If Not canViewProtectedDocuments Then
         Dim isProtected As Boolean = (From di In dbContext.DocumentInstrumentEntities
                                       Join i In dbContext.InstrumentEntities On di.InstrumentId Equals i.InstrumentId
@@ -60,7 +60,7 @@ Partial Public Class ReceiptProcessor
   End Function
 
   Public Sub UpdateReceiptInput(criteria As UpdateReceiptInputCriteria)
-    Using dbContext = New BrateNoDataContext(_connectionString)
+    Using dbContext = _NewDataContext()
       Dim receiptInput = dbContext.ReceiptInputEntities.Where(Function(ri) ri.ReceiptInputID = criteria.ReceiptInputId).ToList.FirstOrDefault
       If receiptInput IsNot Nothing Then
         receiptInput.FeeInputID = criteria.FeeInputId
@@ -81,7 +81,7 @@ Partial Public Class ReceiptProcessor
   ''' </summary>
   Public Function GetReceiptInputFeesForDocument(documentId As Integer, currentUserName As String) As Dictionary(Of String, String)
     Dim result As New Dictionary(Of String, String)(StringComparer.OrdinalIgnoreCase)
-    Using dbContext = New BrateNoDataContext(_connectionString)
+    Using dbContext = _NewDataContext()
       Dim values = (From ri In dbContext.ReceiptInputEntities
                     Join recItem In dbContext.ReceiptItemEntities On ri.ReceiptItemID Equals CType(recItem.ReceiptItemId, Integer?)
                     Join fi In dbContext.FeeInputEntities On ri.FeeInputID Equals fi.FeeInputID
@@ -96,13 +96,13 @@ Partial Public Class ReceiptProcessor
   End Function
 
   Public Function GetFeeStructureName(feeStructureId As Integer) As String
-    Using dbContext = New BrateNoDataContext(_connectionString)
+    Using dbContext = _NewDataContext()
       Return dbContext.FeeStructureEntities.Where(Function(fs) fs.FeeStructureID = feeStructureId).Select(Function(fs) fs.Name).ToList.FirstOrDefault
     End Using
   End Function
 
   Public Function DoesFeeInputExist(feeInputCode As String) As Boolean
-    Using dbContext = New BrateNoDataContext(_connectionString)
+    Using dbContext = _NewDataContext()
       Return dbContext.FeeInputEntities.Any(Function(fi) fi.Code = feeInputCode)
     End Using
   End Function
@@ -111,7 +111,7 @@ Partial Public Class ReceiptProcessor
   ''' Names of the structure's fee items whose formula uses the fee input code.
   ''' </summary>
   Public Function GetFeesWithFeeInput(feeStructureId As Integer, feeInputCode As String) As List(Of String)
-    Using dbContext = New BrateNoDataContext(_connectionString)
+    Using dbContext = _NewDataContext()
       Return dbContext.FeeItemEntities _
         .Where(Function(fee) fee.FeeStructureId = feeStructureId AndAlso fee.Formula.Contains(feeInputCode)) _
         .Select(Function(fee) fee.Name).ToList
@@ -122,7 +122,7 @@ Partial Public Class ReceiptProcessor
   ''' Sum of the document's receipt item charges; Nothing when no receipt item names it.
   ''' </summary>
   Public Function GetChargeTotalForDocument(documentId As Integer) As Decimal?
-    Using dbContext = New BrateNoDataContext(_connectionString)
+    Using dbContext = _NewDataContext()
       Dim charges = dbContext.ReceiptItemEntities.Where(Function(ri) ri.DocumentId = documentId).Select(Function(ri) ri.ChargeTotal).ToList
       If charges.Count = 0 Then Return Nothing
       Return charges.Sum(Function(c) CDec(If(c, 0D)))
@@ -135,7 +135,7 @@ Partial Public Class ReceiptProcessor
   ''' </summary>
   Public Function GetFeeInputCodeForInternalType(feeStructureId As Integer?, feeInputInternalType As FeeInputInternalTypes) As List(Of String)
     Dim internalType As String = feeInputInternalType.ToString
-    Using dbContext = New BrateNoDataContext(_connectionString)
+    Using dbContext = _NewDataContext()
       Dim codes = dbContext.FeeInputEntities.Where(Function(fi) fi.InternalType = internalType).Select(Function(fi) fi.Code).ToList
       If feeStructureId.HasValue Then
         Dim formulas = dbContext.FeeItemEntities.Where(Function(fee) fee.FeeStructureId = feeStructureId.Value).Select(Function(fee) fee.Formula).ToList
@@ -143,6 +143,15 @@ Partial Public Class ReceiptProcessor
       End If
       Return codes
     End Using
+  End Function
+
+  ''' <summary>
+  ''' A context on this processor's database; a blank connection string means the default one, as
+  ''' the DAL loaders do.
+  ''' </summary>
+  Private Function _NewDataContext() As BrateNoDataContext
+    If String.IsNullOrWhiteSpace(_connectionString) Then Return New BrateNoDataContext()
+    Return New BrateNoDataContext(_connectionString)
   End Function
 
 End Class

@@ -11,7 +11,7 @@ Partial Public Class TitlesProcessor
   ''' The title's event log, newest first.
   ''' </summary>
   Public Function GetEventLogs(titleId As Integer) As List(Of TitleEventLogEntity)
-    Using context As New BrateNoDataContext(_connectionString)
+    Using context = _NewDataContext()
       Return context.TitlesEventLogEntities.Where(Function(e) e.TitleId = titleId).OrderByDescending(Function(e) e.EventDateTime).ToList
     End Using
   End Function
@@ -28,6 +28,15 @@ Partial Public Class TitlesProcessor
     result.EventDateTime = Now.ToString
     result.Success = "True"
     Return result
+  End Function
+
+  ''' <summary>
+  ''' A context on this processor's database; a blank connection string means the default one, as
+  ''' the DAL loaders do.
+  ''' </summary>
+  Private Function _NewDataContext() As BrateNoDataContext
+    If String.IsNullOrWhiteSpace(_connectionString) Then Return New BrateNoDataContext()
+    Return New BrateNoDataContext(_connectionString)
   End Function
 
 End Class

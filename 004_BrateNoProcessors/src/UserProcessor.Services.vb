@@ -9,13 +9,22 @@ Partial Public Class UserProcessor
 	Private _connectionString As String
 
 	Public Function GetUsers() As List(Of UserEntity)
-		Using context As New BrateNoDataContext(_connectionString)
+		Using context = _NewDataContext()
 			Return context.UserEntities.OrderBy(Function(u) u.UserName).ToList
 		End Using
 	End Function
 
 	Public Function IsUserInRole(userId As Integer, roleId As Integer) As Boolean
 		Return _userDal.IsUserInRole(userId, roleId)
+	End Function
+
+	''' <summary>
+	''' A context on this processor's database; a blank connection string means the default one, as
+	''' the DAL loaders do.
+	''' </summary>
+	Private Function _NewDataContext() As BrateNoDataContext
+		If String.IsNullOrWhiteSpace(_connectionString) Then Return New BrateNoDataContext()
+		Return New BrateNoDataContext(_connectionString)
 	End Function
 
 End Class
