@@ -106,6 +106,8 @@ Namespace Global.System.Data.OleDb
             For Each p As OleDbParameter In _parameters
                 Dim value As Object = If(p.Value, DBNull.Value)
                 Dim parameter As New SQLiteParameter()
+                ' Parameters named in the text (LINQ to SQL's @p0, @p1) are bound by name.
+                If Not String.IsNullOrEmpty(p.ParameterName) AndAlso p.ParameterName.StartsWith("@") AndAlso command.CommandText.Contains(p.ParameterName) Then parameter.ParameterName = p.ParameterName
                 If p.TypeSet Then parameter.DbType = p.DbType
                 parameter.Value = value
                 command.Parameters.Add(parameter)
