@@ -156,7 +156,7 @@ Namespace DevExpress.XtraGrid.Views.Base
         Public Event FocusedRowChanged As FocusedRowChangedEventHandler
         Public Event CellValueChanged As CellValueChangedEventHandler
         Public Event CustomColumnSort As CustomColumnSortEventHandler
-        Public Event SelectionChanged As EventHandler
+        Public Event SelectionChanged As Data.SelectionChangedEventHandler
         Public Event Click As EventHandler
         Public Event DoubleClick As EventHandler
         Public Event KeyDown As KeyEventHandler
@@ -188,7 +188,7 @@ Namespace DevExpress.XtraGrid.Views.Base
             AddHandler g.CellMouseClick, AddressOf OnCellMouseClick
             AddHandler g.CurrentCellChanged, AddressOf OnCurrentCellChanged
             AddHandler g.CurrentCellDirtyStateChanged, Sub(s, e) If g.IsCurrentCellDirty AndAlso TypeOf g.CurrentCell Is DataGridViewCheckBoxCell Then g.CommitEdit(DataGridViewDataErrorContexts.Commit)
-            AddHandler g.SelectionChanged, Sub(s, e) RaiseEvent SelectionChanged(Me, EventArgs.Empty)
+            AddHandler g.SelectionChanged, Sub(s, e) RaiseEvent SelectionChanged(Me, New Data.SelectionChangedEventArgs(CollectionChangeAction.Refresh, GridControl.InvalidRowHandle))
             AddHandler g.Click, Sub(s, e) RaiseEvent Click(Me, e)
             AddHandler g.DoubleClick, Sub(s, e) RaiseEvent DoubleClick(Me, e)
             AddHandler g.KeyDown, Sub(s, e) RaiseEvent KeyDown(Me, e)
@@ -670,6 +670,11 @@ Namespace DevExpress.XtraGrid.Views.Base
                     isCheck = p IsNot Nothing AndAlso (p.PropertyType Is GetType(Boolean) OrElse p.PropertyType Is GetType(Boolean?))
                 End If
                 Dim dc As DataGridViewColumn = If(isCheck, CType(New DataGridViewCheckBoxColumn(), DataGridViewColumn), New DataGridViewTextBoxColumn())
+                If TypeOf column.ColumnEdit Is RepositoryItemCheckEdit Then
+                    Dim check = DirectCast(column.ColumnEdit, RepositoryItemCheckEdit)
+                    DirectCast(dc, DataGridViewCheckBoxColumn).TrueValue = check.ValueChecked
+                    DirectCast(dc, DataGridViewCheckBoxColumn).FalseValue = check.ValueUnchecked
+                End If
                 dc.Name = column.Name
                 dc.HeaderText = If(column.OptionsColumn.ShowCaption, column.GetCaption, "")
                 dc.Width = Math.Max(column.Width, Math.Max(column.MinWidth, 5))

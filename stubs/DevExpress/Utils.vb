@@ -253,6 +253,25 @@ Namespace DevExpress.Data
         [Object]
     End Enum
 
+    Public Class SelectionChangedEventArgs
+        Inherits EventArgs
+        Public Sub New(action As CollectionChangeAction, controllerRow As Integer)
+            Me.Action = action
+            Me.ControllerRow = controllerRow
+        End Sub
+        Public ReadOnly Property Action As CollectionChangeAction
+        Public ReadOnly Property ControllerRow As Integer
+    End Class
+    Public Delegate Sub SelectionChangedEventHandler(sender As Object, e As SelectionChangedEventArgs)
+
+    ''' <summary>A list whose rows have detail lists (master-detail data).</summary>
+    Public Interface IRelationList
+        Function GetDetailList(index As Integer, relationIndex As Integer) As IList
+        Function GetRelationName(index As Integer, relationIndex As Integer) As String
+        Function IsMasterRowEmpty(index As Integer, relationIndex As Integer) As Boolean
+        ReadOnly Property RelationCount As Integer
+    End Interface
+
     Public Enum ColumnSortOrder
         None
         Ascending

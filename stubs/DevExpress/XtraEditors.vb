@@ -315,13 +315,18 @@ Namespace DevExpress.XtraEditors
 
         Public Property DropDownControl As Object
 
+        ''' <summary>Where (on the screen) the drop-down menu opens: under the button.</summary>
+        Protected Overridable Function CalcMenuLocation() As Point
+            Return PointToScreen(New Point(0, Height))
+        End Function
+
         Protected Overrides Sub OnClick(e As EventArgs)
             MyBase.OnClick(e)
-            Dim location As New Point(0, Height)
+            Dim location = CalcMenuLocation()
             If TypeOf DropDownControl Is Utils.Menu.DXPopupMenu Then
-                DirectCast(DropDownControl, Utils.Menu.DXPopupMenu).ShowPopup(Me, location)
+                DirectCast(DropDownControl, Utils.Menu.DXPopupMenu).ShowPopup(Me, PointToClient(location))
             ElseIf TypeOf DropDownControl Is XtraBars.PopupMenu Then
-                DirectCast(DropDownControl, XtraBars.PopupMenu).ShowPopup(PointToScreen(location))
+                DirectCast(DropDownControl, XtraBars.PopupMenu).ShowPopup(location)
             End If
         End Sub
     End Class
@@ -339,6 +344,8 @@ Namespace DevExpress.XtraEditors
         Public Shadows Property BorderStyle As BorderStyles
         Public Property CheckMember As String
         Public Property CheckStyle As CheckStyles
+        Public Property PictureChecked As Image
+        Public Property PictureUnchecked As Image
         Public Shadows Event ItemCheck As Controls.ItemCheckEventHandler
 
         Friend ReadOnly Property BaseItems As ObjectCollection
@@ -425,6 +432,12 @@ Namespace DevExpress.XtraEditors.Controls
         Standard
         DisableTextEditor
         HideTextEditor
+    End Enum
+
+    Public Enum StyleIndeterminate
+        Grayed
+        Unchecked
+        Inactive
     End Enum
 
     Public Enum CheckStyles
@@ -703,6 +716,9 @@ Namespace DevExpress.XtraEditors.Repository
     Public Class RepositoryItemCheckEdit
         Inherits RepositoryItem
         Public Property Caption As String = ""
+        Public Property NullStyle As StyleIndeterminate
+        Public Property ValueChecked As Object = True
+        Public Property ValueUnchecked As Object = False
     End Class
 
     ''' <summary>A grid cell shown as a link; clicking the cell raises Click.</summary>
