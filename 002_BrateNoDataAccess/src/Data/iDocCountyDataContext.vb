@@ -74,7 +74,7 @@ Namespace Data
 
         <ExcludeFromCodeCoverage>
         Shared Sub New()
-            Database.SetInitializer(Of BrateNoDataContext)(Nothing)
+            Database.SetInitializer(Of iDocCountyDataContext)(Nothing)
         End Sub
 
         <ExcludeFromCodeCoverage>

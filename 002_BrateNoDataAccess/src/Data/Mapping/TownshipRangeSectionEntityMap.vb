@@ -1,0 +1,20 @@
+Imports System.ComponentModel.DataAnnotations.Schema
+Imports System.Data.Entity.ModelConfiguration
+Imports BrateNo.Common.Entities
+
+Namespace Data.Mapping
+    ''' <summary>
+    ''' Township, range and section rows, each with the section template it uses.
+    ''' </summary>
+    Public Class TownshipRangeSectionEntityMap
+        Inherits EntityTypeConfiguration(Of TownshipRangeSectionEntity)
+
+        <Diagnostics.CodeAnalysis.ExcludeFromCodeCoverage>
+        Public Sub New()
+            Me.HasKey(Function(t) t.TownshipRangeSectionID)
+            Me.ToTable("TRS")
+            Me.Property(Function(t) t.TownshipRangeSectionID).HasColumnName("TRSID").HasDatabaseGeneratedOption(DatabaseGeneratedOption.Identity)
+            Me.Property(Function(t) t.SectionTemplateID).HasColumnName("SectionTemplateId")
+        End Sub
+    End Class
+End Namespace
