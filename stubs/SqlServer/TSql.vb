@@ -135,6 +135,7 @@ Public Module TSql
         ' numbers from 1 again, as DBCC CHECKIDENT(..., RESEED, 0) asks.
         If first = "SET" AndAlso w.Count > 1 AndAlso {"IDENTITY_INSERT", "NOCOUNT", "ANSI_NULLS", "QUOTED_IDENTIFIER"}.Contains(w(1).Upper) Then Return Nothing
         If first = "DBCC" AndAlso w.Count > 1 AndAlso w(1).Upper = "CHECKIDENT" Then Return Nothing
+        If first = "IF" Then Return RewriteIfExists(statement)
         ' Constraints cannot be altered in SQLite; the schema declares no enforced foreign keys.
         If first = "ALTER" AndAlso w.Any(Function(t) t.Upper = "CONSTRAINT") Then Return Nothing
         If first = "TRUNCATE" AndAlso w.Count > 2 Then
@@ -145,6 +146,62 @@ Public Module TSql
         Dim tokens = RewriteTokens(statement)
         Dim text = String.Concat(tokens.Select(Function(t) t.Text))
         Return RewriteUpdatableCte(text)
+    End Function
+
+    ' IF [NOT] EXISTS (query) statement: SQLite has no IF, so the test moves into the statement.
+    ' INSERT ... VALUES (v) becomes INSERT ... SELECT v WHERE test; UPDATE and DELETE take the test
+    ' into their WHERE.
+    Private Function RewriteIfExists(statement As List(Of Token)) As String
+        Dim open = statement.FindIndex(Function(t) t.Text = "(")
+        Dim close = MatchingParen(statement, open)
+        If open < 0 OrElse close < 0 Then Return String.Concat(statement.Select(Function(t) t.Text))
+        Dim ifAt = statement.FindIndex(Function(t) t.Kind = "w")
+        Dim test = String.Concat(statement.Skip(ifAt + 1).Take(close - ifAt).Select(Function(t) t.Text)).Trim()
+        Dim body = statement.Skip(close + 1).ToList()
+        Dim w = Words(body)
+        Dim text As String = String.Concat(body.Select(Function(t) t.Text)).Trim()
+        If w.Count > 0 AndAlso w(0).Upper = "INSERT" Then
+            Dim valuesAt = TopLevelIndex(body, "VALUES")
+            If valuesAt >= 0 Then
+                Dim valuesOpen = body.FindIndex(valuesAt, Function(t) t.Text = "(")
+                Dim valuesClose = MatchingParen(body, valuesOpen)
+                text = String.Concat(body.Take(valuesAt).Select(Function(t) t.Text)) & "SELECT " &
+                       String.Concat(body.Skip(valuesOpen + 1).Take(valuesClose - valuesOpen - 1).Select(Function(t) t.Text)) &
+                       " WHERE " & test
+            End If
+        ElseIf w.Count > 0 AndAlso (w(0).Upper = "UPDATE" OrElse w(0).Upper = "DELETE") Then
+            Dim whereAt = TopLevelIndex(body, "WHERE")
+            If whereAt >= 0 Then
+                text = String.Concat(body.Take(whereAt).Select(Function(t) t.Text)) & "WHERE " & test & " AND (" &
+                       String.Concat(body.Skip(whereAt + 1).Select(Function(t) t.Text)).Trim() & ")"
+            Else
+                text = text & " WHERE " & test
+            End If
+        End If
+        Return RewriteStatement(Tokenize(text))
+    End Function
+
+    Private Function MatchingParen(tokens As List(Of Token), open As Integer) As Integer
+        If open < 0 Then Return -1
+        Dim depth = 0
+        For i = open To tokens.Count - 1
+            If tokens(i).Text = "(" Then depth += 1
+            If tokens(i).Text = ")" Then
+                depth -= 1
+                If depth = 0 Then Return i
+            End If
+        Next
+        Return -1
+    End Function
+
+    Private Function TopLevelIndex(tokens As List(Of Token), word As String) As Integer
+        Dim depth = 0
+        For i = 0 To tokens.Count - 1
+            If tokens(i).Text = "(" Then depth += 1
+            If tokens(i).Text = ")" Then depth -= 1
+            If depth = 0 AndAlso tokens(i).Kind = "w" AndAlso tokens(i).Upper = word Then Return i
+        Next
+        Return -1
     End Function
 
     Private Function RewriteTokens(input As List(Of Token)) As List(Of Token)
