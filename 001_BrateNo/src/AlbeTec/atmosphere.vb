@@ -1,6 +1,6 @@
 Imports System.Xml.Serialization
 
-Namespace AlbeTec
+Namespace BrateNo.Common
     ''' <summary>
     '''Yahoo Weather atmosphere element
     ''' </summary>

@@ -1,6 +1,6 @@
 Imports System.ComponentModel
 
-Namespace AlbeTec.Core
+Namespace BrateNo.Common.Core
 Public NotInheritable Class Converter(Of T)
     Public Shared Function ChangeType(value As Object) As T
         ' TypeDescriptor picks up converters registered through RegisterTypeConverter.

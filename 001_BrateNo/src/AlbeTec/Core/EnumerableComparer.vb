@@ -1,6 +1,6 @@
 Imports System.Collections.Generic
 
-Namespace AlbeTec.Core
+Namespace BrateNo.Common.Core
 ''' <summary>
 ''' Orders sequences element by element; a sequence that is a prefix of the other sorts first.
 ''' </summary>

@@ -1,7 +1,7 @@
 Imports System.Security
 Imports System.Collections.Generic
 
-Namespace AlbeTec.Core
+Namespace BrateNo.Common.Core
 Public Class NaturalStringComparer
     Implements IComparer(Of String)
 

@@ -1,4 +1,4 @@
-Namespace AlbeTec.Criteria
+Namespace BrateNo.Common.Criteria
 Public Class CashDrwawerCriteria
     ''' <summary>
     ''' Both flags are False on a new instance until set.

@@ -1,9 +1,9 @@
 Imports System.Data.Entity.SqlServer
 Imports System.Linq.Expressions
-Imports AlbeTec.Core.Extensions
-Imports AlbeTec.Interfaces
+Imports BrateNo.Common.Core.Extensions
+Imports BrateNo.Common.Interfaces
 
-Namespace AlbeTec.Criteria
+Namespace BrateNo.Common.Criteria
 
     ''' <summary>
     ''' Criteria for document search, generic

@@ -1,4 +1,4 @@
-Namespace AlbeTec.Criteria
+Namespace BrateNo.Common.Criteria
     Public Class MarriageStateCriteria
         ''' <summary>
         ''' Nullable so that an unset state id can be told from zero.

@@ -1,4 +1,4 @@
-Namespace AlbeTec.Entities
+Namespace BrateNo.Common.Entities
 Public Class DashboardWidgetEntity
 
     Public Property Id As Int64

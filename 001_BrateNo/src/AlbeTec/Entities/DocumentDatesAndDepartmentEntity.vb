@@ -1,4 +1,4 @@
-Namespace AlbeTec.Entities
+Namespace BrateNo.Common.Entities
 Public Class DocumentDatesAndDepartmentEntity
     Public Property RecordDateTime As Date
     ''' <summary>

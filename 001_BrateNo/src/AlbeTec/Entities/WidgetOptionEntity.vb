@@ -1,4 +1,4 @@
-Namespace AlbeTec.Entities
+Namespace BrateNo.Common.Entities
 ''' <summary>
 ''' One option key/value pair per widget on a dashboard, stored as strings.
 ''' </summary>

@@ -1,4 +1,4 @@
-Namespace AlbeTec.Enums
+Namespace BrateNo.Common.Enums
 Public Enum SearchGridExportToExcelTypes
     ''' <summary>
     ''' None is the default value; later members take 1 through 6 in order.

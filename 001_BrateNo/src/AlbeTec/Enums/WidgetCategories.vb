@@ -1,4 +1,4 @@
-Namespace AlbeTec.Enums
+Namespace BrateNo.Common.Enums
     Public Enum WidgetCategories
         ''' <summary>
         ''' Starts at 1, so an unset value of 0 matches no category.

@@ -1,6 +1,6 @@
 Imports Microsoft.Practices.Prism.Events
 
-Namespace AlbeTec.Events
+Namespace BrateNo.Common.Events
 ''' <summary>
 ''' Prism event whose Integer payload carries the progress value.
 ''' </summary>

@@ -1,4 +1,4 @@
-Namespace AlbeTec.Events
+Namespace BrateNo.Common.Events
     ''' <summary>
     ''' Class used for requesting an export
     ''' of a document.

@@ -1,6 +1,6 @@
 Imports Microsoft.Practices.Prism.Events
 
-Namespace AlbeTec.Events
+Namespace BrateNo.Common.Events
 
     ''' <summary>
     ''' Prism aggregator event; publishers pass one Integer to every subscriber.

@@ -1,4 +1,4 @@
-Namespace AlbeTec.Events
+Namespace BrateNo.Common.Events
 ''' <summary>
 ''' Subscribers choose Torrens-entry or marriage-party-entry announcements by event type, since both
 ''' events carry identical arguments.
@@ -10,7 +10,7 @@ Public Class ZipCodeAddedFromMarriageParty
     Inherits Microsoft.Practices.Prism.Events.CompositePresentationEvent(Of Args.ZipCodeAddedEventArgs)
 End Class
 End Namespace
-Namespace AlbeTec.Events.Args
+Namespace BrateNo.Common.Events.Args
 Public Class ZipCodeAddedEventArgs
 
     Public Property ZipCode As String

@@ -1,6 +1,6 @@
 Imports System.Xml.Serialization
 
-Namespace AlbeTec.GoogleAPI
+Namespace BrateNo.Common.GoogleAPI
     ''' <summary>
     ''' The serializer maps each property by its own name, which matches the response element name
     ''' exactly, lowercase and with underscores. Renaming a property stops that element from being

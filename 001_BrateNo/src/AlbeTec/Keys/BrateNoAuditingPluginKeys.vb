@@ -1,4 +1,4 @@
-Namespace AlbeTec.Keys
+Namespace BrateNo.Common.Keys
 Public Class BratenoAuditingPluginKeys
     Public Const AuditingDatabaseName As String = "Brateno_auditing"
     Public Const ActionOnDemandArchive As String = "OnDemandArchive"

@@ -1,4 +1,4 @@
-Namespace AlbeTec.Keys
+Namespace BrateNo.Common.Keys
 Public Class DocumentSearchKeys
     ''' <summary>
     ''' Const values are copied into calling assemblies at compile time, so callers pick up a

@@ -1,4 +1,4 @@
-Namespace AlbeTec.Keys
+Namespace BrateNo.Common.Keys
 Public Class PluginManagerKeys
     ''' <summary>
     ''' This is a Windows event source registered under the EventLog value. A new value is a

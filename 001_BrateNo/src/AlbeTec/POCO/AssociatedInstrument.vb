@@ -1,4 +1,4 @@
-Namespace AlbeTec.POCO
+Namespace BrateNo.Common.POCO
 ''' <summary>
 ''' Pairs an instrument with an object; AssociatedObjectId may be null when no object is associated.
 ''' </summary>

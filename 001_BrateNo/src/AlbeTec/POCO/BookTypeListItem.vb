@@ -1,6 +1,6 @@
-Imports AlbeTec.Enums
+Imports BrateNo.Common.Enums
 
-Namespace AlbeTec.POCO
+Namespace BrateNo.Common.POCO
 ''' <summary>
 ''' Booking profile settings for one book type, shaped for lists. MaxAvailablePages and NextPage are
 ''' nullable, so callers must handle an unset value.

@@ -1,6 +1,6 @@
-Imports AlbeTec.Interfaces
+Imports BrateNo.Common.Interfaces
 
-Namespace AlbeTec.POCO
+Namespace BrateNo.Common.POCO
 ''' <summary>
 ''' Represents a subset of data fom the BookVault entity, mainly for use in lists.
 ''' </summary>

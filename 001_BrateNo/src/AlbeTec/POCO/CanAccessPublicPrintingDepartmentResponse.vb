@@ -1,4 +1,4 @@
-Namespace AlbeTec.POCO
+Namespace BrateNo.Common.POCO
 ''' <summary>
 ''' Represents the response when checking if the user can access the public printing department
 ''' </summary>

@@ -1,4 +1,4 @@
-Namespace AlbeTec.POCO
+Namespace BrateNo.Common.POCO
 ''' <summary>
 ''' Represents an item that is currently checked out.
 ''' </summary>

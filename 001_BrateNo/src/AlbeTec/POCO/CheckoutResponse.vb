@@ -1,4 +1,4 @@
-Namespace AlbeTec.POCO
+Namespace BrateNo.Common.POCO
 ''' <summary>
 ''' Represents the result of attempting to checkout a searchable record.
 ''' </summary>

@@ -1,4 +1,4 @@
-Namespace AlbeTec.POCO
+Namespace BrateNo.Common.POCO
     ''' <summary>
     ''' Marked Serializable so it can go through .NET runtime serialization. New properties must be
     ''' serializable too.
@@ -44,7 +44,7 @@ Namespace AlbeTec.POCO
                 Dim result As String = String.Empty
 
                 If Me.MappedMelriBexField IsNot Nothing AndAlso Me.MappedMelriBexField.Field <> 0 Then
-                    result = AlbeTec.Core.EnumHelpers.GetEnumDescription(Me.MappedMelriBexField.Field)
+                    result = BrateNo.Common.Core.EnumHelpers.GetEnumDescription(Me.MappedMelriBexField.Field)
                 End If
 
                 Return result

@@ -1,4 +1,4 @@
-Namespace AlbeTec.POCO
+Namespace BrateNo.Common.POCO
 Public Class ERecordingDocumentRejectionReason
     Public Property Id As Integer
     Public Property EPackageId As Integer

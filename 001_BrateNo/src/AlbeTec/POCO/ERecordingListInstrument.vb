@@ -1,4 +1,4 @@
-Namespace AlbeTec.POCO
+Namespace BrateNo.Common.POCO
 ''' <summary>
 ''' Holds only an instrument's id and name, for lists.
 ''' </summary>

@@ -1,6 +1,6 @@
-Imports AlbeTec.POCO
+Imports BrateNo.Common.POCO
 
-Namespace AlbeTec.POCO
+Namespace BrateNo.Common.POCO
 ''' <summary>
 ''' One named step; ERecordingDocInfo checks IsComplete across all steps.
 ''' </summary>

@@ -1,4 +1,4 @@
-Namespace AlbeTec.POCO
+Namespace BrateNo.Common.POCO
 Public Class ERejectionReasonForChecklist
     Public Property ERejectionReasonId As Integer
     Public Property Reason As String

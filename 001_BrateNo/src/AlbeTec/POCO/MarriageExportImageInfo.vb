@@ -1,4 +1,4 @@
-Namespace AlbeTec.POCO
+Namespace BrateNo.Common.POCO
 ''' <summary>
 ''' Starts with the text and file unset and ImageId at 0.
 ''' </summary>

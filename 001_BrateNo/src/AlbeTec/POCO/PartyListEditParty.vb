@@ -1,10 +1,10 @@
-Namespace AlbeTec.POCO
+Namespace BrateNo.Common.POCO
 ''' <summary>
 ''' Serializable covers only this class; inherited Party fields need Party serializable too.
 ''' </summary>
 <Serializable>
 Public Class PartyListEditParty
-    Inherits AlbeTec.POCO.Party
+    Inherits BrateNo.Common.POCO.Party
 
     Public Sub New()
 

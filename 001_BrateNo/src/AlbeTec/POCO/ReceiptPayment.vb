@@ -1,4 +1,4 @@
-Namespace AlbeTec.POCO
+Namespace BrateNo.Common.POCO
 ''' <summary>
 ''' One payment on a receipt. Amount is Decimal so currency sums stay exact.
 ''' </summary>

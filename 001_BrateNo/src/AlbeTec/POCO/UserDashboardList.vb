@@ -1,4 +1,4 @@
-Namespace AlbeTec.POCO
+Namespace BrateNo.Common.POCO
   Public Class UserDashboardList
     Public Property Id As Long
 

@@ -5,5 +5,6 @@ Namespace BrateNo.Common
     Public Enum DataIntegrationWizardImageMappingOptions
         MapsToTIFFIle = 1
         MapsToFolder = 2
+        YesNameByImageName
     End Enum
 End Namespace

@@ -5,5 +5,7 @@ Namespace BrateNo.Common
     Public Enum DataIntegrationWizardInvalidCityOptions
         AddAndLog = 1
         DoNotAddAndLog = 2
+        AddCity
+        UseDefaultCity
     End Enum
 End Namespace

@@ -6,5 +6,9 @@ Namespace BrateNo.Common
         AddAndLog = 1
         UseDefaultAndLog = 2
         SkipDocumentAndLog = 3
+        AddNewInstrumentsAsInvalid
+        LeaveBlank
+        SkipDataAndCreateInvalidInstrumentsAsUnknown
+        SkipInsertDocumentType
     End Enum
 End Namespace

@@ -5,5 +5,6 @@ Namespace BrateNo.Common
     Public Enum DataIntegrationWizardInvalidSubdivisionOptions
         AddAndLog = 1
         DoNotAddAndLog = 2
+        AddSubdivision
     End Enum
 End Namespace

@@ -5,5 +5,6 @@ Namespace BrateNo.Common
     Public Enum DocumentDateDefaultOptions
         LeaveBlank = 1
         UseToday = 2
+        CurrentDate
     End Enum
 End Namespace

@@ -1,4 +1,4 @@
-Namespace AlbeTec.Keys.Security
+Namespace BrateNo.Common.Keys.Security
 ''' <summary>
 ''' Security keys are used to grant or deny rights to an Active Directory User or Group that refer to a System Function
 ''' </summary>

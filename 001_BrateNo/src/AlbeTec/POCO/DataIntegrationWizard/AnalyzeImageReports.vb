@@ -1,4 +1,4 @@
-Namespace AlbeTec.POCO.DataIntegrationWizard
+Namespace BrateNo.Common.POCO.DataIntegrationWizard
 Public Class AnalyzeImageResults
     Public Sub New()
 

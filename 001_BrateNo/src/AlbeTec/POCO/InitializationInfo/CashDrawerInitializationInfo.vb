@@ -1,4 +1,4 @@
-Namespace AlbeTec.POCO.InitializationInfo
+Namespace BrateNo.Common.POCO.InitializationInfo
   ''' <summary>
   ''' Pairs a cash drawer with an IsNew flag. The flag defaults to False.
   ''' </summary>

@@ -1,6 +1,6 @@
-Imports AlbeTec.POCO.Lookups
+Imports BrateNo.Common.POCO.Lookups
 
-Namespace AlbeTec.POCO.InitializationInfo
+Namespace BrateNo.Common.POCO.InitializationInfo
   Public Class CustomerListInitializationInfo
 
 #Region "Properties"

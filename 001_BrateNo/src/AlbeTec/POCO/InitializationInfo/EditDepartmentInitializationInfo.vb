@@ -1,7 +1,7 @@
-Imports AlbeTec.POCO
-Imports AlbeTec.POCO.Lookups
+Imports BrateNo.Common.POCO
+Imports BrateNo.Common.POCO.Lookups
 
-Namespace AlbeTec.POCO.InitializationInfo
+Namespace BrateNo.Common.POCO.InitializationInfo
   Public Class EditDepartmentInitializationInfo
 
 #Region "Properties"

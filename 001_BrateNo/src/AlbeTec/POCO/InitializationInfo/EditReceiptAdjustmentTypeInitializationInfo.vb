@@ -1,6 +1,6 @@
-Imports AlbeTec.POCO.Lookups
+Imports BrateNo.Common.POCO.Lookups
 
-Namespace AlbeTec.POCO.InitializationInfo
+Namespace BrateNo.Common.POCO.InitializationInfo
   ''' <summary>
   ''' Both members are public fields with no initial list, so they are Nothing until assigned.
   ''' </summary>

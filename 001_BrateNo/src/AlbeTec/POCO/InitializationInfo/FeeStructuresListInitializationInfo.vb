@@ -1,4 +1,4 @@
-Namespace AlbeTec.POCO.InitializationInfo
+Namespace BrateNo.Common.POCO.InitializationInfo
   Public Class FeeStructuresListInitializationInfo
 
 #Region "Properties"

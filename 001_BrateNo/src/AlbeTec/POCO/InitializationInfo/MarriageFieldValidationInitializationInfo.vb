@@ -1,6 +1,6 @@
-Imports AlbeTec.Entities
+Imports BrateNo.Common.Entities
 
-Namespace AlbeTec.POCO.InitializationInfo
+Namespace BrateNo.Common.POCO.InitializationInfo
   ''' <summary>
   ''' Neither list is created here. Both are Nothing until assigned.
   ''' </summary>

@@ -1,7 +1,7 @@
-Imports AlbeTec.POCO.Lookups
+Imports BrateNo.Common.POCO.Lookups
 Imports System.Collections.Generic
 
-Namespace AlbeTec.POCO.InitializationInfo
+Namespace BrateNo.Common.POCO.InitializationInfo
 ''' <summary>
 ''' Setup data for the receipt adjustment screen. The list properties start as Nothing, so the
 ''' caller must assign them before the form uses them.

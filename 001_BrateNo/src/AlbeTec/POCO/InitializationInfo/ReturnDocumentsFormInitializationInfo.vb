@@ -1,7 +1,7 @@
-Imports AlbeTec.Enums
-Imports AlbeTec.POCO.Lookups
+Imports BrateNo.Common.Enums
+Imports BrateNo.Common.POCO.Lookups
 
-Namespace AlbeTec.POCO.InitializationInfo
+Namespace BrateNo.Common.POCO.InitializationInfo
 ''' <summary>
 ''' Setup data for the document return screen. The string and list properties default to Nothing
 ''' until assigned.

@@ -1,4 +1,4 @@
-Namespace AlbeTec.POCO.InitializationInfo
+Namespace BrateNo.Common.POCO.InitializationInfo
 ''' <summary>
 ''' Setup data for the start screen. Each CustomLegalLabel goes with the ShowCustomLegalLabel flag
 ''' of the same number.

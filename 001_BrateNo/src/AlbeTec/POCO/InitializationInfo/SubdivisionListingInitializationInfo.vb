@@ -1,6 +1,6 @@
-Imports AlbeTec.POCO
+Imports BrateNo.Common.POCO
 
-Namespace AlbeTec.POCO.InitializationInfo
+Namespace BrateNo.Common.POCO.InitializationInfo
   Public Class SubdivisionListingInitializationInfo
 
 #Region "Properties"

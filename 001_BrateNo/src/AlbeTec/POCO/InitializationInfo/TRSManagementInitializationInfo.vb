@@ -1,6 +1,6 @@
-Imports AlbeTec.POCO.Lookups
+Imports BrateNo.Common.POCO.Lookups
 
-Namespace AlbeTec.POCO.InitializationInfo
+Namespace BrateNo.Common.POCO.InitializationInfo
   ''' <summary>
   ''' None of these lists is created here, so each is Nothing until assigned. The order flag
   ''' defaults to False.

@@ -1,6 +1,6 @@
-Imports AlbeTec.Entities
+Imports BrateNo.Common.Entities
 
-Namespace AlbeTec.POCO.InitializationInfo
+Namespace BrateNo.Common.POCO.InitializationInfo
 Public Class TitleEditListFormSettingsInitializationInfo
     ''' <summary>
     ''' Nullable, so an unset position or size is Nothing, kept apart from 0, which is a valid
@@ -36,7 +36,7 @@ End Class
 
 Public Class EditInstrumentTypeInitializationInfo
     Public Property IsNew As Boolean
-    Public Property Instrument As AlbeTec.Entities.InstrumentEntity
-    Public Property EditFormInitializationInfo As AlbeTec.OptionsForms.InitializationInfo.InstrumentOptionsInitializationInfo
+    Public Property Instrument As BrateNo.Common.Entities.InstrumentEntity
+    Public Property EditFormInitializationInfo As BrateNo.Common.OptionsForms.InitializationInfo.InstrumentOptionsInitializationInfo
 End Class
 End Namespace

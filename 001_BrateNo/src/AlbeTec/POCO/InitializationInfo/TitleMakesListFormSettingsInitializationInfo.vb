@@ -1,4 +1,4 @@
-Namespace AlbeTec.POCO.InitializationInfo
+Namespace BrateNo.Common.POCO.InitializationInfo
 ''' <summary>
 ''' Holds the saved screen position and size of the title makes list form.
 ''' </summary>

@@ -1,4 +1,4 @@
-Namespace AlbeTec.POCO.InitializationInfo
+Namespace BrateNo.Common.POCO.InitializationInfo
 Public Class VoidAdjustmentInitializationInfo
     ''' <summary>
     ''' Starts with a new VoidReceipt, so it is not Nothing unless someone reassigns it.

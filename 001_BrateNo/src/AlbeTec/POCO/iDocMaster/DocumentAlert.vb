@@ -1,7 +1,7 @@
-Imports AlbeTec.Entities
-Imports AlbeTec.Entities.iDocMaster
+Imports BrateNo.Common.Entities
+Imports BrateNo.Common.Entities.iDocMaster
 
-Namespace AlbeTec.POCO.iDocMaster
+Namespace BrateNo.Common.POCO.iDocMaster
 Public Class DocumentAlert
     Public Property AlertSetting As UserDocumentAlertSettingEntity
     ''' <summary>

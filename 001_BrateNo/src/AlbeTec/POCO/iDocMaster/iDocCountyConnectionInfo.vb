@@ -1,4 +1,4 @@
-Namespace AlbeTec.POCO.iDocMaster
+Namespace BrateNo.Common.POCO.iDocMaster
 ''' <summary>
 ''' Carries only the server and database names, with no other connection details.
 ''' </summary>

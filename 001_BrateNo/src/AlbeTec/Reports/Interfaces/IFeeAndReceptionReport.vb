@@ -1,6 +1,6 @@
-Imports AlbeTec.Reports.POCO
+Imports BrateNo.Common.Reports.POCO
 
-Namespace AlbeTec.Reports.Interfaces
+Namespace BrateNo.Common.Reports.Interfaces
 
     ''' <summary>
     ''' Implementers carry item rows in ReportDataSource and summary data in ReportData.

@@ -1,7 +1,7 @@
 Namespace BrateNo.Common.Arguments
   Public Class ECertifyMakeCertifiedCopyRequestArgs
 
-    Public Property ECertifyInitiateECertificationArgs As ECertifyInitiateECertificationArgs
+    Public Property ECertifyInitiateECertificationArgs As InitiateECertificationArgs
 
     Public Property BaseAddress As String
 

@@ -43,6 +43,8 @@ Namespace BrateNo.Common.Enums
         <Description("eRequests")>
         eRequests
 
+        HOME
+        PendingTasks
     End Enum
 
     Public Enum WidgetControls
@@ -78,6 +80,8 @@ Namespace BrateNo.Common.Enums
         <Description("Pending eRequest Tasks")>
         PendingErequestTasks
 
+        ePendingSubmissions
+        PendingTaskeRequest
     End Enum
 
     Public Enum WidgetLayouts
@@ -130,12 +134,14 @@ Namespace BrateNo.Common.Enums
         OperatorAnd = 1
         OperatorOr
 
+        Equal
     End Enum
 
     Public Enum RevenueAccountTypes
         None
         Revenue
         Receivable
+        Charge
     End Enum
 
     Public Enum AuditUserFilterType
@@ -222,6 +228,10 @@ Namespace BrateNo.Common.Enums
         EaIntegration
         <ComponentModel.Description("Custom")>
         Custom = 99
+        AutoIndex
+        RerunAutoIndex
+        UnlockWorkflow
+        Indexing
     End Enum
 
     Public Enum TorrensCertificateDefaultTypes
@@ -259,6 +269,13 @@ Namespace BrateNo.Common.Enums
         BusinessRegistrationForm
         CustomForm
 
+        CPLRenewal
+        BusinessRegistration
+        BusinessRegistrationRenewalForm
+        CustomDocument
+        CPL_Renewal
+        BusRegRenewal
+        BusRegForm
     End Enum
 
     Public Enum ReportFormats
@@ -267,6 +284,7 @@ Namespace BrateNo.Common.Enums
         CustomActiveReports
         DPR
 
+        Stimulsoft
     End Enum
 
     Public Enum TransactionTypes
@@ -275,6 +293,9 @@ Namespace BrateNo.Common.Enums
         Refund
         POA
 
+        Payment
+        Adjustment
+        Fee
     End Enum
 
     Public Enum PaymentTypes
@@ -284,6 +305,8 @@ Namespace BrateNo.Common.Enums
         OnAccount
         Cash
 
+        Ach
+        Payment
     End Enum
 
     Public Enum ReceiptTypes
@@ -295,6 +318,7 @@ Namespace BrateNo.Common.Enums
         Adjustment
         Suspended
 
+        Arrear
     End Enum
 
     Public Enum SyncActions
@@ -333,6 +357,8 @@ Namespace BrateNo.Common.Enums
         Documents
         eQueues
 
+        Recording
+        eRecording
     End Enum
 
     Public Enum ServiceCustomCommandCodes
@@ -461,6 +487,7 @@ Namespace BrateNo.Common.Enums
         <Description("Unauthorized credentials were provided. Please check your VINTelligence credentials in Global Options or if you have recently updated the VINTelligence URL please close and reopen MelriBex in order to obtain a new authorization token.")>
         Unauthorized
 
+        NotBeValidated
     End Enum
 
     Public Enum eRecordingImageTypes

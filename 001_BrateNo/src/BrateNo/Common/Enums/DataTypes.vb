@@ -12,5 +12,8 @@ Namespace BrateNo.Common.Enums
         <Description("Currency")> curr
         <Description("Integer")> int
         <Description("Yes/No")> [bool]
+Currency
+[Decimal]
+[Integer]
     End Enum
 End Namespace

@@ -9,5 +9,8 @@ Namespace BrateNo.Common.Enums
         Document
         BookVault
         HistoricalIndex
+        [Default]
+        BirthVault
+        HighImage
     End Enum
 End Namespace

@@ -16,5 +16,9 @@ Namespace BrateNo.Common.Enums
         <Description("Currency")> Currency = 5
         <Description("Integer")> [Integer] = 6
         <Description("Yes/No")> [Boolean] = 7
+BitField
+CodeSetTable
+[Decimal]
+[String]
     End Enum
 End Namespace

@@ -9,5 +9,9 @@ Namespace BrateNo.Common.Enums
         <Description("Document Image")> DocumentImage = 1
         <Description("External Image")> ExternalImage = 2
         <Description("External Document")> ExternalDocument = 3
+AlreadySigned
+AddendumAndExhibits
+CommonForm
+Clientsfile
     End Enum
 End Namespace

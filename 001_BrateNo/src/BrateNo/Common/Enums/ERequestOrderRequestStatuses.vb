@@ -13,5 +13,7 @@ Namespace BrateNo.Common.Enums
         <Description("No Record")> NoRecord = 3
         <Description("Rejected")> Rejected = 4
         <Description("County Processing")> CountyProcessing = 5
+AwaitingAssignment
+PendingActivePayment
     End Enum
 End Namespace

@@ -23,6 +23,7 @@ Namespace BrateNo.Common.Enums
         <Description("Partially Fulfilled")>
         PartiallyFilled
 
+        PendingActivePayment
     End Enum
 
 End Namespace

@@ -13,5 +13,10 @@ Namespace BrateNo.Common.Enums
         <Description("Birth Certificate")> BirthCertificate = 2
         <Description("Death Certificate")> DeathCertificate = 3
         <Description("Military Discharge")> MilitaryDischarge = 4
+PublicRequest
+AuthD
+Security
+Closure
+RECORDS
     End Enum
 End Namespace

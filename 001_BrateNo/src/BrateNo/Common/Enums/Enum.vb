@@ -21,6 +21,10 @@ Namespace BrateNo.Common.Enums
         OfficiantInformation = 12
         RecordingAndFilingInformation = 13
         WitnessInformation = 14
+        StateSpecificInformation
+        CustomerInformation
+        Race
+        Parent
     End Enum
 
     ''' <summary>
@@ -160,6 +164,19 @@ Namespace BrateNo.Common.Enums
         PartyHispanicOrigin = 129
         Witness = 130
         PartyConfidential = 131
+        Description
+        Notes
+        PartyForeignState
+        Suffix
+        PhoneNumber
+        Sex
+        Race
+        LicenseeMaidenName
+        LicenseeBirthPlace
+        LicenseeForeignState
+        ParentType
+        ParentGuardian
+        ParentCityAndState
     End Enum
 
     ''' <summary>
@@ -463,6 +480,11 @@ Namespace BrateNo.Common.Enums
         Minnesota = 6
         Texas = 7
         Michigan = 8
+        Maryland
+        Arizona
+        Virginia
+        California
+        Wisconsin
     End Enum
 
     ' MOMS Export purposes - fields mapped per application in Missouri
@@ -876,6 +898,105 @@ Namespace BrateNo.Common.Enums
 
         <Description("Purge SVQ Documents")>
         PurgeSVQDocuments = 100
+        Manage_Batch
+        Manage_Return
+        Manage_ReceiveCopiesOfDoc
+        Configure_Manage_TitleOptions
+        Configure_Manage_CitySubs
+        Configure_Manage_Grantor_Mapping
+        Report_FNRReport
+        Report_LienSearch
+        Report_ReTransferCodesReport
+        Task_Options
+        Manage_Lien_Access
+        Manage_Lien_Entry
+        Manage_CustomerLienSearch
+        Manage_Lien_EditLienSettings
+        Manage_DirectIndexing
+        Manage_Torrens_FullEnabled
+        Manage_Torrens_LimitedEnabled
+        Manage_Lien_Edit_AddLicense
+        Manage_Torrens_AddTorrens
+        Manage_BirthDeath_Production_Copies
+        Manage_BirthDeath_Output_Copies
+        Manage_Torrens_ClerkIndexing_AddReport
+        Manage_RealEstate_ClerkIndexing_AddReport
+        Report_Torrens_ClerkIndexing
+        Report_RealEstate_ClerkIndexing
+        Manage_RealEstate_Add
+        Manage_RealEstate_Edit_Institutions
+        Configure_GIS_Map_Settings
+        Manage_RealEstate_Change_CodeDefinitions
+        Manage_Lien_Edit_AddCustomer
+        Configure_PublicAccessLookup
+        Manage_BirthDeath_AddCitations
+        Manage_Torrens_Edit_VerifyDocument
+        Manage_Torrens_AddAmmendment
+        Task_EditOrganizationSettings
+        Task_ManageUsers_Collector
+        Report_RealEstateReceiptReport
+        Report_RealEstateIndexReport
+        Report_BirthDeath
+        Report_RealEstateAdminReport
+        Report_TorrensAdminReport
+        Report_AbstractAdminReport
+        Report_LicenseAdminReport
+        Report_BirthDeathAdminReport
+        Manage_Torrens_AddCustomerReceipt
+        Manage_RealEstate_AddCustomerReceipt
+        Manage_Abstract_AddCustomerReceipt
+        Manage_Accounting_PayOrderCostReport
+        Report_TitleCustomerReport
+        Report_MortgageRegReport
+        Report_SD_ReTransfer
+        Report_ND_ReTransfer
+        Report_RealEstate_DocumentStatus
+        Report_Documents_Statistics
+        Report_TimeCheckReport
+        Report_License_MarriageAppReport
+        Report_TitlesCancelled
+        Report_TitlesMissingVIN
+        Report_BirthDeath_ViewCopies
+        Manage_ProcessDocuments
+        Report_System_DuplicatedDocuments
+        Manage_FindParcel
+        Manage_SoreheadsViewQueue
+        Manage_SoreheadsMaintenance
+        Manage_SoreheadsAddReason
+        Manage_SoreheadsAddReasonTypes
+        Manage_SoreheadsLookups
+        Manage_EditVerifyEntries
+        Manage_Commissioner_Add_Action
+        Admin_TrackingSheets
+        Admin_VerifyWorkflowStatus
+        FixRejection
+        EQB
+        EMA
+        Manage_Abstract_Edit_Settings
+        Report_Abstract_Ten_Year_Production
+        Manage_Abstract_Edit_Fees
+        Manage_PrintDocLabels
+        Manage_CheckinAdmin
+        Manage_AssignScans
+        Manage_Receipted
+        Manage_EditReportDesign
+        Configure_Manage_DataModels
+        Configure_LicenseDesigner
+        Configure_Torrens_Designer
+        Configure_Business_Registration_Renewal_Designer
+        Configure_Business_Forms_Data_Designer
+        Manage_EmailImages
+        Report_UserAlertsReport
+        Manage_Birth_Add
+        Config_Torrens
+        Configure_Manage_BR_Names
+        Manage_License_AddMarriage
+        AdminMenu
+        Report_MyWorkflow
+        Transfer_AppraisalDistrict
+        Transfer_TaxDistrict
+        Transfer_AssessorData
+        Tasks_PurgeServiceQuery
     End Enum
 
 End Namespace

@@ -14,6 +14,30 @@ Namespace BrateNo.Common.Enums
         TRSImport = 8
         CustomerImport = 9
         CreateReceipsFromDocuments = 10 'plat book
+        DataAndImages
+        SelectExistingDataFile
+        UploadNewDataFile
+        SearchForImages
+        MapToSourceImages
+        ReceiptScreen
+        DecInstrumentScreen
+        CitiesScreen
+        SubdivisionScreen
+        TownshipRangeSectionScreen
+        CustomerScreen
+        FrontFlipFlat
+        Simplifile
+        CreateBatch
+        OpenBatch
+        SeparateImportFolder
+        CreateOrAttachDocuments
+        UpdateCurrentImages
+        JudgmentsCurrentJudgmentsAndLiens
+        DocumentsWithoutImagesAddingMappedImages
+        DocumentsWithImagesAddingMappedImages
+        ImportImagesNewDocumentsAndImagesAttachedToExistingDocuments
+        ImportImagesNewAndExistingDocumentsFromKTDataFile
+        OtherImports
     End Enum
 
     ''' <summary>
@@ -215,6 +239,297 @@ Namespace BrateNo.Common.Enums
         <System.ComponentModel.Description("PT55: Sequence Number")> PT55SequenceNumber = 1300
         <System.ComponentModel.Description("PT55: Exempt")> PT55ExemptionNumber = 1301
 
+DocumentNumber
+DateRecorded
+Notes
+Comments
+StatusCode
+ReceiptNumber
+TransDate
+DocumentId
+DocumentDateRecorded
+RecordedYear
+EffectiveDate
+ReturnName
+ReturnAddressLine1
+ReturnAddressLine2
+ReturnCountry
+InstrumentNumber
+InstrumentNotes
+InstrumentRecorded
+LegalBlock
+LegalLot
+LegalSection
+LegalSubSection
+LegalTract
+LegalMap
+LegalQuadrant
+PartyName
+RelatedPartyName
+InstrumentClass
+PartiesInstrumentName
+InstrumentNameType
+InstrumentNameParty
+InstrumentNameName
+InstrumentNameNamePart
+InstrumentNameFirst
+InstrumentNameMiddle
+InstrumentNameLast
+InstrumentNameSuffix
+InstrumentNameCompany
+InstrumentFrom
+InstrumentFromFirst
+InstrumentFromMiddle
+InstrumentFromLast
+InstrumentFromSuffix
+InstrumentFromCompany
+InstrumentTo
+InstrumentToFirst
+InstrumentToMiddle
+InstrumentToLast
+InstrumentToSuffix
+InstrumentToCompany
+GrantorType
+GranteeType
+State
+LoanAmount
+LegalType
+TownshipRangeSectionAbbreviation
+TownshipRangeSectionID
+Modified
+Archive
+CustomerIsActive
+CustomerAddressLine1
+CustomerAddressLine2
+CustomerAttention
+RealEstate
+RelatedDocumentNumber
+RelatedInstrumentCode
+PartyAddressLine1
+PartyAddressLine2
+PartyAddressLine3
+GranteePartyAddressLine1
+GranteePartyAddressLine2
+GranteePartyAddressAttention
+PartyAddressCity
+PartyAddressState
+PartyAddressZip
+PartyCity
+PartyState
+PartyZip
+SubdivisionNo
+ReceiptItemsReceiptCode
+BirthMother
+BirthFather
+SSN
+MaritalStatus
+SurvivingSpouseName
+MotherName
+FatherName
+PlaceOfDeath
+Informant
+Cemetery
+Plot
+SeqNumber
+ExemptionNo
+Title
+Remarks
+MuniCode
+GeoRecord
+SubKeyWords
+GeoAuto
+PIN
+CommitmentNumber
+APN
+County
+Doc1
+Doc1Name
+Doc2
+Doc2Name
+Doc3
+Doc4
+Doc5
+Volume
+Instrument
+FileNo
+Doc6
+Doc7
+Doc8
+Doc9
+Doc10
+Doc11
+Doc12
+MainKey
+SubKey
+DisplayField
+Unknown1
+Unknown2
+Unknown3
+Unknown4
+Unknown5
+Unknown6
+Unknown7
+SqFt
+SqFtDescription
+Year
+DocTitle
+Amount1
+Unknown8
+PropertyAddressState
+PropertyAddressZipCode
+PropertyCounty
+ConsiderationAmount
+RealPropertyType
+Unknown9
+Unknown10
+Unknown11
+Unknown12
+Unknown13
+LegalDescription
+Area
+SubdivisionMapNumber
+FinancingStatementDebtorAddress1
+FinancingStatementDebtorAddress2
+AddSec1
+AddSec2
+AddSec5
+AddSec6
+AddSec7
+AddSec8
+AddSec9
+TaxlotSearch
+MiscSearch
+DRStateCode
+LandRecordsCode
+BirthCode
+DeathCode
+MarriageCode
+AnnulCode
+JudgementsCode
+AdoptionCode
+LiensCode
+MortgagesCode
+MiscellaneousCode
+DeedsCode
+MisdemeanorCode
+FelonyCode
+FirearmsCode
+AssumedNamesCode
+LegalCustom1
+LegalCustom2
+LegalCustom3
+Fine
+Evidence
+GuardianshipCode
+InjunctionsCode
+LegalPhysicalDesc
+DoNotPublish
+Label
+ReceiptNo
+CaseNo
+CustName
+InvoiceNo
+Remark
+ReceiptTyp
+TaxYear
+CheckNum
+CashierID
+Teller
+ImageNo
+FilingDate
+ExecutionDate
+PostDate
+MiscDate
+SubKeySearch
+PartiesChecked
+PartyType
+FinancingStatementFilingDateTime
+PartyCode
+PartyCommonID
+Description
+LegalDescriptionNote
+PropertyAddressCity
+Abbreviation
+FinancingStatementDebtorName
+InstrumentSubCode
+InstrumentCodeDescription
+FinancingStatementDebtorCity
+LaserPrinterTrackSheetCity
+FinancingStatementDebtorState
+LaserPrinterTrackSheetState
+FinancingStatementDebtorZipCode
+LaserPrinterTrackSheetZipCode
+Address1
+PropertyAddress1
+LaserPrinterTrackSheetAddress1
+Address2
+LaserPrinterTrackSheetAddress2
+Zip
+Phone
+Fax
+DateImported
+DateModified
+BirthPlace
+Father
+BirthSex
+MotherMaidenName
+FirstName
+LastName
+MiddleName
+DeathPlace
+SequenceNo
+BookType
+FullNameGrantor
+FullNameGrantee
+AddressLine1Grantor
+AddressLine1Grantee
+Null
+DataEntryNotes
+CreatedTime
+TRSCode
+PROVID
+CITYIDDIR
+PROVTY
+PROVIDDIR
+LegalCity
+LegalCityName
+LegalSubdivision
+LegalSubdivisionId
+LegalCityId
+CustomerMasterFileId
+CustomerAddress
+LocalCode
+CanCreateIdentifier
+BookTypeIdentifier
+ChargeAmount
+LastModifiedTime
+Subdivision_CityId
+Subdivision_Name
+Subdivision_Code
+Subdivision_Id
+Legal_City_Name
+Legal_City_Id
+Legal_Subdivision_Name
+Legal_Subdivision_Code
+Legal_Subdivision_ID
+Document_Notes
+Party_Note
+Legal_Township
+Legal_Range
+Legal_Section
+Legal_Description_Id
+Document_Mapped_Image_Path
+Document_Document_Date
+Document_Recording_Date
+Party_Grantee_Name
+Party_Grantor_Name
+Legal_Quarter_Section
+Legal_Sixteenth_Section
+DOCUMENTDB_Document_Date
+Index_Sort_Order
+ImageFileName
+ImageFolder
+Unknown
     End Enum
 
 End Namespace

@@ -9,5 +9,16 @@ Namespace BrateNo.Common.Enums
         ''' </summary>
         NonCritical
         Critical 'Used in AppInit_v4
+        Warning
+        Normal
+        [Error]
+        Information
+        ValidationIssue
+        Hard
+        Standard
+        Blocking
+        Informational
+        Failed
+        Must
     End Enum
 End Namespace

@@ -17,5 +17,11 @@ Namespace BrateNo.Common.Enums
         ERecording
         Utility
         ERequests
+        TRS
+        Customers
+        Instrument
+        CustomerDocument
+        CashReceipt
+        Subdivision
     End Enum
 End Namespace

@@ -11,5 +11,6 @@ Namespace BrateNo.Common.Enums
         MultiText
         DefinedType
         MissouriTextFile
+        ComputerToComputer
     End Enum
 End Namespace

@@ -21,5 +21,12 @@ Namespace BrateNo.Common.Enums
         <Description("Torrens Certificate")> torrens_cert
         <Description("SVQ")> create_svq
         <Description("Received Date")> rcv_date
+DocumentDate
+ReceivedDate
+AssessmentNumber
+FileNumber
+GrantorSigner
+GranteeReceiver
+TCertificate
     End Enum
 End Namespace

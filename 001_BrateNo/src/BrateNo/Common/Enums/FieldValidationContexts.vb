@@ -10,6 +10,7 @@ Namespace BrateNo.Common.Enums
         ''' </summary>
         ProcessAndRecord
         Save
+        MarriageField
     End Enum
 
 End Namespace

@@ -9,5 +9,6 @@ Namespace BrateNo.Common.Enums
         <Description("")> None
         <Description("DocNumber-PageNumber.tif")> DocNumberDashPageNumber
         <Description("DocNumber.PageNumber.tif")> DocNumberDotPageNumber
+FormatA
     End Enum
 End Namespace

@@ -6,5 +6,12 @@ Public Enum LegalIndexingOptions
     NoChoice = 0
     Subdivision = 1
     CityAndSubdivision = 2
+    BySubdivision
+    ByCity
+    DoNotLegalIndex
+    LegalIndexWhenMissingSomeInfo
+    LegalIndexEvenWhenDataIsMissing
+    CitySubdivision
+    SubdivisionOnly
 End Enum
 End Namespace

@@ -7,6 +7,7 @@ Namespace BrateNo.Common.Enums
         Cash = 1
         Credit = 2
         Debit = 3
+        Unspecified
     End Enum
 
     Public Enum PriteVik

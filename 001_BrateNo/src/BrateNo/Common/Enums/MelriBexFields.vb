@@ -190,5 +190,64 @@ Namespace BrateNo.Common.Enums
         <Description("VolCert")> VolCert = 1120
 
 #End Region
+ERequestRequestedByAuthorizationId
+ERequestRequestedByEmail
+ERequestRequestedByPhone
+ERequestRequestedByFirstName
+ERequestRequestedByMiddleInitial
+ERequestRequestedByLastName
+eRequestRequestedByTitle
+eRequestRequestedByCompany
+eRequestRequestedByStreetAddress1
+eRequestRequestedByStreetAddress2
+eRequestRequestedByCity
+eRequestNumberOfCopies
+eRequestRequestedBy
+eRequestRequestedByAddress1
+eRequestRequestedByAddress2
+eRequestRequestedByAddressCity
+eRequestRequestedByState
+eRequestRequestedByZip
+eRequestRequestedByPhoneNumber
+FirstPartyName
+FirstPartyAddressLine1
+FirstPartyAddressLine2
+FirstPartyCity
+FirstPartyState
+FirstPartyZip
+SecondPartyName
+SecondPartyAddressLine1
+SecondPartyAddressLine2
+SecondPartyCity
+SecondPartyState
+SecondPartyZip
+InstrumentBook
+InstrumentPage
+InstrumentRecordingNo
+ClassName
+ReturnToAddressLine1
+ReturnToAddressLine2
+ReceiptToName
+ReceiptToEmail
+ReceiptToPhone
+ReceiptToAddressLine1
+ReceiptToAddressLine2
+ReceiptToCity
+ReceiptToState
+ReceiptToZip
+Notes
+CityName
+SubdivisionName
+LotName
+BlockName
+SectionName
+LegalCustom1
+LegalCustom2
+LegalCustom3
+LegalAbstractNumber
+LegalSurveyName
+AssessorNumber
+AssessorNumbers
+MelriBexFieldId
     End Enum
 End Namespace

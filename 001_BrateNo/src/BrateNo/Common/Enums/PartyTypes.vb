@@ -12,6 +12,8 @@ Namespace BrateNo.Common.Enums
         ''' </summary>
         <Description("Either")>
         Both = 0
+        PrincipalParty
+        PrincipalSigningParty
     End Enum
 
 End Namespace

@@ -6,5 +6,6 @@ Public Enum iDocExportFilterOptions
     Archive = 0
     Validated = 1
     None = 2
+    ExportAll
 End Enum
 End Namespace

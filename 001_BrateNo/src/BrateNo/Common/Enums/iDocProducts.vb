@@ -9,5 +9,7 @@ Public Enum iDocProducts
     DocumentAlerts = 4
     ECertifiedCopies = 5
     BasicSearch = 6
+    IDocMaster
+    ElectronicCertifiedCopies
 End Enum
 End Namespace

@@ -64,8 +64,8 @@ Namespace BrateNo.Common.POCO
   Public Class CustomFieldResult
     Implements IProtectedCustomField
 
-    Public Property DocumentId As Integer Implements IProtectedCustomField.DocumentId
-    Public Property FieldName As String Implements IProtectedCustomField.FieldName
+    Public Property DocumentId As Integer
+    Public Property FieldName As String
     Public Property FieldValue As String Implements IProtectedCustomField.FieldValue
   End Class
   Public Class DocumentClass

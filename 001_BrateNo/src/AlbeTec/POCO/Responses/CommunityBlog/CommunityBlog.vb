@@ -1,6 +1,6 @@
 Imports System.Xml.Serialization
 
-Namespace AlbeTec.POCO.Responses.CommunityBlog
+Namespace BrateNo.Common.POCO.Responses.CommunityBlog
 ''' <summary>
 ''' XmlType renames this type to Response, so the serializer reads and writes the reply element
 ''' under that name.

@@ -13,7 +13,7 @@ Namespace BrateNo.Common.POCO.DataIntegrationWizard
         ''' </summary>
         Public Property SharedSettingsPage1 As New DataIntegrationWizardSharedSettingsPage1
         Public Property SharedSettingsPage2 As New DataIntegrationWizardSharedSettingsPage2() 'We will be capturing some of the settings that the user used and eventually logging into the audit tables
-        Public Property DataIntegrationWizardDataFileSettings As New POCO.DataIntegrationWizardDataFileSettings
+        Public Property DataIntegrationWizardDataFileSettings As New DataIntegrationWizardDataFileSettings
         Public Property MappedFieldSettings As New MappedFieldSettings
     End Class
 

@@ -118,10 +118,7 @@ Namespace BrateNo.Common.POCO.Results
         Public Property Range As String
         Public Property Section As String
         Public Property Legal As String
-        ''' <summary>
-        ''' Private, so it can only be reached through IProtectedLegal.Notes.
-        ''' </summary>
-        Private Property LegalNotes As String Implements IProtectedLegal.Notes
+        Private Property LegalNotes As String
         Public Property Description As String
 
         Public Property AssessorNumber1 As String Implements IProtectedAssessorNumber.AssessorNumber1
@@ -318,7 +315,7 @@ Namespace BrateNo.Common.POCO.Results
         Public Property GranteeInformation As String
 
         <Display(AutoGenerateField:=False)>
-        Private Property IProtectedGrantor_PartyInformation As String Implements IProtectedGrantor.GrantorInformation
+        Private Property IProtectedGrantor_PartyInformation As String
         <Display(AutoGenerateField:=False)>
         Public Property CityId As Integer? Implements IProtectedCity.CityId
         <Display(AutoGenerateField:=False)>

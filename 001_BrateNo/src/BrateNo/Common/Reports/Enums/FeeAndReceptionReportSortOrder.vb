@@ -8,6 +8,7 @@ Public Enum FeeAndReceptionReportSortOrder
     DocumentNumber
     RecordDateTime
     BookAndPage
+    OrderDate
 End Enum
 
 End Namespace
