@@ -410,11 +410,11 @@ Public Class Exporter
 
         ' Related Documents
         If ShouldIncludeRelating Then
-            query = "SELECT RelatedDocs.*, Documents.DocNumber, DocInstruments.VolCert, Departments.Name " &
+            query = "SELECT RelatedDocs.*, Documents.DocNumber, DocInstruments.VolCert, Departments.DeptName AS Name " &
                     "FROM RelatedDocs " &
                     "LEFT JOIN Documents ON RelatedDocs.RelatedDocID = Documents.DocID " &
                     "LEFT JOIN DocInstruments ON RelatedDocs.RelatedDocID = DocInstruments.DocID " &
-                    "JOIN Departments on Documents.DepartmentID = Department.DeptId " &
+                    "LEFT JOIN Departments ON Documents.DepartmentID = Departments.DeptID " &
                     "WHERE RelatedDocs.DocID = " & DocID
             sql.CommandText = query
             reader = sql.ExecuteReader

@@ -527,7 +527,7 @@ Public Class Importer
 
             Dim files2 As IO.FileInfo() = di.GetFiles("*.xml", IO.SearchOption.AllDirectories)
 
-            Dim newVal As String = f.Substring(f.LastIndexOf("\") + 1, f.Length - (f.LastIndexOf("\") + 1))
+            Dim newVal As String = IO.Path.GetFileName(f)
 
             For Each f2 As IO.FileInfo In files2
                 If f2.Name = newVal Then
@@ -754,7 +754,7 @@ Public Class Importer
             cmd.ExecuteNonQuery()
 
             If Not (node.GetAttribute("Address1") & node.GetAttribute("Address2") & node.GetAttribute("City") & node.GetAttribute("State") & node.GetAttribute("Zip")) = "" Then
-                queryString = "SELECT PartyID FROM Parties WHERE DocID = " & docID & "AND PartyType = " & partyType & " AND SortOrder = " & sort
+                queryString = "SELECT PartyID FROM Parties WHERE DocID = " & docID & " AND PartyType = " & partyType & " AND SortOrder = " & sort
                 cmd.CommandText = queryString
                 partyID = Val(cmd.ExecuteScalar & "")
 
