@@ -53,9 +53,10 @@ Partial Public Class frmLogin
         Dim utilityService As New Services.UtilitiesService(SqlConnectionString)
         Dim versionString As String
         ' My.Application.Deployment is only usable under network (ClickOnce) deployment, so other
-        ' installs report the assembly version.
-        If (System.Deployment.Application.ApplicationDeployment.IsNetworkDeployed) Then 'obtain the version number of this program
-            versionString = My.Application.Deployment.CurrentVersion.ToString()
+        ' installs report the assembly version. It is reached late-bound, so a runtime without
+        ' System.Deployment (Mono) still runs this method.
+        If (My.Application.IsNetworkDeployed) Then 'obtain the version number of this program
+            versionString = CObj(My.Application).Deployment.CurrentVersion.ToString()
         Else
             versionString = Application.ProductVersion
         End If

@@ -61,7 +61,9 @@ Namespace BrateNo
         'ReceiptsSplit
         '
         Me.ReceiptsSplit.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.ReceiptsSplit.FixedPanel = System.Windows.Forms.FixedPanel.Panel1
         Me.ReceiptsSplit.Name = "ReceiptsSplit"
+        Me.ReceiptsSplit.Size = New System.Drawing.Size(792, 474)
         Me.ReceiptsSplit.Panel1.Controls.Add(Me.ReceiptsGridSelectorTreeView)
         Me.ReceiptsSplit.Panel2.Controls.Add(Me.ReceiptsGrid)
         Me.ReceiptsSplit.SplitterDistance = 180

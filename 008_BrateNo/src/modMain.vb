@@ -48,7 +48,7 @@ Public Module modMain
     End Sub
 
     ''' <summary>
-    ''' Points the connection globals at the database on the server and opens the shared
+    ''' Points the connection globals at the database on the server (made first if it is new) and opens the shared
     ''' connection. Returns False when the database can't be opened.
     ''' </summary>
     Public Function SetDatabase(ByVal server As String, ByVal database As String) As Boolean
@@ -61,6 +61,7 @@ Public Module modMain
 
         Dim connection As New OleDbConnection(ole.ConnectionString)
         Try
+            BrateNo.DataAccess.Data.BrateNoDatabase.CreateIfNew(sql.ConnectionString)
             connection.Open()
         Catch ex As Exception
             connection.Dispose()
