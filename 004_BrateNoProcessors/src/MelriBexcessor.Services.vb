@@ -218,6 +218,89 @@ Partial Public Class MelriBexcessor
         Return _documentDal.Value.RemoveExistingImagesAndAddNew(documentId, resourcePath, imagesToAdd)
     End Function
 
+    Public Sub AddMyDecDeclarationEntity(newDeclartion As MyDecDeclarationInfoEntity)
+        Using context = _NewDataContext()
+            context.MyDecDeclarationInfoEntities.Add(newDeclartion)
+            context.SaveChanges()
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' Writes the declaration's values over the stored one with the same id.
+    ''' </summary>
+    Public Sub SaveMyDecDeclarationEntity(entity As MyDecDeclarationInfoEntity)
+        Using context = _NewDataContext()
+            context.MyDecDeclarationInfoEntities.Attach(entity)
+            context.Entry(entity).State = System.Data.Entity.EntityState.Modified
+            context.SaveChanges()
+        End Using
+    End Sub
+
+    Public Function GetMyDecDeclarationInfoByDeclarationId(declarationId As String) As MyDecDeclarationInfoEntity
+        Using context = _NewDataContext()
+            Return context.MyDecDeclarationInfoEntities.Where(Function(m) m.DeclarationId = declarationId).ToList.FirstOrDefault
+        End Using
+    End Function
+
+    Public Function GetMyDecDeclarationInfoByDocumentId(documentId As Integer) As MyDecDeclarationInfoEntity
+        Using context = _NewDataContext()
+            Return context.MyDecDeclarationInfoEntities.Where(Function(m) m.DocumentId = documentId).ToList.FirstOrDefault
+        End Using
+    End Function
+
+    Public Function GetMyDecDeclarationInfoByPaperDecStampNumber(stampNumber As String) As MyDecDeclarationInfoEntity
+        Using context = _NewDataContext()
+            Return context.MyDecDeclarationInfoEntities.Where(Function(m) m.IsPaperDec AndAlso m.PaperDecStampNumber = stampNumber).ToList.FirstOrDefault
+        End Using
+    End Function
+
+    ''' <summary>
+    ''' The data integration wizard's save; the DAL already replaces the child records of a
+    ''' document that exists, so removeChildRecords asks nothing more of it.
+    ''' </summary>
+    Public Function SaveDataIntegrationWizardDocumentAndChildRecords(documentEntity As DocumentEntity, parties As List(Of PartyWithAddressAndPt55Party), legalEntities As List(Of LegalEntity), relatedDocumentEntity As RelatedDocumentEntity, pt55Entity As Pt55Entity, birthAndDeathEntity As BirthAndDeathEntity, removeChildRecords As Boolean) As String
+        Return _documentDal.Value.SaveDataIntegrationWizardDocumentAndChildRecords(documentEntity, parties, legalEntities, relatedDocumentEntity, pt55Entity, birthAndDeathEntity)
+    End Function
+
+    ''' <summary>
+    ''' Records a new document of the instrument with the given images as its pages: each image is
+    ''' named by the number and page in the chosen format (12345-0001.tif or 12345.0001.tif) under
+    ''' department\year\month\day of the record date. Returns an empty string on success, else the
+    ''' error, as RemoveExistingImagesAndAddNew does.
+    ''' </summary>
+    Public Function SaveNewDocumentWithImages(imagesToAdd As List(Of DataIntegrationWizardImageToAdd), documentNumber As String, departmentId As Integer, documentNotes As String, documentDate As Date?, dateRecorded As Date, instrumentId As Integer, imageNameFormat As ImageFileNameFormat, resourcePath As String) As String
+        Dim documentId As Integer
+        Dim departmentName As String
+        Using context = _NewDataContext()
+            departmentName = context.DepartmentEntities.Where(Function(d) d.DepartmentId = departmentId).Select(Function(d) d.DepartmentName).ToList.FirstOrDefault
+            Dim document As New DocumentEntity With {.DocumentNumber = documentNumber,
+                                                     .DepartmentId = departmentId,
+                                                     .Notes = documentNotes,
+                                                     .DocumentDate = documentDate,
+                                                     .DateRecorded = dateRecorded,
+                                                     .Pages = imagesToAdd.Count,
+                                                     .CreateDateTime = Now,
+                                                     .LastModifiedDateTime = Now}
+            context.DocumentEntities.Add(document)
+            context.SaveChanges()
+            documentId = document.DocumentId
+            context.DocumentInstrumentEntities.Add(New DocumentInstrumentEntity With {.DocumentId = documentId, .InstrumentId = instrumentId, .IsPrimary = True})
+            context.SaveChanges()
+        End Using
+
+        Dim separator As String = If(imageNameFormat = ImageFileNameFormat.DocNumberDotPageNumber, ".", "-")
+        Dim relativePath As String = IO.Path.Combine(departmentName & "", dateRecorded.Year.ToString, MonthName(dateRecorded.Month, True), dateRecorded.Day.ToString("00"))
+        Dim pageNumber As Integer = 0
+        For Each image In imagesToAdd
+            pageNumber += 1
+            image.ImageEntity.DocumentId = documentId
+            image.ImageEntity.PageNumber = pageNumber
+            image.ImageEntity.RelativePath = relativePath
+            image.ImageEntity.Filename = String.Format("{0}{1}{2}.tif", documentNumber, separator, pageNumber.ToString.PadLeft(4, "0"c))
+        Next
+        Return _documentDal.Value.RemoveExistingImagesAndAddNew(documentId, resourcePath, imagesToAdd)
+    End Function
+
     ''' <summary>
     ''' A context on this processor's database; a blank connection string means the default one, as
     ''' the DAL loaders do.
