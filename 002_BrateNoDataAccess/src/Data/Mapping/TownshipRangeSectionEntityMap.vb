@@ -14,6 +14,13 @@ Namespace Data.Mapping
             Me.HasKey(Function(t) t.TownshipRangeSectionID)
             Me.ToTable("TRS")
             Me.Property(Function(t) t.TownshipRangeSectionID).HasColumnName("TRSID").HasDatabaseGeneratedOption(DatabaseGeneratedOption.Identity)
+            Me.Property(Function(t) t.Township).HasColumnName("Township")
+            Me.Property(Function(t) t.TownshipDirection).HasColumnName("TwpDir")
+            Me.Property(Function(t) t.TownshipFraction).HasColumnName("TwpFrac")
+            Me.Property(Function(t) t.Range).HasColumnName("Range")
+            Me.Property(Function(t) t.RangeDirection).HasColumnName("RgeDir")
+            Me.Property(Function(t) t.RangeFraction).HasColumnName("RgeFrac")
+            Me.Property(Function(t) t.Section).HasColumnName("Section")
             Me.Property(Function(t) t.SectionTemplateID).HasColumnName("SectionTemplateId")
         End Sub
     End Class
