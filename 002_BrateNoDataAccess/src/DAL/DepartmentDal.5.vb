@@ -112,5 +112,39 @@ Namespace DAL
             End Using
         End Function
 
+        ''' <summary>
+        ''' The department's settings and instruments, or Nothing for an unknown id.
+        ''' </summary>
+        Public Function GetDepartment(departmentId As Integer) As Department
+            Using context As New BrateNoDataContext(_connectionString)
+                Dim entity = (From d In context.DepartmentEntities Where d.DepartmentId = departmentId Select d).SingleOrDefault()
+                If entity Is Nothing Then Return Nothing
+
+                Return New Department With {
+                    .DepartmentId = entity.DepartmentId,
+                    .Name = entity.DepartmentName,
+                    .Code = entity.DepartmentCode,
+                    .OfficeName = entity.OfficeName,
+                    .ExportToiDoc = entity.ExportToiDoc.GetValueOrDefault(),
+                    .ExportToDALDADEX = entity.ExportToDALDADEX.GetValueOrDefault(),
+                    .ShowValidatedDate = entity.ShowValidatedDate.GetValueOrDefault(),
+                    .ShowValidatedTodayOnSearch = entity.ShowValidatedTodayOnSearch.GetValueOrDefault(),
+                    .ShowOtherValidatedDateOnSearch = entity.ShowOtherValidatedDateOnSearch.GetValueOrDefault(),
+                    .DateValidatedOnSearch = entity.DateValidatedOnSearch,
+                    .UseAutoNumbering = entity.UseAutoNumber.GetValueOrDefault(),
+                    .UseAutoNumberingForDirectIndexing = entity.UseAutoNumberDirectIndex.GetValueOrDefault(),
+                    .AutoDocumentNumberingFormat = entity.DocumentNumberFormat,
+                    .NextIncremental = entity.NextAvailableNumber,
+                    .ResetIncrementalAtStartOfYear = entity.ResetNextAvailableDocumentNumberYearly,
+                    .ManualDocumentNumberingInputMask = entity.DocumentNumberMask,
+                    .Instruments = (From di In context.DepartmentInstrumentEntities
+                                    Join i In context.InstrumentEntities On di.InstrumentID Equals i.InstrumentId
+                                    Where di.DepartmentId = departmentId
+                                    Order By i.Name
+                                    Select New InstrumentLite With {.InstrumentId = i.InstrumentId, .InstrumentName = i.Name}).ToList()
+                }
+            End Using
+        End Function
+
     End Class
 End Namespace
