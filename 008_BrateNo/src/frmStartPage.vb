@@ -1,4 +1,6 @@
 Imports System.Data.OleDb
+Imports BrateNo.Common.Enums
+Imports BrateNo.Common.POCO
 
 Namespace BrateNo
     ''' <summary>
@@ -16,12 +18,17 @@ Namespace BrateNo
         ''' <summary>Fills the task tree with the workflow tasks the user works.</summary>
         Public Sub LoadWorkflowTasks()
             tvwWorkflowTasks.Nodes.Clear()
-            Using cmd As New OleDbCommand("SELECT WorkflowTasks.TaskID, WorkflowTasks.TaskName FROM UserWorkflowTasks INNER JOIN WorkflowTasks ON UserWorkflowTasks.TaskID = WorkflowTasks.TaskID " &
+            Using cmd As New OleDbCommand("SELECT WorkflowTasks.TaskID, WorkflowTasks.TaskKey, WorkflowTasks.TaskName FROM UserWorkflowTasks INNER JOIN WorkflowTasks ON UserWorkflowTasks.TaskID = WorkflowTasks.TaskID " &
                                           "WHERE UserWorkflowTasks.UserID = ? ORDER BY WorkflowTasks.ReportSort, WorkflowTasks.TaskName", SharedConnection)
                 cmd.Parameters.AddWithValue("@UserID", CurrentUser.UserID)
                 Using rdr As OleDbDataReader = cmd.ExecuteReader()
                     While rdr.Read()
-                        tvwWorkflowTasks.Nodes.Add(New TreeNode(rdr("TaskName").ToString()) With {.Tag = CInt(rdr("TaskID"))})
+                        Dim state As New DocumentWorkflowState With {.TaskId = CInt(rdr("TaskID")), .TaskName = rdr("TaskName").ToString()}
+                        If Not IsDBNull(rdr("TaskKey")) Then
+                            state.TaskKey = CInt(rdr("TaskKey"))
+                            state.TaskType = CType(state.TaskKey.Value, WorkflowTaskKeys)
+                        End If
+                        tvwWorkflowTasks.Nodes.Add(New TreeNode(state.TaskName) With {.Tag = state})
                     End While
                 End Using
             End Using
@@ -30,7 +37,8 @@ Namespace BrateNo
         ''' <summary>Selects the task in the tree (and so shows its documents).</summary>
         Public Sub LoadWorkflow(ByVal taskId As Integer)
             For Each node As TreeNode In tvwWorkflowTasks.Nodes
-                If TypeOf node.Tag Is Integer AndAlso CInt(node.Tag) = taskId Then tvwWorkflowTasks.SelectedNode = node
+                Dim state = TryCast(node.Tag, DocumentWorkflowState)
+                If state IsNot Nothing AndAlso state.TaskId = taskId Then tvwWorkflowTasks.SelectedNode = node
             Next
         End Sub
 

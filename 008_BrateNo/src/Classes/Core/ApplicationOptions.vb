@@ -7,16 +7,19 @@ Namespace BrateNo
     ''' </summary>
     Public Class ApplicationOptions
 
+        ''' <summary>The rows of an office-wide option name no workstation and no user.</summary>
+        Private Const OfficeScope As String = "ISNULL(Workstation, '') = '' AND ISNULL(UserID, 0) = 0"
+
         Public Function GetOption(ByVal key As String) As String
-            Return _Read(key, "Workstation IS NULL AND UserID IS NULL", Nothing)
+            Return _Read(key, OfficeScope, Nothing)
         End Function
 
         Public Function GetOptionByWorkstation(ByVal key As String) As String
-            Return _Read(key, "Workstation = ? AND UserID IS NULL", GetMachineName())
+            Return _Read(key, "Workstation = ? AND ISNULL(UserID, 0) = 0", GetMachineName())
         End Function
 
         Public Function GetOptionByUser(ByVal key As String, Optional ByVal userID As Integer = -1) As String
-            Return _Read(key, "UserID = ? AND Workstation IS NULL", If(userID = -1, CurrentUser.UserID, userID))
+            Return _Read(key, "UserID = ? AND ISNULL(Workstation, '') = ''", If(userID = -1, CurrentUser.UserID, userID))
         End Function
 
         Public Sub SetOption(ByVal key As String, ByVal value As String, Optional ByVal connection As OleDbConnection = Nothing, Optional ByVal transaction As OleDbTransaction = Nothing)
@@ -40,10 +43,12 @@ Namespace BrateNo
             End Using
         End Function
 
+        ''' <summary>Updates the option's row in its scope, or adds the row when there is none.</summary>
         Private Sub _Write(ByVal key As String, ByVal value As String, ByVal workstation As String, ByVal userID As Integer?,
                            ByVal connection As OleDbConnection, ByVal transaction As OleDbTransaction)
             If connection Is Nothing Then connection = If(transaction IsNot Nothing, transaction.Connection, SharedConnection)
-            Dim scope As String = If(workstation Is Nothing, "Workstation IS NULL", "Workstation = ?") & " AND " & If(userID.HasValue, "UserID = ?", "UserID IS NULL")
+            Dim scope As String = If(workstation Is Nothing, "ISNULL(Workstation, '') = ''", "Workstation = ?") & " AND " &
+                                  If(userID.HasValue, "UserID = ?", "ISNULL(UserID, 0) = 0")
             Using cmd As New OleDbCommand("UPDATE Options SET OptionValue = ? WHERE OptionKey = ? AND " & scope, connection, transaction)
                 cmd.Parameters.AddWithValue("@OptionValue", value)
                 cmd.Parameters.AddWithValue("@OptionKey", key)
