@@ -86,4 +86,77 @@ Public Class ExportImportTests
         Assert.Equal(exportTime, CDate(exporter.GetOption("last_daldadex_export")))
     End Sub
 
+    ''' <summary>
+    ''' Two documents as the export writes them (one XML file each under Export\department\year\month\day,
+    ''' the page image beside it) go into a database that has none of their departments,
+    ''' instruments, cities or subdivisions yet; a second run finds them there and skips them.
+    ''' </summary>
+    <Fact>
+    Public Sub ImportRecordsExportedDocumentsAndSkipsThemTheSecondTime()
+        Dim folder = _NewFolder()
+        Dim connectionString = TestDatabase.Create()
+        Dim resourcePath = Path.Combine(folder, "res")
+        Using connection = SqlServer.SqliteFiles.OpenConnection(connectionString)
+            Using command = connection.CreateCommand()
+                command.CommandText = "INSERT INTO Options (OptionKey, OptionValue) VALUES ('resource_path', '" & resourcePath & "')"
+                command.ExecuteNonQuery()
+            End Using
+        End Using
+        Dim dayFolder = Path.Combine(folder, "Export", "Recorder", "2024", "Mar", "07")
+        Directory.CreateDirectory(dayFolder)
+        File.WriteAllBytes(Path.Combine(dayFolder, "2024-000101-0001.tif"), New Byte() {73, 73, 42, 0})
+        Dim deed = <Document Number="2024-000101" RecordDateTime="3/7/2024 10:15:00 AM" Type="Warranty Deed" Pages="1" Department="Recorder" Book="12" Page="345">
+                       <Party Name="SMITH JOHN" Address1="12 Main St" Address2="" City="Fargo" State="ND" Zip="58102" Type="1" Sort="1"/>
+                       <Party Name="JONES MARY" Address1="" Address2="" City="" State="" Zip="" Type="2" Sort="2"/>
+                       <Legal City="Fargo" Subdivision="Original Townsite" Lot="7" Block="3" Township="139" Range="50" Section="12" Description="Lot 7 Block 3"/>
+                       <RelatedDocument Number="2024-000102" Book="12" Page="346" FullRelease="False" PartialRelease="False"/>
+                       <Image Filename="2024-000101-0001.tif" Page="1"/>
+                   </Document>
+        deed.Save(Path.Combine(dayFolder, "2024-000101.xml"))
+        Dim mortgage = <Document Number="2024-000102" RecordDateTime="3/7/2024 10:20:00 AM" Type="Mortgage" Pages="2" Department="Recorder" Book="12" Page="346"/>
+        mortgage.Save(Path.Combine(dayFolder, "2024-000102.xml"))
+
+        Dim importer As New BrateNo.Import.Importer(connectionString, Path.Combine(folder, "Export")) With {.UserID = 1}
+        importer.Import()
+
+        Assert.Equal(2, importer.dtImported.Rows.Count)
+        Using connection = SqlServer.SqliteFiles.OpenConnection(connectionString)
+            Using command = connection.CreateCommand()
+                command.CommandText = "SELECT d.DocNumber || '|' || dp.DeptName || '|' || i.Name || '|' || di.Book || '-' || di.Page FROM Documents d " &
+                                      "JOIN Departments dp ON dp.DeptID = d.DepartmentID JOIN DocInstruments di ON di.DocID = d.DocID AND di.IsPrimary = 1 " &
+                                      "JOIN Instruments i ON i.InstrumentID = di.InstrumentID ORDER BY d.DocNumber"
+                Dim rows As New List(Of String)
+                Using reader = command.ExecuteReader()
+                    While reader.Read()
+                        rows.Add(reader.GetString(0))
+                    End While
+                End Using
+                Assert.Equal({"2024-000101|Recorder|Warranty Deed|12-345", "2024-000102|Recorder|Mortgage|12-346"}, rows.ToArray())
+
+                command.CommandText = "SELECT p.PartyName || '|' || IFNULL(a.City, '') FROM Parties p LEFT JOIN PartyAddresses a ON a.PartyID = p.PartyID ORDER BY p.SortOrder"
+                rows.Clear()
+                Using reader = command.ExecuteReader()
+                    While reader.Read()
+                        rows.Add(reader.GetString(0))
+                    End While
+                End Using
+                Assert.Equal({"SMITH JOHN|Fargo", "JONES MARY|"}, rows.ToArray())
+
+                command.CommandText = "SELECT s.SubdivisionName || '|' || c.CityName || '|' || l.Block || '|' || l.Lot FROM Legals l JOIN Subdivisions s ON s.SubdivisionID = l.SubdivisionID JOIN Cities c ON c.CityID = l.CityID"
+                Assert.Equal("Original Townsite|Fargo|3|7", CStr(command.ExecuteScalar()))
+                command.CommandText = "SELECT RelatedDocNumber FROM RelatedDocs"
+                Assert.Equal("2024-000102", CStr(command.ExecuteScalar()))
+                command.CommandText = "SELECT RelativePath || '|' || Filename FROM Images"
+                Dim image = CStr(command.ExecuteScalar()).Split("|"c)
+                Assert.Equal("2024-000101-0001.tif", image(1))
+                Assert.True(File.Exists(Path.Combine(resourcePath, "Images", image(0).Replace("\"c, Path.DirectorySeparatorChar), image(1))))
+            End Using
+        End Using
+
+        Dim again As New BrateNo.Import.Importer(connectionString, Path.Combine(folder, "Export"))
+        again.Import()
+        Assert.Equal(0, again.dtImported.Rows.Count)
+        Assert.Equal(2, again.dtDocsSkipped.Rows.Count)
+    End Sub
+
 End Class
