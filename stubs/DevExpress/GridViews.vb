@@ -145,6 +145,8 @@ Namespace DevExpress.XtraGrid.Views.Base
         Private _bound As DataGridView
         Private _updateCount As Integer
         Private _lastFocused As Integer = GridControl.InvalidRowHandle
+        Private _holdFocusEvents As Integer
+        Private _focused As Integer = GridControl.InvalidRowHandle
 
         Public Sub New()
             Columns = New GridColumnCollection(Me)
@@ -249,6 +251,7 @@ Namespace DevExpress.XtraGrid.Views.Base
         Public Overrides Sub RefreshData()
             If GridControl Is Nothing OrElse Initializing Then Return
             Dim focused = GetRow(FocusedRowHandle)
+            _holdFocusEvents += 1
             Dim rows As New List(Of Object)
             If _list IsNot Nothing Then
                 For Each r In _list
@@ -275,8 +278,10 @@ Namespace DevExpress.XtraGrid.Views.Base
             g.RowCount = _rows.Count
             Dim handle = If(focused Is Nothing, -1, _rows.IndexOf(focused))
             If handle < 0 AndAlso _rows.Count > 0 Then handle = 0
+            _focused = GridControl.InvalidRowHandle
             If handle >= 0 Then FocusedRowHandle = handle
             g.Invalidate()
+            _holdFocusEvents -= 1
             CheckFocusedRowChanged()
         End Sub
 
@@ -533,13 +538,16 @@ Namespace DevExpress.XtraGrid.Views.Base
 #Region "Focus and selection"
         Public Property FocusedRowHandle As Integer
             Get
-                Dim g = Grid
-                If g Is Nothing OrElse g.CurrentCell Is Nothing Then Return GridControl.InvalidRowHandle
-                Return g.CurrentCell.RowIndex
+                Return If(IsValidRowHandle(_focused), _focused, GridControl.InvalidRowHandle)
             End Get
             Set(value As Integer)
                 Dim g = Grid
-                If g Is Nothing OrElse Not IsValidRowHandle(value) OrElse g.Columns.Count = 0 Then Return
+                If g Is Nothing OrElse Not IsValidRowHandle(value) Then Return
+                _focused = value
+                If g.Columns.Count = 0 OrElse g.RowCount <= value Then
+                    CheckFocusedRowChanged()
+                    Return
+                End If
                 Dim columnIndex = If(g.CurrentCell Is Nothing, FirstVisibleGridColumn(g), g.CurrentCell.ColumnIndex)
                 If columnIndex < 0 Then Return
                 g.CurrentCell = g.Rows(value).Cells(columnIndex)
@@ -570,10 +578,13 @@ Namespace DevExpress.XtraGrid.Views.Base
         End Property
 
         Private Sub OnCurrentCellChanged(sender As Object, e As EventArgs)
+            If Grid.CurrentCell Is Nothing OrElse _holdFocusEvents > 0 Then Return
+            _focused = Grid.CurrentCell.RowIndex
             CheckFocusedRowChanged()
         End Sub
 
         Private Sub CheckFocusedRowChanged()
+            If _holdFocusEvents > 0 Then Return
             Dim now = FocusedRowHandle
             If now = _lastFocused Then Return
             Dim prev = _lastFocused
@@ -662,6 +673,7 @@ Namespace DevExpress.XtraGrid.Views.Base
             Dim g = Grid
             If g Is Nothing Then Return
             Dim current = FocusedRowHandle
+            _holdFocusEvents += 1
             g.Columns.Clear()
             For Each column In VisibleColumns
                 Dim isCheck = TypeOf column.ColumnEdit Is RepositoryItemCheckEdit
@@ -679,7 +691,11 @@ Namespace DevExpress.XtraGrid.Views.Base
                 dc.HeaderText = If(column.OptionsColumn.ShowCaption, column.GetCaption, "")
                 dc.Width = Math.Max(column.Width, Math.Max(column.MinWidth, 5))
                 dc.MinimumWidth = Math.Max(column.MinWidth, 2)
-                If column.OptionsColumn.FixedWidth OrElse Not column.OptionsColumn.AllowSize Then dc.Resizable = DataGridViewTriState.False
+                dc.FillWeight = Math.Max(1, column.Width)
+                If column.OptionsColumn.FixedWidth OrElse Not column.OptionsColumn.AllowSize Then
+                    dc.Resizable = DataGridViewTriState.False
+                    dc.AutoSizeMode = DataGridViewAutoSizeColumnMode.None
+                End If
                 dc.Frozen = column.Fixed = FixedStyle.Left
                 dc.SortMode = DataGridViewColumnSortMode.Programmatic
                 dc.ToolTipText = column.ToolTip
@@ -697,6 +713,7 @@ Namespace DevExpress.XtraGrid.Views.Base
             Next
             ApplyViewOptions()
             If IsValidRowHandle(current) Then FocusedRowHandle = current
+            _holdFocusEvents -= 1
         End Sub
 
         Protected Overridable Sub ApplyViewOptions()
