@@ -173,13 +173,13 @@ Partial Public Class frmExport
         Dim exporter As New Exporter
         exporter.ConnectionString = DBConStr
         exporter.ExportPath = destinationPath
-        exporter.ExportData = True
-        exporter.ExportImages = chkExportImages.Checked
+        exporter.ShouldExportData = True
+        exporter.ShouldExportImages = chkExportImages.Checked
         exporter.HandleImageCopy = False
-        exporter.IncludeParties = chkIncludeParties.Checked
-        exporter.IncludeLegals = chkIncludeLegals.Checked
-        exporter.IncludeRelating = chkIncludeRelating.Checked
-        exporter.IncludeExtended = chkIncludeExtended.Checked
+        exporter.ShouldIncludeParties = chkIncludeParties.Checked
+        exporter.ShouldIncludeLegals = chkIncludeLegals.Checked
+        exporter.ShouldIncludeRelating = chkIncludeRelating.Checked
+        exporter.ShouldIncludeExtendedFields = chkIncludeExtended.Checked
         exporter.DirectoryOverwrite = Not PreserveFilesCheckBox.Checked
         exporter.UseBookPageForDocNumber = chkUseBookPage.Checked
         Return exporter
@@ -193,7 +193,7 @@ Partial Public Class frmExport
         Dim NewFilesWritten As Integer = exporter.WrittenFiles
         If chkExportXML.Checked Then
             If radOther.Checked Then
-                If cboFormat.SelectedValue = Enums.ExportFormats.Text_Mosaic Then
+                If cboFormat.SelectedValue = Enums.ExportFormats.ExtractSystems Then
                     Try
                         exporter.ExportText(docIdCollection, exportConnection, True)
                     Catch ex As Exception
@@ -205,7 +205,7 @@ Partial Public Class frmExport
                             Throw ex
                         End If
                     End Try
-                ElseIf cboFormat.SelectedValue = Enums.ExportFormats.Svcx Then
+                ElseIf cboFormat.SelectedValue = Enums.ExportFormats.SVQTextFile Then
                     Try
                         exporter.ExportSVCFile(docIdCollection, AppOptions.GetOption("county_number"), exportConnection)
                     Catch ex As Exception
@@ -215,9 +215,9 @@ Partial Public Class frmExport
                             Throw ex
                         End If
                     End Try
-                ElseIf cboFormat.SelectedValue = Enums.ExportFormats.LoneTree Then
+                ElseIf cboFormat.SelectedValue = Enums.ExportFormats.LoneTreeEnergy Then
                     Try
-                        exporter.ExportLoneTreeFile(docIdCollection, exportConnection)
+                        exporter.ExportSybeVioFile(docIdCollection, exportConnection)
                     Catch ex As Exception
                         If TypeOf (ex) Is UnauthorizedAccessException Then
                             MessageBox.Show(ex.Message)
@@ -225,7 +225,7 @@ Partial Public Class frmExport
                             Throw ex
                         End If
                     End Try
-                ElseIf cboFormat.SelectedValue = Enums.ExportFormats.TreadOld Then
+                ElseIf cboFormat.SelectedValue = Enums.ExportFormats.TextFiles Then
                     Try
                         exporter.ExportText(docIdCollection, exportConnection, False)
                     Catch ex As Exception
@@ -292,7 +292,7 @@ Partial Public Class frmExport
                 ElseIf radBookFileStructure.Checked Then
                     ' This flag stays set on the exporter for every later document it exports;
                     ' nothing here clears it.
-                    exporter.mBookFileStructure = True
+                    exporter.UsesBookFileStructure = True
                     Try
                         exporter.ExportDoc(currentDocId, exportConnection, "", Nothing, True)
                     Catch ex As Exception
