@@ -191,11 +191,12 @@ Partial Public Class frmExport
     ''' </summary>
     Private Function ExportDocumentCollection(ByRef exporter As Exporter, ByRef exportConnection As System.Data.OleDb.OleDbConnection, destinationPath As String, exportpath As String, docIdCollection As Collection) As Boolean
         Dim NewFilesWritten As Integer = exporter.WrittenFiles
+        Dim docIds As List(Of Integer) = docIdCollection.Cast(Of Object).Select(Function(c) CInt(c)).ToList()
         If chkExportXML.Checked Then
             If radOther.Checked Then
                 If cboFormat.SelectedValue = Enums.ExportFormats.ExtractSystems Then
                     Try
-                        exporter.ExportText(docIdCollection, exportConnection, True)
+                        exporter.ExportText(docIds, exportConnection, True)
                     Catch ex As Exception
                         ' An access error shows its message, resets the form and is rethrown.
                         ' Other exceptions end this format's export without a message.
@@ -207,7 +208,7 @@ Partial Public Class frmExport
                     End Try
                 ElseIf cboFormat.SelectedValue = Enums.ExportFormats.SVQTextFile Then
                     Try
-                        exporter.ExportSVCFile(docIdCollection, AppOptions.GetOption("county_number"), exportConnection)
+                        exporter.ExportSVCFile(docIds, AppOptions.GetOption("county_number"), exportConnection)
                     Catch ex As Exception
                         If TypeOf (ex) Is UnauthorizedAccessException Then
                             MessageBox.Show(ex.Message)
@@ -217,7 +218,7 @@ Partial Public Class frmExport
                     End Try
                 ElseIf cboFormat.SelectedValue = Enums.ExportFormats.LoneTreeEnergy Then
                     Try
-                        exporter.ExportSybeVioFile(docIdCollection, exportConnection)
+                        exporter.ExportSybeVioFile(docIds, exportConnection)
                     Catch ex As Exception
                         If TypeOf (ex) Is UnauthorizedAccessException Then
                             MessageBox.Show(ex.Message)
@@ -227,7 +228,7 @@ Partial Public Class frmExport
                     End Try
                 ElseIf cboFormat.SelectedValue = Enums.ExportFormats.TextFiles Then
                     Try
-                        exporter.ExportText(docIdCollection, exportConnection, False)
+                        exporter.ExportText(docIds, exportConnection, False)
                     Catch ex As Exception
                         If TypeOf (ex) Is UnauthorizedAccessException Then
                             MessageBox.Show(ex.Message)
