@@ -181,8 +181,9 @@ Namespace GrapeCity.ActiveReports.SectionReportModel
                 Catch ex As FormatException
                 End Try
             End If
-            If Not String.IsNullOrEmpty(OutputFormat) AndAlso TypeOf v Is String AndAlso IsNumeric(v) Then
-                Return FormatValue(CDec(v))
+            If Not String.IsNullOrEmpty(OutputFormat) AndAlso TypeOf v Is String Then
+                If IsNumeric(v) Then Return FormatValue(CDec(v))
+                If IsDate(v) Then Return FormatValue(CDate(v))
             End If
             Return v.ToString()
         End Function

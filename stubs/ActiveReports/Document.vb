@@ -75,10 +75,10 @@ Namespace GrapeCity.ActiveReports.Document
             MyBase.OnPrintPage(e)
             If _index <= _last Then
                 Dim state = e.Graphics.Save()
-                e.Graphics.PageUnit = GraphicsUnit.Inch
+                e.Graphics.PageUnit = GraphicsUnit.Pixel
                 ' The page's own origin is the paper's corner: undo the printer's hard margins.
-                e.Graphics.TranslateTransform(-e.PageSettings.HardMarginX / 100.0!, -e.PageSettings.HardMarginY / 100.0!)
-                _doc.Pages(_index).Draw(e.Graphics, _doc.Pages.Count)
+                e.Graphics.TranslateTransform(-e.PageSettings.HardMarginX * e.Graphics.DpiX / 100.0!, -e.PageSettings.HardMarginY * e.Graphics.DpiY / 100.0!)
+                _doc.Pages(_index).Draw(e.Graphics, e.Graphics.DpiX, _doc.Pages.Count)
                 e.Graphics.Restore(state)
             End If
             _index += 1
@@ -111,12 +111,12 @@ Namespace GrapeCity.ActiveReports.Document.Section
             Width = size.Width : Height = size.Height
         End Sub
 
-        ''' <summary>Draws the page on g, whose unit is inches; pageCount fills the total page count fields.</summary>
-        Friend Sub Draw(ByVal g As Graphics, ByVal pageCount As Integer)
+        ''' <summary>Draws the page on g in pixels, dpi pixels to the inch; pageCount fills the total page count fields.</summary>
+        Friend Sub Draw(ByVal g As Graphics, ByVal dpi As Single, ByVal pageCount As Integer)
             g.SmoothingMode = SmoothingMode.AntiAlias
             g.TextRenderingHint = Drawing.Text.TextRenderingHint.AntiAlias
             For Each item In Items
-                item.Draw(g, pageCount)
+                item.Draw(g, dpi, pageCount)
             Next
         End Sub
 
@@ -126,8 +126,8 @@ Namespace GrapeCity.ActiveReports.Document.Section
             bmp.SetResolution(dpi, dpi)
             Using g = Graphics.FromImage(bmp)
                 g.Clear(Color.White)
-                g.PageUnit = GraphicsUnit.Inch
-                Draw(g, pageCount)
+                g.PageUnit = GraphicsUnit.Pixel
+                Draw(g, dpi, pageCount)
             End Using
             Return bmp
         End Function
@@ -136,7 +136,16 @@ Namespace GrapeCity.ActiveReports.Document.Section
     ''' <summary>Something drawn on a page at a place in inches.</summary>
     Friend MustInherit Class PageItem
         Public Bounds As RectangleF
-        Public MustOverride Sub Draw(ByVal g As Graphics, ByVal pageCount As Integer)
+        Public MustOverride Sub Draw(ByVal g As Graphics, ByVal dpi As Single, ByVal pageCount As Integer)
+
+        Protected Function Px(ByVal dpi As Single) As RectangleF
+            Return New RectangleF(Bounds.X * dpi, Bounds.Y * dpi, Bounds.Width * dpi, Bounds.Height * dpi)
+        End Function
+
+        ''' <summary>The font at dpi pixels to the inch.</summary>
+        Friend Shared Function PxFont(ByVal f As Font, ByVal dpi As Single) As Font
+            Return New Font(f.FontFamily, Math.Max(f.SizeInPoints * dpi / 72.0!, 1.0!), f.Style, GraphicsUnit.Pixel)
+        End Function
 
         Public Overridable Function Moved(ByVal dx As Single, ByVal dy As Single) As PageItem
             Dim c = DirectCast(MemberwiseClone(), PageItem)
@@ -144,24 +153,24 @@ Namespace GrapeCity.ActiveReports.Document.Section
             Return c
         End Function
 
-        Protected Shared Function PenFor(ByVal color As Color, ByVal weight As Single, ByVal style As BorderLineStyle) As Pen
-            Dim p As New Pen(color, Math.Max(weight, 1.0!) / 96.0!)
+        Protected Shared Function PenFor(ByVal color As Color, ByVal weight As Single, ByVal style As BorderLineStyle, ByVal dpi As Single) As Pen
+            Dim p As New Pen(color, Math.Max(weight, 1.0!) * dpi / 96.0!)
             Select Case style
                 Case BorderLineStyle.Dash : p.DashStyle = DashStyle.Dash
                 Case BorderLineStyle.Dot : p.DashStyle = DashStyle.Dot
                 Case BorderLineStyle.DashDot : p.DashStyle = DashStyle.DashDot
                 Case BorderLineStyle.DashDotDot : p.DashStyle = DashStyle.DashDotDot
-                Case BorderLineStyle.ThickSolid : p.Width = 2.0! / 96.0!
+                Case BorderLineStyle.ThickSolid : p.Width = 2.0! * dpi / 96.0!
             End Select
             Return p
         End Function
 
-        Protected Shared Sub DrawBorder(ByVal g As Graphics, ByVal r As RectangleF, ByVal b As Border)
+        Protected Shared Sub DrawBorder(ByVal g As Graphics, ByVal r As RectangleF, ByVal b As Border, ByVal dpi As Single)
             If b Is Nothing Then Return
-            If b.TopStyle <> BorderLineStyle.None Then Using p = PenFor(b.TopColor, 1, b.TopStyle) : g.DrawLine(p, r.Left, r.Top, r.Right, r.Top) : End Using
-            If b.BottomStyle <> BorderLineStyle.None Then Using p = PenFor(b.BottomColor, 1, b.BottomStyle) : g.DrawLine(p, r.Left, r.Bottom, r.Right, r.Bottom) : End Using
-            If b.LeftStyle <> BorderLineStyle.None Then Using p = PenFor(b.LeftColor, 1, b.LeftStyle) : g.DrawLine(p, r.Left, r.Top, r.Left, r.Bottom) : End Using
-            If b.RightStyle <> BorderLineStyle.None Then Using p = PenFor(b.RightColor, 1, b.RightStyle) : g.DrawLine(p, r.Right, r.Top, r.Right, r.Bottom) : End Using
+            If b.TopStyle <> BorderLineStyle.None Then Using p = PenFor(b.TopColor, 1, b.TopStyle, dpi) : g.DrawLine(p, r.Left, r.Top, r.Right, r.Top) : End Using
+            If b.BottomStyle <> BorderLineStyle.None Then Using p = PenFor(b.BottomColor, 1, b.BottomStyle, dpi) : g.DrawLine(p, r.Left, r.Bottom, r.Right, r.Bottom) : End Using
+            If b.LeftStyle <> BorderLineStyle.None Then Using p = PenFor(b.LeftColor, 1, b.LeftStyle, dpi) : g.DrawLine(p, r.Left, r.Top, r.Left, r.Bottom) : End Using
+            If b.RightStyle <> BorderLineStyle.None Then Using p = PenFor(b.RightColor, 1, b.RightStyle, dpi) : g.DrawLine(p, r.Right, r.Top, r.Right, r.Bottom) : End Using
         End Sub
     End Class
 
@@ -178,14 +187,15 @@ Namespace GrapeCity.ActiveReports.Document.Section
         Public Border As Border
         Public Padding As PaddingEx
 
-        Public Overrides Sub Draw(ByVal g As Graphics, ByVal pageCount As Integer)
-            If BackColor.A > 0 Then Using b As New SolidBrush(BackColor) : g.FillRectangle(b, Bounds) : End Using
-            Dim r = Bounds
-            r = New RectangleF(r.X + Padding.Left / 72.0!, r.Y + Padding.Top / 72.0!, r.Width - (Padding.Left + Padding.Right) / 72.0!, r.Height - (Padding.Top + Padding.Bottom) / 72.0!)
-            Using sf = Format(Alignment, VerticalAlignment, WordWrap), br As New SolidBrush(ForeColor)
-                g.DrawString(PageCountText.Fill(Text, pageCount), Font, br, r, sf)
+        Public Overrides Sub Draw(ByVal g As Graphics, ByVal dpi As Single, ByVal pageCount As Integer)
+            Dim box = Px(dpi)
+            If BackColor.A > 0 Then Using b As New SolidBrush(BackColor) : g.FillRectangle(b, box) : End Using
+            Dim k = dpi / 72.0!
+            Dim r As New RectangleF(box.X + Padding.Left * k, box.Y + Padding.Top * k, box.Width - (Padding.Left + Padding.Right) * k, box.Height - (Padding.Top + Padding.Bottom) * k)
+            Using sf = Format(Alignment, VerticalAlignment, WordWrap), br As New SolidBrush(ForeColor), f = PxFont(Font, dpi)
+                g.DrawString(PageCountText.Fill(Text, pageCount), f, br, r, sf)
             End Using
-            DrawBorder(g, Bounds, Border)
+            DrawBorder(g, box, Border, dpi)
         End Sub
 
         Friend Shared Function Format(ByVal a As TextAlignment, ByVal v As VerticalTextAlignment, ByVal wrap As Boolean) As StringFormat
@@ -212,9 +222,9 @@ Namespace GrapeCity.ActiveReports.Document.Section
             Return c
         End Function
 
-        Public Overrides Sub Draw(ByVal g As Graphics, ByVal pageCount As Integer)
-            Using p = PenFor(Color, Weight, BorderLineStyle.Solid)
-                g.DrawLine(p, X1, Y1, X2, Y2)
+        Public Overrides Sub Draw(ByVal g As Graphics, ByVal dpi As Single, ByVal pageCount As Integer)
+            Using p = PenFor(Color, Weight, BorderLineStyle.Solid, dpi)
+                g.DrawLine(p, X1 * dpi, Y1 * dpi, X2 * dpi, Y2 * dpi)
             End Using
         End Sub
     End Class
@@ -226,13 +236,10 @@ Namespace GrapeCity.ActiveReports.Document.Section
         Public BackColor As Color = Color.Transparent
         Public Weight As Single = 1
 
-        Public Overrides Sub Draw(ByVal g As Graphics, ByVal pageCount As Integer)
-            Using path As New GraphicsPath
-                Dim r = Bounds
-                path.AddRectangle(r)
-                If BackColor.A > 0 Then Using b As New SolidBrush(BackColor) : g.FillPath(b, path) : End Using
-                If LineColor.A > 0 Then Using p = PenFor(LineColor, Weight, BorderLineStyle.Solid) : g.DrawPath(p, path) : End Using
-            End Using
+        Public Overrides Sub Draw(ByVal g As Graphics, ByVal dpi As Single, ByVal pageCount As Integer)
+            Dim r = Px(dpi)
+            If BackColor.A > 0 Then Using b As New SolidBrush(BackColor) : g.FillRectangle(b, r) : End Using
+            If LineColor.A > 0 Then Using p = PenFor(LineColor, Weight, BorderLineStyle.Solid, dpi) : g.DrawRectangle(p, r.X, r.Y, r.Width, r.Height) : End Using
         End Sub
     End Class
 
@@ -243,9 +250,9 @@ Namespace GrapeCity.ActiveReports.Document.Section
         Public Zoom As Boolean
         Public Border As Border
 
-        Public Overrides Sub Draw(ByVal g As Graphics, ByVal pageCount As Integer)
+        Public Overrides Sub Draw(ByVal g As Graphics, ByVal dpi As Single, ByVal pageCount As Integer)
             If Image IsNot Nothing Then
-                Dim r = Bounds
+                Dim r = Px(dpi)
                 If Zoom AndAlso Image.Width > 0 AndAlso Image.Height > 0 Then
                     Dim s = Math.Min(r.Width / Image.Width, r.Height / Image.Height)
                     Dim w = Image.Width * s, h = Image.Height * s
@@ -253,14 +260,14 @@ Namespace GrapeCity.ActiveReports.Document.Section
                 End If
                 g.DrawImage(Image, r)
             End If
-            DrawBorder(g, Bounds, Border)
+            DrawBorder(g, Px(dpi), Border, dpi)
         End Sub
     End Class
 
     ''' <summary>Where a page break control stands: what follows goes on a new page.</summary>
     Friend Class BreakItem
         Inherits PageItem
-        Public Overrides Sub Draw(ByVal g As Graphics, ByVal pageCount As Integer)
+        Public Overrides Sub Draw(ByVal g As Graphics, ByVal dpi As Single, ByVal pageCount As Integer)
         End Sub
     End Class
 

@@ -111,20 +111,16 @@ Namespace GrapeCity.ActiveReports
             Return fallback
         End Function
 
-        Private ReadOnly _measure As Graphics = MakeMeasure()
-
-        Private Function MakeMeasure() As Graphics
-            Dim g = Graphics.FromImage(New Bitmap(1, 1))
-            g.PageUnit = GraphicsUnit.Inch
-            Return g
-        End Function
+        Private ReadOnly _measure As Graphics = Graphics.FromImage(New Bitmap(1, 1))
+        Private Const MeasureDpi As Single = 96.0!
 
         ''' <summary>Height in inches of text in a box width inches wide.</summary>
         Public Function Measure(ByVal text As String, ByVal font As Font, ByVal width As Single, ByVal wrap As Boolean) As Single
             If String.IsNullOrEmpty(text) Then Return 0
             SyncLock _measure
-                Using sf = TextItem.Format(TextAlignment.Left, VerticalTextAlignment.Top, wrap)
-                    Return _measure.MeasureString(text, font, New SizeF(Math.Max(width, 0.01!), 1000.0!), sf).Height
+                Using sf = TextItem.Format(TextAlignment.Left, VerticalTextAlignment.Top, wrap), f = PageItem.PxFont(font, MeasureDpi)
+                    _measure.PageUnit = GraphicsUnit.Pixel
+                    Return _measure.MeasureString(text, f, New SizeF(Math.Max(width * MeasureDpi, 1.0!), 100000.0!), sf).Height / MeasureDpi
                 End Using
             End SyncLock
         End Function

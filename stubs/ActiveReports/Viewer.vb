@@ -102,9 +102,8 @@ Namespace GrapeCity.ActiveReports.Viewer.Win
                         e.Graphics.FillRectangle(Brushes.White, r)
                         Dim state = e.Graphics.Save()
                         e.Graphics.TranslateTransform(r.X, r.Y)
-                        e.Graphics.PageUnit = GraphicsUnit.Inch
-                        e.Graphics.ScaleTransform(_v._zoom, _v._zoom)
-                        p.Draw(e.Graphics, pages.Count)
+                        e.Graphics.SetClip(New Rectangle(0, 0, r.Width, r.Height))
+                        p.Draw(e.Graphics, Dpi, pages.Count)
                         e.Graphics.Restore(state)
                         e.Graphics.DrawRectangle(Pens.Black, r)
                     End If
