@@ -18,7 +18,7 @@ Namespace DevExpress.XtraGrid
 
         Public Const InvalidRowHandle As Integer = Integer.MinValue
 
-        Friend ReadOnly Grid As New DataGridView
+        Friend ReadOnly Grid As New GridDataView
         Friend ReadOnly FindBox As New TextBox With {.Dock = DockStyle.Top, .Visible = False}
         Private _mainView As BaseView
         Private _dataSource As Object
@@ -36,7 +36,7 @@ Namespace DevExpress.XtraGrid
             Grid.RowHeadersWidth = 20
             Controls.Add(Grid)
             Controls.Add(FindBox)
-            AddHandler Grid.KeyDown, Sub(s, e) RaiseEvent ProcessGridKey(Me, e)
+            AddHandler Grid.GridKey, Sub(s, e) RaiseEvent ProcessGridKey(Me, e)
         End Sub
 
         Public Event ProcessGridKey As KeyEventHandler
@@ -98,6 +98,28 @@ Namespace DevExpress.XtraGrid
             _initializing = False
             If _mainView IsNot Nothing Then _mainView.Populate()
         End Sub
+    End Class
+
+    ''' <summary>The DataGridView inside a GridControl: keys go to the control's ProcessGridKey first.</summary>
+    Friend Class GridDataView
+        Inherits DataGridView
+
+        Friend Event GridKey As KeyEventHandler
+
+        Protected Overrides Sub OnKeyDown(e As KeyEventArgs)
+            RaiseEvent GridKey(Me, e)
+            If Not e.Handled Then MyBase.OnKeyDown(e)
+        End Sub
+
+        Protected Overrides Function ProcessDialogKey(keyData As Keys) As Boolean
+            Dim code = keyData And Keys.KeyCode
+            If IsCurrentCellInEditMode AndAlso (code = Keys.Tab OrElse code = Keys.Enter) Then
+                Dim e As New KeyEventArgs(keyData)
+                RaiseEvent GridKey(Me, e)
+                If e.Handled Then Return True
+            End If
+            Return MyBase.ProcessDialogKey(keyData)
+        End Function
     End Class
 
     ''' <summary>Appearance that a grid gives to rows (or cells of one column) for which its rule holds.</summary>
