@@ -44,7 +44,7 @@ Namespace BrateNo.Common.POCO
             Get
                 ' Throws ArgumentNullException if FeeItems has been set to Nothing. An empty list
                 ' gives 0.
-                Return FeeItems.Count(Function(item) item.IsActive)
+                Return FeeItems.Where(Function(item) item.IsActive).Count()
             End Get
         End Property
 
@@ -52,7 +52,7 @@ Namespace BrateNo.Common.POCO
         Public Property FeeStructureId As Integer
         Public ReadOnly Property InactiveFeeItemCount As Integer
             Get
-                Return FeeItems.Count(Function(item) Not item.IsActive)
+                Return FeeItems.Where(Function(item) Not item.IsActive).Count()
             End Get
         End Property
 
