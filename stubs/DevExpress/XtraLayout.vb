@@ -194,18 +194,24 @@ Namespace DevExpress.XtraLayout
                         item.Label.Bounds = New Rectangle(bounds.X, bounds.Y, bounds.Width, textHeight)
                         bounds = New Rectangle(bounds.X, bounds.Y + textHeight, bounds.Width, Math.Max(0, bounds.Height - textHeight))
                     Else
-                        item.Label.Bounds = New Rectangle(bounds.X, bounds.Y, textWidth, Math.Min(bounds.Height, item.Control.Height))
+                        item.Label.Bounds = New Rectangle(bounds.X, bounds.Y, textWidth, Math.Min(bounds.Height, Math.Max(Font.Height + 6, If(IsSingleLine(item.Control), item.Control.PreferredSize.Height, 0))))
                         bounds = New Rectangle(bounds.X + textWidth, bounds.Y, Math.Max(0, bounds.Width - textWidth), bounds.Height)
                     End If
                 End If
                 If item.Control.Parent IsNot Me Then Controls.Add(item.Control)
-                If item.SizeConstraintsType <> SizeConstraintsType.Custom AndAlso Not (TypeOf item.Control Is Panel OrElse TypeOf item.Control Is UserControl OrElse item.Control.Controls.Count > 0 AndAlso Not TypeOf item.Control Is TextBoxBase) Then
+                If item.SizeConstraintsType <> SizeConstraintsType.Custom AndAlso IsSingleLine(item.Control) Then
                     bounds.Height = Math.Min(bounds.Height, item.Control.PreferredSize.Height)
                 End If
                 item.Control.Bounds = bounds
                 item.Control.Visible = True
             Next
         End Sub
+
+        ''' <summary>Editors of one line keep their own height; other controls fill their item.</summary>
+        Private Shared Function IsSingleLine(c As Control) As Boolean
+            If TypeOf c Is TextBoxBase Then Return Not DirectCast(c, TextBoxBase).Multiline
+            Return TypeOf c Is ComboBox OrElse TypeOf c Is ButtonBase OrElse TypeOf c Is DateTimePicker OrElse TypeOf c Is Label OrElse TypeOf c Is UpDownBase
+        End Function
 
         Public Sub BeginInit() Implements ISupportInitialize.BeginInit
             _initializing = True
