@@ -1,4 +1,4 @@
-Namespace BrateNo.Common.POCO
+Namespace AlbeTec.POCO
     ''' <summary>
     ''' Marked Serializable so it can go through .NET runtime serialization. New properties must be
     ''' serializable too.
@@ -44,7 +44,7 @@ Namespace BrateNo.Common.POCO
                 Dim result As String = String.Empty
 
                 If Me.MappedMelriBexField IsNot Nothing AndAlso Me.MappedMelriBexField.Field <> 0 Then
-                    result = BrateNo.Common.Core.EnumHelpers.GetEnumDescription(Me.MappedMelriBexField.Field)
+                    result = AlbeTec.Core.EnumHelpers.GetEnumDescription(Me.MappedMelriBexField.Field)
                 End If
 
                 Return result

@@ -6,6 +6,7 @@ Imports BrateNo.Common.Core
 Imports Amazon
 Imports Amazon.Runtime
 Imports Amazon.S3
+Imports IO = System.IO
 Imports Amazon.S3.Model
 Imports Amazon.S3.Transfer
 Imports Amazon.SimpleSystemsManagement
@@ -166,11 +167,11 @@ Public Module AWSHelper
         If invalidateCached OrElse Not _configCache.ContainsKey(parameterName) Then
             '' metadata and options for when you rate limit the repeated requests
             Dim ssmConfig As AmazonSimpleSystemsManagementConfig = New AmazonSimpleSystemsManagementConfig()
-            ' Each HTTP attempt times out after 5 s, and the SDK adds up to 3 retries in Legacy
+            ' Each HTTP attempt times out after 5 s, and the SDK adds up to 3 retries in Standard
             ' mode inside every GetParameter call.
             ssmConfig.Timeout = TimeSpan.FromSeconds(5)
             ssmConfig.ReadWriteTimeout = TimeSpan.FromSeconds(5)
-            ssmConfig.RetryMode = RequestRetryMode.Legacy
+            ssmConfig.RetryMode = RequestRetryMode.Standard
             ssmConfig.MaxErrorRetry = 3
             ssmConfig.RegionEndpoint = RegionEndpoint.USEast1
 
@@ -259,7 +260,7 @@ Public Module AWSHelper
             Dim ssmConfig As AmazonSimpleSystemsManagementConfig = New AmazonSimpleSystemsManagementConfig()
             ssmConfig.Timeout = TimeSpan.FromSeconds(5)
             ssmConfig.ReadWriteTimeout = TimeSpan.FromSeconds(5)
-            ssmConfig.RetryMode = RequestRetryMode.Legacy
+            ssmConfig.RetryMode = RequestRetryMode.Standard
             ssmConfig.MaxErrorRetry = 3
             ssmConfig.RegionEndpoint = RegionEndpoint.USEast1
 
@@ -305,7 +306,7 @@ Public Module AWSHelper
         Dim ssmConfig As AmazonSimpleSystemsManagementConfig = New AmazonSimpleSystemsManagementConfig()
         ssmConfig.Timeout = TimeSpan.FromSeconds(5)
         ssmConfig.ReadWriteTimeout = TimeSpan.FromSeconds(5)
-        ssmConfig.RetryMode = RequestRetryMode.Legacy
+        ssmConfig.RetryMode = RequestRetryMode.Standard
         ssmConfig.MaxErrorRetry = 3
         ssmConfig.RegionEndpoint = endpointRegion
 

@@ -2,7 +2,7 @@ Namespace BrateNo.Common.POCO
     <Serializable>
     Public Class MelriBexField
 
-        Public Property Field As Integer
+        Public Property Field As Enums.DataIntegrationWizardMelriBexFields
         ''' <summary>
         ''' Strings default to empty, not Nothing, until assigned.
         ''' </summary>
