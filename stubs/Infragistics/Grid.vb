@@ -199,6 +199,7 @@ Namespace Infragistics.Win.UltraWinGrid
             End Get
             Set(value As String)
                 _column.DefaultCellStyle.Format = value
+                If _column.DataGridView IsNot Nothing Then _column.DataGridView.InvalidateColumn(_column.Index)
             End Set
         End Property
         Public Property Header As String
@@ -239,7 +240,18 @@ Namespace Infragistics.Win.UltraWinGrid
         Public Property SummaryType As SummaryType
         Public Property SourceColumn As UltraGridColumn
         Public Property SummaryPosition As SummaryPosition
-        Public Property DisplayFormat As String = "{0}"
+        Friend Property Grid As UltraGrid
+
+        Private _displayFormat As String = "{0}"
+        Public Property DisplayFormat As String
+            Get
+                Return _displayFormat
+            End Get
+            Set(value As String)
+                _displayFormat = value
+                If Grid IsNot Nothing Then Grid.UpdateSummaries()
+            End Set
+        End Property
 
         ''' <summary>The summary worked out over the column's values.</summary>
         Friend Function Text(grid As UltraGrid) As String
@@ -273,6 +285,7 @@ Namespace Infragistics.Win.UltraWinGrid
         End Function
 
         Protected Overrides Sub InsertItem(index As Integer, item As SummarySettings)
+            item.Grid = _grid
             MyBase.InsertItem(index, item)
             _grid.UpdateSummaries()
         End Sub
@@ -405,7 +418,7 @@ Namespace Infragistics.Win.UltraWinGrid
     Public Class UltraGrid
         Inherits DataGridView
 
-        Private ReadOnly _summaryLine As New Label With {.Dock = DockStyle.Bottom, .Height = 20, .TextAlign = ContentAlignment.MiddleRight, .Visible = False}
+        Private ReadOnly _summaryLine As New Label With {.Height = 20, .TextAlign = ContentAlignment.MiddleRight, .Visible = False, .BackColor = SystemColors.Control}
 
         Public Sub New()
             DisplayLayout = New UltraGridLayout(Me)
@@ -497,7 +510,18 @@ Namespace Infragistics.Win.UltraWinGrid
             Dim a = DisplayLayout.Override.SummaryValueAppearance
             If a.BackColor <> Color.Empty Then _summaryLine.BackColor = a.BackColor
             _summaryLine.Font = New Font(Font, If(a.FontData.Bold = DefaultableBoolean.True, FontStyle.Bold, FontStyle.Regular))
+            PlaceSummaryLine()
             _summaryLine.Visible = True
+            _summaryLine.BringToFront()
+        End Sub
+
+        Private Sub PlaceSummaryLine()
+            _summaryLine.SetBounds(0, Math.Max(0, ClientSize.Height - _summaryLine.Height), ClientSize.Width, _summaryLine.Height)
+        End Sub
+
+        Protected Overrides Sub OnResize(e As EventArgs)
+            MyBase.OnResize(e)
+            PlaceSummaryLine()
         End Sub
     End Class
 

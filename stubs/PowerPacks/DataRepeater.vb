@@ -59,7 +59,8 @@ Namespace Microsoft.VisualBasic.PowerPacks
                 If _manager IsNot Nothing Then RemoveHandler _manager.ListChanged, AddressOf OnListChanged
                 _dataSource = value
                 _manager = Nothing
-                If value IsNot Nothing Then
+                ' Before the repeater is on a form there is no binding context yet; it binds when it gets one.
+                If value IsNot Nothing AndAlso BindingContext IsNot Nothing Then
                     _manager = DirectCast(BindingContext(value), CurrencyManager)
                     AddHandler _manager.ListChanged, AddressOf OnListChanged
                 End If
