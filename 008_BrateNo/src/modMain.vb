@@ -147,4 +147,34 @@ Public Module modMain
         Return text
     End Function
 
+    ''' <summary>Keeps the digits and decimal points of a value (a township "12N" gives "12").</summary>
+    Public Function StripChars(ByVal value As String) As String
+        Return New String(If(value, String.Empty).Where(Function(c) Char.IsDigit(c) OrElse c = "."c).ToArray())
+    End Function
+
+    ''' <summary>The first letters of the words of a name ("John Q Public" gives "JQP").</summary>
+    Public Function GetInitials(ByVal fullName As String) As String
+        Return String.Concat(If(fullName, String.Empty).Split({" "c}, StringSplitOptions.RemoveEmptyEntries).Select(Function(w) Char.ToUpper(w(0))))
+    End Function
+
+    ''' <summary>Tells the user that their rights don't allow what they tried.</summary>
+    Public Sub InsRightsMessage()
+        MessageBox.Show("You do not have the rights to perform this action.", "Insufficient Rights", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+    End Sub
+
+    ''' <summary>The database server's date and time.</summary>
+    Public Function GetServerDateAndTime() As Date
+        Using cmd As New OleDbCommand("SELECT GETDATE()", SharedConnection)
+            Return CDate(cmd.ExecuteScalar())
+        End Using
+    End Function
+
+    ''' <summary>
+    ''' Password boxes switch caps lock off while they have the focus and back when they lose it.
+    ''' Switching it needs the Windows keyboard API, which isn't to be had here, so the key stays as
+    ''' the user left it.
+    ''' </summary>
+    Public Sub SetCaps(ByVal entering As Boolean, ByRef originalCapsOn As Boolean?)
+    End Sub
+
 End Module

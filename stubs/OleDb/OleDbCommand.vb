@@ -1,6 +1,7 @@
 ' Stands in for System.Data.OleDb.OleDbCommand: runs the program's T-SQL on the SQLite connection
 ' behind its OleDbConnection, rewritten by the SQL Server stand-in (SqlServer.TSql.Rewrite); the
-' parameters fill the ? marks in order, as OLE DB does.
+' parameters fill the ? marks in order, as OLE DB does (named @p0 parameters, as LINQ to SQL
+' writes them, go by name).
 Imports System.ComponentModel
 Imports System.Data.Common
 Imports System.Data.SQLite
@@ -103,9 +104,12 @@ Namespace Global.System.Data.OleDb
             command.CommandText = SqlServer.TSql.Rewrite(CommandText)
             command.CommandTimeout = CommandTimeout
             If _transaction IsNot Nothing Then command.Transaction = _transaction.Inner
+            ' Text with ? marks takes its parameters in order; other text (LINQ to SQL's @p0) by name.
+            Dim byName As Boolean = Not CommandText.Contains("?")
             For Each p As OleDbParameter In _parameters
                 Dim value As Object = If(p.Value, DBNull.Value)
                 Dim parameter As New SQLiteParameter()
+                If byName Then parameter.ParameterName = p.ParameterName
                 ' Parameters named in the text (LINQ to SQL's @p0, @p1) are bound by name.
                 If Not String.IsNullOrEmpty(p.ParameterName) AndAlso p.ParameterName.StartsWith("@") AndAlso command.CommandText.Contains(p.ParameterName) Then parameter.ParameterName = p.ParameterName
                 If p.TypeSet Then parameter.DbType = p.DbType
