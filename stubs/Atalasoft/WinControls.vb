@@ -81,7 +81,7 @@ Namespace Atalasoft.Imaging.WinControls
         Private _scrollAtDrag As Point
 
         Public Sub New()
-            SetStyle(ControlStyles.ResizeRedraw Or ControlStyles.OptimizedDoubleBuffer, True)
+            SetStyle(ControlStyles.ResizeRedraw Or ControlStyles.OptimizedDoubleBuffer Or ControlStyles.Selectable, True)
         End Sub
 
         Public Shadows Property Image As AtalaImage
@@ -200,6 +200,7 @@ Namespace Atalasoft.Imaging.WinControls
         End Sub
 
         Protected Overrides Sub OnMouseDown(e As MouseEventArgs)
+            Focus()
             _dragFrom = e.Location
             _scrollAtDrag = _scroll
             If MouseTool = MouseToolType.Selection AndAlso Selection IsNot Nothing AndAlso Selection.Active Then
