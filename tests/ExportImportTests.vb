@@ -159,4 +159,68 @@ Public Class ExportImportTests
         Assert.Equal(2, again.dtDocsSkipped.Rows.Count)
     End Sub
 
+
+    ''' <summary>
+    ''' A title plant's pipe-delimited file (read through the ODBC text driver) indexes documents
+    ''' that are recorded but have no parties yet: dates, instrument, book and page, grantors and
+    ''' grantees, a lot range as one legal a lot, and the relation; a document that already has
+    ''' parties is skipped.
+    ''' </summary>
+    <Fact>
+    Public Sub TitleSearchImportIndexesRecordedDocumentsThatHaveNoParties()
+        Dim folder = _NewFolder()
+        Dim connectionString = TestDatabase.Create()
+        Using connection = SqlServer.SqliteFiles.OpenConnection(connectionString)
+            Using command = connection.CreateCommand()
+                command.CommandText =
+                    "INSERT INTO Instruments (InstrumentID, Name, Active, IsDocumentType) VALUES (1, 'Warranty Deed', 1, 1);" &
+                    "INSERT INTO Instruments (InstrumentID, Name, Active, IsDocumentType) VALUES (2, 'Mortgage', 1, 1);" &
+                    "INSERT INTO Subdivisions (SubdivisionID, SubdivisionName) VALUES (5, 'Original Townsite');" &
+                    "INSERT INTO Documents (DocID, DocNumber, DepartmentID) VALUES (201, '1998-000201', 1);" &
+                    "INSERT INTO Documents (DocID, DocNumber, DepartmentID) VALUES (202, '1998-000202', 1);" &
+                    "INSERT INTO Documents (DocID, DocNumber, DepartmentID) VALUES (203, '1998-000203', 1);" &
+                    "INSERT INTO DocInstruments (DocID, InstrumentID, IsPrimary) VALUES (201, 2, 1);" &
+                    "INSERT INTO DocInstruments (DocID, InstrumentID, IsPrimary) VALUES (202, 2, 1);" &
+                    "INSERT INTO DocInstruments (DocID, InstrumentID, IsPrimary) VALUES (203, 2, 1);" &
+                    "INSERT INTO Parties (DocID, PartyName, PartyType, SortOrder) VALUES (203, 'ALREADY INDEXED', 1, 1);"
+                command.ExecuteNonQuery()
+            End Using
+        End Using
+        Dim row = Function(docNumber As String, book As String, page As String, recDate As String, recTime As String, instrument As String,
+                           grantor As String, grantee As String, lot As String, block As String, addition As String, relatedNumber As String)
+                      Dim fields(81) As String
+                      fields(1) = docNumber : fields(3) = book : fields(4) = page : fields(5) = recDate : fields(6) = recTime
+                      fields(8) = instrument : fields(17) = grantor : fields(18) = grantee : fields(21) = lot : fields(22) = block
+                      fields(23) = addition : fields(39) = relatedNumber
+                      Return String.Join("|", fields.Select(Function(f) If(f, "")))
+                  End Function
+        File.WriteAllLines(Path.Combine(folder, "titles.txt"), {
+            row("1998-000201", "88", "12", "03071998", "1015", "Warranty Deed", "SMITH JOHN", "JONES MARY", "1-3", "4", "Original Townsite", ""),
+            row("1998-000201", "88", "12", "03071998", "1015", "Warranty Deed", "SMITH JANE", "JONES MARY", "", "", "", ""),
+            row("1998-000202", "88", "13", "03071998", "1020", "Mortgage", "JONES MARY", "FIRST BANK", "", "", "", "1998-000201"),
+            row("1998-000203", "88", "14", "03081998", "0900", "Mortgage", "BROWN AL", "FIRST BANK", "", "", "", "")})
+
+        Dim importer As New BrateNo.Import.Importer(connectionString, folder)
+        importer.TitleSearchImport(folder & Path.DirectorySeparatorChar, "titles.txt")
+
+        Assert.Equal({"1998-000201", "1998-000202"}, importer.dtImported.Rows.Cast(Of DataRow).Select(Function(r) CStr(r("DocNumber"))).ToArray())
+        Assert.Equal("1998-000203", CStr(importer.dtDocsSkipped.Rows(0)("DocNumber")))
+        Using connection = SqlServer.SqliteFiles.OpenConnection(connectionString)
+            Using command = connection.CreateCommand()
+                command.CommandText = "SELECT i.Name || '|' || di.Book || '-' || di.Page FROM DocInstruments di JOIN Instruments i ON i.InstrumentID = di.InstrumentID WHERE di.DocID = 201"
+                Assert.Equal("Warranty Deed|88-12", CStr(command.ExecuteScalar()))
+                command.CommandText = "SELECT CAST(RecordDateTime AS TEXT) FROM Documents WHERE DocID = 201"
+                Assert.Equal(#3/7/1998 10:15:00 AM#, CDate(command.ExecuteScalar()))
+                command.CommandText = "SELECT group_concat(PartyType || ':' || PartyName, ',') FROM (SELECT * FROM Parties WHERE DocID = 201 ORDER BY PartyType, SortOrder)"
+                Assert.Equal("1:SMITH JANE,1:SMITH JOHN,2:JONES MARY", String.Join(",", CStr(command.ExecuteScalar()).Split(","c).OrderBy(Function(p) p)))
+                command.CommandText = "SELECT group_concat(Lot, ',') FROM (SELECT Lot FROM Legals WHERE DocID = 201 AND SubdivisionID = 5 AND Block = '4' ORDER BY Lot)"
+                Assert.Equal("1,2,3", CStr(command.ExecuteScalar()))
+                command.CommandText = "SELECT RelatedDocID FROM RelatedDocs WHERE DocID = 202"
+                Assert.Equal(201L, CLng(command.ExecuteScalar()))
+                command.CommandText = "SELECT COUNT(*) FROM Parties WHERE DocID = 203"
+                Assert.Equal(1L, CLng(command.ExecuteScalar()))
+            End Using
+        End Using
+    End Sub
+
 End Class
