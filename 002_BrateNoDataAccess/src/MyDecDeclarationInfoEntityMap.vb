@@ -23,16 +23,16 @@ Public Class MyDecDeclarationInfoEntityMap
         Me.Property(Of Int32)(Function(e) e.DocumentId).HasColumnName("DocumentId").HasColumnType("int")
         ' DeclarationXML is stored in an xml column, so SQL Server rejects text that is not
         ' well-formed XML.
-        Me.Property(Of String)(Function(e) e.DeclarationXML).HasColumnName("DeclarationXML").IsRequired.IsUnicode(False).HasColumnType("xml")
-        Me.Property(Of String)(Function(e) e.ConfirmationNo).HasColumnName("ConfirmationNo").IsRequired.IsUnicode(False).HasColumnType("varchar").HasMaxLength(25)
-        Me.Property(Of String)(Function(e) e.StatusResponse).HasColumnName("StatusResponse").IsRequired.IsUnicode(False).HasColumnType("varchar").HasMaxLength(50)
-        Me.Property(Of String)(Function(e) e.DeclarationId).HasColumnName("DeclarationId").IsRequired.IsUnicode(False).HasColumnType("varchar").HasMaxLength(50)
+        Me.Property(Function(e) e.DeclarationXML).HasColumnName("DeclarationXML").IsRequired.IsUnicode(False).HasColumnType("xml")
+        Me.Property(Function(e) e.ConfirmationNo).HasColumnName("ConfirmationNo").IsRequired.IsUnicode(False).HasColumnType("varchar").HasMaxLength(25)
+        Me.Property(Function(e) e.StatusResponse).HasColumnName("StatusResponse").IsRequired.IsUnicode(False).HasColumnType("varchar").HasMaxLength(50)
+        Me.Property(Function(e) e.DeclarationId).HasColumnName("DeclarationId").IsRequired.IsUnicode(False).HasColumnType("varchar").HasMaxLength(50)
         ' MyDecStatuses is stored as its integer value, so renumbering enum members changes
         ' the meaning of existing rows.
         Me.Property(Of BrateNo.Common.Enums.MyDecStatuses)(Function(e) e.OrderStatus).HasColumnName("OrderStatus").IsRequired.HasColumnType("int")
         Me.Property(Of Boolean)(Function(x) x.IsPaperDec).HasColumnName("IsPaperDec").IsRequired.HasColumnType("bit")
         Me.Property(Of Boolean)(Function(x) x.WasSkipped).HasColumnName("WasSkipped").IsRequired.HasColumnType("bit")
-        Me.Property(Of String)(Function(e) e.PaperDecStampNumber).HasColumnName("PaperDecStampNumber").IsRequired.IsUnicode(False).HasColumnType("varchar").HasMaxLength(25)
+        Me.Property(Function(e) e.PaperDecStampNumber).HasColumnName("PaperDecStampNumber").IsRequired.IsUnicode(False).HasColumnType("varchar").HasMaxLength(25)
     End Sub
 
 #End Region

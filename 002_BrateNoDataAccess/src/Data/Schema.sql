@@ -42,20 +42,20 @@ CREATE TABLE [AssessorNumbers] (
     [Sort] int DEFAULT 0
 );
 CREATE TABLE [AssignToWorkflowBatchDocuments] (
-    [BatchDocumentId] int DEFAULT 0,
+    [BatchDocumentId] INTEGER PRIMARY KEY,
     [BatchId] int DEFAULT 0,
     [DocumentId] int DEFAULT 0,
     [WorkflowTaskAssignedFrom] int,
     [LastEventLogId] int DEFAULT 0
 );
 CREATE TABLE [AssignToWorkflowBatches] (
-    [BatchId] int DEFAULT 0,
-    [UserName] text COLLATE NOCASE,
+    [BatchId] INTEGER PRIMARY KEY,
+    [UserName] nvarchar(20) COLLATE NOCASE,
     [Timestamp] datetime DEFAULT CURRENT_TIMESTAMP,
-    [FromDocument] text COLLATE NOCASE,
-    [ToDocument] text COLLATE NOCASE,
+    [FromDocument] nvarchar(20) COLLATE NOCASE,
+    [ToDocument] nvarchar(20) COLLATE NOCASE,
     [Department] int,
-    [DepartmentName] text COLLATE NOCASE,
+    [DepartmentName] nvarchar(18) COLLATE NOCASE,
     [WorkflowTaskAssignedTo] int DEFAULT 0
 );
 CREATE TABLE [AuditRecords] (
@@ -72,8 +72,8 @@ CREATE TABLE [AuditRecords] (
     [UpdateDate] datetime DEFAULT CURRENT_TIMESTAMP
 );
 CREATE TABLE [AutoIndexEntryLocations] (
-    [EntryLocationId] int DEFAULT 0,
-    [FieldEntryId] int DEFAULT 0,
+    [EntryLocationID] INTEGER PRIMARY KEY,
+    [FieldEntryID] int DEFAULT 0,
     [FoundTop] int,
     [FoundLeft] int,
     [FoundRight] int,
@@ -81,27 +81,28 @@ CREATE TABLE [AutoIndexEntryLocations] (
     [FoundPage] int
 );
 CREATE TABLE [AutoIndexFieldEntries] (
-    [FieldEntryID] int DEFAULT 0,
+    [FieldEntryID] INTEGER PRIMARY KEY,
     [DocumentID] int DEFAULT 0,
-    [FieldName] text COLLATE NOCASE,
+    [FieldName] nvarchar(50) COLLATE NOCASE,
     [Confidence] int,
     [ItemID] int
 );
 CREATE TABLE [AutoIndexPrompts] (
-    [PromptID] int DEFAULT 0,
+    [PromptID] INTEGER PRIMARY KEY,
     [PromptTypeID] int DEFAULT 0,
-    [FieldKey] text COLLATE NOCASE,
-    [ValueFound] text COLLATE NOCASE,
+    [FieldKey] nvarchar(50) COLLATE NOCASE,
+    [ValueFound] nvarchar(250) COLLATE NOCASE,
     [FieldEntryID] int,
-    [DocumentID] int DEFAULT 0,
+    [DocID] int DEFAULT 0,
     [Handled] bit
 );
 CREATE TABLE [AutoIndexPromptTypes] (
     [PromptTypeID] int DEFAULT 0,
-    [Prompt] text COLLATE NOCASE,
-    [DialogForm] text COLLATE NOCASE,
-    [Title] text COLLATE NOCASE,
-    [AlertControl] text COLLATE NOCASE
+    [Prompt] nvarchar(255) COLLATE NOCASE,
+    [DialogForm] nvarchar(75) COLLATE NOCASE,
+    [Title] nvarchar(75) COLLATE NOCASE,
+    [AlertControl] nvarchar(75) COLLATE NOCASE,
+    PRIMARY KEY ([PromptTypeID])
 );
 CREATE TABLE [BirthAndDeath] (
     [BirthDeathID] INTEGER PRIMARY KEY,
@@ -794,7 +795,7 @@ CREATE TABLE [HistoricalIndexListings] (
     [Removed] bit DEFAULT 0,
     [LastModifiedDateTime] datetime
 );
-CREATE TABLE [HistoricalIndexRecordSyncQueueEntity] (
+CREATE TABLE [HistoricalIndexRecordSyncQueue] (
     [RecordSyncID] INTEGER PRIMARY KEY,
     [HistoricalIndexListingID] int DEFAULT 0,
     [HistoricalIndexImageID] int,

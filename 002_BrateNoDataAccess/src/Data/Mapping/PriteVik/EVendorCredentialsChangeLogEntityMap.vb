@@ -22,11 +22,11 @@ Namespace Data.Mapping.PriteVik
             Me.Property(Of Integer)(Function(x) x.CustomerId).HasColumnName("CustomerID").IsRequired().HasColumnType("int").HasDatabaseGeneratedOption(DatabaseGeneratedOption.None)
             ' The varchar lengths cap the stored text. For example, an encrypted password longer
             ' than 100 characters is rejected.
-            Me.Property(Of String)(Function(x) x.EncryptedPassword).HasColumnName("EncryptedPassword").IsRequired().IsUnicode(False).HasColumnType("varchar").HasMaxLength(100)
-            Me.Property(Of String)(Function(x) x.EVendorName).HasColumnName("EVendorName").IsRequired().IsUnicode(False).HasColumnType("varchar").HasMaxLength(50)
-            Me.Property(Of String)(Function(x) x.ChangedByUser).HasColumnName("ChangedByUser").IsRequired().IsUnicode(False).HasColumnType("varchar").HasMaxLength(20)
-            Me.Property(Of String)(Function(x) x.VendorCode).HasColumnName("EVendorCode").IsRequired().IsUnicode(False).HasColumnType("varchar").HasMaxLength(10)
-            Me.Property(Of String)(Function(x) x.VendorUsername).HasColumnName("EvendorUserName").IsRequired().IsUnicode(False).HasColumnType("varchar").HasMaxLength(100)
+            Me.Property(Function(x) x.EncryptedPassword).HasColumnName("EncryptedPassword").IsRequired().IsUnicode(False).HasColumnType("varchar").HasMaxLength(100)
+            Me.Property(Function(x) x.EVendorName).HasColumnName("EVendorName").IsRequired().IsUnicode(False).HasColumnType("varchar").HasMaxLength(50)
+            Me.Property(Function(x) x.ChangedByUser).HasColumnName("ChangedByUser").IsRequired().IsUnicode(False).HasColumnType("varchar").HasMaxLength(20)
+            Me.Property(Function(x) x.VendorCode).HasColumnName("EVendorCode").IsRequired().IsUnicode(False).HasColumnType("varchar").HasMaxLength(10)
+            Me.Property(Function(x) x.VendorUsername).HasColumnName("EvendorUserName").IsRequired().IsUnicode(False).HasColumnType("varchar").HasMaxLength(100)
             ' Computed means EF never writes DateStamp and reads it back after saving, so the
             ' database must supply the value.
             Me.Property(Of DateTime)(Function(x) x.DateStamp).HasColumnName("DateStamp").IsRequired().HasColumnType("datetime").HasDatabaseGeneratedOption(DatabaseGeneratedOption.Computed)

@@ -18,9 +18,9 @@ Namespace Data.Mapping.PriteVik
             Me.HasKey(Of Int32)(Function(x) x.GlobalApplicationValueId)
 
             Me.Property(Of Int32)(Function(x) x.GlobalApplicationValueId).HasColumnName("GlobalApplicationValueId").IsRequired().HasColumnType("int").HasDatabaseGeneratedOption(DatabaseGeneratedOption.Identity)
-            Me.Property(Of String)(Function(x) x.KeyName).HasColumnName("KeyName").IsUnicode(True).HasColumnType("varchar").HasMaxLength(50)
+            Me.Property(Function(x) x.KeyName).HasColumnName("KeyName").IsUnicode(True).HasColumnType("varchar").HasMaxLength(50)
             ' Value holds at most 5096 characters, and longer strings fail validation on save.
-            Me.Property(Of String)(Function(x) x.Value).HasColumnName("Value").IsUnicode(True).HasColumnType("varchar").HasMaxLength(5096)
+            Me.Property(Function(x) x.Value).HasColumnName("Value").IsUnicode(True).HasColumnType("varchar").HasMaxLength(5096)
         End Sub
 
 #End Region
