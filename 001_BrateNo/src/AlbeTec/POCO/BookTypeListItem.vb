@@ -64,6 +64,14 @@ Public Class BookTypeListItem
     ''' </summary>
     Public Property TypeName As String
 
+    Public Property AllowSpanMultipleBooks As Boolean
+
+    Public Property PadPage As Boolean
+
+    Public Property PagePaddingCharacter As String
+
+    Public Property PagePaddingLength As Integer?
+
     ''' <summary>
     ''' This property is meant to designate which BookTypes can use multiple
     ''' 'Books'. For example, if a user is booking Deed, there may be multiple

@@ -16,5 +16,9 @@ Namespace BrateNo.Common.POCO
         Property MaxPagesReached As Boolean
         Property MaxPagesExceeded As Boolean
         Property MaxPagesPerBook As Integer
+        Property AllowSpanMultipleBooks As Boolean
+        Property PadPage As Boolean
+        Property PagePaddingCharacter As String
+        Property PagePaddingLength As Integer?
     End Class
 End Namespace
