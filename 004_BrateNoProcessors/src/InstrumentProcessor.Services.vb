@@ -1,3 +1,4 @@
+Imports BrateNo.Common.Enums
 Imports BrateNo.Common.Entities
 Imports BrateNo.Common.Core.Attributes
 Imports BrateNo.Common.POCO

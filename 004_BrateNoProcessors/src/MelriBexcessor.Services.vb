@@ -1,6 +1,8 @@
 Imports BrateNo.Common.Criteria
 Imports BrateNo.Common.Entities
 Imports BrateNo.Common.POCO.Results
+Imports BrateNo.Common.Enums
+Imports BrateNo.Common.POCO
 Imports BrateNo.DataAccess.Data
 
 ''' <summary>

@@ -1,3 +1,4 @@
+Imports BrateNo.Common.Core.Attributes
 Imports BrateNo.Common.Entities
 Imports BrateNo.Common.Criteria
 Imports BrateNo.Common.Enums
