@@ -64,8 +64,6 @@ Public Class BookTypeListItem
     ''' </summary>
     Public Property TypeName As String
 
-    Public Property AllowSpanMultipleBooks As Boolean
-
     Public Property PadPage As Boolean
 
     Public Property PagePaddingCharacter As String
