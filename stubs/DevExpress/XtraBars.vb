@@ -165,6 +165,9 @@ Namespace DevExpress.XtraBars
             End Set
         End Property
 
+        ''' <summary>True when a menu strip item carries this item's shortcut.</summary>
+        Friend Property HasMenuShortcut As Boolean
+
         Friend ReadOnly Property IsShown As Boolean
             Get
                 Return _visibility = BarItemVisibility.Always OrElse _visibility = BarItemVisibility.OnlyInRuntime
@@ -208,6 +211,7 @@ Namespace DevExpress.XtraBars
             If inMenu AndAlso ItemShortcut IsNot Nothing AndAlso TypeOf s Is ToolStripMenuItem Then
                 Try
                     DirectCast(s, ToolStripMenuItem).ShortcutKeys = ItemShortcut.Key
+                    HasMenuShortcut = True
                 Catch ex As ComponentModel.InvalidEnumArgumentException
                 End Try
             End If
@@ -223,6 +227,7 @@ Namespace DevExpress.XtraBars
 
         Friend Sub ForgetStripItems()
             _stripItems.Clear()
+            HasMenuShortcut = False
         End Sub
     End Class
 
@@ -431,10 +436,12 @@ Namespace DevExpress.XtraBars
                 Return _form
             End Get
             Set(value As Control)
-                If _form IsNot Nothing Then RemoveHandler _form.KeyDown, AddressOf OnFormKeyDown
                 _form = value
-                If TypeOf value Is Form Then DirectCast(value, Form).KeyPreview = True
-                If value IsNot Nothing Then AddHandler value.KeyDown, AddressOf OnFormKeyDown
+                If value IsNot Nothing AndAlso _shortcutFilter Is Nothing Then
+                    _shortcutFilter = New ShortcutFilter(Me)
+                    Application.AddMessageFilter(_shortcutFilter)
+                    AddHandler value.Disposed, Sub(s, e) Application.RemoveMessageFilter(_shortcutFilter)
+                End If
             End Set
         End Property
 
@@ -443,15 +450,32 @@ Namespace DevExpress.XtraBars
         End Sub
 
         ''' <summary>Item shortcuts work from anywhere on the form.</summary>
-        Private Sub OnFormKeyDown(sender As Object, e As KeyEventArgs)
+        Private Function ProcessShortcut(keyData As Keys) As Boolean
+            If _form Is Nothing OrElse Not _form.ContainsFocus Then Return False
             For Each item In Items
-                If item.ItemShortcut IsNot Nothing AndAlso item.ItemShortcut.Key = e.KeyData AndAlso item.Enabled AndAlso item.IsShown Then
+                If item.ItemShortcut IsNot Nothing AndAlso item.ItemShortcut.Key = keyData AndAlso Not item.HasMenuShortcut AndAlso item.Enabled AndAlso item.IsShown Then
                     item.PerformClick()
-                    e.Handled = True
-                    Return
+                    Return True
                 End If
             Next
-        End Sub
+            Return False
+        End Function
+
+        Private _shortcutFilter As ShortcutFilter
+
+        ''' <summary>Sees key presses before the focused control, for the shortcuts of items that no menu carries.</summary>
+        Private Class ShortcutFilter
+            Implements IMessageFilter
+            Private ReadOnly _manager As BarManager
+            Public Sub New(manager As BarManager)
+                _manager = manager
+            End Sub
+            Public Function PreFilterMessage(ByRef m As Message) As Boolean Implements IMessageFilter.PreFilterMessage
+                Const WM_KEYDOWN = &H100, WM_SYSKEYDOWN = &H104
+                If m.Msg <> WM_KEYDOWN AndAlso m.Msg <> WM_SYSKEYDOWN Then Return False
+                Return _manager.ProcessShortcut(CType(m.WParam.ToInt64() And &HFFFF, Keys) Or Control.ModifierKeys)
+            End Function
+        End Class
 
         Friend Shared Sub AddLinks(target As ToolStripItemCollection, links As LinksInfo, inMenu As Boolean)
             For Each link In links
