@@ -1227,7 +1227,7 @@ Namespace DevExpress.XtraGrid.Views.Grid
         Protected Overrides Sub OnGridMouseUp(sender As Object, e As MouseEventArgs)
             RaiseMouseUp(e)
             If e.Button <> MouseButtons.Right Then Return
-            Dim hit = CalcHitInfo(e.Location)
+            Dim hit = CalcHitInfo(GridControl.PointToClient(Grid.PointToScreen(e.Location)))
             Dim menu As New GridViewMenu(Me)
             Dim type = GridMenuType.User
             If hit.InColumn AndAlso hit.Column IsNot Nothing AndAlso OptionsMenu.EnableColumnMenu Then
