@@ -110,6 +110,15 @@ Namespace DevExpress.XtraEditors
             ApplyProperties()
         End Sub
 
+        ''' <summary>A numeric mask lets only digits, the decimal separator and the sign be typed.</summary>
+        Protected Overrides Sub OnKeyPress(e As KeyPressEventArgs)
+            If _properties.Mask.MaskType = Mask.MaskType.Numeric AndAlso Not Char.IsControl(e.KeyChar) AndAlso Not Char.IsDigit(e.KeyChar) AndAlso
+               Globalization.NumberFormatInfo.CurrentInfo.NumberDecimalSeparator.IndexOf(e.KeyChar) < 0 AndAlso e.KeyChar <> "-"c Then
+                e.Handled = True
+            End If
+            MyBase.OnKeyPress(e)
+        End Sub
+
         ''' <summary>Puts the settings of Properties on the text box.</summary>
         Friend Overridable Sub ApplyProperties()
             If _properties.MaxLength > 0 Then MaxLength = _properties.MaxLength
