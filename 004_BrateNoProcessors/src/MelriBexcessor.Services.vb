@@ -304,6 +304,174 @@ Partial Public Class MelriBexcessor
     End Function
 
     ''' <summary>
+    ''' The customer the document is returned to, found by the selection name on the document;
+    ''' without one, the return-to name and address typed on the document.
+    ''' </summary>
+    Public Function GetReturnToCustomerByDocumentId(documentID As Integer) As CustomerInfo
+        Using context = _NewDataContext()
+            Dim document = context.DocumentEntities.Where(Function(d) d.DocumentId = documentID).ToList.FirstOrDefault
+            If document Is Nothing Then Return New CustomerInfo
+            Dim selectionName As String = document.ReturnToSelectionName
+            Dim customer = If(String.IsNullOrWhiteSpace(selectionName), Nothing,
+                              context.CustomerEntities.Where(Function(c) c.SelectionName = selectionName).ToList.FirstOrDefault)
+            If customer Is Nothing Then
+                Return New CustomerInfo With {.CustomerName = document.ReturnTo, .Address1 = document.ReturnAddressLine1, .Address2 = document.ReturnAddressLine2,
+                                              .City = document.ReturnCity, .State = document.ReturnState, .Zip = document.ReturnZip, .SelectionName = selectionName}
+            End If
+            Return New CustomerInfo With {.CustomerID = customer.CustomerId.ToString, .CustomerName = customer.Name, .Address1 = customer.AddressLine1,
+                                          .Address2 = customer.AddressLine2, .City = customer.City, .State = customer.State, .Zip = customer.Zip,
+                                          .Email = customer.EMail, .DefaultEmail = customer.EmailReceipts, .SelectionName = customer.SelectionName,
+                                          .Phone = customer.Phone}
+        End Using
+    End Function
+
+    ''' <summary>
+    ''' The values a document label prints: the document, its primary instrument, book type and
+    ''' department, the receipt it was recorded on, its first collateral and its MyDec declaration.
+    ''' </summary>
+    Public Function GetLabelFieldsForDocument(documentId As Integer) As LabelFieldsDTO
+        Using context = _NewDataContext()
+            Dim document = context.DocumentEntities.Where(Function(d) d.DocumentId = documentId).ToList.FirstOrDefault
+            If document Is Nothing Then Return Nothing
+            Dim fields As New LabelFieldsDTO With {.DocNumber = document.DocumentNumber, .RecordDateTime = document.DateRecorded, .Pages = document.Pages,
+                                                   .FileNumber = document.FileNumber, .ReturnTo = document.ReturnTo, .ReturnAdd1 = document.ReturnAddressLine1,
+                                                   .ReturnAdd2 = document.ReturnAddressLine2, .ReturnCity = document.ReturnCity, .ReturnState = document.ReturnState,
+                                                   .ReturnZip = document.ReturnZip, .Consideration = document.Consideration, .MortgageAmount = document.MortgageAmount,
+                                                   .Notes = document.Notes}
+            Dim instrument = (From di In context.DocumentInstrumentEntities
+                              Join i In context.InstrumentEntities On di.InstrumentId Equals i.InstrumentId
+                              Where di.DocumentId = documentId AndAlso di.IsPrimary
+                              Select di.Book, di.Page, di.VolCert, i.Name, i.Code, i.BookTypeId).ToList.FirstOrDefault
+            If instrument IsNot Nothing Then
+                fields.Book = instrument.Book
+                fields.Page = instrument.Page
+                fields.VolCert = instrument.VolCert
+                fields.InstName = instrument.Name
+                fields.InstCode = instrument.Code
+                fields.BookTypeId = instrument.BookTypeId
+                Dim bookTypeId = instrument.BookTypeId
+                fields.BookType = context.BookTypeEntities.Where(Function(b) b.BookTypeId = bookTypeId).Select(Function(b) b.TypeName).ToList.FirstOrDefault
+            End If
+            Dim department = context.DepartmentEntities.Where(Function(d) d.DepartmentId = document.DepartmentId).ToList.FirstOrDefault
+            If department IsNot Nothing Then
+                fields.DeptName = department.DepartmentName
+                fields.DeptCode = department.DepartmentCode
+            End If
+            Dim receipt = context.ReceiptEntities.Where(Function(r) r.ReceiptId = document.ReceiptId).ToList.FirstOrDefault
+            If receipt IsNot Nothing Then
+                fields.ReceiptNumber = receipt.ReceiptNumber
+                fields.CustomerName = receipt.CustomerName
+                fields.CustomerAdd1 = receipt.CustomerAddressLine1
+                fields.CustomerAdd2 = receipt.CustomerAddressLine2
+                fields.CustomerCity = receipt.CustomerCity
+                fields.CustomerState = receipt.CustomerState
+                fields.CustomerZip = receipt.CustomerZip
+                fields.ReceiptReturnName = receipt.ReturnName
+                fields.ReceiptReturnAdd1 = receipt.ReturnAddressLine1
+                fields.ReceiptReturnAdd2 = receipt.ReturnAddressLine2
+                fields.ReceiptReturnCity = receipt.ReturnCity
+                fields.ReceiptReturnState = receipt.ReturnState
+                fields.ReceiptReturnZip = receipt.ReturnZip
+            End If
+            Dim collateral = context.CollateralEntities.Where(Function(c) c.DocumentId = documentId).ToList.FirstOrDefault
+            If collateral IsNot Nothing Then
+                fields.Year = collateral.Year
+                fields.Make = collateral.Make
+                fields.VIN = collateral.VIN
+            End If
+            Dim declaration = context.MyDecDeclarationInfoEntities.Where(Function(m) m.DocumentId = documentId).ToList.FirstOrDefault
+            If declaration IsNot Nothing Then
+                fields.MyDecDeclarationId = declaration.DeclarationId
+                fields.PaperDecStampNumber = declaration.PaperDecStampNumber
+            End If
+            Return fields
+        End Using
+    End Function
+
+    ''' <summary>
+    ''' The document, its related documents and extended fields for the search side bar. A
+    ''' document of a protected instrument shows no notes or extended fields to a user who may
+    ''' not see protected information.
+    ''' </summary>
+    Public Function GetDocumentSearchSideBarInformation(documentId As Integer, canViewProtectedFields As Boolean) As DocumentSearchSideBarInformation
+        Dim information As New DocumentSearchSideBarInformation
+        Dim isProtected As Boolean
+        Using context = _NewDataContext()
+            information.DocDetails = (From d In context.DocumentEntities
+                                      Join di In context.DocumentInstrumentEntities On d.DocumentId Equals di.DocumentId
+                                      Join i In context.InstrumentEntities On di.InstrumentId Equals i.InstrumentId
+                                      Where d.DocumentId = documentId AndAlso di.IsPrimary
+                                      Select New DocumentSearchSidebarDocumentDetails With {.DocumentId = d.DocumentId, .DocumentNumber = d.DocumentNumber,
+                                                                                            .DepartmentId = d.DepartmentId, .InstrumentName = i.Name,
+                                                                                            .RecordDate = d.DateRecorded, .Book = di.Book, .Page = di.Page,
+                                                                                            .Notes = d.Notes}).ToList.FirstOrDefault
+            isProtected = (From di In context.DocumentInstrumentEntities
+                           Join i In context.InstrumentEntities On di.InstrumentId Equals i.InstrumentId
+                           Where di.DocumentId = documentId AndAlso i.IsProtected).Any
+        End Using
+        information.RelatedDocs = _relatedDocumentDal.Value.GetRelatedDetailsForDocument(documentId)
+        If isProtected AndAlso Not canViewProtectedFields Then
+            If information.DocDetails IsNot Nothing Then information.DocDetails.Notes = String.Empty
+        Else
+            information.ExtendedFields = _documentDal.Value.GetExtendedFieldsDateForDocument(documentId)
+        End If
+        Return information
+    End Function
+
+    ''' <summary>
+    ''' One row per legal of each document (one row when it has none) with the county number,
+    ''' instrument, grantors, grantees, customer, return-to and first parcel number.
+    ''' </summary>
+    Public Function GetHomelandSecurityDocuments(documentIds As List(Of Integer)) As List(Of HomelandSecurityExportResult)
+        Dim results As New List(Of HomelandSecurityExportResult)
+        Dim countyNumber As String = _optionsDal.Value.GetOptionValue(New OptionCriteria("county_number"))
+        Using context = _NewDataContext()
+            For Each documentId As Integer In documentIds
+                Dim id = documentId
+                Dim document = context.DocumentEntities.Where(Function(d) d.DocumentId = id).ToList.FirstOrDefault
+                If document Is Nothing Then Continue For
+                Dim instrumentName = (From di In context.DocumentInstrumentEntities
+                                      Join i In context.InstrumentEntities On di.InstrumentId Equals i.InstrumentId
+                                      Where di.DocumentId = id AndAlso di.IsPrimary Select i.Name).ToList.FirstOrDefault
+                Dim parties = context.PartyEntities.Where(Function(p) p.DocumentId = id).OrderBy(Function(p) p.SortOrder).ToList
+                Dim customer = context.ReceiptEntities.Where(Function(r) r.ReceiptId = document.ReceiptId).Select(Function(r) r.CustomerName).ToList.FirstOrDefault
+                Dim parcel = context.AssessorNumberEntities.Where(Function(a) a.DocumentId = id).OrderBy(Function(a) a.Sort).Select(Function(a) a.AssessorNumber1).ToList.FirstOrDefault
+                Dim legals = (From l In context.LegalEntities
+                              Where l.DocumentId = id
+                              Order By l.SortOrder
+                              Select l, CityName = l.CityEntity.CityName, SubdivisionName = l.SubdivisionEntity.Name).ToList
+                Dim newRow = Function() New HomelandSecurityExportResult With {
+                    .DocumentId = id, .CountyNumber = countyNumber, .DocumentNumber = document.DocumentNumber,
+                    .RecordDate = document.DateRecorded, .InstrumentType = instrumentName,
+                    .Grantor = String.Join(", ", parties.Where(Function(p) p.PartyType = 1).Select(Function(p) p.PartyName)),
+                    .Grantee = String.Join(", ", parties.Where(Function(p) p.PartyType = 2).Select(Function(p) p.PartyName)),
+                    .Customer = customer, .ReturnTo = document.ReturnTo, .ParcelNumber = parcel,
+                    .MortgageAmount = document.MortgageAmount.ToString, .Consideration = document.Consideration.ToString}
+                If legals.Count = 0 Then
+                    results.Add(newRow())
+                End If
+                For Each legal In legals
+                    Dim row = newRow()
+                    row.City = legal.CityName
+                    row.Subdivision = legal.SubdivisionName
+                    row.Lot = legal.l.Lot
+                    row.Block = legal.l.Block
+                    row.Section = legal.l.Section
+                    row.Township = legal.l.Township
+                    row.Range = legal.l.Range
+                    row.LegalDescription = legal.l.Legal
+                    row.CustomLegal1 = legal.l.Custom1
+                    row.CustomLegal2 = legal.l.Custom2
+                    row.CustomLegal3 = legal.l.Custom3
+                    row.LegalSort = If(legal.l.SortOrder, 0)
+                    results.Add(row)
+                Next
+            Next
+        End Using
+        Return results
+    End Function
+
+    ''' <summary>
     ''' A context on this processor's database; a blank connection string means the default one, as
     ''' the DAL loaders do.
     ''' </summary>
