@@ -31,7 +31,7 @@ Namespace Global.IxroliaAtalasoft
                     Next
                 End Using
                 Using tiffStream As New IO.FileStream(outputFilePath, IO.FileMode.Create, IO.FileAccess.Write)
-                    Dim encoder As New TiffEncoder(TiffCompression.Lzw)
+                    Dim encoder As New TiffEncoder(TiffCompression.Deflate)
                     encoder.Save(tiffStream, pages, Nothing)
                 End Using
             End Using
@@ -69,11 +69,13 @@ Namespace Global.IxroliaAtalasoft
             Using tiffStream As IO.FileStream = imageFile.OpenRead()
                 directories.Read(tiffStream)
             End Using
+            ' In the TIFF Compression tag, 4 is CCITT Group 4.
+            Const tiffTagGroup4 As Integer = 4
             Dim isG4 As Boolean = directories.Images.Count > 0 AndAlso directories.Images.All(
                 Function(page)
                     Dim compression = page.Tags.LookupTag(Atalasoft.Imaging.Metadata.TiffTagID.Compression)
                     Dim bits = page.Tags.LookupTag(Atalasoft.Imaging.Metadata.TiffTagID.BitsPerSample)
-                    Return compression IsNot Nothing AndAlso CInt(compression.Data) = TiffCompression.Group4FaxEncoding AndAlso
+                    Return compression IsNot Nothing AndAlso CInt(compression.Data) = tiffTagGroup4 AndAlso
                         (bits Is Nothing OrElse CInt(bits.Data) = 1)
                 End Function)
             If Not isG4 Then ConvertTifToG4(imageFile.FullName)

@@ -41,23 +41,23 @@ Namespace Atalasoft.Annotate
         End Sub
     End Class
 
+    ' The values of these enums are those of the program's own copies (ImagingBypass).
     Public Enum AnnotationDataFormat
-        Xmp
-        Xml
-        Wang
+        Xmp = 0
+        Wang = 1
+        Xml = 2
     End Enum
 
     Public Enum AnnotateInteractMode
-        None
-        View
-        Author
+        None = 0
+        View = 1
+        Author = 3
     End Enum
 
     Public Enum DocumentRotation
-        None = 0
-        Rotate90 = 90
-        Rotate180 = 180
-        Rotate270 = 270
+        Rotate90 = 0
+        Rotate180 = 1
+        Rotate270 = 2
     End Enum
 
     Public Enum AnnotationConfinementMode
@@ -358,7 +358,7 @@ Namespace Atalasoft.Annotate.UI
 
         ''' <summary>Turns the page and every item with it, clockwise.</summary>
         Public Sub RotateDocument(rotation As DocumentRotation)
-            If Image Is Nothing OrElse rotation = DocumentRotation.None Then Return
+            If Image Is Nothing Then Return
             Dim w = Image.Width, h = Image.Height
             Image.Bitmap.RotateFlip(If(rotation = DocumentRotation.Rotate90, RotateFlipType.Rotate90FlipNone, If(rotation = DocumentRotation.Rotate180, RotateFlipType.Rotate180FlipNone, RotateFlipType.Rotate270FlipNone)))
             For Each l In Annotations.Layers

@@ -28,8 +28,9 @@ Namespace Atalasoft.Imaging
     End Enum
 
     Public Enum ResolutionUnit
-        DotsPerInch
-        DotsPerCentimeter
+        Undefined = 0
+        DotsPerInch = 1
+        DotsPerCentimeter = 2
     End Enum
 
     Public Structure Dpi

@@ -6,16 +6,11 @@ Imports Atalasoft.Imaging.Metadata
 
 Namespace Atalasoft.Imaging.Codec
 
-    ''' <summary>TIFF compression; the values are the TIFF Compression tag's.</summary>
+    ''' <summary>TIFF compression (Group 4 is 2, as the program's own copy of this enum has it).</summary>
     Public Enum TiffCompression
-        [Default] = 0
-        NoCompression = 1
-        Modified = 2
-        Group3FaxEncoding = 3
-        Group4FaxEncoding = 4
-        Lzw = 5
-        JpegCompression = 7
-        Deflate = 8
+        Modified = 1
+        Group4FaxEncoding = 2
+        Deflate = 3
     End Enum
 
     Public MustInherit Class ImageEncoder
@@ -29,10 +24,6 @@ Namespace Atalasoft.Imaging.Codec
 
     Public Class TiffEncoder
         Inherits ImageEncoder
-
-        Public Sub New()
-            Me.New(TiffCompression.Default)
-        End Sub
 
         Public Sub New(compression As TiffCompression)
             Me.Compression = compression
@@ -64,7 +55,7 @@ Namespace Atalasoft.Imaging.Codec
         End Sub
 
         Private Function IsFax() As Boolean
-            Return Compression = TiffCompression.Group4FaxEncoding OrElse Compression = TiffCompression.Group3FaxEncoding OrElse Compression = TiffCompression.Modified
+            Return Compression = TiffCompression.Group4FaxEncoding OrElse Compression = TiffCompression.Modified
         End Function
     End Class
 

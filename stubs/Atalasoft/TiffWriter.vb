@@ -1,7 +1,7 @@
 ' Part of the Atalasoft stand-in: the TIFF writer behind TiffEncoder (the framework's TIFF encoder here writes
 ' neither 1-bit nor multi-page files). Pages are written as one strip each: bitonal pages with CCITT Group 4
-' (T.6) or Modified Huffman (T.4 one-dimensional) coding, ink as 1 (WhiteIsZero); other pages as 8-bit RGB.
-' Deflate is written where LZW, JPEG or Deflate is asked for.
+' (T.6) or Modified Huffman (T.4 one-dimensional) coding, ink as 1 (WhiteIsZero), or Deflate when that is asked
+' for; other pages as 8-bit RGB with Deflate.
 Imports System.IO.Compression
 
 Namespace Atalasoft.Imaging.Codec
@@ -19,12 +19,10 @@ Namespace Atalasoft.Imaging.Codec
                 If bitonal Then
                     Dim ink = InkRows(page)
                     Select Case compression
-                        Case TiffCompression.Group4FaxEncoding, TiffCompression.Group3FaxEncoding, TiffCompression.Default
+                        Case TiffCompression.Group4FaxEncoding
                             code = 4 : data = Fax.EncodeG4(ink, w)
                         Case TiffCompression.Modified
                             code = 2 : data = Fax.EncodeMH(ink, w)
-                        Case TiffCompression.NoCompression
-                            code = 1 : data = Pack(ink, w)
                         Case Else
                             code = 8 : data = Zlib(Pack(ink, w))
                     End Select
@@ -34,7 +32,7 @@ Namespace Atalasoft.Imaging.Codec
                     For i = 0 To px.Length - 1
                         rgb(i * 3) = CByte((px(i) >> 16) And 255) : rgb(i * 3 + 1) = CByte((px(i) >> 8) And 255) : rgb(i * 3 + 2) = CByte(px(i) And 255)
                     Next
-                    If compression = TiffCompression.NoCompression Then code = 1 : data = rgb Else code = 8 : data = Zlib(rgb)
+                    code = 8 : data = Zlib(rgb)
                 End If
                 Dim dataAt = Align(out)
                 out.AddRange(data)

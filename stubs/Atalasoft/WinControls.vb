@@ -7,27 +7,25 @@ Imports System.Drawing.Printing
 
 Namespace Atalasoft.Imaging.WinControls
 
+    ' The values of these enums are those of the program's own copies (ImagingBypass), which its casts from numbers rely on.
     Public Enum AutoZoomMode
         None = 0
         BestFit = 1
         BestFitShrinkOnly = 2
         FitToWidth = 3
-        FitToHeight = 4
     End Enum
 
     Public Enum MouseToolType
         None = 0
-        Pan = 1
-        Selection = 2
-        ZoomIn = 3
-        ZoomOut = 4
+        Selection = 1
+        Pan = 2
     End Enum
 
     Public Enum AntialiasDisplayMode
-        None
-        ReductionOnly
-        ScaleToGray
-        Full
+        None = 0
+        ScaleToGray = 1
+        ReductionOnly = 2
+        Full = 3
     End Enum
 
     Public Enum ThumbnailSelectionMode
@@ -37,16 +35,12 @@ Namespace Atalasoft.Imaging.WinControls
 
     Public Enum ThumbViewAttribute
         None = 0
-        FileName = 1
-        FileSize = 2
-        ModifiedDate = 3
-        Caption = 4
+        DisplayName = 4
     End Enum
 
     Public Enum PrintScaleMode
-        None
-        Fit
-        Stretch
+        None = 0
+        Fit = 1
     End Enum
 
     Public Structure Margin
@@ -149,7 +143,6 @@ Namespace Atalasoft.Imaging.WinControls
                 Case AutoZoomMode.BestFit : Return Math.Min(cw / _image.Width, ch / _image.Height)
                 Case AutoZoomMode.BestFitShrinkOnly : Return Math.Min(1.0, Math.Min(cw / _image.Width, ch / _image.Height))
                 Case AutoZoomMode.FitToWidth : Return cw / _image.Width
-                Case AutoZoomMode.FitToHeight : Return ch / _image.Height
                 Case Else : Return _zoom
             End Select
         End Function
@@ -624,9 +617,7 @@ Namespace Atalasoft.Imaging.WinControls
             Dim area = e.MarginBounds
             ' Hundredths of an inch, from the image's resolution.
             Dim w = img.Width / Math.Max(1, img.Resolution.X) * 100, h = img.Height / Math.Max(1, img.Resolution.Y) * 100
-            If ScaleMode = PrintScaleMode.Stretch Then
-                w = area.Width : h = area.Height
-            ElseIf ScaleMode = PrintScaleMode.Fit Then
+            If ScaleMode = PrintScaleMode.Fit Then
                 Dim s = Math.Min(area.Width / w, area.Height / h)
                 w *= s : h *= s
             End If
