@@ -312,6 +312,7 @@ Namespace BrateNo.Common.Enums
         UsesOnlyDal
         VBFunctionWrapper
         VBMethodWrapper
+        UsedForConstant
         VGT7Baseline
         WarrantedAnalysis
         WebServiceCall
