@@ -19,11 +19,11 @@ Public Class ServerDataDC
 	Private Shared mappingSource As System.Data.Linq.Mapping.MappingSource = New AttributeMappingSource()
 	
 	Public Sub New()
-		MyBase.New(My.Settings.PrimaryConnectionString, mappingSource)
+		MyBase.New(New System.Data.OleDb.OleDbConnection(My.Settings.PrimaryConnectionString), mappingSource)
 	End Sub
 	
 	Public Sub New(ByVal connection As String)
-		MyBase.New(connection, mappingSource)
+		MyBase.New(New System.Data.OleDb.OleDbConnection(connection), mappingSource)
 	End Sub
 	
 	Public Sub New(ByVal connection As System.Data.IDbConnection)
