@@ -37,9 +37,20 @@ Namespace DevExpress.XtraTab
                 Return TryCast(SelectedTab, XtraTabPage)
             End Get
             Set(value As XtraTabPage)
-                If value IsNot Nothing AndAlso TabPages.Contains(value) Then SelectedTab = value
+                If value IsNot Nothing AndAlso TabPages.Contains(value) Then SelectedTab = value Else _pending = value
             End Set
         End Property
+
+        Private _pending As XtraTabPage
+
+        ' The designers choose the page before they add the pages.
+        Protected Overrides Sub OnControlAdded(e As ControlEventArgs)
+            MyBase.OnControlAdded(e)
+            If e.Control Is _pending Then
+                _pending = Nothing
+                SelectedTab = DirectCast(e.Control, TabPage)
+            End If
+        End Sub
 
         Public Property SelectedTabPageIndex As Integer
             Get
