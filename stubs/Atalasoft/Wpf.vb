@@ -7,7 +7,7 @@ Namespace Atalasoft.Annotate.Wpf
         Inherits System.Windows.FrameworkElement
 
         Public Property Location As System.Windows.Point
-        Public Shadows Property Size As System.Windows.Size
+        Public Property Size As System.Windows.Size
         Public Property Rotation As Double
         Public Property CanResize As Boolean = True
         Public Property UserName As String

@@ -13,7 +13,7 @@ Namespace Infragistics.Win.UltraWinEditors
             End Get
             Set(value As UIElementBorderStyle)
                 _border = value
-                MyBase.BorderStyle = If(value = UIElementBorderStyle.None, Windows.Forms.BorderStyle.None, If(value = UIElementBorderStyle.Inset OrElse value = UIElementBorderStyle.InsetSoft, Windows.Forms.BorderStyle.Fixed3D, Windows.Forms.BorderStyle.FixedSingle))
+                MyBase.BorderStyle = If(value = UIElementBorderStyle.InsetSoft, Windows.Forms.BorderStyle.Fixed3D, Windows.Forms.BorderStyle.FixedSingle)
             End Set
         End Property
 

@@ -1,48 +1,38 @@
 ' Stand-in for the Infragistics WinForms grid (Infragistics.Win.UltraWinGrid): a DataGridView bound to the data
 ' source; the layout's band columns, override settings and summaries act on the grid's columns and options; a
-' summary (sum, count, ...) shows in a line under the rows.
+' column's sum shows in a line under the rows.
 
 Namespace Infragistics.Win.UltraWinGrid
 
     Public Enum AllowAddNew
         [Default]
-        No
         Yes
-        TemplateOnBottom
     End Enum
 
     Public Enum AllowColMoving
         [Default]
         NotAllowed
-        WithinBand
     End Enum
 
     Public Enum AllowColSizing
         [Default]
         None
-        Free
-        Synchronized
     End Enum
 
     Public Enum AllowColSwapping
         [Default]
         NotAllowed
-        WithinBand
     End Enum
 
     Public Enum CellClickAction
         [Default]
-        Edit
         RowSelect
-        CellSelect
-        EditAndSelectText
     End Enum
 
     Public Enum SelectType
         [Default]
         None
         [Single]
-        Extended
     End Enum
 
     Public Enum TabNavigation
@@ -53,18 +43,11 @@ Namespace Infragistics.Win.UltraWinGrid
 
     Public Enum SummaryType
         Sum
-        Average
-        Minimum
-        Maximum
-        Count
     End Enum
 
     Public Enum SummaryPosition
         [Default]
-        Left
-        Center
         Right
-        UseSummaryPositionColumn
     End Enum
 
     Public Class ColScrollRegion
@@ -258,14 +241,7 @@ Namespace Infragistics.Win.UltraWinGrid
             Dim values = grid.BaseRows.Cast(Of DataGridViewRow)().Where(Function(r) Not r.IsNewRow).
                 Select(Function(r) r.Cells(SourceColumn.Column.Index).Value).
                 Where(Function(v) v IsNot Nothing AndAlso Not IsDBNull(v) AndAlso IsNumeric(v)).Select(Function(v) CDec(v)).ToList()
-            Dim result As Decimal
-            Select Case SummaryType
-                Case SummaryType.Count : result = values.Count
-                Case SummaryType.Average : result = If(values.Count = 0, 0, values.Average())
-                Case SummaryType.Minimum : result = If(values.Count = 0, 0, values.Min())
-                Case SummaryType.Maximum : result = If(values.Count = 0, 0, values.Max())
-                Case Else : result = values.Sum()
-            End Select
+            Dim result As Decimal = values.Sum()
             Return String.Format(DisplayFormat, result)
         End Function
     End Class

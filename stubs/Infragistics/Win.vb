@@ -6,8 +6,6 @@ Namespace Infragistics.Win
     Public Enum HAlign
         [Default]
         Left
-        Center
-        Right
     End Enum
 
     Public Enum DefaultableBoolean
@@ -18,22 +16,13 @@ Namespace Infragistics.Win
 
     Public Enum UIElementBorderStyle
         [Default]
-        None
-        Solid
-        Inset
         InsetSoft
-        Raised
-        RaisedSoft
         Rounded1
-        Rounded4
     End Enum
 
     Public Enum UIElementButtonStyle
         [Default]
-        Button
         Button3D
-        Flat
-        Office2007
     End Enum
 
     Public Enum DropDownStyle
@@ -44,9 +33,7 @@ Namespace Infragistics.Win
 
     Public Enum Alpha
         [Default]
-        Opaque
         Transparent
-        UseAlphaLevel
     End Enum
 
     Public Class FontData
@@ -62,12 +49,7 @@ Namespace Infragistics.Win
         Public ReadOnly Property FontData As New FontData
 
         Friend Shared Function ToContent(a As HAlign, fallback As ContentAlignment) As ContentAlignment
-            Select Case a
-                Case HAlign.Left : Return ContentAlignment.MiddleLeft
-                Case HAlign.Center : Return ContentAlignment.MiddleCenter
-                Case HAlign.Right : Return ContentAlignment.MiddleRight
-                Case Else : Return fallback
-            End Select
+            Return If(a = HAlign.Left, ContentAlignment.MiddleLeft, fallback)
         End Function
 
         ''' <summary>Gives the control the appearance's colours and bold font.</summary>
