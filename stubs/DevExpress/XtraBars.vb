@@ -215,7 +215,11 @@ Namespace DevExpress.XtraBars
                 Catch ex As ComponentModel.InvalidEnumArgumentException
                 End Try
             End If
-            If Not TypeOf Me Is BarSubItem Then AddHandler s.Click, Sub(sender, e) PerformClick(link)
+            If TypeOf s Is ToolStripSplitButton Then
+                AddHandler DirectCast(s, ToolStripSplitButton).ButtonClick, Sub(sender, e) PerformClick(link)
+            ElseIf Not TypeOf Me Is BarSubItem Then
+                AddHandler s.Click, Sub(sender, e) PerformClick(link)
+            End If
             _stripItems.Add(s)
             Return s
         End Function
