@@ -227,9 +227,16 @@ Namespace Atalasoft.Annotate.UI
         End Sub
     End Class
 
-    ''' <summary>A clickable area; drawn only where it has a fill.</summary>
+    ''' <summary>A marked area; drawn only where it has a fill or outline.</summary>
     Public Class HotSpotAnnotation
-        Inherits RectangleAnnotation
+        Inherits AnnotationUI
+
+        Public Property Fill As AnnotationBrush
+        Public Property Outline As AnnotationPen
+
+        Protected Overrides Sub DrawItem(g As Graphics)
+            FillAndOutline(g, Bounds, Fill, Outline)
+        End Sub
     End Class
 
     Public Class TextAnnotation

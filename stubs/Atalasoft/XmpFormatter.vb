@@ -45,6 +45,9 @@ Namespace Atalasoft.Annotate.Formatters
             If TypeOf item Is RectangleAnnotation Then
                 Dim r = DirectCast(item, RectangleAnnotation)
                 e.Add(BrushElement("Fill", r.Fill), PenElement("Outline", r.Outline))
+            ElseIf TypeOf item Is HotSpotAnnotation Then
+                Dim h = DirectCast(item, HotSpotAnnotation)
+                e.Add(BrushElement("Fill", h.Fill), PenElement("Outline", h.Outline))
             ElseIf TypeOf item Is TextAnnotation Then
                 Dim t = DirectCast(item, TextAnnotation)
                 e.Add(New XElement("Text", t.Text), New XElement("Font", t.Font.Name & ";" & t.Font.Size.ToString(Inv) & ";" & CInt(t.Font.Style)),
@@ -118,6 +121,9 @@ Namespace Atalasoft.Annotate.Formatters
             If TypeOf item Is RectangleAnnotation Then
                 Dim r = DirectCast(item, RectangleAnnotation)
                 r.Fill = ReadBrush(e.Element("Fill")) : r.Outline = ReadPen(e.Element("Outline"))
+            ElseIf TypeOf item Is HotSpotAnnotation Then
+                Dim h = DirectCast(item, HotSpotAnnotation)
+                h.Fill = ReadBrush(e.Element("Fill")) : h.Outline = ReadPen(e.Element("Outline"))
             ElseIf TypeOf item Is TextAnnotation Then
                 Dim a = DirectCast(item, TextAnnotation)
                 a.Text = CStr(e.Element("Text"))
