@@ -80,10 +80,10 @@ Namespace DAL
         <ExcludeFromCodeCoverage(ExcludeFromCodeCoverageReasons.DatabaseUpdate)>
         Public Sub CheckIn(itemId As Integer, itemType As Integer, userId As Integer, workstation As String, applicationId As String)
             Using dpdc As BrateNoDataContext = New BrateNoDataContext(_connectionString)
-                For Each checkout In (From item In dpdc.CheckoutEntities
+                For Each heldItem In (From item In dpdc.CheckoutEntities
                                       Where item.ItemID = itemId AndAlso item.ItemType = itemType AndAlso item.CheckedOut AndAlso
                                             item.UserId = userId AndAlso item.Workstation = workstation AndAlso item.ApplicationId = applicationId).ToList()
-                    checkout.CheckedOut = False
+                    heldItem.CheckedOut = False
                 Next
                 dpdc.SaveChanges()
             End Using
@@ -95,9 +95,9 @@ Namespace DAL
         <ExcludeFromCodeCoverage(ExcludeFromCodeCoverageReasons.DatabaseUpdate)>
         Public Sub CheckIn(itemId As Integer, itemType As Integer)
             Using dpdc As BrateNoDataContext = New BrateNoDataContext(_connectionString)
-                For Each checkout In (From item In dpdc.CheckoutEntities
+                For Each heldItem In (From item In dpdc.CheckoutEntities
                                       Where item.ItemID = itemId AndAlso item.ItemType = itemType AndAlso item.CheckedOut).ToList()
-                    checkout.CheckedOut = False
+                    heldItem.CheckedOut = False
                 Next
                 dpdc.SaveChanges()
             End Using
@@ -114,16 +114,16 @@ Namespace DAL
                             Join user In dpdc.UserEntities On checkout.UserId Equals user.UserId
                             Where checkout.CheckedOut AndAlso checkout.Expiration > currentTime
                             Order By checkout.ItemType, checkout.ItemID
-                            Select checkout, user.FullName).ToList()
+                            Select checkoutEntity = checkout, user.FullName).ToList()
 
                 Return rows.Select(Function(row) New CheckOutItem With {
-                    .CheckoutID = row.checkout.CheckoutID,
-                    .ItemID = row.checkout.ItemID,
-                    .RecordTypeId = row.checkout.ItemType,
-                    .RecordNumber = row.checkout.ItemID.ToString(),
+                    .CheckoutID = row.checkoutEntity.CheckoutID,
+                    .ItemID = row.checkoutEntity.ItemID,
+                    .RecordTypeId = row.checkoutEntity.ItemType,
+                    .RecordNumber = row.checkoutEntity.ItemID.ToString(),
                     .FullName = row.FullName,
-                    .Workstation = row.checkout.Workstation,
-                    .Expires = row.checkout.Expiration.ToString()
+                    .Workstation = row.checkoutEntity.Workstation,
+                    .Expires = row.checkoutEntity.Expiration.ToString()
                 }).ToList()
             End Using
         End Function
@@ -131,9 +131,9 @@ Namespace DAL
         <ExcludeFromCodeCoverage(ExcludeFromCodeCoverageReasons.DatabaseDelete)>
         Public Sub DeleteCheckout(checkoutId As Integer)
             Using dpdc As BrateNoDataContext = New BrateNoDataContext(_connectionString)
-                Dim checkout = dpdc.CheckoutEntities.Find(checkoutId)
-                If checkout IsNot Nothing Then
-                    dpdc.CheckoutEntities.Remove(checkout)
+                Dim checkoutEntity = dpdc.CheckoutEntities.Find(checkoutId)
+                If checkoutEntity IsNot Nothing Then
+                    dpdc.CheckoutEntities.Remove(checkoutEntity)
                     dpdc.SaveChanges()
                 End If
             End Using

@@ -2,6 +2,7 @@ Imports Entities = BrateNo.Common.Entities
 Imports Data = BrateNo.DataAccess.Data
 Imports BrateNo.Common
 Imports BrateNo.Common.Criteria
+Imports BrateNo.Common.Enums
 
 Namespace DAL
     Partial Public Class CustomerDal
@@ -52,7 +53,7 @@ Namespace DAL
         Private Function _TranslateCustomerEntityToDTO(ByVal entity As Entities.CustomerEntity, ByVal capitalizeName As Boolean) As POCO.Customer
             Return New POCO.Customer With {
                 .CustomerId = entity.CustomerId,
-                .AccountType = CType(entity.AccountType.GetValueOrDefault(), Enums.AccountTypes),
+                .AccountType = CType(entity.AccountType.GetValueOrDefault(), AccountTypes),
                 .AddressLine1 = entity.AddressLine1,
                 .AddressLine2 = entity.AddressLine2,
                 .City = entity.City,

@@ -79,13 +79,13 @@ Namespace DAL
         ''' </summary>
         Public Function GetFeeStructureForDepartmentAndInstrument(departmentId As Integer, instrumentId As Integer) As FeeStructure
             Using context As New BrateNoDataContext(_connectionString)
-                Dim feeStructureId As Integer? = (From di In context.DepartmentInstrumentEntities
+                Dim structureId As Integer? = (From di In context.DepartmentInstrumentEntities
                                                   Where di.DepartmentId = departmentId AndAlso di.InstrumentID = instrumentId
                                                   Select di.FeeStructureID).FirstOrDefault()
-                If Not feeStructureId.HasValue Then Return Nothing
+                If Not structureId.HasValue Then Return Nothing
 
                 Dim feeStructureEntity = (From fs In context.FeeStructureEntities
-                                          Where fs.FeeStructureID = feeStructureId.Value
+                                          Where fs.FeeStructureID = structureId.Value
                                           Select fs).FirstOrDefault()
                 If feeStructureEntity Is Nothing Then Return Nothing
 

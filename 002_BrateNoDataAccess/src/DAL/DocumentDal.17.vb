@@ -12,7 +12,7 @@ Partial Public Class DocumentDal
     ''' Lists recorded documents with their recording and return dates, department name and
     ''' electronic-filing flag, filtered by recording date and department.
     ''' </summary>
-    Public Function GetDocumentsByDateDepartment(recordDateStart As Date?, recordDateEnd As Date? , departments As List(Of Integer)) As List(Of DocumentDatesAndDepartment)
+    Public Function GetDocumentsByDateDepartment(recordDateStart As Date?, recordDateEnd As Date? , departments As List(Of Integer)) As List(Of DocumentDatesAndDepartmentEntity)
         Using ctx As New BrateNoDataContext(_connectionString)
             ' The inner join drops documents whose department id has no matching department row.
             Dim documentsData = ctx.DocumentEntities.Join(ctx.DepartmentEntities, Function(documentEntity) documentEntity.DepartmentId, Function(departmentEntity) departmentEntity.DepartmentId, Function(documentEntity, departmentEntity) New With {Key .documentEntity = documentEntity, Key .departmentEntity = departmentEntity}).Where(Function(doc) (recordDateStart = Nothing OrElse doc.documentEntity.DateRecorded>= recordDateStart) And (recordDateEnd = Nothing OrElse doc.documentEntity.DateRecorded<= recordDateEnd))
@@ -22,7 +22,7 @@ Partial Public Class DocumentDal
             End If
             
             ' A null IsERecorded counts as not electronic.
-            Return documentsData.Select(Function(q) New DocumentDatesAndDepartment With {.RecordDateTime = q.documentEntity.DateRecorded.Value, .ReturnedDate = q.documentEntity.DateReturned, .Department = q.departmentEntity.DepartmentName, .IsElectronic = q.documentEntity.IsERecorded.HasValue AndAlso q.documentEntity.IsERecorded.Value}).ToList()
+            Return documentsData.Select(Function(q) New DocumentDatesAndDepartmentEntity With {.RecordDateTime = q.documentEntity.DateRecorded.Value, .ReturnedDate = q.documentEntity.DateReturned, .Department = q.departmentEntity.DepartmentName, .IsElectronic = q.documentEntity.IsERecorded.HasValue AndAlso q.documentEntity.IsERecorded.Value}).ToList()
         End Using
     End Function
 

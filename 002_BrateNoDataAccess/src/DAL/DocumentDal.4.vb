@@ -265,7 +265,7 @@ shouldAddGrantor As Boolean, shouldAddGrantee As Boolean, shouldAddGrantorAddres
             Dim entities As List(Of SourceEntity) = (From sourceEntity In context.SourceEntities
                                                     Where sourceEntity.DefaultReturnTypeID = returnMethodIDToClear
                                                     Select sourceEntity).ToList
-            For Each entity In entities
+            For Each entity As SourceEntity In entities
                 entity.DefaultReturnTypeID = Nothing
             Next
 
@@ -280,7 +280,7 @@ shouldAddGrantor As Boolean, shouldAddGrantee As Boolean, shouldAddGrantorAddres
             Dim entities As List(Of DocumentEntity) = (From documentEntity In context.DocumentEntities
                                                       Where documentsToClearReleasedByField.Contains(documentEntity.DocumentNumber)
                                                       Select documentEntity).ToList
-            For Each entity In entities
+            For Each entity As DocumentEntity In entities
                 ' ReleasedBy becomes an empty string, not a database null.
                 entity.ReleasedBy = String.Empty
             Next

@@ -1,6 +1,7 @@
 Imports System.Collections.Generic
 Imports System.IO
 Imports System.Linq
+Imports System.Data.Entity
 
 Imports BrateNo.Common.Constants
 Imports BrateNo.Common.Core.Attributes

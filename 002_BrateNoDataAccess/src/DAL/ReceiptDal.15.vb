@@ -1,4 +1,5 @@
 Imports System.Data.Entity
+Imports BrateNo.Common.Arguments
 Imports BrateNo.Common.POCO
 Imports BrateNo.Common.Entities
 Imports BrateNo.DataAccess.Data

@@ -1,3 +1,4 @@
+Imports BrateNo.Common.Arguments
 Imports BrateNo.Common.Entities
 Imports BrateNo.Common.ExportClasses.FeeStructures
 Imports BrateNo.Common.POCO

@@ -155,7 +155,7 @@ Namespace DAL
 
             Dim trxEntities As List(Of TransactionEntity) = qry.ToList()
 
-            For Each entity In trxEntities
+            For Each entity As TransactionEntity In trxEntities
                 entity.Void = True
                 entity.ReceiptVoid = voidReceipt
                 ' Each row is saved on its own, so a failure partway leaves the earlier rows

@@ -5,7 +5,7 @@ Imports BrateNo.Common.Entities
 
 Namespace Data.Mapping
 Public Class EventLogFieldEntityMap : Inherits EntityTypeConfiguration(Of EventLogFieldEntity)
-    <Core.Attributes.ExcludeFromCodeCoverage(Enums.ExcludeFromCodeCoverageReasons.CodeAuthor)>
+    <Core.Attributes.ExcludeFromCodeCoverage(Common.Enums.ExcludeFromCodeCoverageReasons.CodeAuthor)>
     Public Sub New()
         ' FieldID is an identity column, so the database assigns it on insert. Name holds at most
         ' 30 and Template 128 characters, and both may be null.

@@ -5,7 +5,7 @@ Imports BrateNo.Common.Entities
 
 Namespace Data.Mapping
 Public Class FileNumberGroupEntityMap : Inherits EntityTypeConfiguration(Of FileNumberGroupEntity)
-    <Core.Attributes.ExcludeFromCodeCoverage(Enums.ExcludeFromCodeCoverageReasons.CodeAuthor)>
+    <Core.Attributes.ExcludeFromCodeCoverage(Common.Enums.ExcludeFromCodeCoverageReasons.CodeAuthor)>
     Public Sub New()
         Me.ToTable("FileNumberGroups")
         HasKey(Function(x) x.Id)

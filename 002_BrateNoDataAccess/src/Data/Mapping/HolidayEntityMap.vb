@@ -5,7 +5,7 @@ Imports BrateNo.Common.Entities
 
 Namespace Data.Mapping
 Public Class HolidayEntityMap : Inherits EntityTypeConfiguration(Of HolidayEntity)
-    <Core.Attributes.ExcludeFromCodeCoverage(Enums.ExcludeFromCodeCoverageReasons.CodeAuthor)>
+    <Core.Attributes.ExcludeFromCodeCoverage(Common.Enums.ExcludeFromCodeCoverageReasons.CodeAuthor)>
     Public Sub New()
         Me.ToTable("Holidays")
         HasKey(Function(x) x.HolidayId)

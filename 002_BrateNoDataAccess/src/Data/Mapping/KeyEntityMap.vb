@@ -5,7 +5,7 @@ Imports BrateNo.Common.Entities
 
 Namespace Data.Mapping
 Public Class KeyEntityMap : Inherits EntityTypeConfiguration(Of KeyEntity)
-    <Core.Attributes.ExcludeFromCodeCoverage(Enums.ExcludeFromCodeCoverageReasons.CodeAuthor)>
+    <Core.Attributes.ExcludeFromCodeCoverage(Common.Enums.ExcludeFromCodeCoverageReasons.CodeAuthor)>
     Public Sub New()
         Me.ToTable("Keys")
         HasKey(Function(x) x.KeyId)

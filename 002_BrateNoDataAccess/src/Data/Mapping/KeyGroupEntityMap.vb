@@ -5,7 +5,7 @@ Imports BrateNo.Common.Entities
 
 Namespace Data.Mapping
 Public Class KeyGroupEntityMap : Inherits EntityTypeConfiguration(Of KeyGroupEntity)
-    <Core.Attributes.ExcludeFromCodeCoverage(Enums.ExcludeFromCodeCoverageReasons.CodeAuthor)>
+    <Core.Attributes.ExcludeFromCodeCoverage(Common.Enums.ExcludeFromCodeCoverageReasons.CodeAuthor)>
     Public Sub New()
         Me.ToTable("KeyGroups")
         HasKey(Function(x) x.KeyGroupId)

@@ -5,7 +5,7 @@ Imports BrateNo.Common.Entities
 
 Namespace Data.Mapping
 Public Class MarriageCeremonyTypeEntityMap : Inherits EntityTypeConfiguration(Of MarriageCeremonyTypeEntity)
-    <Core.Attributes.ExcludeFromCodeCoverage(Enums.ExcludeFromCodeCoverageReasons.CodeAuthor)>
+    <Core.Attributes.ExcludeFromCodeCoverage(Common.Enums.ExcludeFromCodeCoverageReasons.CodeAuthor)>
     Public Sub New()
         ' The table name is singular, unlike most tables mapped here.
         Me.ToTable("MarriageCeremonyType")

@@ -15,7 +15,7 @@ Namespace Data.Mapping
         ''' Marked as generated code so coverage tools skip this constructor. It has no branches,
         ''' only mapping calls.
         ''' </summary>
-        <Attributes.ExcludeFromCodeCoverage(Enums.ExcludeFromCodeCoverageReasons.GeneratedCode)>
+        <Attributes.ExcludeFromCodeCoverage(Common.Enums.ExcludeFromCodeCoverageReasons.GeneratedCode)>
         Public Sub New()
             ToTable("SectionTemplates")
             HasKey(Function(x) x.SectionTemplateId)

@@ -11,7 +11,7 @@ Namespace Data.Mapping
     Public Class SecurityPaperPrintEntityMap
         Inherits EntityTypeConfiguration(Of SecurityPaperPrintEntity)
 
-        <Attributes.ExcludeFromCodeCoverage(Enums.ExcludeFromCodeCoverageReasons.GeneratedCode)>
+        <Attributes.ExcludeFromCodeCoverage(Common.Enums.ExcludeFromCodeCoverageReasons.GeneratedCode)>
         Public Sub New()
             ToTable("SecurityPaperPrints")
             HasKey(Function(x) x.Id)

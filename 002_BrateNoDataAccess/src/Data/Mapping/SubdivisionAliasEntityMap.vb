@@ -10,7 +10,7 @@ Namespace Data.Mapping
     Public Class SubdivisionAliasEntityMap
         Inherits EntityTypeConfiguration(Of SubdivisionAliasEntity)
 
-        <Attributes.ExcludeFromCodeCoverage(Enums.ExcludeFromCodeCoverageReasons.GeneratedCode)>
+        <Attributes.ExcludeFromCodeCoverage(Common.Enums.ExcludeFromCodeCoverageReasons.GeneratedCode)>
         Public Sub New()
             ToTable("SubdivisionAliases")
             HasKey(Function(x) x.AliasId)
