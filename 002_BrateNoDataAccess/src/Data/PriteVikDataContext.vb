@@ -56,6 +56,7 @@ Namespace Data
             modelBuilder.Configurations.Add(New Mapping.PriteVik.ProductVersionEntityMap())
             modelBuilder.Configurations.Add(New Mapping.PriteVik.DocumentAlertNotificationEntityMap())
             modelBuilder.Configurations.Add(New Mapping.PriteVik.BrateNoUserCredentialChangeLogEntityMap())
+            modelBuilder.Configurations.Add(New Mapping.PriteVik.EVendorCredentialsChangeLogEntityMap())
 
 
         End Sub
@@ -75,6 +76,7 @@ Namespace Data
         Public Property CustomerUpdateLogEntities As Entity.DbSet(Of CustomerUpdateLogEntity)
         Public Property MelriBexExportNotificationEntities As Entity.DbSet(Of MelriBexExportNotificationEntity)
         Public Property BrateNoUserCredentialChangeLogEntities As Entity.DbSet(Of BrateNoUserCredentialChangeLogEntity)
+        Public Property EVendorCredentialsChangeLogEntities As Entity.DbSet(Of EVendorCredentialsChangeLogEntity)
         Public Property DocumentAlertNotificationEntities As Entity.DbSet(Of DocumentAlertNotificationEntity)
         Public Property HistoricalIndexSyncHistoryEntities As Entity.DbSet(Of HistoricalIndexSyncHistoryEntity)
         Public Property IDocProductUtilizationEntities As Entity.DbSet(Of IDocProductUtilizationEntity)
