@@ -1,7 +1,7 @@
 Option Strict Off
 Option Explicit On
 
-Imports AlbeTec.Core.Attributes
+Imports BrateNo.Common.Core.Attributes
 Imports AlbeTec.Enums
 
 Namespace AlbeTec

@@ -1,4 +1,4 @@
-Imports AlbeTec.Core.Attributes
+Imports BrateNo.Common.Core.Attributes
 Imports AlbeTec.Enums
 Imports AlbeTec.POCO
 

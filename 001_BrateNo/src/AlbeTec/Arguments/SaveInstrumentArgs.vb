@@ -1,4 +1,4 @@
-Imports AlbeTec.Core.Attributes
+Imports BrateNo.Common.Core.Attributes
 Imports AlbeTec.Entities
 Imports AlbeTec.Enums
 

@@ -1,6 +1,6 @@
 Imports System.ComponentModel
 Imports System.ComponentModel.DataAnnotations.Schema
-Imports AlbeTec.Core.Extensions
+Imports BrateNo.Common.Core.Extensions
 Imports AlbeTec.Enums
 Imports AlbeTec.iDocSync
 

@@ -1,6 +1,6 @@
 Imports System.Linq.Expressions
 Imports System.Text
-Imports AlbeTec.Core.Extensions
+Imports BrateNo.Common.Core.Extensions
 Imports AlbeTec.Reports.POCO
 
 Namespace AlbeTec.Reports.Criteria
@@ -11,13 +11,13 @@ Namespace AlbeTec.Reports.Criteria
 
         Private Const DEFAULT_SEARCH_OPERATOR = "AND"
 
-        <AlbeTec.Core.Attributes.SearchCriteria()>
+        <BrateNo.Common.Core.Attributes.SearchCriteria()>
         Public Property EndDate As Nullable(Of Date)
 
-        <AlbeTec.Core.Attributes.SearchCriteria()>
+        <BrateNo.Common.Core.Attributes.SearchCriteria()>
         Public Property InstrumentGroupFilters As New List(Of AlbeTec.Core.NameValuePairInteger)
 
-        <AlbeTec.Core.Attributes.SearchCriteria()>
+        <BrateNo.Common.Core.Attributes.SearchCriteria()>
         Public Property StartDate As Nullable(Of Date)
 
         Public Overrides Function ToString() As String
@@ -83,12 +83,12 @@ Namespace AlbeTec.Reports.Criteria
                     If left Is Nothing Then
                         left = Function(model) False
                     End If
-                    Return AlbeTec.Core.Extensions.ExpressionExtension(Of GrantorAndGranteeIndexReportIntermediateItem).OrElse(left, right)
+                    Return BrateNo.Common.Core.Extensions.ExpressionExtension(Of GrantorAndGranteeIndexReportIntermediateItem).OrElse(left, right)
                 Case DEFAULT_SEARCH_OPERATOR
                     If left Is Nothing Then
                         left = Function(model) True
                     End If
-                    Return AlbeTec.Core.Extensions.ExpressionExtension(Of GrantorAndGranteeIndexReportIntermediateItem).AndAlso(left, right)
+                    Return BrateNo.Common.Core.Extensions.ExpressionExtension(Of GrantorAndGranteeIndexReportIntermediateItem).AndAlso(left, right)
                 Case Else
                     Throw New InvalidOperationException
             End Select

@@ -1,6 +1,6 @@
 Imports AlbeTec.Core
-Imports AlbeTec.Core.Attributes
-Imports AlbeTec.Core.Extensions
+Imports BrateNo.Common.Core.Attributes
+Imports BrateNo.Common.Core.Extensions
 Imports AlbeTec.Reports.Enums
 Imports AlbeTec.Reports.POCO
 Imports System.Linq.Expressions

@@ -1,6 +1,6 @@
 Imports System.Linq.Expressions
 Imports AlbeTec.Core
-Imports AlbeTec.Core.Extensions
+Imports BrateNo.Common.Core.Extensions
 Imports AlbeTec.Reports.POCO
 Imports System.Text
 

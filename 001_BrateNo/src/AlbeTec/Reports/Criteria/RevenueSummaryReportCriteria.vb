@@ -1,7 +1,7 @@
 Imports System.Linq.Expressions
 Imports AlbeTec.Core
-Imports AlbeTec.Core.Attributes
-Imports AlbeTec.Core.Extensions
+Imports BrateNo.Common.Core.Attributes
+Imports BrateNo.Common.Core.Extensions
 Imports AlbeTec.Enums
 Imports AlbeTec.Reports.POCO
 
