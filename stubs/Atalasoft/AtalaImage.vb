@@ -10,21 +10,14 @@ Namespace Atalasoft.Imaging
         Pixel4bppIndexed = 197634
         Pixel8bppIndexed = 198659
         Pixel8bppGrayscale = 198660
-        Pixel16bppGrayscale = 1052676
         Pixel24bppBgr = 137224
         Pixel32bppBgr = 139273
         Pixel32bppBgra = 2498570
-        Pixel48bppBgr = 1060876
-        Pixel64bppBgra = 3424269
     End Enum
 
     ''' <summary>Same values as <see cref="PixelFormat"/>, under the second name the callers use.</summary>
     Public Enum ImagePixelFormat
         Pixel1bppIndexed = 196865
-        Pixel8bppIndexed = 198659
-        Pixel8bppGrayscale = 198660
-        Pixel24bppBgr = 137224
-        Pixel32bppBgra = 2498570
     End Enum
 
     Public Enum ResolutionUnit

@@ -5,8 +5,6 @@ Namespace Atalasoft.Imaging.Metadata
 
     ''' <summary>TIFF tag numbers.</summary>
     Public Enum TiffTagID
-        ImageWidth = 256
-        ImageLength = 257
         BitsPerSample = 258
         Compression = 259
         PhotometricInterpretation = 262
