@@ -35,7 +35,7 @@ Imports DevExpress.XtraRichEdit.Fields
 Namespace BrateNo
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Public Class frmDocument
-    Inherits AlbeTec.Core.UI.BratenoFormTemplate
+    Inherits BratenoFormTemplate
 
     ''' <summary>
     ''' Components the designer adds to this container are disposed together with it. Do not dispose

@@ -2,7 +2,7 @@ Imports PureComponents.ActionSet.Navigators.Items
 
 Namespace BrateNo
 Partial Public Class frmOptions
-    Inherits BrateNoUtilities.BrateNoFormTemplate
+    Inherits BratenoFormTemplate
 
     Public Property DefaultNavPage As NavigatorGroupSubitem
     Public Property DefaultControl As Control

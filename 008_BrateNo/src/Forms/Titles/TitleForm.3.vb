@@ -7,7 +7,7 @@ Imports DevExpress.XtraGrid.Views.Grid
 
 Namespace BrateNo.Forms.Titles
 Partial Public Class TitleForm
-    Inherits BrateNo.Forms.BratenoFormTemplate
+    Inherits BratenoFormTemplate
 
     Private Sub LienRepeater_DrawItem(ByVal sender As Object, ByVal e As Microsoft.VisualBasic.PowerPacks.DataRepeaterItemEventArgs) Handles LienRepeater.DrawItem
 
