@@ -674,7 +674,7 @@ Partial Public Class MelriBexcessor
     End Function
 
     <ExcludeFromCodeCoverage(ExcludeFromCodeCoverageReasons.DalWrapper)>
-    Public Function GetDocumentsByDateDepartment(recordDateStart As Date?, recordDateEnd As Date?, departments As List(Of Integer)) As List(Of DocumentDatesAndDepartment)
+    Public Function GetDocumentsByDateDepartment(recordDateStart As Date?, recordDateEnd As Date?, departments As List(Of Integer)) As List(Of DocumentDatesAndDepartmentEntity)
         Return _documentDal.Value.GetDocumentsByDateDepartment(recordDateStart, recordDateEnd, departments)
     End Function
 End Class
