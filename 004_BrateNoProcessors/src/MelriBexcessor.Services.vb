@@ -3,6 +3,7 @@ Imports BrateNo.Common.Entities
 Imports BrateNo.Common.POCO.Results
 Imports BrateNo.Common.Enums
 Imports BrateNo.Common.POCO
+Imports BrateNo.Common.Query
 Imports BrateNo.DataAccess.Data
 
 ''' <summary>
@@ -469,6 +470,124 @@ Partial Public Class MelriBexcessor
             Next
         End Using
         Return results
+    End Function
+
+    ''' <summary>
+    ''' The document search: the primary instrument of each document narrowed by every filter the
+    ''' criteria give. Party names match by their search type (contains when none fits).
+    ''' </summary>
+    Public Function GetDocumentsForDocumentSearch(criteria As DocSearchEngineCriteria) As BrateNo.Common.DocumentSearchResult
+        Dim result As New BrateNo.Common.DocumentSearchResult
+        Using context = _NewDataContext()
+            Dim found = From d In context.DocumentEntities
+                        Join di In context.DocumentInstrumentEntities On d.DocumentId Equals di.DocumentId
+                        Join i In context.InstrumentEntities On di.InstrumentId Equals i.InstrumentId
+                        Where di.IsPrimary
+                        Select d, di, i
+            If criteria.DepartmentFilters IsNot Nothing AndAlso criteria.DepartmentFilters.Count > 0 Then
+                Dim departments = criteria.DepartmentFilters
+                found = found.Where(Function(x) departments.Contains(x.d.DepartmentId))
+            End If
+            If criteria.InstrumentId > 0 Then found = found.Where(Function(x) x.i.InstrumentId = criteria.InstrumentId)
+            If criteria.BookTypeId > 0 Then found = found.Where(Function(x) x.i.BookTypeId = criteria.BookTypeId)
+            If criteria.InstrumentGroupId > 0 Then
+                found = found.Where(Function(x) context.InstrumentGroupInstrumentEntities.Any(Function(g) g.InstrumentGroupId = criteria.InstrumentGroupId AndAlso g.InstrumentId = x.i.InstrumentId))
+            End If
+            If criteria.DocumentNumbers IsNot Nothing AndAlso Not String.IsNullOrWhiteSpace(criteria.DocumentNumbers.StartNumber) Then
+                Dim first = criteria.DocumentNumbers.StartNumber
+                Dim last = criteria.DocumentNumbers.EndNumber
+                If String.IsNullOrWhiteSpace(last) Then
+                    found = found.Where(Function(x) x.d.DocumentNumber = first)
+                Else
+                    found = found.Where(Function(x) x.d.DocumentNumber.CompareTo(first) >= 0 AndAlso x.d.DocumentNumber.CompareTo(last) <= 0)
+                End If
+            End If
+            If criteria.RecordDates IsNot Nothing Then
+                If criteria.RecordDates.StartDate.HasValue Then
+                    Dim startDate = criteria.RecordDates.StartDate.Value
+                    found = found.Where(Function(x) x.d.DateRecorded >= startDate)
+                End If
+                If criteria.RecordDates.EndDate.HasValue Then
+                    Dim endDate = criteria.RecordDates.EndDate.Value
+                    found = found.Where(Function(x) x.d.DateRecorded <= endDate)
+                End If
+            End If
+            If criteria.BookPage IsNot Nothing Then
+                Dim bookPage = criteria.BookPage
+                If Not String.IsNullOrWhiteSpace(bookPage.VolCert) Then found = found.Where(Function(x) x.di.VolCert = bookPage.VolCert)
+                If Not String.IsNullOrWhiteSpace(bookPage.Book) Then found = found.Where(Function(x) x.di.Book = bookPage.Book)
+                If Not String.IsNullOrWhiteSpace(bookPage.Page) Then found = found.Where(Function(x) x.di.Page = bookPage.Page)
+            End If
+            For Each party In If(criteria.Parties, New List(Of DocSearchPartyCriteria))
+                Dim name = If(party.PartyName, String.Empty)
+                Dim partyType = party.PartyType
+                Dim parties = context.PartyEntities.Where(Function(p) partyType = 0 OrElse p.PartyType = partyType)
+                Select Case party.SearchType
+                    Case SearchTypes.Equals
+                        parties = parties.Where(Function(p) p.PartyName = name)
+                    Case SearchTypes.BeginsWith
+                        parties = parties.Where(Function(p) p.PartyName.StartsWith(name))
+                    Case SearchTypes.EndsWith
+                        parties = parties.Where(Function(p) p.PartyName.EndsWith(name))
+                    Case Else
+                        parties = parties.Where(Function(p) p.PartyName.Contains(name))
+                End Select
+                found = found.Where(Function(x) parties.Any(Function(p) p.DocumentId = x.d.DocumentId))
+            Next
+            If criteria.CityLegal IsNot Nothing Then
+                Dim cityLegal = criteria.CityLegal
+                Dim legals = context.LegalEntities.AsQueryable()
+                If cityLegal.CityID.HasValue Then legals = legals.Where(Function(l) l.CityId = cityLegal.CityID)
+                If cityLegal.SubdivisionID.HasValue Then legals = legals.Where(Function(l) l.SubdivisionId = cityLegal.SubdivisionID)
+                If Not String.IsNullOrWhiteSpace(cityLegal.Block) Then legals = legals.Where(Function(l) l.Block = cityLegal.Block)
+                If Not String.IsNullOrWhiteSpace(cityLegal.Lot) Then legals = legals.Where(Function(l) l.Lot = cityLegal.Lot)
+                found = found.Where(Function(x) legals.Any(Function(l) l.DocumentId = x.d.DocumentId))
+            End If
+            If criteria.TRS IsNot Nothing Then
+                Dim trs = criteria.TRS
+                Dim legals = context.LegalEntities.AsQueryable()
+                If Not String.IsNullOrWhiteSpace(trs.Township) Then legals = legals.Where(Function(l) l.Township = trs.Township)
+                If Not String.IsNullOrWhiteSpace(trs.Range) Then legals = legals.Where(Function(l) l.Range = trs.Range)
+                If Not String.IsNullOrWhiteSpace(trs.Section) Then legals = legals.Where(Function(l) l.Section = trs.Section)
+                If Not String.IsNullOrWhiteSpace(trs.Lot) Then legals = legals.Where(Function(l) l.Lot = trs.Lot)
+                found = found.Where(Function(x) legals.Any(Function(l) l.DocumentId = x.d.DocumentId))
+            End If
+            If criteria.Related IsNot Nothing Then
+                Dim related = criteria.Related
+                Dim relations = context.RelatedDocumentEntities.AsQueryable()
+                If Not String.IsNullOrWhiteSpace(related.DocNumber) Then relations = relations.Where(Function(r) r.RelatedDocumentNumber = related.DocNumber)
+                If Not String.IsNullOrWhiteSpace(related.Book) Then relations = relations.Where(Function(r) r.RelatedBook = related.Book)
+                If Not String.IsNullOrWhiteSpace(related.Page) Then relations = relations.Where(Function(r) r.RelatedPage = related.Page)
+                If Not String.IsNullOrWhiteSpace(related.VolCert) Then relations = relations.Where(Function(r) r.RelatedVolCert = related.VolCert)
+                found = found.Where(Function(x) relations.Any(Function(r) r.DocumentId = x.d.DocumentId))
+            End If
+            If criteria.ExtendedField IsNot Nothing AndAlso criteria.ExtendedField.ID > 0 Then
+                Dim fieldId = criteria.ExtendedField.ID
+                Dim value = If(criteria.ExtendedField.Value, String.Empty)
+                found = found.Where(Function(x) context.CustomFieldValueEntities.Any(Function(v) v.DocumentId = x.d.DocumentId AndAlso v.FieldId = fieldId AndAlso v.FieldValue.Contains(value)))
+            End If
+
+            result.Documents = (From x In found
+                                Order By x.d.DateRecorded, x.d.DocumentNumber
+                                Select New MinimalDocumentSearchResult With {
+                                    .DocumentId = x.d.DocumentId, .DocumentNumber = x.d.DocumentNumber, .DocumentNumberPadded = x.d.DocumentNumberPadded,
+                                    .DepartmentId = x.d.DepartmentId, .CreatorId = If(x.d.CreatorId, 0), .FileNumber = x.d.FileNumber,
+                                    .RecordedDate = x.d.DateRecorded, .ValidationDate = x.d.ValidatedDate, .InstrumentCode = x.i.Code,
+                                    .RestrictedInstrument = x.i.Restricted, .Book = x.di.Book, .VolCert = x.di.VolCert, .Page = x.di.Page}).ToList
+            Dim documentIds = result.Documents.Select(Function(r) r.DocumentId).ToList
+            Dim groups = (From di In context.DocumentInstrumentEntities
+                          Join g In context.InstrumentGroupInstrumentEntities On di.InstrumentId Equals g.InstrumentId
+                          Where documentIds.Contains(di.DocumentId) AndAlso di.IsPrimary
+                          Select di.DocumentId, g.InstrumentGroupId).ToList
+            Dim assessorNumbers = context.AssessorNumberEntities.Where(Function(a) documentIds.Contains(a.DocumentId)) _
+                .Select(Function(a) New With {a.DocumentId, a.AssessorNumber1}).ToList
+            For Each document In result.Documents
+                Dim id = document.DocumentId
+                document.InstrumentGroupIds = groups.Where(Function(g) g.DocumentId = id).Select(Function(g) g.InstrumentGroupId).ToList
+                document.AssesorNumbers = assessorNumbers.Where(Function(a) a.DocumentId = id).Select(Function(a) a.AssessorNumber1).ToList
+            Next
+        End Using
+        Return result
     End Function
 
     ''' <summary>
