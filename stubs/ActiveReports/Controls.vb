@@ -69,7 +69,8 @@ Namespace GrapeCity.ActiveReports.SectionReportModel
         Public Property VerticalAlignment As VerticalTextAlignment = VerticalTextAlignment.Top
         Public Property WordWrap As Boolean = True
         Public Property MultiLine As Boolean = True
-        Public Property CanGrow As Boolean = True
+        ''' <summary>Whether the box grows to its text (text boxes do; labels keep their size).</summary>
+        Public Property CanGrow As Boolean
         Public Property CanShrink As Boolean
         Public Property Padding As PaddingEx
         Public Property ClassName As String = "Normal"
