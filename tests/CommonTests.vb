@@ -60,6 +60,33 @@ Public Class CommonTests
     End Sub
 
     <Fact>
+    Public Sub AliquotLegalsCompareByTheSectionPartsTheyCover()
+        Dim traditional As New BrateNo.LegalUtil.PatternProvider()
+        Dim numeric As New BrateNo.LegalUtil.PatternProvider(BrateNo.LegalUtil.ResolutionModes.Numeric)
+
+        Dim northeastOfSouthwest = traditional.GetPattern("NE4SW4")
+
+        Assert.Equal(northeastOfSouthwest.ToInt64(), traditional.GetPattern("ne 1/4 sw 1/4").ToInt64())
+        Assert.Equal(northeastOfSouthwest.ToInt64(), numeric.GetPattern("32").ToInt64())
+        Assert.Equal(traditional.GetPattern("NW4, NE4").ToInt64(), traditional.GetPattern("N2").ToInt64())
+        Assert.Equal("NE4SW4", traditional.GetMatchingPatternString(northeastOfSouthwest))
+        Assert.Equal("ALL", traditional.GetMatchingPatternString(traditional.GetPattern("N2 & S2")))
+        Assert.True(traditional.GetPattern("SW4").Contains(northeastOfSouthwest))
+        Assert.Throws(Of FormatException)(Function() traditional.GetPattern("Lot 5"))
+    End Sub
+
+    <Fact>
+    Public Sub LotRangesExpandEveryLotFromStartToEnd()
+        Dim util As New BrateNo.LegalUtil.Util()
+
+        Assert.Equal({"3", "4", "5"}, util.GetLotRange("3", "5"))
+        Assert.Equal({"A", "B", "C"}, util.GetLotRange("A", "C"))
+        Assert.Equal({"12A9", "12A10"}, util.GetLotRange("12A9", "12A10"))
+        Assert.False(util.RangeIsValid("5", "2"))
+        Assert.False(util.RangeIsValid("A", "3"))
+    End Sub
+
+    <Fact>
     Public Sub AuditArchiveSurvivesTheXmlRoundTrip()
         Dim archive As New AuditingResponse()
         archive.AuditRecords.Add(New AuditRecordEntity With {.RecordId = 5000000000L, .DatabaseName = "brateno", .TableName = "Documents",
