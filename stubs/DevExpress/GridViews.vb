@@ -147,6 +147,7 @@ Namespace DevExpress.XtraGrid.Views.Base
         Private _lastFocused As Integer = GridControl.InvalidRowHandle
         Private _holdFocusEvents As Integer
         Private _focused As Integer = GridControl.InvalidRowHandle
+        Private _focusedColumn As Integer = -1
 
         Public Sub New()
             Columns = New GridColumnCollection(Me)
@@ -199,6 +200,11 @@ Namespace DevExpress.XtraGrid.Views.Base
             AddHandler g.MouseUp, AddressOf OnGridMouseUp
             AddHandler g.ColumnHeaderMouseClick, AddressOf OnColumnHeaderMouseClick
             AddHandler g.DataError, Sub(s, e) e.ThrowException = False
+            AddHandler g.CellBeginEdit, Sub(s, e)
+                                            ' The options are read when an edit starts, so a change at run time counts.
+                                            Dim column = ColumnAt(e.ColumnIndex)
+                                            e.Cancel = Not IsEditable OrElse column Is Nothing OrElse Not column.OptionsColumn.AllowEdit OrElse column.OptionsColumn.ReadOnly
+                                        End Sub
             AddHandler control.FindBox.TextChanged, Sub(s, e) RefreshData()
         End Sub
 
@@ -548,9 +554,10 @@ Namespace DevExpress.XtraGrid.Views.Base
                     CheckFocusedRowChanged()
                     Return
                 End If
-                Dim columnIndex = If(g.CurrentCell Is Nothing, FirstVisibleGridColumn(g), g.CurrentCell.ColumnIndex)
+                Dim columnIndex = If(g.CurrentCell IsNot Nothing, g.CurrentCell.ColumnIndex,
+                                     If(_focusedColumn >= 0 AndAlso _focusedColumn < g.Columns.Count, _focusedColumn, FirstVisibleGridColumn(g)))
                 If columnIndex < 0 Then Return
-                g.CurrentCell = g.Rows(value).Cells(columnIndex)
+                If g.CurrentCell Is Nothing OrElse g.CurrentCell.RowIndex <> value Then g.CurrentCell = g.Rows(value).Cells(columnIndex)
                 g.ClearSelection()
                 g.Rows(value).Selected = True
                 CheckFocusedRowChanged()
@@ -580,6 +587,7 @@ Namespace DevExpress.XtraGrid.Views.Base
         Private Sub OnCurrentCellChanged(sender As Object, e As EventArgs)
             If Grid.CurrentCell Is Nothing OrElse _holdFocusEvents > 0 Then Return
             _focused = Grid.CurrentCell.RowIndex
+            _focusedColumn = Grid.CurrentCell.ColumnIndex
             CheckFocusedRowChanged()
         End Sub
 
@@ -699,8 +707,7 @@ Namespace DevExpress.XtraGrid.Views.Base
                 dc.Frozen = column.Fixed = FixedStyle.Left
                 dc.SortMode = DataGridViewColumnSortMode.Programmatic
                 dc.ToolTipText = column.ToolTip
-                dc.ReadOnly = Not IsEditable OrElse Not column.OptionsColumn.AllowEdit OrElse column.OptionsColumn.ReadOnly OrElse
-                              TypeOf column.ColumnEdit Is RepositoryItemButtonEdit OrElse TypeOf column.ColumnEdit Is RepositoryItemHyperLinkEdit OrElse
+                dc.ReadOnly = TypeOf column.ColumnEdit Is RepositoryItemButtonEdit OrElse TypeOf column.ColumnEdit Is RepositoryItemHyperLinkEdit OrElse
                               Not String.IsNullOrEmpty(column.UnboundExpression)
                 column.AppearanceCell.ApplyTo(dc.DefaultCellStyle)
                 column.AppearanceHeader.ApplyTo(dc.HeaderCell.Style)
@@ -809,7 +816,7 @@ Namespace DevExpress.XtraGrid.Views.Base
             If e.RowIndex < 0 OrElse e.ColumnIndex < 0 Then Return
             Dim column = ColumnAt(e.ColumnIndex)
             If e.Button = MouseButtons.Left AndAlso column IsNot Nothing Then
-                FocusedRowHandle = e.RowIndex
+                If FocusedRowHandle <> e.RowIndex Then FocusedRowHandle = e.RowIndex
                 If TypeOf column.ColumnEdit Is RepositoryItemButtonEdit Then
                     Dim edit = DirectCast(column.ColumnEdit, RepositoryItemButtonEdit)
                     Dim cell = Grid.GetCellDisplayRectangle(e.ColumnIndex, e.RowIndex, False)
@@ -1202,7 +1209,6 @@ Namespace DevExpress.XtraGrid.Views.Grid
             g.MultiSelect = OptionsSelection.MultiSelect
             g.AllowUserToOrderColumns = OptionsCustomization.AllowColumnMoving
             g.AllowUserToResizeColumns = OptionsCustomization.AllowColumnResizing
-            g.ReadOnly = Not IsEditable
             Dim horizontal = OptionsView.ShowHorizontalLines <> DefaultBoolean.False
             Dim vertical = OptionsView.ShowVerticalLines <> DefaultBoolean.False
             g.CellBorderStyle = If(horizontal AndAlso vertical, DataGridViewCellBorderStyle.Single,
