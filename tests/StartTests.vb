@@ -42,4 +42,29 @@ Public Class StartTests
         Assert.Equal("", modMain.AppOptions.GetOption("next_receipt_number"))
     End Sub
 
+    <Fact>
+    Public Sub DocumentValidatorReadsTheDocumentThroughServerDataDC()
+        SelectFreshDatabase()
+        For Each statement In {"INSERT INTO Instruments (InstrumentID, Name) VALUES (5, 'Warranty Deed')",
+                         "INSERT INTO Documents (DocID, DocNumber) VALUES (40, '2026-000040')",
+                         "INSERT INTO DocInstruments (DocID, InstrumentID, IsPrimary, Book, Page) VALUES (40, 5, 1, '12', '345')",
+                         "INSERT INTO Parties (PartyID, DocID, PartyName, PartyType, SortOrder) VALUES (1, 40, 'SMITH JOHN', 1, 1)",
+                         "INSERT INTO PartyAddresses (PartyID, City, State) VALUES (1, 'Fargo', 'ND')",
+                         "INSERT INTO Parties (PartyID, DocID, PartyName, PartyType, SortOrder) VALUES (2, 40, 'DOE JANE', 2, 1)"}
+            Using command = modMain.SharedConnection.CreateCommand()
+                command.CommandText = statement
+                command.ExecuteNonQuery()
+            End Using
+        Next
+
+        Dim validator As New BrateNo.DocValidator
+        validator.Open(40)
+
+        Assert.Equal("Warranty Deed", validator.Instrument)
+        Assert.Equal("SMITH JOHN", validator.Grantors.Single().Name)
+        Assert.Equal("Fargo", validator.Grantors.Single().City)
+        Assert.Equal("DOE JANE", validator.Grantees.Single().Name)
+        Assert.Null(validator.Grantees.Single().City)
+    End Sub
+
 End Class

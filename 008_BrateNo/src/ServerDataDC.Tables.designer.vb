@@ -116,6 +116,9 @@ Namespace BrateNo
 					Me._Document.Entity = value
 					If ((value Is Nothing) = false) Then
 						value.AssessorNumbers.Add(Me)
+						Me._DocID = CType(value.DocID, System.Nullable(Of Integer))
+					Else
+						Me._DocID = CType(Nothing, System.Nullable(Of Integer))
 					End If
 					Me.SendPropertyChanged("Document")
 				End If
@@ -756,6 +759,9 @@ Namespace BrateNo
 					Me._ReportDefinition.Entity = value
 					If ((value Is Nothing) = false) Then
 						value.ReportSubDefinitions.Add(Me)
+						Me._ReportDefinitionID = CType(value.ReportDefinitionID, System.Nullable(Of Integer))
+					Else
+						Me._ReportDefinitionID = CType(Nothing, System.Nullable(Of Integer))
 					End If
 					Me.SendPropertyChanged("ReportDefinition")
 				End If
@@ -1607,6 +1613,9 @@ Namespace BrateNo
 					Me._Document.Entity = value
 					If ((value Is Nothing) = false) Then
 						value.CustomFieldValues.Add(Me)
+						Me._DocID = CType(value.DocID, System.Nullable(Of Integer))
+					Else
+						Me._DocID = CType(Nothing, System.Nullable(Of Integer))
 					End If
 					Me.SendPropertyChanged("Document")
 				End If
@@ -2103,6 +2112,9 @@ Namespace BrateNo
 					Me._FeeStructure.Entity = value
 					If ((value Is Nothing) = false) Then
 						value.DeptInstruments.Add(Me)
+						Me._FeeStructureID = CType(value.FeeStructureID, System.Nullable(Of Integer))
+					Else
+						Me._FeeStructureID = CType(Nothing, System.Nullable(Of Integer))
 					End If
 					Me.SendPropertyChanged("FeeStructure")
 				End If
@@ -2125,6 +2137,9 @@ Namespace BrateNo
 					Me._Instrument.Entity = value
 					If ((value Is Nothing) = false) Then
 						value.DeptInstruments.Add(Me)
+						Me._InstrumentID = CType(value.InstrumentID, System.Nullable(Of Integer))
+					Else
+						Me._InstrumentID = CType(Nothing, System.Nullable(Of Integer))
 					End If
 					Me.SendPropertyChanged("Instrument")
 				End If
@@ -2155,8 +2170,8 @@ Namespace BrateNo
 		
 		Private Shared emptyChangingEventArgs As PropertyChangingEventArgs = New PropertyChangingEventArgs(String.Empty)
 		
-		Private _DocID As System.Nullable(Of Integer)
-		Private _InstrumentID As System.Nullable(Of Integer)
+		Private _DocID As Integer
+		Private _InstrumentID As Integer
 		Private _IsPrimary As System.Nullable(Of Boolean)
 		Private _Book As String
 		Private _VolCert As String
@@ -2174,8 +2189,8 @@ Namespace BrateNo
 		Partial Private Sub OnCreated()
 		End Sub
 		
-		<Global.System.Data.Linq.Mapping.ColumnAttribute(Storage:="_DocID", DbType:="Int")>  _
-		Public Property DocID() As System.Nullable(Of Integer)
+		<Global.System.Data.Linq.Mapping.ColumnAttribute(Storage:="_DocID", DbType:="Int NOT NULL", IsPrimaryKey:=true)>  _
+		Public Property DocID() As Integer
 			Get
 				Return Me._DocID
 			End Get
@@ -2188,8 +2203,8 @@ Namespace BrateNo
 			End Set
 		End Property
 		
-		<Global.System.Data.Linq.Mapping.ColumnAttribute(Storage:="_InstrumentID", DbType:="Int")>  _
-		Public Property InstrumentID() As System.Nullable(Of Integer)
+		<Global.System.Data.Linq.Mapping.ColumnAttribute(Storage:="_InstrumentID", DbType:="Int NOT NULL", IsPrimaryKey:=true)>  _
+		Public Property InstrumentID() As Integer
 			Get
 				Return Me._InstrumentID
 			End Get
@@ -2274,6 +2289,9 @@ Namespace BrateNo
 					Me._Instrument.Entity = value
 					If ((value Is Nothing) = false) Then
 						value.DocInstruments.Add(Me)
+						Me._InstrumentID = CType(value.InstrumentID, Integer)
+					Else
+						Me._InstrumentID = CType(Nothing, Integer)
 					End If
 					Me.SendPropertyChanged("Instrument")
 				End If
@@ -2296,6 +2314,9 @@ Namespace BrateNo
 					Me._Document.Entity = value
 					If ((value Is Nothing) = false) Then
 						value.DocInstruments.Add(Me)
+						Me._DocID = CType(value.DocID, Integer)
+					Else
+						Me._DocID = CType(Nothing, Integer)
 					End If
 					Me.SendPropertyChanged("Document")
 				End If
@@ -2777,7 +2798,7 @@ Namespace BrateNo
 		
 		Private Shared emptyChangingEventArgs As PropertyChangingEventArgs = New PropertyChangingEventArgs(String.Empty)
 		
-		Private _GridViewTypeID As System.Nullable(Of Integer)
+		Private _GridViewTypeID As Integer
 		Private _Name As String
 		
 		Public Sub New()
@@ -2788,8 +2809,8 @@ Namespace BrateNo
 		Partial Private Sub OnCreated()
 		End Sub
 		
-		<Global.System.Data.Linq.Mapping.ColumnAttribute(Storage:="_GridViewTypeID", DbType:="Int")>  _
-		Public Property GridViewTypeID() As System.Nullable(Of Integer)
+		<Global.System.Data.Linq.Mapping.ColumnAttribute(Storage:="_GridViewTypeID", DbType:="Int NOT NULL", IsPrimaryKey:=true)>  _
+		Public Property GridViewTypeID() As Integer
 			Get
 				Return Me._GridViewTypeID
 			End Get
@@ -3095,6 +3116,9 @@ Namespace BrateNo
 					Me._Document.Entity = value
 					If ((value Is Nothing) = false) Then
 						value.Images.Add(Me)
+						Me._DocID = CType(value.DocID, System.Nullable(Of Integer))
+					Else
+						Me._DocID = CType(Nothing, System.Nullable(Of Integer))
 					End If
 					Me.SendPropertyChanged("Document")
 				End If
@@ -3368,6 +3392,9 @@ Namespace BrateNo
 					Me._Instrument.Entity = value
 					If ((value Is Nothing) = false) Then
 						value.InstrumentGroupInstruments.Add(Me)
+						Me._InstrumentID = CType(value.InstrumentID, System.Nullable(Of Integer))
+					Else
+						Me._InstrumentID = CType(Nothing, System.Nullable(Of Integer))
 					End If
 					Me.SendPropertyChanged("Instrument")
 				End If
@@ -3710,6 +3737,9 @@ Namespace BrateNo
 					Me._Document.Entity = value
 					If ((value Is Nothing) = false) Then
 						value.Legals.Add(Me)
+						Me._DocID = CType(value.DocID, System.Nullable(Of Integer))
+					Else
+						Me._DocID = CType(Nothing, System.Nullable(Of Integer))
 					End If
 					Me.SendPropertyChanged("Document")
 				End If
@@ -3923,7 +3953,7 @@ Namespace BrateNo
 		
 		Private Shared emptyChangingEventArgs As PropertyChangingEventArgs = New PropertyChangingEventArgs(String.Empty)
 		
-		Private _PartyID As System.Nullable(Of Integer)
+		Private _PartyID As Integer
 		Private _Address1 As String
 		Private _Address2 As String
 		Private _City As String
@@ -3940,8 +3970,8 @@ Namespace BrateNo
 		Partial Private Sub OnCreated()
 		End Sub
 		
-		<Global.System.Data.Linq.Mapping.ColumnAttribute(Storage:="_PartyID", DbType:="Int")>  _
-		Public Property PartyID() As System.Nullable(Of Integer)
+		<Global.System.Data.Linq.Mapping.ColumnAttribute(Storage:="_PartyID", DbType:="Int NOT NULL", IsPrimaryKey:=true)>  _
+		Public Property PartyID() As Integer
 			Get
 				Return Me._PartyID
 			End Get
@@ -4774,6 +4804,9 @@ Namespace BrateNo
 					Me._Receipt.Entity = value
 					If ((value Is Nothing) = false) Then
 						value.ReceiptItems.Add(Me)
+						Me._ReceiptID = CType(value.ReceiptID, System.Nullable(Of Integer))
+					Else
+						Me._ReceiptID = CType(Nothing, System.Nullable(Of Integer))
 					End If
 					Me.SendPropertyChanged("Receipt")
 				End If
@@ -5801,6 +5834,9 @@ Namespace BrateNo
 					Me._Jurisdiction.Entity = value
 					If ((value Is Nothing) = false) Then
 						value.Subdivisions.Add(Me)
+						Me._JurisdictionID = CType(value.JurisdictionID, System.Nullable(Of Integer))
+					Else
+						Me._JurisdictionID = CType(Nothing, System.Nullable(Of Integer))
 					End If
 					Me.SendPropertyChanged("Jurisdiction")
 				End If
@@ -6170,6 +6206,9 @@ Namespace BrateNo
 					Me._WorkflowField.Entity = value
 					If ((value Is Nothing) = false) Then
 						value.WorkflowSchemaFields.Add(Me)
+						Me._FieldID = CType(value.FieldID, System.Nullable(Of Integer))
+					Else
+						Me._FieldID = CType(Nothing, System.Nullable(Of Integer))
 					End If
 					Me.SendPropertyChanged("WorkflowField")
 				End If
@@ -6192,6 +6231,9 @@ Namespace BrateNo
 					Me._WorkflowSchema.Entity = value
 					If ((value Is Nothing) = false) Then
 						value.WorkflowSchemaFields.Add(Me)
+						Me._SchemaID = CType(value.SchemaID, System.Nullable(Of Integer))
+					Else
+						Me._SchemaID = CType(Nothing, System.Nullable(Of Integer))
 					End If
 					Me.SendPropertyChanged("WorkflowSchema")
 				End If
@@ -6324,6 +6366,9 @@ Namespace BrateNo
 					Me._WorkflowSchema.Entity = value
 					If ((value Is Nothing) = false) Then
 						value.WorkflowSchemaTasks.Add(Me)
+						Me._SchemaID = CType(value.SchemaID, System.Nullable(Of Integer))
+					Else
+						Me._SchemaID = CType(Nothing, System.Nullable(Of Integer))
 					End If
 					Me.SendPropertyChanged("WorkflowSchema")
 				End If
@@ -6854,6 +6899,9 @@ Namespace BrateNo
 					Me._eVendor.Entity = value
 					If ((value Is Nothing) = false) Then
 						value.ePackages.Add(Me)
+						Me._eVendorID = CType(value.eVendorID, System.Nullable(Of Integer))
+					Else
+						Me._eVendorID = CType(Nothing, System.Nullable(Of Integer))
 					End If
 					Me.SendPropertyChanged("eVendor")
 				End If
@@ -7040,6 +7088,9 @@ Namespace BrateNo
 					Me._ePackage.Entity = value
 					If ((value Is Nothing) = false) Then
 						value.ePackageDocuments.Add(Me)
+						Me._ePackageID = CType(value.ePackageID, System.Nullable(Of Integer))
+					Else
+						Me._ePackageID = CType(Nothing, System.Nullable(Of Integer))
 					End If
 					Me.SendPropertyChanged("ePackage")
 				End If
