@@ -1,10 +1,13 @@
+Imports System.Runtime.CompilerServices
+
 Namespace BrateNo.Common.Core
 ''' <summary>
 ''' Each guard throws ArgumentException, never ArgumentNullException, with the field name in the
-''' message.
+''' message. The null and blank guards are extension methods too, so a value can check itself.
 ''' </summary>
 Public Module Argument
 
+    <Extension()>
     Public Sub IsNotNull(objectToCheck As Object, objectName As String)
         If IsNothing(objectToCheck) Then
             Dim message = String.Format("{0} cannot be empty.", objectName)
@@ -12,6 +15,7 @@ Public Module Argument
         End If
     End Sub
 
+    <Extension()>
     Public Sub IsNotNullOrWhiteSpace(stringToCheck As String, fieldName As String)
         If String.IsNullOrWhiteSpace(stringToCheck) Then
             Dim message = String.Format("{0} cannot be empty.", fieldName)
