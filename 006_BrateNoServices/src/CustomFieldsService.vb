@@ -128,7 +128,7 @@ Public Class CustomFieldsService
     <ExcludeFromCodeCoverage(ExcludeFromCodeCoverageReasons.PassThrough)>
     <Diagnostics.CodeAnalysis.ExcludeFromCodeCoverage>
     Public Function GetCustomFieldsForGroup(fieldGroupId As Integer, canViewProtectedFields As Boolean) As List(Of CustomFieldEntity)
-        Return _customFieldsProcessor.Value.GetCustomFieldsForGroup(fieldGroupId, canViewProtectedFields)
+        Return _customFieldsProcessor.Value.GetCustomFieldsForGroup(fieldGroupId)
     End Function
 
     ''' <summary>
