@@ -1,0 +1,109 @@
+Imports BrateNo.Common.Arguments
+Imports BrateNo.Common.Criteria
+Imports BrateNo.Common.POCO
+Imports BrateNo.Common.Entities
+Imports BrateNo.DataAccess.DAL
+Imports BrateNo.DataAccess.Data
+Imports Xunit
+
+''' <summary>
+''' The data-access jobs on a fresh database made from the shipped schema (TestDatabase), through
+''' the DAL classes and contexts as the processors call them.
+''' </summary>
+Public Class DataAccessTests
+
+    ' MD5 of "admin", the form in which passwords are stored and compared.
+    Private Const AdminPasswordHash As String = "21232f297a57a5a743894a0e4a801fc3"
+
+    Private Shared Function AddDocument(connectionString As String, documentNumber As String) As Integer
+        Using context As New BrateNoDataContext(connectionString)
+            Dim document As New DocumentEntity With {.DocumentNumber = documentNumber, .DepartmentId = 1, .DateRecorded = New Date(2024, 3, 4, 9, 30, 0)}
+            context.DocumentEntities.Add(document)
+            context.SaveChanges()
+            Return document.DocumentId
+        End Using
+    End Function
+
+    <Fact>
+    Public Sub TheSeededAdministratorIsAValidUserOnlyWithTheStoredHash()
+        Dim users As New UserDal(TestDatabase.Create())
+
+        Assert.True(users.IsUserValid(1, AdminPasswordHash))
+        Assert.False(users.IsUserValid(1, "admin"))
+    End Sub
+
+    <Fact>
+    Public Sub ACustomerAddedWithItsOwnIdKeepsItAndItsNameIsFoundWhateverTheCase()
+        Dim customers As New CustomerDal(TestDatabase.Create())
+
+        customers.AddCustomerEntity(New CustomerEntity With {.CustomerId = 42, .Name = "Acme Title", .SelectionName = "ACME TITLE", .IsActive = True}, insertIdentity:=True)
+
+        Assert.True(customers.IsCustomerNameUsed("acme title", 0))
+        Assert.False(customers.IsCustomerNameUsed("acme title", 42))
+    End Sub
+
+    <Fact>
+    Public Sub SetOptionChangesAnOptionThatExistsAndAddsNone()
+        Dim connectionString = TestDatabase.Create()
+        Dim options As New OptionsDal(connectionString)
+        options.AddOption(New OptionCriteria With {.OptionKey = "resource_path", .OptionValue = "/srv/images"})
+
+        options.SetOption(New OptionCriteria With {.OptionKey = "resource_path", .OptionValue = "/srv/scans"})
+        options.SetOption(New OptionCriteria With {.OptionKey = "no_such_option", .OptionValue = "x"})
+
+        Assert.Equal("/srv/scans", options.GetOptionValue(New OptionCriteria With {.OptionKey = "resource_path"}))
+        Assert.Equal(String.Empty, options.GetOptionValue(New OptionCriteria With {.OptionKey = "no_such_option"}))
+    End Sub
+
+    <Fact>
+    Public Sub CorrectPartySortsRenumbersEachDocumentsPartiesOfOneTypeFromOne()
+        Dim connectionString = TestDatabase.Create()
+        Dim documentId = AddDocument(connectionString, "2024-000001")
+        Dim parties As New PartyDal(connectionString)
+        For Each sort In {9, 2, 5}
+            parties.AddPartyEntity(New PartyEntity With {.DocumentId = documentId, .PartyType = 1, .PartyName = "GRANTOR " & sort, .SortOrder = sort})
+        Next
+        parties.AddPartyEntity(New PartyEntity With {.DocumentId = documentId, .PartyType = 2, .PartyName = "GRANTEE", .SortOrder = 7})
+
+        parties.CorrectPartySorts(documentId, 0)
+
+        Dim result = parties.GetPartiesByDocumentIdRange(documentId, documentId)
+        Assert.Equal({"GRANTOR 2:1", "GRANTOR 5:2", "GRANTOR 9:3", "GRANTEE:1"}, result.Select(Function(p) p.PartyName & ":" & p.SortOrder).ToArray())
+    End Sub
+
+    <Fact>
+    Public Sub TheNextDocumentNumberFollowsTheDepartmentsFormatAndAdvancesWhenTaken()
+        Dim departments As New DepartmentDal(TestDatabase.Create())
+        Dim args As New GetNextDocNumberArgs With {.DepartmentId = 1, .UpdateNextAvailable = True, .AutoBookArgs = New AutoBookArgs With {.AutoBookEnabled = False}}
+        Dim autoBook As AutoBookInfo = Nothing
+
+        Dim first = departments.GetNextDocumentNumber(args, autoBook)
+        Dim second = departments.GetNextDocumentNumber(args, autoBook)
+
+        Assert.Equal(Date.Now.Year & "-000001", first)
+        Assert.Equal(Date.Now.Year & "-000002", second)
+    End Sub
+
+    <Fact>
+    Public Sub DeletingADocumentWithItsChildrenLeavesNoPartiesOrLegals()
+        Dim connectionString = TestDatabase.Create()
+        Dim kept = AddDocument(connectionString, "2024-000001")
+        Dim deleted = AddDocument(connectionString, "2024-000002")
+        Using context As New BrateNoDataContext(connectionString)
+            For Each documentId In {kept, deleted}
+                context.PartyEntities.Add(New PartyEntity With {.DocumentId = documentId, .PartyType = 1, .PartyName = "SMITH JOHN", .SortOrder = 1})
+                context.LegalEntities.Add(New LegalEntity With {.DocumentId = documentId, .Lot = "4", .Block = "2"})
+            Next
+            context.SaveChanges()
+        End Using
+
+        Assert.True(New DocumentDal(connectionString).DeleteDocumentEntityWithRelatedEntities(deleted, 1, "WS1"))
+
+        Using context As New BrateNoDataContext(connectionString)
+            Assert.Equal({kept}, context.DocumentEntities.Select(Function(d) d.DocumentId).ToArray())
+            Assert.Equal({kept}, context.PartyEntities.Select(Function(p) p.DocumentId).ToArray())
+            Assert.Equal({CType(kept, Integer?)}, context.LegalEntities.Select(Function(l) l.DocumentId).ToArray())
+        End Using
+    End Sub
+
+End Class
