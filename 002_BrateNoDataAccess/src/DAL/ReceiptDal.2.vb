@@ -69,13 +69,12 @@ Namespace DAL
                               context.ReceiptEntities _
                              .FirstOrDefault(Function(receiptEntity) receiptEntity.ReceiptId = receiptId)
 
-                        ' Items and transactions already flagged IsDeleted are left in place, and
-                        ' inputs are gathered only for the items kept.
+                        ' Inputs are gathered for the receipt's items.
                         Dim receiptItems = _
-                              context.ReceiptItemEntities.Where(Function(receiptItemEntity) receiptItemEntity.ReceiptId = receiptId AndAlso receiptItemEntity.IsDeleted = False).ToList
+                              context.ReceiptItemEntities.Where(Function(receiptItemEntity) receiptItemEntity.ReceiptId = receiptId).ToList
 
                         Dim transactions = _
-                              context.TransactionEntities.Where(Function(transactionEntity) transactionEntity.ReceiptId = receiptId AndAlso transactionEntity.IsDeleted = False).ToList
+                              context.TransactionEntities.Where(Function(transactionEntity) transactionEntity.ReceiptId = receiptId).ToList
 
                         ' Documents are read only to find their departments; they are not removed
                         ' here.

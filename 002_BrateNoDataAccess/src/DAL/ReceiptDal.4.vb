@@ -123,8 +123,7 @@ Partial Public Class ReceiptDal
                     Common.Reports.POCO.RevenueAccountAdjustmentReportItem With {
                         .AccountName = entry.AccountName,
                         .AccountNumber = entry.AccountNumber,
-                        .Amount = entry.Amount,
-                        .AccountIDInt = CType(entry.AccountID, Integer)}).OrderBy(Function(item) item.AccountName).ToList
+                        .AdjustmentTotal = entry.Amount}).OrderBy(Function(item) item.AccountName).ToList
             Return returnList
         End Using
     End Function

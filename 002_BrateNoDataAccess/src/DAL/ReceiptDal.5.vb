@@ -67,11 +67,11 @@ Namespace DAL
                                   IsVoided = receiptEntity.Void.HasValue AndAlso receiptEntity.Void,
                                   transactionEntity.PaymentType,
                                   receiptEntity.ReceiptDateTime,
-                                  ReceiptID = receiptEntity.ReceiptId,
+                                  AdjustmentReceiptId = receiptEntity.ReceiptId,
                                   receiptEntity.Memo,
                                   receiptEntity.ReceiptNumber,
                                   transactionEntity.PaymentReference,
-                                  receiptEntity.UserId).DistinctBy(Function(item) item.ReceiptID).SingleOrDefault
+                                  receiptEntity.UserId).DistinctBy(Function(item) item.AdjustmentReceiptId).SingleOrDefault
 
                 If result Is Nothing Then
                     Return Nothing
@@ -89,7 +89,7 @@ Namespace DAL
                 adjustmentReceipt.IsVoided = result.IsVoided
                 If Not paymentTypeId Is Nothing Then adjustmentReceipt.PaymentTypeId = paymentTypeId
                 adjustmentReceipt.ReceiptDate = result.ReceiptDateTime
-                adjustmentReceipt.ReceiptId = result.ReceiptID
+                adjustmentReceipt.ReceiptId = result.AdjustmentReceiptId
                 adjustmentReceipt.ReceiptMemo = result.Memo
                 adjustmentReceipt.ReceiptNumber = result.ReceiptNumber
                 adjustmentReceipt.ReferenceNumber = result.PaymentReference
