@@ -4,6 +4,7 @@ Imports BrateNo.Common.POCO.Results
 Imports BrateNo.Common.Enums
 Imports BrateNo.Common.POCO
 Imports BrateNo.Common.Query
+Imports BrateNo.Common
 Imports BrateNo.DataAccess.Data
 
 ''' <summary>
