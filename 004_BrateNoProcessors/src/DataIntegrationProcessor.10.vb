@@ -37,7 +37,7 @@ Partial Public Class DataIntegrationProcessor
     ''' Turns one Legal into one LegalEntity per comma-separated lot, copying every other field
     ''' unchanged. A field added to LegalEntity has to be copied in both branches below.
     ''' </summary>
-    Private Function _ConvertLegalToEntity(legalItem As Legal, sortOrders As DocumentSortOrders) As List(Of LegalEntity)
+    Private Function _ConvertLegalToEntity(legalItem As DataIntegrationWizard.Legal, sortOrders As DocumentSortOrders) As List(Of LegalEntity)
         Dim list As New List(Of LegalEntity)
 
         If Not String.IsNullOrWhiteSpace(legalItem.Lot) Then

@@ -20,7 +20,7 @@ Partial Public Class DataIntegrationProcessor
 
 #Region "Private Methods"
 
-    Private Sub _LoadLegalCityAndSubdivision(ByVal results As DataIntegrationWorkerReadFileResults, ByVal legalItem As Legal, ByVal document As DataIntegrationWizardDocument, ByVal isValidating As Boolean)
+    Private Sub _LoadLegalCityAndSubdivision(ByVal results As DataIntegrationWorkerReadFileResults, ByVal legalItem As DataIntegrationWizard.Legal, ByVal document As DataIntegrationWizardDocument, ByVal isValidating As Boolean)
 
         ' Name-based city or subdivision fields. Only these can trigger adding a city from its
         ' name.
