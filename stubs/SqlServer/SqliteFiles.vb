@@ -16,7 +16,7 @@ Public Module SqliteFiles
     Public Property DataFolder As String
         Get
             If String.IsNullOrEmpty(_dataFolder) Then
-                DataFolder = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.LocalApplicationData), "BrateNo")
+                SqliteFiles.DataFolder = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.LocalApplicationData), "BrateNo")
             End If
             Return _dataFolder
         End Get
