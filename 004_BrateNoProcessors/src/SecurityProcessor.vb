@@ -51,8 +51,18 @@ Public Class SecurityProcessor
         Dim user = _userDal.Value.GetUser(username)
         If user Is Nothing Then Return False
 
-        Dim utilities As UtilitiesProcessor = If(String.IsNullOrWhiteSpace(_connectionString), New UtilitiesProcessor(), New UtilitiesProcessor(_connectionString))
-        Return _userDal.Value.IsUserValid(user.UserId, utilities.Hash(password))
+        Return _userDal.Value.IsUserValid(user.UserId, _Hash(password))
+    End Function
+
+    ''' <summary>
+    ''' The MD5 hash of the value as lower-case hex, the form passwords are stored in; an empty value
+    ''' gives an empty string.
+    ''' </summary>
+    Private Shared Function _Hash(value As String) As String
+        If String.IsNullOrEmpty(value) Then Return String.Empty
+        Using md5 As New System.Security.Cryptography.MD5CryptoServiceProvider
+            Return String.Concat(md5.ComputeHash(Text.Encoding.Default.GetBytes(value)).Select(Function(item) item.ToString("x2")))
+        End Using
     End Function
 
 End Class

@@ -13,6 +13,14 @@ Namespace DAL
     ''' </summary>
     Partial Public Class ReceiptDal
 
+        Public Sub New()
+            _connectionString = My.Settings.PrimaryConnectionString
+        End Sub
+
+        Public Sub New(connectionString As String)
+            _connectionString = connectionString
+        End Sub
+
 #Region "Receipts"
 
         Public Function GetReceiptById(receiptId As Integer) As ReceiptEntity
