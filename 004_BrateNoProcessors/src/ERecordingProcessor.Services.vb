@@ -46,6 +46,17 @@ Partial Public Class ERecordingProcessor
     End Sub
 
     ''' <summary>
+    ''' The document at that place in the package, among the documents made from helper images or
+    ''' among the others; 0 when there is none.
+    ''' </summary>
+    Public Function GetDocumentId(packageId As Integer, sequence As Integer, wasCreatedFromHelperImages As Boolean) As Integer
+        Using context = _NewDataContext()
+            Return context.EPackageDocumentEntities.Where(Function(d) d.EPackageID = packageId AndAlso d.DocumentSequence = sequence AndAlso d.WasCreatedFromHelperImage = wasCreatedFromHelperImages) _
+                .Select(Function(d) d.DocumentID).ToList.FirstOrDefault
+        End Using
+    End Function
+
+    ''' <summary>
     ''' A context on this processor's database; a blank connection string means the default one, as
     ''' the DAL loaders do.
     ''' </summary>

@@ -1,3 +1,4 @@
+Imports BrateNo.Common.Criteria
 Imports BrateNo.Common.POCO
 Imports BrateNo.DataAccess.Data
 
@@ -41,6 +42,30 @@ Partial Public Class UtilitiesProcessor
       Return String.Format("{0} documents and {1} receipts moved {2} days.", documents, receipts, days)
     End Using
   End Function
+
+  ''' <summary>
+  ''' Sets the option as SetOption does and records who changed it and when on the same row
+  ''' (found by key, and by user and workstation when the criteria name them).
+  ''' </summary>
+  Public Sub SetOption(criteria As OptionCriteria, auditUser As String)
+    SetOption(criteria)
+    Using context = _NewDataContext()
+      Dim found = context.OptionEntities.Where(Function(o) o.OptionKey = criteria.OptionKey)
+      If criteria.UserId.HasValue Then
+        Dim userId = criteria.UserId.Value
+        found = found.Where(Function(o) o.UserId = userId)
+      End If
+      If Not String.IsNullOrWhiteSpace(criteria.WorkstationName) Then
+        Dim workstation = criteria.WorkstationName
+        found = found.Where(Function(o) o.Workstation = workstation)
+      End If
+      For Each optionEntity In found.ToList
+        optionEntity.LastModifiedBy = auditUser
+        optionEntity.LastModifiedAt = Now
+      Next
+      context.SaveChanges()
+    End Using
+  End Sub
 
   ''' <summary>
   ''' A context on this processor's database; a blank connection string means the default one, as

@@ -185,7 +185,7 @@ Public Class DocumentService
     <ExcludeFromCodeCoverage(ExcludeFromCodeCoverageReasons.TRUSTED)>
     <Diagnostics.CodeAnalysis.ExcludeFromCodeCoverage()>
     Public Function GetFeesForDocument(documentId As Long, canAccessPrivateFees As Boolean, paymentType As String) As List(Of DocumentFee)
-        Return _melriBexcessor.Value.GetFeesForDocument(documentId, canAccessPrivateFees, paymentType)
+        Return _melriBexcessor.Value.GetFeesForDocument(documentId, canAccessPrivateFees)
     End Function
     <ExcludeFromCodeCoverage(ExcludeFromCodeCoverageReasons.TRUSTED)>
     Public Function GetFileNumberLabel(documentId As Long) As String
@@ -362,13 +362,13 @@ Public Class DocumentService
     End Function
     <ExcludeFromCodeCoverage(ExcludeFromCodeCoverageReasons.TRUSTED)>
     Public Function GetCustomFieldInformationByDocumentId(documentIds As List(Of Integer), canViewProtectedFields As Boolean) As List(Of CustomFieldResult)
-        Return _melriBexcessor.Value.GetCustomFieldInformationByDocumentId(documentIds, canViewProtectedFields)
+        Return _melriBexcessor.Value.GetCustomFieldInformationByDocumentId(documentIds)
     End Function
 
     <ExcludeFromCodeCoverage(ExcludeFromCodeCoverageReasons.TRUSTED)>
     <Diagnostics.CodeAnalysis.ExcludeFromCodeCoverage()>
     Public Function GetCustomFieldValue(documentId As Long, fieldId As Integer, canViewProtectedFields As Boolean) As CustomFieldResult
-        Return _melriBexcessor.Value.GetCustomFieldValue(documentId, fieldId, canViewProtectedFields)
+        Return _melriBexcessor.Value.GetCustomFieldValue(documentId, fieldId)
     End Function
     <ExcludeFromCodeCoverage(ExcludeFromCodeCoverageReasons.TRUSTED)>
     Public Function GetDepartmentID(documentId As Integer) As Integer
@@ -376,7 +376,7 @@ Public Class DocumentService
     End Function
     <ExcludeFromCodeCoverage(ExcludeFromCodeCoverageReasons.TRUSTED)>
     Public Function GetDocumentClasses(documentId As Integer, canViewProtectedFields As Boolean) As List(Of BrateNo.Common.POCO.DocumentClass)
-        Return _melriBexcessor.Value.GetDocumentClasses(documentId, canViewProtectedFields)
+        Return _melriBexcessor.Value.GetDocumentClasses(documentId)
     End Function
     <ExcludeFromCodeCoverage(ExcludeFromCodeCoverageReasons.TRUSTED)>
     Public Function GetDocumentEntity(documentId As Integer, includeDocInstruments As Boolean) As DocumentEntity
@@ -472,7 +472,7 @@ Public Class DocumentService
     <ExcludeFromCodeCoverage(ExcludeFromCodeCoverageReasons.TRUSTED)>
     <Diagnostics.CodeAnalysis.ExcludeFromCodeCoverage()>
     Public Function GetDocumentForDocumentForm(documentId As Integer, showProtectedFields As Boolean) As DocumentFormDocument
-        Return _melriBexcessor.Value.GetDocumentForDocumentForm(documentId, showProtectedFields)
+        Return _melriBexcessor.Value.GetDocumentForDocumentForm(documentId)
     End Function
 
     <ExcludeFromCodeCoverage(ExcludeFromCodeCoverageReasons.TRUSTED)>
@@ -498,7 +498,7 @@ Public Class DocumentService
     <ExcludeFromCodeCoverage(ExcludeFromCodeCoverageReasons.TRUSTED)>
     <Diagnostics.CodeAnalysis.ExcludeFromCodeCoverage()>
     Public Function GetDocumentInstruments(documentId As Long, username As String) As List(Of DocumentInstrument)
-        Return _melriBexcessor.Value.GetDocumentInstruments(documentId, username)
+        Return _melriBexcessor.Value.GetDocumentInstruments(documentId)
     End Function
     <ExcludeFromCodeCoverage(ExcludeFromCodeCoverageReasons.TRUSTED)>
     Public Function GetDocumentNumberForDocumentID(documentID As Integer) As String

@@ -55,8 +55,7 @@ Public Class iDocCountyService
     End Sub
 
     Public Function GetDocument(melriBexDocumentId As Integer, documentNumber As String, departmentName As String) As DocumentEntity
-        ' The fourth argument is always False here; callers of this service cannot choose it.
-        Return iDocCountyProcessor.Value.GetDocument(melriBexDocumentId, documentNumber, departmentName, False)
+        Return iDocCountyProcessor.Value.GetDocument(melriBexDocumentId, documentNumber, departmentName)
     End Function
 
     Public Function GetDocumentsForDocumentAlerts(lastAlertDate As Date?, onlyValidatedDocuments As Boolean) As List(Of BrateNo.Common.POCO.DocumentAlertDocument)
@@ -97,7 +96,7 @@ Public Class iDocCountyService
 
     <ExcludeFromCodeCoverage(ExcludeFromCodeCoverageReasons.TrivialCodeLosesNothing)>
     Public Function GetHistoricalIndexImage(historicalIndexListingId As Integer, relativePath As String, filename As String, pageNumber As Integer, ByVal melriBexHistoricalIndexImageId As Integer?) As HistoricalIndexImageEntity
-        Return iDocCountyProcessor.Value.GetHistoricalIndexImage(historicalIndexListingId, relativePath, filename, pageNumber, melriBexHistoricalIndexImageId)
+        Return iDocCountyProcessor.Value.GetHistoricalIndexImage(relativePath, filename, pageNumber, melriBexHistoricalIndexImageId)
     End Function
 
     <ExcludeFromCodeCoverage(ExcludeFromCodeCoverageReasons.TrivialCodeLosesNothing)>
