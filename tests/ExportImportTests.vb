@@ -81,6 +81,13 @@ Public Class ExportImportTests
         Assert.True(File.Exists(Path.Combine(exportFolder, "Images", "2024-000101_1.tif")))
         Assert.Equal(2, XElement.Load(Path.Combine(exportFolder, "Export.xml")).Elements("Document").Count())
 
+        ' The "Report..." button: the export list over the exported documents.
+        Dim report As New rptExported With {.CountyName = "Cass", .ValidationDate = "3/8/2024"}
+        report.DataSource = exporter.ExportedDocs
+        report.PrepareReport()
+        report.Run()
+        Assert.Equal(1, report.Document.Pages.Count)
+
         Dim exportTime = #3/9/2024 8:30:00 AM#
         exporter.UpdateLastExport(exportTime)
         Assert.Equal(exportTime, CDate(exporter.GetOption("last_daldadex_export")))
