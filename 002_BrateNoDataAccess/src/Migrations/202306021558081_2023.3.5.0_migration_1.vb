@@ -8,7 +8,7 @@ Imports BrateNo.Common.Core
 Namespace Migrations
     ''' <summary>
     ''' Creates the eRequestDocumentSources lookup table, seeds it from
-    ''' Enums.ERequestDocumentSources, and links every eRequest document to a source.
+    ''' Common.Enums.ERequestDocumentSources, and links every eRequest document to a source.
     ''' </summary>
     <GeneratedCode("EntityFramework.Migrations", "6.4.4")>
     Public NotInheritable Class AddERequestDocumentSourcesMigration
@@ -54,10 +54,10 @@ Namespace Migrations
             ' values and descriptions are read when the migration runs, so later edits to the enum
             ' change what this step inserts. Doubling single quotes keeps each description a valid
             ' SQL literal.
-            Sql($"INSERT INTO eRequestDocumentSources VALUES ({CInt(Enums.ERequestDocumentSources.AlreadySigned)}, '{EnumHelpers.GetEnumDescription(Enums.ERequestDocumentSources.AlreadySigned).Replace("'", "''")}')")
-            Sql($"INSERT INTO eRequestDocumentSources VALUES ({CInt(Enums.ERequestDocumentSources.AddendumAndExhibits)}, '{EnumHelpers.GetEnumDescription(Enums.ERequestDocumentSources.AddendumAndExhibits).Replace("'", "''")}')")
-            Sql($"INSERT INTO eRequestDocumentSources VALUES ({CInt(Enums.ERequestDocumentSources.CommonForm)}, '{EnumHelpers.GetEnumDescription(Enums.ERequestDocumentSources.CommonForm).Replace("'", "''")}')")
-            Sql($"INSERT INTO eRequestDocumentSources VALUES ({CInt(Enums.ERequestDocumentSources.Clientsfile)}, '{EnumHelpers.GetEnumDescription(Enums.ERequestDocumentSources.Clientsfile).Replace("'", "''")}')")
+            Sql($"INSERT INTO eRequestDocumentSources VALUES ({CInt(Common.Enums.ERequestDocumentSources.AlreadySigned)}, '{EnumHelpers.GetEnumDescription(Common.Enums.ERequestDocumentSources.AlreadySigned).Replace("'", "''")}')")
+            Sql($"INSERT INTO eRequestDocumentSources VALUES ({CInt(Common.Enums.ERequestDocumentSources.AddendumAndExhibits)}, '{EnumHelpers.GetEnumDescription(Common.Enums.ERequestDocumentSources.AddendumAndExhibits).Replace("'", "''")}')")
+            Sql($"INSERT INTO eRequestDocumentSources VALUES ({CInt(Common.Enums.ERequestDocumentSources.CommonForm)}, '{EnumHelpers.GetEnumDescription(Common.Enums.ERequestDocumentSources.CommonForm).Replace("'", "''")}')")
+            Sql($"INSERT INTO eRequestDocumentSources VALUES ({CInt(Common.Enums.ERequestDocumentSources.Clientsfile)}, '{EnumHelpers.GetEnumDescription(Common.Enums.ERequestDocumentSources.Clientsfile).Replace("'", "''")}')")
 
             ' Existing documents receive 0, so the foreign key below can only be created when a
             ' source with id 0 exists or there are no documents. The seed rows are inserted first

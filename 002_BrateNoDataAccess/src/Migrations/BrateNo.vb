@@ -321,8 +321,8 @@ Namespace Migrations
             ' straight into a quoted SQL literal, so the description must not contain a single
             ' quote. The row is matched on the enum's integer value, which must equal the existing
             ' status id.
-            Sql($"UPDATE eRequestStatuses SET NAME = '{EnumHelpers.GetEnumDescription(ERequestOrderStatuses.PendingActivePayment)}' WHERE ERequestStatusId = {CInt(ERequestOrderStatuses.PendingActivePayment)}")
-            Sql($"UPDATE eRequestDocumentStatuses SET NAME = '{EnumHelpers.GetEnumDescription(ERequestOrderRequestStatuses.PendingActivePayment)}' WHERE eRequestDocumentStatusId = {CInt(ERequestOrderStatuses.PendingActivePayment)}")
+            Sql($"UPDATE eRequestStatuses SET NAME = '{EnumHelpers.GetEnumDescription(Common.Enums.ERequestOrderStatuses.PendingActivePayment)}' WHERE ERequestStatusId = {CInt(Common.Enums.ERequestOrderStatuses.PendingActivePayment)}")
+            Sql($"UPDATE eRequestDocumentStatuses SET NAME = '{EnumHelpers.GetEnumDescription(ERequestOrderRequestStatuses.PendingActivePayment)}' WHERE eRequestDocumentStatusId = {CInt(Common.Enums.ERequestOrderStatuses.PendingActivePayment)}")
         End Sub
 
         Public Overrides Sub Down()
