@@ -6,12 +6,6 @@ Partial Public Class TitlesOptionControl
     Inherits System.Windows.Forms.UserControl
 
     ''' <summary>
-    ''' Drawers matched by exact Name when restoring the saved cash drawer; it must be set before
-    ''' LoadSavedValues runs.
-    ''' </summary>
-    Public Property CashDrawers As List(Of CashDrawer)
-
-    ''' <summary>
     ''' Fills the lien and termination document-type combos with the instruments linked to the
     ''' department chosen in TitlesLienDepartmentCombo, sorted by name, with a blank entry first.
     ''' </summary>

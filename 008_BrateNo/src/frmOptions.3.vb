@@ -4,9 +4,6 @@ Namespace BrateNo
 Partial Public Class frmOptions
     Inherits BratenoFormTemplate
 
-    Public Property DefaultNavPage As NavigatorGroupSubitem
-    Public Property DefaultControl As Control
-
     Private Sub frmOptions_FormClosed(ByVal sender As Object, ByVal e As FormClosedEventArgs) Handles Me.FormClosed
         ShowingDialog = True
     End Sub

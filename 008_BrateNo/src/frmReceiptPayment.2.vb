@@ -2,10 +2,6 @@ Namespace BrateNo
 Partial Public Class frmReceiptPayment
     Inherits BratenoFormTemplate
 
-    Public Property IsERecordedReceipt As Boolean
-
-    Public Property ReceiptSource As Automation.Receipts.ReceiptSources
-
     Public Property CustomerName As String
     Public Property CustomerAddress1 As String
     Public Property CustomerAddress2 As String
@@ -20,7 +16,6 @@ Partial Public Class frmReceiptPayment
     Public Property ReturnToState As String
     Public Property ReturnToZip As String
     Public Property PrintLabelsInBatch As Boolean
-    Private Property _isInCustomerTable As Boolean
 
     ''' <summary>
     ''' Matches all six address fields exactly plus Active, so a customer differing only in spacing

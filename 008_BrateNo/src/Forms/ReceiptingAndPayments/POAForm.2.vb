@@ -35,10 +35,6 @@ Namespace BrateNo.Forms.ReceiptingAndPayments
 
 #End Region
 
-#Region "Properties"
-
-        Private Property IsLocked As Boolean
-#End Region
 
 #Region "Constructor"
 
@@ -406,8 +402,6 @@ Namespace BrateNo.Forms.ReceiptingAndPayments
 
         End Sub
 
-        Private Sub frmPOA_Shown(sender As Object, e As EventArgs) Handles Me.Shown
-        End Sub
 
         Private Sub comboGroups_SelectedIndexChanged(sender As Object, e As EventArgs) Handles comboGroups.SelectedIndexChanged
             _LoadCustomers()
