@@ -1,4 +1,5 @@
 Imports System.IO
+Imports System.Windows.Forms
 Imports Xunit
 
 ''' <summary>
@@ -65,6 +66,32 @@ Public Class StartTests
         Assert.Equal("Fargo", validator.Grantors.Single().City)
         Assert.Equal("DOE JANE", validator.Grantees.Single().Name)
         Assert.Null(validator.Grantees.Single().City)
+    End Sub
+
+    <Fact>
+    Public Sub MainWindowOpensWithTheStartPageAndTheUsersReceiptsOfToday()
+        SelectFreshDatabase()
+        modMain.CurrentUser = BrateNo.CurrentUserInfo.Login("admin", "admin")
+        modMain.CurrentConnectionInfo = New BrateNo.Common.Core.DatabaseConnectionInfo With {.Name = "BrateNo", .Server = "(local)", .Database = "BrateNo"}
+        For Each statement In {"INSERT INTO Receipts (ReceiptNumber, ReceiptDateTime, CustomerName, UserID, Void) VALUES ('1001', datetime('now', 'localtime'), 'SMITH JOHN', 1, 0)",
+                               "INSERT INTO Receipts (ReceiptNumber, ReceiptDateTime, CustomerName, UserID, Void) VALUES ('1002', datetime('now', 'localtime'), 'DOE JANE', 2, 0)",
+                               "INSERT INTO Receipts (ReceiptNumber, ReceiptDateTime, CustomerName, UserID, Void) VALUES ('900', '2020-01-02 10:00:00', 'OLD', 1, 0)"}
+            Using command = modMain.SharedConnection.CreateCommand()
+                command.CommandText = statement
+                command.ExecuteNonQuery()
+            End Using
+        Next
+
+        Using main As New BrateNo.frmMain
+            main.Show()
+
+            Assert.Equal("frmMain", main.Name)
+            Assert.True(main.IsMdiContainer)
+            Assert.Same(main, main.fStart.MdiParent)
+            Dim grid = CType(main.fStart.Controls.Find("ReceiptsGrid", True).Single(), DataGridView)
+            Dim receipts = CType(grid.DataSource, System.Data.DataTable)
+            Assert.Equal("1001", receipts.Rows.Cast(Of System.Data.DataRow)().Single()("Receipt #").ToString())
+        End Using
     End Sub
 
 End Class
