@@ -751,12 +751,12 @@ Public Class Exporter
             If ShouldIncludeParties Then
                 For Each party In currentResult.Parties
                     nChild = xmlDoc.CreateElement("Party")
-                    nChild.SetAttribute("Name", party.Name)
-                    nChild.SetAttribute("Address1", party.Address1)
-                    nChild.SetAttribute("Address2", party.Address2)
+                    nChild.SetAttribute("Name", party.PartyName)
+                    nChild.SetAttribute("Address1", party.AddressLine1)
+                    nChild.SetAttribute("Address2", party.AddressLine2)
                     nChild.SetAttribute("City", party.City)
                     nChild.SetAttribute("State", party.State)
-                    nChild.SetAttribute("Zip", party.Zip)
+                    nChild.SetAttribute("Zip", party.ZipCode)
                     nChild.SetAttribute("Type", party.Type)
                     nChild.SetAttribute("Sort", party.Sort)
                     nRoot.AppendChild(nChild)
@@ -767,21 +767,21 @@ Public Class Exporter
             If ShouldIncludeLegals Then
                 For Each legal In currentResult.Legals
                     nChild = xmlDoc.CreateElement("Legal")
-                    nChild.SetAttribute("City", legal.City)
-                    nChild.SetAttribute("Subdivision", legal.Subdivision)
+                    nChild.SetAttribute("City", legal.CityName)
+                    nChild.SetAttribute("Subdivision", legal.SubdivisionName)
                     nChild.SetAttribute("Lot", legal.Lot)
                     nChild.SetAttribute("Block", legal.Block)
                     nChild.SetAttribute("Township", legal.Township)
                     nChild.SetAttribute("Range", legal.Range)
                     nChild.SetAttribute("Section", legal.Section)
-                    nChild.SetAttribute("Description", legal.Description)
+                    nChild.SetAttribute("Description", legal.Legal)
                     nChild.SetAttribute("Notes", legal.Notes)
                     nChild.SetAttribute("Custom1", legal.Custom1)
                     nChild.SetAttribute("Custom2", legal.Custom2)
                     nChild.SetAttribute("Custom3", legal.Custom3)
                     nChild.SetAttribute("AbstractNumber", legal.AbstractNumber)
                     nChild.SetAttribute("SurveyName", legal.SurveyName)
-                    nChild.SetAttribute("LegalMatrix", legal.LegalMatrix)
+                    nChild.SetAttribute("LegalMatrix", legal.LegalCompare)
                     nChild.SetAttribute("Page", legal.Page)
                     nRoot.AppendChild(nChild)
                 Next
@@ -807,7 +807,7 @@ Public Class Exporter
                 ' Assessor Numbers
                 For Each assessor In currentResult.Assessors
                     nChild = xmlDoc.CreateElement("Assessor")
-                    nChild.SetAttribute("Number", assessor.Number)
+                    nChild.SetAttribute("Number", assessor.AssessorNumber1)
                     nChild.SetAttribute("Sort", assessor.Sort)
                     nRoot.AppendChild(nChild)
                 Next
@@ -840,7 +840,7 @@ Public Class Exporter
                                 nChild2.SetAttribute("Max", field.Max)
                                 nChild2.SetAttribute("List", field.List)
                                 nChild2.SetAttribute("Sort", field.Sort)
-                                nChild2.SetAttribute("Value", field.Value)
+                                nChild2.SetAttribute("Value", field.FieldValue)
                                 nChild.AppendChild(nChild2)
                             Next
                         End If
@@ -851,7 +851,7 @@ Public Class Exporter
                 ' Classes
                 For Each c In currentResult.Classes
                     nChild = xmlDoc.CreateElement("Class")
-                    nChild.SetAttribute("Name", c.Name)
+                    nChild.SetAttribute("Name", c.ClassName)
                     nRoot.AppendChild(nChild)
                 Next
 
