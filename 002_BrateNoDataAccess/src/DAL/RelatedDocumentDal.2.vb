@@ -1,3 +1,4 @@
+Imports BrateNo.Common.Entities
 Imports BrateNo.Common.POCO
 Imports BrateNo.DataAccess.Data
 
@@ -13,9 +14,8 @@ Namespace DAL
                 Dim rows = (From r In ctx.RelatedDocumentEntities
                             Join d In ctx.DocumentEntities On r.DocumentId Equals d.DocumentId
                             Where documentIds.Contains(r.RelatedDocumentId)
-                            Select r, d,
-                                   instrument = d.DocumentInstruments.Where(Function(di) di.IsPrimary).FirstOrDefault(),
-                                   instrumentName = d.DocumentInstruments.Where(Function(di) di.IsPrimary).Select(Function(di) di.InstrumentEntity.Name).FirstOrDefault()).ToList()
+                            Select r, d).ToList()
+                Dim instruments = _GetPrimaryInstruments(rows.Select(Function(row) row.d.DocumentId).ToList(), ctx)
 
                 Return rows.Select(Function(row) New RelatedFromDocument With {
                     .PrimaryId = row.r.PrimaryId,
@@ -27,10 +27,10 @@ Namespace DAL
                     .RecordDateTime = row.d.DateRecorded.GetValueOrDefault(),
                     .CreateDateTime = row.d.CreateDateTime,
                     .Pages = row.d.Pages.GetValueOrDefault(),
-                    .Book = If(row.instrument IsNot Nothing, row.instrument.Book, Nothing),
-                    .Page = If(row.instrument IsNot Nothing, row.instrument.Page, Nothing),
-                    .VolCert = If(row.instrument IsNot Nothing, row.instrument.VolCert, Nothing),
-                    .InstrumentName = row.instrumentName,
+                    .Book = If(instruments.ContainsKey(row.d.DocumentId), instruments(row.d.DocumentId).Book, Nothing),
+                    .Page = If(instruments.ContainsKey(row.d.DocumentId), instruments(row.d.DocumentId).Page, Nothing),
+                    .VolCert = If(instruments.ContainsKey(row.d.DocumentId), instruments(row.d.DocumentId).VolCert, Nothing),
+                    .InstrumentName = If(instruments.ContainsKey(row.d.DocumentId), instruments(row.d.DocumentId).InstrumentName, Nothing),
                     .IsFullRelease = row.r.FullRelease.GetValueOrDefault(),
                     .IsPartialRelease = row.r.PartialRelease.GetValueOrDefault(),
                     .SortOrder = row.r.SortOrder.GetValueOrDefault(),
@@ -87,28 +87,54 @@ Namespace DAL
         Private Function _GetRelatedToDocumentsByDocumentId(documentIds As List(Of Integer), dbContext As BrateNoDataContext) As List(Of RelatedToDocument)
             Dim rows = (From r In dbContext.RelatedDocumentEntities
                         Where documentIds.Contains(r.DocumentId)
-                        From d In dbContext.DocumentEntities.Where(Function(doc) doc.DocumentId = r.RelatedDocumentId).DefaultIfEmpty()
-                        Select r, d,
-                               instrument = d.DocumentInstruments.Where(Function(di) di.IsPrimary).FirstOrDefault(),
-                               instrumentName = d.DocumentInstruments.Where(Function(di) di.IsPrimary).Select(Function(di) di.InstrumentEntity.Name).FirstOrDefault()).ToList()
+                        Select r).ToList()
+            Dim relatedIds As List(Of Integer) = rows.Select(Function(r) r.RelatedDocumentId).Distinct().ToList()
+            Dim documents = (From d In dbContext.DocumentEntities
+                             Where relatedIds.Contains(d.DocumentId)
+                             Select d).ToList().ToDictionary(Function(d) d.DocumentId)
+            Dim instruments = _GetPrimaryInstruments(relatedIds, dbContext)
 
-            Return rows.Select(Function(row) New RelatedToDocument With {
-                .PrimaryId = row.r.PrimaryId,
-                .DocumentId = row.r.DocumentId,
-                .RelatedDocumentId = row.r.RelatedDocumentId,
-                .DocumentNumber = row.r.RelatedDocumentNumber,
-                .DocumentNumberPadded = If(row.d IsNot Nothing, row.d.DocumentNumberPadded, Nothing),
-                .CreateDateTime = If(row.d IsNot Nothing, row.d.CreateDateTime, Nothing),
-                .Pages = If(row.d IsNot Nothing, row.d.Pages.GetValueOrDefault(), 0),
-                .Book = If(row.instrument IsNot Nothing, row.instrument.Book, row.r.RelatedBook),
-                .Page = If(row.instrument IsNot Nothing, row.instrument.Page, row.r.RelatedPage),
-                .VolCert = If(row.instrument IsNot Nothing, row.instrument.VolCert, row.r.RelatedVolCert),
-                .InstrumentName = row.instrumentName,
-                .IsFullRelease = row.r.FullRelease.GetValueOrDefault(),
-                .IsPartialRelease = row.r.PartialRelease.GetValueOrDefault(),
-                .SortOrder = row.r.SortOrder.GetValueOrDefault()
-            }).ToList()
+            Return rows.Select(Function(r)
+                                   Dim document As DocumentEntity = If(documents.ContainsKey(r.RelatedDocumentId), documents(r.RelatedDocumentId), Nothing)
+                                   Dim instrument As PrimaryInstrument = If(instruments.ContainsKey(r.RelatedDocumentId), instruments(r.RelatedDocumentId), Nothing)
+                                   Return New RelatedToDocument With {
+                                       .PrimaryId = r.PrimaryId,
+                                       .DocumentId = r.DocumentId,
+                                       .RelatedDocumentId = r.RelatedDocumentId,
+                                       .DocumentNumber = r.RelatedDocumentNumber,
+                                       .DocumentNumberPadded = If(document IsNot Nothing, document.DocumentNumberPadded, Nothing),
+                                       .CreateDateTime = If(document IsNot Nothing, document.CreateDateTime, Nothing),
+                                       .Pages = If(document IsNot Nothing, document.Pages.GetValueOrDefault(), 0),
+                                       .Book = If(instrument IsNot Nothing, instrument.Book, r.RelatedBook),
+                                       .Page = If(instrument IsNot Nothing, instrument.Page, r.RelatedPage),
+                                       .VolCert = If(instrument IsNot Nothing, instrument.VolCert, r.RelatedVolCert),
+                                       .InstrumentName = If(instrument IsNot Nothing, instrument.InstrumentName, Nothing),
+                                       .IsFullRelease = r.FullRelease.GetValueOrDefault(),
+                                       .IsPartialRelease = r.PartialRelease.GetValueOrDefault(),
+                                       .SortOrder = r.SortOrder.GetValueOrDefault()
+                                   }
+                               End Function).ToList()
         End Function
+
+        ''' <summary>
+        ''' The book, page, volume/certificate and instrument name of each document's primary
+        ''' instrument, by document id.
+        ''' </summary>
+        Private Function _GetPrimaryInstruments(documentIds As List(Of Integer), dbContext As BrateNoDataContext) As Dictionary(Of Integer, PrimaryInstrument)
+            Return (From di In dbContext.DocumentInstrumentEntities
+                    Join i In dbContext.InstrumentEntities On di.InstrumentId Equals i.InstrumentId
+                    Where di.IsPrimary AndAlso documentIds.Contains(di.DocumentId)
+                    Select New PrimaryInstrument With {.DocumentId = di.DocumentId, .Book = di.Book, .Page = di.Page, .VolCert = di.VolCert, .InstrumentName = i.Name}).
+                ToList().GroupBy(Function(item) item.DocumentId).ToDictionary(Function(group) group.Key, Function(group) group.First())
+        End Function
+
+        Private Class PrimaryInstrument
+            Public Property DocumentId As Integer
+            Public Property Book As String
+            Public Property Page As String
+            Public Property VolCert As String
+            Public Property InstrumentName As String
+        End Class
 
         ''' <summary>
         ''' Left-pads text with zeros to a fixed width, keeping the rightmost characters, so numbers

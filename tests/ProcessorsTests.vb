@@ -1,0 +1,192 @@
+Imports BrateNo.Common.Core
+Imports BrateNo.Common.Entities
+Imports BrateNo.Common.Enums
+Imports BrateNo.Common.POCO
+Imports BrateNo.DataAccess.Data
+Imports BrateNo.Processors
+Imports Xunit
+
+''' <summary>
+''' The processor jobs (part 004) on a fresh database made from the shipped schema: check-out
+''' locks, related documents, customer balances and the customer rules, security keys and sign-in.
+''' </summary>
+Public Class ProcessorsTests
+
+    Private Const TitleItemType As Integer = 8
+
+    Private Shared Function AddDocument(connectionString As String, documentNumber As String) As Integer
+        Using context As New BrateNoDataContext(connectionString)
+            Dim document As New DocumentEntity With {.DocumentNumber = documentNumber, .DepartmentId = 1, .DateRecorded = New Date(2024, 3, 4, 9, 30, 0)}
+            context.DocumentEntities.Add(document)
+            context.SaveChanges()
+            Return document.DocumentId
+        End Using
+    End Function
+
+    Private Shared Sub AddReceiptTransactions(connectionString As String, customerId As Integer, receiptDate As Date, ParamArray transactions() As TransactionEntity)
+        Using context As New BrateNoDataContext(connectionString)
+            Dim receipt As New ReceiptEntity With {.ReceiptNumber = receiptDate.Ticks.ToString(), .Type = "Receipt", .CustomerId = customerId, .CustomerName = "ACME TITLE",
+                                                   .ReceiptDateTime = receiptDate, .CreateDateTime = receiptDate, .LastModDateTime = receiptDate, .CashDrawerId = 0, .UserId = 1}
+            context.ReceiptEntities.Add(receipt)
+            context.SaveChanges()
+            For Each transaction In transactions
+                transaction.ReceiptId = receipt.ReceiptId
+                context.TransactionEntities.Add(transaction)
+            Next
+            context.SaveChanges()
+        End Using
+    End Sub
+
+    Private Shared Function NewChargeCustomer() As Common.POCO.Customer
+        Return New Common.POCO.Customer With {.Name = "Acme Title", .SelectionName = "ACME TITLE", .AccountType = AccountTypes.Credit, .Credit = True, .IsActive = True, .EMail = "clerk@acme-title.example"}
+    End Function
+
+    <Fact>
+    Public Sub ACheckedOutItemIsHeldAgainstOthersUntilItsHolderChecksItIn()
+        Dim checkouts As New CheckoutProcessor(TestDatabase.Create())
+
+        checkouts.CheckOut(41, TitleItemType, 1, "FRONT-DESK", "BrateNo")
+
+        Dim seenByOther = checkouts.IsCheckedOut(41, TitleItemType, 2, "VAULT", "BrateNo")
+        Assert.True(seenByOther.IsCheckedOut)
+        Assert.Equal("Administrator", seenByOther.UserFullName)
+        Assert.Equal("FRONT-DESK", seenByOther.Workstation)
+        Assert.False(checkouts.IsCheckedOut(41, TitleItemType, 1, "FRONT-DESK", "BrateNo").IsCheckedOut)
+        Assert.False(checkouts.IsCheckedOut(42, TitleItemType, 2, "VAULT", "BrateNo").IsCheckedOut)
+        Assert.Single(checkouts.GetCheckouts())
+
+        checkouts.CheckIn(41, TitleItemType, 1, "FRONT-DESK", "BrateNo")
+
+        Assert.False(checkouts.IsCheckedOut(41, TitleItemType, 2, "VAULT", "BrateNo").IsCheckedOut)
+        Assert.Empty(checkouts.GetCheckouts())
+    End Sub
+
+    <Fact>
+    Public Sub ACheckInByAnotherUserLeavesTheLockButAnAdminCheckInClearsIt()
+        Dim checkouts As New CheckoutProcessor(TestDatabase.Create())
+        checkouts.CheckOut(7, TitleItemType, 1, "FRONT-DESK", "BrateNo")
+
+        checkouts.CheckIn(7, TitleItemType, 2, "VAULT", "BrateNo")
+        Assert.True(checkouts.IsCheckedOut(7, TitleItemType, 2, "VAULT", "BrateNo").IsCheckedOut)
+
+        checkouts.CheckIn(7, TitleItemType)
+        Assert.False(checkouts.IsCheckedOut(7, TitleItemType, 2, "VAULT", "BrateNo").IsCheckedOut)
+    End Sub
+
+    <Fact>
+    Public Sub ARelatedDocumentIsListedFromBothSidesUntilItIsRemoved()
+        Dim connectionString = TestDatabase.Create()
+        Dim mortgage = AddDocument(connectionString, "2024-000010")
+        Dim release = AddDocument(connectionString, "2024-000011")
+        Dim related As New RelatedMelriBexcessor(connectionString)
+
+        related.AddRelatedDocumentEntity(New RelatedDocumentEntity With {.DocumentId = release, .RelatedDocumentId = mortgage, .RelatedDocumentNumber = "2024-000010", .FullRelease = True})
+
+        Assert.True(related.RelatedExists(release, mortgage))
+        Assert.False(related.RelatedExists(mortgage, release))
+        Dim relatedTo = Assert.Single(related.GetRelatedToDocumentsByDocumentId(New List(Of Integer) From {release}))
+        Assert.Equal("2024-000010", relatedTo.DocumentNumber)
+        Assert.True(relatedTo.IsFullRelease)
+        Dim relatedFrom = Assert.Single(related.GetRelatedFromDocumentsByDocumentId(New List(Of Integer) From {mortgage}))
+        Assert.Equal("2024-000011", relatedFrom.DocumentNumber)
+        Assert.Equal(release, relatedFrom.DocumentId)
+
+        related.RemoveRelatedDocumentRecord(release, "2024-000010")
+
+        Assert.False(related.RelatedExists(release, mortgage))
+        Assert.Empty(related.GetRelatedFromDocumentsByDocumentId(New List(Of Integer) From {mortgage}))
+    End Sub
+
+    <Fact>
+    Public Sub ACustomersBalanceIsItsChargesLessItsPaymentsOnAccountUpToTheDateAsked()
+        Dim connectionString = TestDatabase.Create()
+        Dim customers As New CustomerProcessor(connectionString)
+        Dim customer = NewChargeCustomer()
+        Assert.Empty(customers.SaveCustomer(customer, True))
+
+        AddReceiptTransactions(connectionString, customer.CustomerId, New Date(2024, 3, 1),
+                               New TransactionEntity With {.Amount = 25D, .PaymentType = "Charge", .TransactionType = "Payment"},
+                               New TransactionEntity With {.Amount = 99D, .PaymentType = "Charge", .TransactionType = "Payment", .Void = True})
+        AddReceiptTransactions(connectionString, customer.CustomerId, New Date(2024, 3, 5),
+                               New TransactionEntity With {.Amount = 10D, .PaymentType = "Check", .TransactionType = "ROA"})
+        AddReceiptTransactions(connectionString, customer.CustomerId, New Date(2024, 4, 1),
+                               New TransactionEntity With {.Amount = 40D, .PaymentType = "Charge", .TransactionType = "Payment"})
+
+        Assert.Equal(15D, customers.GetCustomerBalance(customer.CustomerId, New Date(2024, 3, 31)))
+        Assert.Equal(55D, customers.GetCustomerBalance(customer.CustomerId, New Date(2024, 4, 30)))
+    End Sub
+
+    <Fact>
+    Public Sub ACustomerWithABalanceCannotBecomeACashCustomer()
+        Dim connectionString = TestDatabase.Create()
+        Dim customers As New CustomerProcessor(connectionString)
+        Dim customer = NewChargeCustomer()
+        customers.SaveCustomer(customer, True)
+        AddReceiptTransactions(connectionString, customer.CustomerId, New Date(2024, 3, 1),
+                               New TransactionEntity With {.Amount = 25D, .PaymentType = "Charge", .TransactionType = "Payment"})
+
+        customer.AccountType = AccountTypes.Cash
+        Dim results = customers.SaveCustomer(customer, True)
+
+        Assert.Equal("Customer must have a $0.00 balance to be a cash account type.", Assert.Single(results).Message)
+        Assert.Equal(AccountTypes.Credit, customers.GetCustomer(customer.CustomerId).AccountType)
+    End Sub
+
+    <Fact>
+    Public Sub ACustomerNeedsANameAUniqueSelectionNameAndAValidEmailToBeSaved()
+        Dim connectionString = TestDatabase.Create()
+        Dim customers As New CustomerProcessor(connectionString)
+        customers.SaveCustomer(NewChargeCustomer(), True)
+
+        Dim second = NewChargeCustomer()
+        second.Name = " "
+        second.EMail = "clerk at acme"
+        second.Zip = New String("9"c, 16)
+        Dim results = customers.SaveCustomer(second, True)
+
+        Assert.Equal({"Customer must have a name. Please enter a name for this customer.",
+                      "Customer selection name is already used. Please enter a unique selection name for this customer.",
+                      "You must enter a valid email address for this customer. Please enter a valid email address.",
+                      "Customer zip code cannot exceed 15 characters."}, results.Select(Function(item) item.Message).ToArray())
+        Assert.Equal(0, second.CustomerId)
+        Assert.Single(customers.GetCustomers(New Common.Criteria.CustomerCriteria()))
+    End Sub
+
+    <Fact>
+    Public Sub AUserHoldsASecurityKeyOnlyThroughOneOfTheirRoles()
+        Dim connectionString = TestDatabase.Create()
+        Using context As New BrateNoDataContext(connectionString)
+            context.RoleEntities.Add(New RoleEntity With {.RoleId = 2, .RoleName = "Cashiers", .Description = "Receipts only"})
+            context.RoleKeyEntities.Add(New RoleKeyEntity With {.RoleId = 2, .KeyId = "rec_add"})
+            context.UserEntities.Add(New UserEntity With {.UserId = 2, .UserName = "cashier", .FullName = "Front Counter", .Password = String.Empty, .Active = True})
+            context.UserRoleEntities.Add(New UserRoleEntity With {.UserId = 2, .RoleId = 2})
+            context.SaveChanges()
+        End Using
+        Dim security As New SecurityProcessor(connectionString)
+
+        Assert.True(security.IsUserAuthorized(2, "rec_add"))
+        Assert.True(security.IsUserAuthorized("cashier", "rec_add"))
+        Assert.False(security.IsUserAuthorized(2, "rec_access"))
+        Assert.True(security.IsUserAuthorized("admin", "rec_access"))
+        Assert.False(security.IsUserAuthorized("nobody", "rec_add"))
+    End Sub
+
+    <Fact>
+    Public Sub OnlyTheStoredPasswordSignsAUserIn()
+        Dim security As New SecurityProcessor(TestDatabase.Create())
+
+        Assert.True(security.IsValidUser("admin", "admin"))
+        Assert.False(security.IsValidUser("admin", "Admin"))
+        Assert.False(security.IsValidUser("nobody", "admin"))
+    End Sub
+
+    <Fact>
+    Public Sub EveryAddressInTheListMustBeASingleWellFormedAddress()
+        Dim email As New EmailProcessor()
+
+        Assert.False(email.AreAnyEmailAddressesInvalid(New List(Of String) From {"clerk@county.example", "deeds@title.example"}))
+        Assert.True(email.AreAnyEmailAddressesInvalid(New List(Of String) From {"clerk@county.example", "deeds at title"}))
+        Assert.True(email.AreAnyEmailAddressesInvalid(New List(Of String) From {"Clerk <clerk@county.example>"}))
+    End Sub
+
+End Class
