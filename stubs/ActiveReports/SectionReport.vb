@@ -198,6 +198,7 @@ Namespace GrapeCity.ActiveReports
                 RaiseEvent NoData(Me, EventArgs.Empty)
             End If
             PrintSection(Sections.OfType(Of ReportFooter)().FirstOrDefault())
+            FlushRow()
             RaiseEvent ReportEnd(Me, EventArgs.Empty)
         End Sub
 
@@ -239,19 +240,48 @@ Namespace GrapeCity.ActiveReports
         ''' <summary>Binds, formats and lays out one section, and hands it to the output.</summary>
         Friend Sub PrintSection(ByVal s As Section)
             If s Is Nothing OrElse _output Is Nothing Then Return
+            Dim columns = If(TypeOf s Is Detail, s.ColumnCount, 1)
+            If columns <= 1 Then FlushRow()
             PrepareSection(s)
             s.OnFormat()
             If Not s.Visible Then Return
-            If (s.NewPage = NewPage.Before OrElse s.NewPage = NewPage.BeforeAfter) Then _output.BreakPage()
+            If (s.NewPage = NewPage.Before OrElse s.NewPage = NewPage.BeforeAfter) Then FlushRow() : _output.BreakPage()
             Dim band = s.Render(Me)
-            _output.MakeRoom(band.Height)
+            If _row Is Nothing Then _output.MakeRoom(band.Height)
             PreparePageNumbers(s)
             s.OnBeforePrint()
             band = s.Render(Me)
             ClearSubReports(s)
-            _output.Place(band)
+            If columns > 1 Then
+                ' Details in columns: a row takes ColumnCount details side by side, left to right.
+                If _row Is Nothing Then _row = New List(Of Band)
+                _row.Add(band)
+                _rowSection = s
+                If _row.Count >= columns Then FlushRow()
+            Else
+                _output.Place(band)
+            End If
             s.OnAfterPrint()
-            If (s.NewPage = NewPage.After OrElse s.NewPage = NewPage.BeforeAfter) Then _output.BreakPage()
+            If (s.NewPage = NewPage.After OrElse s.NewPage = NewPage.BeforeAfter) Then FlushRow() : _output.BreakPage()
+        End Sub
+
+        Private _row As List(Of Band)
+        Private _rowSection As Section
+
+        ''' <summary>Places the details gathered for the current row of columns.</summary>
+        Private Sub FlushRow()
+            If _row Is Nothing Then Return
+            Dim s = _rowSection
+            Dim width = (PrintWidth - s.ColumnSpacing * (s.ColumnCount - 1)) / s.ColumnCount
+            Dim combined As New Band
+            For i = 0 To _row.Count - 1
+                For Each item In _row(i).Items
+                    combined.Items.Add(item.Moved(i * (width + s.ColumnSpacing), 0))
+                Next
+                combined.Height = Math.Max(combined.Height, _row(i).Height)
+            Next
+            _row = Nothing
+            _output.Place(combined)
         End Sub
 
         ''' <summary>Prints a page header or footer (no page handling of its own).</summary>
