@@ -25,6 +25,25 @@ Public Class DataAccessTests
     End Function
 
     <Fact>
+    Public Sub EveryTableTheContextsMapIsInTheShippedSchema()
+        Dim connectionString = TestDatabase.Create()
+        Dim failures As New List(Of String)
+        For Each contextType In {GetType(BrateNoDataContext), GetType(BrateNoServiceLoggingDataContext), GetType(BratenoAuditingDataContext)}
+            Using context = CType(Activator.CreateInstance(contextType, connectionString), System.Data.Entity.DbContext)
+                For Each setProperty In contextType.GetProperties().Where(Function(p) p.PropertyType.IsGenericType AndAlso p.PropertyType.GetGenericTypeDefinition() Is GetType(System.Data.Entity.DbSet(Of )))
+                    Try
+                        CType(setProperty.GetValue(context), IEnumerable).GetEnumerator().MoveNext()
+                    Catch ex As Exception
+                        failures.Add(contextType.Name & "." & setProperty.Name & ": " & If(ex.InnerException, ex).Message)
+                    End Try
+                Next
+            End Using
+        Next
+
+        Assert.Empty(failures)
+    End Sub
+
+    <Fact>
     Public Sub TheSeededAdministratorIsAValidUserOnlyWithTheStoredHash()
         Dim users As New UserDal(TestDatabase.Create())
 
@@ -82,6 +101,25 @@ Public Class DataAccessTests
 
         Assert.Equal(Date.Now.Year & "-000001", first)
         Assert.Equal(Date.Now.Year & "-000002", second)
+    End Sub
+
+    <Fact>
+    Public Sub ACustomersBalanceAddsItsReceiptsFeesAndPaymentsLeavingVoidedOnesOut()
+        Dim connectionString = TestDatabase.Create()
+        Dim receipts As New ReceiptDal(connectionString)
+        Dim receipt As New ReceiptEntity With {.ReceiptNumber = "R-000001", .CustomerId = 7, .Type = "Normal", .ReceiptDateTime = New Date(2024, 3, 4, 10, 0, 0)}
+        receipts.AddReceiptWithNoChildren(receipt)
+        Dim item As New ReceiptItemEntity With {.ReceiptId = receipt.ReceiptId, .Description = "Document", .ChargeTotal = 25D}
+        receipts.AddReceiptItem(item)
+        Using context As New BrateNoDataContext(connectionString)
+            context.TransactionEntities.Add(New TransactionEntity With {.ReceiptId = receipt.ReceiptId, .ReceiptItemId = item.ReceiptItemId, .Amount = 25D, .TransactionType = "Fee", .PaymentType = ""})
+            context.TransactionEntities.Add(New TransactionEntity With {.ReceiptId = receipt.ReceiptId, .Amount = -20D, .TransactionType = "Payment", .PaymentType = "Cash"})
+            context.TransactionEntities.Add(New TransactionEntity With {.ReceiptId = receipt.ReceiptId, .Amount = -5D, .TransactionType = "Payment", .PaymentType = "Check", .Void = True})
+            context.SaveChanges()
+        End Using
+
+        Assert.Equal(5D, New CustomerDal(connectionString).GetCustomerBalance(7, New Date(2024, 12, 31)))
+        Assert.Equal(0D, New CustomerDal(connectionString).GetCustomerBalance(7, New Date(2024, 3, 1)))
     End Sub
 
     <Fact>
