@@ -7,7 +7,7 @@ Namespace DAL
 Partial Public Class ERecordingDal
 
     Public Function GetUserAddedPagesForDocument(ByVal packageNumber As String, ByVal documentSequence As Integer _
-                                                 , ByVal imageType As Enums.eRecordingImageTypes, ByVal eVendorID As Integer) As String
+                                                 , ByVal imageType As Common.Enums.eRecordingImageTypes, ByVal eVendorID As Integer) As String
         ' Each call opens and disposes its own context, so nothing is cached between calls.
         Using context As New Data.BrateNoDataContext(_connectionString)
             ' Returns Nothing when no image matches, and throws if several images share this

@@ -95,7 +95,7 @@ Namespace DAL
                                                              .Instrument = de.Instrument,
                                                              .RecordDate = de.RecordDateTime.GetValueOrDefault(),
                                                              .Parties = de.Parties.Select(Function(partyEntity) New DocumentAlertParty With {.PartyName = partyEntity.PartyName, .DocumentId = partyEntity.DocumentId.Value, .PartyId = partyEntity.PartyId, .PartyType = partyEntity.PartyType.Value}).ToList(),
-                                                             .AssessorNumbers = de.AssessorNumbers.Select(Function(assessorNumberEntity) New AssessorNumber With {.DocumentId = assessorNumberEntity.DocumentId.Value, .AssessorId = assessorNumberEntity.AssessorId, .Number = assessorNumberEntity.AssessorNumber}).ToList()
+                                                             .AssessorNumbers = de.AssessorNumbers.Select(Function(assessorNumberEntity) New AssessorNumber With {.DocumentId = assessorNumberEntity.DocumentId.Value, .AssessorId = assessorNumberEntity.AssessorId, .AssessorNumber1 = assessorNumberEntity.AssessorNumber}).ToList()
                                                          }).ToList()
             End Using
             Return returnList
