@@ -125,7 +125,7 @@ Public Class UtilitiesService
     End Function
 
     <ExcludeFromCodeCoverage(ExcludeFromCodeCoverageReasons.BasicPassthroughFunctionality)>
-    Public Function GetAvailableMenuItems(userID As Integer, serverName As String, databaseName As String) As List(Of MenuItemShortcutNoSerialization)
+    Public Function GetAvailableMenuItems(userID As Integer, serverName As String, databaseName As String) As List(Of MenuItemShortcut)
         ' The service name and the processor method name differ. The menu items come from
         ' GetAvailableMenuItemsText.
         Return _utilitiesProcessor.Value.GetAvailableMenuItemsText(userID, serverName, databaseName)
