@@ -801,7 +801,7 @@ Namespace DevExpress.XtraGrid.Views.Base
 
         Private Shared Function ButtonBounds(edit As RepositoryItemButtonEdit, cell As Rectangle) As List(Of KeyValuePair(Of XtraEditors.Controls.EditorButton, Rectangle))
             Dim result As New List(Of KeyValuePair(Of XtraEditors.Controls.EditorButton, Rectangle))
-            Dim shown = edit.Buttons.Where(Function(b) b.Visible).ToList()
+            Dim shown = edit.ShownButtons
             If shown.Count = 0 Then Return result
             Dim width = If(edit.TextEditStyle = XtraEditors.Controls.TextEditStyles.HideTextEditor, cell.Width \ shown.Count, 18)
             Dim x = If(edit.TextEditStyle = XtraEditors.Controls.TextEditStyles.HideTextEditor, cell.X, cell.Right - width * shown.Count)

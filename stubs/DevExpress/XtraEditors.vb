@@ -45,18 +45,27 @@ Namespace DevExpress.XtraEditors
         End Function
     End Class
 
-    ''' <summary>A text box with EditValue and Properties.</summary>
+    ''' <summary>A text editor with EditValue and Properties: a TextBox inside a control that can also hold editor buttons.</summary>
     Public Class TextEdit
-        Inherits TextBox
+        Inherits UserControl
         Implements ISupportInitialize
 
         Private ReadOnly _properties As RepositoryItemTextEdit
         Private _editValue As Object
         Private _settingText As Boolean
+        Protected ReadOnly Box As New TextBox With {.Dock = DockStyle.Fill}
 
         Public Sub New()
             _properties = CreateRepositoryItem()
             _properties.OwnerEdit = Me
+            Controls.Add(Box)
+            Size = New Size(100, 20)
+            AddHandler Box.TextChanged, Sub(s, e) OnTextChanged(e)
+            AddHandler Box.KeyDown, Sub(s, e) OnKeyDown(e)
+            AddHandler Box.KeyUp, Sub(s, e) OnKeyUp(e)
+            AddHandler Box.KeyPress, Sub(s, e) OnKeyPress(e)
+            AddHandler Box.Click, Sub(s, e) OnClick(e)
+            AddHandler Box.DoubleClick, Sub(s, e) OnDoubleClick(e)
         End Sub
 
         Protected Overridable Function CreateRepositoryItem() As RepositoryItemTextEdit
@@ -72,6 +81,16 @@ Namespace DevExpress.XtraEditors
         Public Property StyleController As Object
         Public Event EditValueChanged As EventHandler
 
+        <Browsable(True)>
+        Public Overrides Property Text As String
+            Get
+                Return Box.Text
+            End Get
+            Set(value As String)
+                Box.Text = value
+            End Set
+        End Property
+
         Public Property EditValue As Object
             Get
                 Return _editValue
@@ -80,11 +99,33 @@ Namespace DevExpress.XtraEditors
                 _editValue = value
                 _settingText = True
                 Try
-                    Text = FormatEditValue(value)
+                    Box.Text = FormatEditValue(value)
                 Finally
                     _settingText = False
                 End Try
                 RaiseEvent EditValueChanged(Me, EventArgs.Empty)
+            End Set
+        End Property
+
+        Public Sub SelectAll()
+            Box.SelectAll()
+        End Sub
+
+        Public Property SelectionStart As Integer
+            Get
+                Return Box.SelectionStart
+            End Get
+            Set(value As Integer)
+                Box.SelectionStart = value
+            End Set
+        End Property
+
+        Public Property SelectionLength As Integer
+            Get
+                Return Box.SelectionLength
+            End Get
+            Set(value As Integer)
+                Box.SelectionLength = value
             End Set
         End Property
 
@@ -99,10 +140,15 @@ Namespace DevExpress.XtraEditors
 
         Protected Overrides Sub OnTextChanged(e As EventArgs)
             If Not _settingText Then
-                _editValue = ParseText(Text)
+                _editValue = ParseText(Box.Text)
                 RaiseEvent EditValueChanged(Me, EventArgs.Empty)
             End If
             MyBase.OnTextChanged(e)
+        End Sub
+
+        Protected Overrides Sub OnGotFocus(e As EventArgs)
+            MyBase.OnGotFocus(e)
+            Box.Focus()
         End Sub
 
         Protected Overrides Sub OnHandleCreated(e As EventArgs)
@@ -121,9 +167,11 @@ Namespace DevExpress.XtraEditors
 
         ''' <summary>Puts the settings of Properties on the text box.</summary>
         Friend Overridable Sub ApplyProperties()
-            If _properties.MaxLength > 0 Then MaxLength = _properties.MaxLength
-            Me.ReadOnly = _properties.ReadOnly
-            _properties.Appearance.ApplyTo(Me)
+            If _properties.MaxLength > 0 Then Box.MaxLength = _properties.MaxLength
+            Box.ReadOnly = _properties.ReadOnly
+            If Not _properties.Appearance.BackColor.IsEmpty Then Box.BackColor = _properties.Appearance.BackColor
+            If Not _properties.Appearance.ForeColor.IsEmpty Then Box.ForeColor = _properties.Appearance.ForeColor
+            If _properties.Appearance.Options.UseFont Then Font = _properties.Appearance.Font
         End Sub
 
         Public Sub BeginInit() Implements ISupportInitialize.BeginInit
@@ -133,7 +181,7 @@ Namespace DevExpress.XtraEditors
         End Sub
     End Class
 
-    ''' <summary>A text box with editor buttons beside the text; a click raises ButtonClick.</summary>
+    ''' <summary>A text editor with editor buttons beside the text; a click raises ButtonClick.</summary>
     Public Class ButtonEdit
         Inherits TextEdit
 
@@ -154,22 +202,21 @@ Namespace DevExpress.XtraEditors
 
         Friend Overrides Sub ApplyProperties()
             MyBase.ApplyProperties()
-            If Properties.TextEditStyle <> TextEditStyles.Standard Then Me.ReadOnly = True
+            If Properties.TextEditStyle <> TextEditStyles.Standard Then Box.ReadOnly = True
             For Each b In _buttons
                 Controls.Remove(b)
                 b.Dispose()
             Next
             _buttons.Clear()
-            For Each editorButton In Properties.Buttons
-                If Not editorButton.Visible Then Continue For
-                Dim b As New Button With {.Width = If(editorButton.Width > 0, editorButton.Width, 18), .Dock = If(editorButton.IsLeft, DockStyle.Left, DockStyle.Right),
-                                          .Image = editorButton.Image, .Enabled = editorButton.Enabled, .Tag = editorButton, .Cursor = Cursors.Default,
-                                          .Text = If(editorButton.Image Is Nothing, editorButton.DisplayCaption, ""), .FlatStyle = FlatStyle.Flat}
-                b.FlatAppearance.BorderSize = 0
+            For Each editorButton In Properties.ShownButtons
+                Dim b As New Button With {.Width = If(editorButton.Width > 0, editorButton.Width, 20), .Dock = If(editorButton.IsLeft, DockStyle.Left, DockStyle.Right),
+                                          .Image = editorButton.Image, .Enabled = editorButton.Enabled, .Tag = editorButton, .TabStop = False,
+                                          .Text = If(editorButton.Image Is Nothing, editorButton.DisplayCaption, "")}
                 AddHandler b.Click, Sub(s, e) PerformButtonClick(DirectCast(DirectCast(s, Button).Tag, EditorButton))
                 _buttons.Add(b)
                 Controls.Add(b)
             Next
+            Box.BringToFront()
         End Sub
 
         ''' <summary>Raises ButtonPressed and ButtonClick for one editor button, here and on Properties.</summary>
@@ -260,6 +307,11 @@ Namespace DevExpress.XtraEditors
     Public Class PopupContainerControl
         Inherits Panel
         Implements ISupportInitialize
+
+        ' Shown only while its editor drops it down.
+        Public Sub New()
+            Visible = False
+        End Sub
 
         Public Sub BeginInit() Implements ISupportInitialize.BeginInit
         End Sub
@@ -499,10 +551,10 @@ Namespace DevExpress.XtraEditors.Controls
             Get
                 If Not String.IsNullOrEmpty(Caption) Then Return Caption
                 Select Case Kind
-                    Case ButtonPredefines.Combo, ButtonPredefines.Down : Return "▾"
-                    Case ButtonPredefines.Up : Return "▴"
-                    Case ButtonPredefines.Left : Return "◂"
-                    Case ButtonPredefines.Right : Return "▸"
+                    Case ButtonPredefines.Combo, ButtonPredefines.Down : Return "v"
+                    Case ButtonPredefines.Up : Return "^"
+                    Case ButtonPredefines.Left : Return "<"
+                    Case ButtonPredefines.Right : Return ">"
                     Case ButtonPredefines.Plus : Return "+"
                     Case ButtonPredefines.Minus : Return "-"
                     Case ButtonPredefines.Close, ButtonPredefines.Delete, ButtonPredefines.Clear : Return "x"
@@ -664,10 +716,15 @@ Namespace DevExpress.XtraEditors.Repository
 
     Public Class RepositoryItemButtonEdit
         Inherits RepositoryItemTextEdit
-        Public Sub New()
-            Buttons.Add(New EditorButton)
-        End Sub
         Public ReadOnly Property Buttons As New EditorButtonCollection
+
+        ' The designers list every button, so the one default button is only used while the list is empty.
+        Friend ReadOnly Property ShownButtons As List(Of EditorButton)
+            Get
+                If Buttons.Count = 0 Then Return New List(Of EditorButton) From {New EditorButton}
+                Return Buttons.Where(Function(b) b.Visible).ToList()
+            End Get
+        End Property
         Public Property TextEditStyle As TextEditStyles
         Public Property ButtonsStyle As BorderStyles
         Public Event ButtonPressed As ButtonPressedEventHandler
