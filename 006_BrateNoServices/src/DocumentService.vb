@@ -764,7 +764,7 @@ Public Class DocumentService
         Return _melriBexcessor.Value.GetTotalImageCountForDocuments(documentIds, includePrivateImages)
     End Function
     <ExcludeFromCodeCoverage(ExcludeFromCodeCoverageReasons.TRUSTED)>
-    Public Function GetDocumentsByDateDepartment(recordDateStart As Date?, recordDateEnd As Date?, departments As List(Of Integer)) As IEnumerable(Of DocumentDatesAndDepartment)
+    Public Function GetDocumentsByDateDepartment(recordDateStart As Date?, recordDateEnd As Date?, departments As List(Of Integer)) As IEnumerable(Of DocumentDatesAndDepartmentEntity)
         Return _melriBexcessor.Value.GetDocumentsByDateDepartment(recordDateStart, recordDateEnd, departments)
     End Function
     <ExcludeFromCodeCoverage(ExcludeFromCodeCoverageReasons.TRUSTED)>
