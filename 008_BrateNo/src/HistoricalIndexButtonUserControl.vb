@@ -1,10 +1,10 @@
-Imports BrateNo.AlbeTec.POCO
+Imports BrateNo.Common.POCO
 
 Namespace BrateNo
 Public Class HistoricalIndexButtonUserControl
 #Region "Delegates"
 
-    Public Delegate Sub ClickedEventHandler(currentListing As HistoricalIndexListItem, index As Integer)
+    Public Delegate Sub ClickedEventHandler(currentListing As HistoricalIndexListing, index As Integer)
 
 #End Region
 
@@ -30,7 +30,7 @@ Public Class HistoricalIndexButtonUserControl
         End Set
     End Property
 
-    Public Property CurrentListing As HistoricalIndexListItem
+    Public Property CurrentListing As HistoricalIndexListing
     Public Property Index As Integer
 
     ''' <summary>

@@ -20,5 +20,11 @@ Public Enum ImageMode As Long
   CropTool = 13
   ' Selects the current tool
   CurrentTool = 14
+  PanTool = 15
+  AnnHighlight = 16
+  AnnHotspot = 17
+  AnnLine = 18
+  DilationRegion = 19
+  ErosionRegion = 20
 End Enum
 End Namespace

@@ -11,8 +11,8 @@ Public Class EmailSearchResultsImagesForm
     ''' <summary>
     ''' One inner list per outgoing message.
     ''' </summary>
-    Private _imageGroups As List(Of List(Of AlbeTec.POCO.DocumentImage))
-    Private _initializationInfo As AlbeTec.Email.InitializationInfo.EmailSearchResultImagesInitializationInfo
+    Private _imageGroups As List(Of List(Of BrateNo.Common.POCO.DocumentImage))
+    Private _initializationInfo As BrateNo.Common.Email.InitializationInfo.EmailSearchResultImagesInitializationInfo
     ''' <summary>
     ''' In kilobytes.
     ''' </summary>
@@ -29,7 +29,7 @@ Public Class EmailSearchResultsImagesForm
 #End Region
 
 #Region " Public Constructor "
-    Public Sub New(ByVal initializationInfo As AlbeTec.Email.InitializationInfo.EmailSearchResultImagesInitializationInfo)
+    Public Sub New(ByVal initializationInfo As BrateNo.Common.Email.InitializationInfo.EmailSearchResultImagesInitializationInfo)
         InitializeComponent()
         _initializationInfo = initializationInfo
         AddHandler _formLoadingWorker.DoWork, AddressOf _GetFormInitializationInfo
@@ -44,13 +44,13 @@ Public Class EmailSearchResultsImagesForm
     ''' document must arrive next to each other; if they are interleaved, the same document yields
     ''' several PDFs.
     ''' </summary>
-    Private Function _CombineImagesPerDocument(ByVal imagesToSendCopy As List(Of AlbeTec.POCO.DocumentImage)) As List(Of AlbeTec.POCO.DocumentImage)
+    Private Function _CombineImagesPerDocument(ByVal imagesToSendCopy As List(Of BrateNo.Common.POCO.DocumentImage)) As List(Of BrateNo.Common.POCO.DocumentImage)
         Dim documentId As Integer
-        Dim documentImage As New AlbeTec.POCO.DocumentImage()
+        Dim documentImage As New BrateNo.Common.POCO.DocumentImage()
         Dim redactedPages As New List(Of String)
-        Dim redactedCombined As New List(Of AlbeTec.POCO.DocumentImage)
+        Dim redactedCombined As New List(Of BrateNo.Common.POCO.DocumentImage)
 
-        For Each sourceImage As AlbeTec.POCO.DocumentImage In imagesToSendCopy
+        For Each sourceImage As BrateNo.Common.POCO.DocumentImage In imagesToSendCopy
             ' documentId starts at 0, so the first image always opens a new entry. At that point
             ' redactedPages is still empty, so nothing is flushed.
             If sourceImage.DocumentId <> documentId Then
@@ -59,7 +59,7 @@ Public Class EmailSearchResultsImagesForm
                     redactedCombined.Add(documentImage)
                     redactedPages.Clear()
                 End If
-                documentImage = New AlbeTec.POCO.DocumentImage()
+                documentImage = New BrateNo.Common.POCO.DocumentImage()
                 documentId = sourceImage.DocumentId
                 documentImage.DocumentId = sourceImage.DocumentId
                 documentImage.DocumentNumber = sourceImage.DocumentNumber
@@ -85,10 +85,10 @@ Public Class EmailSearchResultsImagesForm
     ''' so the attachment carries no separate annotation layer. Images whose file is missing get no
     ''' TiffImageStream.
     ''' </summary>
-    Private Sub _GetRedactedTiffImages(ByVal imagesToSend As List(Of AlbeTec.POCO.DocumentImage))
+    Private Sub _GetRedactedTiffImages(ByVal imagesToSend As List(Of BrateNo.Common.POCO.DocumentImage))
         Dim redactedViewer As New Atalasoft.Annotate.UI.AnnotateViewer
         Dim redactedEncoder As New Atalasoft.Imaging.Codec.TiffEncoder(Atalasoft.Imaging.Codec.TiffCompression.Modified, False)
-        For Each documentImage As AlbeTec.POCO.DocumentImage In imagesToSend
+        For Each documentImage As BrateNo.Common.POCO.DocumentImage In imagesToSend
             If IO.File.Exists(documentImage.ImagePath) Then
                 documentImage.TiffImageStream = New IO.MemoryStream
                 redactedViewer.Open(documentImage.ImagePath, 0, True)
@@ -113,7 +113,7 @@ Public Class EmailSearchResultsImagesForm
     ''' </summary>
     Private Sub _GetFormInitializationInfo(ByVal sender As Object, ByVal e As System.ComponentModel.DoWorkEventArgs)
         Dim emailService As New Services.EmailService(modMain.SqlConnectionString)
-        Dim initializationFromDatabase As AlbeTec.Email.InitializationInfo.EmailSearchResultImagesInitializationInfo = emailService.GetEmailSearchResultsFormInitializationInfo(modMain.CurrentUser.UserID)
+        Dim initializationFromDatabase As BrateNo.Common.Email.InitializationInfo.EmailSearchResultImagesInitializationInfo = emailService.GetEmailSearchResultsFormInitializationInfo(modMain.CurrentUser.UserID)
         initializationFromDatabase.AllDocumentIds = _initializationInfo.AllDocumentIds
         initializationFromDatabase.AllowAllDocumentsOption = _initializationInfo.AllowAllDocumentsOption
         initializationFromDatabase.AllowSelectedDocumentsOption = _initializationInfo.AllowSelectedDocumentsOption
@@ -126,7 +126,7 @@ Public Class EmailSearchResultsImagesForm
         _initializationInfo = initializationFromDatabase
 
     End Sub
-    Private Function _GetImagesToSend() As List(Of AlbeTec.POCO.DocumentImage)
+    Private Function _GetImagesToSend() As List(Of BrateNo.Common.POCO.DocumentImage)
         Dim documentService As New Services.DocumentService(modMain.SqlConnectionString)
         Dim documentIds As List(Of Integer)
 
@@ -136,7 +136,7 @@ Public Class EmailSearchResultsImagesForm
             documentIds = _initializationInfo.SelectedDocumentIds
         End If
 
-        Dim criteria As New AlbeTec.Criteria.GetDocumentImagesCriteria
+        Dim criteria As New BrateNo.Common.Criteria.GetDocumentImagesCriteria
         criteria.DocumentIds = (From documentId In documentIds Order By documentId).ToList
         criteria.PageFilter = _pagesToInclude
         criteria.IncludePrivateImages = False
@@ -150,21 +150,21 @@ Public Class EmailSearchResultsImagesForm
     ''' _maxMessageSize. For example, with a 500 KB limit and two 300 KB attachments, 600 &gt; 500,
     ''' so the second attachment starts message 2.
     ''' </summary>
-    Private Sub _GroupImages(imagesToSend As List(Of AlbeTec.POCO.DocumentImage))
+    Private Sub _GroupImages(imagesToSend As List(Of BrateNo.Common.POCO.DocumentImage))
 
         ' Identify the sizes of each message, grouping images according to the email message that they will be attached to.
         Dim runningSize As Integer = 0
-        Dim currentGroup As New List(Of AlbeTec.POCO.DocumentImage)
+        Dim currentGroup As New List(Of BrateNo.Common.POCO.DocumentImage)
         ' _maxMessageSize is only read on this branch. When splitting is not supported the size
         ' drop down has no items and the value is not meaningful.
         If _initializationInfo.SupportSplitting Then
             If _imageGroups Is Nothing Then
-                _imageGroups = New List(Of List(Of AlbeTec.POCO.DocumentImage))
+                _imageGroups = New List(Of List(Of BrateNo.Common.POCO.DocumentImage))
             Else
                 _imageGroups.Clear()
             End If
 
-            For Each image As AlbeTec.POCO.DocumentImage In imagesToSend
+            For Each image As BrateNo.Common.POCO.DocumentImage In imagesToSend
 
                 If CheckboxSendAsSinglePdf.Checked Then
                     ' Use the size of the PDF, since we are sending PDFs
@@ -172,7 +172,7 @@ Public Class EmailSearchResultsImagesForm
                         ' Not enough room for this attachment, so start a new message
                         _imageGroups.Add(currentGroup)
                         runningSize = 0
-                        currentGroup = New List(Of AlbeTec.POCO.DocumentImage)
+                        currentGroup = New List(Of BrateNo.Common.POCO.DocumentImage)
                     End If
                     currentGroup.Add(image)
                     runningSize += image.PDFImage.Length ' Don't need to account for the blocksize padding, since we're only ever going to be under 1024MB anyway, or way over that down the line.                
@@ -182,7 +182,7 @@ Public Class EmailSearchResultsImagesForm
                         ' Not enough room for this attachment, so start a new message
                         _imageGroups.Add(currentGroup)
                         runningSize = 0
-                        currentGroup = New List(Of AlbeTec.POCO.DocumentImage)
+                        currentGroup = New List(Of BrateNo.Common.POCO.DocumentImage)
                     End If
                     currentGroup.Add(image)
                     runningSize += image.OriginalFileBytes ' Don't need to account for the blocksize padding, since we're only ever going to be under 1024MB anyway, or way over that down the line.                
@@ -194,12 +194,12 @@ Public Class EmailSearchResultsImagesForm
         Else
             ' Don't need to calculate the sizes, since we're simply going to attach each image to a message by itself.
             If _imageGroups Is Nothing Then
-                _imageGroups = New List(Of List(Of AlbeTec.POCO.DocumentImage))
+                _imageGroups = New List(Of List(Of BrateNo.Common.POCO.DocumentImage))
             Else
                 _imageGroups.Clear()
             End If
-            For Each image As AlbeTec.POCO.DocumentImage In imagesToSend
-                _imageGroups.Add(New List(Of AlbeTec.POCO.DocumentImage) From {image})
+            For Each image As BrateNo.Common.POCO.DocumentImage In imagesToSend
+                _imageGroups.Add(New List(Of BrateNo.Common.POCO.DocumentImage) From {image})
             Next
         End If
     End Sub
@@ -228,12 +228,12 @@ Public Class EmailSearchResultsImagesForm
         Me.MailOptionsGroupBox.Visible = _initializationInfo.SupportSplitting
         If _initializationInfo.SupportSplitting Then
             ' Set up the MaxMessageSize drop down
-            Dim sizes As New List(Of AlbeTec.POCO.Lookups.StandardComboBoxItem)
+            Dim sizes As New List(Of BrateNo.Common.POCO.Lookups.StandardComboBoxItem)
             ' Values are in kilobytes, which is the unit _GroupImages compares against.
-            sizes.Add(New AlbeTec.POCO.Lookups.StandardComboBoxItem(10 * 1024, "10 MB"))
-            sizes.Add(New AlbeTec.POCO.Lookups.StandardComboBoxItem(5 * 1024, "5 MB (Recommended)"))
-            sizes.Add(New AlbeTec.POCO.Lookups.StandardComboBoxItem(1 * 1024, "1 MB"))
-            sizes.Add(New AlbeTec.POCO.Lookups.StandardComboBoxItem(500, "500 KB"))
+            sizes.Add(New BrateNo.Common.POCO.Lookups.StandardComboBoxItem(10 * 1024, "10 MB"))
+            sizes.Add(New BrateNo.Common.POCO.Lookups.StandardComboBoxItem(5 * 1024, "5 MB (Recommended)"))
+            sizes.Add(New BrateNo.Common.POCO.Lookups.StandardComboBoxItem(1 * 1024, "1 MB"))
+            sizes.Add(New BrateNo.Common.POCO.Lookups.StandardComboBoxItem(500, "500 KB"))
             Me.ComboBoxMaxMessageSize.DataSource = sizes
             Me.ComboBoxMaxMessageSize.DisplayMember = "DisplayText"
             Me.ComboBoxMaxMessageSize.ValueMember = "Value"
@@ -300,7 +300,7 @@ Public Class EmailSearchResultsImagesForm
     ''' A failed message is reported and the loop carries on with the next group. The result is
     ''' False if any message failed.
     ''' </summary>
-    Private Function _SendMessage(messageInfo As AlbeTec.Email.MessageInfo) As Boolean
+    Private Function _SendMessage(messageInfo As BrateNo.Common.Email.MessageInfo) As Boolean
 
         Dim successful As Boolean = True
         Dim security As New BrateNoSecUtil.Security()
@@ -317,7 +317,7 @@ Public Class EmailSearchResultsImagesForm
         _smtpClient.EnableSsl = _initializationInfo.EmailUsingSSL
 
 
-        For Each imageGroup As List(Of AlbeTec.POCO.DocumentImage) In _imageGroups
+        For Each imageGroup As List(Of BrateNo.Common.POCO.DocumentImage) In _imageGroups
 
             ' Set up Mail Message
             Dim mailMessage As New Net.Mail.MailMessage
@@ -351,7 +351,7 @@ Public Class EmailSearchResultsImagesForm
             mailMessage.Body = messageInfo.Body
 
             ' Add attachments
-            For Each imageInfo As AlbeTec.POCO.DocumentImage In imageGroup
+            For Each imageInfo As BrateNo.Common.POCO.DocumentImage In imageGroup
                 Dim attachmentName As String
                 If CheckboxSendAsSinglePdf.Checked Then
                     attachmentName = String.Format("{0}_Images.pdf", imageInfo.DocumentNumber)
@@ -550,27 +550,27 @@ Public Class EmailSearchResultsImagesForm
         Dim toRecipients As List(Of String) = (From s In Me.TextBoxTo.Text.Split(";") Select s.Trim).ToList
         Dim ccRecipients As List(Of String) = (From s In Me.TextBoxCCRecipients.Text.Split(";") Select s.Trim).ToList
         Dim bccRecipients As List(Of String) = (From s In Me.TextBoxBCCRecipients.Text.Split(";") Select s.Trim).ToList
-        If String.IsNullOrWhiteSpace(Me.TextBoxTo.Text) Then validationList.Add(New AlbeTec.Core.ValidationItem With {.Message = "Please enter at least one recipient", .Severity = AlbeTec.Enums.ErrorSeverity.Warning})
+        If String.IsNullOrWhiteSpace(Me.TextBoxTo.Text) Then validationList.Add(New AlbeTec.Core.ValidationItem With {.Message = "Please enter at least one recipient", .Severity = BrateNo.Common.Enums.ErrorSeverity.Warning})
 
         ' Validate that system from address information has been set up.
         If String.IsNullOrWhiteSpace(_initializationInfo.EmailFromAddress) Then
-            validationList.Add(New AlbeTec.Core.ValidationItem With {.Message = "There is no email from address setup in the email settings form.", .Severity = AlbeTec.Enums.ErrorSeverity.Warning})
+            validationList.Add(New AlbeTec.Core.ValidationItem With {.Message = "There is no email from address setup in the email settings form.", .Severity = BrateNo.Common.Enums.ErrorSeverity.Warning})
         End If
 
         ' Validate that email addresses entered in the form is correct.
-        If emailService.AreAnyEmailAddressesInvalid((From toAddress In toRecipients Where Not String.IsNullOrWhiteSpace(toAddress)).ToList) Then validationList.Add(New AlbeTec.Core.ValidationItem With {.Message = "One or more TO addresses are not valid.", .Severity = AlbeTec.Enums.ErrorSeverity.Warning})
-        If emailService.AreAnyEmailAddressesInvalid((From ccAddress In ccRecipients Where Not String.IsNullOrWhiteSpace(ccAddress)).ToList) Then validationList.Add(New AlbeTec.Core.ValidationItem With {.Message = "One or more CC addresses are not valid.", .Severity = AlbeTec.Enums.ErrorSeverity.Warning})
-        If emailService.AreAnyEmailAddressesInvalid((From bccAddress In bccRecipients Where Not String.IsNullOrWhiteSpace(bccAddress)).ToList) Then validationList.Add(New AlbeTec.Core.ValidationItem With {.Message = "One or more BCC addresses are not valid.", .Severity = AlbeTec.Enums.ErrorSeverity.Warning})
+        If emailService.AreAnyEmailAddressesInvalid((From toAddress In toRecipients Where Not String.IsNullOrWhiteSpace(toAddress)).ToList) Then validationList.Add(New AlbeTec.Core.ValidationItem With {.Message = "One or more TO addresses are not valid.", .Severity = BrateNo.Common.Enums.ErrorSeverity.Warning})
+        If emailService.AreAnyEmailAddressesInvalid((From ccAddress In ccRecipients Where Not String.IsNullOrWhiteSpace(ccAddress)).ToList) Then validationList.Add(New AlbeTec.Core.ValidationItem With {.Message = "One or more CC addresses are not valid.", .Severity = BrateNo.Common.Enums.ErrorSeverity.Warning})
+        If emailService.AreAnyEmailAddressesInvalid((From bccAddress In bccRecipients Where Not String.IsNullOrWhiteSpace(bccAddress)).ToList) Then validationList.Add(New AlbeTec.Core.ValidationItem With {.Message = "One or more BCC addresses are not valid.", .Severity = BrateNo.Common.Enums.ErrorSeverity.Warning})
         ' This call also sets _pagesToInclude as a side effect, so it must run before the send
         ' worker starts.
-        If Not _SetAndValidateImageRange() Then validationList.Add(New AlbeTec.Core.ValidationItem With {.Message = "Invalid Image Range.", .Severity = AlbeTec.Enums.ErrorSeverity.Warning})
+        If Not _SetAndValidateImageRange() Then validationList.Add(New AlbeTec.Core.ValidationItem With {.Message = "Invalid Image Range.", .Severity = BrateNo.Common.Enums.ErrorSeverity.Warning})
 
         If WatermarkImagesCheckBox.Checked Then
             ' getWatermark reads _watermarkText, so the text has to be set before any image is
             ' rendered.
             _watermarkText = AppOptions.GetOption("watermark_text")
             If _watermarkText = "" Then
-                validationList.Add(New AlbeTec.Core.ValidationItem With {.Message = "There is no value set for watermark text.", .Severity = AlbeTec.Enums.ErrorSeverity.Warning})
+                validationList.Add(New AlbeTec.Core.ValidationItem With {.Message = "There is no value set for watermark text.", .Severity = BrateNo.Common.Enums.ErrorSeverity.Warning})
             End If
         End If
 
@@ -646,9 +646,9 @@ Public Class EmailSearchResultsImagesForm
     Private Sub EmailSearchResultsImagesForm_Load(sender As System.Object, e As System.EventArgs) Handles MyBase.Load
         Dim utilitiesService As New Services.UtilitiesService(SqlConnectionString)
 
-        If utilitiesService.GetBooleanOption(New AlbeTec.Criteria.OptionCriteria("email_bcc_default", CurrentUser.UserID)) Then
+        If utilitiesService.GetBooleanOption(New BrateNo.Common.Criteria.OptionCriteria("email_bcc_default", CurrentUser.UserID)) Then
             ' The trailing ";" lets further addresses be appended after the user's own.
-            TextBoxBCCRecipients.Text = String.Format("{0};", utilitiesService.GetOption(New AlbeTec.Criteria.OptionCriteria("email_address", CurrentUser.UserID)))
+            TextBoxBCCRecipients.Text = String.Format("{0};", utilitiesService.GetOption(New BrateNo.Common.Criteria.OptionCriteria("email_address", CurrentUser.UserID)))
         End If
 
     End Sub
@@ -662,15 +662,15 @@ Public Class EmailSearchResultsImagesForm
         _SelectAndPopulateEmailAddresses(Me.TextBoxTo)
     End Sub
     Private Sub _sendEmailWorker_DoWork(sender As Object, e As System.ComponentModel.DoWorkEventArgs) Handles _sendEmailWorker.DoWork
-        Dim messageInfo As AlbeTec.Email.MessageInfo = TryCast(e.Argument, AlbeTec.Email.MessageInfo)
+        Dim messageInfo As BrateNo.Common.Email.MessageInfo = TryCast(e.Argument, BrateNo.Common.Email.MessageInfo)
         If messageInfo IsNot Nothing Then
             ' Get list of images that should be included in the email.  Filter for simple "all", "selected", "specific range" as well as security.
-            Dim imagesToSend As List(Of AlbeTec.POCO.DocumentImage) = _GetImagesToSend()
+            Dim imagesToSend As List(Of BrateNo.Common.POCO.DocumentImage) = _GetImagesToSend()
             If imagesToSend.Any Then
                 If CheckboxSendAsSinglePdf.Checked Then
                     ' The images are copied before the original list is cleared, because the
                     ' combined PDFs are built from the copy.
-                    Dim imagesToSendCopy As New List(Of AlbeTec.POCO.DocumentImage)
+                    Dim imagesToSendCopy As New List(Of BrateNo.Common.POCO.DocumentImage)
                     imagesToSendCopy.AddRange(imagesToSend)
                     imagesToSend.Clear()
                     imagesToSend = _CombineImagesPerDocument(imagesToSendCopy)
@@ -722,7 +722,7 @@ Public Class EmailSearchResultsImagesForm
             Me.StatusLabel.Text = "Preparing message..."
             Me.StatusLabel.Visible = True
 
-            Dim args As New AlbeTec.Email.MessageInfo
+            Dim args As New BrateNo.Common.Email.MessageInfo
             With args
                 .BCCRecipientsString = Me.TextBoxBCCRecipients.Text.Trim
                 .Body = Me.TextBoxBody.Text.Trim
@@ -763,7 +763,7 @@ Public Class EmailSearchResultsImagesForm
 #End Region
 
 #Region " Private Member variables to hold User Email Addresses "
-    Private _userEmailAddresses As List(Of AlbeTec.POCO.EmailAddress)
+    Private _userEmailAddresses As List(Of BrateNo.Common.POCO.EmailAddress)
 #End Region
 
 
