@@ -71,7 +71,7 @@ Namespace DAL
                             Dim eventLogEntry As EventLogEntity = New EventLogEntity()
                             eventLogEntry.Title = "Failed to delete image while deleting document"
                             eventLogEntry.Details = ex.Message
-                            eventLogEntry.ItemType = ItemTypes.Document
+                            eventLogEntry.ItemType = EventItemTypes.Document
                             eventLogEntry.ItemId = documentId
                             eventLogEntry.UserId = currentUserId
                             eventLogEntry.Workstation = machineName
@@ -178,6 +178,19 @@ Namespace DAL
             End Using
         End Sub
 
+
+        ''' <summary>
+        ''' One "Legal" field per legal description of the document, in sort order, numbered from 0 like
+        ''' the party fields.
+        ''' </summary>
+        Private Sub _LoadDocumentAPILegalFields(documentId As Integer, ByRef dataFields As List(Of documentSetDocumentField))
+            Using ctx As New BrateNoDataContext(_connectionString)
+                Dim legals = (From l In ctx.LegalEntities Where l.DocumentId = documentId Order By l.SortOrder Select l.Legal).ToList()
+                For counter As Integer = 0 To legals.Count - 1
+                    dataFields.Add(New documentSetDocumentField() With {.name = "Legal", .instance = counter.ToString, .fieldType = "string", .Value = If(legals(counter), "")})
+                Next
+            End Using
+        End Sub
 
     End Class
 End Namespace

@@ -24,7 +24,7 @@ Namespace DAL
         End Function
 
         <ExcludeFromCodeCoverage(ExcludeFromCodeCoverageReasons.DataAccess)>
-        Public Function GetInstrumentEntity(instrumentId As Integer, includeNavigationProperties As Boolean) As InstrumentEntity
+        Public Function GetInstrumentEntity(instrumentId As Integer, Optional includeNavigationProperties As Boolean = False) As InstrumentEntity
             Using context As New BrateNoDataContext(_connectionString)
                 Dim qry = (
                     From ie In context.InstrumentEntities
