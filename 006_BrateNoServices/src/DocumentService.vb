@@ -491,7 +491,7 @@ Public Class DocumentService
     End Function
 
     <ExcludeFromCodeCoverage(ExcludeFromCodeCoverageReasons.TRUSTED)>
-    Public Function GetDocumentImagesForDocuments(criteria As GetDocumentImagesCriteria) As List(Of DocumentImage)
+    Public Function GetDocumentImagesForDocuments(criteria As GetDocumentImagesCriteria) As List(Of BrateNo.Common.POCO.DocumentImage)
         criteria.IsNotNull("criteria")
         Return _melriBexcessor.Value.GetDocumentImagesForDocuments(criteria)
     End Function

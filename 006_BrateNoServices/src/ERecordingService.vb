@@ -353,12 +353,12 @@ Public Class ERecordingService
     End Function
 
     <ExcludeFromCodeCoverage(ExcludeFromCodeCoverageReasons.PassThrough)>
-    Public Function GetTempERecordingDocumentField(ePackageId As Integer, sequence As Integer, field As Enums.ERecordingDocTempFieldTypes) As TemporaryERecordingDocumentFieldEntity
+    Public Function GetTempERecordingDocumentField(ePackageId As Integer, sequence As Integer, field As Common.Enums.ERecordingDocTempFieldTypes) As TemporaryERecordingDocumentFieldEntity
         Return _eRecordingProcessor.Value.GetTempERecordingDocumentField(ePackageId, sequence, field)
     End Function
 
     <ExcludeFromCodeCoverage(ExcludeFromCodeCoverageReasons.PassThrough)>
-    Public Function GetUserAddedPagesForDocument(packageNumber As String, documentSequence As Integer, imageType As Enums.eRecordingImageTypes, eVendorID As Integer) As String
+    Public Function GetUserAddedPagesForDocument(packageNumber As String, documentSequence As Integer, imageType As Common.Enums.eRecordingImageTypes, eVendorID As Integer) As String
         Return _eRecordingProcessor.Value.GetUserAddedPagesForDocument(packageNumber, documentSequence, imageType, eVendorID)
     End Function
     <ExcludeFromCodeCoverage(ExcludeFromCodeCoverageReasons.PassThrough)>

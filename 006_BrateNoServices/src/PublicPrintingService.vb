@@ -1,3 +1,4 @@
+Imports BrateNo.Common
 Imports BrateNo.Common.Criteria
 Imports BrateNo.Common.POCO
 Imports BrateNo.Common.Core
