@@ -402,6 +402,17 @@ Partial Public Class InstrumentsByGroupReport : Inherits SectionReport
     End Sub
 
    
+    ''' <summary>The instruments of each group by department, sorted for the two group breaks.</summary>
+    Private Function _GetData() As DataTable
+        Return rptTableInstrument.GetInstrumentData("SELECT InstrumentGroups.Name AS GroupName, Departments.DeptName, Instruments.Name AS InstrumentName" &
+                                                    " FROM InstrumentGroups INNER JOIN InstrumentGroupInstruments ON InstrumentGroups.ID = InstrumentGroupInstruments.InstrumentGroupID" &
+                                                    " INNER JOIN Instruments ON InstrumentGroupInstruments.InstrumentID = Instruments.InstrumentID" &
+                                                    " INNER JOIN DeptInstruments ON Instruments.InstrumentID = DeptInstruments.InstrumentID" &
+                                                    " INNER JOIN Departments ON DeptInstruments.DeptID = Departments.DeptID" &
+                                                    " WHERE (? = 1 OR Instruments.Active = 1) AND (? = 0 OR Instruments.eRecord = 1)" &
+                                                    " ORDER BY InstrumentGroups.Name, Departments.DeptName, Instruments.Name", _IncludeInactive, _ERecordedOnly)
+    End Function
+
     Private Sub InstrumentsByGroupReport_ReportStart(sender As Object, e As System.EventArgs) Handles Me.ReportStart
         ' The group headers break whenever GroupName or DeptName changes, so rows must arrive
         ' sorted by group, then department, or a group prints more than once.

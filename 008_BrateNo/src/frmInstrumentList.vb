@@ -43,7 +43,7 @@ Public Class frmInstrumentList
         Application.DoEvents()
         Me.Cursor = Cursors.WaitCursor
         Dim frmNew As New frmPreview
-        Dim rptMe As New CountyReports.InstrumentsByGroupReport(chkIncludeInactive.Checked, eRecordedOnlyCheckBox.Checked)
+        Dim rptMe As New InstrumentsByGroupReport(chkIncludeInactive.Checked, eRecordedOnlyCheckBox.Checked)
         rptMe.Run()
         frmNew.arView.Document = rptMe.Document
         frmNew.Text = "Instruments By Group List"

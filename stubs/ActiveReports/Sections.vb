@@ -158,6 +158,23 @@ Namespace GrapeCity.ActiveReports.SectionReportModel
     Public Class Sections
         Inherits System.Collections.ObjectModel.Collection(Of Section)
 
+        ''' <summary>Adds a new empty section of the type, named name.</summary>
+        Public Overloads Function Add(ByVal type As SectionType, ByVal name As String) As Section
+            Dim s As Section
+            Select Case type
+                Case SectionType.ReportHeader : s = New ReportHeader
+                Case SectionType.ReportFooter : s = New ReportFooter
+                Case SectionType.PageHeader : s = New PageHeader
+                Case SectionType.PageFooter : s = New PageFooter
+                Case SectionType.GroupHeader : s = New GroupHeader
+                Case SectionType.GroupFooter : s = New GroupFooter
+                Case Else : s = New Detail
+            End Select
+            s.Name = name
+            Add(s)
+            Return s
+        End Function
+
         Default Public Overloads ReadOnly Property Item(ByVal name As String) As Section
             Get
                 Return Me.FirstOrDefault(Function(s) String.Equals(s.Name, name, StringComparison.OrdinalIgnoreCase))
