@@ -2,6 +2,14 @@ Namespace BrateNo
 Partial Public Class rptMortgageRegistration
     Inherits GrapeCity.ActiveReports.SectionReport
 
+    ''' <summary>
+    ''' Set by the caller before the report runs: the date the registration is certified and the
+    ''' captions of the two fee columns.
+    ''' </summary>
+    Public Property CertificationDate As Date
+    Public Property MortgageFeesCollectedLabel As String
+    Public Property HeritageTrustCollectedLabel As String
+
     Friend WithEvents txtFiledOpt As GrapeCity.ActiveReports.SectionReportModel.TextBox
     Friend WithEvents txtFiledOptTotal As GrapeCity.ActiveReports.SectionReportModel.TextBox
     Friend WithEvents txtDateSubmitted As GrapeCity.ActiveReports.SectionReportModel.TextBox

@@ -81,5 +81,50 @@ Partial Public Class rptMortgageRegistration
     Friend WithEvents Line44 As GrapeCity.ActiveReports.SectionReportModel.Line
     Friend WithEvents Line45 As GrapeCity.ActiveReports.SectionReportModel.Line
     Friend WithEvents Line46 As GrapeCity.ActiveReports.SectionReportModel.Line
+    Private WithEvents Detail1 As GrapeCity.ActiveReports.SectionReportModel.Detail
+    Friend WithEvents Label11 As GrapeCity.ActiveReports.SectionReportModel.Label
+    Friend WithEvents Label12 As GrapeCity.ActiveReports.SectionReportModel.Label
+    Friend WithEvents Label13 As GrapeCity.ActiveReports.SectionReportModel.Label
+    Friend WithEvents Label33 As GrapeCity.ActiveReports.SectionReportModel.Label
+    Friend WithEvents Label34 As GrapeCity.ActiveReports.SectionReportModel.Label
+    Friend WithEvents Label35 As GrapeCity.ActiveReports.SectionReportModel.Label
+    Friend WithEvents Label36 As GrapeCity.ActiveReports.SectionReportModel.Label
+    Friend WithEvents Label37 As GrapeCity.ActiveReports.SectionReportModel.Label
+    Friend WithEvents Label38 As GrapeCity.ActiveReports.SectionReportModel.Label
+    Friend WithEvents Label39 As GrapeCity.ActiveReports.SectionReportModel.Label
+    Friend WithEvents Label40 As GrapeCity.ActiveReports.SectionReportModel.Label
+    Friend WithEvents Label41 As GrapeCity.ActiveReports.SectionReportModel.Label
+    Friend WithEvents Label42 As GrapeCity.ActiveReports.SectionReportModel.Label
+    Friend WithEvents Label44 As GrapeCity.ActiveReports.SectionReportModel.Label
+    Friend WithEvents Line15 As GrapeCity.ActiveReports.SectionReportModel.Line
+    Friend WithEvents Line16 As GrapeCity.ActiveReports.SectionReportModel.Line
+    Friend WithEvents Line17 As GrapeCity.ActiveReports.SectionReportModel.Line
+    Friend WithEvents Line18 As GrapeCity.ActiveReports.SectionReportModel.Line
+    Friend WithEvents Line19 As GrapeCity.ActiveReports.SectionReportModel.Line
+    Friend WithEvents Line47 As GrapeCity.ActiveReports.SectionReportModel.Line
+    Friend WithEvents Line48 As GrapeCity.ActiveReports.SectionReportModel.Line
+    Friend WithEvents Line49 As GrapeCity.ActiveReports.SectionReportModel.Line
+    Private WithEvents PageFooter1 As GrapeCity.ActiveReports.SectionReportModel.PageFooter
+    Private WithEvents PageHeader1 As GrapeCity.ActiveReports.SectionReportModel.PageHeader
+    Private WithEvents ReportFooter1 As GrapeCity.ActiveReports.SectionReportModel.ReportFooter
+    Private WithEvents ReportHeader1 As GrapeCity.ActiveReports.SectionReportModel.ReportHeader
+    Friend WithEvents Shape1 As GrapeCity.ActiveReports.SectionReportModel.Shape
+    Friend WithEvents txtDiff3 As GrapeCity.ActiveReports.SectionReportModel.TextBox
+    Friend WithEvents txtDiff3Total As GrapeCity.ActiveReports.SectionReportModel.TextBox
+    Friend WithEvents txtDiff4 As GrapeCity.ActiveReports.SectionReportModel.TextBox
+    Friend WithEvents txtDiff453 As GrapeCity.ActiveReports.SectionReportModel.TextBox
+    Friend WithEvents txtDiff453Total As GrapeCity.ActiveReports.SectionReportModel.TextBox
+    Friend WithEvents txtDiff4Total As GrapeCity.ActiveReports.SectionReportModel.TextBox
+    Friend WithEvents txtDiff5 As GrapeCity.ActiveReports.SectionReportModel.TextBox
+    Friend WithEvents txtDiff5Total As GrapeCity.ActiveReports.SectionReportModel.TextBox
+    Friend WithEvents txtFees4 As GrapeCity.ActiveReports.SectionReportModel.TextBox
+    Friend WithEvents txtFees4Total As GrapeCity.ActiveReports.SectionReportModel.TextBox
+    Friend WithEvents txtFees5 As GrapeCity.ActiveReports.SectionReportModel.TextBox
+    Friend WithEvents txtFees5Total As GrapeCity.ActiveReports.SectionReportModel.TextBox
+    Friend WithEvents txtFiledFeeReq As GrapeCity.ActiveReports.SectionReportModel.TextBox
+    Friend WithEvents txtFiledFeeReqTotal As GrapeCity.ActiveReports.SectionReportModel.TextBox
+    Friend WithEvents txtIndebtedness As GrapeCity.ActiveReports.SectionReportModel.TextBox
+    Friend WithEvents txtIndebtednessTotal As GrapeCity.ActiveReports.SectionReportModel.TextBox
+    Friend WithEvents txtMonth As GrapeCity.ActiveReports.SectionReportModel.TextBox
 End Class
 End Namespace

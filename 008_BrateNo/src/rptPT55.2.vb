@@ -5,6 +5,12 @@ Namespace BrateNo
 Partial Public Class rptPT55
     Inherits GrapeCity.ActiveReports.SectionReport
 
+    ''' <summary>
+    ''' Set by the caller before the report runs when the legals continue on an attached page.
+    ''' </summary>
+    Public Property AttachedLegals As Boolean
+    Private mRow As Integer
+
     Friend WithEvents Line16 As GrapeCity.ActiveReports.SectionReportModel.Line
     Friend WithEvents Line17 As GrapeCity.ActiveReports.SectionReportModel.Line
     Friend WithEvents Line18 As GrapeCity.ActiveReports.SectionReportModel.Line
@@ -72,6 +78,89 @@ Partial Public Class rptPT55
     Friend WithEvents txtOtherPurchaserAddress As GrapeCity.ActiveReports.SectionReportModel.TextBox
     Friend WithEvents lblExtraLegals As GrapeCity.ActiveReports.SectionReportModel.Label
     Friend WithEvents txtMoreLegals As GrapeCity.ActiveReports.SectionReportModel.TextBox
+    Friend WithEvents BookReportLabel As GrapeCity.ActiveReports.SectionReportModel.Label
+    Friend WithEvents CheckBox1 As GrapeCity.ActiveReports.SectionReportModel.CheckBox
+    Friend WithEvents CheckBox2 As GrapeCity.ActiveReports.SectionReportModel.CheckBox
+    Friend WithEvents CheckBox3 As GrapeCity.ActiveReports.SectionReportModel.CheckBox
+    Friend WithEvents CheckBox4 As GrapeCity.ActiveReports.SectionReportModel.CheckBox
+    Friend WithEvents CheckBox5 As GrapeCity.ActiveReports.SectionReportModel.CheckBox
+    Friend WithEvents CheckBox6 As GrapeCity.ActiveReports.SectionReportModel.CheckBox
+    Friend WithEvents CheckBox7 As GrapeCity.ActiveReports.SectionReportModel.CheckBox
+    Friend WithEvents CheckBox8 As GrapeCity.ActiveReports.SectionReportModel.CheckBox
+    Private WithEvents Detail1 As GrapeCity.ActiveReports.SectionReportModel.Detail
+    Friend WithEvents Label1 As GrapeCity.ActiveReports.SectionReportModel.Label
+    Friend WithEvents Label10 As GrapeCity.ActiveReports.SectionReportModel.Label
+    Friend WithEvents Label11 As GrapeCity.ActiveReports.SectionReportModel.Label
+    Friend WithEvents Label12 As GrapeCity.ActiveReports.SectionReportModel.Label
+    Friend WithEvents Label13 As GrapeCity.ActiveReports.SectionReportModel.Label
+    Friend WithEvents Label14 As GrapeCity.ActiveReports.SectionReportModel.Label
+    Friend WithEvents Label17 As GrapeCity.ActiveReports.SectionReportModel.Label
+    Friend WithEvents Label18 As GrapeCity.ActiveReports.SectionReportModel.Label
+    Friend WithEvents Label19 As GrapeCity.ActiveReports.SectionReportModel.Label
+    Friend WithEvents Label2 As GrapeCity.ActiveReports.SectionReportModel.Label
+    Friend WithEvents Label20 As GrapeCity.ActiveReports.SectionReportModel.Label
+    Friend WithEvents Label21 As GrapeCity.ActiveReports.SectionReportModel.Label
+    Friend WithEvents Label22 As GrapeCity.ActiveReports.SectionReportModel.Label
+    Friend WithEvents Label23 As GrapeCity.ActiveReports.SectionReportModel.Label
+    Friend WithEvents Label24 As GrapeCity.ActiveReports.SectionReportModel.Label
+    Friend WithEvents Label25 As GrapeCity.ActiveReports.SectionReportModel.Label
+    Friend WithEvents Label26 As GrapeCity.ActiveReports.SectionReportModel.Label
+    Friend WithEvents Label27 As GrapeCity.ActiveReports.SectionReportModel.Label
+    Friend WithEvents Label28 As GrapeCity.ActiveReports.SectionReportModel.Label
+    Friend WithEvents Label29 As GrapeCity.ActiveReports.SectionReportModel.Label
+    Friend WithEvents Label3 As GrapeCity.ActiveReports.SectionReportModel.Label
+    Friend WithEvents Label30 As GrapeCity.ActiveReports.SectionReportModel.Label
+    Friend WithEvents Label31 As GrapeCity.ActiveReports.SectionReportModel.Label
+    Friend WithEvents Label32 As GrapeCity.ActiveReports.SectionReportModel.Label
+    Friend WithEvents Label33 As GrapeCity.ActiveReports.SectionReportModel.Label
+    Friend WithEvents Label34 As GrapeCity.ActiveReports.SectionReportModel.Label
+    Friend WithEvents Label35 As GrapeCity.ActiveReports.SectionReportModel.Label
+    Friend WithEvents Label36 As GrapeCity.ActiveReports.SectionReportModel.Label
+    Friend WithEvents Label37 As GrapeCity.ActiveReports.SectionReportModel.Label
+    Friend WithEvents Label38 As GrapeCity.ActiveReports.SectionReportModel.Label
+    Friend WithEvents Label39 As GrapeCity.ActiveReports.SectionReportModel.Label
+    Friend WithEvents Label4 As GrapeCity.ActiveReports.SectionReportModel.Label
+    Friend WithEvents Label40 As GrapeCity.ActiveReports.SectionReportModel.Label
+    Friend WithEvents Label5 As GrapeCity.ActiveReports.SectionReportModel.Label
+    Friend WithEvents Label6 As GrapeCity.ActiveReports.SectionReportModel.Label
+    Friend WithEvents Label7 As GrapeCity.ActiveReports.SectionReportModel.Label
+    Friend WithEvents Label8 As GrapeCity.ActiveReports.SectionReportModel.Label
+    Friend WithEvents Label9 As GrapeCity.ActiveReports.SectionReportModel.Label
+    Friend WithEvents Line1 As GrapeCity.ActiveReports.SectionReportModel.Line
+    Friend WithEvents Line10 As GrapeCity.ActiveReports.SectionReportModel.Line
+    Friend WithEvents Line11 As GrapeCity.ActiveReports.SectionReportModel.Line
+    Friend WithEvents Line12 As GrapeCity.ActiveReports.SectionReportModel.Line
+    Friend WithEvents Line13 As GrapeCity.ActiveReports.SectionReportModel.Line
+    Friend WithEvents Line14 As GrapeCity.ActiveReports.SectionReportModel.Line
+    Friend WithEvents Line15 As GrapeCity.ActiveReports.SectionReportModel.Line
+    Friend WithEvents Line2 As GrapeCity.ActiveReports.SectionReportModel.Line
+    Friend WithEvents Line3 As GrapeCity.ActiveReports.SectionReportModel.Line
+    Friend WithEvents Line4 As GrapeCity.ActiveReports.SectionReportModel.Line
+    Friend WithEvents Line5 As GrapeCity.ActiveReports.SectionReportModel.Line
+    Friend WithEvents Line6 As GrapeCity.ActiveReports.SectionReportModel.Line
+    Friend WithEvents Line7 As GrapeCity.ActiveReports.SectionReportModel.Line
+    Friend WithEvents Line8 As GrapeCity.ActiveReports.SectionReportModel.Line
+    Friend WithEvents Line9 As GrapeCity.ActiveReports.SectionReportModel.Line
+    Private WithEvents PageFooter1 As GrapeCity.ActiveReports.SectionReportModel.PageFooter
+    Private WithEvents PageHeader1 As GrapeCity.ActiveReports.SectionReportModel.PageHeader
+    Friend WithEvents PageReportLabel As GrapeCity.ActiveReports.SectionReportModel.Label
+    Friend WithEvents Shape1 As GrapeCity.ActiveReports.SectionReportModel.Shape
+    Friend WithEvents Shape2 As GrapeCity.ActiveReports.SectionReportModel.Shape
+    Friend WithEvents Shape3 As GrapeCity.ActiveReports.SectionReportModel.Shape
+    Friend WithEvents lblCountyName As GrapeCity.ActiveReports.SectionReportModel.TextBox
+    Friend WithEvents txtBook As GrapeCity.ActiveReports.SectionReportModel.TextBox
+    Friend WithEvents txtConsideration As GrapeCity.ActiveReports.SectionReportModel.TextBox
+    Friend WithEvents txtDocDate As GrapeCity.ActiveReports.SectionReportModel.TextBox
+    Friend WithEvents txtExemption As GrapeCity.ActiveReports.SectionReportModel.TextBox
+    Friend WithEvents txtInst As GrapeCity.ActiveReports.SectionReportModel.TextBox
+    Friend WithEvents txtMemp As GrapeCity.ActiveReports.SectionReportModel.TextBox
+    Friend WithEvents txtPage As GrapeCity.ActiveReports.SectionReportModel.TextBox
+    Friend WithEvents txtParcel As GrapeCity.ActiveReports.SectionReportModel.TextBox
+    Friend WithEvents txtPurchaser As GrapeCity.ActiveReports.SectionReportModel.TextBox
+    Friend WithEvents txtRN As GrapeCity.ActiveReports.SectionReportModel.TextBox
+    Friend WithEvents txtRecDate As GrapeCity.ActiveReports.SectionReportModel.TextBox
+    Friend WithEvents txtSeller As GrapeCity.ActiveReports.SectionReportModel.TextBox
+    Friend WithEvents txtSeq As GrapeCity.ActiveReports.SectionReportModel.TextBox
     Private WithEvents Label41 As GrapeCity.ActiveReports.SectionReportModel.Label
     Private WithEvents txtDocNum As GrapeCity.ActiveReports.SectionReportModel.TextBox
     Private WithEvents Line26 As GrapeCity.ActiveReports.SectionReportModel.Line
