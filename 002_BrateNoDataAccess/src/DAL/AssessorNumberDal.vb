@@ -101,14 +101,14 @@ Public Class AssessorNumberDal
                     part = part.Where(Function(assessorNumber) assessorNumber.Number <> String.Empty).ToList()
                 End If
 
-                Dim interim = (From assessor In part Select New AssessorNumber With {.AssessorId = assessor.AssessorID, .DocumentId = assessor.DocumentId, .Number = assessor.Number, .Sort = assessor.Sort}).ToList
+                Dim interim = (From assessor In part Select New AssessorNumber With {.AssessorId = assessor.AssessorID, .DocumentId = assessor.DocumentId, .AssessorNumber1 = assessor.Number, .Sort = assessor.Sort}).ToList
                 result.AddRange(interim)
             End While
 
             If Not criteria.IncludeDuplicates Then
                 ' Keeps the first row for each Number across all batches, so a number shared by
                 ' several documents stays only under the earliest one in batch order.
-                result = result.DistinctBy(Function(item) item.Number).ToList
+                result = result.DistinctBy(Function(item) item.AssessorNumber1).ToList
             End If
         End Using
 

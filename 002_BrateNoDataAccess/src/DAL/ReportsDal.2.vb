@@ -168,7 +168,7 @@ Namespace DAL
                         ' Removes the leading "; " left from starting with an empty string.
                         parcelNumbers = parcelNumbers.TrimStart(New Char() {";"c}).Trim
                     Else
-                        result.AdditionalParcels.Add(New Common.POCO.AssessorNumber() With {.Number = Parcel.Trim})
+                        result.AdditionalParcels.Add(New Common.POCO.AssessorNumber() With {.AssessorNumber1 = Parcel.Trim})
                     End If
 
                 Next

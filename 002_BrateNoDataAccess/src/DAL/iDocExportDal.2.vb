@@ -45,7 +45,7 @@ Namespace DAL
                                                               Where currentIds.Contains(docClass.docClass.DocumentId)
                                                               Select New DocumentClass() With {.ClassId = docClass.docClass.ClassId,
                                                                                                .DocumentId = docClass.docClass.DocumentId,
-                                                                                               .Name = If(docClass.foundClass Is Nothing,
+                                                                                               .ClassName = If(docClass.foundClass Is Nothing,
                                                                                                           String.Empty, docClass.foundClass.ClassName)})
                 ' DistinctBy runs in memory after the query executes, and only within this batch.
                 ' Rows arrive ordered by DocumentId, so each ClassId keeps the row with the lowest

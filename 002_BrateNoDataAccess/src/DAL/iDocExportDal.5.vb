@@ -150,7 +150,7 @@ Namespace DAL
                 Dim assessorNumbers = (From r In dbContext.AssessorNumberEntities
                                        Where r.DocumentId.HasValue AndAlso allLookups.Contains(r.DocumentId.Value)
                                        Order By r.DocumentId, r.Sort
-                                       Select New DocumentAssessor With {.AssessorId = r.AssessorId, .DocumentId = r.DocumentId.Value, .Number = r.AssessorNumber1, .Sort = r.Sort.ToString()}).ToList().DistinctBy(Function(a) a.AssessorId)
+                                       Select New DocumentAssessor With {.AssessorId = r.AssessorId, .DocumentId = r.DocumentId.Value, .AssessorNumber1 = r.AssessorNumber1, .Sort = r.Sort.ToString()}).ToList().DistinctBy(Function(a) a.AssessorId)
 
 
                 numbers.AddRange(assessorNumbers)

@@ -81,7 +81,7 @@ Namespace DAL
             Return newGovernmentLots
         End Function
 
-        Public Function GetNewAndChangeHistoricalIndexIdsForiDocExport(criteria As MelriBexExportCriteria) As _
+        Public Function GetNewAndChangeHistoricalIndexIdsForiDocExport(criteria As iDocExportCriteria) As _
     List(Of Integer)
             Using ctx As New BrateNoDataContext(_connectionString)
                 ' This writes back into the caller's criteria object. With no previous sync time,
