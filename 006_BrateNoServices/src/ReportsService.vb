@@ -925,7 +925,7 @@ Public Class ReportsService
     End Function
 
     <ExcludeFromCodeCoverage(ExcludeFromCodeCoverageReasons.ContainsOnlyCallsToOtherMethods)>
-    Public Function GetPT55ReportData(criteria As PT55ReportArgs) As PT55ReportData
+    Public Function GetPT55ReportData(criteria As PT55ReportArgs) As PT55AllReportsResult
 
         ' The caller's criteria object is filled in place. Every label here comes from stored
         ' options, and any value the caller set is replaced.
