@@ -3,8 +3,9 @@ Imports System.Windows.Forms
 Imports Xunit
 
 ''' <summary>
-''' The program's start (modMain): the database the login picks, and the options the program reads
-''' through the OleDb connection it shares.
+''' The program's start (modMain, frmLogin, frmMain): the database the login picks, the check of the
+''' user against it, the main window and start page, and what the program reads through the OleDb
+''' connection and the LINQ to SQL context it shares. The forms need a display (xvfb).
 ''' </summary>
 Public Class StartTests
 
@@ -92,6 +93,49 @@ Public Class StartTests
             Dim receipts = CType(grid.DataSource, System.Data.DataTable)
             Assert.Equal("1001", receipts.Rows.Cast(Of System.Data.DataRow)().Single()("Receipt #").ToString())
         End Using
+    End Sub
+
+    ''' <summary>Shows the login on a fresh database, as the program's start does.</summary>
+    Private Shared Function OpenLogin() As BrateNo.frmLogin
+        Dim file As String = New System.Data.Common.DbConnectionStringBuilder With {.ConnectionString = TestDatabase.Create()}("Data Source").ToString()
+        SqlServer.SqliteFiles.DataFolder = Path.GetDirectoryName(file)
+        modMain.LoggedIn = False
+        Dim login As New BrateNo.frmLogin
+        login.Show()
+        Return login
+    End Function
+
+    Private Shared Function Find(Of T As Control)(login As BrateNo.frmLogin, name As String) As T
+        Return CType(login.Controls.Find(name, True).Single(), T)
+    End Function
+
+    Private Shared Sub SubmitLogin(login As BrateNo.frmLogin, userName As String, password As String)
+        Find(Of TextBox)(login, "txtUsername").Text = userName
+        Find(Of TextBox)(login, "txtPassword").Text = password
+        Find(Of Button)(login, "btnOK").PerformClick()
+    End Sub
+
+    <Fact>
+    Public Sub SeededAdministratorLogsIn()
+        Dim login = OpenLogin()
+        SubmitLogin(login, "admin", "admin")
+
+        Assert.True(modMain.LoggedIn)
+        Assert.Equal("Administrator", modMain.CurrentUser.FullName)
+        Assert.Equal("Recording", modMain.CurrentUser.CurrentDept)
+        Assert.True(modMain.CurrentUser.HasRights("rec_add"))
+        Assert.False(login.Visible)
+    End Sub
+
+    <Fact>
+    Public Sub WrongPasswordIsRefused()
+        Dim login = OpenLogin()
+        SubmitLogin(login, "admin", "not the password")
+
+        Assert.False(modMain.LoggedIn)
+        Assert.True(Find(Of Label)(login, "lblIncorrectLogin").Visible)
+        Assert.True(Find(Of Button)(login, "btnOK").Enabled)
+        login.Hide()
     End Sub
 
 End Class
