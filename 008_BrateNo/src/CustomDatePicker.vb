@@ -45,6 +45,42 @@ Public Class CustomDatePicker
     End Property
 
     ''' <summary>
+    ''' The date in the box, or Nothing when it holds none; setting Nothing clears the box.
+    ''' </summary>
+    <System.ComponentModel.Browsable(False)> _
+    Public Property [Date] As Date?
+        Get
+            Return DateValue
+        End Get
+        Set(value As Date?)
+            If value.HasValue Then
+                DateTextBox.Text = value.Value.ToShortDateString
+            Else
+                DateTextBox.Text = ""
+            End If
+        End Set
+    End Property
+
+    ''' <summary>
+    ''' The date without its time of day.
+    ''' </summary>
+    Public ReadOnly Property DateOnly As Date?
+        Get
+            If HasDate Then
+                Return CDate(DateTextBox.Text).Date
+            Else
+                Return Nothing
+            End If
+        End Get
+    End Property
+
+    ''' <summary>
+    ''' What an empty box is filled with when the control loads, in any form the box accepts ("T" for
+    ''' today, a date, "SOM"...). Nothing leaves the box empty.
+    ''' </summary>
+    Public Property DefaultDate As String
+
+    ''' <summary>
     ''' Select all on focus so typing replaces the whole date rather than appending to it.
     ''' </summary>
     Private Sub DateTextBox_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles DateTextBox.GotFocus
@@ -256,6 +292,10 @@ Public Class CustomDatePicker
     Public _calendarControl As New CalendarControl
     Private Sub CustomDatePicker_Load(sender As System.Object, e As System.EventArgs) Handles MyBase.Load
         _popup = New Popup(_calendarControl, CalendarPictureBox)
+        If DateTextBox.Text = "" AndAlso Not String.IsNullOrEmpty(DefaultDate) Then
+            DateTextBox.Text = DefaultDate
+            SetDate()
+        End If
         AddHandler _calendarControl.DateSelected, AddressOf CalendarControl_DateSelected
     End Sub
     Private Sub PopupDown(ByVal Sender As Object, ByVal e As EventArgs) Handles _popup.DropDown

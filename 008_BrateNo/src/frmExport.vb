@@ -36,6 +36,23 @@ Partial Public Class frmExport
     Friend WithEvents SavePDFCheckBox As System.Windows.Forms.CheckBox
     Friend WithEvents PreserveFilesCheckBox As System.Windows.Forms.CheckBox
     Friend WithEvents UsePassiveFtpCheckBox As System.Windows.Forms.CheckBox
+    Friend WithEvents ButtonLoadOtherWorkstationProfile As System.Windows.Forms.Button
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents Label2 As System.Windows.Forms.Label
+    Friend WithEvents Label3 As System.Windows.Forms.Label
+    Friend WithEvents Label4 As System.Windows.Forms.Label
+    Friend WithEvents Label5 As System.Windows.Forms.Label
+    Friend WithEvents Label6 As System.Windows.Forms.Label
+    Friend WithEvents Label7 As System.Windows.Forms.Label
+    Friend WithEvents Label8 As System.Windows.Forms.Label
+    Friend WithEvents Panel1 As System.Windows.Forms.Panel
+    Friend WithEvents Panel2 As System.Windows.Forms.Panel
+    Friend WithEvents PictureBox1 As System.Windows.Forms.PictureBox
+    Friend WithEvents btnBrowse As System.Windows.Forms.Button
+    Friend WithEvents btnClassFilter As System.Windows.Forms.Button
+    Friend WithEvents btnDeptFilter As System.Windows.Forms.Button
+    Friend WithEvents chkFlattenImageStructure As System.Windows.Forms.CheckBox
+    Friend WithEvents txtFtp As System.Windows.Forms.TextBox
 
     Private Sub frmExport_Load(ByVal sender As Object, ByVal e As System.EventArgs)
         Dim ss As Services.SecurityService = New Services.SecurityService(SqlConnectionString)

@@ -51,5 +51,39 @@ Partial Class frmReceipt
     Friend WithEvents ToggleButtonImageList As System.Windows.Forms.ImageList
     Friend WithEvents EmailReceiptBarButton As DevExpress.XtraBars.BarButtonItem
     Friend WithEvents txtReceiptNumber As System.Windows.Forms.TextBox
+    Friend WithEvents BarButtonItemViewTransactions As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents FlowLayoutPanel1 As System.Windows.Forms.FlowLayoutPanel
+    Friend WithEvents GroupBox1 As System.Windows.Forms.GroupBox
+    Friend WithEvents GroupBox2 As System.Windows.Forms.GroupBox
+    Friend WithEvents GroupBox3 As System.Windows.Forms.GroupBox
+    Friend WithEvents GroupBox4 As System.Windows.Forms.GroupBox
+    Friend WithEvents GroupBox5 As System.Windows.Forms.GroupBox
+    Friend WithEvents GroupBox6 As System.Windows.Forms.GroupBox
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents Label2 As System.Windows.Forms.Label
+    Friend WithEvents Label3 As System.Windows.Forms.Label
+    Friend WithEvents Label4 As System.Windows.Forms.Label
+    Friend WithEvents Label5 As System.Windows.Forms.Label
+    Friend WithEvents Panel2 As System.Windows.Forms.Panel
+    Friend WithEvents ReceivedFromGroupBox As System.Windows.Forms.GroupBox
+    Friend WithEvents VendorGroupBox As System.Windows.Forms.GroupBox
+    Friend WithEvents VendorTextBox As System.Windows.Forms.TextBox
+    Friend WithEvents btnSuspend As System.Windows.Forms.Button
+    Friend WithEvents cboCashDrawers As System.Windows.Forms.ComboBox
+    Friend WithEvents cboUser As System.Windows.Forms.ComboBox
+    Friend WithEvents chkPrintLabels As System.Windows.Forms.CheckBox
+    Friend WithEvents chkPrintReceipt As System.Windows.Forms.CheckBox
+    Private components As System.ComponentModel.IContainer
+    Friend WithEvents hpMain As System.Windows.Forms.HelpProvider
+    Friend WithEvents imlSmall As System.Windows.Forms.ImageList
+    Friend WithEvents lblCustomer As System.Windows.Forms.Label
+    Friend WithEvents lblItemCount As System.Windows.Forms.Label
+    Friend WithEvents lblReturnTo As System.Windows.Forms.Label
+    Friend WithEvents lblUser As System.Windows.Forms.Label
+    Friend WithEvents lblVoid As System.Windows.Forms.Label
+    Friend WithEvents txtClone As System.Windows.Forms.TextBox
+    Friend WithEvents txtMemo As System.Windows.Forms.TextBox
+    Friend WithEvents txtReceiptTime As System.Windows.Forms.TextBox
+    Friend WithEvents txtReceivedFrom As System.Windows.Forms.TextBox
 End Class
 End Namespace

@@ -25,7 +25,7 @@ Partial Class ReceivedDateStampForm
     Private Sub InitializeComponent()
         Me.components = New System.ComponentModel.Container
         Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(ReceivedDateStampForm))
-        Me.CustomDatePicker = New BrateNo.AdditionalForms.Forms.CustomDatePicker
+        Me.CustomDatePicker = New BrateNo.CustomDatePicker
         Me.CustomTimeEdit = New DevExpress.XtraEditors.TimeEdit
         Me.ManualEntryCheckBox = New System.Windows.Forms.CheckBox
         Me.Label1 = New System.Windows.Forms.Label
@@ -247,7 +247,7 @@ Partial Class ReceivedDateStampForm
         Me.PerformLayout()
 
     End Sub
-    Friend WithEvents CustomDatePicker As BrateNo.AdditionalForms.Forms.CustomDatePicker
+    Friend WithEvents CustomDatePicker As BrateNo.CustomDatePicker
     Friend WithEvents CustomTimeEdit As DevExpress.XtraEditors.TimeEdit
     Friend WithEvents ManualEntryCheckBox As System.Windows.Forms.CheckBox
     Friend WithEvents Label1 As System.Windows.Forms.Label

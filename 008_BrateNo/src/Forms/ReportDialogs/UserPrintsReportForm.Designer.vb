@@ -42,8 +42,8 @@ Partial Class UserPrintsReportForm
 		Me.txtEndTime = New System.Windows.Forms.TextBox()
 		Me.Label4 = New System.Windows.Forms.Label()
 		Me.Label3 = New System.Windows.Forms.Label()
-		Me.PrintDateFromPicker = New BrateNoControlLibrary.CustomDatePicker()
-		Me.PrintDateToPicker = New BrateNoControlLibrary.CustomDatePicker()
+		Me.PrintDateFromPicker = New BrateNo.CustomDatePicker()
+		Me.PrintDateToPicker = New BrateNo.CustomDatePicker()
 		Me.Label2 = New System.Windows.Forms.Label()
 		Me.Label1 = New System.Windows.Forms.Label()
 		Me.GroupBox1.SuspendLayout()
@@ -249,8 +249,8 @@ Partial Class UserPrintsReportForm
 
 	End Sub
 	Friend WithEvents gbDateRange As System.Windows.Forms.GroupBox
-	Friend WithEvents PrintDateFromPicker As BrateNoControlLibrary.CustomDatePicker
-	Friend WithEvents PrintDateToPicker As BrateNoControlLibrary.CustomDatePicker
+	Friend WithEvents PrintDateFromPicker As BrateNo.CustomDatePicker
+	Friend WithEvents PrintDateToPicker As BrateNo.CustomDatePicker
 	Friend WithEvents Label2 As System.Windows.Forms.Label
 	Friend WithEvents Label1 As System.Windows.Forms.Label
 	Friend WithEvents gbOptions As System.Windows.Forms.GroupBox
