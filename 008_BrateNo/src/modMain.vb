@@ -177,4 +177,18 @@ Public Module modMain
     Public Sub SetCaps(ByVal entering As Boolean, ByRef originalCapsOn As Boolean?)
     End Sub
 
+    ''' <summary>
+    ''' True when the database holds a licence for the module (a two-letter code such as "BD"); the
+    ''' utilities service checks it against the selected server and database.
+    ''' </summary>
+    Public Function IsLicensedFor(ByVal moduleKey As String) As Boolean
+        Return New Services.UtilitiesService(SqlConnectionString).IsLicensedFor(moduleKey, CurrentConnectionInfo.Server, CurrentConnectionInfo.Database)
+    End Function
+
+    ''' <summary>The city and state of a zip code from the zip code table; both empty when it has none.</summary>
+    Public Function GetCityStateFromZip(ByVal zipCode As String) As EnumsAndStructs.CityState
+        Dim found = New Services.UtilitiesService(SqlConnectionString).GetCityStateFromZip(zipCode)
+        Return New EnumsAndStructs.CityState With {.City = If(found?.City, String.Empty), .State = If(found?.State, String.Empty)}
+    End Function
+
 End Module
