@@ -138,4 +138,13 @@ Public Class StartTests
         login.Hide()
     End Sub
 
+    <Fact>
+    Public Sub NoModuleIsLicensedWithoutAKey()
+        SelectFreshDatabase()
+        modMain.CurrentConnectionInfo = New BrateNo.Common.Core.DatabaseConnectionInfo With {.Name = "BrateNo", .Server = "(local)", .Database = "BrateNo"}
+
+        Assert.False(modMain.IsLicensedFor("BD"))
+        Assert.False(modMain.IsLicensedFor("XX"))
+    End Sub
+
 End Class
