@@ -192,7 +192,7 @@ Namespace BrateNo.CustomLayouts
 
         Private Function NodeToItem(ByVal node As XmlReader) As CustomLayoutItem
             Dim Item As New CustomLayoutItem
-            Dim ItemFont As New CustomLayoutFont
+            Dim ItemFont As New ReceiptFont
             Item.Location = New Point(CInt(node.GetAttribute("X")), CInt(node.GetAttribute("Y")))
             Item.Size = New Size(CInt(node.GetAttribute("Width")), CInt(node.GetAttribute("Height")))
             Item.Text = node.GetAttribute("Text")
@@ -311,7 +311,7 @@ Namespace BrateNo.CustomLayouts
             PD.DocumentName = docName
             ' PaperSize takes hundredths of an inch, the same unit as Width and Height, so no
             ' conversion is needed.
-            PD.DefaultPageSettings.PaperSize = New Drawing.Printing.PaperSize("Custom", Convert.ToInt32(_Width), Convert.ToInt32(_Height))
+            PD.DefaultPageSettings.PaperSize = New System.Drawing.Printing.PaperSize("Custom", Convert.ToInt32(_Width), Convert.ToInt32(_Height))
             PD.DefaultPageSettings.PrinterSettings.PrinterName = printerName
             ' With zero margins and OriginAtMargins set, drawing starts at the page corner, and
             ' Render(e) makes the printable-area correction.
@@ -343,7 +343,7 @@ Namespace BrateNo.CustomLayouts
             _documentName = docName
             ' Twice the hundredths at 200 dpi keeps the physical size. Example: Width 850 gives
             ' 1700 pixels, which is 8.5 inches. Render then scales by this bitmap's 200 dpi.
-            Dim b As New Drawing.Bitmap(CInt(_Width * 2), CInt(_Height * 2))
+            Dim b As New System.Drawing.Bitmap(CInt(_Width * 2), CInt(_Height * 2))
             b.SetResolution(200, 200)
             Using g As System.Drawing.Graphics = System.Drawing.Graphics.FromImage(b)
                 Render(g)

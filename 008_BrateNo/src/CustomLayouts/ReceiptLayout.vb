@@ -1,5 +1,5 @@
 Option Explicit On
-Imports AlbeTec.POCO
+Imports BrateNo.Common.POCO
 
 Namespace BrateNo.CustomLayouts
 
