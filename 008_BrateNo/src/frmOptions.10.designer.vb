@@ -2,7 +2,7 @@ Namespace BrateNo
 Partial Class frmOptions
     Inherits BratenoFormTemplate
 
-    Friend WithEvents BirthAndDeathOptionControl1 As Global.BirthAndDeathOptionControl
+    Friend WithEvents BirthAndDeathOptionControl1 As Global.BrateNo.BirthAndDeathOptionControl
     Friend WithEvents AutoIndexingOptionControl1 As AutoIndexingOptionControl
     Friend WithEvents tpeRecording As DevExpress.XtraTab.XtraTabPage
     Friend WithEvents ERecordingOptionControl1 As eRecordingOptionControl
