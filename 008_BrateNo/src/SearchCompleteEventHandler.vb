@@ -1,0 +1,3 @@
+Namespace BrateNo
+Public Delegate Sub SearchCompleteEventHandler(ByVal sender As Object, ByVal e As EventArgs)
+End Namespace
