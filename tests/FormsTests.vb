@@ -5,8 +5,8 @@ Imports Xunit
 
 ''' <summary>
 ''' The page viewer the document and historical index screens hold (DocImageControl): the zoom the
-''' workstation setting names, the paging it hands back to its form, and how redactions show.
-''' The controls need a display (xvfb).
+''' workstation setting names, the paging it hands back to its form, and how redactions show; the
+''' options' past recorders page and its add form. The controls need a display (xvfb).
 ''' </summary>
 Public Class FormsTests
 
@@ -69,6 +69,50 @@ Public Class FormsTests
 
             control.SetRedactionViewMode(False)
             Assert.Same(control.SolidRedactionBrush, redaction.Fill)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub PastRecordersPageListsTheTermsAndTheEditFormSavesOne()
+        Dim file As String = New System.Data.Common.DbConnectionStringBuilder With {.ConnectionString = TestDatabase.Create()}("Data Source").ToString()
+        SqlServer.SqliteFiles.DataFolder = IO.Path.GetDirectoryName(file)
+        Assert.True(modMain.SetDatabase("(local)", "BrateNo"))
+        For Each term In {({"SMITH ANN", New Date(2019, 1, 7), Nothing}), ({"JONES MARY", New Date(2010, 1, 4), New Date(2018, 12, 31)})}
+            Using command = modMain.SharedConnection.CreateCommand()
+                command.CommandText = "INSERT INTO RecorderTermHistory (Name, TermStart, TermEnd) VALUES (?, ?, ?)"
+                command.Parameters.AddWithValue("Name", term(0))
+                command.Parameters.AddWithValue("TermStart", term(1))
+                command.Parameters.AddWithValue("TermEnd", If(term(2), DBNull.Value))
+                command.ExecuteNonQuery()
+            End Using
+        Next
+
+        Using page As New BrateNo.PastRecordersOptionControl
+            page.LoadOptions()
+            Dim list = DirectCast(page.Controls("PastRecordersListView"), ListView)
+            Dim rows = list.Items.Cast(Of ListViewItem).ToList()
+            Assert.Equal({"JONES MARY", "SMITH ANN"}, rows.Select(Function(r) r.Text))
+            Assert.Equal(New Date(2018, 12, 31).ToShortDateString, rows(0).SubItems(2).Text)
+            ' The term still running has no end date.
+            Assert.Equal("", rows(1).SubItems(2).Text)
+
+            ' Editing hands the form the row's entry, as the Edit button does, and ends the term.
+            Using editForm As New BrateNo.PastRecorderAddForm
+                editForm.EditingRecorderEntry = DirectCast(rows(1).Tag, BrateNo.RecorderTermHistory)
+                editForm.Show()
+                Assert.Equal("SMITH ANN", editForm.Controls("NameTextBox").Text)
+                Dim termEnd = DirectCast(editForm.Controls("TermEndPicker"), DateTimePicker)
+                Assert.False(termEnd.Checked)
+                termEnd.Value = New Date(2022, 12, 30)
+                termEnd.Checked = True
+                DirectCast(editForm.Controls("OKButton"), Button).PerformClick()
+                Assert.Equal(DialogResult.OK, editForm.DialogResult)
+            End Using
+
+            page.LoadOptions()
+            rows = list.Items.Cast(Of ListViewItem).ToList()
+            Assert.Equal(2, rows.Count)
+            Assert.Equal(New Date(2022, 12, 30).ToShortDateString, rows(1).SubItems(2).Text)
         End Using
     End Sub
 

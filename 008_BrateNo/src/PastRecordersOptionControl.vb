@@ -5,6 +5,25 @@ Public Class PastRecordersOptionControl
         Me.LoadRecorders()
     End Sub
 
+    ''' <summary>
+    ''' Lists every recorder's term, earliest first; each row's Tag is its RecorderTermHistory. A term
+    ''' still running shows no end date.
+    ''' </summary>
+    Private Sub LoadRecorders()
+        Me.PastRecordersListView.Items.Clear()
+        Using db As New ServerDataDC()
+            For Each rec As RecorderTermHistory In db.RecorderTermHistories.OrderBy(Function(rth) rth.TermStart).ToList()
+                Dim item As New ListViewItem(rec.Name)
+                item.SubItems.Add(rec.TermStart.ToShortDateString)
+                item.SubItems.Add(If(rec.TermEnd.HasValue, rec.TermEnd.Value.ToShortDateString, ""))
+                item.Tag = rec
+                Me.PastRecordersListView.Items.Add(item)
+            Next
+        End Using
+        Me.DeleteButton.Enabled = False
+        Me.EditButton.Enabled = False
+    End Sub
+
     Private Sub PastRecordersListView_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles PastRecordersListView.DoubleClick
         Me.EditRecorder()
     End Sub
