@@ -18,7 +18,7 @@ Partial Class frmDocument
     Friend WithEvents BookLabel As System.Windows.Forms.Label
     Friend WithEvents Label9 As System.Windows.Forms.Label
     Friend WithEvents cboInstrument As System.Windows.Forms.ComboBox
-    Friend WithEvents txtDocID As AlbeTec.Core.UI.DocumentNumberTextBox
+    Friend WithEvents txtDocID As BrateNo.DocumentNumberTextBox
     Friend WithEvents Label16 As System.Windows.Forms.Label
     Friend WithEvents txtPages As System.Windows.Forms.TextBox
     Friend WithEvents txtRecordTime As System.Windows.Forms.TextBox

@@ -27,7 +27,7 @@ Partial Class frmDocument
         Me.txtRecordTime = New System.Windows.Forms.TextBox()
         Me.btnMoreInstruments = New System.Windows.Forms.Button()
         Me.cboInstrument = New System.Windows.Forms.ComboBox()
-        Me.txtDocID = New AlbeTec.Core.UI.DocumentNumberTextBox()
+        Me.txtDocID = New BrateNo.DocumentNumberTextBox()
         Me.Label8 = New System.Windows.Forms.Label()
         Me.Label7 = New System.Windows.Forms.Label()
         Me.Label6 = New System.Windows.Forms.Label()

@@ -30,7 +30,7 @@ Partial Class TitleForm
     Friend WithEvents SecondaryMakeCombo As System.Windows.Forms.ComboBox
     Friend WithEvents MakeCombo As System.Windows.Forms.ComboBox
     Friend WithEvents IssueTimeTextBox As System.Windows.Forms.TextBox
-    Friend WithEvents TitleNumberTextBox As AlbeTec.Core.UI.DocumentNumberTextBox
+    Friend WithEvents TitleNumberTextBox As BrateNo.DocumentNumberTextBox
     Friend WithEvents BodyTypeLabel As System.Windows.Forms.Label
     Friend WithEvents Label7 As System.Windows.Forms.Label
     Friend WithEvents SecondaryMakeLabel As System.Windows.Forms.Label

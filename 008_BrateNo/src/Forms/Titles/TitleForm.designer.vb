@@ -134,7 +134,7 @@ Partial Class TitleForm
         Me.EngineCombo = New System.Windows.Forms.ComboBox()
         Me.NewUsedToggle = New DevExpress.XtraEditors.ButtonEdit()
         Me.NoChargeCheckbox = New System.Windows.Forms.CheckBox()
-        Me.TitleNumberTextBox = New AlbeTec.Core.UI.DocumentNumberTextBox()
+        Me.TitleNumberTextBox = New BrateNo.DocumentNumberTextBox()
         Me.BarManager1 = New DevExpress.XtraBars.BarManager(Me.components)
         Me.Bar1 = New DevExpress.XtraBars.Bar()
         Me.UnlockTool = New DevExpress.XtraBars.BarButtonItem()
