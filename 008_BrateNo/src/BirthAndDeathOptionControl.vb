@@ -1,5 +1,5 @@
 Imports System.ComponentModel
-Imports Ixrolia.BirthAndDeath
+Imports Tyler.BirthAndDeath
 
 Namespace BrateNo
 Public Class BirthAndDeathOptionControl
@@ -90,7 +90,7 @@ Public Class BirthAndDeathOptionControl
     End Sub
 
     Private Sub LoadSavedValues()
-        Dim value = AppOptions.GetOption(Options.Keys.BirthDepartment)
+        Dim value = AppOptions.GetOption(Tyler.BirthAndDeath.Options.Keys.BirthDepartment)
         If Not String.IsNullOrEmpty(value) Then
             ' Val gives 0 for non-numeric text, which selects the blank department.
             Dim query = _departments.Where(Function(i) (i.DeptID = Val(value)))
@@ -99,7 +99,7 @@ Public Class BirthAndDeathOptionControl
             LoadBirthInstruments(0)
         End If
 
-        value = AppOptions.GetOption(Options.Keys.DeathDepartment)
+        value = AppOptions.GetOption(Tyler.BirthAndDeath.Options.Keys.DeathDepartment)
         If Not String.IsNullOrEmpty(value) Then
             Dim query = _departments.Where(Function(i) (i.DeptID = Val(value)))
             DeathDepartmentComboBox.Text = query.FirstOrDefault.DeptName
@@ -109,39 +109,39 @@ Public Class BirthAndDeathOptionControl
 
         ' Instruments are set after departments because changing a department rebinds its
         ' instrument list and resets it to blank.
-        value = AppOptions.GetOption(Options.Keys.BirthInstrument)
+        value = AppOptions.GetOption(Tyler.BirthAndDeath.Options.Keys.BirthInstrument)
         If Not String.IsNullOrWhiteSpace(value) Then
             BirthInstrumentComboBox.SelectedValue = CInt(value)
         End If
 
-        value = AppOptions.GetOption(Options.Keys.DeathInstrument)
+        value = AppOptions.GetOption(Tyler.BirthAndDeath.Options.Keys.DeathInstrument)
         If Not String.IsNullOrWhiteSpace(value) Then
             DeathInstrumentComboBox.SelectedValue = CInt(value)
         End If
 
-        value = AppOptions.GetOption(Options.Keys.LifetimeBirthCopies)
+        value = AppOptions.GetOption(Tyler.BirthAndDeath.Options.Keys.LifetimeBirthCopies)
         ' In VB, Nothing also compares equal to "", so a missing option shows 10.
         BirthLifetimeLimitTextBox.Text = If(value = "", "10", value)
-        BirthNumberFormatTextBox.Text = AppOptions.GetOption(Options.Keys.SecurityPaperNumberFormat)
-        BirthNextAvailableTextBox.Text = AppOptions.GetOption(Options.Keys.NextBirthNumber)
-        BirthLastInBatchTextBox.Text = AppOptions.GetOption(Options.Keys.LastInCurrentBatch)
+        BirthNumberFormatTextBox.Text = AppOptions.GetOption(Tyler.BirthAndDeath.Options.Keys.SecurityPaperNumberFormat)
+        BirthNextAvailableTextBox.Text = AppOptions.GetOption(Tyler.BirthAndDeath.Options.Keys.NextBirthNumber)
+        BirthLastInBatchTextBox.Text = AppOptions.GetOption(Tyler.BirthAndDeath.Options.Keys.LastInCurrentBatch)
 
     End Sub
 
     Public Sub Save()
-        AppOptions.SetOption(Options.Keys.BirthDepartment, CStr(BirthDepartmentComboBox.SelectedValue), Nothing, Nothing)
-        AppOptions.SetOption(Options.Keys.DeathDepartment, CStr(DeathDepartmentComboBox.SelectedValue), Nothing, Nothing)
-        AppOptions.SetOption(Options.Keys.BirthInstrument, CStr(BirthInstrumentComboBox.SelectedValue), Nothing, Nothing)
-        AppOptions.SetOption(Options.Keys.DeathInstrument, CStr(DeathInstrumentComboBox.SelectedValue), Nothing, Nothing)
+        AppOptions.SetOption(Tyler.BirthAndDeath.Options.Keys.BirthDepartment, CStr(BirthDepartmentComboBox.SelectedValue), Nothing, Nothing)
+        AppOptions.SetOption(Tyler.BirthAndDeath.Options.Keys.DeathDepartment, CStr(DeathDepartmentComboBox.SelectedValue), Nothing, Nothing)
+        AppOptions.SetOption(Tyler.BirthAndDeath.Options.Keys.BirthInstrument, CStr(BirthInstrumentComboBox.SelectedValue), Nothing, Nothing)
+        AppOptions.SetOption(Tyler.BirthAndDeath.Options.Keys.DeathInstrument, CStr(DeathInstrumentComboBox.SelectedValue), Nothing, Nothing)
         ' Val keeps the leading number, so "12abc" is stored as "12" and "abc" as "0".
-        AppOptions.SetOption(Options.Keys.LifetimeBirthCopies, CStr(Val(BirthLifetimeLimitTextBox.Text)), Nothing, Nothing)
+        AppOptions.SetOption(Tyler.BirthAndDeath.Options.Keys.LifetimeBirthCopies, CStr(Val(BirthLifetimeLimitTextBox.Text)), Nothing, Nothing)
 
         'birth copies
-        AppOptions.SetOption(Options.Keys.SecurityPaperNumberFormat, BirthNumberFormatTextBox.Text, Nothing, Nothing)
+        AppOptions.SetOption(Tyler.BirthAndDeath.Options.Keys.SecurityPaperNumberFormat, BirthNumberFormatTextBox.Text, Nothing, Nothing)
         If BirthApplyNumberCheckBox.Checked Then
-            AppOptions.SetOption(Options.Keys.NextBirthNumber, CStr(Val(BirthNextAvailableTextBox.Text)), Nothing, Nothing)
+            AppOptions.SetOption(Tyler.BirthAndDeath.Options.Keys.NextBirthNumber, CStr(Val(BirthNextAvailableTextBox.Text)), Nothing, Nothing)
         End If
-        AppOptions.SetOption(Options.Keys.LastInCurrentBatch, CStr(Val(BirthLastInBatchTextBox.Text)), Nothing, Nothing)
+        AppOptions.SetOption(Tyler.BirthAndDeath.Options.Keys.LastInCurrentBatch, CStr(Val(BirthLastInBatchTextBox.Text)), Nothing, Nothing)
     End Sub
 
     Private Sub LoadDepartments()

@@ -6,7 +6,7 @@ Imports AlbeTec.Core.Extensions
 Namespace BrateNo
 Public Class BirthDeathSearchControl
 
-    Public Event FoundBirthDeath(ByVal birthDeathRecords As List(Of Domain.BirthAndDeath), ByVal newCriteria As SearchCriteria)
+    Public Event FoundBirthDeath(ByVal birthDeathRecords As List(Of Tyler.BirthAndDeath.Domain.BirthAndDeath), ByVal newCriteria As SearchCriteria)
     Public Event SearchStarted()
     Public Event BarResize(ByVal height As Integer)
 
@@ -121,9 +121,9 @@ Public Class BirthDeathSearchControl
         RaiseEvent SearchStarted()
 
         'Gather criteria and start searching...
-        Dim tempType As Enums.Types = Enums.Types.Both
+        Dim tempType As Tyler.BirthAndDeath.Enums.Types = Tyler.BirthAndDeath.Enums.Types.Both
         Dim tempSex As String = "Both"
-        If BirthRadioButton.Checked Then tempType = Enums.Types.Birth Else If DeathRadioButton.Checked Then tempType = Enums.Types.Death
+        If BirthRadioButton.Checked Then tempType = Tyler.BirthAndDeath.Enums.Types.Birth Else If DeathRadioButton.Checked Then tempType = Tyler.BirthAndDeath.Enums.Types.Death
         If MaleRadioButton.Checked Then tempSex = "male" Else If FemaleRadioButton.Checked Then tempSex = "female"
 
         ' When a criteria object is passed in, it is searched as-is and the form fields are
@@ -173,46 +173,46 @@ Public Class BirthDeathSearchControl
                 ' These strings must match the designer Items exactly. A blank selection matches
                 ' no case and leaves the criteria's own default.
                 Case "Equals"
-                    BirthDeathCriteria.FirstNameTypeSearch = Enums.StringSearchTypes.Equals
+                    BirthDeathCriteria.FirstNameTypeSearch = Tyler.BirthAndDeath.Enums.StringSearchTypes.Equals
                 Case "Contains"
-                    BirthDeathCriteria.FirstNameTypeSearch = Enums.StringSearchTypes.Contains
+                    BirthDeathCriteria.FirstNameTypeSearch = Tyler.BirthAndDeath.Enums.StringSearchTypes.Contains
                 Case "Starts With"
-                    BirthDeathCriteria.FirstNameTypeSearch = Enums.StringSearchTypes.StartsWith
+                    BirthDeathCriteria.FirstNameTypeSearch = Tyler.BirthAndDeath.Enums.StringSearchTypes.StartsWith
                 Case "Ends With"
-                    BirthDeathCriteria.FirstNameTypeSearch = Enums.StringSearchTypes.EndsWith
+                    BirthDeathCriteria.FirstNameTypeSearch = Tyler.BirthAndDeath.Enums.StringSearchTypes.EndsWith
             End Select
 
             Select Case LastNameSearchTypeComboBox.Text
                 Case "Equals"
-                    BirthDeathCriteria.LastNameTypeSearch = Enums.StringSearchTypes.Equals
+                    BirthDeathCriteria.LastNameTypeSearch = Tyler.BirthAndDeath.Enums.StringSearchTypes.Equals
                 Case "Contains"
-                    BirthDeathCriteria.LastNameTypeSearch = Enums.StringSearchTypes.Contains
+                    BirthDeathCriteria.LastNameTypeSearch = Tyler.BirthAndDeath.Enums.StringSearchTypes.Contains
                 Case "Starts With"
-                    BirthDeathCriteria.LastNameTypeSearch = Enums.StringSearchTypes.StartsWith
+                    BirthDeathCriteria.LastNameTypeSearch = Tyler.BirthAndDeath.Enums.StringSearchTypes.StartsWith
                 Case "Ends With"
-                    BirthDeathCriteria.LastNameTypeSearch = Enums.StringSearchTypes.EndsWith
+                    BirthDeathCriteria.LastNameTypeSearch = Tyler.BirthAndDeath.Enums.StringSearchTypes.EndsWith
             End Select
 
             Select Case MotherSearchTypeComboBox.Text
                 Case "Equals"
-                    BirthDeathCriteria.MotherTypeSearch = Enums.StringSearchTypes.Equals
+                    BirthDeathCriteria.MotherTypeSearch = Tyler.BirthAndDeath.Enums.StringSearchTypes.Equals
                 Case "Contains"
-                    BirthDeathCriteria.MotherTypeSearch = Enums.StringSearchTypes.Contains
+                    BirthDeathCriteria.MotherTypeSearch = Tyler.BirthAndDeath.Enums.StringSearchTypes.Contains
                 Case "Starts With"
-                    BirthDeathCriteria.MotherTypeSearch = Enums.StringSearchTypes.StartsWith
+                    BirthDeathCriteria.MotherTypeSearch = Tyler.BirthAndDeath.Enums.StringSearchTypes.StartsWith
                 Case "Ends With"
-                    BirthDeathCriteria.MotherTypeSearch = Enums.StringSearchTypes.EndsWith
+                    BirthDeathCriteria.MotherTypeSearch = Tyler.BirthAndDeath.Enums.StringSearchTypes.EndsWith
             End Select
 
             Select Case FatherSearchTypeComboBox.Text
                 Case "Equals"
-                    BirthDeathCriteria.FatherTypeSearch = Enums.StringSearchTypes.Equals
+                    BirthDeathCriteria.FatherTypeSearch = Tyler.BirthAndDeath.Enums.StringSearchTypes.Equals
                 Case "Contains"
-                    BirthDeathCriteria.FatherTypeSearch = Enums.StringSearchTypes.Contains
+                    BirthDeathCriteria.FatherTypeSearch = Tyler.BirthAndDeath.Enums.StringSearchTypes.Contains
                 Case "Starts With"
-                    BirthDeathCriteria.FatherTypeSearch = Enums.StringSearchTypes.StartsWith
+                    BirthDeathCriteria.FatherTypeSearch = Tyler.BirthAndDeath.Enums.StringSearchTypes.StartsWith
                 Case "Ends With"
-                    BirthDeathCriteria.FatherTypeSearch = Enums.StringSearchTypes.EndsWith
+                    BirthDeathCriteria.FatherTypeSearch = Tyler.BirthAndDeath.Enums.StringSearchTypes.EndsWith
             End Select
 
         End If
@@ -223,7 +223,7 @@ Public Class BirthDeathSearchControl
     End Sub
 
     Private Sub ClearResults()
-        Dim emptyBirthDeathList As New List(Of Domain.BirthAndDeath)
+        Dim emptyBirthDeathList As New List(Of Tyler.BirthAndDeath.Domain.BirthAndDeath)
         ' An empty list doubles as the clear signal, so handlers cannot tell cleared results from
         ' a search with no matches. DoEvents lets the host repaint before the search starts.
         RaiseEvent FoundBirthDeath(emptyBirthDeathList, BirthDeathCriteria)

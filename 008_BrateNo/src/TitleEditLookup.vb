@@ -24,7 +24,7 @@ Public Class TitleEditLookup
     ''' _lookup to pick the table; a value matching no case leaves the list empty and the titles
     ''' unchanged.
     ''' </summary>
-    Public Property Lookup As Domain.LookupType
+    Public Property Lookup As CSA.Titles.Domain.LookupType
     
     Private Sub TitleEditLookup_Load(sender As Object, e As EventArgs) Handles Me.Load
         ' This must run before LoadData, since the repository queries use the shared connection.
@@ -42,13 +42,13 @@ Public Class TitleEditLookup
         codeList.Clear()
         
         Select Case _lookup
-        Case Domain.LookupType.TitleBodies
+        Case CSA.Titles.Domain.LookupType.TitleBodies
             lblTitle.Text = "Titles Lookup Values - Body Types"
             lblSubtitle.Text = "Manage lookup values for title body types"
             
             ' The query has no filter, so active and inactive entries are both loaded.
             Dim data = From p In repo.BodyTypes.GetAll
-            For Each bt As DOMAIN.TitleBodyType In data.ToList
+            For Each bt As CSA.Titles.Domain.TitleBodyType In data.ToList
                 Dim lvItem As New ListViewItem
                 lvItem.Text = bt.Name
                 lvItem.SubItems.Add(bt.Code)
@@ -69,12 +69,12 @@ Public Class TitleEditLookup
                 codeList.Add(bt.Code)
             Next
 
-        Case Domain.LookupType.TitleBrands
+        Case CSA.Titles.Domain.LookupType.TitleBrands
             lblTitle.Text = "Titles Lookup Values - Brands"
             lblSubtitle.Text = "Manage lookup values for title brands"
             
             Dim data = From p In repo.Brands.GetAll
-            For Each bt As DOMAIN.TitleBrand In data.ToList
+            For Each bt As CSA.Titles.Domain.TitleBrand In data.ToList
                 Dim lvItem As New ListViewItem
                 lvItem.Text = bt.Name
                 ' A brand's Code is not a String. It is converted for display and for the code
@@ -91,12 +91,12 @@ Public Class TitleEditLookup
                 codeList.Add(CStr(bt.Code))
             Next
 
-        Case Domain.LookupType.TitleColors
+        Case CSA.Titles.Domain.LookupType.TitleColors
             lblTitle.Text = "Titles Lookup Values - Colors"
             lblSubtitle.Text = "Manage lookup values for title colors"
             
             Dim data = From p In repo.Colors.GetAll
-            For Each bt As DOMAIN.TitleColor In data.ToList
+            For Each bt As CSA.Titles.Domain.TitleColor In data.ToList
                 Dim lvItem As New ListViewItem
                 lvItem.Text = bt.Name
                 lvItem.SubItems.Add(bt.Code)
@@ -111,12 +111,12 @@ Public Class TitleEditLookup
                 codeList.Add(bt.Code)
             Next
             
-        Case Domain.LookupType.TitleMakes
+        Case CSA.Titles.Domain.LookupType.TitleMakes
             lblTitle.Text = "Titles Lookup Values - Makes"
             lblSubtitle.Text = "Manage lookup values for title makes"
             
             Dim data = From p In repo.Makes.GetAll
-            For Each bt As DOMAIN.TitleMake In data.ToList
+            For Each bt As CSA.Titles.Domain.TitleMake In data.ToList
                 Dim lvItem As New ListViewItem
                 lvItem.Text = bt.Name
                 lvItem.SubItems.Add(bt.Code)
@@ -131,12 +131,12 @@ Public Class TitleEditLookup
                 codeList.Add(bt.Code)
             Next
             
-        Case Domain.LookupType.TitleModels
+        Case CSA.Titles.Domain.LookupType.TitleModels
             lblTitle.Text = "Titles Lookup Values - Models"
             lblSubtitle.Text = "Manage lookup values for title models"
             
             Dim data = From p In repo.Models.GetAll
-            For Each bt As DOMAIN.TitleModel In data.ToList
+            For Each bt As CSA.Titles.Domain.TitleModel In data.ToList
                 Dim lvItem As New ListViewItem
                 lvItem.Text = bt.Name
                 lvItem.SubItems.Add(bt.Code)
@@ -151,12 +151,12 @@ Public Class TitleEditLookup
                 codeList.Add(bt.Code)
             Next
             
-        Case Domain.LookupType.TitleOdometerFlags
+        Case CSA.Titles.Domain.LookupType.TitleOdometerFlags
             lblTitle.Text = "Titles Lookup Values - Odometer Flags"
             lblSubtitle.Text = "Manage lookup values for title odometer flags"
             
             Dim data = From p In repo.OdometerFlags.GetAll
-            For Each bt As DOMAIN.TitleOdometerFlag In data.ToList
+            For Each bt As CSA.Titles.Domain.TitleOdometerFlag In data.ToList
                 Dim lvItem As New ListViewItem
                 lvItem.Text = bt.Name
                 lvItem.SubItems.Add(bt.Code)
@@ -183,28 +183,28 @@ Public Class TitleEditLookup
     Sub UpdateEnabledState()
         If lvwLookups.SelectedItems.Count = 1 Then
             Select Case _lookup
-            Case Domain.LookupType.TitleBodies
-                Dim bt = CType(lvwLookups.SelectedItems(0).Tag, Domain.TitleBodyType)
+            Case CSA.Titles.Domain.LookupType.TitleBodies
+                Dim bt = CType(lvwLookups.SelectedItems(0).Tag, CSA.Titles.Domain.TitleBodyType)
                 bActive = bt.Active
                 
-            Case Domain.LookupType.TitleBrands
-                Dim bt = CType(lvwLookups.SelectedItems(0).Tag, Domain.TitleBrand)
+            Case CSA.Titles.Domain.LookupType.TitleBrands
+                Dim bt = CType(lvwLookups.SelectedItems(0).Tag, CSA.Titles.Domain.TitleBrand)
                 bActive = bt.Active
                 
-            Case Domain.LookupType.TitleColors
-                Dim bt = CType(lvwLookups.SelectedItems(0).Tag, Domain.TitleColor)
+            Case CSA.Titles.Domain.LookupType.TitleColors
+                Dim bt = CType(lvwLookups.SelectedItems(0).Tag, CSA.Titles.Domain.TitleColor)
                 bActive = bt.Active
                 
-            Case Domain.LookupType.TitleMakes
-                Dim bt = CType(lvwLookups.SelectedItems(0).Tag, Domain.TitleMake)
+            Case CSA.Titles.Domain.LookupType.TitleMakes
+                Dim bt = CType(lvwLookups.SelectedItems(0).Tag, CSA.Titles.Domain.TitleMake)
                 bActive = bt.Active
                 
-            Case Domain.LookupType.TitleModels
-                Dim bt = CType(lvwLookups.SelectedItems(0).Tag, Domain.TitleModel)
+            Case CSA.Titles.Domain.LookupType.TitleModels
+                Dim bt = CType(lvwLookups.SelectedItems(0).Tag, CSA.Titles.Domain.TitleModel)
                 bActive = bt.Active
                 
-            Case Domain.LookupType.TitleOdometerFlags
-                Dim bt = CType(lvwLookups.SelectedItems(0).Tag, Domain.TitleOdometerFlag)
+            Case CSA.Titles.Domain.LookupType.TitleOdometerFlags
+                Dim bt = CType(lvwLookups.SelectedItems(0).Tag, CSA.Titles.Domain.TitleOdometerFlag)
                 bActive = bt.Active
                 
             End Select
@@ -238,30 +238,30 @@ Public Class TitleEditLookup
         Dim frm As New TitleSingleLookup
         
         Select Case _lookup
-        Case Domain.LookupType.TitleBodies
+        Case CSA.Titles.Domain.LookupType.TitleBodies
             frm.DataUpdate = "Body"
             frm.chkActive.Checked = True
             ' New body types start with the VIN check on. This option exists only for body types.
             frm.chkVinCheck.Checked = True
             
-        Case Domain.LookupType.TitleBrands
+        Case CSA.Titles.Domain.LookupType.TitleBrands
             frm.DataUpdate = "Brand"
             frm.chkActive.Checked = True
             
-        Case Domain.LookupType.TitleColors
+        Case CSA.Titles.Domain.LookupType.TitleColors
             frm.DataUpdate = "Color"
             frm.chkActive.Checked = True
             frm.Codes = codeList
             
-        Case Domain.LookupType.TitleMakes
+        Case CSA.Titles.Domain.LookupType.TitleMakes
             frm.DataUpdate = "Make"
             frm.chkActive.Checked = True
             
-        Case Domain.LookupType.TitleModels
+        Case CSA.Titles.Domain.LookupType.TitleModels
             frm.DataUpdate = "Model"
             frm.chkActive.Checked = True
             
-        Case Domain.LookupType.TitleOdometerFlags
+        Case CSA.Titles.Domain.LookupType.TitleOdometerFlags
             frm.DataUpdate = "Odometer Flag"
             frm.chkActive.Checked = True
             
@@ -291,37 +291,37 @@ Public Class TitleEditLookup
     Private Sub btnDisable_Click(sender As Object, e As EventArgs) Handles btnDisable.Click
 
         Select Case _lookup
-        Case Domain.LookupType.TitleBodies
+        Case CSA.Titles.Domain.LookupType.TitleBodies
             ' Needs exactly one selected row. The button is only enabled in that state.
-            Dim bt = CType(lvwLookups.SelectedItems(0).Tag, Domain.TitleBodyType)
+            Dim bt = CType(lvwLookups.SelectedItems(0).Tag, CSA.Titles.Domain.TitleBodyType)
             ' This toggles the object held in the row's Tag and saves it. LoadData then rebuilds
             ' the list from the repository, which clears the selection and disables the buttons
             ' again.
             bt.Active = Not bt.Active
             repo.BodyTypes.Update(bt)
             
-        Case Domain.LookupType.TitleBrands
-            Dim bt = CType(lvwLookups.SelectedItems(0).Tag, Domain.TitleBrand)
+        Case CSA.Titles.Domain.LookupType.TitleBrands
+            Dim bt = CType(lvwLookups.SelectedItems(0).Tag, CSA.Titles.Domain.TitleBrand)
             bt.Active = Not bt.Active
             repo.Brands.Update(bt)
             
-        Case Domain.LookupType.TitleColors
-            Dim bt = CType(lvwLookups.SelectedItems(0).Tag, Domain.TitleColor)
+        Case CSA.Titles.Domain.LookupType.TitleColors
+            Dim bt = CType(lvwLookups.SelectedItems(0).Tag, CSA.Titles.Domain.TitleColor)
             bt.Active = Not bt.Active
             repo.Colors.Update(bt)
             
-        Case Domain.LookupType.TitleMakes
-            Dim bt = CType(lvwLookups.SelectedItems(0).Tag, Domain.TitleMake)
+        Case CSA.Titles.Domain.LookupType.TitleMakes
+            Dim bt = CType(lvwLookups.SelectedItems(0).Tag, CSA.Titles.Domain.TitleMake)
             bt.Active = Not bt.Active
             repo.Makes.Update(bt)
             
-        Case Domain.LookupType.TitleModels
-            Dim bt = CType(lvwLookups.SelectedItems(0).Tag, Domain.TitleModel)
+        Case CSA.Titles.Domain.LookupType.TitleModels
+            Dim bt = CType(lvwLookups.SelectedItems(0).Tag, CSA.Titles.Domain.TitleModel)
             bt.Active = Not bt.Active
             repo.Models.Update(bt)
             
-        Case Domain.LookupType.TitleOdometerFlags
-            Dim bt = CType(lvwLookups.SelectedItems(0).Tag, Domain.TitleOdometerFlag)
+        Case CSA.Titles.Domain.LookupType.TitleOdometerFlags
+            Dim bt = CType(lvwLookups.SelectedItems(0).Tag, CSA.Titles.Domain.TitleOdometerFlag)
             bt.Active = Not bt.Active
             repo.OdometerFlags.Update(bt)
             
@@ -338,8 +338,8 @@ Public Class TitleEditLookup
         Dim frm As New TitleSingleLookup
         
         Select Case _lookup
-        Case Domain.LookupType.TitleBodies
-            Dim bt = CType(lvwLookups.SelectedItems(0).Tag, Domain.TitleBodyType)
+        Case CSA.Titles.Domain.LookupType.TitleBodies
+            Dim bt = CType(lvwLookups.SelectedItems(0).Tag, CSA.Titles.Domain.TitleBodyType)
             ' An inactive body type never shows the dialog. Its DialogResult then stays None, so
             ' the reload below is skipped.
             If bt.Active = True Then
@@ -360,11 +360,11 @@ Public Class TitleEditLookup
             
             If frm.DialogResult = Windows.Forms.DialogResult.OK Then
                 LoadData()
-                UpdateTitlesLookups(DOMAIN.LookupType.TitleBodies)
+                UpdateTitlesLookups(CSA.Titles.Domain.LookupType.TitleBodies)
             End If
             
-        Case Domain.LookupType.TitleBrands
-            Dim bt = CType(lvwLookups.SelectedItems(0).Tag, Domain.TitleBrand)
+        Case CSA.Titles.Domain.LookupType.TitleBrands
+            Dim bt = CType(lvwLookups.SelectedItems(0).Tag, CSA.Titles.Domain.TitleBrand)
             frm.DataUpdate = "Brand"
             
             frm.txtName.Text = bt.Name
@@ -382,11 +382,11 @@ Public Class TitleEditLookup
             
             If frm.DialogResult = Windows.Forms.DialogResult.OK Then
                 LoadData()
-                UpdateTitlesLookups(DOMAIN.LookupType.TitleBrands)
+                UpdateTitlesLookups(CSA.Titles.Domain.LookupType.TitleBrands)
             End If
             
-        Case Domain.LookupType.TitleColors
-            Dim bt = CType(lvwLookups.SelectedItems(0).Tag, Domain.TitleColor)
+        Case CSA.Titles.Domain.LookupType.TitleColors
+            Dim bt = CType(lvwLookups.SelectedItems(0).Tag, CSA.Titles.Domain.TitleColor)
             frm.DataUpdate = "Color"
             
             frm.txtName.Text = bt.Name
@@ -402,11 +402,11 @@ Public Class TitleEditLookup
             
             If frm.DialogResult = Windows.Forms.DialogResult.OK Then
                 LoadData()
-                UpdateTitlesLookups(DOMAIN.LookupType.TitleColors)
+                UpdateTitlesLookups(CSA.Titles.Domain.LookupType.TitleColors)
             End If
             
-        Case Domain.LookupType.TitleMakes
-            Dim bt = CType(lvwLookups.SelectedItems(0).Tag, Domain.TitleMake)
+        Case CSA.Titles.Domain.LookupType.TitleMakes
+            Dim bt = CType(lvwLookups.SelectedItems(0).Tag, CSA.Titles.Domain.TitleMake)
             frm.DataUpdate = "Make"
             
             frm.txtName.Text = bt.Name
@@ -422,11 +422,11 @@ Public Class TitleEditLookup
             
             If frm.DialogResult = Windows.Forms.DialogResult.OK Then
                 LoadData()
-                UpdateTitlesLookups(DOMAIN.LookupType.TitleMakes)
+                UpdateTitlesLookups(CSA.Titles.Domain.LookupType.TitleMakes)
             End If
             
-        Case Domain.LookupType.TitleModels
-            Dim bt = CType(lvwLookups.SelectedItems(0).Tag, Domain.TitleModel)
+        Case CSA.Titles.Domain.LookupType.TitleModels
+            Dim bt = CType(lvwLookups.SelectedItems(0).Tag, CSA.Titles.Domain.TitleModel)
             frm.DataUpdate = "Model"
             
             frm.txtName.Text = bt.Name
@@ -442,11 +442,11 @@ Public Class TitleEditLookup
             
             If frm.DialogResult = Windows.Forms.DialogResult.OK Then
                 LoadData()
-                UpdateTitlesLookups(DOMAIN.LookupType.TitleModels)
+                UpdateTitlesLookups(CSA.Titles.Domain.LookupType.TitleModels)
             End If
             
-        Case Domain.LookupType.TitleOdometerFlags
-            Dim bt = CType(lvwLookups.SelectedItems(0).Tag, Domain.TitleOdometerFlag)
+        Case CSA.Titles.Domain.LookupType.TitleOdometerFlags
+            Dim bt = CType(lvwLookups.SelectedItems(0).Tag, CSA.Titles.Domain.TitleOdometerFlag)
             frm.DataUpdate = "Odometer Flag"
             
             frm.txtName.Text = bt.Name
@@ -462,7 +462,7 @@ Public Class TitleEditLookup
             
             If frm.DialogResult = Windows.Forms.DialogResult.OK Then
                 LoadData()
-                UpdateTitlesLookups(DOMAIN.LookupType.TitleOdometerFlags)
+                UpdateTitlesLookups(CSA.Titles.Domain.LookupType.TitleOdometerFlags)
             End If
             
         End Select

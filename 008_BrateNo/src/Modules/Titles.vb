@@ -1,0 +1,204 @@
+Imports System.Data.OleDb
+Imports System.Reflection
+
+' The titles module: the lookup values of vehicle and watercraft titles (body types, brands,
+' colors, makes, models, odometer flags) that the title form lists and the lookup editors keep, on
+' the program's database.
+Namespace CSA.Titles
+
+    ''' <summary>The title module's connection to the database the program is logged in to.</summary>
+    Public NotInheritable Class DataManager
+        Private Shared _connectionString As String
+
+        Public Shared ReadOnly Property ConnectionInitialized As Boolean
+            Get
+                Return Not String.IsNullOrEmpty(_connectionString)
+            End Get
+        End Property
+
+        Public Shared Sub InitializeConnection(ByVal server As String, ByVal database As String)
+            Dim ole As New System.Data.Common.DbConnectionStringBuilder
+            ole("Provider") = "SQLOLEDB"
+            ole("Data Source") = server
+            ole("Initial Catalog") = database
+            ole("Integrated Security") = "SSPI"
+            _connectionString = ole.ConnectionString
+        End Sub
+
+        Friend Shared Function OpenConnection() As OleDbConnection
+            Dim cn As New OleDbConnection(If(ConnectionInitialized, _connectionString, modMain.DBConStr))
+            cn.Open()
+            Return cn
+        End Function
+    End Class
+
+    Namespace Domain
+
+        Public Enum LookupType
+            TitleBodies
+            TitleBrands
+            TitleColors
+            TitleMakes
+            TitleModels
+            TitleOdometerFlags
+        End Enum
+
+        ''' <summary>A coded lookup value; the combos show it as "code - name".</summary>
+        Public MustInherit Class TitleLookup
+            Public Property ID As Integer
+            Public Property Code As String
+            Public Property Name As String
+            Public Property Active As Boolean?
+
+            Public ReadOnly Property CodeNameCombo As String
+                Get
+                    If String.IsNullOrEmpty(Code) Then Return Name
+                    Return Code & " - " & Name
+                End Get
+            End Property
+        End Class
+
+        Public Class TitleBodyType
+            Inherits TitleLookup
+            Public Property UseVINCheck As Boolean?
+        End Class
+
+        Public Class TitleColor
+            Inherits TitleLookup
+        End Class
+
+        Public Class TitleMake
+            Inherits TitleLookup
+        End Class
+
+        Public Class TitleModel
+            Inherits TitleLookup
+        End Class
+
+        Public Class TitleOdometerFlag
+            Inherits TitleLookup
+        End Class
+
+        Public Class TitleBrand
+            Public Property ID As Integer
+            Public Property Code As Integer
+            Public Property Alpha As String
+            Public Property Name As String
+            Public Property Active As Boolean?
+
+            Public ReadOnly Property AlphaNameCombo As String
+                Get
+                    If String.IsNullOrEmpty(Alpha) Then Return Name
+                    Return Alpha & " - " & Name
+                End Get
+            End Property
+        End Class
+
+    End Namespace
+
+    Namespace Data
+
+        Public Class Repository
+            Public ReadOnly Property BodyTypes As New LookupRepository(Of Domain.TitleBodyType)("TitleBodyTypes", Domain.LookupType.TitleBodies, "Code", "Name", "Active", "UseVINCheck")
+            Public ReadOnly Property Brands As New LookupRepository(Of Domain.TitleBrand)("TitleBrands", Domain.LookupType.TitleBrands, "Code", "Alpha", "Name", "Active")
+            Public ReadOnly Property Colors As New LookupRepository(Of Domain.TitleColor)("TitleColors", Domain.LookupType.TitleColors, "Code", "Name", "Active")
+            Public ReadOnly Property Makes As New LookupRepository(Of Domain.TitleMake)("TitleMakes", Domain.LookupType.TitleMakes, "Code", "Name", "Active")
+            Public ReadOnly Property Models As New LookupRepository(Of Domain.TitleModel)("TitleModels", Domain.LookupType.TitleModels, "Code", "Name", "Active")
+            Public ReadOnly Property OdometerFlags As New LookupRepository(Of Domain.TitleOdometerFlag)("TitleOdometerFlags", Domain.LookupType.TitleOdometerFlags, "Code", "Name", "Active")
+        End Class
+
+        ''' <summary>The active values of each lookup, read once and kept until changed.</summary>
+        Public NotInheritable Class ActiveLookups
+            Friend Shared ReadOnly Values As New Dictionary(Of Domain.LookupType, Object)
+
+            Public Shared Sub Refresh(ByVal type As Domain.LookupType)
+                SyncLock Values
+                    Values.Remove(type)
+                End SyncLock
+            End Sub
+        End Class
+
+        ''' <summary>
+        ''' One lookup table (ID plus the named columns, each a property of the same name). The active
+        ''' values are read once and kept until the table is changed or UpdateTitlesLookups drops them.
+        ''' </summary>
+        Public Class LookupRepository(Of T As New)
+            Private ReadOnly _table As String
+            Private ReadOnly _type As Domain.LookupType
+            Private ReadOnly _columns As String()
+
+            Public Sub New(ByVal table As String, ByVal type As Domain.LookupType, ByVal ParamArray columns As String())
+                _table = table
+                _type = type
+                _columns = columns
+            End Sub
+
+            Public Function GetAll() As IEnumerable(Of T)
+                Return Read("SELECT * FROM " & _table & " ORDER BY Name")
+            End Function
+
+            Public Function GetAllActive() As IEnumerable(Of T)
+                SyncLock ActiveLookups.Values
+                    If Not ActiveLookups.Values.ContainsKey(_type) Then ActiveLookups.Values(_type) = Read("SELECT * FROM " & _table & " WHERE Active = 1 ORDER BY Name")
+                    Return CType(ActiveLookups.Values(_type), List(Of T)).ToList()
+                End SyncLock
+            End Function
+
+            Public Sub AddNew(ByVal item As T)
+                Using cn = DataManager.OpenConnection(), cmd As New OleDbCommand("INSERT INTO " & _table & " (" & String.Join(", ", _columns) & ") VALUES (" & String.Join(", ", _columns.Select(Function(c) "?")) & ")", cn)
+                    AddValues(cmd, item)
+                    cmd.ExecuteNonQuery()
+                    cmd.Parameters.Clear()
+                    cmd.CommandText = "SELECT MAX(ID) FROM " & _table
+                    GetType(T).GetProperty("ID").SetValue(item, CInt(cmd.ExecuteScalar()))
+                End Using
+                ActiveLookups.Refresh(_type)
+            End Sub
+
+            Public Sub Update(ByVal item As T)
+                Using cn = DataManager.OpenConnection(), cmd As New OleDbCommand("UPDATE " & _table & " SET " & String.Join(", ", _columns.Select(Function(c) c & " = ?")) & " WHERE ID = ?", cn)
+                    AddValues(cmd, item)
+                    cmd.Parameters.AddWithValue("?", GetType(T).GetProperty("ID").GetValue(item))
+                    cmd.ExecuteNonQuery()
+                End Using
+                ActiveLookups.Refresh(_type)
+            End Sub
+
+            Private Sub AddValues(ByVal cmd As OleDbCommand, ByVal item As T)
+                For Each column In _columns
+                    cmd.Parameters.AddWithValue("?", If(GetType(T).GetProperty(column).GetValue(item), DBNull.Value))
+                Next
+            End Sub
+
+            Private Function Read(ByVal sql As String) As List(Of T)
+                Dim items As New List(Of T)
+                Using cn = DataManager.OpenConnection(), cmd As New OleDbCommand(sql, cn), dr = cmd.ExecuteReader()
+                    While dr.Read()
+                        Dim item As New T
+                        For Each column In _columns.Concat({"ID"})
+                            Dim prop As PropertyInfo = GetType(T).GetProperty(column)
+                            Dim value = dr(column)
+                            If Not IsDBNull(value) Then
+                                Dim target = If(Nullable.GetUnderlyingType(prop.PropertyType), prop.PropertyType)
+                                prop.SetValue(item, Convert.ChangeType(value, target))
+                            End If
+                        Next
+                        items.Add(item)
+                    End While
+                End Using
+                Return items
+            End Function
+        End Class
+
+    End Namespace
+
+End Namespace
+
+Namespace BrateNo
+    Public Module TitlesLookups
+        ''' <summary>Makes the title forms read the changed lookup values again when they next load them.</summary>
+        Public Sub UpdateTitlesLookups(ByVal lookup As CSA.Titles.Domain.LookupType)
+            CSA.Titles.Data.ActiveLookups.Refresh(lookup)
+        End Sub
+    End Module
+End Namespace

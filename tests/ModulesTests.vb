@@ -1,0 +1,78 @@
+Imports System.IO
+Imports System.Windows.Forms
+Imports Xunit
+
+''' <summary>
+''' The program's own modules (titles, birth and death, ...) as its forms and controls call them,
+''' on a fresh database.
+''' </summary>
+Public Class ModulesTests
+
+    Private Shared Sub SelectFreshDatabase()
+        Dim file As String = New System.Data.Common.DbConnectionStringBuilder With {.ConnectionString = TestDatabase.Create()}("Data Source").ToString()
+        SqlServer.SqliteFiles.DataFolder = Path.GetDirectoryName(file)
+        Assert.True(modMain.SetDatabase("(local)", "BrateNo"))
+    End Sub
+
+    Private Shared Sub Execute(ParamArray statements As String())
+        For Each statement In statements
+            Using command = modMain.SharedConnection.CreateCommand()
+                command.CommandText = statement
+                command.ExecuteNonQuery()
+            End Using
+        Next
+    End Sub
+
+    Private Shared Function Find(Of T As Control)(ByVal form As Form, ByVal name As String) As T
+        Return CType(form.Controls.Find(name, True).Single(), T)
+    End Function
+
+    <Fact>
+    Public Sub TitleLookupValueAddedAndEditedInTheLookupDialogIsListedForTheTitleForm()
+        SelectFreshDatabase()
+
+        Using dialog As New BrateNo.TitleSingleLookup With {.DataUpdate = "Color", .Codes = New List(Of String)}
+            Find(Of TextBox)(dialog, "txtCode").Text = "BLK"
+            Find(Of TextBox)(dialog, "txtName").Text = "Black"
+            Find(Of CheckBox)(dialog, "chkActive").Checked = True
+            dialog.UpdateLookup()
+        End Using
+        Dim black = New CSA.Titles.Data.Repository().Colors.GetAllActive().Single()
+        Assert.Equal("BLK - Black", black.CodeNameCombo)
+
+        Using dialog As New BrateNo.TitleSingleLookup With {.DataUpdate = "Color", .EditMode = True, .Obj = black, .Codes = New List(Of String)}
+            Find(Of TextBox)(dialog, "txtCode").Text = "BLK"
+            Find(Of TextBox)(dialog, "txtName").Text = "Jet Black"
+            Find(Of CheckBox)(dialog, "chkActive").Checked = False
+            dialog.UpdateLookup()
+        End Using
+        BrateNo.UpdateTitlesLookups(CSA.Titles.Domain.LookupType.TitleColors)
+
+        Assert.Empty(New CSA.Titles.Data.Repository().Colors.GetAllActive())
+        Assert.Equal("Jet Black", New CSA.Titles.Data.Repository().Colors.GetAll().Single().Name)
+    End Sub
+
+    <Fact>
+    Public Sub BirthRecordSearchMatchesKindNamesAndDocumentDates()
+        SelectFreshDatabase()
+        Execute("INSERT INTO Documents (DocID, DocNumber, RecordDateTime) VALUES (1, '2026-000001', '2026-03-02 10:00:00')",
+                "INSERT INTO Documents (DocID, DocNumber, RecordDateTime) VALUES (2, '2026-000002', '2026-05-02 10:00:00')",
+                "INSERT INTO BirthAndDeath (DocID, RecordType, FirstName, LastName, Gender, Mother, BirthDate) VALUES (1, 'Birth', 'Anna', 'Larson', 'female', 'Marie Larson', '2026-02-27')",
+                "INSERT INTO BirthAndDeath (DocID, RecordType, FirstName, LastName, Gender, DeathDate) VALUES (2, 'Death', 'Carl', 'Larsen', 'male', '2026-04-30')")
+        Dim repository As New Tyler.BirthAndDeath.Data.Repository
+
+        Dim births = repository.BirthsAndDeaths.Search(New Tyler.BirthAndDeath.SearchCriteria With {
+            .Type = Tyler.BirthAndDeath.Enums.Types.Birth, .LastName = "Lars", .LastNameTypeSearch = Tyler.BirthAndDeath.Enums.StringSearchTypes.StartsWith})
+        Dim byMother = repository.BirthsAndDeaths.Search(New Tyler.BirthAndDeath.SearchCriteria With {
+            .Mother = "larson", .MotherTypeSearch = Tyler.BirthAndDeath.Enums.StringSearchTypes.EndsWith})
+        Dim recordedInMay = repository.BirthsAndDeaths.Search(New Tyler.BirthAndDeath.SearchCriteria With {
+            .RecDateFrom = #5/1/2026#, .RecDateTo = #5/31/2026#, .Gender = "male"})
+
+        Assert.Equal("2026-000001", births.Single().DocNumber)
+        Assert.Equal(#2/27/2026#, births.Single().BirthDate.Value)
+        Assert.Equal("Anna", byMother.Single().FirstName)
+        Assert.Equal(Tyler.BirthAndDeath.Enums.Types.Death, recordedInMay.Single().Type)
+        Assert.Empty(repository.BirthsAndDeaths.Search(New Tyler.BirthAndDeath.SearchCriteria With {.FirstName = "Ann", .FirstNameTypeSearch = Tyler.BirthAndDeath.Enums.StringSearchTypes.Equals}))
+    End Sub
+
+End Class
