@@ -123,6 +123,28 @@ Public Class DataAccessTests
     End Sub
 
     <Fact>
+    Public Sub SavingAWizardDocumentAgainReplacesItsPartiesAndLegals()
+        Dim connectionString = TestDatabase.Create()
+        Dim documentId = AddDocument(connectionString, "2024-000001")
+        Using context As New BrateNoDataContext(connectionString)
+            context.PartyEntities.Add(New PartyEntity With {.DocumentId = documentId, .PartyType = 1, .PartyName = "SMITH JOHN", .SortOrder = 1})
+            context.LegalEntities.Add(New LegalEntity With {.DocumentId = documentId, .Lot = "4", .Block = "2"})
+            context.SaveChanges()
+        End Using
+        Dim document As New DocumentEntity With {.DocumentId = documentId, .DocumentNumber = "2024-000001", .DepartmentId = 1,
+            .DocumentInstruments = New List(Of DocumentInstrumentEntity) From {New DocumentInstrumentEntity With {.InstrumentId = 3, .IsPrimary = True, .Book = "12", .Page = "34"}}}
+        Dim parties As New List(Of PartyWithAddressAndPt55Party) From {New PartyWithAddressAndPt55Party With {.Party = New PartyEntity With {.PartyType = 1, .PartyName = "JONES MARY", .SortOrder = 1}}}
+
+        Call New DocumentDal(connectionString).SaveDataIntegrationWizardDocumentAndChildRecords(document, parties, New List(Of LegalEntity), Nothing, Nothing, Nothing)
+
+        Using context As New BrateNoDataContext(connectionString)
+            Assert.Equal({"JONES MARY"}, context.PartyEntities.Where(Function(p) p.DocumentId = documentId).Select(Function(p) p.PartyName).ToArray())
+            Assert.Empty(context.LegalEntities.Where(Function(l) l.DocumentId = documentId).ToList())
+            Assert.Equal("12", context.DocumentInstrumentEntities.Single(Function(i) i.DocumentId = documentId).Book)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub DeletingADocumentWithItsChildrenLeavesNoPartiesOrLegals()
         Dim connectionString = TestDatabase.Create()
         Dim kept = AddDocument(connectionString, "2024-000001")

@@ -57,8 +57,7 @@ Public Class SqliteConnectionFactory
     Implements IDbConnectionFactory
 
     Public Function CreateConnection(nameOrConnectionString As String) As DbConnection Implements IDbConnectionFactory.CreateConnection
-        TSql.RegisterFunctions()
-        Return New SQLiteConnection(ToSqliteConnectionString(nameOrConnectionString))
+        Return New TsqlConnection(ToSqliteConnectionString(nameOrConnectionString))
     End Function
 
 End Class

@@ -1,6 +1,7 @@
 ' Stands in for EntityFramework.SqlServer's provider services: EF6 runs the program's maps (written
 ' for SQL Server column types) on SQLite through System.Data.SQLite.EF6, and every command EF sends
-' goes through the T-SQL rewrite (TSql.Rewrite), raw SQL included.
+' goes through the T-SQL rewrite (TSql.Rewrite), raw SQL included (TsqlCommand, or the interceptor
+' below for a plain SQLite connection).
 Imports System.Collections.Generic
 Imports System.Data.Common
 Imports System.Data.Entity.Core.Common
@@ -52,7 +53,7 @@ Public NotInheritable Class TsqlOnSqliteProviderServices
     End Function
 
     Protected Overrides Function CreateDbCommandDefinition(providerManifest As DbProviderManifest, commandTree As DbCommandTree) As DbCommandDefinition
-        Return _inner.CreateCommandDefinition(_innerManifest.Value, commandTree)
+        Return New TsqlCommandDefinition(_inner.CreateCommandDefinition(_innerManifest.Value, commandTree))
     End Function
 
     Protected Overrides Function GetDbProviderManifestToken(connection As DbConnection) As String
