@@ -75,4 +75,40 @@ Public Class ModulesTests
         Assert.Empty(repository.BirthsAndDeaths.Search(New Tyler.BirthAndDeath.SearchCriteria With {.FirstName = "Ann", .FirstNameTypeSearch = Tyler.BirthAndDeath.Enums.StringSearchTypes.Equals}))
     End Sub
 
+    <Fact>
+    Public Sub ProtectedVinPromptShowsTheReasonOfTheFlagInForceOnly()
+        SelectFreshDatabase()
+        Dim provider = New CSA.Titles.Data.Repository().ProtectedVinProvider
+        provider.Add(New CSA.Titles.Domain.ProtectedVin With {.VIN = "1FTSW21P34ED12345", .StartDate = Today.AddYears(-2), .ExpirationDate = Today.AddYears(-1), .Reason = "Old theft report", .UserID = 1, .DateStamp = Now})
+        Dim current As New CSA.Titles.Domain.ProtectedVin With {.VIN = "1FTSW21P34ED12345", .StartDate = Today.AddDays(-1), .Reason = "Court hold", .UserID = 1, .DateStamp = Now}
+        provider.Add(current)
+
+        Using prompt As New BrateNo.AllowProtectedVinChangeForm With {.HasPermissions = True, .Action = "Transfer", .VIN = "1FTSW21P34ED12345", .TitleNumber = "T100"}
+            prompt.Show()
+            Assert.Equal("Reason: Court hold", Find(Of Label)(prompt, "ReasonLabel").Text)
+            prompt.Close()
+        End Using
+
+        current.ExpirationDate = Today.AddDays(-1)
+        provider.Update(current)
+        Assert.Equal("", provider.GetReason("1FTSW21P34ED12345"))
+    End Sub
+
+    <Fact>
+    Public Sub DocumentIsRestrictedByTheTypeOfItsInstruments()
+        SelectFreshDatabase()
+        Execute("INSERT INTO Instruments (InstrumentID, Name, Restricted) VALUES (1, 'Warranty Deed', 0)",
+                "INSERT INTO Instruments (InstrumentID, Name, Restricted) VALUES (2, 'Military Discharge', 1)",
+                "INSERT INTO Documents (DocID, DocNumber) VALUES (10, '2026-000010')",
+                "INSERT INTO Documents (DocID, DocNumber) VALUES (11, '2026-000011')",
+                "INSERT INTO DocInstruments (DocID, InstrumentID, IsPrimary) VALUES (10, 1, 1)",
+                "INSERT INTO DocInstruments (DocID, InstrumentID, IsPrimary) VALUES (11, 1, 1)",
+                "INSERT INTO DocInstruments (DocID, InstrumentID, IsPrimary) VALUES (11, 2, 0)")
+
+        Assert.True(BrateNo.DocumentsModule.DocExists(10))
+        Assert.False(BrateNo.DocumentsModule.DocExists(12))
+        Assert.False(BrateNo.DocumentsModule.IsDocRestricted(10))
+        Assert.True(BrateNo.DocumentsModule.IsDocRestricted(11))
+    End Sub
+
 End Class

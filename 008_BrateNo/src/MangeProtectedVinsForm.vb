@@ -1,5 +1,5 @@
-Imports ZENRATOR.Titles.Data
-Imports ZENRATOR.Titles
+Imports CSA.Titles.Data
+Imports CSA.Titles
 
 Namespace BrateNo
 Public Class MangeProtectedVinsForm
@@ -48,7 +48,7 @@ Public Class MangeProtectedVinsForm
 
         ' Tag must hold a ProtectedVin, or DirectCast throws. With several rows selected, only the
         ' first is edited.
-        Dim pv As ZENRATOR.Titles.Domain.ProtectedVin = DirectCast(ProtectedVinListView.SelectedItems(0).Tag, ZENRATOR.Titles.Domain.ProtectedVin)
+        Dim pv As CSA.Titles.Domain.ProtectedVin = DirectCast(ProtectedVinListView.SelectedItems(0).Tag, CSA.Titles.Domain.ProtectedVin)
 
 
         pvEdit.MyRepo = repo

@@ -1,5 +1,5 @@
-Imports ZENRATOR.Titles
-Imports ZENRATOR.Titles.Data
+Imports CSA.Titles
+Imports CSA.Titles.Data
 Imports System.Data.Linq
 
 Namespace BrateNo
@@ -18,18 +18,18 @@ Public Class ProtectedVinEditForm
     Public Property CurrentMode As FormMode = FormMode.New
 
     Public Property MyRepo As Repository
-    Private _currentProtectedVin As Domain.ProtectedVin
+    Private _currentProtectedVin As CSA.Titles.Domain.ProtectedVin
 
     ''' <summary>
     ''' Every read copies the control values into the entity, so the returned object always reflects
     ''' the screen.
     ''' </summary>
-    Public Property CurrentProtectedVin As Domain.ProtectedVin
+    Public Property CurrentProtectedVin As CSA.Titles.Domain.ProtectedVin
         Get
             ' With nothing assigned, a new record starts stamped now and owned by the current
             ' user.
             If _currentProtectedVin Is Nothing Then
-                _currentProtectedVin = New Domain.ProtectedVin
+                _currentProtectedVin = New CSA.Titles.Domain.ProtectedVin
                 _currentProtectedVin.DateStamp = Now
                 _currentProtectedVin.StartDate = Now
                 _currentProtectedVin.UserID = CInt(CurrentUser.UserID)
@@ -40,7 +40,7 @@ Public Class ProtectedVinEditForm
             _currentProtectedVin.Reason = ReasonTextBox.Text
             Return _currentProtectedVin
         End Get
-        Set(value As Domain.ProtectedVin)
+        Set(value As CSA.Titles.Domain.ProtectedVin)
             ' Assigning also fills the controls, except the user box, which Load fills.
             _currentProtectedVin = value
             VinTextBox.Text = _currentProtectedVin.VIN

@@ -94,6 +94,16 @@ Namespace CSA.Titles
             End Property
         End Class
 
+        Public Class ProtectedVin
+            Public Property ProtectedVinID As Integer
+            Public Property VIN As String
+            Public Property StartDate As Date?
+            Public Property ExpirationDate As Date?
+            Public Property Reason As String
+            Public Property UserID As Integer
+            Public Property DateStamp As Date?
+        End Class
+
     End Namespace
 
     Namespace Data
@@ -104,7 +114,52 @@ Namespace CSA.Titles
             Public ReadOnly Property Colors As New LookupRepository(Of Domain.TitleColor)("TitleColors", Domain.LookupType.TitleColors, "Code", "Name", "Active")
             Public ReadOnly Property Makes As New LookupRepository(Of Domain.TitleMake)("TitleMakes", Domain.LookupType.TitleMakes, "Code", "Name", "Active")
             Public ReadOnly Property Models As New LookupRepository(Of Domain.TitleModel)("TitleModels", Domain.LookupType.TitleModels, "Code", "Name", "Active")
+            Public ReadOnly Property ProtectedVinProvider As New ProtectedVinProvider
             Public ReadOnly Property OdometerFlags As New LookupRepository(Of Domain.TitleOdometerFlag)("TitleOdometerFlags", Domain.LookupType.TitleOdometerFlags, "Code", "Name", "Active")
+        End Class
+
+        ''' <summary>VINs flagged as protected: a title with one needs leave to change it while the flag is in force.</summary>
+        Public Class ProtectedVinProvider
+
+            ''' <summary>The reasons of the flags in force today for the VIN, one a line; empty when none is.</summary>
+            Public Function GetReason(ByVal vin As String) As String
+                Dim reasons As New List(Of String)
+                Using cn = DataManager.OpenConnection(), cmd As New OleDbCommand("SELECT Reason FROM ProtectedVins WHERE VIN = ? AND (StartDate IS NULL OR StartDate <= ?) AND (ExpirationDate IS NULL OR ExpirationDate >= ?) ORDER BY StartDate", cn)
+                    cmd.Parameters.AddWithValue("?", vin & "")
+                    cmd.Parameters.AddWithValue("?", Now)
+                    cmd.Parameters.AddWithValue("?", Today)
+                    Using dr = cmd.ExecuteReader()
+                        While dr.Read()
+                            reasons.Add(dr("Reason") & "")
+                        End While
+                    End Using
+                End Using
+                Return String.Join(Environment.NewLine, reasons)
+            End Function
+
+            Public Sub Add(ByVal vin As Domain.ProtectedVin)
+                Using cn = DataManager.OpenConnection(), cmd As New OleDbCommand("INSERT INTO ProtectedVins (VIN, StartDate, ExpirationDate, Reason, UserID, DateStamp) VALUES (?, ?, ?, ?, ?, ?)", cn)
+                    AddValues(cmd, vin)
+                    cmd.ExecuteNonQuery()
+                    cmd.Parameters.Clear()
+                    cmd.CommandText = "SELECT MAX(ProtectedVinID) FROM ProtectedVins"
+                    vin.ProtectedVinID = CInt(cmd.ExecuteScalar())
+                End Using
+            End Sub
+
+            Public Sub Update(ByVal vin As Domain.ProtectedVin)
+                Using cn = DataManager.OpenConnection(), cmd As New OleDbCommand("UPDATE ProtectedVins SET VIN = ?, StartDate = ?, ExpirationDate = ?, Reason = ?, UserID = ?, DateStamp = ? WHERE ProtectedVinID = ?", cn)
+                    AddValues(cmd, vin)
+                    cmd.Parameters.AddWithValue("?", vin.ProtectedVinID)
+                    cmd.ExecuteNonQuery()
+                End Using
+            End Sub
+
+            Private Shared Sub AddValues(ByVal cmd As OleDbCommand, ByVal vin As Domain.ProtectedVin)
+                For Each value As Object In New Object() {vin.VIN, vin.StartDate, vin.ExpirationDate, vin.Reason, vin.UserID, vin.DateStamp}
+                    cmd.Parameters.AddWithValue("?", If(value, DBNull.Value))
+                Next
+            End Sub
         End Class
 
         ''' <summary>The active values of each lookup, read once and kept until changed.</summary>

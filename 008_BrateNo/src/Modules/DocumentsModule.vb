@@ -1,0 +1,37 @@
+Imports System.Data.OleDb
+
+Namespace BrateNo
+''' <summary>
+''' What the document windows ask before opening, deleting or re-opening a document: whether it
+''' exists, whether an instrument of it is restricted, and whether a window shows it.
+''' </summary>
+Public Module DocumentsModule
+
+    Public Function DocExists(ByVal docID As Integer) As Boolean
+        Return CInt(Scalar("SELECT COUNT(*) FROM Documents WHERE DocID = ?", docID)) > 0
+    End Function
+
+    ''' <summary>True when any instrument of the document is of a restricted instrument type.</summary>
+    Public Function IsDocRestricted(ByVal docID As Integer) As Boolean
+        Return CInt(Scalar("SELECT COUNT(*) FROM DocInstruments di INNER JOIN Instruments i ON i.InstrumentID = di.InstrumentID WHERE di.DocID = ? AND i.Restricted = 1", docID)) > 0
+    End Function
+
+    ''' <summary>True when a document window of the main window shows the document.</summary>
+    Public Function IsDocumentOpen(ByVal docID As Integer) As Boolean
+        If MainForm Is Nothing Then Return False
+        For Each f As Form In MainForm.MdiChildren
+            If f.GetType.ToString = "BrateNo.frmDocument" AndAlso CObj(f).lDocID = docID Then Return True
+        Next
+        Return False
+    End Function
+
+    Private Function Scalar(ByVal sql As String, ByVal docID As Integer) As Object
+        Using cn As New OleDbConnection(DBConStr), cmd As New OleDbCommand(sql, cn)
+            cn.Open()
+            cmd.Parameters.AddWithValue("?", docID)
+            Return cmd.ExecuteScalar()
+        End Using
+    End Function
+
+End Module
+End Namespace
