@@ -8,6 +8,7 @@ Imports Xunit
 ''' workstation setting names, the paging it hands back to its form, and how redactions show; the
 ''' options' past recorders page and its add form. The controls need a display (xvfb).
 ''' </summary>
+<Collection("modMain")>
 Public Class FormsTests
 
     Private Shared Function Viewer(control As BrateNo.DocImageControl) As AnnotateViewer
