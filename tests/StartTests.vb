@@ -2,11 +2,16 @@ Imports System.IO
 Imports System.Windows.Forms
 Imports Xunit
 
+' The program keeps its connection, user and options in modMain's globals, which every test of a form or
+' module sets, so the tests run one at a time.
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
 ''' <summary>
 ''' The program's start (modMain, frmLogin, frmMain): the database the login picks, the check of the
 ''' user against it, the main window and start page, and what the program reads through the OleDb
 ''' connection and the LINQ to SQL context it shares. The forms need a display (xvfb).
 ''' </summary>
+<Collection("modMain")>
 Public Class StartTests
 
     ''' <summary>Makes a fresh database and selects it as the login does.</summary>
