@@ -94,6 +94,37 @@ Public Class ExportImportTests
     End Sub
 
     ''' <summary>
+    ''' "Since last export" takes the marked department's documents modified, created or logged
+    ''' after the last export mark, and what they relate to.
+    ''' </summary>
+    <Fact>
+    Public Sub DaldadexSinceLastExportTakesDocumentsChangedOrLoggedAfterTheMark()
+        Dim folder = _NewFolder()
+        Dim connectionString = _RecordDocuments(Path.Combine(folder, "res"))
+        Using connection = SqlServer.SqliteFiles.OpenConnection(connectionString)
+            Using command = connection.CreateCommand()
+                command.CommandText =
+                    "UPDATE Documents SET LastModDateTime = '2024-03-09 08:00:00' WHERE DocID = 101;" &
+                    "INSERT INTO Documents (DocID, DocNumber, DepartmentID, RecordDateTime, CreateDateTime, Pages) VALUES (104, '2024-000090', 101, '2024-03-01 09:00:00', '2024-03-01 09:00:00', 1);" &
+                    "INSERT INTO Documents (DocID, DocNumber, DepartmentID, RecordDateTime, CreateDateTime, Pages) VALUES (105, '2024-000091', 101, '2024-03-01 09:05:00', '2024-03-01 09:05:00', 1);" &
+                    "INSERT INTO EventLog (Title, UserID, EventDateTime, ItemType, ItemID) VALUES ('Document Updated', 1, '2024-03-10 11:00:00', 2, 104);" &
+                    "INSERT INTO EventLog (Title, UserID, EventDateTime, ItemType, ItemID) VALUES ('Receipt Printed', 1, '2024-03-10 11:00:00', 1, 105);"
+                command.ExecuteNonQuery()
+            End Using
+        End Using
+        Dim exporter As New BrateNo.Utilities.Exporter(connectionString)
+        exporter.UpdateLastExport(#3/8/2024#)
+
+        Using form As New frmExport
+            form.Exporter = exporter
+            form.LoadLastExport()
+            form.radSinceLastExport.Checked = True
+            Dim docs = form.GetDocs(New BrateNoDataDC(exporter.ConnectionStringLinq))
+            Assert.Equal({"101", "102", "104"}, docs.Cast(Of String).OrderBy(Function(id) id).ToArray())
+        End Using
+    End Sub
+
+    ''' <summary>
     ''' Two documents as the export writes them (one XML file each under Export\department\year\month\day,
     ''' the page image beside it) go into a database that has none of their departments,
     ''' instruments, cities or subdivisions yet; a second run finds them there and skips them.
