@@ -7,7 +7,6 @@ Imports Xunit
 ''' The program's reports as the report dialogs run them: a report over the rows its dialog fetched,
 ''' run into pages for the preview.
 ''' </summary>
-<Collection("modMain")>
 Public Class ReportsTests
 
     Private Shared Function TextOf(ByVal section As Section, ByVal control As String) As String
