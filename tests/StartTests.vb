@@ -130,6 +130,8 @@ Public Class StartTests
         Assert.Equal("Recording", modMain.CurrentUser.CurrentDept)
         Assert.True(modMain.CurrentUser.HasRights("rec_add"))
         Assert.False(login.Visible)
+        ' The login's background checks still use the shared connection; the next test replaces it.
+        Threading.Thread.Sleep(1000)
     End Sub
 
     <Fact>
