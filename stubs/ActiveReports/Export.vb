@@ -1,8 +1,7 @@
 ' Stand-in for the ActiveReports exports (GrapeCity.ActiveReports.Export.Pdf.Section.PdfExport and
 ' Export.Image.Tiff.Section.TiffExport): each page is drawn as an image and written in the plainest
-' form that opens: a PDF with one image per page, or a (multi-page) TIFF.
+' form that opens: a PDF with one image per page, or a multi-page black and white TIFF.
 Imports System.Drawing.Imaging
-Imports Imaging = System.Drawing.Imaging
 Imports System.IO
 Imports System.Text
 Imports GrapeCity.ActiveReports.Document
@@ -100,6 +99,10 @@ Namespace GrapeCity.ActiveReports.Export.Image.Tiff.Section
         Lzw
     End Enum
 
+    ''' <summary>
+    ''' Writes pages as a multi-page TIFF of black and white pages, uncompressed (the plainest form
+    ''' every reader opens); CompressionScheme is kept as set.
+    ''' </summary>
     Public Class TiffExport
         Public Property CompressionScheme As CompressionScheme = CompressionScheme.Ccitt4
         Public Property Dpi As Integer = 200
@@ -116,42 +119,44 @@ Namespace GrapeCity.ActiveReports.Export.Image.Tiff.Section
         End Sub
 
         Public Sub Export(ByVal document As SectionDocument, ByVal stream As Stream, ByVal pageRange As String)
-            Dim pages = Range(pageRange, document.Pages.Count)
-            Dim codec = ImageCodecInfo.GetImageEncoders().First(Function(c) c.MimeType = "image/tiff")
-            Dim bitonal = CompressionScheme = CompressionScheme.Ccitt3 OrElse CompressionScheme = CompressionScheme.Ccitt4
-            Dim comp = If(CompressionScheme = CompressionScheme.Ccitt4, EncoderValue.CompressionCCITT4, If(CompressionScheme = CompressionScheme.Ccitt3, EncoderValue.CompressionCCITT3,
-                       If(CompressionScheme = CompressionScheme.Rle, EncoderValue.CompressionRle, If(CompressionScheme = CompressionScheme.Lzw, EncoderValue.CompressionLZW, EncoderValue.CompressionNone))))
-            Dim first As Bitmap = Nothing
-            Dim images As New List(Of Bitmap)
-            Try
-                For Each i In pages
-                    Dim bmp = document.Pages(i).ToBitmap(Dpi, document.Pages.Count)
-                    If bitonal Then
-                        Dim mono = ToBitonal(bmp)
-                        bmp.Dispose()
-                        bmp = mono
+            Dim w As New BinaryWriter(stream)
+            Dim start = stream.Position
+            w.Write(New Byte() {&H49, &H49, 42, 0})
+            Dim nextIfdAt = stream.Position
+            w.Write(0)
+            For Each i In Range(pageRange, document.Pages.Count)
+                Dim rows As Byte()
+                Dim width, height As Integer
+                Using bmp = document.Pages(i).ToBitmap(Dpi, document.Pages.Count)
+                    width = bmp.Width : height = bmp.Height
+                    rows = Bitonal(bmp)
+                End Using
+                Dim dataAt = stream.Position - start
+                w.Write(rows)
+                If (stream.Position - start) Mod 2 = 1 Then w.Write(CByte(0))
+                Dim resAt = stream.Position - start
+                w.Write(Dpi) : w.Write(1) : w.Write(Dpi) : w.Write(1)
+                Dim ifdAt = stream.Position - start
+                ' The previous directory (or the header) points at this page's directory.
+                Dim here = stream.Position
+                stream.Position = nextIfdAt
+                w.Write(CInt(ifdAt))
+                stream.Position = here
+                Dim tags = New Integer(,) {{256, 4, width}, {257, 4, height}, {258, 3, 1}, {259, 3, 1}, {262, 3, 0}, {273, 4, CInt(dataAt)},
+                                           {277, 3, 1}, {278, 4, height}, {279, 4, rows.Length}, {282, 5, CInt(resAt)}, {283, 5, CInt(resAt + 8)}, {296, 3, 2}}
+                w.Write(CShort(tags.GetLength(0)))
+                For k = 0 To tags.GetLength(0) - 1
+                    w.Write(CShort(tags(k, 0))) : w.Write(CShort(tags(k, 1))) : w.Write(1)
+                    If tags(k, 1) = 3 Then
+                        w.Write(CShort(tags(k, 2))) : w.Write(CShort(0))
+                    Else
+                        w.Write(tags(k, 2))
                     End If
-                    images.Add(bmp)
                 Next
-                If images.Count = 0 Then Return
-                Dim ps As New EncoderParameters(2)
-                ps.Param(0) = New EncoderParameter(Imaging.Encoder.Compression, CLng(comp))
-                ps.Param(1) = New EncoderParameter(Imaging.Encoder.SaveFlag, CLng(EncoderValue.MultiFrame))
-                first = images(0)
-                first.Save(stream, codec, ps)
-                For Each img In images.Skip(1)
-                    ps.Param(1) = New EncoderParameter(Imaging.Encoder.SaveFlag, CLng(EncoderValue.FrameDimensionPage))
-                    first.SaveAdd(img, ps)
-                Next
-                If images.Count > 1 Then
-                    ps.Param(1) = New EncoderParameter(Imaging.Encoder.SaveFlag, CLng(EncoderValue.Flush))
-                    first.SaveAdd(ps)
-                End If
-            Finally
-                For Each img In images
-                    img.Dispose()
-                Next
-            End Try
+                nextIfdAt = stream.Position
+                w.Write(0)
+            Next
+            w.Flush()
         End Sub
 
         Private Shared Function Range(ByVal text As String, ByVal count As Integer) As List(Of Integer)
@@ -167,28 +172,24 @@ Namespace GrapeCity.ActiveReports.Export.Image.Tiff.Section
             Return result
         End Function
 
-        Private Shared Function ToBitonal(ByVal src As Bitmap) As Bitmap
-            Dim dst As New Bitmap(src.Width, src.Height, PixelFormat.Format1bppIndexed)
-            dst.SetResolution(src.HorizontalResolution, src.VerticalResolution)
-            Dim data = dst.LockBits(New Rectangle(0, 0, dst.Width, dst.Height), ImageLockMode.WriteOnly, PixelFormat.Format1bppIndexed)
-            Dim srcData = src.LockBits(New Rectangle(0, 0, src.Width, src.Height), ImageLockMode.ReadOnly, PixelFormat.Format32bppArgb)
+        ''' <summary>The page's rows at one bit a pixel, 1 for black (TIFF WhiteIsZero).</summary>
+        Private Shared Function Bitonal(ByVal src As Bitmap) As Byte()
+            Dim stride = (src.Width + 7) \ 8
+            Dim result(stride * src.Height - 1) As Byte
+            Dim data = src.LockBits(New Rectangle(0, 0, src.Width, src.Height), ImageLockMode.ReadOnly, PixelFormat.Format32bppArgb)
             Try
-                Dim row(data.Stride - 1) As Byte
-                Dim pix(srcData.Stride - 1) As Byte
+                Dim pix(data.Stride - 1) As Byte
                 For y = 0 To src.Height - 1
-                    Runtime.InteropServices.Marshal.Copy(srcData.Scan0 + y * srcData.Stride, pix, 0, srcData.Stride)
-                    Array.Clear(row, 0, row.Length)
+                    Runtime.InteropServices.Marshal.Copy(data.Scan0 + y * data.Stride, pix, 0, data.Stride)
                     For x = 0 To src.Width - 1
                         Dim lum = (CInt(pix(x * 4 + 2)) * 3 + CInt(pix(x * 4 + 1)) * 6 + CInt(pix(x * 4))) \ 10
-                        If lum >= 128 Then row(x >> 3) = row(x >> 3) Or CByte(&H80 >> (x And 7))
+                        If lum < 128 Then result(y * stride + (x >> 3)) = result(y * stride + (x >> 3)) Or CByte(&H80 >> (x And 7))
                     Next
-                    Runtime.InteropServices.Marshal.Copy(row, 0, data.Scan0 + y * data.Stride, data.Stride)
                 Next
             Finally
-                dst.UnlockBits(data)
-                src.UnlockBits(srcData)
+                src.UnlockBits(data)
             End Try
-            Return dst
+            Return result
         End Function
     End Class
 
