@@ -111,4 +111,31 @@ Public Class ModulesTests
         Assert.True(BrateNo.DocumentsModule.IsDocRestricted(11))
     End Sub
 
+    <Fact>
+    Public Sub PackageStatusNotificationReachesTheListenersOfThisCopyForTheUsersOfTheQueue()
+        Dim received As New List(Of BrateNoNotificationModule.INotification)
+        Dim broadcasts As New List(Of String)
+        Dim onERecording = Sub(sender As Object, e As BrateNoNotificationModule.NotificationEventArgs) received.Add(e.Notification)
+        Dim onBroadcast = Sub(sender As Object, e As BrateNoNotificationModule.NotificationEventArgs) broadcasts.Add(e.Notification.Message)
+        AddHandler BrateNoNotificationModule.NotificationEventManager.ERecordingBroadcast, onERecording
+        AddHandler BrateNoNotificationModule.NotificationEventManager.BroadcastReceived, onBroadcast
+        Try
+            Dim notification = BrateNoNotificationModule.MessageFactory.GetContainer(BrateNoNotificationModule.NotifyType.ERecord)
+            notification.Message = "eRecord Status Change"
+            notification.Data = New BrateNoNotificationModule.ERecordNotificationPackage With {.Id = 7, .Number = "P-7", .CurrentQueueId = 2, .RelatedUserIds = New List(Of Integer) From {1, 4}}
+            BrateNoNotificationModule.NotificationConnector.Notify(notification, "")
+            Dim broadcast = BrateNoNotificationModule.MessageFactory.GetContainer(BrateNoNotificationModule.NotifyType.Broadcast)
+            broadcast.Message = "Closing at noon"
+            BrateNoNotificationModule.NotificationConnector.Notify(broadcast, "")
+        Finally
+            RemoveHandler BrateNoNotificationModule.NotificationEventManager.ERecordingBroadcast, onERecording
+            RemoveHandler BrateNoNotificationModule.NotificationEventManager.BroadcastReceived, onBroadcast
+        End Try
+
+        Dim eRecording = Assert.IsType(Of BrateNoNotificationModule.ERecordingNotification)(received.Single())
+        Assert.True(eRecording.ShouldBeNotified(4))
+        Assert.False(eRecording.ShouldBeNotified(2))
+        Assert.Equal({"Closing at noon"}, broadcasts)
+    End Sub
+
 End Class

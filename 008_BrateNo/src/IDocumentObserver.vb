@@ -1,6 +1,6 @@
 Imports BrateNo.Common.Contracts
 Imports BrateNo.Utilities.Common
-Imports BrateNo.Utilities.Contracts
+Imports Utilities.Contracts
 
 
 Namespace BrateNo

@@ -1,4 +1,4 @@
-Imports BrateNo.Utilities.Contracts
+Imports Utilities.Contracts
 
 Namespace BrateNo
 Public Class LabelContractsControl

@@ -37,7 +37,7 @@ Namespace BrateNo
                 msgType = notification.Type
             End If
 
-            If (msgType = NotifyType.Erecording) Then
+            If (msgType = NotifyType.ERecord) Then
                 ' If the type is Erecording but the object is not an ERecordingNotification, this
                 ' throws InvalidCastException.
                 Dim erecording = DirectCast(notification, ERecordingNotification)
