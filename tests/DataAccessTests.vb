@@ -27,9 +27,14 @@ Public Class DataAccessTests
     <Fact>
     Public Sub EveryTableTheContextsMapIsInTheShippedSchema()
         Dim connectionString = TestDatabase.Create()
+        Dim folder = IO.Path.GetDirectoryName(connectionString.Substring("Data Source=".Length))
         Dim failures As New List(Of String)
-        For Each contextType In {GetType(BrateNoDataContext), GetType(BrateNoServiceLoggingDataContext), GetType(BratenoAuditingDataContext)}
-            Using context = CType(Activator.CreateInstance(contextType, connectionString), System.Data.Entity.DbContext)
+        For Each contextType In {GetType(BrateNoDataContext), GetType(BrateNoServiceLoggingDataContext), GetType(BratenoAuditingDataContext),
+                                 GetType(iDocCountyDataContext), GetType(IDocMasterDBContext), GetType(PriteVikDataContext)}
+            ' The public-site and vendor databases are files of their own, made on first use.
+            Dim contextConnectionString = If({GetType(iDocCountyDataContext), GetType(IDocMasterDBContext), GetType(PriteVikDataContext)}.Contains(contextType),
+                                             "Data Source=" & IO.Path.Combine(folder, contextType.Name & ".db"), connectionString)
+            Using context = CType(Activator.CreateInstance(contextType, contextConnectionString), System.Data.Entity.DbContext)
                 For Each setProperty In contextType.GetProperties().Where(Function(p) p.PropertyType.IsGenericType AndAlso p.PropertyType.GetGenericTypeDefinition() Is GetType(System.Data.Entity.DbSet(Of )))
                     Try
                         CType(setProperty.GetValue(context), IEnumerable).GetEnumerator().MoveNext()
@@ -142,6 +147,17 @@ Public Class DataAccessTests
             Assert.Empty(context.LegalEntities.Where(Function(l) l.DocumentId = documentId).ToList())
             Assert.Equal("12", context.DocumentInstrumentEntities.Single(Function(i) i.DocumentId = documentId).Book)
         End Using
+    End Sub
+
+    <Fact>
+    Public Sub ThePublicSiteDatabaseIsMadeOnFirstUseAndKeepsTheLastAlertDate()
+        Dim folder = IO.Path.Combine(IO.Path.GetTempPath(), "BrateNoTests", Guid.NewGuid().ToString("N"))
+        IO.Directory.CreateDirectory(folder)
+        Dim county As New iDocCountyDal("Data Source=" & IO.Path.Combine(folder, "iDocCounty.db"))
+
+        county.SetOption("last_document_alert", "2024-03-04 09:30:00")
+
+        Assert.Equal(New Date?(New Date(2024, 3, 4, 9, 30, 0)), county.GetLastAlertDate())
     End Sub
 
     <Fact>

@@ -126,8 +126,8 @@ Public NotInheritable Class TsqlCommand
     Inherits DbCommand
 
     Friend ReadOnly Inner As SQLiteCommand
-    Private _connection As TsqlConnection
-    Private _transaction As TsqlTransaction
+    Private _connection As DbConnection
+    Private _transaction As DbTransaction
     Private ReadOnly _parameters As TsqlParameterCollection
 
     Friend Sub New(inner As SQLiteCommand)
@@ -170,8 +170,9 @@ Public NotInheritable Class TsqlCommand
             Return _connection
         End Get
         Set(value As DbConnection)
-            _connection = CType(value, TsqlConnection)
-            Inner.Connection = If(_connection Is Nothing, Nothing, _connection.Inner)
+            ' EF's own copies of a connection (made by the provider factory) are plain SQLite ones.
+            _connection = value
+            Inner.Connection = If(TypeOf value Is TsqlConnection, DirectCast(value, TsqlConnection).Inner, DirectCast(value, SQLiteConnection))
         End Set
     End Property
 
@@ -180,8 +181,8 @@ Public NotInheritable Class TsqlCommand
             Return _transaction
         End Get
         Set(value As DbTransaction)
-            _transaction = CType(value, TsqlTransaction)
-            Inner.Transaction = If(_transaction Is Nothing, Nothing, _transaction.Inner)
+            _transaction = value
+            Inner.Transaction = If(TypeOf value Is TsqlTransaction, DirectCast(value, TsqlTransaction).Inner, DirectCast(value, SQLiteTransaction))
         End Set
     End Property
 

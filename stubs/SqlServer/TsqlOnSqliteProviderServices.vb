@@ -68,10 +68,10 @@ Public NotInheritable Class TsqlOnSqliteProviderServices
         _inner.SetParameterValue(parameter, parameterType, value)
     End Sub
 
-    ' The database file is made from the schema script (see 002's Data\Schema.sql), never by EF.
+    ' A SQLite database file comes into being when it is first opened, and its tables come from
+    ' the schema script (002's Data\Schema.sql), never from EF: to EF the database always exists.
     Protected Overrides Function DbDatabaseExists(connection As DbConnection, commandTimeout As Integer?, storeItemCollection As StoreItemCollection) As Boolean
-        Dim builder As New SQLiteConnectionStringBuilder(connection.ConnectionString)
-        Return File.Exists(builder.DataSource)
+        Return True
     End Function
 
 End Class

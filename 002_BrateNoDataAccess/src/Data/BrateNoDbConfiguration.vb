@@ -10,6 +10,7 @@ Namespace Data
 
         Public Sub New()
             BrateNoDatabase.UseDataFolderSetting()
+            AddInterceptor(New NewDatabaseInterceptor())
         End Sub
 
     End Class

@@ -5,7 +5,9 @@
 -- itself (IDENTITY) is an INTEGER PRIMARY KEY. Data\BrateNoDatabase.CreateIfNew runs this script on
 -- a database file that has no tables yet. The Migrations folder stays as code for SQL Server: its
 -- migrations cannot build a database from nothing and EF has no migration SQL for SQLite, so this
--- script, not the migrations, makes the database here.
+-- script, not the migrations, makes the database here. The sections after the main one, each
+-- opened by a "-- database:" line, make the public-site county, public-site master and vendor
+-- (PriteVik) databases, which their own contexts reach in files of their own.
 
 CREATE TABLE [AccountGroups] (
     [ID] INTEGER PRIMARY KEY,
@@ -2153,3 +2155,730 @@ INSERT INTO [Keys] ([KeyID], [KeyName]) VALUES ('license_export_password', 'Marr
 INSERT INTO [Keys] ([KeyID], [KeyName]) VALUES ('license_reset_incremental_yearly', 'MarriageResetIncrementalAtYearStart');
 INSERT INTO [Keys] ([KeyID], [KeyName]) VALUES ('marriage_ssn_encryption_updated', 'MarriageSSNEncryptionUpdated');
 INSERT INTO [RoleKeys] ([RoleID], [KeyID]) SELECT 1, [KeyID] FROM [Keys];
+
+-- database: iDocCounty
+CREATE TABLE [Activities] (
+    [ActivityID] INTEGER PRIMARY KEY,
+    [SessionID] int DEFAULT 0,
+    [Type] int DEFAULT 0,
+    [PrintedOn] datetime,
+    [DocNumber] varchar(50) COLLATE NOCASE
+);
+CREATE TABLE [ActivityDetails] (
+    [ActivityDetailID] INTEGER PRIMARY KEY,
+    [ActivityID] int DEFAULT 0,
+    [PageNumber] int,
+    [PrintType] int DEFAULT 0,
+    [Details] varchar(50) COLLATE NOCASE
+);
+CREATE TABLE [AssessorNumbers] (
+    [AssessorID] INTEGER PRIMARY KEY,
+    [DocID] int,
+    [AssessorNumber] varchar(20) COLLATE NOCASE
+);
+CREATE TABLE [Collateral] (
+    [CollateralID] INTEGER PRIMARY KEY,
+    [DocID] int,
+    [Year] varchar(4) COLLATE NOCASE,
+    [Make] varchar(20) COLLATE NOCASE,
+    [VIN] varchar(20) COLLATE NOCASE,
+    [Notes] varchar(512) COLLATE NOCASE
+);
+CREATE TABLE [CustomFields] (
+    [CustomFieldID] INTEGER PRIMARY KEY,
+    [DocID] int,
+    [FieldName] varchar(30) COLLATE NOCASE,
+    [FieldValue] varchar(256) COLLATE NOCASE
+);
+CREATE TABLE [DocClasses] (
+    [DocClassID] INTEGER PRIMARY KEY,
+    [DocID] int,
+    [ClassName] varchar(30) COLLATE NOCASE
+);
+CREATE TABLE [Documents] (
+    [DocID] INTEGER PRIMARY KEY,
+    [MelriBexDocumentId] int,
+    [DocNumber] varchar(20) COLLATE NOCASE,
+    [RecordDateTime] datetime,
+    [DocumentDate] datetime,
+    [Instrument] varchar(50) COLLATE NOCASE,
+    [Book] varchar(50) COLLATE NOCASE,
+    [Page] varchar(50) COLLATE NOCASE,
+    [Pages] int DEFAULT 0,
+    [BookType] varchar(30) COLLATE NOCASE,
+    [Notes] text COLLATE NOCASE,
+    [ReturnName] varchar(50) COLLATE NOCASE,
+    [ReturnAdd1] varchar(50) COLLATE NOCASE,
+    [ReturnAdd2] varchar(50) COLLATE NOCASE,
+    [ReturnCity] varchar(50) COLLATE NOCASE,
+    [ReturnState] varchar(2) COLLATE NOCASE,
+    [ReturnZip] varchar(15) COLLATE NOCASE,
+    [ReturnDate] datetime,
+    [ValidatedDate] datetime,
+    [Department] varchar(30) COLLATE NOCASE,
+    [FileNumber] varchar(20) COLLATE NOCASE,
+    [Consideration] money,
+    [Description] varchar(40) COLLATE NOCASE,
+    [TotalFees] money,
+    [ReleasedBy] varchar(20) COLLATE NOCASE,
+    [MortgageAmount] money,
+    [ExpirationDate] date,
+    [VolCert] varchar(10) COLLATE NOCASE,
+    [LastModifiedDate] datetime,
+    [IsProtectedDocument] bit DEFAULT 0
+);
+CREATE TABLE [EventLog] (
+    [EventId] INTEGER PRIMARY KEY,
+    [EventDate] datetime,
+    [EventTime] varchar(50) COLLATE NOCASE,
+    [Type] varchar(150) COLLATE NOCASE,
+    [Description] text COLLATE NOCASE,
+    [Message] text COLLATE NOCASE,
+    [EventUser] varchar(100) COLLATE NOCASE
+);
+CREATE TABLE [GovernmentLots] (
+    [ID] INTEGER PRIMARY KEY,
+    [Township] varchar(10) COLLATE NOCASE,
+    [Range] varchar(10) COLLATE NOCASE,
+    [Section] varchar(2) COLLATE NOCASE,
+    [Lot] varchar(20) COLLATE NOCASE,
+    [LegalCompare] bigint
+);
+CREATE TABLE [HistoricalIndex] (
+    [HistoricalIndexID] int DEFAULT 0,
+    [Name] varchar(100) COLLATE NOCASE,
+    [ParentID] int,
+    [Restricted] bit,
+    [Removed] bit DEFAULT 0,
+    PRIMARY KEY ([HistoricalIndexID])
+);
+CREATE TABLE [HistoricalIndexImages] (
+    [HistoricalIndexImageID] INTEGER PRIMARY KEY,
+    [HistoricalIndexID] int DEFAULT 0,
+    [RelativePath] varchar(255) COLLATE NOCASE,
+    [Filename] varchar(200) COLLATE NOCASE,
+    [PageNumber] int DEFAULT 0,
+    [MelriBexImageId] int DEFAULT 0
+);
+CREATE TABLE [Images] (
+    [ImageID] INTEGER PRIMARY KEY,
+    [MelriBexImageId] int,
+    [DocID] int,
+    [RelativePath] varchar(50) COLLATE NOCASE,
+    [Filename] varchar(50) COLLATE NOCASE,
+    [PageNumber] int,
+    [IsPrivate] bit DEFAULT 0
+);
+CREATE TABLE [Instruments] (
+    [ID] INTEGER PRIMARY KEY,
+    [Name] varchar(50) COLLATE NOCASE,
+    [Group] varchar(150) COLLATE NOCASE
+);
+CREATE TABLE [Keys] (
+    [KeyID] varchar(30) COLLATE NOCASE,
+    [KeyName] varchar(50) COLLATE NOCASE,
+    [Description] varchar(4096) COLLATE NOCASE,
+    PRIMARY KEY ([KeyID])
+);
+CREATE TABLE [Legals] (
+    [LegalID] INTEGER PRIMARY KEY,
+    [DocID] int,
+    [City] varchar(50) COLLATE NOCASE,
+    [Subdivision] varchar(70) COLLATE NOCASE,
+    [Block] varchar(7) COLLATE NOCASE,
+    [Lot] varchar(10) COLLATE NOCASE,
+    [Twp] varchar(7) COLLATE NOCASE,
+    [Rge] varchar(7) COLLATE NOCASE,
+    [Sec] varchar(2) COLLATE NOCASE,
+    [Legal] varchar(1024) COLLATE NOCASE,
+    [LegalCompare] bigint,
+    [Notes] text COLLATE NOCASE,
+    [Custom1] varchar(20) COLLATE NOCASE,
+    [Custom2] varchar(20) COLLATE NOCASE,
+    [Custom3] varchar(20) COLLATE NOCASE,
+    [Sort] int,
+    [AbstractNumber] int,
+    [SurveyName] varchar(256) COLLATE NOCASE
+);
+CREATE TABLE [Options] (
+    [OptionID] INTEGER PRIMARY KEY,
+    [OptionKey] varchar(50) COLLATE NOCASE,
+    [OptionValue] text COLLATE NOCASE
+);
+CREATE TABLE [Parties] (
+    [PartyID] INTEGER PRIMARY KEY,
+    [DocID] int,
+    [PartyType] int,
+    [PartyName] varchar(450) COLLATE NOCASE
+);
+CREATE TABLE [RelatedDocs] (
+    [RelatedID] INTEGER PRIMARY KEY,
+    [DocID] int DEFAULT 0,
+    [DocNumber] varchar(20) COLLATE NOCASE,
+    [Book] varchar(30) COLLATE NOCASE,
+    [Page] varchar(10) COLLATE NOCASE,
+    [PartialRelease] bit DEFAULT 0,
+    [FullRelease] bit DEFAULT 0,
+    [VolCert] varchar(10) COLLATE NOCASE
+);
+CREATE TABLE [RoleKeys] (
+    [RoleKeyID] INTEGER PRIMARY KEY,
+    [RoleID] int,
+    [KeyID] varchar(30) COLLATE NOCASE
+);
+CREATE TABLE [Roles] (
+    [RoleID] INTEGER PRIMARY KEY,
+    [RoleName] varchar(20) COLLATE NOCASE,
+    [Description] varchar(125) COLLATE NOCASE
+);
+CREATE TABLE [Users] (
+    [UserID] INTEGER PRIMARY KEY,
+    [UserName] varchar(20) COLLATE NOCASE,
+    [Password] varchar(50) COLLATE NOCASE,
+    [FullName] varchar(50) COLLATE NOCASE,
+    [Company] varchar(50) COLLATE NOCASE,
+    [RoleId] int,
+    [Active] bit DEFAULT 0
+);
+CREATE TABLE [UserSessions] (
+    [SessionID] INTEGER PRIMARY KEY,
+    [UserID] int DEFAULT 0,
+    [IPAddress] varchar(50) COLLATE NOCASE,
+    [Started] datetime,
+    [Ended] datetime
+);
+
+-- database: IDocMaster
+CREATE TABLE [Accounts] (
+    [ID] INTEGER PRIMARY KEY,
+    [Name] varchar(64) COLLATE NOCASE,
+    [AuthorizeProfileID] bigint
+);
+CREATE TABLE [APIEvents] (
+    [ID] INTEGER PRIMARY KEY,
+    [EventTime] datetime DEFAULT CURRENT_TIMESTAMP,
+    [AccessKey] char(10) COLLATE NOCASE,
+    [IPAddress] char(15) COLLATE NOCASE,
+    [QueryString] nvarchar(512) COLLATE NOCASE,
+    [UpdateTime] datetime,
+    [APIUserID] int,
+    [CountyKey] varchar(32) COLLATE NOCASE
+);
+CREATE TABLE [APIUsers] (
+    [ID] INTEGER PRIMARY KEY,
+    [Entity] varchar(200) COLLATE NOCASE,
+    [Username] varchar(150) COLLATE NOCASE,
+    [Password] varchar(50) COLLATE NOCASE,
+    [SearchAPI] bit DEFAULT 0
+);
+CREATE TABLE [BlockedRequests] (
+    [ID] INTEGER PRIMARY KEY,
+    [UserID] int DEFAULT 0,
+    [CountyID] int DEFAULT 0,
+    [DocID] int DEFAULT 0,
+    [FileName] varchar(200) COLLATE NOCASE,
+    [UserName] varchar(100) COLLATE NOCASE,
+    [DateStamp] date DEFAULT CURRENT_TIMESTAMP
+);
+CREATE TABLE [Counties] (
+    [ID] INTEGER PRIMARY KEY,
+    [Name] varchar(20) COLLATE NOCASE,
+    [State] nchar(2) COLLATE NOCASE,
+    [Key] varchar(32) COLLATE NOCASE,
+    [DatabaseServer] varchar(30) COLLATE NOCASE,
+    [DatabaseName] varchar(30) COLLATE NOCASE,
+    [ImagePath] varchar(256) COLLATE NOCASE,
+    [AllowBasicSearch] bit DEFAULT 0,
+    [SearchNotice] text COLLATE NOCASE,
+    [Terms] text COLLATE NOCASE,
+    [DataAvailability] nvarchar(1024) COLLATE NOCASE,
+    [LastUpdated] datetime,
+    [ValidatedThrough] datetime,
+    [IndexedThrough] datetime,
+    [Active] bit,
+    [DisplayDates] text COLLATE NOCASE,
+    [MoreInfoURL] nvarchar(1024) COLLATE NOCASE,
+    [PaymentReportedThrough] datetime,
+    [WatermarkText] varchar(150) COLLATE NOCASE,
+    [ExactLegalSearch] bit DEFAULT 0,
+    [MonthlyHostingFee] decimal(10,2) DEFAULT 0,
+    [ACHTotalFees] bit DEFAULT 0,
+    [GISUrl] varchar(255) COLLATE NOCASE,
+    [RestrictPrintResults] bit DEFAULT 0,
+    [LicensedForDocumentAlerts] bit DEFAULT 0,
+    [LastDocAlert] datetime,
+    [LastiDocSync] datetime,
+    [LastHistoricalSync] datetime,
+    [DocAlertExclusions] text COLLATE NOCASE,
+    [OnlySendDocumentAlertsOnValidatedDocuments] bit DEFAULT 0
+);
+CREATE TABLE [CountyFields] (
+    [ID] INTEGER PRIMARY KEY,
+    [FieldID] int,
+    [CountyID] int,
+    [DisplayName] varchar(50) COLLATE NOCASE,
+    [Visible] bit
+);
+CREATE TABLE [CountyGISAPIIntegration] (
+    [IntegrationAPIID] numeric DEFAULT 0,
+    [CountyID] int DEFAULT 0,
+    [IPAddress] varchar(16) COLLATE NOCASE,
+    [KeyName] varchar(50) COLLATE NOCASE,
+    PRIMARY KEY ([IntegrationAPIID])
+);
+CREATE TABLE [CountyPasswordChangeLog] (
+    [CountyPasswordChangeLogId] INTEGER PRIMARY KEY,
+    [CountyID] int DEFAULT 0,
+    [Username] varchar(50) COLLATE NOCASE,
+    [EncryptedPassword] varchar(50) COLLATE NOCASE,
+    [UpdatedOn] datetime DEFAULT CURRENT_TIMESTAMP,
+    [Server] varchar(50) COLLATE NOCASE,
+    [Database] varchar(50) COLLATE NOCASE
+);
+CREATE TABLE [DocumentAlertHistory] (
+    [DocumentAlertHistoryId] INTEGER PRIMARY KEY,
+    [UserId] int DEFAULT 0,
+    [CountyID] int DEFAULT 0,
+    [TriggerCondition] varchar(1500) COLLATE NOCASE,
+    [AlertDate] datetime DEFAULT CURRENT_TIMESTAMP,
+    [DocNumber] varchar(20) COLLATE NOCASE,
+    [Department] varchar(30) COLLATE NOCASE,
+    [Email] varchar(50) COLLATE NOCASE,
+    [EmailSuccess] bit DEFAULT 0,
+    [Message] text COLLATE NOCASE,
+    [DocumentId] int DEFAULT 0,
+    [UserDocumentAlertSettingId] bigint DEFAULT 0
+);
+CREATE TABLE [FAQ] (
+    [ID] INTEGER PRIMARY KEY,
+    [Question] varchar(512) COLLATE NOCASE,
+    [Answer] varchar(2048) COLLATE NOCASE,
+    [Sort] int
+);
+CREATE TABLE [Fields] (
+    [ID] INTEGER PRIMARY KEY,
+    [Name] varchar(50) COLLATE NOCASE,
+    [InternalKey] varchar(30) COLLATE NOCASE
+);
+CREATE TABLE [GISAPIRequests] (
+    [ID] INTEGER PRIMARY KEY,
+    [CountyKey] varchar(32) COLLATE NOCASE,
+    [IPAddress] varchar(15) COLLATE NOCASE,
+    [EncryptedDocumentID] varchar(500) COLLATE NOCASE,
+    [DocumentID] varchar(20) COLLATE NOCASE,
+    [TimeStamp] datetime DEFAULT CURRENT_TIMESTAMP
+);
+CREATE TABLE [History] (
+    [ID] INTEGER PRIMARY KEY,
+    [UserID] int,
+    [DateTime] datetime,
+    [Type] int,
+    [ItemID] int,
+    [CountyID] int
+);
+CREATE TABLE [LoginTracking] (
+    [ID] INTEGER PRIMARY KEY,
+    [UserId] int,
+    [Username] varchar(50) COLLATE NOCASE,
+    [IPAddress] varchar(25) COLLATE NOCASE,
+    [CausedLock] bit DEFAULT 0,
+    [ValidCredentials] bit DEFAULT 0,
+    [WasLoggedIn] bit DEFAULT 0,
+    [Timestamp] datetime DEFAULT CURRENT_TIMESTAMP,
+    [UnlockedByAdmin] bit DEFAULT 0,
+    [UnlockTimestamp] datetime,
+    [PasswordChangeLogID] bigint,
+    [FailedDueToLock] bit DEFAULT 0,
+    [UnlockedByUserName] varchar(50) COLLATE NOCASE
+);
+CREATE TABLE [Orders] (
+    [ID] INTEGER PRIMARY KEY,
+    [BatchNumber] varchar(15) COLLATE NOCASE,
+    [PaidOn] datetime,
+    [CardLast4] varchar(15) COLLATE NOCASE
+);
+CREATE TABLE [PasswordChangeLog] (
+    [ID] INTEGER PRIMARY KEY,
+    [UserID] int DEFAULT 0,
+    [Timestamp] datetime DEFAULT CURRENT_TIMESTAMP,
+    [NewPassword] nchar(64) COLLATE NOCASE
+);
+CREATE TABLE [PasswordResetKeys] (
+    [ID] INTEGER PRIMARY KEY,
+    [UserID] int,
+    [ResetKey] varchar(10) COLLATE NOCASE,
+    [Expires] datetime
+);
+CREATE TABLE [PaymentSources] (
+    [ID] INTEGER PRIMARY KEY,
+    [AccountID] int DEFAULT 0,
+    [Type] varchar(16) COLLATE NOCASE,
+    [MaskedNumber] nchar(20) COLLATE NOCASE,
+    [Expiration] varchar(10) COLLATE NOCASE,
+    [Valid] bit,
+    [Default] bit,
+    [AuthNetPaymentProfileID] int,
+    [LastVerified] datetime
+);
+CREATE TABLE [ProductPurchases] (
+    [ID] INTEGER PRIMARY KEY,
+    [SubscriptionID] int DEFAULT 0,
+    [SubscriptionProductID] int,
+    [PurchasingUserID] int DEFAULT 0,
+    [PurchasedOn] datetime DEFAULT CURRENT_TIMESTAMP,
+    [PaidOn] datetime,
+    [Price] money,
+    [ItemID] int,
+    [ItemType] int,
+    [ReversalDate] datetime,
+    [BatchNumber] varchar(15) COLLATE NOCASE,
+    [CardLast4] varchar(15) COLLATE NOCASE,
+    [HistoricalIndex] bit DEFAULT 0,
+    [IsPrintChargePerDocument] bit DEFAULT 0
+);
+CREATE TABLE [PurchaseHistory] (
+    [ID] INTEGER PRIMARY KEY,
+    [CountyID] int,
+    [UserID] int,
+    [PurchaseType] int,
+    [Product] nvarchar(50) COLLATE NOCASE,
+    [SubscriptionID] int,
+    [DocID] int,
+    [DocNumber] nvarchar(20) COLLATE NOCASE,
+    [Instrument] nvarchar(70) COLLATE NOCASE,
+    [PurchasedOn] datetime,
+    [Price] money,
+    [CountySharePercent] decimal(18,2),
+    [CountyRevenue] money,
+    [Fees] money,
+    [IsSubscriber] bit,
+    [ImageID] int,
+    [Page] int,
+    [CreatedDate] datetime,
+    [BatchNumber] varchar(15) COLLATE NOCASE,
+    [CardLast4] varchar(15) COLLATE NOCASE,
+    [HistoricalIndex] bit DEFAULT 0,
+    [AuthorieNetTransactionId] text COLLATE NOCASE,
+    [Comment] text COLLATE NOCASE,
+    [IsPrintChargePerDocument] bit DEFAULT 0
+);
+CREATE TABLE [SiteTerms] (
+    [ID] INTEGER PRIMARY KEY,
+    [Type] int,
+    [CountyID] int,
+    [Terms] text COLLATE NOCASE,
+    [EffectiveDate] date
+);
+CREATE TABLE [States] (
+    [StateID] int DEFAULT 0,
+    [Abbreviation] varchar(2) COLLATE NOCASE,
+    [Name] varchar(50) COLLATE NOCASE,
+    [Active] bit DEFAULT 0,
+    PRIMARY KEY ([StateID])
+);
+CREATE TABLE [SubscriptionDefinitions] (
+    [ID] INTEGER PRIMARY KEY,
+    [CountyID] int,
+    [Name] nvarchar(64) COLLATE NOCASE,
+    [Price] money,
+    [Duration] int,
+    [DurationCode] char(1) COLLATE NOCASE,
+    [CountySharePercent] int,
+    [IncludedViews] int,
+    [IncludedPrints] int,
+    [IsPrintChargePerDocument] bit DEFAULT 0,
+    [Private] bit,
+    [AllowPreview] bit,
+    [AllowAutoRenew] bit,
+    [AutoRenewByDefault] bit,
+    [SubscriptionType] int,
+    [ReportName] varchar(50) COLLATE NOCASE,
+    [Sort] int,
+    [AllowPrintFromPreview] bit,
+    [WatermarkImages] bit,
+    [ShowGISLink] bit DEFAULT 0
+);
+CREATE TABLE [SubscriptionProducts] (
+    [ID] INTEGER PRIMARY KEY,
+    [SubscriptionDefinitionID] int,
+    [Type] int,
+    [Price] money,
+    [Name] text COLLATE NOCASE,
+    [ReportName] text COLLATE NOCASE,
+    [Sort] int
+);
+CREATE TABLE [Subscriptions] (
+    [ID] INTEGER PRIMARY KEY,
+    [AccountID] int DEFAULT 0,
+    [CountyID] int DEFAULT 0,
+    [SubscriptionDefinitionID] int,
+    [PurchasedOn] datetime,
+    [StartsOn] datetime,
+    [ExpiresOn] datetime,
+    [PaidOn] datetime,
+    [PurchasedOnUTC] datetime,
+    [StartsOnUTC] datetime,
+    [ExpiresOnUTC] datetime,
+    [Price] money,
+    [AutoRenew] bit DEFAULT 0,
+    [RemainingViews] int DEFAULT 0,
+    [RemainingPrints] int DEFAULT 0,
+    [AllowPreview] bit,
+    [RenewalReminderSent] bit,
+    [RenewalComplete] bit,
+    [ReversalDate] datetime,
+    [AllowPrintFromPreview] bit,
+    [BatchNumber] varchar(15) COLLATE NOCASE,
+    [CardLast4] varchar(15) COLLATE NOCASE
+);
+CREATE TABLE [SystemMessages] (
+    [ID] INTEGER PRIMARY KEY,
+    [Message] text COLLATE NOCASE,
+    [StartDate] datetime DEFAULT CURRENT_TIMESTAMP,
+    [ExpireDate] datetime DEFAULT CURRENT_TIMESTAMP,
+    [Type] int DEFAULT 0
+);
+CREATE TABLE [UserDocumentAlertSettingFields] (
+    [UserDocumentAlertSettingFieldId] INTEGER PRIMARY KEY,
+    [UserDocumentAlertSettingId] bigint DEFAULT 0,
+    [DocumentAlertFieldId] int DEFAULT 0,
+    [DocumentAlertFieldValue] varchar(255) COLLATE NOCASE
+);
+CREATE TABLE [UserDocumentAlertSettings] (
+    [UserDocumentAlertSettingId] INTEGER PRIMARY KEY,
+    [UserId] int DEFAULT 0,
+    [CountyId] int DEFAULT 0,
+    [DateAdded] datetime DEFAULT CURRENT_TIMESTAMP,
+    [DateRemoved] datetime
+);
+CREATE TABLE [UserRights] (
+    [ID] INTEGER PRIMARY KEY,
+    [UserID] int DEFAULT 0,
+    [CountyID] int,
+    [Admin] bit
+);
+CREATE TABLE [Users] (
+    [ID] INTEGER PRIMARY KEY,
+    [AccountID] int DEFAULT 0,
+    [FirstName] text COLLATE NOCASE,
+    [LastName] text COLLATE NOCASE,
+    [Email] text COLLATE NOCASE,
+    [Password] text COLLATE NOCASE,
+    [AuthToken] text COLLATE NOCASE,
+    [IsAdmin] bit DEFAULT 0,
+    [SiteAdmin] bit
+);
+CREATE TABLE [UserTermsAgreements] (
+    [ID] INTEGER PRIMARY KEY,
+    [UserID] int,
+    [SiteTermsID] int,
+    [AgreedOn] datetime,
+    [IPAddress] text COLLATE NOCASE
+);
+
+-- database: PriteVik
+CREATE TABLE [BrateNoUserCredentialChangeLog] (
+    [CredentialChangeLogId] INTEGER PRIMARY KEY,
+    [CustomerID] int DEFAULT 0,
+    [EncryptedPassword] varchar(250) COLLATE NOCASE,
+    [DateStamp] datetime DEFAULT CURRENT_TIMESTAMP
+);
+CREATE TABLE [CountyServerInfo] (
+    [ID] INTEGER PRIMARY KEY,
+    [CountyID] int DEFAULT 0,
+    [SQLServerName] varchar(50) COLLATE NOCASE,
+    [SQLServerVersion] varchar(350) COLLATE NOCASE,
+    [OS] varchar(100) COLLATE NOCASE,
+    [DPServerVersion] varchar(25) COLLATE NOCASE,
+    [Memory] varchar(25) COLLATE NOCASE,
+    [CPU] varchar(250) COLLATE NOCASE,
+    [FreeDiskSpace] varchar(250) COLLATE NOCASE,
+    [ServerName] varchar(50) COLLATE NOCASE,
+    [ServerIP] varchar(15) COLLATE NOCASE,
+    [DateStamp] datetime DEFAULT CURRENT_TIMESTAMP
+);
+CREATE TABLE [CountyWorkstationDetails] (
+    [ID] INTEGER PRIMARY KEY,
+    [CountyID] int DEFAULT 0,
+    [WorkstationName] varchar(25) COLLATE NOCASE,
+    [WindowsUser] varchar(25) COLLATE NOCASE,
+    [OS] varchar(100) COLLATE NOCASE,
+    [Memory] varchar(25) COLLATE NOCASE,
+    [CPU] varchar(250) COLLATE NOCASE,
+    [IsInternetConnected] bit DEFAULT 0,
+    [DPVersion] varchar(15) COLLATE NOCASE,
+    [FirstRunDateTime] datetime DEFAULT CURRENT_TIMESTAMP,
+    [DateStamp] datetime DEFAULT CURRENT_TIMESTAMP,
+    [ScreenResolution] varchar(250) COLLATE NOCASE,
+    [CPUArchitechture] varchar(3) COLLATE NOCASE,
+    [ComputerDescription] varchar(150) COLLATE NOCASE,
+    [Domain] varchar(255) COLLATE NOCASE,
+    [MaxDotNet] varchar(15) COLLATE NOCASE,
+    [ShellVersion] varchar(15) COLLATE NOCASE
+);
+CREATE TABLE [CustomerProducts] (
+    [ID] INTEGER PRIMARY KEY,
+    [CustomerID] int DEFAULT 0,
+    [ProductID] int DEFAULT 0,
+    [CurrentVersionID] int,
+    [UpdatedBy] text COLLATE NOCASE,
+    [ActualVersionID] int
+);
+CREATE TABLE [Customers] (
+    [CustomerID] INTEGER PRIMARY KEY,
+    [CustomerName] varchar(50) COLLATE NOCASE,
+    [CustomerState] varchar(2) COLLATE NOCASE,
+    [CustomerKey] varchar(10) COLLATE NOCASE,
+    [HardwareKey] varchar(8) COLLATE NOCASE,
+    [UpdatePath] varchar(512) COLLATE NOCASE,
+    [FTPInstallFolder] varchar(50) COLLATE NOCASE,
+    [LastKeyRequest] datetime,
+    [LastNewsRequest] datetime,
+    [iDocURL] text COLLATE NOCASE,
+    [CustomerTypeID] int DEFAULT 0,
+    [LastGetStatsQueriesRequest] datetime,
+    [LastSetStatsRequest] datetime,
+    [InstallDate] datetime,
+    [Population] bigint,
+    [LastUpdateCheck] datetime,
+    [BratenoVersion] varchar(50) COLLATE NOCASE,
+    [UpdateDate] datetime
+);
+CREATE TABLE [CustomerTypes] (
+    [CustomerTypeID] INTEGER PRIMARY KEY,
+    [Description] varchar(50) COLLATE NOCASE
+);
+CREATE TABLE [CustomerUpdateLogs] (
+    [RecordID] INTEGER PRIMARY KEY,
+    [CustomerID] int DEFAULT 0,
+    [FromVersion] text COLLATE NOCASE,
+    [ToVersion] text COLLATE NOCASE,
+    [UpdateResult] bit DEFAULT 0,
+    [Details] text COLLATE NOCASE,
+    [ErrorMessage] text COLLATE NOCASE,
+    [Timestamp] datetime DEFAULT CURRENT_TIMESTAMP,
+    [UpdatedBy] text COLLATE NOCASE
+);
+CREATE TABLE [DocumentAlertEmailHistory] (
+    [DocumentAlertEmailHistoryID] INTEGER PRIMARY KEY,
+    [CustomerKey] text COLLATE NOCASE,
+    [NumberOfEmailsSent] int DEFAULT 0,
+    [NumberOfAlertsSent] int DEFAULT 0,
+    [StartTime] datetime DEFAULT CURRENT_TIMESTAMP,
+    [EndTime] datetime,
+    [Success] bit DEFAULT 0,
+    [Message] text COLLATE NOCASE
+);
+CREATE TABLE [EVendorCredentialsChangeLog] (
+    [CredentialChangeLogId] INTEGER PRIMARY KEY,
+    [CustomerID] int DEFAULT 0,
+    [EncryptedPassword] varchar(100) COLLATE NOCASE,
+    [EVendorName] varchar(50) COLLATE NOCASE,
+    [ChangedByUser] varchar(20) COLLATE NOCASE,
+    [EVendorCode] varchar(10) COLLATE NOCASE,
+    [EvendorUserName] varchar(100) COLLATE NOCASE,
+    [DateStamp] datetime DEFAULT CURRENT_TIMESTAMP
+);
+CREATE TABLE [HistoricalIndexSyncHistory] (
+    [HistoricalIndexSyncHistoryID] INTEGER PRIMARY KEY,
+    [CustomerID] int DEFAULT 0,
+    [RecordsAdded] int DEFAULT 0,
+    [RecordsUpdated] int DEFAULT 0,
+    [RecordsDeleted] int DEFAULT 0,
+    [ImagesAdded] int DEFAULT 0,
+    [ImagesUpdated] int DEFAULT 0,
+    [ImagesDeleted] int DEFAULT 0,
+    [Errors] int DEFAULT 0,
+    [StartTime] datetime DEFAULT CURRENT_TIMESTAMP,
+    [EndTime] datetime,
+    [Completed] bit DEFAULT 0,
+    [GeneralErrorMessage] text COLLATE NOCASE,
+    [Manual] bit DEFAULT 0
+);
+CREATE TABLE [iDocProducts] (
+    [iDocProductId] INTEGER PRIMARY KEY,
+    [ProductDescription] varchar(250) COLLATE NOCASE
+);
+CREATE TABLE [iDocProductUtilization] (
+    [RowID] INTEGER PRIMARY KEY,
+    [CustomerID] int,
+    [iDocProductId] int DEFAULT 0,
+    [SourceID] int DEFAULT 0,
+    [HasFeature] bit DEFAULT 0,
+    [IDMCustomerKey] text COLLATE NOCASE
+);
+CREATE TABLE [iDocSyncDocumentHistory] (
+    [iDocSyncDocumentHistoryID] INTEGER PRIMARY KEY,
+    [CountyKey] text COLLATE NOCASE,
+    [DocumentID] int DEFAULT 0,
+    [DocumentNumber] text COLLATE NOCASE,
+    [ActionType] int DEFAULT 0,
+    [iDocSyncHistoryID] int DEFAULT 0
+);
+CREATE TABLE [iDocSyncHistory] (
+    [iDocSyncHistoryID] INTEGER PRIMARY KEY,
+    [CustomerID] int DEFAULT 0,
+    [DocsAdded] int DEFAULT 0,
+    [DocsUpdated] int DEFAULT 0,
+    [DocsDeleted] int DEFAULT 0,
+    [ImagesAdded] int DEFAULT 0,
+    [ImagesUpdated] int DEFAULT 0,
+    [ImagesDeleted] int DEFAULT 0,
+    [Errors] int DEFAULT 0,
+    [StartTime] datetime DEFAULT CURRENT_TIMESTAMP,
+    [EndTime] datetime,
+    [Completed] bit DEFAULT 0,
+    [GeneralErrorMessage] text COLLATE NOCASE,
+    [Manual] bit DEFAULT 0
+);
+CREATE TABLE [iDocSyncImageHistory] (
+    [iDocSyncImageHistoryID] INTEGER PRIMARY KEY,
+    [CountyKey] text COLLATE NOCASE,
+    [DocumentID] int DEFAULT 0,
+    [DocumentNumber] text COLLATE NOCASE,
+    [ActionType] int DEFAULT 0,
+    [FileName] text COLLATE NOCASE,
+    [iDocSyncHistoryID] int DEFAULT 0
+);
+CREATE TABLE [IDocSyncNotificationEntities] (
+    [Id] INTEGER PRIMARY KEY,
+    [CustomerId] int DEFAULT 0,
+    [Type] text COLLATE NOCASE,
+    [RecordCount] int DEFAULT 0,
+    [Message] text COLLATE NOCASE,
+    [StartDateTime] datetime DEFAULT CURRENT_TIMESTAMP,
+    [EndDateTime] datetime,
+    [Success] bit DEFAULT 0,
+    [RanFromScheduler] bit
+);
+CREATE TABLE [MelriBexExportNotifications] (
+    [ID] INTEGER PRIMARY KEY,
+    [CustomerID] int DEFAULT 0,
+    [Recipient] text COLLATE NOCASE,
+    [RecordCount] int DEFAULT 0,
+    [Message] text COLLATE NOCASE,
+    [StartDateTime] datetime DEFAULT CURRENT_TIMESTAMP,
+    [EndDateTime] datetime,
+    [Success] bit DEFAULT 0,
+    [RanFromScheduler] bit
+);
+CREATE TABLE [Options] (
+    [OptionKey] varchar(25) COLLATE NOCASE,
+    [OptionValue] varchar(250) COLLATE NOCASE,
+    PRIMARY KEY ([OptionKey])
+);
+CREATE TABLE [Products] (
+    [ProductID] INTEGER PRIMARY KEY,
+    [Name] varchar(50) COLLATE NOCASE,
+    [Description] varchar(1024) COLLATE NOCASE,
+    [Key] varchar(100) COLLATE NOCASE
+);
+CREATE TABLE [ProductVersions] (
+    [ID] INTEGER PRIMARY KEY,
+    [ProductID] int DEFAULT 0,
+    [Version] text COLLATE NOCASE,
+    [VersionNumber] int,
+    [Released] datetime,
+    [PackagePath] text COLLATE NOCASE,
+    [MinimumBratenoVersionID] int
+);
