@@ -6,7 +6,8 @@ Imports Xunit
 ''' <summary>
 ''' The page viewer the document and historical index screens hold (DocImageControl): the zoom the
 ''' workstation setting names, the paging it hands back to its form, and how redactions show; the
-''' options' past recorders page and its add form. The controls need a display (xvfb).
+''' options' past recorders page and its add form; the document's party lists. The controls need
+''' a display (xvfb).
 ''' </summary>
 <Collection("modMain")>
 Public Class FormsTests
@@ -114,6 +115,33 @@ Public Class FormsTests
             rows = list.Items.Cast(Of ListViewItem).ToList()
             Assert.Equal(2, rows.Count)
             Assert.Equal(New Date(2022, 12, 30).ToShortDateString, rows(1).SubItems(2).Text)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub PartyListAddsTheNameEnteredAtTheNextPosition()
+        Using host As New Form, parties As New BrateNo.PartyListEdit
+            host.Controls.Add(parties)
+            host.Show()
+            Dim table As DataTable = parties.DataSource
+            Dim stored = table.NewRow()
+            stored("PartyID") = 7
+            stored("PartyName") = "SMITH JOHN"
+            table.Rows.Add(stored)
+            parties.DataSource = table
+            parties.MoveFirst()
+            Dim heard As New List(Of String)
+            AddHandler parties.RowAdded, Sub(position) heard.Add("added " & position)
+            AddHandler parties.RowChanged, Sub(position, value) heard.Add("changed " & position & " " & value)
+
+            Dim box = parties.Controls("NewPartyTextBox")
+            box.Text = "DOE JANE"
+            GetType(Control).GetMethod("OnKeyDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(box, {New KeyEventArgs(Keys.Enter)})
+
+            Assert.Equal({"added 2", "changed 2 DOE JANE"}, heard)
+            Assert.Equal("DOE JANE", table.Rows(1)("PartyName"))
+            Assert.Equal(2, table.Rows(1)("SortOrder"))
+            Assert.Equal("", box.Text)
         End Using
     End Sub
 

@@ -1105,6 +1105,7 @@ Namespace DevExpress.XtraGrid.Views.Grid
         Public Property OddRow As New AppearanceObject
         Public Property Row As New AppearanceObject
         Public Property FocusedRow As New AppearanceObject
+        Public Property FocusedCell As New AppearanceObject
         Public Property SelectedRow As New AppearanceObject
         Public Property HeaderPanel As New AppearanceObject
     End Class
