@@ -2,7 +2,8 @@
 ' data folder. A SQL Server-style connection string ("Data Source=server;Initial Catalog=BrateNo;
 ' Integrated Security=True") maps to "<data folder>/BrateNo.db"; a string that already names a file
 ' ("Data Source=/path/x.db" or "Data Source=|DataDirectory|/x.db") is kept. |DataDirectory| is the
-' data folder.
+' data folder. A bare name (EF's convention for a context made without a connection string) is a
+' database of that name, as SQL Server's connection factory takes it.
 Imports System.Data.Common
 Imports System.Data.Entity.Infrastructure
 Imports System.Data.SQLite
@@ -28,6 +29,7 @@ Public Module SqliteFiles
 
     ''' <summary>The SQLite connection string for a SQL Server-style or SQLite connection string.</summary>
     Public Function ToSqliteConnectionString(connectionString As String) As String
+        If Not connectionString.Contains("=") Then connectionString = "Initial Catalog=" & connectionString
         Dim given As New DbConnectionStringBuilder()
         given.ConnectionString = connectionString
         Dim catalog As Object = Nothing
