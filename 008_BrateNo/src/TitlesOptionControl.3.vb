@@ -1,5 +1,4 @@
 Imports BrateNo.Common
-Imports AlbeTec
 
 Namespace BrateNo
 Partial Public Class TitlesOptionControl

@@ -1,5 +1,5 @@
 Imports CSA.Titles
-Imports AlbeTec.Criteria
+Imports BrateNo.Common.Criteria
 Imports BrateNoExternalFactory
 Imports System.ComponentModel
 
@@ -10,36 +10,36 @@ Partial Public Class TitlesOptionControl
 
     Public Sub Save()
 
-        AppOptions.SetOption(Options.Keys.AutoNumberFormat, TitlesAutoNumberFormatText.Text)
+        AppOptions.SetOption(CSA.Titles.Options.Keys.AutoNumberFormat, TitlesAutoNumberFormatText.Text)
         ' The next number is written only while the apply box is checked, so an unchanged number
         ' never overwrites the stored counter. Any text change to the number box checks that box,
         ' including a change made from code.
         If TitlesApplyNextNumberCheckBox.Checked Then _
-                   AppOptions.SetOption(Options.Keys.NextAutoNumber, TitlesNextAvailableNumberText.Text)
+                   AppOptions.SetOption(CSA.Titles.Options.Keys.NextAutoNumber, TitlesNextAvailableNumberText.Text)
 
         'general tab
-        AppOptions.SetOption(Options.Keys.TitlePrintCopies, Val(TitleCopiesText.Text))
-        AppOptions.SetOption(Options.Keys.RecordedTitleDocType, TitleDocTypeCombo.SelectedValue)
-        AppOptions.SetOption(Options.Keys.RecordedLienDocType, TitleLienDocTypeCombo.SelectedValue)
-        AppOptions.SetOption(Options.Keys.TerminationDocType, TerminationDocTypeComboBox.SelectedValue)
-        AppOptions.SetOption(Options.Keys.CreateTerminationOnRelease, If(CreateTermOnReleaseCheckBox.Checked, "yes", "no"))
-        AppOptions.SetOption(Options.Keys.RecordedGrantorName, TitleGrantorName.Text)
-        AppOptions.SetOption(Options.Keys.RecordedCashDrawer, TitlesCashDrawerCombo.SelectedValue)
-        AppOptions.SetOption(Options.Keys.RecordedTitleDepartment, TitlesTitleDepartmentCombo.SelectedValue)
-        AppOptions.SetOption(Options.Keys.RecordedLienDepartment, TitlesLienDepartmentCombo.SelectedValue)
+        AppOptions.SetOption(CSA.Titles.Options.Keys.TitlePrintCopies, Val(TitleCopiesText.Text))
+        AppOptions.SetOption(CSA.Titles.Options.Keys.RecordedTitleDocType, TitleDocTypeCombo.SelectedValue)
+        AppOptions.SetOption(CSA.Titles.Options.Keys.RecordedLienDocType, TitleLienDocTypeCombo.SelectedValue)
+        AppOptions.SetOption(CSA.Titles.Options.Keys.TerminationDocType, TerminationDocTypeComboBox.SelectedValue)
+        AppOptions.SetOption(CSA.Titles.Options.Keys.CreateTerminationOnRelease, If(CreateTermOnReleaseCheckBox.Checked, "yes", "no"))
+        AppOptions.SetOption(CSA.Titles.Options.Keys.RecordedGrantorName, TitleGrantorName.Text)
+        AppOptions.SetOption(CSA.Titles.Options.Keys.RecordedCashDrawer, TitlesCashDrawerCombo.SelectedValue)
+        AppOptions.SetOption(CSA.Titles.Options.Keys.RecordedTitleDepartment, TitlesTitleDepartmentCombo.SelectedValue)
+        AppOptions.SetOption(CSA.Titles.Options.Keys.RecordedLienDepartment, TitlesLienDepartmentCombo.SelectedValue)
 
         'auditor tab
-        AppOptions.SetOption(Options.Keys.FTPServer, TitlesFTPServerText.Text)
-        AppOptions.SetOption(Options.Keys.FTPDirectory, TitlesFTPDirectoryText.Text)
-        AppOptions.SetOption(Options.Keys.FTPUsername, TitlesFTPUsernameText.Text)
-        AppOptions.SetOption(Options.Keys.FTPPassword, TitlesFTPPasswordText.Text)
+        AppOptions.SetOption(CSA.Titles.Options.Keys.FTPServer, TitlesFTPServerText.Text)
+        AppOptions.SetOption(CSA.Titles.Options.Keys.FTPDirectory, TitlesFTPDirectoryText.Text)
+        AppOptions.SetOption(CSA.Titles.Options.Keys.FTPUsername, TitlesFTPUsernameText.Text)
+        AppOptions.SetOption(CSA.Titles.Options.Keys.FTPPassword, TitlesFTPPasswordText.Text)
         ' Any state other than the FTP button being checked is stored as "file".
-        AppOptions.SetOption(Options.Keys.ExportDestination, If(TitlesExportFtpRadioButton.Checked, "ftp", "file"))
+        AppOptions.SetOption(CSA.Titles.Options.Keys.ExportDestination, If(TitlesExportFtpRadioButton.Checked, "ftp", "file"))
 
         'record on side
-        AppOptions.SetOption(Options.Keys.RecordSalesTaxAsFileNumber,
+        AppOptions.SetOption(CSA.Titles.Options.Keys.RecordSalesTaxAsFileNumber,
                              IIf(TitlesRecordSalesTaxCheckbox.Checked, "yes", "no"))
-        AppOptions.SetOption(Options.Keys.RecordSellerAsGrantor,
+        AppOptions.SetOption(CSA.Titles.Options.Keys.RecordSellerAsGrantor,
                              IIf(TitlesRecordSellerCheckbox.Checked, "yes", "no"))
         ' Val returns a Double, and assigning it to a String gives its text form. For example,
         ' "abc" and "" become "0", "3 pages" becomes "3", and "2.5" stays "2.5".
@@ -47,66 +47,66 @@ Partial Public Class TitlesOptionControl
         ' Zero, including any input Val cannot read as a number, is stored as an empty string
         ' rather than "0".
         If defaultPages = "0" Then defaultPages = String.Empty
-        AppOptions.SetOption(Options.Keys.DefaultPages, defaultPages)
+        AppOptions.SetOption(CSA.Titles.Options.Keys.DefaultPages, defaultPages)
 
         ' The displayed text is stored, not a SelectedValue, so a typed entry is saved even if it
         ' is not in the list.
-        AppOptions.SetOption(Options.Keys.UsedTitlePriorState, TitlesPriorStateComboBox.Text)
-        AppOptions.SetOption(Options.Keys.LienLine1Format, TitlesLienLine1FormatText.Text)
-        AppOptions.SetOption(Options.Keys.LienLine2Format, TitlesLienLine2FormatText.Text)
-        AppOptions.SetOption(Options.Keys.LienLine3Format, TitlesLienLine3FormatText.Text)
-        AppOptions.SetOption(Options.Keys.LienLine4Format, TitlesLienLine4FormatText.Text)
-        AppOptions.SetOption(Options.Keys.AutoReleaseLiens, If(TitlesAutoReleaseLiensCheckbox.Checked, "yes", "no"))
-        AppOptions.SetOption(Options.Keys.IndexPriorTitle, If(TitlesIndexPriorTitleCheckBox.Checked, "yes", "no"))
-        AppOptions.SetOption(Options.Keys.DefaultCheckSameAsOwner,
+        AppOptions.SetOption(CSA.Titles.Options.Keys.UsedTitlePriorState, TitlesPriorStateComboBox.Text)
+        AppOptions.SetOption(CSA.Titles.Options.Keys.LienLine1Format, TitlesLienLine1FormatText.Text)
+        AppOptions.SetOption(CSA.Titles.Options.Keys.LienLine2Format, TitlesLienLine2FormatText.Text)
+        AppOptions.SetOption(CSA.Titles.Options.Keys.LienLine3Format, TitlesLienLine3FormatText.Text)
+        AppOptions.SetOption(CSA.Titles.Options.Keys.LienLine4Format, TitlesLienLine4FormatText.Text)
+        AppOptions.SetOption(CSA.Titles.Options.Keys.AutoReleaseLiens, If(TitlesAutoReleaseLiensCheckbox.Checked, "yes", "no"))
+        AppOptions.SetOption(CSA.Titles.Options.Keys.IndexPriorTitle, If(TitlesIndexPriorTitleCheckBox.Checked, "yes", "no"))
+        AppOptions.SetOption(CSA.Titles.Options.Keys.DefaultCheckSameAsOwner,
                              If(TitlesSameAsOwnerCheckBox.Checked, "yes", "no"))
         ' This also stores the combo's text rather than a bound value.
-        AppOptions.SetOption(Options.Keys.CopyReturnFrom, TitlesReturnSameAsComboBox.Text)
+        AppOptions.SetOption(CSA.Titles.Options.Keys.CopyReturnFrom, TitlesReturnSameAsComboBox.Text)
 
-        AppOptions.SetOption(Options.Keys.TransferOwnerAsSeller, If(TitlesOwnerToSellerCheckBox.Checked, "yes", "no"))
-        AppOptions.SetOption(Options.Keys.CreateDocumentWhenDirectIndexing,
+        AppOptions.SetOption(CSA.Titles.Options.Keys.TransferOwnerAsSeller, If(TitlesOwnerToSellerCheckBox.Checked, "yes", "no"))
+        AppOptions.SetOption(CSA.Titles.Options.Keys.CreateDocumentWhenDirectIndexing,
                              If(TitlesCreateDocForDirectIndexCheckBox.Checked, "yes", "no"))
-        AppOptions.SetOption(Options.Keys.IndexLienDocument, If(TitlesIndexLienDocumentCheckBox.Checked, "yes", "no"))
+        AppOptions.SetOption(CSA.Titles.Options.Keys.IndexLienDocument, If(TitlesIndexLienDocumentCheckBox.Checked, "yes", "no"))
 
-        AppOptions.SetOption(Options.Keys.RecordLienHolderAsDebtor,
+        AppOptions.SetOption(CSA.Titles.Options.Keys.RecordLienHolderAsDebtor,
                              If(TitlesLienHolderAsDebtorCheckBox.Checked, "yes", "no"))
-        AppOptions.SetOption(Options.Keys.PrintLabelsForOldTitles,
+        AppOptions.SetOption(CSA.Titles.Options.Keys.PrintLabelsForOldTitles,
                              If(TitlesPrintLabelsForOldTitlesCheckBox.Checked, "yes", "no"))
 
-        AppOptions.SetOption(Options.Keys.DefaultPrintReceipt, If(TitlesPrintReceiptCheckBox.Checked, "yes", "no"))
-        AppOptions.SetOption(Options.Keys.AllowFutureDates, If(TitlesAllowFuturePurchaseCheckBox.Checked, "yes", "no"))
+        AppOptions.SetOption(CSA.Titles.Options.Keys.DefaultPrintReceipt, If(TitlesPrintReceiptCheckBox.Checked, "yes", "no"))
+        AppOptions.SetOption(CSA.Titles.Options.Keys.AllowFutureDates, If(TitlesAllowFuturePurchaseCheckBox.Checked, "yes", "no"))
 
-        AppOptions.SetOption(Options.Keys.RequireBody, If(TitlesRequireBodyTypeCheckBox.Checked, "yes", "no"))
-        AppOptions.SetOption(Options.Keys.RequireOdometerFlag,
+        AppOptions.SetOption(CSA.Titles.Options.Keys.RequireBody, If(TitlesRequireBodyTypeCheckBox.Checked, "yes", "no"))
+        AppOptions.SetOption(CSA.Titles.Options.Keys.RequireOdometerFlag,
                              If(TitlesRequireOdometerFlagCheckBox.Checked, "yes", "no"))
-        AppOptions.SetOption(Options.Keys.RequirePurchaseDateTimeFrame,
+        AppOptions.SetOption(CSA.Titles.Options.Keys.RequirePurchaseDateTimeFrame,
                              If(TitlesRequirePurchaseDateCheckBox.Checked, "yes", "no"))
-        AppOptions.SetOption(Options.Keys.RequireSeller, If(TitlesRequireSellerNameCheckBox.Checked, "yes", "no"))
-        AppOptions.SetOption(Options.Keys.RequireUsedPriorState,
+        AppOptions.SetOption(CSA.Titles.Options.Keys.RequireSeller, If(TitlesRequireSellerNameCheckBox.Checked, "yes", "no"))
+        AppOptions.SetOption(CSA.Titles.Options.Keys.RequireUsedPriorState,
                              If(TitlesRequireUsedPriorStateCheckBox.Checked, "yes", "no"))
 
-        AppOptions.SetOption(Options.Keys.RequireIssueDate, If(TitlesRequireIssueDateCheckBox.Checked, "yes", "no"))
-        AppOptions.SetOption(Options.Keys.RequireMake, If(TitlesRequireMakeCheckBox.Checked, "yes", "no"))
-        AppOptions.SetOption(Options.Keys.RequirePriorTitleNumber,
+        AppOptions.SetOption(CSA.Titles.Options.Keys.RequireIssueDate, If(TitlesRequireIssueDateCheckBox.Checked, "yes", "no"))
+        AppOptions.SetOption(CSA.Titles.Options.Keys.RequireMake, If(TitlesRequireMakeCheckBox.Checked, "yes", "no"))
+        AppOptions.SetOption(CSA.Titles.Options.Keys.RequirePriorTitleNumber,
                              If(TitlesRequirePriorTitleNumberCheckBox.Checked, "yes", "no"))
-        AppOptions.SetOption(Options.Keys.RequireVesselLength,
+        AppOptions.SetOption(CSA.Titles.Options.Keys.RequireVesselLength,
                              If(TitlesRequireVesselLengthCheckBox.Checked, "yes", "no"))
-        AppOptions.SetOption(Options.Keys.RequireVin, If(TitlesRequireVinCheckBox.Checked, "yes", "no"))
+        AppOptions.SetOption(CSA.Titles.Options.Keys.RequireVin, If(TitlesRequireVinCheckBox.Checked, "yes", "no"))
 
-        AppOptions.SetOption(Options.Keys.WarnPurchaseDateIsOld,
+        AppOptions.SetOption(CSA.Titles.Options.Keys.WarnPurchaseDateIsOld,
                              If(TitlesWarnOldPurchaseDateCheckBox.Checked, "yes", "no"))
         ' A blank or all-space entry falls back to "6" months. Other text is stored exactly as
         ' typed, without trimming.
-        AppOptions.SetOption(Options.Keys.WarnPurchaseDateMonths,
+        AppOptions.SetOption(CSA.Titles.Options.Keys.WarnPurchaseDateMonths,
                              If(TitlesWarnPurchaseDateMonthsTextBox.Text.Trim = "", "6", TitlesWarnPurchaseDateMonthsTextBox.Text))
-        AppOptions.SetOption(Options.Keys.RequireVehicleYear,
+        AppOptions.SetOption(CSA.Titles.Options.Keys.RequireVehicleYear,
                              If(TitlesRequireVehicleYearCheckBox.Checked, "yes", "no"))
-        AppOptions.SetOption(Options.Keys.RequireOdometerReading,
+        AppOptions.SetOption(CSA.Titles.Options.Keys.RequireOdometerReading,
                              If(TitlesRequireOdometerReadingCheckBox.Checked, "yes", "no"))
 
-        AppOptions.SetOption(Options.Keys.WarnHINLessThan12Characters,
+        AppOptions.SetOption(CSA.Titles.Options.Keys.WarnHINLessThan12Characters,
                              If(TitlesWarnHINUnder12CheckBox.Checked, "yes", "no"))
-        AppOptions.SetOption(Options.Keys.WarnOdometerLessOnTransfer,
+        AppOptions.SetOption(CSA.Titles.Options.Keys.WarnOdometerLessOnTransfer,
                              If(TitlesWarnTransferOdometerCheckBox.Checked, "yes", "no"))
 
         ' The seven options below go through the utilities service on the SQL connection, not

@@ -32,6 +32,66 @@ Namespace CSA.Titles
         End Function
     End Class
 
+    Namespace Options
+        ''' <summary>The titles options, each kept under "Titles" and its name (as BrateNo.Common.Keys.TitlesOptionKeys names them).</summary>
+        Public Module Keys
+            Public Const AllowFutureDates As String = "TitlesAllowFutureDates"
+            Public Const ApplicationPrinter As String = "TitlesApplicationPrinter"
+            Public Const AutoNumberFormat As String = "TitlesAutoNumberFormat"
+            Public Const AutoReleaseLiens As String = "TitlesAutoReleaseLiens"
+            Public Const CopyReturnFrom As String = "TitlesCopyReturnFrom"
+            Public Const CreateDocumentWhenDirectIndexing As String = "TitlesCreateDocumentWhenDirectIndexing"
+            Public Const CreateTerminationOnRelease As String = "TitlesCreateTerminationOnRelease"
+            Public Const DefaultCheckSameAsOwner As String = "TitlesDefaultCheckSameAsOwner"
+            Public Const DefaultPages As String = "TitlesDefaultPages"
+            Public Const DefaultPrintReceipt As String = "TitlesDefaultPrintReceipt"
+            Public Const ExportDestination As String = "TitlesExportDestination"
+            Public Const FTPDirectory As String = "TitlesFTPDirectory"
+            Public Const FTPPassword As String = "TitlesFTPPassword"
+            Public Const FTPServer As String = "TitlesFTPServer"
+            Public Const FTPUsername As String = "TitlesFTPUsername"
+            Public Const IndexLienDocument As String = "TitlesIndexLienDocument"
+            Public Const IndexPriorTitle As String = "TitlesIndexPriorTitle"
+            Public Const LienLine1Format As String = "TitlesLienLine1Format"
+            Public Const LienLine2Format As String = "TitlesLienLine2Format"
+            Public Const LienLine3Format As String = "TitlesLienLine3Format"
+            Public Const LienLine4Format As String = "TitlesLienLine4Format"
+            Public Const NextAutoNumber As String = "TitlesNextAutoNumber"
+            Public Const PrintLabelsForOldTitles As String = "TitlesPrintLabelsForOldTitles"
+            Public Const RecordLienHolderAsDebtor As String = "TitlesRecordLienHolderAsDebtor"
+            Public Const RecordSalesTaxAsFileNumber As String = "TitlesRecordSalesTaxAsFileNumber"
+            Public Const RecordSellerAsGrantor As String = "TitlesRecordSellerAsGrantor"
+            Public Const RecordedCashDrawer As String = "TitlesRecordedCashDrawer"
+            Public Const RecordedGrantorName As String = "TitlesRecordedGrantorName"
+            Public Const RecordedLienDepartment As String = "TitlesRecordedLienDepartment"
+            Public Const RecordedLienDocType As String = "TitlesRecordedLienDocType"
+            Public Const RecordedTitleDepartment As String = "TitlesRecordedTitleDepartment"
+            Public Const RecordedTitleDocType As String = "TitlesRecordedTitleDocType"
+            Public Const RequireBody As String = "TitlesRequireBody"
+            Public Const RequireIssueDate As String = "TitlesRequireIssueDate"
+            Public Const RequireMake As String = "TitlesRequireMake"
+            Public Const RequireOdometerFlag As String = "TitlesRequireOdometerFlag"
+            Public Const RequireOdometerReading As String = "TitlesRequireOdometerReading"
+            Public Const RequirePriorTitleNumber As String = "TitlesRequirePriorTitleNumber"
+            Public Const RequirePurchaseDateTimeFrame As String = "TitlesRequirePurchaseDateTimeFrame"
+            Public Const RequireSeller As String = "TitlesRequireSeller"
+            Public Const RequireUsedPriorState As String = "TitlesRequireUsedPriorState"
+            Public Const RequireVehicleYear As String = "TitlesRequireVehicleYear"
+            Public Const RequireVesselLength As String = "TitlesRequireVesselLength"
+            Public Const RequireVin As String = "TitlesRequireVin"
+            Public Const TerminationDocType As String = "TitlesTerminationDocType"
+            Public Const TitlePrintCopies As String = "TitlesTitlePrintCopies"
+            Public Const TitlePrinter As String = "TitlesTitlePrinter"
+            Public Const TransferOwnerAsSeller As String = "TitlesTransferOwnerAsSeller"
+            Public Const UsedTitlePriorState As String = "TitlesUsedTitlePriorState"
+            Public Const WarnHINLessThan12Characters As String = "TitlesWarnHINLessThan12Characters"
+            Public Const WarnOdometerLessOnTransfer As String = "TitlesWarnOdometerLessOnTransfer"
+            Public Const WarnPurchaseDateIsOld As String = "TitlesWarnPurchaseDateIsOld"
+            Public Const WarnPurchaseDateMonths As String = "TitlesWarnPurchaseDateMonths"
+            Public Const WatercraftAlpha As String = "TitlesWatercraftAlpha"
+        End Module
+    End Namespace
+
     Namespace Domain
 
         Public Enum LookupType
