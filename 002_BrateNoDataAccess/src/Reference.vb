@@ -45,7 +45,7 @@ Public Interface IClientInformationService
     ''' the value returned in the reply.
     ''' </summary>
     <System.ServiceModel.OperationContractAttribute(Action:="http://tempuri.org/IClientInformationService/SaveiDocExportNotification", ReplyAction:="http://tempuri.org/IClientInformationService/SaveiDocExportNotificationResponse")>  _
-    Function SaveiDocExportNotification(ByRef notification As IDocSyncNotificationEntity) As Integer
+    Function SaveiDocExportNotification(ByRef notification As PriteVik.IDocSyncNotificationEntity) As Integer
     
     ''' <summary>
     ''' The password is sent exactly as the caller supplies it, together with the customer key.
@@ -124,7 +124,7 @@ Public Class ClientInformationServiceClient
         Return MyBase.Channel.SaveDocumentAlertEmailHistory(historyItem)
     End Function
     
-    Public Function SaveiDocExportNotification(ByRef notification As IDocSyncNotificationEntity) As Integer Implements BrateNo.DataAccess.IClientInformationService.SaveiDocExportNotification
+    Public Function SaveiDocExportNotification(ByRef notification As PriteVik.IDocSyncNotificationEntity) As Integer Implements BrateNo.DataAccess.IClientInformationService.SaveiDocExportNotification
         Return MyBase.Channel.SaveiDocExportNotification(notification)
     End Function
     
