@@ -15,6 +15,8 @@ Namespace BrateNo
     Friend WithEvents FileMenu As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents StartPageMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ExitMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ReportsMenu As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents InstrumentListReportMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents WindowMenu As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents CascadeMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents TileMenuItem As System.Windows.Forms.ToolStripMenuItem
@@ -30,6 +32,8 @@ Namespace BrateNo
         Me.FileMenu = New System.Windows.Forms.ToolStripMenuItem()
         Me.StartPageMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.ExitMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.ReportsMenu = New System.Windows.Forms.ToolStripMenuItem()
+        Me.InstrumentListReportMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.WindowMenu = New System.Windows.Forms.ToolStripMenuItem()
         Me.CascadeMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.TileMenuItem = New System.Windows.Forms.ToolStripMenuItem()
@@ -44,7 +48,7 @@ Namespace BrateNo
         '
         'MainMenu
         '
-        Me.MainMenu.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.FileMenu, Me.WindowMenu, Me.HelpMenu})
+        Me.MainMenu.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.FileMenu, Me.ReportsMenu, Me.WindowMenu, Me.HelpMenu})
         Me.MainMenu.MdiWindowListItem = Me.WindowMenu
         Me.MainMenu.Name = "MainMenu"
         '
@@ -63,6 +67,18 @@ Namespace BrateNo
         '
         Me.ExitMenuItem.Name = "ExitMenuItem"
         Me.ExitMenuItem.Text = "E&xit"
+        '
+        'ReportsMenu
+        '
+        Me.ReportsMenu.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.InstrumentListReportMenuItem})
+        Me.ReportsMenu.Name = "ReportsMenu"
+        Me.ReportsMenu.Text = "&Reports"
+        '
+        'InstrumentListReportMenuItem
+        '
+        Me.InstrumentListReportMenuItem.Name = "InstrumentListReportMenuItem"
+        Me.InstrumentListReportMenuItem.Tag = Global.BrateNo.Common.Enums.MenuItems.InstrumentListReport
+        Me.InstrumentListReportMenuItem.Text = "Instrument List Report"
         '
         'WindowMenu
         '
