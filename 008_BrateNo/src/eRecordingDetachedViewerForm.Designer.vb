@@ -27,7 +27,7 @@ Partial Class eRecordingDetachedViewerForm
         Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(eRecordingDetachedViewerForm))
         Me.ImageViewerElementHost = New System.Windows.Forms.Integration.ElementHost()
         Me.ERecDetatchedImageShell1 = New BrateNo.eRecDetatchedImageShell()
-        Me.MyWindowSaver = New BrateNoControlLibrary.WindowSaver(Me.components)
+        Me.MyWindowSaver = New BrateNo.WindowSaver(Me.components)
         Me.SuspendLayout()
         '
         'ImageViewerElementHost
@@ -59,7 +59,7 @@ Partial Class eRecordingDetachedViewerForm
         Me.ResumeLayout(False)
 
     End Sub
-    Friend WithEvents MyWindowSaver As BrateNoControlLibrary.WindowSaver
+    Friend WithEvents MyWindowSaver As BrateNo.WindowSaver
     Friend WithEvents ImageViewerElementHost As System.Windows.Forms.Integration.ElementHost
     Friend ERecDetatchedImageShell1 As BrateNo.eRecDetatchedImageShell
 End Class

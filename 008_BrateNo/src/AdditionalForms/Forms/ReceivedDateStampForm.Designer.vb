@@ -39,7 +39,7 @@ Partial Class ReceivedDateStampForm
         Me.PrintStampButton = New System.Windows.Forms.Button
         Me.Label4 = New System.Windows.Forms.Label
         Me.CountNumericUpDown = New System.Windows.Forms.NumericUpDown
-        Me.MainWindowSaver = New BrateNo.Common.WindowSaver(Me.components)
+        Me.MainWindowSaver = New BrateNo.WindowSaver(Me.components)
         Me.CurrentTimeButton = New System.Windows.Forms.Button
         CType(Me.CustomTimeEdit.Properties, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.CustomEntryGroupBox.SuspendLayout()
@@ -261,7 +261,7 @@ Partial Class ReceivedDateStampForm
     Friend WithEvents PrintStampButton As System.Windows.Forms.Button
     Friend WithEvents Label4 As System.Windows.Forms.Label
     Friend WithEvents CountNumericUpDown As System.Windows.Forms.NumericUpDown
-    Friend WithEvents MainWindowSaver As BrateNo.Common.WindowSaver
+    Friend WithEvents MainWindowSaver As BrateNo.WindowSaver
     Friend WithEvents CurrentTimeButton As System.Windows.Forms.Button
 
 End Class

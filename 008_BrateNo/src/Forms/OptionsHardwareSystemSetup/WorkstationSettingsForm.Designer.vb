@@ -39,7 +39,7 @@ Partial Class WorkstationSettingsForm
         Me.Label1 = New System.Windows.Forms.Label()
         Me.PictureBox1 = New System.Windows.Forms.PictureBox()
         Me.GroupBox1 = New System.Windows.Forms.GroupBox()
-        Me.dpiRuler = New BrateNo.Forms.OptionsHardwareSystemSetup.ctlDPIRuler()
+        Me.dpiRuler = New BrateNo.ctlDPIRuler()
         Me.btnOK = New System.Windows.Forms.Button()
         Me.btnCancel = New System.Windows.Forms.Button()
         Me.cboPOAType = New System.Windows.Forms.ComboBox()
@@ -760,7 +760,7 @@ Partial Class WorkstationSettingsForm
     Friend WithEvents cboMonitorPresets As System.Windows.Forms.ComboBox
     Friend WithEvents lblScreenDPI As System.Windows.Forms.Label
     Friend WithEvents tbDPI As System.Windows.Forms.TrackBar
-    Friend WithEvents dpiRuler As BrateNo.Forms.OptionsHardwareSystemSetup.ctlDPIRuler
+    Friend WithEvents dpiRuler As BrateNo.ctlDPIRuler
     Friend WithEvents PictureBox1 As System.Windows.Forms.PictureBox
     Friend WithEvents GroupBox1 As System.Windows.Forms.GroupBox
     Friend WithEvents btnOK As System.Windows.Forms.Button
