@@ -395,6 +395,122 @@ Partial Public Class WorkflowDal
 
     End Function
 
+    ''' <summary>
+    ''' Logs the completed task for the document in ctx and queues a pending entry for the next
+    ''' task of its primary instrument's workflow schema. Returns the next task's key, or Nothing (no key)
+    ''' when the schema has no later task or the instrument has no schema.
+    ''' </summary>
+    Private Function _WorkflowTaskComplete(documentId As Integer, taskKey As Integer, fromReceipt As Boolean, details As String,
+                                           userId As Integer, machineName As String, ctx As BrateNoDataContext) As WorkflowTaskKeys
+        If documentId = 0 Then Return Nothing
+
+        ' A null schema on the instrument maps to 0, which means plain event logging. No primary
+        ' instrument at all gives Nothing, and the function returns Unknown.
+        Dim workflowSchemaId = (From di In ctx.DocumentInstrumentEntities
+                                Where di.DocumentId = documentId AndAlso di.IsPrimary
+                                Select CType(If(di.InstrumentEntity.WorkflowSchemaId, 0), Integer?)).FirstOrDefault()
+        If Not workflowSchemaId.HasValue Then Return Nothing
+        Dim documentEntity = ctx.DocumentEntities.FirstOrDefault(Function(d) d.DocumentId = documentId)
+        If documentEntity Is Nothing Then Return Nothing
+        Dim documentNumber = documentEntity.DocumentNumber
+        Dim eRecording = documentEntity.IsERecorded.GetValueOrDefault()
+        Dim currentTaskFound = False
+        Dim thisTaskName As String = String.Empty
+
+        If workflowSchemaId > 0 Then
+            ' The task with this key that has the lowest TaskOrder in the document's schema.
+            Dim wtq = (From wt In ctx.WorkflowTaskEntities
+                       Join wst In ctx.WorkflowSchemaTaskEntities On wt.TaskId Equals wst.TaskId
+                       Where wt.TaskKey = taskKey AndAlso wst.SchemaId = workflowSchemaId
+                       Order By wst.TaskOrder
+                       Select wt.TaskId, wst.TaskOrder, wt.TaskName).FirstOrDefault()
+            Dim thisWorkflowTaskId As Integer
+            Dim thisTaskOrder As Integer
+            If wtq Is Nothing Then
+                ' The task key stands for the task, its title is the key's name, and only schema
+                ' tasks ordered above 999 can follow.
+                thisWorkflowTaskId = taskKey
+                thisTaskName = CType(taskKey, WorkflowTaskKeys).ToString()
+                thisTaskOrder = 999
+            Else
+                thisWorkflowTaskId = wtq.TaskId
+                thisTaskName = wtq.TaskName
+                thisTaskOrder = wtq.TaskOrder.GetValueOrDefault()
+            End If
+
+            If taskKey = WorkflowTaskKeys.Created Then
+                ' Created always adds a completed entry rather than closing an open one.
+                Dim createdDetails = details
+                If createdDetails = "" Then
+                    createdDetails = "Document " & documentNumber & If(fromReceipt, " was created via Receipting.", " was created via Direct Indexing.")
+                End If
+                ctx.EventLogEntities.Add(New EventLogEntity With {.Title = "Created", .UserId = userId, .EventDateTime = Now,
+                                         .ItemType = CInt(EventItemTypes.Document), .ItemId = documentId, .Workstation = machineName,
+                                         .WorkflowTaskId = thisWorkflowTaskId, .EntryDateTime = Now, .Details = createdDetails})
+            Else
+                Dim openEntry = ctx.EventLogEntities.FirstOrDefault(Function(e) e.ItemType = CInt(EventItemTypes.Document) AndAlso e.ItemId = documentId AndAlso
+                                                                        e.WorkflowTaskId = thisWorkflowTaskId AndAlso Not e.EventDateTime.HasValue)
+                ' With no open entry for this task, a completed entry is added instead.
+                If openEntry Is Nothing Then
+                    openEntry = New EventLogEntity With {.ItemType = CInt(EventItemTypes.Document), .ItemId = documentId,
+                                                         .WorkflowTaskId = thisWorkflowTaskId, .EntryDateTime = Now}
+                    ctx.EventLogEntities.Add(openEntry)
+                End If
+                openEntry.UserId = userId
+                openEntry.EventDateTime = Now
+                openEntry.Workstation = machineName
+                If taskKey = WorkflowTaskKeys.EaIntegration Then
+                    openEntry.Title = If(details = "Document type does not require sending to assessor", "Submission Not Required", "Submission Success")
+                Else
+                    openEntry.Title = thisTaskName
+                End If
+                openEntry.Details = details
+            End If
+
+            'Get next task
+            Dim skippedKeys As New List(Of Integer?)
+            If eRecording Then skippedKeys.AddRange({WorkflowTaskKeys.Returned, WorkflowTaskKeys.Scanned})
+            Dim nextTask = (From st In ctx.WorkflowSchemaTaskEntities
+                            Join wt In ctx.WorkflowTaskEntities On st.TaskId Equals wt.TaskId
+                            Where st.SchemaId = workflowSchemaId AndAlso st.TaskOrder > thisTaskOrder AndAlso Not skippedKeys.Contains(wt.TaskKey)
+                            Order By st.TaskOrder
+                            Select wt).FirstOrDefault()
+            If nextTask IsNot Nothing Then
+                taskKey = nextTask.TaskKey.GetValueOrDefault()
+                Dim nextTaskId = nextTask.TaskId
+                ' Completing the same step again does not queue the next task twice.
+                If Not ctx.EventLogEntities.Any(Function(e) e.ItemId = documentId AndAlso e.WorkflowTaskId = nextTaskId AndAlso Not e.EventDateTime.HasValue) Then
+                    ctx.EventLogEntities.Add(New EventLogEntity With {.Title = nextTask.TaskName, .UserId = 0, .EventDateTime = Nothing, .Details = "",
+                                             .ItemType = CInt(EventItemTypes.Document), .ItemId = documentId, .Workstation = "",
+                                             .WorkflowTaskId = nextTaskId, .EntryDateTime = Now})
+                End If
+                currentTaskFound = True
+            End If
+            ctx.SaveChanges()
+        Else
+            Select Case taskKey
+                Case CInt(WorkflowTaskKeys.Created)
+                    If details = "" Then details = "Document " & documentNumber & If(fromReceipt, " was created via Receipting.", " was created via Direct Indexing.")
+                    _LogEvent(documentId, userId, "Created", details, machineName, EventItemTypes.Document, Now, dbContext:=ctx)
+                Case CInt(WorkflowTaskKeys.Scanned)
+                    If details = "" Then details = "Images processed through batch scanning."
+                    _LogEvent(documentId, userId, "Modified", details, machineName, EventItemTypes.Document, Now, dbContext:=ctx)
+                Case CInt(WorkflowTaskKeys.Validated)
+                    _LogEvent(documentId, userId, "Validated", details, machineName, EventItemTypes.Document, Now, dbContext:=ctx)
+                Case CInt(WorkflowTaskKeys.Returned)
+                    _LogEvent(documentId, userId, "Returned", details, machineName, EventItemTypes.Document, Now, dbContext:=ctx)
+                Case 99
+                    _LogEvent(documentId, userId, thisTaskName, details, machineName, EventItemTypes.Document, Now, dbContext:=ctx)
+            End Select
+        End If
+
+        If currentTaskFound Then
+            Return CType(taskKey, WorkflowTaskKeys)
+        Else
+            Return Nothing
+        End If
+    End Function
+
     Private Sub _LogEvent(itemId As Integer, userId As Integer, title As String, details As String,
                           workstationName As String, itemType As EventItemTypes, eventDateTime As Date?, Optional workflowTaskId As Integer? = Nothing, Optional dbContext As BrateNoDataContext = Nothing)
 
