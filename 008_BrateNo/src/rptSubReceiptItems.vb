@@ -1,3 +1,5 @@
+Imports BrateNo.Common.POCO
+
 Namespace BrateNo
 ''' <summary>
 ''' The items of a receipt in rptReceiptLetter: document, instrument, pages and fees, with the fee
