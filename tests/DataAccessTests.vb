@@ -161,6 +161,15 @@ Public Class DataAccessTests
     End Sub
 
     <Fact>
+    Public Sub FeeInputLengthsAreTheDeclaredLengthsOfTheColumnsTheyFill()
+        Dim lengths = New UtilitiesDal(TestDatabase.Create()).GetFeeInputLengths().ToDictionary(Function(c) c.StringValue, Function(c) c.IntegerValue)
+
+        ' Book is varchar(30): a byte a character; a party name is nvarchar(70): two bytes a character.
+        Assert.Equal(30, lengths("book"))
+        Assert.Equal(140, lengths("GrantorSigner"))
+    End Sub
+
+    <Fact>
     Public Sub DeletingADocumentWithItsChildrenLeavesNoPartiesOrLegals()
         Dim connectionString = TestDatabase.Create()
         Dim kept = AddDocument(connectionString, "2024-000001")

@@ -231,6 +231,8 @@ Public Module TSql
                         If RewriteTop(tokens, i) Then Continue While
                     ElseIf t.Kind = "w" AndAlso name = "CONVERT" AndAlso nextText = "(" Then
                         RewriteConvert(tokens, i, nextIndex)
+                    ElseIf t.Kind = "w" AndAlso name = "COL_LENGTH" AndAlso nextText = "(" Then
+                        RewriteColLength(tokens, i, nextIndex)
                     End If
                 Case "p"
                     ' + next to a string literal joins strings, as || does in SQLite.
@@ -334,6 +336,21 @@ Public Module TSql
         Else
             replacement = "CAST(" & value & " AS REAL)"
         End If
+        tokens.RemoveRange(i, closeIndex - i + 1)
+        tokens.Insert(i, New Token(replacement, "w"))
+    End Sub
+
+    ' COL_LENGTH('dbo.Table', 'Column'): the declared length in bytes, as SQL Server gives it (two
+    ' bytes a character for nvarchar/nchar), read from the column's declared type.
+    Private Sub RewriteColLength(tokens As List(Of Token), i As Integer, openIndex As Integer)
+        Dim closeIndex = ClosingParen(tokens, openIndex)
+        Dim args = tokens.GetRange(openIndex + 1, closeIndex - openIndex - 1).Where(Function(t) t.Kind = "s").ToList()
+        If args.Count <> 2 Then Return
+        Dim table = args(0).Text.Trim("'"c)
+        If table.StartsWith("dbo.", StringComparison.OrdinalIgnoreCase) Then table = table.Substring(4)
+        Dim replacement = "(SELECT CAST(substr(type, instr(type, '(') + 1, instr(type, ')') - instr(type, '(') - 1) AS INTEGER) * " &
+                          "(CASE WHEN lower(type) LIKE 'n%' THEN 2 ELSE 1 END) FROM pragma_table_info('" & table.Replace("'", "''") & "') " &
+                          "WHERE name = " & args(1).Text & " COLLATE NOCASE)"
         tokens.RemoveRange(i, closeIndex - i + 1)
         tokens.Insert(i, New Token(replacement, "w"))
     End Sub

@@ -52,12 +52,12 @@ CREATE TABLE [AssignToWorkflowBatchDocuments] (
 );
 CREATE TABLE [AssignToWorkflowBatches] (
     [BatchId] INTEGER PRIMARY KEY,
-    [UserName] nvarchar(20) COLLATE NOCASE,
+    [UserName] varchar(20) COLLATE NOCASE,
     [Timestamp] datetime DEFAULT CURRENT_TIMESTAMP,
-    [FromDocument] nvarchar(20) COLLATE NOCASE,
-    [ToDocument] nvarchar(20) COLLATE NOCASE,
+    [FromDocument] varchar(20) COLLATE NOCASE,
+    [ToDocument] varchar(20) COLLATE NOCASE,
     [Department] int,
-    [DepartmentName] nvarchar(18) COLLATE NOCASE,
+    [DepartmentName] varchar(18) COLLATE NOCASE,
     [WorkflowTaskAssignedTo] int DEFAULT 0
 );
 CREATE TABLE [AuditRecords] (
@@ -127,7 +127,7 @@ CREATE TABLE [BirthAndDeath] (
     [Informant] nvarchar(125) COLLATE NOCASE,
     [Suffix] nvarchar(25) COLLATE NOCASE,
     [MaritalStatusID] int DEFAULT 0,
-    [SurvivingSpouseName] nvarchar(100) COLLATE NOCASE
+    [SurvivingSpouseName] varchar(100) COLLATE NOCASE
 );
 CREATE TABLE [Books] (
     [BookID] INTEGER PRIMARY KEY,
@@ -326,7 +326,7 @@ CREATE TABLE [Dashboards] (
 );
 CREATE TABLE [DataTypes] (
     [DataTypeId] INTEGER PRIMARY KEY,
-    [DataTypeDescription] nvarchar(25) COLLATE NOCASE,
+    [DataTypeDescription] varchar(25) COLLATE NOCASE,
     [VitalsKey] text COLLATE NOCASE
 );
 CREATE TABLE [Departments] (
@@ -366,9 +366,9 @@ CREATE TABLE [DocInstruments] (
     [DocID] int DEFAULT 0,
     [InstrumentID] int DEFAULT 0,
     [IsPrimary] bit DEFAULT 0,
-    [Book] nvarchar(30) COLLATE NOCASE,
-    [VolCert] nvarchar(10) COLLATE NOCASE,
-    [Page] nvarchar(10) COLLATE NOCASE,
+    [Book] varchar(30) COLLATE NOCASE,
+    [VolCert] varchar(10) COLLATE NOCASE,
+    [Page] varchar(10) COLLATE NOCASE,
     PRIMARY KEY ([DocID], [InstrumentID])
 );
 CREATE TABLE [DocumentCheckout] (
@@ -382,7 +382,7 @@ CREATE TABLE [DocumentCheckout] (
 );
 CREATE TABLE [Documents] (
     [DocID] INTEGER PRIMARY KEY,
-    [DocNumber] nvarchar(20) COLLATE NOCASE,
+    [DocNumber] varchar(20) COLLATE NOCASE,
     [DepartmentID] int,
     [DocumentDate] datetime,
     [RecordDateTime] datetime,
@@ -395,7 +395,7 @@ CREATE TABLE [Documents] (
     [ReturnAdd1] text COLLATE NOCASE,
     [ReturnAdd2] text COLLATE NOCASE,
     [ReturnCity] text COLLATE NOCASE,
-    [ReturnState] nvarchar(2) COLLATE NOCASE,
+    [ReturnState] varchar(2) COLLATE NOCASE,
     [ReturnZip] text COLLATE NOCASE,
     [DateReturned] datetime,
     [Pages] int,
@@ -543,22 +543,22 @@ CREATE TABLE [eRequestDocuments] (
     [ERequestDocumentStatusId] int DEFAULT 0,
     [DocumentId] int,
     [DocumentSourceId] int DEFAULT 0,
-    [IdMeVerifiedName] nvarchar(250) COLLATE NOCASE,
-    [RequestedByName] nvarchar(100) COLLATE NOCASE,
-    [RequestedByStreetAddress1] nvarchar(250) COLLATE NOCASE,
-    [RequestedByStreetAddress2] nvarchar(250) COLLATE NOCASE,
-    [RequestedByCity] nvarchar(50) COLLATE NOCASE,
-    [RequestedByState] nvarchar(25) COLLATE NOCASE,
-    [RequestedByZip] nvarchar(15) COLLATE NOCASE,
+    [IdMeVerifiedName] varchar(250) COLLATE NOCASE,
+    [RequestedByName] varchar(100) COLLATE NOCASE,
+    [RequestedByStreetAddress1] varchar(250) COLLATE NOCASE,
+    [RequestedByStreetAddress2] varchar(250) COLLATE NOCASE,
+    [RequestedByCity] varchar(50) COLLATE NOCASE,
+    [RequestedByState] varchar(25) COLLATE NOCASE,
+    [RequestedByZip] varchar(15) COLLATE NOCASE,
     [RequestedByPhone] text COLLATE NOCASE,
     [RequestedByEmail] text COLLATE NOCASE,
     [NumberOfCopies] int DEFAULT 0,
     [Notes] text COLLATE NOCASE,
-    [ReturnTo] nvarchar(250) COLLATE NOCASE,
+    [ReturnTo] varchar(250) COLLATE NOCASE,
     [DateProcessed] datetime,
     [SourceId] int,
     [ReturnMethodId] int,
-    [VitalsOrderRequestId] nvarchar(25) COLLATE NOCASE,
+    [VitalsOrderRequestId] varchar(25) COLLATE NOCASE,
     [ECertify] bit DEFAULT 0,
     [ECertifyProcessed] bit DEFAULT 0,
     [PaperCertifiedCopy] bit DEFAULT 0,
@@ -566,12 +566,12 @@ CREATE TABLE [eRequestDocuments] (
 );
 CREATE TABLE [eRequestDocumentSources] (
     [ERequestDocumentSourceId] int DEFAULT 0,
-    [Description] nvarchar(25) COLLATE NOCASE,
+    [Description] varchar(25) COLLATE NOCASE,
     PRIMARY KEY ([ERequestDocumentSourceId])
 );
 CREATE TABLE [eRequestDocumentStatuses] (
     [eRequestDocumentStatusId] int DEFAULT 0,
-    [Name] nvarchar(25) COLLATE NOCASE,
+    [Name] varchar(25) COLLATE NOCASE,
     PRIMARY KEY ([eRequestDocumentStatusId])
 );
 CREATE TABLE [ERequestFieldValueOptionSets] (
@@ -583,29 +583,29 @@ CREATE TABLE [eRequestForms] (
     [ERequestFormId] INTEGER PRIMARY KEY,
     [ERequestTypeId] int DEFAULT 0,
     [ProductId] text COLLATE NOCASE,
-    [PDFPath] nvarchar(260) COLLATE NOCASE,
+    [PDFPath] varchar(260) COLLATE NOCASE,
     [ReceiptInstrumentId] int DEFAULT 0,
     [DefaultSourceId] int DEFAULT 0,
     [ReceiptDepartmentId] int DEFAULT 0,
-    [Name] nvarchar(250) COLLATE NOCASE
+    [Name] varchar(250) COLLATE NOCASE
 );
 CREATE TABLE [eRequestPDFFields] (
     [PDFFieldId] INTEGER PRIMARY KEY,
     [ERequestFormId] int DEFAULT 0,
-    [FieldName] nvarchar(100) COLLATE NOCASE,
-    [PDFFileDataType] nvarchar(25) COLLATE NOCASE,
+    [FieldName] varchar(100) COLLATE NOCASE,
+    [PDFFileDataType] varchar(25) COLLATE NOCASE,
     [MelriBexFieldId] int,
     [ERequestFieldValueOptionSetId] int,
     [DataTypeId] int DEFAULT 0,
     [AutoLookup] bit DEFAULT 0,
     [IsRequired] bit DEFAULT 0,
-    [DisplayText] nvarchar(100) COLLATE NOCASE
+    [DisplayText] varchar(100) COLLATE NOCASE
 );
 CREATE TABLE [ERequestPDFFieldValueOptions] (
     [ERequestFieldValueOptionId] INTEGER PRIMARY KEY,
     [ERequestFieldValueOptionSetId] int DEFAULT 0,
-    [Key] nvarchar(250) COLLATE NOCASE,
-    [Value] nvarchar(250) COLLATE NOCASE
+    [Key] varchar(250) COLLATE NOCASE,
+    [Value] varchar(250) COLLATE NOCASE
 );
 CREATE TABLE [ERequestRejectionReasons] (
     [ERequestRejectionReasonId] INTEGER PRIMARY KEY,
@@ -614,21 +614,21 @@ CREATE TABLE [ERequestRejectionReasons] (
 CREATE TABLE [eRequests] (
     [ERequestID] INTEGER PRIMARY KEY,
     [RequestNumber] int DEFAULT 0,
-    [Customer] nvarchar(50) COLLATE NOCASE,
+    [Customer] varchar(50) COLLATE NOCASE,
     [CustomerEmail] text COLLATE NOCASE,
     [SubmittedDate] datetime DEFAULT CURRENT_TIMESTAMP,
     [StatusId] int DEFAULT 0,
-    [ShippingDescription] nvarchar(250) COLLATE NOCASE,
+    [ShippingDescription] varchar(250) COLLATE NOCASE,
     [ShippingAmount] decimal DEFAULT 0,
     [OriginalXML] text COLLATE NOCASE,
-    [PaymentConfirmationNumber] nvarchar(100) COLLATE NOCASE,
+    [PaymentConfirmationNumber] varchar(100) COLLATE NOCASE,
     [ReceiptId] int,
     [DateProcessed] datetime,
     [PackageRejectionReason] text COLLATE NOCASE
 );
 CREATE TABLE [eRequestStatuses] (
     [ERequestStatusId] int DEFAULT 0,
-    [Name] nvarchar(50) COLLATE NOCASE,
+    [Name] varchar(50) COLLATE NOCASE,
     PRIMARY KEY ([ERequestStatusId])
 );
 CREATE TABLE [eRequestTypeMelriBexFields] (
@@ -638,7 +638,7 @@ CREATE TABLE [eRequestTypeMelriBexFields] (
 );
 CREATE TABLE [eRequestTypes] (
     [ERequestTypeId] int DEFAULT 0,
-    [Name] nvarchar(30) COLLATE NOCASE,
+    [Name] varchar(30) COLLATE NOCASE,
     PRIMARY KEY ([ERequestTypeId])
 );
 CREATE TABLE [ErrorLogs] (
@@ -723,10 +723,10 @@ CREATE TABLE [FeeItems] (
     [FeeItemID] INTEGER PRIMARY KEY,
     [FeeStructureID] int,
     [AccountID] int,
-    [Name] nvarchar(50) COLLATE NOCASE,
-    [Formula] nvarchar(200) COLLATE NOCASE,
+    [Name] varchar(50) COLLATE NOCASE,
+    [Formula] varchar(200) COLLATE NOCASE,
     [Active] bit DEFAULT 0,
-    [LabelCode] nvarchar(10) COLLATE NOCASE,
+    [LabelCode] varchar(10) COLLATE NOCASE,
     [SeparateLineItem] bit DEFAULT 0,
     [MortgageRegReport] bit DEFAULT 0
 );
@@ -933,7 +933,7 @@ CREATE TABLE [LicenseKeys] (
 );
 CREATE TABLE [MaritalStatus] (
     [MaritalStatusID] int DEFAULT 0,
-    [Status] nvarchar(20) COLLATE NOCASE,
+    [Status] varchar(20) COLLATE NOCASE,
     PRIMARY KEY ([MaritalStatusID])
 );
 CREATE TABLE [MarriageCeremonyType] (
@@ -1387,7 +1387,7 @@ CREATE TABLE [RecordSyncQueue] (
     [ProcessID] int DEFAULT 0,
     [DateTimeStamp] datetime DEFAULT CURRENT_TIMESTAMP,
     [DepartmentName] text COLLATE NOCASE,
-    [DocumentNumber] nvarchar(20) COLLATE NOCASE,
+    [DocumentNumber] varchar(20) COLLATE NOCASE,
     [LastCheckedDate] datetime,
     [ResponseMessage] text COLLATE NOCASE,
     [BatchId] int DEFAULT 0,
@@ -1406,7 +1406,7 @@ CREATE TABLE [RelatedDocs] (
     [Released] bit,
     [SortOrder] int,
     [RelatedVolCert] nvarchar(10) COLLATE NOCASE,
-    [Comments] nvarchar(100) COLLATE NOCASE
+    [Comments] varchar(100) COLLATE NOCASE
 );
 CREATE TABLE [ReportDefinitions] (
     [ReportDefinitionID] INTEGER PRIMARY KEY,
@@ -1560,8 +1560,8 @@ CREATE TABLE [StateDeedTypeAssociations] (
 CREATE TABLE [StateDeedTypes] (
     [StateDeedTypeId] INTEGER PRIMARY KEY,
     [FieldId] int DEFAULT 0,
-    [Abbreviation] nvarchar(2) COLLATE NOCASE,
-    [Description] nvarchar(40) COLLATE NOCASE
+    [Abbreviation] varchar(2) COLLATE NOCASE,
+    [Description] varchar(40) COLLATE NOCASE
 );
 CREATE TABLE [States] (
     [StateID] int DEFAULT 0,
@@ -1723,7 +1723,7 @@ CREATE TABLE [Titles] (
     [Branded] nvarchar(30) COLLATE NOCASE,
     [VinInspect] bit,
     [JTWROS] bit,
-    [JTWROSConjunction] nvarchar(7) COLLATE NOCASE,
+    [JTWROSConjunction] varchar(7) COLLATE NOCASE,
     [Notes1] nvarchar(35) COLLATE NOCASE,
     [Notes2] nvarchar(35) COLLATE NOCASE,
     [Notes3] nvarchar(35) COLLATE NOCASE,
@@ -1780,7 +1780,7 @@ CREATE TABLE [Titles] (
     [LastModDateTime] datetime,
     [VINValidationResponse] int DEFAULT 0,
     [BrandCodeId] int,
-    [UserDefinedModelName] nvarchar(40) COLLATE NOCASE
+    [UserDefinedModelName] varchar(40) COLLATE NOCASE
 );
 CREATE TABLE [TitlesEventLog] (
     [EntryID] INTEGER PRIMARY KEY,
@@ -1872,10 +1872,10 @@ CREATE TABLE [Transactions] (
     [RefTransID] int,
     [POAReceiptID] int,
     [Amount] money,
-    [PaymentReference] nvarchar(20) COLLATE NOCASE,
-    [PaymentType] nvarchar(20) COLLATE NOCASE,
+    [PaymentReference] varchar(20) COLLATE NOCASE,
+    [PaymentType] varchar(20) COLLATE NOCASE,
     [Private] bit DEFAULT 0,
-    [TransactionType] nvarchar(50) COLLATE NOCASE,
+    [TransactionType] varchar(50) COLLATE NOCASE,
     [Void] bit,
     [ReceiptVoid] bit,
     [CreatedDateStamp] datetime
@@ -1927,9 +1927,9 @@ CREATE TABLE [UserRoles] (
 );
 CREATE TABLE [Users] (
     [UserID] INTEGER PRIMARY KEY,
-    [UserName] nvarchar(20) COLLATE NOCASE,
-    [FullName] nvarchar(50) COLLATE NOCASE,
-    [Password] nvarchar(50) COLLATE NOCASE,
+    [UserName] varchar(20) COLLATE NOCASE,
+    [FullName] varchar(50) COLLATE NOCASE,
+    [Password] varchar(50) COLLATE NOCASE,
     [CashDrawerID] int,
     [Active] bit,
     [Internal] bit,
@@ -2021,13 +2021,13 @@ CREATE TABLE [WorkflowTaskActionItems] (
 );
 CREATE TABLE [WorkflowTaskOptions] (
     [OptionId] INTEGER PRIMARY KEY,
-    [OptionName] nvarchar(50) COLLATE NOCASE
+    [OptionName] varchar(50) COLLATE NOCASE
 );
 CREATE TABLE [WorkflowTaskOptionValues] (
     [ID] INTEGER PRIMARY KEY,
     [WorkflowTaskID] int DEFAULT 0,
     [WorkflowTaskOptionId] int DEFAULT 0,
-    [OptionValue] nvarchar(50) COLLATE NOCASE
+    [OptionValue] varchar(50) COLLATE NOCASE
 );
 CREATE TABLE [WorkflowTasks] (
     [TaskID] INTEGER PRIMARY KEY,
@@ -2058,8 +2058,8 @@ CREATE TABLE [WorkstationDetails] (
     [CPUArchitechture] nvarchar(3) COLLATE NOCASE,
     [ComputerDescription] nvarchar(150) COLLATE NOCASE,
     [Domain] nvarchar(50) COLLATE NOCASE,
-    [MaxDotNet] nvarchar(15) COLLATE NOCASE,
-    [ShellVersion] nvarchar(15) COLLATE NOCASE
+    [MaxDotNet] varchar(15) COLLATE NOCASE,
+    [ShellVersion] varchar(15) COLLATE NOCASE
 );
 CREATE TABLE [ZipCodes] (
     [ZipCodeID] INTEGER PRIMARY KEY,
