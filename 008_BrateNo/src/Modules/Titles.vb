@@ -94,6 +94,13 @@ Namespace CSA.Titles
 
     Namespace Domain
 
+        ''' <summary>The kind of title: a regular (automobile) title or a watercraft title.</summary>
+        Public Enum TitleTypes
+            Regular
+            Automobile = Regular
+            Watercraft
+        End Enum
+
         Public Enum LookupType
             TitleBodies
             TitleBrands

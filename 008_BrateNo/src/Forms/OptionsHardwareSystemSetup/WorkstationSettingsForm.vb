@@ -2,7 +2,7 @@ Option Strict On
 Option Explicit On
 
 Imports System.Windows.Forms
-Imports ZENRATOR.Titles
+Imports CSA.Titles
 
 Namespace BrateNo.Forms.OptionsHardwareSystemSetup
 ''' <summary>
@@ -347,13 +347,13 @@ Friend Class WorkstationSettingsForm
         End If
 
         ' Titles
-        sVal = AppOptions.GetOptionByWorkstation(ZENRATOR.Titles.Options.Keys.TitlePrinter)
+        sVal = AppOptions.GetOptionByWorkstation(CSA.Titles.Options.Keys.TitlePrinter)
         If Not sVal = "" Then
             _titlePrinter.SetValue(sVal)
             txtTitlePrinter.Text = _titlePrinter.GetDisplayText
         End If
 
-        sVal = AppOptions.GetOptionByWorkstation(ZENRATOR.Titles.Options.Keys.ApplicationPrinter)
+        sVal = AppOptions.GetOptionByWorkstation(CSA.Titles.Options.Keys.ApplicationPrinter)
         If Not sVal = "" Then
             _applicationPrinter.SetValue(sVal)
             ApplicationPrinterEdit.Text = _applicationPrinter.GetDisplayText
@@ -458,8 +458,8 @@ Friend Class WorkstationSettingsForm
             t = txtBlankPageThreshold.Text
             AppOptions.SetOptionByWorkstation("blank_page_threshold", t)
 
-            AppOptions.SetOptionByWorkstation(ZENRATOR.Titles.Options.Keys.TitlePrinter, _titlePrinter.GetValue)
-            AppOptions.SetOptionByWorkstation(ZENRATOR.Titles.Options.Keys.ApplicationPrinter, _applicationPrinter.GetValue)
+            AppOptions.SetOptionByWorkstation(CSA.Titles.Options.Keys.TitlePrinter, _titlePrinter.GetValue)
+            AppOptions.SetOptionByWorkstation(CSA.Titles.Options.Keys.ApplicationPrinter, _applicationPrinter.GetValue)
         End If
         Return bValid
     End Function
