@@ -227,6 +227,8 @@ Public Module TSql
                         t.Text = "last_insert_rowid"
                     ElseIf t.Kind = "w" AndAlso name = "@@IDENTITY" Then
                         t.Text = "last_insert_rowid()"
+                    ElseIf t.Kind = "w" AndAlso name = "@@VERSION" Then
+                        t.Text = "('SQLite ' || sqlite_version())"
                     ElseIf t.Kind = "w" AndAlso name = "TOP" Then
                         If RewriteTop(tokens, i) Then Continue While
                     ElseIf t.Kind = "w" AndAlso name = "CONVERT" AndAlso nextText = "(" Then
