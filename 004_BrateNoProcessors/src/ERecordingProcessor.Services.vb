@@ -1,3 +1,4 @@
+Imports BrateNo.Common
 Imports BrateNo.Common.Entities
 Imports BrateNo.DataAccess.Data
 
@@ -54,6 +55,65 @@ Partial Public Class ERecordingProcessor
             Return context.EPackageDocumentEntities.Where(Function(d) d.EPackageID = packageId AndAlso d.DocumentSequence = sequence AndAlso d.WasCreatedFromHelperImage = wasCreatedFromHelperImages) _
                 .Select(Function(d) d.DocumentID).ToList.FirstOrDefault
         End Using
+    End Function
+
+    Public Function GetDocumentItemsForPackage(ePackageId As Integer) As List(Of POCO.EPackageDocumentItem)
+        Using context = _NewDataContext()
+            Return (From pd In context.EPackageDocumentEntities
+                    Join d In context.DocumentEntities On pd.DocumentID Equals d.DocumentId
+                    Where pd.EPackageID = ePackageId
+                    Order By pd.WasCreatedFromHelperImage, pd.DocumentSequence
+                    Select New POCO.EPackageDocumentItem With {.EPackageDocumentId = pd.EPackageDocumentID, .EPackageId = pd.EPackageID,
+                                                               .DocumentId = pd.DocumentID, .DocumentNumber = d.DocumentNumber,
+                                                               .DocumentSequence = pd.DocumentSequence,
+                                                               .WasCreatedFromHelperImage = pd.WasCreatedFromHelperImage}).ToList
+        End Using
+    End Function
+
+    ''' <summary>
+    ''' The grid rows of the given documents: number, primary instrument, record date and pages.
+    ''' </summary>
+    Public Function GetGridDocumentsForPackageDocuments(docIds As List(Of Integer)) As List(Of POCO.EPackageGridDocument)
+        Using context = _NewDataContext()
+            Return (From d In context.DocumentEntities
+                    Join di In context.DocumentInstrumentEntities On d.DocumentId Equals di.DocumentId
+                    Join i In context.InstrumentEntities On di.InstrumentId Equals i.InstrumentId
+                    Where docIds.Contains(d.DocumentId) AndAlso di.IsPrimary
+                    Order By d.DocumentNumber
+                    Select New POCO.EPackageGridDocument With {.DocumentId = d.DocumentId, .DocumentNumber = d.DocumentNumber, .InstrumentName = i.Name,
+                                                               .RecordDateTime = d.DateRecorded, .Pages = d.Pages}).ToList
+        End Using
+    End Function
+
+    ''' <summary>
+    ''' The receipts written for the package, with the sum of their items' charges.
+    ''' </summary>
+    Public Function GetReceiptsForPackage(ePackageId As Integer) As List(Of POCO.EPackageGridReceipt)
+        Using context = _NewDataContext()
+            Dim receipts = context.ReceiptEntities.Where(Function(r) r.EPackageId = ePackageId).OrderBy(Function(r) r.ReceiptDateTime).ToList
+            Dim receiptIds = receipts.Select(Function(r) r.ReceiptId).ToList
+            Dim charges = context.ReceiptItemEntities.Where(Function(ri) receiptIds.Contains(ri.ReceiptId)).Select(Function(ri) New With {ri.ReceiptId, ri.ChargeTotal}).ToList
+            Return receipts.Select(Function(r) New POCO.EPackageGridReceipt With {
+                                       .ReceiptId = r.ReceiptId, .ReceiptNumber = r.ReceiptNumber, .ReceiptDateTime = r.ReceiptDateTime, .CustomerName = r.CustomerName,
+                                       .ChargeTotal = charges.Where(Function(c) c.ReceiptId = r.ReceiptId).Sum(Function(c) CDec(If(c.ChargeTotal, 0D)))}).ToList
+        End Using
+    End Function
+
+    ''' <summary>
+    ''' Saves the customer, then the vendor with that customer, as SaveCustomer and SaveEVendor do;
+    ''' the vendor waits while the customer has validation items.
+    ''' </summary>
+    Public Function SaveEVendorWithCustomer(updatedVendor As POCO.EVendor, customer As POCO.Customer, doValidation As Boolean) As POCO.Results.UpdateEVendorAndCustomerResult
+        Dim result As New POCO.Results.UpdateEVendorAndCustomerResult
+        Dim customerProcessor As CustomerProcessor = If(String.IsNullOrWhiteSpace(_connectionString), New CustomerProcessor(), New CustomerProcessor(_connectionString))
+        result.ValidationItems.AddRange(customerProcessor.SaveCustomer(customer, doValidation))
+        If Not result.ValidationItems.Any Then
+            updatedVendor.CustomerID = customer.CustomerId
+            result.ValidationItems.AddRange(SaveEVendor(updatedVendor, doValidation))
+        End If
+        result.CustomerId = customer.CustomerId
+        result.EVendorId = updatedVendor.EVendorID
+        Return result
     End Function
 
     ''' <summary>
