@@ -154,4 +154,27 @@ Public Class StartTests
         Assert.False(modMain.IsLicensedFor("XX"))
     End Sub
 
+    <Fact>
+    Public Sub OnlyWarningsWithoutAnErrorLetTheUserGoOn()
+        Using warnings As New BrateNo.frmWarnList, errors As New BrateNo.frmWarnList
+            warnings.AddWarning("Email address is invalid.", False, -1)
+            errors.AddWarning("Email address is invalid.", False, -1)
+            errors.AddWarning("Please enter a VIN.", True, -1)
+            warnings.Show()
+            errors.Show()
+            Assert.True(CType(warnings.Controls.Find("btnContinue", True).Single(), Button).Enabled)
+            Assert.False(CType(errors.Controls.Find("btnContinue", True).Single(), Button).Enabled)
+        End Using
+
+        Dim warning As New BrateNo.Common.Core.ValidationItem("Changes to this city name will be reflected on all documents.", BrateNo.Common.Enums.ErrorSeverity.Warning)
+        Dim failure As New BrateNo.Common.Core.ValidationItem("City name is required.", BrateNo.Common.Enums.ErrorSeverity.Error)
+        Using passable As New BrateNo.Forms.MiscellaneousDialogs.DisplayValidationResultsForm({warning}),
+              blocking As New BrateNo.Forms.MiscellaneousDialogs.DisplayValidationResultsForm({warning, failure})
+            passable.Show()
+            blocking.Show()
+            Assert.True(CType(passable.Controls.Find("btnContinue", True).Single(), Button).Visible)
+            Assert.False(CType(blocking.Controls.Find("btnContinue", True).Single(), Button).Visible)
+        End Using
+    End Sub
+
 End Class
