@@ -22,6 +22,21 @@ Public Class GovernmentLot
     Public Property Lot As String
     <XmlAttribute("legalcompare")>
     Public Property LegalCompare As String
+
+    Public Sub New()
+    End Sub
+
+    ''' <summary>
+    ''' A lot of a township, range and section; the township and range carry their directions.
+    ''' </summary>
+    Public Sub New(township As String, townshipDirection As String, range As String, rangeDirection As String,
+                   section As String, lot As String, legalCompare As String)
+        Me.Township = township & townshipDirection
+        Me.Range = range & rangeDirection
+        Me.Section = section
+        Me.Lot = lot
+        Me.LegalCompare = legalCompare
+    End Sub
 End Class
 ''' <summary>
 ''' XmlElement on the list drops the wrapper, so each lot is a governmentlot element directly under
