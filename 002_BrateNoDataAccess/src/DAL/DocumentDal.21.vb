@@ -71,7 +71,7 @@ Partial Public Class DocumentDal
 
             ' CountOnly still returns the matched entities but saves nothing.
             If Not criteria.CountOnly Then
-                docs.ForEach(Sub(item) item.ModifiedOn = modiDateTime)
+                docs.ForEach(Sub(item) item.LastModifiedDateTime = modiDateTime)
                 context.SaveChanges()
             End If
             retVal.Documents.AddRange(docs)
@@ -96,7 +96,7 @@ Partial Public Class DocumentDal
                 Using context = New BrateNoDataContext(_connectionString)
                     Dim tmpImages = context.ImageEntities.Where(Function(ie) docsToProcess.Contains(ie.DocumentId.Value)).Select(Function(ie) ie).ToList()
                     If Not criteria.CountOnly Then
-                        tmpImages.ForEach(Sub(i) i.ModifiedOn = modiDateTime)
+                        tmpImages.ForEach(Sub(i) i.LastModified = modiDateTime)
                         context.SaveChanges()
                     End If
                     retVal.Images.AddRange(tmpImages)

@@ -363,13 +363,13 @@ CREATE TABLE [DocClasses] (
     [DocID] int
 );
 CREATE TABLE [DocInstruments] (
+    [DocInstrumentID] INTEGER PRIMARY KEY,
     [DocID] int DEFAULT 0,
     [InstrumentID] int DEFAULT 0,
     [IsPrimary] bit DEFAULT 0,
     [Book] varchar(30) COLLATE NOCASE,
     [VolCert] varchar(10) COLLATE NOCASE,
-    [Page] varchar(10) COLLATE NOCASE,
-    PRIMARY KEY ([DocID], [InstrumentID])
+    [Page] varchar(10) COLLATE NOCASE
 );
 CREATE TABLE [DocumentCheckout] (
     [CheckoutID] INTEGER PRIMARY KEY,

@@ -4,6 +4,7 @@ Namespace BrateNo.Common.Entities
     ''' filed under. One of a document's instruments is its primary one.
     ''' </summary>
     Public Class DocumentInstrumentEntity
+        Public Property DocumentInstrumentId As Integer
         Public Property DocumentId As Integer
         Public Property InstrumentId As Integer
         Public Property IsPrimary As Boolean
