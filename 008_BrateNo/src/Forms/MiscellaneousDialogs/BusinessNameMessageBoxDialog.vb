@@ -1,7 +1,7 @@
 Imports BrateNo.Classes
 Imports BrateNo.Classes.DTO
 Imports BrateNo.Forms
-Imports BrateNo.Utilities.OptionKeys
+Imports Utilities.OptionKeys
 
 Namespace BrateNo.Forms.MiscellaneousDialogs
 
