@@ -177,4 +177,31 @@ Public Class StartTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub WorkflowGridListsTheDocumentsWhoseLatestStepIsTheTask()
+        SelectFreshDatabase()
+        modMain.CurrentUser = BrateNo.CurrentUserInfo.Login("admin", "admin")
+        For Each statement In {"INSERT INTO WorkflowTasks (TaskID, TaskName, ReportSort, TaskKey) VALUES (3, 'Need to be Indexed', 1, 3), (4, 'Need to be Validated', 2, 4)",
+                               "INSERT INTO UserWorkflowTasks (UserID, TaskID) VALUES (1, 3), (1, 4)",
+                               "INSERT INTO Documents (DocID, DocNumber) VALUES (10, 'D10'), (11, 'D11')",
+                               "INSERT INTO EventLog (EntryID, ItemType, ItemID, WorkflowTaskID) VALUES (1, 2, 10, 3), (2, 2, 11, 3), (3, 2, 11, 4)"}
+            Using command = modMain.SharedConnection.CreateCommand()
+                command.CommandText = statement
+                command.ExecuteNonQuery()
+            End Using
+        Next
+
+        Using start As New BrateNo.frmStartPage
+            start.Show()
+            start.LoadWorkflow(3)
+            Dim grid = CType(CType(start.Controls.Find("WorkflowGrid", True).Single(), DevExpress.XtraGrid.GridControl).MainView, DevExpress.XtraGrid.Views.Grid.GridView)
+            Assert.Equal(1, grid.RowCount)
+            Assert.Equal("D10", grid.GetDataRow(0)("DocNumber").ToString())
+
+            Assert.False(start.RemoveWorkflowTask(11))
+            Assert.True(start.RemoveWorkflowTask(10))
+            Assert.Equal(0, grid.RowCount)
+        End Using
+    End Sub
+
 End Class

@@ -18,6 +18,9 @@ Namespace BrateNo
     Friend WithEvents ReceiptsGridSelectorTreeView As System.Windows.Forms.TreeView
     Friend WithEvents ReceiptsGrid As System.Windows.Forms.DataGridView
     Friend WithEvents ReceiptsSplit As System.Windows.Forms.SplitContainer
+    Friend WithEvents WorkflowSplit As System.Windows.Forms.SplitContainer
+    Friend WithEvents WorkflowGrid As DevExpress.XtraGrid.GridControl
+    Friend WithEvents gvWorkflow As DevExpress.XtraGrid.Views.Grid.GridView
 
     <System.Diagnostics.DebuggerStepThrough()>
     Private Sub InitializeComponent()
@@ -25,6 +28,9 @@ Namespace BrateNo
         Me.WorkflowPage = New System.Windows.Forms.TabPage()
         Me.ReceiptsPage = New System.Windows.Forms.TabPage()
         Me.tvwWorkflowTasks = New System.Windows.Forms.TreeView()
+        Me.WorkflowSplit = New System.Windows.Forms.SplitContainer()
+        Me.WorkflowGrid = New DevExpress.XtraGrid.GridControl()
+        Me.gvWorkflow = New DevExpress.XtraGrid.Views.Grid.GridView()
         Me.ReceiptsSplit = New System.Windows.Forms.SplitContainer()
         Me.ReceiptsGridSelectorTreeView = New System.Windows.Forms.TreeView()
         Me.ReceiptsGrid = New System.Windows.Forms.DataGridView()
@@ -40,10 +46,33 @@ Namespace BrateNo
         '
         'WorkflowPage
         '
-        Me.WorkflowPage.Controls.Add(Me.tvwWorkflowTasks)
+        Me.WorkflowPage.Controls.Add(Me.WorkflowSplit)
         Me.WorkflowPage.Name = "WorkflowPage"
         Me.WorkflowPage.Tag = "workflow"
         Me.WorkflowPage.Text = "Workflow"
+        '
+        'WorkflowSplit
+        '
+        Me.WorkflowSplit.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.WorkflowSplit.FixedPanel = System.Windows.Forms.FixedPanel.Panel1
+        Me.WorkflowSplit.Name = "WorkflowSplit"
+        Me.WorkflowSplit.Panel1.Controls.Add(Me.tvwWorkflowTasks)
+        Me.WorkflowSplit.Panel2.Controls.Add(Me.WorkflowGrid)
+        Me.WorkflowSplit.Size = New System.Drawing.Size(792, 474)
+        Me.WorkflowSplit.SplitterDistance = 180
+        '
+        'WorkflowGrid
+        '
+        Me.WorkflowGrid.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.WorkflowGrid.MainView = Me.gvWorkflow
+        Me.WorkflowGrid.Name = "WorkflowGrid"
+        Me.WorkflowGrid.ViewCollection.AddRange(New DevExpress.XtraGrid.Views.Base.BaseView() {Me.gvWorkflow})
+        '
+        'gvWorkflow
+        '
+        Me.gvWorkflow.GridControl = Me.WorkflowGrid
+        Me.gvWorkflow.Name = "gvWorkflow"
+        Me.gvWorkflow.OptionsBehavior.Editable = False
         '
         'tvwWorkflowTasks
         '

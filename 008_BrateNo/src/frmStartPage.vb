@@ -34,13 +34,43 @@ Namespace BrateNo
             End Using
         End Sub
 
-        ''' <summary>Selects the task in the tree (and so shows its documents).</summary>
+        ''' <summary>
+        ''' Shows the documents that wait in the task: those whose latest workflow event names it, the
+        ''' soonest due first.
+        ''' </summary>
         Public Sub LoadWorkflow(ByVal taskId As Integer)
-            For Each node As TreeNode In tvwWorkflowTasks.Nodes
-                Dim state = TryCast(node.Tag, DocumentWorkflowState)
-                If state IsNot Nothing AndAlso state.TaskId = taskId Then tvwWorkflowTasks.SelectedNode = node
-            Next
+            Dim sql As String = "SELECT Documents.DocID, Documents.DocNumber, EventLog.DueDateTime AS Due, Documents.RecordDateTime AS Recorded, Documents.Pages " &
+                                "FROM EventLog INNER JOIN Documents ON EventLog.ItemID = Documents.DocID " &
+                                "WHERE EventLog.ItemType = ? AND EventLog.WorkflowTaskID = ? AND EventLog.EntryID = " &
+                                "(SELECT MAX(Latest.EntryID) FROM EventLog AS Latest WHERE Latest.ItemType = EventLog.ItemType AND Latest.ItemID = EventLog.ItemID AND Latest.WorkflowTaskID IS NOT NULL) " &
+                                "ORDER BY EventLog.DueDateTime"
+            Dim documents As New DataTable
+            Using cmd As New OleDbCommand(sql, SharedConnection)
+                cmd.Parameters.AddWithValue("@ItemType", CInt(EventItemTypes.Document))
+                cmd.Parameters.AddWithValue("@TaskID", taskId)
+                Using da As New OleDbDataAdapter(cmd)
+                    da.Fill(documents)
+                End Using
+            End Using
+            WorkflowGrid.DataSource = documents
         End Sub
+
+        Private Sub tvwWorkflowTasks_AfterSelect(sender As Object, e As TreeViewEventArgs) Handles tvwWorkflowTasks.AfterSelect
+            Dim state = TryCast(e.Node.Tag, DocumentWorkflowState)
+            If state IsNot Nothing Then LoadWorkflow(state.TaskId.Value)
+        End Sub
+
+        ''' <summary>Takes the document's row off the workflow grid; True when it had one.</summary>
+        Public Function RemoveWorkflowTask(ByVal docId As Integer) As Boolean
+            For rowHandle = gvWorkflow.RowCount - 1 To 0 Step -1
+                Dim row As DataRow = gvWorkflow.GetDataRow(rowHandle)
+                If row IsNot Nothing AndAlso CInt(row("DocID")) = docId Then
+                    gvWorkflow.DeleteRow(rowHandle)
+                    Return True
+                End If
+            Next
+            Return False
+        End Function
 
         ''' <summary>Marks the receipts as changed; they reload when the start page shows next.</summary>
         Public Sub InvalidateReceipts()
