@@ -101,6 +101,19 @@ Namespace CSA.Titles
             Watercraft
         End Enum
 
+        ''' <summary>Where a title or lien stands against what is stored.</summary>
+        Public Enum DomainObjectStates
+            [New]
+            NewReadOnly
+            Added
+            Clean
+            Unchanged
+            Dirty
+            [ReadOnly]
+            Detached
+            Terminated
+        End Enum
+
         Public Enum LookupType
             TitleBodies
             TitleBrands

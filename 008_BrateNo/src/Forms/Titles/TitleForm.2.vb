@@ -200,7 +200,7 @@ Partial Public Class TitleForm
         ElseIf _title.Surrendered = True Then
             MessageBox.Show("Surrendered titles cannot be printed.", "Print Title", MessageBoxButtons.OK, MessageBoxIcon.Warning)
         Else
-            _PrintTitle(_GetPrinterName(Options.Keys.TitlePrinter), _GetTitlePrintCopies())
+            _PrintTitle(_GetPrinterName(CSA.Titles.Options.Keys.TitlePrinter), _GetTitlePrintCopies())
         End If
     End Sub
 
@@ -411,7 +411,7 @@ Partial Public Class TitleForm
         ElseIf _title.Surrendered = True Then
             MessageBox.Show("Surrendered titles cannot be printed.", "Preview Title", MessageBoxButtons.OK, MessageBoxIcon.Warning)
         Else
-            Dim printerName As String = _GetPrinterName(Options.Keys.ApplicationPrinter)
+            Dim printerName As String = _GetPrinterName(CSA.Titles.Options.Keys.ApplicationPrinter)
             _PrintApplication(False, printerName)
         End If
     End Sub
@@ -422,7 +422,7 @@ Partial Public Class TitleForm
         ElseIf _title.Surrendered = True Then
             MessageBox.Show("Surrendered titles cannot be printed.", "Preview Title", MessageBoxButtons.OK, MessageBoxIcon.Warning)
         Else
-            Dim printerName As String = _GetPrinterName(Options.Keys.ApplicationPrinter)
+            Dim printerName As String = _GetPrinterName(CSA.Titles.Options.Keys.ApplicationPrinter)
             _PrintApplication(True, printerName)
         End If
     End Sub

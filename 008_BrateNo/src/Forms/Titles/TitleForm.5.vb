@@ -1,7 +1,7 @@
-Imports ZENRATOR.Titles.Data
-Imports ZENRATOR.Titles.Domain
+Imports CSA.Titles.Data
+Imports CSA.Titles.Domain
 Imports AlbeTec.Core.UI
-Imports AlbeTec.POCO
+Imports BrateNo.Common.POCO
 
 Namespace BrateNo.Forms.Titles
 Partial Public Class TitleForm : Inherits BratenoFormTemplate
@@ -18,7 +18,7 @@ Partial Public Class TitleForm : Inherits BratenoFormTemplate
         _AddUnmatchedItemsToComboboxes()
 
         If title.TitleType = TitleTypes.Watercraft Then
-            Dim watercraftForm = AppOptions.GetOptionByUser(ZENRATOR.Titles.Options.Keys.WatercraftAlpha, CurrentUser.UserID)
+            Dim watercraftForm = AppOptions.GetOptionByUser(CSA.Titles.Options.Keys.WatercraftAlpha, CurrentUser.UserID)
             ' A missing or empty user setting falls back to "A". In VB, Nothing compares equal to
             ' "".
             WatercraftAlphaButtonEdit.EditValue = If(watercraftForm <> "", watercraftForm, "A")

@@ -1,17 +1,17 @@
-Imports ZENRATOR.Titles
-Imports ZENRATOR.Titles.Domain
-Imports ZENRATOR.Titles.Validation
+Imports CSA.Titles
+Imports CSA.Titles.Domain
+Imports CSA.Titles.Validation
 Imports BrateNoImpl
 Imports DevExpress.XtraEditors
 Imports Infragistics.Win.UltraWinToolbars
 Imports BrateNo
 Imports BrateNo.Forms
 Imports BrateNo.Utilities
-Imports AlbeTec
+Imports BrateNo.Common
 Imports AlbeTec.Controls
-Imports AlbeTec.Core
+Imports BrateNo.Common.Core
 Imports AlbeTec.Core.Data.Models
-Imports AlbeTec.Criteria
+Imports BrateNo.Common.Criteria
 Imports AlbeTec.Logic
 
 Namespace BrateNo.Forms.Titles
@@ -30,27 +30,27 @@ Partial Public Class TitleForm
 		Dim util As New Services.UtilitiesService(modMain.SqlConnectionString)
 		Dim uisNew As Boolean = (_title.ObjectState = DomainObjectStates.Added)
 		Dim uisTransfer As Boolean = (_title.ObjectState = DomainObjectStates.Terminated)
-		Dim maxAge As String = AppOptions.GetOption(Options.Keys.WarnPurchaseDateMonths)
+		Dim maxAge As String = AppOptions.GetOption(CSA.Titles.Options.Keys.WarnPurchaseDateMonths)
 		Dim ov As ValidationError
 		Dim v As New TitleValidator(_title) With {
-			.RequireBody = (AppOptions.GetOption(Options.Keys.RequireBody) = "yes"),
+			.RequireBody = (AppOptions.GetOption(CSA.Titles.Options.Keys.RequireBody) = "yes"),
 			.RequireBrandCode = True,
-			.RequireOdometerFlag = (AppOptions.GetOption(Options.Keys.RequireOdometerFlag) <> "no"),
-			.RequirePurchaseDateTimeFrame = (AppOptions.GetOption(Options.Keys.RequirePurchaseDateTimeFrame) = "yes"),
-			.RequireSeller = (AppOptions.GetOption(Options.Keys.RequireSeller) = "yes"),
-			.RequireUsedPriorState = (AppOptions.GetOption(Options.Keys.RequireUsedPriorState) <> "no"),
-			.RequireVesselLength = (AppOptions.GetOption(Options.Keys.RequireVesselLength) = "yes"),
-			.RequireVin = (AppOptions.GetOption(Options.Keys.RequireVin) = "yes" And _title.ObjectState = DomainObjectStates.Added),
-			.WarnPurchaseDateIsOld = (AppOptions.GetOption(Options.Keys.WarnPurchaseDateIsOld) = "yes"),
+			.RequireOdometerFlag = (AppOptions.GetOption(CSA.Titles.Options.Keys.RequireOdometerFlag) <> "no"),
+			.RequirePurchaseDateTimeFrame = (AppOptions.GetOption(CSA.Titles.Options.Keys.RequirePurchaseDateTimeFrame) = "yes"),
+			.RequireSeller = (AppOptions.GetOption(CSA.Titles.Options.Keys.RequireSeller) = "yes"),
+			.RequireUsedPriorState = (AppOptions.GetOption(CSA.Titles.Options.Keys.RequireUsedPriorState) <> "no"),
+			.RequireVesselLength = (AppOptions.GetOption(CSA.Titles.Options.Keys.RequireVesselLength) = "yes"),
+			.RequireVin = (AppOptions.GetOption(CSA.Titles.Options.Keys.RequireVin) = "yes" And _title.ObjectState = DomainObjectStates.Added),
+			.WarnPurchaseDateIsOld = (AppOptions.GetOption(CSA.Titles.Options.Keys.WarnPurchaseDateIsOld) = "yes"),
 			.WarnPurchaseDateMonths = If(maxAge <> "", maxAge, 6),
-			.RequireVehicleYear = (AppOptions.GetOption(Options.Keys.RequireVehicleYear) = "yes"),
-			.RequireOdometerReading = (AppOptions.GetOption(Options.Keys.RequireOdometerReading) = "yes"),
-			.WarnHINLessThan12Characters = (AppOptions.GetOption(Options.Keys.WarnHINLessThan12Characters) = "yes"),
-			.AllowFuturePurchaseDates = (AppOptions.GetOption(Options.Keys.AllowFutureDates) = "yes"),
-			.WarnOdometerLessOnTransfer = (AppOptions.GetOption(Options.Keys.WarnOdometerLessOnTransfer) = "yes"),
-			.RequireIssueDate = (AppOptions.GetOption(Options.Keys.RequireIssueDate) = "yes"),
-			.RequireMake = (AppOptions.GetOption(Options.Keys.RequireMake) = "yes"),
-			.RequirePriorTitleNumber = (AppOptions.GetOption(Options.Keys.RequirePriorTitleNumber) = "yes"),
+			.RequireVehicleYear = (AppOptions.GetOption(CSA.Titles.Options.Keys.RequireVehicleYear) = "yes"),
+			.RequireOdometerReading = (AppOptions.GetOption(CSA.Titles.Options.Keys.RequireOdometerReading) = "yes"),
+			.WarnHINLessThan12Characters = (AppOptions.GetOption(CSA.Titles.Options.Keys.WarnHINLessThan12Characters) = "yes"),
+			.AllowFuturePurchaseDates = (AppOptions.GetOption(CSA.Titles.Options.Keys.AllowFutureDates) = "yes"),
+			.WarnOdometerLessOnTransfer = (AppOptions.GetOption(CSA.Titles.Options.Keys.WarnOdometerLessOnTransfer) = "yes"),
+			.RequireIssueDate = (AppOptions.GetOption(CSA.Titles.Options.Keys.RequireIssueDate) = "yes"),
+			.RequireMake = (AppOptions.GetOption(CSA.Titles.Options.Keys.RequireMake) = "yes"),
+			.RequirePriorTitleNumber = (AppOptions.GetOption(CSA.Titles.Options.Keys.RequirePriorTitleNumber) = "yes"),
 			.WarnIfVinActive = True
 			}
 
@@ -166,7 +166,7 @@ Partial Public Class TitleForm
 					End If
 				ElseIf uisTransfer Then
 					' For transfers, documents are created unless this option is exactly "no".
-					isDirectRecord = AppOptions.GetOption(Options.Keys.CreateDocumentWhenDirectIndexing) <> "no"
+					isDirectRecord = AppOptions.GetOption(CSA.Titles.Options.Keys.CreateDocumentWhenDirectIndexing) <> "no"
 
 					If isDirectRecord Then
 						_CreateDocumentsWithoutReceipt()
@@ -317,7 +317,7 @@ Partial Public Class TitleForm
 		If pd.ShowDialog(Me) = Windows.Forms.DialogResult.OK Then
 			' Printing takes priority over preview when both are chosen.
 			If pd.PrintTitle Then
-				Me._PrintTitle(Me._GetPrinterName(Options.Keys.TitlePrinter), Me._GetTitlePrintCopies())
+				Me._PrintTitle(Me._GetPrinterName(CSA.Titles.Options.Keys.TitlePrinter), Me._GetTitlePrintCopies())
 			ElseIf pd.PreviewTitle Then
 				Me._PreviewTitle()
 			End If
@@ -338,7 +338,7 @@ Partial Public Class TitleForm
 			End If
 
 			If pd.PrintApplication Then
-				If _title.ReceiptID > 0 Then Me._PrintApplication(False, Me._GetPrinterName(Options.Keys.ApplicationPrinter))
+				If _title.ReceiptID > 0 Then Me._PrintApplication(False, Me._GetPrinterName(CSA.Titles.Options.Keys.ApplicationPrinter))
 			End If
 		End If
 	End Sub
@@ -347,7 +347,7 @@ Partial Public Class TitleForm
 		Dim hasDocId As Boolean? = _title.DocID > 0
 		' Labels print only when the option is "yes" and the title has a document. A Nothing
 		' result is treated as False.
-		Dim print As Boolean? = If(AppOptions.GetOption(Options.Keys.PrintLabelsForOldTitles) <> "yes", False, hasDocId)
+		Dim print As Boolean? = If(AppOptions.GetOption(CSA.Titles.Options.Keys.PrintLabelsForOldTitles) <> "yes", False, hasDocId)
 
 		If print Then Me._PrintDocLabels(_title.DocID, False)
 	End Sub
@@ -371,7 +371,7 @@ Partial Public Class TitleForm
 	Private Function _GetTitlePrintCopies() As Integer
 		' Blank or non-numeric settings give 0, which becomes 1. For example, "3" gives 3 and ""
 		' gives 1.
-		Dim defaultCopies As Integer = Val(AppOptions.GetOption(Options.Keys.TitlePrintCopies))
+		Dim defaultCopies As Integer = Val(AppOptions.GetOption(CSA.Titles.Options.Keys.TitlePrintCopies))
 
 		If defaultCopies < 1 Then defaultCopies = 1
 

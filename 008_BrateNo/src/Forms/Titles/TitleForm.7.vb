@@ -39,7 +39,7 @@ Partial Public Class TitleForm
             ' A prior number that is empty or only "MSO" adds no link. An existing link with the
             ' same prior number is never added twice.
             If _title.PriorTitleNumber.Replace("MSO", "") <> "" AndAlso _
-            AppOptions.GetOption(Options.Keys.IndexPriorTitle) = "yes" AndAlso _
+            AppOptions.GetOption(CSA.Titles.Options.Keys.IndexPriorTitle) = "yes" AndAlso _
             Not (From ed In rdlist Where ed.RelatedDocNumber = _title.PriorTitleNumber).Any() Then
                 ' the related document is added to the system based on whether the prior title document exists or not
                 ' add the prior title record if it is determined that it was not previously added
@@ -86,7 +86,7 @@ Partial Public Class TitleForm
             ' now add the related document for the lien itself
             ' add all the liens attached to the document to the system
             For Each lien In _title.Liens
-                If AppOptions.GetOption(Options.Keys.IndexLienDocument) = "yes" Then
+                If AppOptions.GetOption(CSA.Titles.Options.Keys.IndexLienDocument) = "yes" Then
                     For Each rd In (From ld In dc.Documents Where ld.DocID = lien.DocID)
 
                         ' updated to use the related documents LINQ query to see if this related document was added previously

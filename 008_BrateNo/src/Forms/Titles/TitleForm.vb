@@ -1,13 +1,13 @@
 #Region " Imports "
 Imports BrateNo.Forms
-Imports ZENRATOR.Titles.Domain
-Imports ZENRATOR.Titles.Data
+Imports CSA.Titles.Domain
+Imports CSA.Titles.Data
 Imports System.Web
 Imports DevExpress.XtraPrinting
 Imports DevExpress.XtraLayout
 Imports AlbeTec.Utils
 Imports AlbeTec.Core.UI
-Imports ZENRATOR.Titles
+Imports CSA.Titles
 Imports BrateNo.Forms.CustomControls
 Imports BrateNo.Common
 Imports DevExpress.XtraEditors
