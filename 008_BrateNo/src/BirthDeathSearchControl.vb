@@ -1,6 +1,6 @@
 Imports Tyler.BirthAndDeath.Data
 Imports Tyler.BirthAndDeath
-Imports AlbeTec.Core.Extensions
+Imports BrateNo.Common.Core.Extensions
 
 
 Namespace BrateNo

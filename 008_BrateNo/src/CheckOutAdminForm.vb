@@ -1,4 +1,4 @@
-Imports Services
+Imports BrateNo.Services
 
 Namespace BrateNo
 Public Class CheckOutAdminForm
@@ -6,7 +6,7 @@ Public Class CheckOutAdminForm
         ActiveCheckoutListView.SelectedIndices.Clear()
         ActiveCheckoutListView.Items.Clear()
         Dim svc As New CheckoutService(SqlConnectionString)
-        Dim newList As List(Of AlbeTec.POCO.CheckOutItem)
+        Dim newList As List(Of BrateNo.Common.POCO.CheckOutItem)
         Dim dc = New ServerDataDC
         ' Only open, unexpired document checkouts are listed. RecordTypeId is fixed at 2 so the
         ' check-in handler can route these rows.
@@ -15,7 +15,7 @@ Public Class CheckOutAdminForm
                 Join u In dc.Users On dco.UserID Equals u.UserID _
                 Where dco.CheckedIn = 0 And dco.Expires > Now _
                 Order By d.DocNumber, dco.Expires _
-                Select New AlbeTec.POCO.CheckOutItem With {.CheckoutID = dco.CheckoutID, .RecordNumber = d.DocNumber,
+                Select New BrateNo.Common.POCO.CheckOutItem With {.CheckoutID = dco.CheckoutID, .RecordNumber = d.DocNumber,
                                                                   .Workstation = dco.Workstation,
                                                                   .ItemID = d.DocID, .RecordTypeId = 2, .FullName = u.FullName,
                                                                   .Expires = CStr(CType(dco.Expires, DateTime))}
@@ -23,7 +23,7 @@ Public Class CheckOutAdminForm
         ' Service checkouts are appended after the sorted document rows, so they are not part of
         ' that ordering.
         newList.AddRange(svc.GetCheckouts)
-        For Each co As AlbeTec.POCO.CheckOutItem In newList
+        For Each co As BrateNo.Common.POCO.CheckOutItem In newList
             Dim item As New ListViewItem
             item.Tag = co
             item.Text = co.RecordNumber
@@ -45,7 +45,7 @@ Public Class CheckOutAdminForm
         Dim dc = New ServerDataDC
         Dim cnt As Integer = 0
         For Each item As ListViewItem In ActiveCheckoutListView.SelectedItems
-            Dim bmf = CType(item.Tag, AlbeTec.POCO.CheckOutItem)
+            Dim bmf = CType(item.Tag, BrateNo.Common.POCO.CheckOutItem)
             ' A RecordTypeId of 2 marks rows built by the document query in LoadCheckOuts; every
             ' other row came from the checkout service and is deleted through it.
             If bmf.RecordTypeId = 2 Then

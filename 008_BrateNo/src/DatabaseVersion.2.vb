@@ -1,5 +1,4 @@
 Imports BrateNo.Common
-Imports AlbeTec
 
 Namespace BrateNo
 Partial Public Class DatabaseVersion
@@ -137,7 +136,7 @@ Partial Public Class DatabaseVersion
         ' and 6 are still added, but with empty SQL.
         Dim bIsLS As Boolean, bIsEDEN As Boolean
         Dim utils As New Services.UtilitiesService(SqlConnectionString)
-        sLicense_control_type = utils.GetOption(New AlbeTec.Criteria.OptionCriteria("license_control_type"))
+        sLicense_control_type = utils.GetOption(New BrateNo.Common.Criteria.OptionCriteria("license_control_type"))
         If IsNumeric(sLicense_control_type) Then
             ' Only the value 6 sets bIsEDEN.
             bIsEDEN = CInt(sLicense_control_type) = 6

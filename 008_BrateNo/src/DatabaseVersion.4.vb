@@ -1,5 +1,5 @@
 Imports System.Text
-Imports AlbeTec.Enums
+Imports BrateNo.Common.Enums
 
 Namespace BrateNo
 Partial Public Class DatabaseVersion

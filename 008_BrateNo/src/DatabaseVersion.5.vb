@@ -14,13 +14,13 @@ Partial Public Class DatabaseVersion
 
         ' The flag arguments are the same as in Minnesota's call, so the two application blocks
         ' differ only by state.
-        _GetStandardMarriageLicenseApplicationInformationInserts(stringBuilderInserts, AlbeTec.Enums.MarriageStates.Michigan, False, False, True)
+        _GetStandardMarriageLicenseApplicationInformationInserts(stringBuilderInserts, BrateNo.Common.Enums.MarriageStates.Michigan, False, False, True)
 
         ' Here the officiant and ceremony groups are appended before the party fields. Position in
         ' the script does not set display order; SortOrder does.
-        _GetStandardOfficientFieldsInsertStatements(stringBuilderInserts, AlbeTec.Enums.MarriageStates.Michigan, False, False)
+        _GetStandardOfficientFieldsInsertStatements(stringBuilderInserts, BrateNo.Common.Enums.MarriageStates.Michigan, False, False)
 
-        _GetStandardCeremonyOtherFieldsInsertStatements(stringBuilderInserts, AlbeTec.Enums.MarriageStates.Michigan)
+        _GetStandardCeremonyOtherFieldsInsertStatements(stringBuilderInserts, BrateNo.Common.Enums.MarriageStates.Michigan)
 
         ' Each row is one field on one state's form: field ID, section type ID, label and
         ' SortOrder. The label is placed inside single quotes in the SQL, so any apostrophe in it
@@ -38,7 +38,7 @@ Partial Public Class DatabaseVersion
 
         ' Literal SortOrder values skip from 16 to 60 around this call. Check the helper's
         ' SortOrder values before placing new rows in that gap.
-        _GetStandardPartyAddressFieldsInsertStatements(stringBuilderInserts, AlbeTec.Enums.MarriageStates.Michigan)
+        _GetStandardPartyAddressFieldsInsertStatements(stringBuilderInserts, BrateNo.Common.Enums.MarriageStates.Michigan)
 
         ' Field 52 uses type 6 here but type 7 for Minnesota, so the section is chosen per state
         ' row, not fixed per field.
@@ -52,7 +52,7 @@ Partial Public Class DatabaseVersion
         stringBuilderInserts.Append(String.Format("INSERT INTO MarriageStateFields (MarriageStateID, MarriageFieldID, MarriageFieldTypeID, FieldLabel, SortOrder) Values ({0}, {1}, {2}, '{3}', {4})", 8, 104, 8, "Full Name", 70))
         stringBuilderInserts.Append(String.Format("INSERT INTO MarriageStateFields (MarriageStateID, MarriageFieldID, MarriageFieldTypeID, FieldLabel, SortOrder) Values ({0}, {1}, {2}, '{3}', {4})", 8, 108, 8, "Birthplace", 71))
 
-        _GetStandardMarriageWitnessFieldsInsertStatements(stringBuilderInserts, AlbeTec.Enums.MarriageStates.Michigan)
+        _GetStandardMarriageWitnessFieldsInsertStatements(stringBuilderInserts, BrateNo.Common.Enums.MarriageStates.Michigan)
 
     End Sub
 
@@ -61,7 +61,7 @@ Partial Public Class DatabaseVersion
 
         ' The literal rows use MarriageStateID 6, which must match MarriageStates.Minnesota as
         ' passed to the helpers.
-        _GetStandardMarriageLicenseApplicationInformationInserts(stringBuilderInserts, AlbeTec.Enums.MarriageStates.Minnesota, False, False, True)
+        _GetStandardMarriageLicenseApplicationInformationInserts(stringBuilderInserts, BrateNo.Common.Enums.MarriageStates.Minnesota, False, False, True)
 
         ' Party fields run from 10 to 23 in type 2. SortOrder rises by one within each block, and
         ' blocks start on multiples of ten (60, 70, 80, 90).
@@ -80,7 +80,7 @@ Partial Public Class DatabaseVersion
         stringBuilderInserts.Append(String.Format("INSERT INTO MarriageStateFields (MarriageStateID, MarriageFieldID, MarriageFieldTypeID, FieldLabel, SortOrder) Values ({0}, {1}, {2}, '{3}', {4})", 6, 59, 2, "Birthplace", 22))
         stringBuilderInserts.Append(String.Format("INSERT INTO MarriageStateFields (MarriageStateID, MarriageFieldID, MarriageFieldTypeID, FieldLabel, SortOrder) Values ({0}, {1}, {2}, '{3}', {4})", 6, 79, 2, "Felony Jurisdiction", 23))
 
-        _GetStandardPartyAddressFieldsInsertStatements(stringBuilderInserts, AlbeTec.Enums.MarriageStates.Minnesota)
+        _GetStandardPartyAddressFieldsInsertStatements(stringBuilderInserts, BrateNo.Common.Enums.MarriageStates.Minnesota)
 
         ' Previous-marriage fields run from 60 to 67 in type 7.
         stringBuilderInserts.Append(String.Format("INSERT INTO MarriageStateFields (MarriageStateID, MarriageFieldID, MarriageFieldTypeID, FieldLabel, SortOrder) Values ({0}, {1}, {2}, '{3}', {4})", 6, 52, 7, "Number of Marriages", 60))
@@ -117,7 +117,7 @@ Partial Public Class DatabaseVersion
 
         ' This call passes (False, True), where Michigan passes (False, False). Literal SortOrder
         ' jumps from 93 to 110 around it, so check the helper's values before using 94 to 109.
-        _GetStandardOfficientFieldsInsertStatements(stringBuilderInserts, AlbeTec.Enums.MarriageStates.Minnesota, False, True)
+        _GetStandardOfficientFieldsInsertStatements(stringBuilderInserts, BrateNo.Common.Enums.MarriageStates.Minnesota, False, True)
 
         stringBuilderInserts.Append(String.Format("INSERT INTO MarriageStateFields (MarriageStateID, MarriageFieldID, MarriageFieldTypeID, FieldLabel, SortOrder) Values ({0}, {1}, {2}, '{3}', {4})", 6, 28, 13, "Recorded/Filed Date", 110))
         stringBuilderInserts.Append(String.Format("INSERT INTO MarriageStateFields (MarriageStateID, MarriageFieldID, MarriageFieldTypeID, FieldLabel, SortOrder) Values ({0}, {1}, {2}, '{3}', {4})", 6, 29, 13, "Recorded/Filed By", 111))

@@ -1,4 +1,3 @@
-Imports BrateNo.AlbeTec.Enums
 Imports System.Data.SqlClient
 Imports BrateNo.Common.Enums
 Imports System.Text

@@ -1,4 +1,4 @@
-Imports AlbeTec.Enums
+Imports BrateNo.Common.Enums
 Imports AlbeTec.HelperClasses
 Imports AlbeTec.Models
 Imports BrateNoControlLibrary

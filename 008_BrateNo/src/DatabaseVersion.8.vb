@@ -7,7 +7,7 @@ Partial Public Class DatabaseVersion
     ''' Adds the five address rows, all of field type 3, with sort orders 50 and 52 to 55. County
     ''' (field 62) sits between State and Zip because of its SortOrder, not its field ID.
     ''' </summary>
-    Private Sub _GetStandardPartyAddressFieldsInsertStatements(ByVal stringBuilderInserts As System.Text.StringBuilder, ByVal marriageState As AlbeTec.Enums.MarriageStates)
+    Private Sub _GetStandardPartyAddressFieldsInsertStatements(ByVal stringBuilderInserts As System.Text.StringBuilder, ByVal marriageState As BrateNo.Common.Enums.MarriageStates)
 
         ' CInt turns the enum member into its integer value, which is stored as MarriageStateID.
         stringBuilderInserts.Append(String.Format("INSERT INTO MarriageStateFields (MarriageStateID, MarriageFieldID, MarriageFieldTypeID, FieldLabel, SortOrder) Values ({0}, {1}, {2}, '{3}', {4})", CInt(marriageState), 46, 3, "Street", 50))
@@ -23,7 +23,7 @@ Partial Public Class DatabaseVersion
     ''' useApplicationDateForIssueDate is ignored. Exactly one of the three date branches always
     ''' runs.
     ''' </summary>
-    Private Sub _GetStandardMarriageLicenseApplicationInformationInserts(ByVal stringBuilderInserts As System.Text.StringBuilder, ByVal marriageState As AlbeTec.Enums.MarriageStates, includeTitle As Boolean, useApplicationDateForIssueDate As Boolean, includeIssueAndApplicationDate As Boolean)
+    Private Sub _GetStandardMarriageLicenseApplicationInformationInserts(ByVal stringBuilderInserts As System.Text.StringBuilder, ByVal marriageState As BrateNo.Common.Enums.MarriageStates, includeTitle As Boolean, useApplicationDateForIssueDate As Boolean, includeIssueAndApplicationDate As Boolean)
         ' Writes both dates. Application Date (field 2) is required for process and record. Issue
         ' Date (field 26) follows at sort order 3 and is required for neither.
         If includeIssueAndApplicationDate Then

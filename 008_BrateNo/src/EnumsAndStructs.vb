@@ -51,7 +51,7 @@ Namespace BrateNo
         Public Structure LoggingMessage
             Public Title As String
             Public Message As String
-            Public EventType As AlbeTec.Enums.EventItemTypes
+            Public EventType As BrateNo.Common.Enums.EventItemTypes
             Public ItemID As Integer
         End Structure
 

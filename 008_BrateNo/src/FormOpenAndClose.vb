@@ -3,7 +3,7 @@ Imports BrateNoNotificationModule
 Imports CSA.Titles.Domain
 Imports BrateNo.Forms.Titles
 Imports BrateNo.Forms.ReceiptingAndPayments
-Imports Services
+Imports BrateNo.Services
 
 Namespace BrateNo
 ''' <summary>

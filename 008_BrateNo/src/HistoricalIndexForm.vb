@@ -276,7 +276,7 @@ Public Class HistoricalIndexForm
             Dim i As Integer = 0
             For Each image In _currentImages
                 i += 1
-                Dim pii As New AlbeTec.POCO.PrintImageInfo
+                Dim pii As New BrateNo.Common.POCO.PrintImageInfo
                 pii.ImagePath = ImagePath & image.RelativePath & "\" & image.Filename
                 pii.IsPrivate = False
                 pii.IsExtra = False

@@ -57,7 +57,7 @@ Namespace BrateNo
             ' This call is required by the designer.
             InitializeComponent()
 
-            AlbeTec.Core.AlbeTecModule.BrateNoEventAggregator.GetEvent(Of AlbeTec.Events.ERecordingPageRemoved)().Subscribe(
+            BrateNo.Common.Core.AlbeTecModule.BrateNoEventAggregator.GetEvent(Of BrateNo.Common.Events.ERecordingPageRemoved)().Subscribe(
                     AddressOf HandleERecordingPackageRemoved)
 
         End Sub
@@ -782,7 +782,7 @@ Namespace BrateNo
 
         Private Function UserAddRelated() As LabelDefinition
             Dim def = New LabelDefinition
-            def.OpenXML(AlbeTec.Keys.eRecordingStamps.ReferenceStamp)
+            def.OpenXML(BrateNo.Common.Keys.eRecordingStamps.ReferenceStamp)
             Return def
         End Function
 

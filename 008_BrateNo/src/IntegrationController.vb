@@ -77,19 +77,19 @@ Public Class IntegrationController
                                            </Save>
         Return OrionAddDocument
     End Function
-    Public Sub New(ByVal allDocuments As List(Of Document), ByVal assessorServiceType As AlbeTec.Enums.AssessorServiceTypes)
+    Public Sub New(ByVal allDocuments As List(Of Document), ByVal assessorServiceType As BrateNo.Common.Enums.AssessorServiceTypes)
         _documents = New List(Of EaDocument)
         For Each d As Document In allDocuments
             _documents.Add(New EaDocument(d, assessorServiceType))
         Next
     End Sub
 
-    Public Sub New(ByVal singleDocument As Document, ByVal assessorServiceType As AlbeTec.Enums.AssessorServiceTypes)
+    Public Sub New(ByVal singleDocument As Document, ByVal assessorServiceType As BrateNo.Common.Enums.AssessorServiceTypes)
         _documents = New List(Of EaDocument)
         _documents.Add(New EaDocument(singleDocument, assessorServiceType))
     End Sub
 
-    Public Sub New(ByVal docId As Integer, ByVal assessorServiceType As AlbeTec.Enums.AssessorServiceTypes)
+    Public Sub New(ByVal docId As Integer, ByVal assessorServiceType As BrateNo.Common.Enums.AssessorServiceTypes)
         _documents = New List(Of EaDocument)
         Using dataContext As New ServerDataDC
 
@@ -102,7 +102,7 @@ Public Class IntegrationController
     End Sub
 
 
-    Public Sub New(ByVal documentIds As List(Of Integer), ByVal assessorServiceType As AlbeTec.Enums.AssessorServiceTypes)
+    Public Sub New(ByVal documentIds As List(Of Integer), ByVal assessorServiceType As BrateNo.Common.Enums.AssessorServiceTypes)
         _documents = New List(Of EaDocument)
         Using dataContext As New ServerDataDC
             Dim allDocuments = (From d In dataContext.Documents
@@ -157,7 +157,7 @@ Public Class IntegrationController
         Property Images As List(Of DocumentImage) = New List(Of DocumentImage)
 #End Region
 
-        Public Sub New(currentDocument As Document, ByVal assessorServiceType As AlbeTec.Enums.AssessorServiceTypes)
+        Public Sub New(currentDocument As Document, ByVal assessorServiceType As BrateNo.Common.Enums.AssessorServiceTypes)
             CreateFieldsNotification(currentDocument, assessorServiceType)
         End Sub
         Private Sub CreateFieldsDocuments(currentDocument As Document)

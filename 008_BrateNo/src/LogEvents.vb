@@ -1,7 +1,7 @@
 Option Explicit On
 
 Imports System.Collections.Generic
-Imports AlbeTec.Enums
+Imports BrateNo.Common.Enums
 Namespace BrateNo
 Module LogEvents
 

@@ -1,7 +1,7 @@
 Imports BrateNo.Data.Criteria
 Imports BrateNo.Data.Xml
 Imports ObjectCloner
-Imports AlbeTec.Core.Extensions
+Imports BrateNo.Common.Core.Extensions
 Imports DevExpress.Data
 
 Namespace BrateNo

@@ -1,5 +1,5 @@
 Imports System.Data.OleDb
-Imports AlbeTec.Enums
+Imports BrateNo.Common.Enums
 Imports AlbeTec.Txr
 Imports System.ComponentModel
 Imports System.Data.Linq.SqlClient

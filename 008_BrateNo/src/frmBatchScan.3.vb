@@ -220,8 +220,8 @@ Partial Public Class frmBatchScan
             ' If the selectedNode has this action name
             If currentMain.fStart.tvwWorkflowTasks.SelectedNode.Text = "Need to be Scanned" Then
                 ' Grab the action.
-                Dim dwsAction As AlbeTec.POCO.DocumentWorkflowState = _
-                    TryCast(currentMain.fStart.tvwWorkflowTasks.SelectedNode.Tag, AlbeTec.POCO.DocumentWorkflowState)
+                Dim dwsAction As BrateNo.Common.POCO.DocumentWorkflowState = _
+                    TryCast(currentMain.fStart.tvwWorkflowTasks.SelectedNode.Tag, BrateNo.Common.POCO.DocumentWorkflowState)
                 ' If the node's Tag is not a DocumentWorkflowState, TaskID stays 0 and
                 ' LoadWorkflow is still called with 0. The reload happens only when the "Need to
                 ' be Scanned" node is selected, and MainForm must be a frmMain or the CType

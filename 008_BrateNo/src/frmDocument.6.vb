@@ -181,10 +181,10 @@ Partial Public Class frmDocument
         Dim nextLegalSort As Integer = _GetNextLegalSort()
         Dim legalService As Services.LegalsService = New Services.LegalsService(modMain.SqlConnectionString)
 
-        Dim legals As IList(Of AlbeTec.POCO.Legal) = legalService.GetDocumentLegals(docId)
+        Dim legals As IList(Of BrateNo.Common.POCO.Legal) = legalService.GetDocumentLegals(docId)
         Dim results As List(Of LegalInfo) = New List(Of LegalInfo)
 
-        For Each lg As AlbeTec.POCO.Legal In legals
+        For Each lg As BrateNo.Common.POCO.Legal In legals
             Dim newInfo As LegalInfo = New LegalInfo()
 
             newInfo.CityID = lg.CityId

@@ -542,13 +542,13 @@ Partial Public Class frmDocument
         Dim newBusinessRegistrationFormString As String
         Dim utilService As New Services.UtilitiesService(SqlConnectionString)
 
-        newBusinessRegistrationFormString = utilService.GetOption(New AlbeTec.Criteria.OptionCriteria With {.OptionKey = "business_registration_instrumentid"})
+        newBusinessRegistrationFormString = utilService.GetOption(New BrateNo.Common.Criteria.OptionCriteria With {.OptionKey = "business_registration_instrumentid"})
         ' The instrument option must be numeric; otherwise no form is printed.
         If Not IsNumeric(newBusinessRegistrationFormString) Then
             MessageBox.Show("There is no Business Registrations Instrument Default setup in Global Options.", "Instrument Not Setup", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Else
             Dim instrumentService As New Services.InstrumentService(SqlConnectionString)
-            Dim reportDefinitionID As Integer = instrumentService.GetReportDefinitionIdForInstrumentTypeAndReportType(newBusinessRegistrationFormString, AlbeTec.Enums.ReportTypes.BusinessRegistrationForm)
+            Dim reportDefinitionID As Integer = instrumentService.GetReportDefinitionIdForInstrumentTypeAndReportType(newBusinessRegistrationFormString, BrateNo.Common.Enums.ReportTypes.BusinessRegistrationForm)
             _RunFormReport(reportDefinitionID, _newBusinessRegistrationId, False, ReportDesigner.ReportTypeEnum.BusinessRegistrationForm)
         End If
     End Sub
@@ -587,7 +587,7 @@ Partial Public Class frmDocument
             Else
                 Dim utilSvc As New Services.UtilitiesService(SqlConnectionString)
                 Dim formsPrinterDef As New PrinterDefinition()
-                Dim printerSettings As String = utilSvc.GetOption(New AlbeTec.Criteria.OptionCriteria With {.WorkstationName = modMain.GetMachineName(), .OptionKey = "doc_forms_printer"})
+                Dim printerSettings As String = utilSvc.GetOption(New BrateNo.Common.Criteria.OptionCriteria With {.WorkstationName = modMain.GetMachineName(), .OptionKey = "doc_forms_printer"})
                 formsPrinterDef.SetValue(printerSettings)
                 ' This check only tests that the workstation setting is not blank; the printer
                 ' name is not checked.

@@ -1,6 +1,6 @@
 Imports System.Data.OleDb
 Imports BrateNo.Common
-Imports AlbeTec.POCO.InitializationInfo
+Imports BrateNo.Common.POCO.InitializationInfo
 
 Namespace BrateNo
 Partial Public Class frmDocument

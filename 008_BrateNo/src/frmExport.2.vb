@@ -1,9 +1,9 @@
 Imports System.IO
 Imports System.Text
 Imports BrateNo.Export
-Imports AlbeTec
+Imports BrateNo.Common
 Imports System.Data.OleDb
-Imports Services
+Imports BrateNo.Services
 
 Namespace BrateNo
 Partial Public Class frmExport

@@ -1,9 +1,9 @@
-Imports AlbeTec.Enums
-Imports AlbeTec.Core
-Imports AlbeTec.POCO.Lookups
+Imports BrateNo.Common.Enums
+Imports BrateNo.Common.Core
+Imports BrateNo.Common.POCO.Lookups
 Imports AlbeTec.POCO.Xml
 Imports BrateNo.Forms.ImportExportEmail
-Imports AlbeTec.Arguments
+Imports BrateNo.Common.Arguments
 Imports BrateNoControlLibrary
 
 Namespace BrateNo

@@ -19,7 +19,7 @@ Partial Public Class frmOptions
         Dim utilService As New Services.UtilitiesService(SqlConnectionString)
         ' The state is read once here and passed to the subtotal loader, so both Oklahoma checks
         ' see the same value.
-        Dim state As String = utilService.GetOption(New AlbeTec.Criteria.OptionCriteria("office_state"))
+        Dim state As String = utilService.GetOption(New BrateNo.Common.Criteria.OptionCriteria("office_state"))
 
         ' Account Groups.
         _LoadRevenueSummaryAccountGroupTags()
@@ -31,11 +31,11 @@ Partial Public Class frmOptions
         _LoadRevenueSummaryReportFormulas(utilService)
 
         ' Get the report title and certication checkbox.
-        Dim reportTitle As String = utilService.GetOption(New AlbeTec.Criteria.OptionCriteria("rpt_rev_summary_title"))
+        Dim reportTitle As String = utilService.GetOption(New BrateNo.Common.Criteria.OptionCriteria("rpt_rev_summary_title"))
 
         ' The certification flag is loaded the same way for every state; it has no Oklahoma
         ' default.
-        Dim showCertification As Boolean = utilService.GetBooleanOption(New AlbeTec.Criteria.OptionCriteria("rpt_rev_summary_certification"))
+        Dim showCertification As Boolean = utilService.GetBooleanOption(New BrateNo.Common.Criteria.OptionCriteria("rpt_rev_summary_certification"))
         ' The state code is compared case-insensitively, so "OK", "ok" and "Ok" all get the
         ' Oklahoma default title. The default is used only when the saved title is null, empty or
         ' whitespace. Other states show the saved title as it is.
@@ -54,11 +54,11 @@ Partial Public Class frmOptions
         ' Load the previously saved options for the Revenue Summary Report Parameters Formulas.
         ' --------------------------------------------------------------------------------------
 
-        Dim formula1 As String = utilityService.GetOption(New AlbeTec.Criteria.OptionCriteria("rpt_rev_summary_formula_1"))
-        Dim formula2 As String = utilityService.GetOption(New AlbeTec.Criteria.OptionCriteria("rpt_rev_summary_formula_2"))
-        Dim formula3 As String = utilityService.GetOption(New AlbeTec.Criteria.OptionCriteria("rpt_rev_summary_formula_3"))
-        Dim formula4 As String = utilityService.GetOption(New AlbeTec.Criteria.OptionCriteria("rpt_rev_summary_formula_4"))
-        Dim formula5 As String = utilityService.GetOption(New AlbeTec.Criteria.OptionCriteria("rpt_rev_summary_formula_5"))
+        Dim formula1 As String = utilityService.GetOption(New BrateNo.Common.Criteria.OptionCriteria("rpt_rev_summary_formula_1"))
+        Dim formula2 As String = utilityService.GetOption(New BrateNo.Common.Criteria.OptionCriteria("rpt_rev_summary_formula_2"))
+        Dim formula3 As String = utilityService.GetOption(New BrateNo.Common.Criteria.OptionCriteria("rpt_rev_summary_formula_3"))
+        Dim formula4 As String = utilityService.GetOption(New BrateNo.Common.Criteria.OptionCriteria("rpt_rev_summary_formula_4"))
+        Dim formula5 As String = utilityService.GetOption(New BrateNo.Common.Criteria.OptionCriteria("rpt_rev_summary_formula_5"))
 
         ' Formulas are shown exactly as saved. No state gets a default formula, so unsaved
         ' formulas appear as blank or null text.
@@ -76,11 +76,11 @@ Partial Public Class frmOptions
         ' Subtotal Account Labels.
         ' --------------------------------------------------------------------------------------------
 
-        Dim val1 As String = utilityService.GetOption(New AlbeTec.Criteria.OptionCriteria("rpt_rev_summary_label_1"))
-        Dim val2 As String = utilityService.GetOption(New AlbeTec.Criteria.OptionCriteria("rpt_rev_summary_label_2"))
-        Dim val3 As String = utilityService.GetOption(New AlbeTec.Criteria.OptionCriteria("rpt_rev_summary_label_3"))
-        Dim val4 As String = utilityService.GetOption(New AlbeTec.Criteria.OptionCriteria("rpt_rev_summary_label_4"))
-        Dim val5 As String = utilityService.GetOption(New AlbeTec.Criteria.OptionCriteria("rpt_rev_summary_label_5"))
+        Dim val1 As String = utilityService.GetOption(New BrateNo.Common.Criteria.OptionCriteria("rpt_rev_summary_label_1"))
+        Dim val2 As String = utilityService.GetOption(New BrateNo.Common.Criteria.OptionCriteria("rpt_rev_summary_label_2"))
+        Dim val3 As String = utilityService.GetOption(New BrateNo.Common.Criteria.OptionCriteria("rpt_rev_summary_label_3"))
+        Dim val4 As String = utilityService.GetOption(New BrateNo.Common.Criteria.OptionCriteria("rpt_rev_summary_label_4"))
+        Dim val5 As String = utilityService.GetOption(New BrateNo.Common.Criteria.OptionCriteria("rpt_rev_summary_label_5"))
 
         If state.Equals("ok", StringComparison.OrdinalIgnoreCase) Then
             ' Oklahoma defaults replace the names only when all five saved labels are null, empty
@@ -116,7 +116,7 @@ Partial Public Class frmOptions
         ' Account Groups.
         ' -------------------------------------------------------------------------------------
         Dim accountService As New Services.AccountService(SqlConnectionString)
-        Dim accountGroups As List(Of AlbeTec.Entities.AccountGroupEntity) = accountService.GetAllAccountGroups()
+        Dim accountGroups As List(Of BrateNo.Common.Entities.AccountGroupEntity) = accountService.GetAllAccountGroups()
 
         ' Labels are filled in list order, so the first group returned gets
         ' LabelRevenueAccountGroup1. Only twelve labels exist: groups past the twelfth are counted
@@ -127,7 +127,7 @@ Partial Public Class frmOptions
             ' One-based position of the current group, matching the label number suffix.
             Dim j As Int32 = 1
 
-            For Each accountGroup As AlbeTec.Entities.AccountGroupEntity In accountGroups
+            For Each accountGroup As BrateNo.Common.Entities.AccountGroupEntity In accountGroups
 
                 ' The report name is wrapped in square brackets, e.g. ReportName "Recording Fees"
                 ' is shown as "[Recording Fees]".

@@ -1,5 +1,5 @@
 Imports System.Data.OleDb
-Imports AlbeTec.Criteria
+Imports BrateNo.Common.Criteria
 Namespace BrateNo
 Partial Public Class frmOptions
     Inherits BratenoFormTemplate

@@ -1,4 +1,4 @@
-Imports AlbeTec.POCO
+Imports BrateNo.Common.POCO
 Imports DevExpress.XtraEditors
 Imports System.Linq
 Imports System.Data.SqlClient

@@ -156,7 +156,7 @@ Partial Public Class frmReceiptPayment
         _settingCustomer = True
         Dim customerService As New Services.CustomerService(modMain.SqlConnectionString)
 
-        Dim customerCriteria As New AlbeTec.Criteria.CustomerCriteria
+        Dim customerCriteria As New BrateNo.Common.Criteria.CustomerCriteria
         customerCriteria.IncludeInactiveCustomers = False
         ' Index 0 means no group filter; SelectedValue must hold an Integer or DirectCast throws.
         If comboGroups.SelectedValue IsNot Nothing And comboGroups.SelectedIndex > 0 Then

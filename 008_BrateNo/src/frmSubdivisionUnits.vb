@@ -1,5 +1,5 @@
-Imports AlbeTec.Core
-Imports AlbeTec.Enums
+Imports BrateNo.Common.Core
+Imports BrateNo.Common.Enums
 Imports BrateNo.Forms.MiscellaneousDialogs
 Imports BrateNo.LegalUtil
 Imports System.Data.OleDb

@@ -1,6 +1,6 @@
 Imports System.Data.OleDb
-Imports BrateNo.AlbeTec
-Imports BrateNo.AlbeTec.Entities
+Imports BrateNo.Common
+Imports BrateNo.Common.Entities
 Imports BrateNo.Services
 Imports BrateNo.TurnAroundSummaryByDeparmentReport
 Imports GrapeCity.ActiveReports

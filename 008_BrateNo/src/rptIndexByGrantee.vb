@@ -912,7 +912,7 @@ Public Class rptIndexByGrantee
 
     Private Sub rptIndexByGrantee_ReportStart(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.ReportStart
         Dim relRpt As Reports.FeeAndReceptionRelatedInformationSubreport
-        Dim FeeReceiptInitInfo As New AlbeTec.Reports.InitializationInfo.FeeAndReceptionRelatedInformationSubreportInitializationInfo
+        Dim FeeReceiptInitInfo As New BrateNo.Common.Reports.InitializationInfo.FeeAndReceptionRelatedInformationSubreportInitializationInfo
 
         FeeReceiptInitInfo.BookLabel = BookLabel
         FeeReceiptInitInfo.PageLabel = PageLabel

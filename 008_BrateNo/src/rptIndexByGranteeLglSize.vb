@@ -45,7 +45,7 @@ Public Class rptIndexByGranteeLglSize
 
     Private Sub rptIndexByGranteeLglSize_ReportStart(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.ReportStart
         Dim rpt As Reports.FeeAndReceptionRelatedInformationSubreport
-        Dim rptInfo As New AlbeTec.Reports.InitializationInfo.FeeAndReceptionRelatedInformationSubreportInitializationInfo
+        Dim rptInfo As New BrateNo.Common.Reports.InitializationInfo.FeeAndReceptionRelatedInformationSubreportInitializationInfo
         rptInfo.BookLabel = BookLabel
         rptInfo.PageLabel = PageLabel
 

@@ -1,8 +1,8 @@
 Imports GrapeCity.ActiveReports
 Imports GrapeCity.ActiveReports.Document
 Imports GrapeCity.ActiveReports.SectionReportModel
-Imports AlbeTec
-Imports AlbeTec.POCO
+Imports BrateNo.Common
+Imports BrateNo.Common.POCO
 
 Namespace BrateNo
 Public Class rptReceiptLetter

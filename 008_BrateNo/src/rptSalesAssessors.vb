@@ -27,19 +27,19 @@ Public Class rptSalesAssessors
         subGrantors.Report = New rptSubParty()
         subGrantees.Report = New rptSubPartyWithAddress()
 
-        Dim initInfo As New AlbeTec.Reports.InitializationInfo.FeeAndReceptionLegalsSubreportInitializationInfo()
+        Dim initInfo As New BrateNo.Common.Reports.InitializationInfo.FeeAndReceptionLegalsSubreportInitializationInfo()
         Dim legalSubreport As BrateNo.Reports.FeeAndReceptionLegalsSubreport
 
         Dim optionService = New Services.UtilitiesService(modMain.SqlConnectionString)
         With initInfo
-            .CustomLabel1 = optionService.GetOption(New AlbeTec.Criteria.OptionCriteria() With {.OptionKey = "legal_custom1_label"})
-            .CustomLabel2 = optionService.GetOption(New AlbeTec.Criteria.OptionCriteria() With {.OptionKey = "legal_custom2_label"})
-            .CustomLabel3 = optionService.GetOption(New AlbeTec.Criteria.OptionCriteria() With {.OptionKey = "legal_custom3_label"})
-            .LegalSubdivisionOnly = optionService.GetBooleanOption(New AlbeTec.Criteria.OptionCriteria() With {.OptionKey = "lgl_subdiv_only"})
-            .ShowCustomLabel1 = optionService.GetBooleanOption(New AlbeTec.Criteria.OptionCriteria() With {.OptionKey = "show_custom1"})
-            .ShowCustomLabel2 = optionService.GetBooleanOption(New AlbeTec.Criteria.OptionCriteria() With {.OptionKey = "show_custom2"})
-            .ShowCustomLabel3 = optionService.GetBooleanOption(New AlbeTec.Criteria.OptionCriteria() With {.OptionKey = "show_custom3"})
-            .UseTownshipSectionRange = optionService.GetBooleanOption(New AlbeTec.Criteria.OptionCriteria() With {.OptionKey = "use_str"})
+            .CustomLabel1 = optionService.GetOption(New BrateNo.Common.Criteria.OptionCriteria() With {.OptionKey = "legal_custom1_label"})
+            .CustomLabel2 = optionService.GetOption(New BrateNo.Common.Criteria.OptionCriteria() With {.OptionKey = "legal_custom2_label"})
+            .CustomLabel3 = optionService.GetOption(New BrateNo.Common.Criteria.OptionCriteria() With {.OptionKey = "legal_custom3_label"})
+            .LegalSubdivisionOnly = optionService.GetBooleanOption(New BrateNo.Common.Criteria.OptionCriteria() With {.OptionKey = "lgl_subdiv_only"})
+            .ShowCustomLabel1 = optionService.GetBooleanOption(New BrateNo.Common.Criteria.OptionCriteria() With {.OptionKey = "show_custom1"})
+            .ShowCustomLabel2 = optionService.GetBooleanOption(New BrateNo.Common.Criteria.OptionCriteria() With {.OptionKey = "show_custom2"})
+            .ShowCustomLabel3 = optionService.GetBooleanOption(New BrateNo.Common.Criteria.OptionCriteria() With {.OptionKey = "show_custom3"})
+            .UseTownshipSectionRange = optionService.GetBooleanOption(New BrateNo.Common.Criteria.OptionCriteria() With {.OptionKey = "use_str"})
         End With
 
         ' initInfo goes into the constructor, so it must be filled in first.

@@ -13,12 +13,12 @@ Public Class rptTractIndexLglSize
     Public ShowRelated As Boolean
     Public CriteriaString As String
     Public DoShading As Boolean
-    Private _initializationInfo As AlbeTec.Reports.InitializationInfo.TractIndexReportInitializationInfo
+    Private _initializationInfo As BrateNo.Common.Reports.InitializationInfo.TractIndexReportInitializationInfo
 
     ''' <summary>
     ''' ReportStart reads ShowVolCert from initializationInfo, so it must not be Nothing.
     ''' </summary>
-    Public Sub New(initializationInfo As AlbeTec.Reports.InitializationInfo.TractIndexReportInitializationInfo)
+    Public Sub New(initializationInfo As BrateNo.Common.Reports.InitializationInfo.TractIndexReportInitializationInfo)
         InitializeComponent()
         Me._initializationInfo = initializationInfo
     End Sub
@@ -134,7 +134,7 @@ Public Class rptTractIndexLglSize
         lblCriteria.Text = CriteriaString
 
         If ShowRelated = True Then
-            Dim RelatedSubreportInitialization As New AlbeTec.Reports.InitializationInfo.FeeAndReceptionRelatedInformationSubreportInitializationInfo()
+            Dim RelatedSubreportInitialization As New BrateNo.Common.Reports.InitializationInfo.FeeAndReceptionRelatedInformationSubreportInitializationInfo()
             RelatedSubreportInitialization.BookLabel = BookLabel
             RelatedSubreportInitialization.PageLabel = PageLabel
             Dim R As New Reports.FeeAndReceptionRelatedInformationSubreport(RelatedSubreportInitialization)

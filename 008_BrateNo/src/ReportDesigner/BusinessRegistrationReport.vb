@@ -10,7 +10,7 @@ Public Class BusinessRegistrationReport
 
 #Region "Fields"
 
-    Private _registration As AlbeTec.Reports.POCO.BusinessRegistrationReportItem
+    Private _registration As BrateNo.Common.Reports.POCO.BusinessRegistrationReportItem
 
 #End Region
 
@@ -27,7 +27,7 @@ Public Class BusinessRegistrationReport
             Dim ret As New List(Of String)
             ' Field names come from the POCO item's public properties, so adding a property there
             ' adds a report field here.
-            For Each fld In GetType(AlbeTec.Reports.POCO.BusinessRegistrationReportItem).GetProperties
+            For Each fld In GetType(BrateNo.Common.Reports.POCO.BusinessRegistrationReportItem).GetProperties
                 ret.Add(fld.Name)
             Next
 

@@ -3,9 +3,9 @@ Public Class BirthDeathRecordsReport
     Inherits GrapeCity.ActiveReports.SectionReport
 
     Private _currentRow As Integer
-    Private _criteria As AlbeTec.ReportCriteriaForms.BirthDeathRecordsReportCriteria
+    Private _criteria As BrateNo.Common.ReportCriteriaForms.BirthDeathRecordsReportCriteria
 
-    Public Sub New(reportCriteria As AlbeTec.ReportCriteriaForms.BirthDeathRecordsReportCriteria)
+    Public Sub New(reportCriteria As BrateNo.Common.ReportCriteriaForms.BirthDeathRecordsReportCriteria)
 
         MyBase.New()
         InitializeComponent()
@@ -22,7 +22,7 @@ Public Class BirthDeathRecordsReport
         TitleLabel.Text = _criteria.GetTitle
         LineSeparator.Visible = Not _criteria.Shading
 
-        If _criteria.RecordType <> AlbeTec.ReportCriteriaForms.BirthDeathRecordsReportCriteria.RecordTypes.BirthAndDeath Then
+        If _criteria.RecordType <> BrateNo.Common.ReportCriteriaForms.BirthDeathRecordsReportCriteria.RecordTypes.BirthAndDeath Then
             TotalRecordsLabel.Location = TotalBirthRecordsLabel.Location
             TotalRecordsTextBox.Location = IsBirthTextBox.Location
 
@@ -37,7 +37,7 @@ Public Class BirthDeathRecordsReport
             GroupFooter1.Height = GroupFooter1.Height - IsBirthTextBox.Height - IsDeathTextBox.Height
 
             ' A death-only report still shows the birth date column.
-            If _criteria.RecordType = AlbeTec.ReportCriteriaForms.BirthDeathRecordsReportCriteria.RecordTypes.Birth Then
+            If _criteria.RecordType = BrateNo.Common.ReportCriteriaForms.BirthDeathRecordsReportCriteria.RecordTypes.Birth Then
                 DeathDateLabel.Visible = False
                 DeathDateTextBox.Visible = False
             End If

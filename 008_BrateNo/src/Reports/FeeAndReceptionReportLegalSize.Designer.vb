@@ -1,9 +1,9 @@
 Imports System.ComponentModel
 Imports GrapeCity.ActiveReports.SectionReportModel
-Imports AlbeTec.POCO
-Imports AlbeTec.Reports.Interfaces
-Imports AlbeTec.Reports.InitializationInfo
-Imports AlbeTec.Reports.POCO
+Imports BrateNo.Common.POCO
+Imports BrateNo.Common.Reports.Interfaces
+Imports BrateNo.Common.Reports.InitializationInfo
+Imports BrateNo.Common.Reports.POCO
 Imports System.Linq
 
 Namespace BrateNo.Reports

@@ -1,7 +1,7 @@
-Imports AlbeTec.POCO
-Imports AlbeTec.Reports.POCO
-Imports AlbeTec.Reports.Interfaces
-Imports AlbeTec.Reports.InitializationInfo
+Imports BrateNo.Common.POCO
+Imports BrateNo.Common.Reports.POCO
+Imports BrateNo.Common.Reports.Interfaces
+Imports BrateNo.Common.Reports.InitializationInfo
 Imports GrapeCity.ActiveReports
 
 Namespace BrateNo.Reports

@@ -1,9 +1,9 @@
-Imports Services
-Imports AlbeTec.Criteria
-Imports AlbeTec.Entities
-Imports AlbeTec.Arguments
-Imports AlbeTec.POCO
-Imports AlbeTec.Reports.POCO
+Imports BrateNo.Services
+Imports BrateNo.Common.Criteria
+Imports BrateNo.Common.Entities
+Imports BrateNo.Common.Arguments
+Imports BrateNo.Common.POCO
+Imports BrateNo.Common.Reports.POCO
 
 Namespace BrateNo.Reports
 Public Class RevenueSummaryByDayReport

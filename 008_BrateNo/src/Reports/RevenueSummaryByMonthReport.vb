@@ -8,8 +8,8 @@ Namespace BrateNo.Reports
         Inherits GrapeCity.ActiveReports.SectionReport
         Public Property CriteriaString As String
         Public Property DoShading As Boolean
-        Public Property ReportData As List(Of AlbeTec.Reports.POCO.RevenueSummaryReportItem)
-        Private Property AccountGroups As List(Of AlbeTec.Entities.AccountGroupEntity)
+        Public Property ReportData As List(Of BrateNo.Common.Reports.POCO.RevenueSummaryReportItem)
+        Private Property AccountGroups As List(Of BrateNo.Common.Entities.AccountGroupEntity)
         Private Property CurrentRow As Integer
         Private Property ProcessedYearsAndMonths As List(Of String)
         Public Sub New()

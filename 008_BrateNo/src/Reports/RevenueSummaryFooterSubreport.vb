@@ -1,7 +1,7 @@
 Imports BrateNo.Classes.Core
-Imports AlbeTec.Arguments
-Imports AlbeTec.Criteria
-Imports AlbeTec.POCO
+Imports BrateNo.Common.Arguments
+Imports BrateNo.Common.Criteria
+Imports BrateNo.Common.POCO
 
 Namespace BrateNo.Reports
 Partial Public Class RevenueSummaryFooterSubreport

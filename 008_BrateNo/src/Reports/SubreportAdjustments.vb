@@ -1,5 +1,5 @@
-Imports BrateNo.AlbeTec
-Imports BrateNo.AlbeTec.Reports
+Imports BrateNo.Common
+Imports BrateNo.Common.Reports
 Imports BrateNo.AlbeTec.ApplicationInformation
 Imports System.Drawing.Printing
 

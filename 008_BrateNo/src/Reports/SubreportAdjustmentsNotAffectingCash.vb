@@ -1,4 +1,4 @@
-Imports AlbeTec.Reports.POCO
+Imports BrateNo.Common.Reports.POCO
 
 Namespace BrateNo.Reports
 Public Class SubreportAdjustmentsNotAffectingCash

@@ -1,7 +1,7 @@
 Imports System.Data.Linq
 Imports BrateNo.Common.Poco.Transform
-Imports AlbeTec.Enums
-Imports AlbeTec.POCO
+Imports BrateNo.Common.Enums
+Imports BrateNo.Common.POCO
 Imports Atalasoft.Imaging
 Imports Utilities.Extensions
 
@@ -146,7 +146,7 @@ Namespace BrateNo.Automation.Documents
             Public Zip As String
         End Structure
 
-        Public Sub UpdateBookType(db As ServerDataDC, bookType As AlbeTec.POCO.BookType)
+        Public Sub UpdateBookType(db As ServerDataDC, bookType As BrateNo.Common.POCO.BookType)
             Dim pBookType = New BookType
             ' SingleOrDefault throws if more than one row shares the ID; an unknown ID leaves
             ' everything unchanged.
@@ -220,11 +220,11 @@ Namespace BrateNo.Automation.Documents
             Return retval
         End Function
 
-        Private Function GetBookType(db As ServerDataDC, bookTypeId As Integer) As AlbeTec.POCO.BookType
+        Private Function GetBookType(db As ServerDataDC, bookTypeId As Integer) As BrateNo.Common.POCO.BookType
             ' A null IncrementBy reads as 1.
             Dim bkT = (From bookTypeEntity In db.BookTypes
                       Where bookTypeEntity.BookTypeID = bookTypeId
-                       Select New AlbeTec.POCO.BookType With {
+                       Select New BrateNo.Common.POCO.BookType With {
                                      .AutoRoll = bookTypeEntity.AutoRoll,
                                     .AllowOverage = bookTypeEntity.AllowOverage,
                                     .AutoBook = bookTypeEntity.AutoBookEnabled,
@@ -241,7 +241,7 @@ Namespace BrateNo.Automation.Documents
                 'Associated recording Instruments
                 Dim AssociatedInstruments = (From instrumentEntity In db.Instruments
                     Where (If(instrumentEntity.BookTypeID = bkT.BookTypeID, False))
-                    Select New AlbeTec.POCO.InstrumentLite With {
+                    Select New BrateNo.Common.POCO.InstrumentLite With {
                                              .InstrumentId = instrumentEntity.InstrumentID,
                                              .InstrumentName = instrumentEntity.Name
                     })

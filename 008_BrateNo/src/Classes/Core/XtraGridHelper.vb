@@ -5,7 +5,7 @@ Imports DevExpress.XtraGrid.Views.Base
 Imports DevExpress.XtraGrid.Views.Grid
 Imports DevExpress.XtraGrid.Localization
 Imports System.IO
-Imports AlbeTec.Criteria
+Imports BrateNo.Common.Criteria
 
 
 Namespace BrateNo.Classes.Core

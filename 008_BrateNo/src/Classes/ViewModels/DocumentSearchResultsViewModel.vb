@@ -1,11 +1,11 @@
-Imports AlbeTec
-Imports AlbeTec.Core
+Imports BrateNo.Common
+Imports BrateNo.Common.Core
 Imports AlbeTec.Core.UI
 Imports System.Windows.Input
 Imports Microsoft.Practices.Prism.Commands
 Imports System.Collections.ObjectModel
-Imports AlbeTec.Email.InitializationInfo
-Imports Services
+Imports BrateNo.Common.Email.InitializationInfo
+Imports BrateNo.Services
 
 
 Namespace BrateNo.Classes.ViewModels
@@ -109,9 +109,9 @@ Namespace BrateNo.Classes.ViewModels
 
 
         'Private Methods
-        Private Function _GetEmailFormInitializationInfo(ByVal validationResult As AlbeTec.POCO.EmailImagesValidationResult, ByVal selectedItemsExcludingBirthDepartment As List(Of Integer), ByVal allItemsExcludingBirthDepartment As List(Of Integer)) As AlbeTec.Email.InitializationInfo.EmailSearchResultImagesInitializationInfo
+        Private Function _GetEmailFormInitializationInfo(ByVal validationResult As BrateNo.Common.POCO.EmailImagesValidationResult, ByVal selectedItemsExcludingBirthDepartment As List(Of Integer), ByVal allItemsExcludingBirthDepartment As List(Of Integer)) As BrateNo.Common.Email.InitializationInfo.EmailSearchResultImagesInitializationInfo
 
-            Dim initializationInfo As New AlbeTec.Email.InitializationInfo.EmailSearchResultImagesInitializationInfo
+            Dim initializationInfo As New BrateNo.Common.Email.InitializationInfo.EmailSearchResultImagesInitializationInfo
 
             With initializationInfo
                 ' Both ID lists already exclude birth-department documents.
@@ -128,12 +128,12 @@ Namespace BrateNo.Classes.ViewModels
         ''' Returns after the first fatal error from the resource path or birth checks, which skips
         ''' the image queries. Errors and Warnings are never Nothing.
         ''' </summary>
-        Private Function _Validate(ByVal selectedItems As List(Of DocumentResult), ByVal selectedItemsExcludingBirthDepartment As List(Of Integer), ByVal allItemsExcludingBirthDepartment As List(Of Integer)) As AlbeTec.POCO.EmailImagesValidationResult
+        Private Function _Validate(ByVal selectedItems As List(Of DocumentResult), ByVal selectedItemsExcludingBirthDepartment As List(Of Integer), ByVal allItemsExcludingBirthDepartment As List(Of Integer)) As BrateNo.Common.POCO.EmailImagesValidationResult
 
             Dim docService As New DocumentService(SqlConnectionString)
             Dim utilService As New UtilitiesService(SqlConnectionString)
-            Dim resourcePath = utilService.GetOption(New AlbeTec.Criteria.OptionCriteria With {.OptionKey = "resource_path"})
-            Dim result As New AlbeTec.POCO.EmailImagesValidationResult
+            Dim resourcePath = utilService.GetOption(New BrateNo.Common.Criteria.OptionCriteria With {.OptionKey = "resource_path"})
+            Dim result As New BrateNo.Common.POCO.EmailImagesValidationResult
             Dim totalImageCount As Integer
             Dim totalSelectedImageCount As Integer
             Dim allContainPrivateImages As Boolean

@@ -1,4 +1,4 @@
-Imports AlbeTec.Core
+Imports BrateNo.Common.Core
 Imports System.Windows.Forms
 
 Namespace BrateNo.Controls.Core

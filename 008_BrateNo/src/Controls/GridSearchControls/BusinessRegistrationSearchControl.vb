@@ -1,6 +1,6 @@
 Imports DevExpress.Utils.Menu
 Imports BrateNo.Classes.Options.SqlBuilder
-Imports AlbeTec.Core.Extensions
+Imports BrateNo.Common.Core.Extensions
 
 Namespace BrateNo.Controls.GridSearchControls
     ''' <summary>

@@ -1,7 +1,7 @@
 Imports System.ComponentModel
 Imports DevExpress.Utils.Menu
 Imports BrateNo.Data.Criteria
-Imports AlbeTec.Core.Extensions
+Imports BrateNo.Common.Core.Extensions
 
 Namespace BrateNo.Controls.GridSearchControls
 Public Class ConcealedLicenseSearchControl

@@ -1,8 +1,8 @@
 Imports System.ComponentModel
 Imports BrateNo.Services
-Imports AlbeTec.POCO
-Imports AlbeTec.POCO.Lookups
-Imports AlbeTec.Criteria
+Imports BrateNo.Common.POCO
+Imports BrateNo.Common.POCO.Lookups
+Imports BrateNo.Common.Criteria
 
 Namespace BrateNo.Controls.Options
 Public Class PublicPrintingOptionsControl

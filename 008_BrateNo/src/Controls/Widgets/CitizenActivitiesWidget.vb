@@ -1,7 +1,7 @@
 Imports BrateNo.Forms
 Imports BrateNo.Forms.Marriage
-Imports AlbeTec.Core
-Imports AlbeTec.Events
+Imports BrateNo.Common.Core
+Imports BrateNo.Common.Events
 
 Namespace BrateNo.Controls.Widgets
 Public Class CitizenActivitiesWidget
@@ -42,7 +42,7 @@ Public Class CitizenActivitiesWidget
         DisplayViewHeight = 130
         AllowResize = True
         Caption = "Citizen Activities"
-        ControlType = AlbeTec.Enums.WidgetControls.Widget
+        ControlType = BrateNo.Common.Enums.WidgetControls.Widget
         Size = New Size(Me.Size.Width, DisplayViewHeight)
 
         ConfigureSecurityKey = "current_dash_config"

@@ -1,7 +1,7 @@
 Imports System.IO
 Imports DevExpress.XtraEditors
 Imports BrateNo.Controls.Core
-Imports AlbeTec.Enums
+Imports BrateNo.Common.Enums
 
 Namespace BrateNo.Controls.Widgets
 Public Class ContactInformationWidget : Inherits AWidget

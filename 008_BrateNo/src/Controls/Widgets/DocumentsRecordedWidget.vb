@@ -1,13 +1,13 @@
 Imports DevExpress.Utils.Serializing
 Imports BrateNo.Controls.Core
-Imports AlbeTec
-Imports AlbeTec.Core
-Imports AlbeTec.Core.Extensions
-Imports AlbeTec.Criteria
-Imports AlbeTec.Events
-Imports AlbeTec.POCO.Lookups
-Imports AlbeTec.Enums
-Imports Services
+Imports BrateNo.Common
+Imports BrateNo.Common.Core
+Imports BrateNo.Common.Core.Extensions
+Imports BrateNo.Common.Criteria
+Imports BrateNo.Common.Events
+Imports BrateNo.Common.POCO.Lookups
+Imports BrateNo.Common.Enums
+Imports BrateNo.Services
 
 Namespace BrateNo.Controls.Widgets
 ''' <summary>
@@ -157,7 +157,7 @@ Public Class DocumentsRecordedWidget
         AnimationManager = New AnimationManager()
         Me.AllowResize = False
         Me.Caption = "Documents Recorded"
-        Me.ControlType = AlbeTec.Enums.WidgetControls.DocumentsRecorded
+        Me.ControlType = BrateNo.Common.Enums.WidgetControls.DocumentsRecorded
         ' Height is fixed at DisplayViewHeight, and AllowResize is off.
         Me.Size = New Size(Me.Size.Width, Me.DisplayViewHeight)
         Me.ConfigureSecurityKey = "current_dash_config"
@@ -662,7 +662,7 @@ Public Class DocumentsRecordedWidget
 
         ' Tells listeners the serializable properties have changed. The payload 0 carries no data
         ' in this class.
-        AlbeTec.Core.AlbeTecModule.BrateNoEventAggregator.GetEvent(Of WidgetSerializablePropertiesSaved).Publish(0)
+        BrateNo.Common.Core.AlbeTecModule.BrateNoEventAggregator.GetEvent(Of WidgetSerializablePropertiesSaved).Publish(0)
     End Sub
 
     Private Sub _UpdateLabel(ByVal documentCount As Integer)

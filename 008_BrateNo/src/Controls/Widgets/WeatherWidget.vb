@@ -1,8 +1,8 @@
 Imports System.Net
 Imports System.Xml
-Imports AlbeTec
-Imports AlbeTec.Core
-Imports AlbeTec.Core.Extensions
+Imports BrateNo.Common
+Imports BrateNo.Common.Core
+Imports BrateNo.Common.Core.Extensions
 Imports System.IO
 
 Namespace BrateNo.Controls.Widgets
@@ -48,7 +48,7 @@ Partial Public Class WeatherWidget : Inherits Core.AWidget
     Me.DisplayViewHeight = 480
     Me.AllowResize = True
     Me.Caption = "Weather"
-    ControlType = AlbeTec.Enums.WidgetControls.WeatherWidget
+    ControlType = BrateNo.Common.Enums.WidgetControls.WeatherWidget
     Me.Size = New Size(Me.Size.Width, DisplayViewHeight)
     ConfigureSecurityKey = "current_dash_config"
     PanelView.Anchor = AnchorStyles.None
@@ -131,7 +131,7 @@ Partial Public Class WeatherWidget : Inherits Core.AWidget
     _LoadWeatherData(False)
     ShowUserView()
     ' Subscribers are notified only after the view has been restored and the load started.
-    AlbeTec.Core.AlbeTecModule.BrateNoEventAggregator.GetEvent(Of AlbeTec.Events.WidgetSerializablePropertiesSaved)().Publish(0)
+    BrateNo.Common.Core.AlbeTecModule.BrateNoEventAggregator.GetEvent(Of BrateNo.Common.Events.WidgetSerializablePropertiesSaved)().Publish(0)
   End Sub
 
   Private Sub WeatherWidget_Disposed(sender As Object, e As EventArgs) Handles Me.Disposed
@@ -329,7 +329,7 @@ Partial Public Class WeatherWidget : Inherits Core.AWidget
   Private Sub _LoadZipFromOptions()
     Dim utilitiesService As New Services.UtilitiesService(modMain.SqlConnectionString)
     Dim officeZipCode As String
-    officeZipCode = utilitiesService.GetOption(New AlbeTec.Criteria.OptionCriteria("office_zip"))
+    officeZipCode = utilitiesService.GetOption(New BrateNo.Common.Criteria.OptionCriteria("office_zip"))
     Me.ZipCode = officeZipCode
   End Sub
 

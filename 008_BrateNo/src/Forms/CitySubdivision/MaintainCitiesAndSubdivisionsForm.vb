@@ -1,8 +1,8 @@
 Imports System.Data.OleDb
-Imports AlbeTec.Core
-Imports AlbeTec.Events
-Imports Services
-Imports AlbeTec.Entities
+Imports BrateNo.Common.Core
+Imports BrateNo.Common.Events
+Imports BrateNo.Services
+Imports BrateNo.Common.Entities
 
 Namespace BrateNo.Forms.CitySubdivision
 Partial Public Class MaintainCitiesAndSubdivisionsForm

@@ -1,6 +1,6 @@
 Imports BrateNo
 
-Imports AlbeTec.Entities
+Imports BrateNo.Common.Entities
 Imports System.Data.SqlClient
 Imports BrateNoUtilities
 Imports System.Data.OleDb

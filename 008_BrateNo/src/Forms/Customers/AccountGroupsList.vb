@@ -8,11 +8,11 @@ Imports DevExpress.XtraGrid.Views.Grid
 Imports DevExpress.XtraGrid.Views.Grid.ViewInfo
 Imports BrateNo.Forms.MiscellaneousDialogs
 Imports BrateNo.Services
-Imports AlbeTec.POCO
-Imports AlbeTec.Entities
+Imports BrateNo.Common.POCO
+Imports BrateNo.Common.Entities
 Imports DevExpress.XtraGrid.Views.Base
 Imports BrateNo.Services.AccountService
-Imports AlbeTec.Core
+Imports BrateNo.Common.Core
 
 Namespace BrateNo.Forms.Customers
 Partial Public Class AccountGroupsList

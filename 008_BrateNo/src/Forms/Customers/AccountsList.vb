@@ -9,7 +9,7 @@ Imports BrateNo
 Imports BrateNo.Classes.Core
 Imports BrateNo.Forms.MiscellaneousDialogs
 Imports BrateNo.Services
-Imports AlbeTec.Core
+Imports BrateNo.Common.Core
 
 Namespace BrateNo.Forms.Customers
 Public Class AccountsList
@@ -30,7 +30,7 @@ Public Class AccountsList
         Me.GridControlAccounts.DataSource = allAccounts
     End Sub
 
-    Private Sub _EditRecord(selectedAccount As AlbeTec.POCO.Account, rowHandle As Integer)
+    Private Sub _EditRecord(selectedAccount As BrateNo.Common.POCO.Account, rowHandle As Integer)
         Using edForm = New EditAccountDetails(False, selectedAccount)
             Dim updateRow = edForm.ShowDialog(Me) = DialogResult.OK
             If updateRow Then
@@ -41,7 +41,7 @@ Public Class AccountsList
         End Using
     End Sub
 
-    Private Function _FindRowHandleByRowObject(row As AlbeTec.POCO.Account) As Integer
+    Private Function _FindRowHandleByRowObject(row As BrateNo.Common.POCO.Account) As Integer
         If row IsNot Nothing Then
             For rowHandle = 0 To Me.GridViewAccounts.DataRowCount - 1
                 If row.Equals(Me.GridViewAccounts.GetRow(rowHandle)) Then
@@ -61,7 +61,7 @@ Public Class AccountsList
         If info.InRow OrElse info.InRowCell Then
             Dim rowHandle = info.RowHandle
 
-            Dim selectedAccount = TryCast(Me.GridViewAccounts.GetRow(rowHandle), AlbeTec.POCO.Account)
+            Dim selectedAccount = TryCast(Me.GridViewAccounts.GetRow(rowHandle), BrateNo.Common.POCO.Account)
             If selectedAccount IsNot Nothing Then
                 _EditRecord(selectedAccount, rowHandle)
             End If
@@ -90,7 +90,7 @@ Public Class AccountsList
         ' The row is taken from the focused row, not the click point, so this relies on the
         ' pressed button's row being focused.
         Dim rowHandle = Me.GridViewAccounts.FocusedRowHandle
-        Dim selectedAccount = TryCast(Me.GridViewAccounts.GetRow(rowHandle), AlbeTec.POCO.Account)
+        Dim selectedAccount = TryCast(Me.GridViewAccounts.GetRow(rowHandle), BrateNo.Common.POCO.Account)
 
         ' Tags come from the designer's editor buttons: "2" is Edit Record and "3" is Delete
         ' Record. A button with any other tag does nothing.
@@ -122,16 +122,16 @@ Public Class AccountsList
     End Sub
 
     Private Sub AddAccountButton_Click(sender As Object, e As EventArgs) Handles AddAccountButton.Click
-        Dim newAccount = New AlbeTec.POCO.Account
+        Dim newAccount = New BrateNo.Common.POCO.Account
         ' New accounts start as LocalShare and active.
-        newAccount.RevenueAccountType = AlbeTec.Enums.RevenueAccountTypes.LocalShare
+        newAccount.RevenueAccountType = BrateNo.Common.Enums.RevenueAccountTypes.LocalShare
 
         newAccount.Active = True
 
         Using add1Form = New EditAccountDetails(True, newAccount)
             If add1Form.ShowDialog(Me) = DialogResult.OK Then
                 ' DirectCast fails unless the data source is a List(Of Account).
-                Dim allAccounts = DirectCast(Me.GridViewAccounts.DataSource, List(Of AlbeTec.POCO.Account))
+                Dim allAccounts = DirectCast(Me.GridViewAccounts.DataSource, List(Of BrateNo.Common.POCO.Account))
                 allAccounts.Add(newAccount)
 
                 ' The grid is rebound to a new list sorted by SortOrder so the new account shows
@@ -145,7 +145,7 @@ Public Class AccountsList
         End Using
     End Sub
 
-    Private Sub _UpdateGridRowFromAccount(account As AlbeTec.POCO.Account, rowHandleToUpdate As Integer)
+    Private Sub _UpdateGridRowFromAccount(account As BrateNo.Common.POCO.Account, rowHandleToUpdate As Integer)
         Me.GridViewAccounts.SetRowCellValue(rowHandleToUpdate, GridViewAccounts.Columns("AccountNumber"), account.AccountNumber)
         Me.GridViewAccounts.SetRowCellValue(rowHandleToUpdate, GridViewAccounts.Columns("Name"), account.Name)
         Me.GridViewAccounts.SetRowCellValue(rowHandleToUpdate, GridViewAccounts.Columns("Active"), account.Active)

@@ -1,7 +1,7 @@
 Imports System.Text.RegularExpressions
-Imports AlbeTec.Core
-Imports AlbeTec.Events
-Imports AlbeTec.Core.AlbeTecModule
+Imports BrateNo.Common.Core
+Imports BrateNo.Common.Events
+Imports BrateNo.Common.Core.AlbeTecModule
 
 Namespace BrateNo.Forms.Customers
 ''' <summary>

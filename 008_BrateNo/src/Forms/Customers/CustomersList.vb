@@ -1,10 +1,10 @@
 Imports System.ComponentModel
 Imports BrateNo.Classes.Core
 Imports BrateNo.Forms.MiscellaneousDialogs
-Imports AlbeTec.Criteria
-Imports AlbeTec.POCO
-Imports AlbeTec.POCO.Lookups
-Imports AlbeTec.POCO.InitializationInfo
+Imports BrateNo.Common.Criteria
+Imports BrateNo.Common.POCO
+Imports BrateNo.Common.POCO.Lookups
+Imports BrateNo.Common.POCO.InitializationInfo
 Imports DevExpress.XtraEditors.Controls
 Imports DevExpress.XtraGrid.Views.Grid
 Imports DevExpress.XtraGrid.Views.Grid.ViewInfo

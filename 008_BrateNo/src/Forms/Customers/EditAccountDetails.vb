@@ -1,8 +1,8 @@
 Imports DevExpress.XtraEditors.Mask
 Imports BrateNo.Forms.MiscellaneousDialogs
-Imports AlbeTec.Core
-Imports AlbeTec.POCO.Lookups
-Imports Services
+Imports BrateNo.Common.Core
+Imports BrateNo.Common.POCO.Lookups
+Imports BrateNo.Services
 
 Namespace BrateNo.Forms.Customers
 Public Class EditAccountDetails
@@ -12,12 +12,12 @@ Public Class EditAccountDetails
     ''' <summary>
     '''     The _account
     ''' </summary>
-    Private ReadOnly _account As AlbeTec.POCO.Account
+    Private ReadOnly _account As BrateNo.Common.POCO.Account
 
     ''' <summary>
     '''     The _original account
     ''' </summary>
-    Private ReadOnly _originalAccount As AlbeTec.POCO.Account
+    Private ReadOnly _originalAccount As BrateNo.Common.POCO.Account
 
     ''' <summary>
     '''     The _is new
@@ -31,7 +31,7 @@ Public Class EditAccountDetails
     ''' <summary>
     ''' Initializes a new instance of the <see cref="EditAccountDetails" /> class.
     ''' </summary>
-    Public Sub New(isNew As Boolean, account As AlbeTec.POCO.Account)
+    Public Sub New(isNew As Boolean, account As BrateNo.Common.POCO.Account)
 
         ' This call is required by the designer.
         InitializeComponent()
@@ -40,7 +40,7 @@ Public Class EditAccountDetails
         _account = account
         ' Snapshot of the caller's account, taken before any edit. Cancel copies these fields back
         ' because OK writes into the same object the caller passed in.
-        _originalAccount = New AlbeTec.POCO.Account()
+        _originalAccount = New BrateNo.Common.POCO.Account()
         _originalAccount.Name = _account.Name
         _originalAccount.AccountId = _account.AccountId
         _originalAccount.AccountNumber = _account.AccountNumber
@@ -150,9 +150,9 @@ Public Class EditAccountDetails
         ' No type is selected when the account's RevenueAccountType was neither 1 nor 2. In that
         ' case 0 is stored.
         If ComboBoxAccountType.SelectedItem IsNot Nothing Then
-            _account.RevenueAccountType = CType(CType(ComboBoxAccountType.SelectedItem, StandardComboBoxItem).Value, AlbeTec.Enums.RevenueAccountTypes)
+            _account.RevenueAccountType = CType(CType(ComboBoxAccountType.SelectedItem, StandardComboBoxItem).Value, BrateNo.Common.Enums.RevenueAccountTypes)
         Else
-            _account.RevenueAccountType = CType(0, AlbeTec.Enums.RevenueAccountTypes)
+            _account.RevenueAccountType = CType(0, BrateNo.Common.Enums.RevenueAccountTypes)
         End If
         Dim accountServ As New AccountService(modMain.SqlConnectionString)
 

@@ -1,8 +1,8 @@
 #Region "Imports"
 
-Imports AlbeTec.POCO
+Imports BrateNo.Common.POCO
 Imports BrateNo.Forms
-Imports AlbeTec.Core
+Imports BrateNo.Common.Core
 Imports BrateNo.Classes
 Imports BrateNo.Forms.MiscellaneousDialogs
 

@@ -1,9 +1,9 @@
 Imports BrateNo.Controls.Core
-Imports AlbeTec.Core
-Imports AlbeTec.Enums
-Imports AlbeTec.Events
-Imports AlbeTec.POCO
-Imports AlbeTec.POCO.Lookups
+Imports BrateNo.Common.Core
+Imports BrateNo.Common.Enums
+Imports BrateNo.Common.Events
+Imports BrateNo.Common.POCO
+Imports BrateNo.Common.POCO.Lookups
 Imports BrateNo.Forms.MiscellaneousDialogs
 
 Namespace BrateNo.Forms.Customers

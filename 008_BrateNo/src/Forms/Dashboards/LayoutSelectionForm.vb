@@ -1,16 +1,16 @@
 Namespace BrateNo.Forms.Dashboards
 Public Class LayoutSelectionForm
-    Public Property SelectedLayout As AlbeTec.Enums.WidgetLayouts
-        Set(value As AlbeTec.Enums.WidgetLayouts)
-            If value = AlbeTec.Enums.WidgetLayouts.SingleStack Then
+    Public Property SelectedLayout As BrateNo.Common.Enums.WidgetLayouts
+        Set(value As BrateNo.Common.Enums.WidgetLayouts)
+            If value = BrateNo.Common.Enums.WidgetLayouts.SingleStack Then
                 SingleStackRadioButton.Checked = True
-            ElseIf value = AlbeTec.Enums.WidgetLayouts.DualColumn Then
+            ElseIf value = BrateNo.Common.Enums.WidgetLayouts.DualColumn Then
                 TwoColumnRadioButton.Checked = True
-            ElseIf value = AlbeTec.Enums.WidgetLayouts.WideLeft Then
+            ElseIf value = BrateNo.Common.Enums.WidgetLayouts.WideLeft Then
                 WideLeftRadioButton.Checked = True
-            ElseIf value = AlbeTec.Enums.WidgetLayouts.WideRight Then
+            ElseIf value = BrateNo.Common.Enums.WidgetLayouts.WideRight Then
                 WideRightRadioButton.Checked = True
-            ElseIf value = AlbeTec.Enums.WidgetLayouts.ThreeColumn Then
+            ElseIf value = BrateNo.Common.Enums.WidgetLayouts.ThreeColumn Then
                 RadioButtonThreeColumn.Checked = True
             Else
                 ' Values outside the five layouts fall back to two columns, matching the getter's
@@ -20,24 +20,24 @@ Public Class LayoutSelectionForm
         End Set
         Get
             If SingleStackRadioButton.Checked Then
-                Return AlbeTec.Enums.WidgetLayouts.SingleStack
+                Return BrateNo.Common.Enums.WidgetLayouts.SingleStack
             End If
             If TwoColumnRadioButton.Checked Then
-                Return AlbeTec.Enums.WidgetLayouts.DualColumn
+                Return BrateNo.Common.Enums.WidgetLayouts.DualColumn
             End If
             If WideLeftRadioButton.Checked Then
-                Return AlbeTec.Enums.WidgetLayouts.WideLeft
+                Return BrateNo.Common.Enums.WidgetLayouts.WideLeft
             End If
             If WideRightRadioButton.Checked Then
-                Return AlbeTec.Enums.WidgetLayouts.WideRight
+                Return BrateNo.Common.Enums.WidgetLayouts.WideRight
             End If
             If RadioButtonThreeColumn.Checked Then
-                Return AlbeTec.Enums.WidgetLayouts.ThreeColumn
+                Return BrateNo.Common.Enums.WidgetLayouts.ThreeColumn
             End If
-            Return AlbeTec.Enums.WidgetLayouts.DualColumn
+            Return BrateNo.Common.Enums.WidgetLayouts.DualColumn
         End Get
     End Property
-    Sub New(ByVal layout As AlbeTec.Enums.WidgetLayouts)
+    Sub New(ByVal layout As BrateNo.Common.Enums.WidgetLayouts)
         InitializeComponent()
         ' InitializeComponent must run first; setting Checked here also fires CheckedChanged,
         ' which paints the initial highlight.

@@ -1,5 +1,5 @@
-Imports AlbeTec.Entities
-Imports AlbeTec.Core
+Imports BrateNo.Common.Entities
+Imports BrateNo.Common.Core
 
 Namespace BrateNo.Forms.Dashboards
 Public Class MaintainDashboardForm

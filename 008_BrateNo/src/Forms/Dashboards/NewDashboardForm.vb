@@ -1,5 +1,5 @@
-Imports AlbeTec.Entities
-Imports AlbeTec.Enums
+Imports BrateNo.Common.Entities
+Imports BrateNo.Common.Enums
 
 Namespace BrateNo.Forms.Dashboards
 Public Class NewDashboardForm

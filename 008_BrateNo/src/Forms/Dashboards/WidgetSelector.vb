@@ -1,8 +1,8 @@
 Imports BrateNo.Controls.Dashboards
-Imports AlbeTec.Criteria
-Imports AlbeTec.Entities
-Imports AlbeTec.POCO
-Imports Services
+Imports BrateNo.Common.Criteria
+Imports BrateNo.Common.Entities
+Imports BrateNo.Common.POCO
+Imports BrateNo.Services
 
 Namespace BrateNo.Forms.Dashboards
 Public Class WidgetSelector

@@ -8,7 +8,7 @@ Imports DevExpress.XtraGrid.Views.Base
 Imports DevExpress.XtraGrid.Views.Grid
 Imports DevExpress.XtraGrid.Views.Grid.ViewInfo
 Imports BrateNo.Classes.Core
-Imports AlbeTec.POCO
+Imports BrateNo.Common.POCO
 Imports BrateNo.Forms.Documents
 Imports System.Windows.Forms
 Imports System.Drawing

@@ -1,7 +1,7 @@
-Imports AlbeTec.Arguments
-Imports AlbeTec.Criteria
-Imports AlbeTec.Enums
-Imports Services
+Imports BrateNo.Common.Arguments
+Imports BrateNo.Common.Criteria
+Imports BrateNo.Common.Enums
+Imports BrateNo.Services
 
 Namespace BrateNo.Forms.Documents
 Public Class CropOptionsDialogForm
@@ -17,7 +17,7 @@ Public Class CropOptionsDialogForm
         _args = cropArgs
 
         Dim utilsrv As New UtilitiesService(SqlConnectionString)
-        Dim use_default As String = utilsrv.GetOption(New AlbeTec.Criteria.OptionCriteria("user_default_crop_proportion", CInt(CurrentUser.UserID)))
+        Dim use_default As String = utilsrv.GetOption(New BrateNo.Common.Criteria.OptionCriteria("user_default_crop_proportion", CInt(CurrentUser.UserID)))
         ' A blank or unrecognised saved value leaves Original checked, as the designer sets it.
         If Not String.IsNullOrWhiteSpace(use_default) Then
             ' Matched case-insensitively against the enum names, the same form ButtonOk_Click

@@ -1,8 +1,8 @@
 Imports BrateNo.Services
 Imports BrateNo.Forms.MiscellaneousDialogs
-Imports AlbeTec.Enums
-Imports AlbeTec.Core
-Imports AlbeTec.POCO
+Imports BrateNo.Common.Enums
+Imports BrateNo.Common.Core
+Imports BrateNo.Common.POCO
 Namespace BrateNo.Forms.Documents
 ''' <summary>
 ''' Dialog that edits the caller's BookType in place; Cancel copies back a snapshot taken at

@@ -1,9 +1,9 @@
 Imports BrateNo.Forms.MiscellaneousDialogs
-Imports AlbeTec.Core
-Imports AlbeTec.Enums
-Imports AlbeTec.POCO
-Imports AlbeTec.POCO.Lookups
-Imports Services
+Imports BrateNo.Common.Core
+Imports BrateNo.Common.Enums
+Imports BrateNo.Common.POCO
+Imports BrateNo.Common.POCO.Lookups
+Imports BrateNo.Services
 
 Namespace BrateNo.Forms.Documents
 ''' <summary>

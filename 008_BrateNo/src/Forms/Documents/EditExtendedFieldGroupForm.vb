@@ -8,8 +8,8 @@ Imports DevExpress.XtraGrid.Views.Grid.ViewInfo
 Imports BrateNo.Classes.Core
 Imports BrateNo.Forms.MiscellaneousDialogs
 
-Imports AlbeTec
-Imports AlbeTec.POCO
+Imports BrateNo.Common
+Imports BrateNo.Common.POCO
 
 Namespace BrateNo.Forms.Documents
 ''' <summary>
@@ -209,7 +209,7 @@ Public Class EditExtendedFieldGroupForm
         Dim customFieldsService As New Services.CustomFieldsService(SqlConnectionString)
         ' An empty validation list means the set is saved with no further call. Otherwise the
         ' results are shown, and only an OK answer triggers the second save with False.
-        Dim validationItems As List(Of AlbeTec.Core.ValidationItem) = customFieldsService.SaveCustomFieldGroup(_fieldGroup, True)
+        Dim validationItems As List(Of BrateNo.Common.Core.ValidationItem) = customFieldsService.SaveCustomFieldGroup(_fieldGroup, True)
 
         Dim answer As DialogResult = DialogResult.OK
         If validationItems.Any() Then

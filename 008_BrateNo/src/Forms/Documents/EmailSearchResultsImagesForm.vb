@@ -17,7 +17,7 @@ Imports BrateNo.Common.Enums
 Imports BrateNo.Common.POCO
 Imports BrateNo.Common.POCO.Lookups
 Imports BrateNoSecUtil
-Imports Services
+Imports BrateNo.Services
 Namespace BrateNo.Forms.Documents
 ''' <summary>
 ''' Dialog that emails the page images of search-result documents, one message per size-limited

@@ -21,7 +21,7 @@ Public Class ExtendedFieldGroupList
 
     End Sub
 
-    Private Sub _EditRecord(selectedFieldGroup As AlbeTec.POCO.CustomFieldGroup)
+    Private Sub _EditRecord(selectedFieldGroup As BrateNo.Common.POCO.CustomFieldGroup)
         Using childForm As New EditExtendedFieldGroupForm(False, selectedFieldGroup)
             childForm.ShowDialog(Me)
         End Using
@@ -32,7 +32,7 @@ Public Class ExtendedFieldGroupList
         ' Double-clicks on headers, the find panel or empty space are ignored.
         If p.InRow OrElse p.InRowCell Then
             Dim rowHandle = p.RowHandle
-            Dim bookType = TryCast(GridViewFieldGroups.GetRow(rowHandle), AlbeTec.POCO.CustomFieldGroup)
+            Dim bookType = TryCast(GridViewFieldGroups.GetRow(rowHandle), BrateNo.Common.POCO.CustomFieldGroup)
             If bookType IsNot Nothing Then
                 _EditRecord(bookType)
                 _UpdateGridRowFromModel(bookType, rowHandle)
@@ -47,7 +47,7 @@ Public Class ExtendedFieldGroupList
         GridViewFieldGroups.BestFitColumns()
     End Sub
 
-    Private Sub _UpdateGridRowFromModel(bookType As AlbeTec.POCO.CustomFieldGroup, rowHandleToUpdate As Integer)
+    Private Sub _UpdateGridRowFromModel(bookType As BrateNo.Common.POCO.CustomFieldGroup, rowHandleToUpdate As Integer)
         GridViewFieldGroups.SetRowCellValue(rowHandleToUpdate, GridViewFieldGroups.Columns("GroupName"), bookType.GroupName)
         GridViewFieldGroups.SetRowCellValue(rowHandleToUpdate, GridViewFieldGroups.Columns("TabName"), bookType.TabName)
         GridViewFieldGroups.SetRowCellValue(rowHandleToUpdate, GridViewFieldGroups.Columns("FieldGroupId"), bookType.FieldGroupId)
@@ -63,7 +63,7 @@ Public Class ExtendedFieldGroupList
 
     Private Sub RepositoryItemButtonEditControls_ButtonPressed(sender As Object, e As ButtonPressedEventArgs) Handles RepositoryItemButtonEditControls.ButtonPressed
         Dim rowHandle As Integer = GridViewFieldGroups.FocusedRowHandle
-        Dim fieldGroup As AlbeTec.POCO.CustomFieldGroup = TryCast(GridViewFieldGroups.GetRow(rowHandle), AlbeTec.POCO.CustomFieldGroup)
+        Dim fieldGroup As BrateNo.Common.POCO.CustomFieldGroup = TryCast(GridViewFieldGroups.GetRow(rowHandle), BrateNo.Common.POCO.CustomFieldGroup)
 
         ' Tags come from the row buttons in the designer: "2" is Edit Record, "3" is Delete
         ' Record. CInt turns the string tag into that number.
@@ -96,12 +96,12 @@ Public Class ExtendedFieldGroupList
     End Sub
 
     Private Sub ButtonAdd_Click(sender As Object, e As EventArgs) Handles ButtonAdd.Click
-        Dim newObj As New AlbeTec.POCO.CustomFieldGroup()
+        Dim newObj As New BrateNo.Common.POCO.CustomFieldGroup()
         Using childForm As New EditExtendedFieldGroupForm(True, newObj)
             If childForm.ShowDialog(Me) = DialogResult.OK Then
                 ' The cast needs the bound list to be a List(Of CustomFieldGroup). Rebinding to a
                 ' new list sorted by GroupName puts the new set in name order.
-                Dim customFieldGroups = DirectCast(GridViewFieldGroups.DataSource, List(Of AlbeTec.POCO.CustomFieldGroup))
+                Dim customFieldGroups = DirectCast(GridViewFieldGroups.DataSource, List(Of BrateNo.Common.POCO.CustomFieldGroup))
                 customFieldGroups.Add(newObj)
                 GridControFieldGroups.DataSource = (From item In customFieldGroups
                                                     Order By item.GroupName).ToList()
@@ -113,7 +113,7 @@ Public Class ExtendedFieldGroupList
         End Using
     End Sub
 
-    Private Function _FindRowHandleByRowObject(row As AlbeTec.POCO.CustomFieldGroup) As Integer
+    Private Function _FindRowHandleByRowObject(row As BrateNo.Common.POCO.CustomFieldGroup) As Integer
         'https://www.devexpress.com/Support/Center/Question/Details/B2711/how-to-get-the-row-handle-by-the-row-object-or-the-row-object-by-the-row-handle?p=1
         Dim nullHandle As Int32 = DevExpress.XtraGrid.GridControl.InvalidRowHandle
         If row Is Nothing Then

@@ -1,7 +1,7 @@
 Imports BrateNo.Documents.DocumentService
 Imports BrateNoExternalFactory.Controllers
 Imports BrateNo.LabelController
-Imports AlbeTec.Enums
+Imports BrateNo.Common.Enums
 
 Namespace BrateNo.Forms.Documents
 Public Class frmReturnDocuments
@@ -9,8 +9,8 @@ Public Class frmReturnDocuments
     Private _labels As New Collection
     Private _workflowMode As Boolean
     Private _formLoadingBackgroundWorker As System.ComponentModel.BackgroundWorker
-    Private _documentIdsToSendToAssessor As List(Of AlbeTec.POCO.DocumentIDWithNumber)
-    Private _initializationInfo As AlbeTec.POCO.InitializationInfo.ReturnDocumentsFormInitializationInfo
+    Private _documentIdsToSendToAssessor As List(Of BrateNo.Common.POCO.DocumentIDWithNumber)
+    Private _initializationInfo As BrateNo.Common.POCO.InitializationInfo.ReturnDocumentsFormInitializationInfo
     Private Const ASSESSOR_SYSTEM_SEND_FAILURE_LOG_TITLE As String = "Submission Failure"
     Private Const ASSESSOR_SYSTEM_DOCUMENT_TYPE_NOT_REQUIRED_LOG_MESSAGE As String = "Document type does not " _
                          & "require sending to assessor"
@@ -132,7 +132,7 @@ Public Class frmReturnDocuments
     Private Sub _formLoadingbackgroundWorker_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs)
         Me.SuspendLayout()
         ' If DoWork threw, reading e.Result rethrows that error here, on the UI thread.
-        Dim returnDocumentFormInitializationInfo As AlbeTec.POCO.InitializationInfo.ReturnDocumentsFormInitializationInfo = CType(e.Result, AlbeTec.POCO.InitializationInfo.ReturnDocumentsFormInitializationInfo)
+        Dim returnDocumentFormInitializationInfo As BrateNo.Common.POCO.InitializationInfo.ReturnDocumentsFormInitializationInfo = CType(e.Result, BrateNo.Common.POCO.InitializationInfo.ReturnDocumentsFormInitializationInfo)
 
         'process assessor related information
         If returnDocumentFormInitializationInfo.IsAssesorServiceDefined Then
@@ -173,7 +173,7 @@ Public Class frmReturnDocuments
         '
         'reset the list of documents to send to the assessor and adjust the layout
         '
-        _documentIdsToSendToAssessor = New List(Of AlbeTec.POCO.DocumentIDWithNumber)
+        _documentIdsToSendToAssessor = New List(Of BrateNo.Common.POCO.DocumentIDWithNumber)
         ' This runs after the visibility decisions above, because the layout is chosen from
         ' CheckBoxSendToAssessor.Visible.
         _SetAssessorInformationVisibility()
@@ -216,17 +216,17 @@ Public Class frmReturnDocuments
         Dim documentService As Services.DocumentService = New Services.DocumentService(SqlConnectionString)
         ' This runs off the UI thread, so it must not touch controls. The result reaches the UI
         ' only through e.Result.
-        Dim result As AlbeTec.POCO.InitializationInfo.ReturnDocumentsFormInitializationInfo = documentService.GetReturnDocumentFormInitializationInfo(CInt(CurrentUser.UserID))
+        Dim result As BrateNo.Common.POCO.InitializationInfo.ReturnDocumentsFormInitializationInfo = documentService.GetReturnDocumentFormInitializationInfo(CInt(CurrentUser.UserID))
         e.Result = result
     End Sub
 
     Private Sub _WriteEventLog(ByVal documentId As Integer, ByVal details As String, ByVal title As String)
         Dim utilitiesService As Services.UtilitiesService = New Services.UtilitiesService(SqlConnectionString)
-        Dim eventLogArgs As AlbeTec.Arguments.EventLogArgs = New AlbeTec.Arguments.EventLogArgs()
+        Dim eventLogArgs As BrateNo.Common.Arguments.EventLogArgs = New BrateNo.Common.Arguments.EventLogArgs()
         eventLogArgs.Details = details
         eventLogArgs.EntryDateTime = Now
         eventLogArgs.ItemId = documentId
-        eventLogArgs.ItemType = AlbeTec.Enums.EventItemTypes.Document
+        eventLogArgs.ItemType = BrateNo.Common.Enums.EventItemTypes.Document
         eventLogArgs.Title = title
         eventLogArgs.UserId = CInt(CurrentUser.UserID)
         eventLogArgs.Workstation = GetMachineName()
@@ -367,7 +367,7 @@ Public Class frmReturnDocuments
 
         ' The grid is reloaded only when the workflow pane is the selected one.
         If formMain.fStart.GetNavBar.SelectedPane.Tag = "workflow" Then
-            Dim state As AlbeTec.POCO.DocumentWorkflowState = TryCast(formMain.fStart.tvwWorkflowTasks.SelectedNode.Tag, AlbeTec.POCO.DocumentWorkflowState)
+            Dim state As BrateNo.Common.POCO.DocumentWorkflowState = TryCast(formMain.fStart.tvwWorkflowTasks.SelectedNode.Tag, BrateNo.Common.POCO.DocumentWorkflowState)
 
             If state IsNot Nothing Then
                 ' taskId stays 0 when the selected node's tag is not a DocumentWorkflowState.

@@ -2,10 +2,10 @@ Imports DevExpress.Utils.Menu
 Imports DevExpress.XtraGrid.Columns
 Imports DevExpress.XtraGrid.Views.Base
 Imports BrateNo.Classes.Core
-Imports AlbeTec
-Imports AlbeTec.Criteria
-Imports AlbeTec.Enums
-Imports AlbeTec.POCO
+Imports BrateNo.Common
+Imports BrateNo.Common.Criteria
+Imports BrateNo.Common.Enums
+Imports BrateNo.Common.POCO
 
 Namespace BrateNo.Forms.ImportExportEmail
 Public Class DADSExportForm

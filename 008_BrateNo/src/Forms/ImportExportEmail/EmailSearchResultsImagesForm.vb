@@ -544,33 +544,33 @@ Public Class EmailSearchResultsImagesForm
         Dim emailService As New Services.EmailService(modMain.SqlConnectionString)
 
         ' Validate initialization info.
-        Dim validationList As New List(Of AlbeTec.Core.ValidationItem)
+        Dim validationList As New List(Of BrateNo.Common.Core.ValidationItem)
 
         ' Validate recipients
         Dim toRecipients As List(Of String) = (From s In Me.TextBoxTo.Text.Split(";") Select s.Trim).ToList
         Dim ccRecipients As List(Of String) = (From s In Me.TextBoxCCRecipients.Text.Split(";") Select s.Trim).ToList
         Dim bccRecipients As List(Of String) = (From s In Me.TextBoxBCCRecipients.Text.Split(";") Select s.Trim).ToList
-        If String.IsNullOrWhiteSpace(Me.TextBoxTo.Text) Then validationList.Add(New AlbeTec.Core.ValidationItem With {.Message = "Please enter at least one recipient", .Severity = BrateNo.Common.Enums.ErrorSeverity.Warning})
+        If String.IsNullOrWhiteSpace(Me.TextBoxTo.Text) Then validationList.Add(New BrateNo.Common.Core.ValidationItem With {.Message = "Please enter at least one recipient", .Severity = BrateNo.Common.Enums.ErrorSeverity.Warning})
 
         ' Validate that system from address information has been set up.
         If String.IsNullOrWhiteSpace(_initializationInfo.EmailFromAddress) Then
-            validationList.Add(New AlbeTec.Core.ValidationItem With {.Message = "There is no email from address setup in the email settings form.", .Severity = BrateNo.Common.Enums.ErrorSeverity.Warning})
+            validationList.Add(New BrateNo.Common.Core.ValidationItem With {.Message = "There is no email from address setup in the email settings form.", .Severity = BrateNo.Common.Enums.ErrorSeverity.Warning})
         End If
 
         ' Validate that email addresses entered in the form is correct.
-        If emailService.AreAnyEmailAddressesInvalid((From toAddress In toRecipients Where Not String.IsNullOrWhiteSpace(toAddress)).ToList) Then validationList.Add(New AlbeTec.Core.ValidationItem With {.Message = "One or more TO addresses are not valid.", .Severity = BrateNo.Common.Enums.ErrorSeverity.Warning})
-        If emailService.AreAnyEmailAddressesInvalid((From ccAddress In ccRecipients Where Not String.IsNullOrWhiteSpace(ccAddress)).ToList) Then validationList.Add(New AlbeTec.Core.ValidationItem With {.Message = "One or more CC addresses are not valid.", .Severity = BrateNo.Common.Enums.ErrorSeverity.Warning})
-        If emailService.AreAnyEmailAddressesInvalid((From bccAddress In bccRecipients Where Not String.IsNullOrWhiteSpace(bccAddress)).ToList) Then validationList.Add(New AlbeTec.Core.ValidationItem With {.Message = "One or more BCC addresses are not valid.", .Severity = BrateNo.Common.Enums.ErrorSeverity.Warning})
+        If emailService.AreAnyEmailAddressesInvalid((From toAddress In toRecipients Where Not String.IsNullOrWhiteSpace(toAddress)).ToList) Then validationList.Add(New BrateNo.Common.Core.ValidationItem With {.Message = "One or more TO addresses are not valid.", .Severity = BrateNo.Common.Enums.ErrorSeverity.Warning})
+        If emailService.AreAnyEmailAddressesInvalid((From ccAddress In ccRecipients Where Not String.IsNullOrWhiteSpace(ccAddress)).ToList) Then validationList.Add(New BrateNo.Common.Core.ValidationItem With {.Message = "One or more CC addresses are not valid.", .Severity = BrateNo.Common.Enums.ErrorSeverity.Warning})
+        If emailService.AreAnyEmailAddressesInvalid((From bccAddress In bccRecipients Where Not String.IsNullOrWhiteSpace(bccAddress)).ToList) Then validationList.Add(New BrateNo.Common.Core.ValidationItem With {.Message = "One or more BCC addresses are not valid.", .Severity = BrateNo.Common.Enums.ErrorSeverity.Warning})
         ' This call also sets _pagesToInclude as a side effect, so it must run before the send
         ' worker starts.
-        If Not _SetAndValidateImageRange() Then validationList.Add(New AlbeTec.Core.ValidationItem With {.Message = "Invalid Image Range.", .Severity = BrateNo.Common.Enums.ErrorSeverity.Warning})
+        If Not _SetAndValidateImageRange() Then validationList.Add(New BrateNo.Common.Core.ValidationItem With {.Message = "Invalid Image Range.", .Severity = BrateNo.Common.Enums.ErrorSeverity.Warning})
 
         If WatermarkImagesCheckBox.Checked Then
             ' getWatermark reads _watermarkText, so the text has to be set before any image is
             ' rendered.
             _watermarkText = AppOptions.GetOption("watermark_text")
             If _watermarkText = "" Then
-                validationList.Add(New AlbeTec.Core.ValidationItem With {.Message = "There is no value set for watermark text.", .Severity = BrateNo.Common.Enums.ErrorSeverity.Warning})
+                validationList.Add(New BrateNo.Common.Core.ValidationItem With {.Message = "There is no value set for watermark text.", .Severity = BrateNo.Common.Enums.ErrorSeverity.Warning})
             End If
         End If
 

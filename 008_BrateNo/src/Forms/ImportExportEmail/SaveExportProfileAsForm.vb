@@ -1,10 +1,10 @@
 Imports System.ComponentModel
 Imports System.Linq
 Imports BrateNo.Forms.MiscellaneousDialogs
-Imports AlbeTec.Arguments
-Imports AlbeTec.Core
-Imports AlbeTec.Enums
-Imports Services
+Imports BrateNo.Common.Arguments
+Imports BrateNo.Common.Core
+Imports BrateNo.Common.Enums
+Imports BrateNo.Services
 
 Namespace BrateNo.Forms.ImportExportEmail
 Public Class SaveExportProfileAsForm

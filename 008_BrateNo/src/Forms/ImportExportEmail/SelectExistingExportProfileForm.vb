@@ -1,12 +1,12 @@
 Imports System.ComponentModel
 Imports System.Linq
 Imports BrateNo.Forms.MiscellaneousDialogs
-Imports AlbeTec.Arguments
-Imports AlbeTec.Core
-Imports AlbeTec.Criteria
-Imports AlbeTec.Enums
-Imports AlbeTec.POCO.Lookups
-Imports Services
+Imports BrateNo.Common.Arguments
+Imports BrateNo.Common.Core
+Imports BrateNo.Common.Criteria
+Imports BrateNo.Common.Enums
+Imports BrateNo.Common.POCO.Lookups
+Imports BrateNo.Services
 
 Namespace BrateNo.Forms.ImportExportEmail
 ''' <summary>

@@ -1,8 +1,8 @@
 Imports System.Data.OleDb
-Imports Services
-Imports AlbeTec.OptionsForms.InitializationInfo
-Imports AlbeTec.Enums
-Imports AlbeTec.Events
+Imports BrateNo.Services
+Imports BrateNo.Common.OptionsForms.InitializationInfo
+Imports BrateNo.Common.Enums
+Imports BrateNo.Common.Events
 
 Namespace BrateNo.Forms.Instruments
 ''' <summary>
@@ -146,7 +146,7 @@ Public Class InstrumentTypeOptionsForm
 
         Dim initInfo As InstrumentOptionsInitializationInfo = service.GetInstrumentOptionsInitializationInfo(InstrumentTypeId)
 
-        Dim option0 As New AlbeTec.POCO.Lookups.StandardComboBoxItem()
+        Dim option0 As New BrateNo.Common.POCO.Lookups.StandardComboBoxItem()
         option0.DisplayText = "Select format..."
         option0.Value = 0
         ' The same "Select format..." item with value 0 is put at index 0 of all three lists.
@@ -1170,7 +1170,7 @@ Public Class InstrumentTypeOptionsForm
 
         ' This is published last, after the database work, and carries the saved ID, which is the
         ' new ID for inserts.
-        AlbeTec.Core.AlbeTecModule.BrateNoEventAggregator.GetEvent(Of InstrumentOptionsSaved)().Publish(InstrumentTypeId)
+        BrateNo.Common.Core.AlbeTecModule.BrateNoEventAggregator.GetEvent(Of InstrumentOptionsSaved)().Publish(InstrumentTypeId)
 
     End Sub
 

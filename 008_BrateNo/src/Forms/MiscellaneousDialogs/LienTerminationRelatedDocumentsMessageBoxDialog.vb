@@ -1,5 +1,5 @@
 Imports System.Text
-Imports AlbeTec.POCO
+Imports BrateNo.Common.POCO
 
 Namespace BrateNo.Forms.MiscellaneousDialogs
 Public Class LienTerminationRelatedDocumentsMessageBoxDialog

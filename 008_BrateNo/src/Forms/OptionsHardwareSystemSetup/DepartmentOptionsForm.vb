@@ -266,7 +266,7 @@ Public Class DepartmentOptionsForm
             ' Setting the current year
             Dim log = New Services.UtilitiesService(SqlConnectionString)
             ' Every save with yearly reset on stores the current year under "current_year".
-            log.SetOption(New AlbeTec.Criteria.OptionCriteria() With {.OptionKey = "current_year", .OptionValue = Now.Year.ToString()})
+            log.SetOption(New BrateNo.Common.Criteria.OptionCriteria() With {.OptionKey = "current_year", .OptionValue = Now.Year.ToString()})
         End If
 
         Return True

@@ -5,8 +5,8 @@ Imports DevExpress.XtraGrid.Views.Grid
 Imports DevExpress.XtraGrid.Views.Grid.ViewInfo
 Imports BrateNo.Classes.Core
 Imports BrateNo.Forms.MiscellaneousDialogs
-Imports AlbeTec.POCO
-Imports Services
+Imports BrateNo.Common.POCO
+Imports BrateNo.Services
 
 Namespace BrateNo.Forms.OptionsHardwareSystemSetup
 ''' <summary>

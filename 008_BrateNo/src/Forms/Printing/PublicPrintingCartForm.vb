@@ -9,7 +9,7 @@ Public Class PublicPrintingCartForm
     ''' </summary>
     Private Const MIN_FORM_HEIGHT As Integer = 164
     Private _printQueueId As Integer
-    Private _printQueue As AlbeTec.Entities.PrintQueueEntity
+    Private _printQueue As BrateNo.Common.Entities.PrintQueueEntity
     Private _showingDialog As Boolean
     Private _formOpening As Boolean
     Private _formClosing As Boolean
@@ -70,10 +70,10 @@ Public Class PublicPrintingCartForm
             service.DeletePrintQueue(_printQueue.PrintQueueID)
             ' The deleted queue is replaced by a new empty entity. The published ID comes from
             ' that new entity.
-            _printQueue = New AlbeTec.Entities.PrintQueueEntity
+            _printQueue = New BrateNo.Common.Entities.PrintQueueEntity
             _SetValues()
             PrintQueueGridControl.DataSource = _printQueue.PrintQueueItems
-            AlbeTec.Core.AlbeTecModule.BrateNoEventAggregator.GetEvent(Of AlbeTec.Events.PublicPrintQueueUpdated).Publish(CInt(_printQueue.PrintQueueID))
+            BrateNo.Common.Core.AlbeTecModule.BrateNoEventAggregator.GetEvent(Of BrateNo.Common.Events.PublicPrintQueueUpdated).Publish(CInt(_printQueue.PrintQueueID))
         End If
         DelayTimer.Enabled = True
     End Sub
@@ -83,7 +83,7 @@ Public Class PublicPrintingCartForm
     Private Sub SubmitQueueButton_Click(sender As Object, e As EventArgs) Handles SubmitQueueButton.Click
         _showingDialog = True
         DelayTimer.Enabled = False
-        Using printing As New SubmitPrintQueueForm(_printQueue, AlbeTec.Enums.PrintQueueStatuses.OpenPublic)
+        Using printing As New SubmitPrintQueueForm(_printQueue, BrateNo.Common.Enums.PrintQueueStatuses.OpenPublic)
             If (printing.ShowDialog(Me) = DialogResult.OK) Then
                 ' _CloseForm returns early while _showingDialog is set, so the flag is cleared
                 ' first. Return skips re-enabling the timer.
@@ -99,7 +99,7 @@ Public Class PublicPrintingCartForm
 #Region "RepositoryItemButtonEditControls_ButtonPressed  - Removes a specific item from the quque"
     Private Sub RepositoryItemButtonEditControls_ButtonPressed(sender As Object, e As DevExpress.XtraEditors.Controls.ButtonPressedEventArgs) Handles RepositoryItemButtonEditControls.ButtonPressed
         Dim row As Integer = PrintQueueGridView.FocusedRowHandle
-        Dim printQueueItem As AlbeTec.Entities.PrintQueueItemEntity = TryCast(PrintQueueGridView.GetRow(row), AlbeTec.Entities.PrintQueueItemEntity)
+        Dim printQueueItem As BrateNo.Common.Entities.PrintQueueItemEntity = TryCast(PrintQueueGridView.GetRow(row), BrateNo.Common.Entities.PrintQueueItemEntity)
         _showingDialog = True
         DelayTimer.Enabled = False
 
@@ -112,10 +112,10 @@ Public Class PublicPrintingCartForm
                 Dim service As New Services.PrintQueueService(SqlConnectionString)
                 ' The server delete and the update event happen only when the focused row is still
                 ' in the local list.
-                Dim item As AlbeTec.Entities.PrintQueueItemEntity = _printQueue.PrintQueueItems.Where(Function(x) x.PrintQueueItemID = printQueueItem.PrintQueueItemID).FirstOrDefault
+                Dim item As BrateNo.Common.Entities.PrintQueueItemEntity = _printQueue.PrintQueueItems.Where(Function(x) x.PrintQueueItemID = printQueueItem.PrintQueueItemID).FirstOrDefault
                 If Not item Is Nothing Then
                     service.DeletePrintQueueItem(printQueueItem)
-                    AlbeTec.Core.AlbeTecModule.BrateNoEventAggregator.GetEvent(Of AlbeTec.Events.PublicPrintQueueUpdated).Publish(CInt(_printQueue.PrintQueueID))
+                    BrateNo.Common.Core.AlbeTecModule.BrateNoEventAggregator.GetEvent(Of BrateNo.Common.Events.PublicPrintQueueUpdated).Publish(CInt(_printQueue.PrintQueueID))
                     _printQueue.PrintQueueItems.Remove(item)
                 End If
                 ' The grid is refreshed and the totals recomputed after the bound list changes.
@@ -132,7 +132,7 @@ Public Class PublicPrintingCartForm
    
     Private Sub HyperLinkRepositoryItem_Click(sender As Object, e As EventArgs) Handles HyperLinkRepositoryItem.Click
         Dim row As Integer = PrintQueueGridView.FocusedRowHandle
-        Dim printQueueItem As AlbeTec.Entities.PrintQueueItemEntity = TryCast(PrintQueueGridView.GetRow(row), AlbeTec.Entities.PrintQueueItemEntity)
+        Dim printQueueItem As BrateNo.Common.Entities.PrintQueueItemEntity = TryCast(PrintQueueGridView.GetRow(row), BrateNo.Common.Entities.PrintQueueItemEntity)
         ' The focused row must have a DocumentID, because .Value is read without a check.
         FormOpenAndClose.OpenDocument(printQueueItem.DocumentID.Value)
     End Sub

@@ -1,13 +1,13 @@
 Imports System.Text
 Imports BrateNo.Forms.DocumentImages
-Imports AlbeTec.Arguments
-Imports AlbeTec.Core
-Imports AlbeTec.POCO
-Imports AlbeTec.Criteria
-Imports AlbeTec.Entities
-Imports AlbeTec.Events
+Imports BrateNo.Common.Arguments
+Imports BrateNo.Common.Core
+Imports BrateNo.Common.POCO
+Imports BrateNo.Common.Criteria
+Imports BrateNo.Common.Entities
+Imports BrateNo.Common.Events
 Imports BrateNo.Forms.Printing
-Imports Services
+Imports BrateNo.Services
 
 Namespace BrateNo.Forms.Printing
 Public Class PublicPrintingPrintDocumentForm

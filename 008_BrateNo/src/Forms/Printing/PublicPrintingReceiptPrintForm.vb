@@ -80,7 +80,7 @@ Public Class PublicPrintingReceiptPrintForm
         ' option is skipped and receipt printing stays Off.
         If AllowReceiptPrinting = True Then
             Dim objUtilitySvc As New Services.UtilitiesService(SqlConnectionString)
-            Dim objOptionCriteria As New AlbeTec.Criteria.OptionCriteria("print_receipt_onnew")
+            Dim objOptionCriteria As New BrateNo.Common.Criteria.OptionCriteria("print_receipt_onnew")
             objOptionCriteria.WorkstationName = GetMachineName()
             RadioButtonPrintReceipt.Checked = objUtilitySvc.GetBooleanOption(objOptionCriteria)
         End If

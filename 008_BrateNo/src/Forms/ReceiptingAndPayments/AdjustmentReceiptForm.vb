@@ -1,10 +1,10 @@
-Imports AlbeTec.Enums
+Imports BrateNo.Common.Enums
 Imports DevExpress.XtraBars
-Imports AlbeTec.Arguments
+Imports BrateNo.Common.Arguments
 Imports System.ComponentModel
-Imports AlbeTec.Core
-Imports AlbeTec.POCO.Lookups
-Imports AlbeTec.POCO
+Imports BrateNo.Common.Core
+Imports BrateNo.Common.POCO.Lookups
+Imports BrateNo.Common.POCO
 Imports BrateNo.Forms.MiscellaneousDialogs
 
 Namespace BrateNo.Forms.ReceiptingAndPayments

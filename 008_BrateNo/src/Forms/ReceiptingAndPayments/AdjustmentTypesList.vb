@@ -11,10 +11,10 @@ Imports DevExpress.XtraGrid
 Imports DevExpress.XtraGrid.Columns
 Imports DevExpress.XtraGrid.Views.Grid.ViewInfo
 Imports System.Drawing
-Imports AlbeTec
-Imports AlbeTec.POCO
-Imports Services
-Imports AlbeTec.Criteria
+Imports BrateNo.Common
+Imports BrateNo.Common.POCO
+Imports BrateNo.Services
+Imports BrateNo.Common.Criteria
 Imports System.Linq
 Namespace BrateNo.Forms.ReceiptingAndPayments
 Public Class AdjustmentTypesList

@@ -7,12 +7,12 @@ Imports DevExpress.XtraGrid.Views.Base
 Imports DevExpress.XtraGrid.Views.Grid
 Imports DevExpress.XtraGrid.Views.Grid.ViewInfo
 Imports BrateNo.Classes.Core
-Imports AlbeTec
-Imports AlbeTec.Criteria
-Imports AlbeTec.POCO
-Imports AlbeTec.Core
+Imports BrateNo.Common
+Imports BrateNo.Common.Criteria
+Imports BrateNo.Common.POCO
+Imports BrateNo.Common.Core
 Imports BrateNo.Forms.MiscellaneousDialogs
-Imports Services
+Imports BrateNo.Services
 
 Namespace BrateNo.Forms.ReceiptingAndPayments
 Public Class CashDrawerList

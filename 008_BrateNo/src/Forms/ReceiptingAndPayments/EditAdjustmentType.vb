@@ -4,13 +4,13 @@ Namespace BrateNo.Forms.ReceiptingAndPayments
 ''' saved copy back over it.
 ''' </summary>
 Public Class EditAdjustmentType
-    Private ReadOnly _adjustmentType As AlbeTec.POCO.ReceiptAdjustmentType
+    Private ReadOnly _adjustmentType As BrateNo.Common.POCO.ReceiptAdjustmentType
     Private ReadOnly _isNew As Boolean
     Private ReadOnly _initializationBackgroundWorker As System.ComponentModel.BackgroundWorker
-    Private ReadOnly _originalAdjustmentType As AlbeTec.POCO.ReceiptAdjustmentType
+    Private ReadOnly _originalAdjustmentType As BrateNo.Common.POCO.ReceiptAdjustmentType
     Private _isLoading As Boolean
 
-    Public Sub New(ByVal isNew As Boolean, ByVal adjustmentType As AlbeTec.POCO.ReceiptAdjustmentType)
+    Public Sub New(ByVal isNew As Boolean, ByVal adjustmentType As BrateNo.Common.POCO.ReceiptAdjustmentType)
 
         ' This call is required by the designer.
         InitializeComponent()
@@ -19,7 +19,7 @@ Public Class EditAdjustmentType
         _adjustmentType = adjustmentType
 
         'Copy original for cancel
-        _originalAdjustmentType = New AlbeTec.POCO.ReceiptAdjustmentType
+        _originalAdjustmentType = New BrateNo.Common.POCO.ReceiptAdjustmentType
         ' Copied field by field because OK overwrites the caller's object before validation.
         ' Without this copy a declined save followed by Cancel would leave the caller holding the
         ' edited values.
@@ -65,8 +65,8 @@ Public Class EditAdjustmentType
     End Sub
 
     Private Sub _initializationBackgroundWorker_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs)
-        Dim initializationInfo As AlbeTec.POCO.InitializationInfo.EditReceiptAdjustmentTypeInitializationInfo
-        initializationInfo = TryCast(e.Result, AlbeTec.POCO.InitializationInfo.EditReceiptAdjustmentTypeInitializationInfo)
+        Dim initializationInfo As BrateNo.Common.POCO.InitializationInfo.EditReceiptAdjustmentTypeInitializationInfo
+        initializationInfo = TryCast(e.Result, BrateNo.Common.POCO.InitializationInfo.EditReceiptAdjustmentTypeInitializationInfo)
 
         If Not initializationInfo Is Nothing Then
             ComboBoxRevenueAccounts.DataSource = initializationInfo.RevenueAccounts
@@ -99,7 +99,7 @@ Public Class EditAdjustmentType
     Private Sub _initializationBackgroundWorker_DoWork(ByVal sender As Object, ByVal e As System.ComponentModel.DoWorkEventArgs)
         Try
             Dim receiptService As Services.ReceiptService
-            Dim initializationInfo As AlbeTec.POCO.InitializationInfo.EditReceiptAdjustmentTypeInitializationInfo
+            Dim initializationInfo As BrateNo.Common.POCO.InitializationInfo.EditReceiptAdjustmentTypeInitializationInfo
 
             receiptService = New Services.ReceiptService(SqlConnectionString)
 
@@ -157,7 +157,7 @@ Public Class EditAdjustmentType
             _adjustmentType.IsNegativeText = IIf(RadioButtonNegative.Checked, "Negative", "Positive")
         End If
         Dim service As Services.ReceiptService = New Services.ReceiptService(SqlConnectionString)
-        Dim validationResults As List(Of AlbeTec.Core.ValidationItem)
+        Dim validationResults As List(Of BrateNo.Common.Core.ValidationItem)
         ' The call with True returns validation items. Only when there are items and the user
         ' accepts them is the save repeated with False.
         validationResults = service.SaveReceiptAdjustmentType(_adjustmentType, True)

@@ -1,14 +1,14 @@
 Namespace BrateNo.Forms.ReceiptingAndPayments
 Public Class EditCashDrawer
   Private ReadOnly _machineName As String
-  Private ReadOnly _originalCashDrawer As AlbeTec.POCO.CashDrawer
-  Private ReadOnly _cashDrawer As AlbeTec.POCO.CashDrawer
+  Private ReadOnly _originalCashDrawer As BrateNo.Common.POCO.CashDrawer
+  Private ReadOnly _cashDrawer As BrateNo.Common.POCO.CashDrawer
 
-  Public Sub New(ByVal isNew As Boolean, ByVal cashDrawer As AlbeTec.POCO.CashDrawer)
+  Public Sub New(ByVal isNew As Boolean, ByVal cashDrawer As BrateNo.Common.POCO.CashDrawer)
     InitializeComponent()
     _cashDrawer = cashDrawer
     ' Copy kept so Cancel can restore the caller's object.
-    _originalCashDrawer = New AlbeTec.POCO.CashDrawer() With
+    _originalCashDrawer = New BrateNo.Common.POCO.CashDrawer() With
                           {.IsActive = _cashDrawer.IsActive,
                            .CashDrawerId = _cashDrawer.CashDrawerId,
                            .Name = _cashDrawer.Name,

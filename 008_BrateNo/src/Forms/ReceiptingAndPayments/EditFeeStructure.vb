@@ -1,10 +1,10 @@
 Imports BrateNo.Forms.MiscellaneousDialogs
-Imports AlbeTec.Core
-Imports AlbeTec.Criteria
-Imports AlbeTec.POCO
-Imports AlbeTec.POCO.Lookups
+Imports BrateNo.Common.Core
+Imports BrateNo.Common.Criteria
+Imports BrateNo.Common.POCO
+Imports BrateNo.Common.POCO.Lookups
 Imports System.ComponentModel
-Imports Services
+Imports BrateNo.Services
 
 Namespace BrateNo.Forms.ReceiptingAndPayments
 ''' <summary>

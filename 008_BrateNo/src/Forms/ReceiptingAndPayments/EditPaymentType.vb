@@ -1,4 +1,4 @@
-Imports AlbeTec.POCO
+Imports BrateNo.Common.POCO
 
 Namespace BrateNo.Forms.ReceiptingAndPayments
 Public Class EditPaymentType

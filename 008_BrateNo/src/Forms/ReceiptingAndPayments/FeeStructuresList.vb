@@ -17,11 +17,11 @@ Imports BrateNo.Forms.MiscellaneousDialogs
 Imports BrateNo.Services
 Imports BrateNo.Services.Utility.BrateNoImports
 Imports Services
-Imports AlbeTec.Core
-Imports AlbeTec.ExportClasses.FeeStructures
-Imports AlbeTec.POCO
-Imports AlbeTec.POCO.InitializationInfo
-Imports AlbeTec.Core.Extensions
+Imports BrateNo.Common.Core
+Imports BrateNo.Common.ExportClasses.FeeStructures
+Imports BrateNo.Common.POCO
+Imports BrateNo.Common.POCO.InitializationInfo
+Imports BrateNo.Common.Core.Extensions
 
 Namespace BrateNo.Forms.ReceiptingAndPayments
 Public Class FeeStructuresList
@@ -370,7 +370,7 @@ Public Class FeeStructuresList
                 Dim validationItemsForDisplay As New List(Of ValidationItem)()
 
                 For Each validationError In _importValidationErrors
-                    validationItemsForDisplay.Add(New ValidationItem() With {.Severity = AlbeTec.Enums.ErrorSeverity.Failed,
+                    validationItemsForDisplay.Add(New ValidationItem() With {.Severity = BrateNo.Common.Enums.ErrorSeverity.Failed,
                                                                              .Message = validationError
                                                                             })
                 Next

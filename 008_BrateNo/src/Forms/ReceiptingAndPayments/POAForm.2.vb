@@ -8,8 +8,8 @@ Imports BrateNo.Common.Api
 Imports BrateNo.Common.Interfaces
 Imports BrateNo.Common.Pocos.Input
 Imports BrateNo.Common.Pocos.Output
-Imports AlbeTec.Core
-Imports AlbeTec.Events
+Imports BrateNo.Common.Core
+Imports BrateNo.Common.Events
 
 #End Region
 
@@ -302,7 +302,7 @@ Namespace BrateNo.Forms.ReceiptingAndPayments
 #Region "Private Methods"
 
         Private Sub BarButtonItemViewTransactions_ItemClick(sender As Object, e As DevExpress.XtraBars.ItemClickEventArgs) Handles BarButtonItemViewTransactions.ItemClick
-            ShowSupportReceiptDetails(ReceiptId, AlbeTec.Enums.ReceiptTypes.ROA)
+            ShowSupportReceiptDetails(ReceiptId, BrateNo.Common.Enums.ReceiptTypes.ROA)
         End Sub
 
         Private Sub POAForm_Activated(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Activated

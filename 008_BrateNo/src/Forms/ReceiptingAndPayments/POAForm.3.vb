@@ -1,6 +1,6 @@
 Imports BrateNo.Resources
 Imports BrateNo.Forms.Ancillary
-Imports AlbeTec.POCO
+Imports BrateNo.Common.POCO
 
 Namespace BrateNo.Forms.ReceiptingAndPayments
 Partial Public Class POAForm

@@ -32,7 +32,7 @@ Partial Public Class POAForm
         Dim SelectCommand As String
 
         Dim Transaction As OleDb.OleDbTransaction
-        Dim receipt As AlbeTec.Entities.ReceiptEntity
+        Dim receipt As BrateNo.Common.Entities.ReceiptEntity
         Dim poaDate As Date = PoaDatePicker.Date
         Dim strPoaDateTime As String = poaDate.ToShortDateString & " " & txtPOATime.Text
         Dim logEntryId As Integer
@@ -75,9 +75,9 @@ Partial Public Class POAForm
 
             ' Detail rows hang off this entry ID: field 1 name, 2 date and time, 4 added payment,
             ' 5 removed payment.
-            logEntryId = LogEvents.LogEvent("Modified", "POA " & receipt.ReceiptNumber & " was modified.", AlbeTec.Enums.EventItemTypes.Other, ReceiptId, cn, Transaction)
+            logEntryId = LogEvents.LogEvent("Modified", "POA " & receipt.ReceiptNumber & " was modified.", BrateNo.Common.Enums.EventItemTypes.Other, ReceiptId, cn, Transaction)
             If receipt.CustomerName <> _originalPoa.CustomerName Then
-                Dim ed As New AlbeTec.Entities.EventLogReceiptDetailsEntity
+                Dim ed As New BrateNo.Common.Entities.EventLogReceiptDetailsEntity
                 ed.EntryID = logEntryId
                 ed.FieldID = 1
                 ed.ReceiptItemID = 0
@@ -86,7 +86,7 @@ Partial Public Class POAForm
                 rs.AddEventLogReceiptDetail(ed)
             End If
             If receipt.ReceiptDateTime <> _originalPoa.ReceiptDateTime Then
-                Dim ed As New AlbeTec.Entities.EventLogReceiptDetailsEntity
+                Dim ed As New BrateNo.Common.Entities.EventLogReceiptDetailsEntity
                 ed.EntryID = logEntryId
                 ed.FieldID = 2
                 ed.ReceiptItemID = 0
@@ -98,7 +98,7 @@ Partial Public Class POAForm
             ' saving.
             If _originalPoa.PaymentAdded Then
                 For Each paymentLogLine As String In _addedPayments
-                    Dim ed As New AlbeTec.Entities.EventLogReceiptDetailsEntity
+                    Dim ed As New BrateNo.Common.Entities.EventLogReceiptDetailsEntity
                     ed.EntryID = logEntryId
                     ed.FieldID = 4
                     ed.ReceiptItemID = 0
@@ -109,7 +109,7 @@ Partial Public Class POAForm
             End If
             If _originalPoa.PaymentDeleted Then
                 For Each paymentLogLine As String In _removedPayments
-                    Dim ed As New AlbeTec.Entities.EventLogReceiptDetailsEntity
+                    Dim ed As New BrateNo.Common.Entities.EventLogReceiptDetailsEntity
                     ed.EntryID = logEntryId
                     ed.FieldID = 5
                     ed.ReceiptItemID = 0
@@ -169,7 +169,7 @@ Partial Public Class POAForm
             Else
                 rID = ReceiptId
             End If
-            LogEvents.LogEvent("Created", "POA " & receiptNumber & " was created.", AlbeTec.Enums.EventItemTypes.Other, ReceiptId, cn, Transaction)
+            LogEvents.LogEvent("Created", "POA " & receiptNumber & " was created.", BrateNo.Common.Enums.EventItemTypes.Other, ReceiptId, cn, Transaction)
 
         End If
 
@@ -367,7 +367,7 @@ Partial Public Class POAForm
                     MessageBox.Show("Unable to print POA." & Environment.NewLine & Environment.NewLine & "Error details: " & exception.Message, "Print receipt", MessageBoxButtons.OK, MessageBoxIcon.Error)
                     ' This log call is given no connection or transaction, since the one above is
                     ' already closed.
-                    LogEvents.LogEvent("Error printing POA", exception.Message, AlbeTec.Enums.EventItemTypes.Other, rID)
+                    LogEvents.LogEvent("Error printing POA", exception.Message, BrateNo.Common.Enums.EventItemTypes.Other, rID)
                 End Try
             End If
 

@@ -6,10 +6,10 @@ Imports DevExpress.XtraGrid.Views.Grid
 Imports DevExpress.XtraGrid.Views.Grid.ViewInfo
 Imports BrateNo.Classes.Core
 Imports BrateNo.Forms.MiscellaneousDialogs
-Imports AlbeTec.Core
-Imports AlbeTec.Criteria
-Imports AlbeTec.POCO
-Imports Services
+Imports BrateNo.Common.Core
+Imports BrateNo.Common.Criteria
+Imports BrateNo.Common.POCO
+Imports BrateNo.Services
 
 Namespace BrateNo.Forms.ReceiptingAndPayments
 Public Class PaymentTypesList

@@ -147,14 +147,14 @@ Partial Public Class BirthDeathRecordReportCriteriaForm
 
         Dim rpt As BirthDeathRecordsReport
         Dim builder As BirthDeathRecordsReportBuilder
-        Dim reportCriteria As New AlbeTec.ReportCriteriaForms.BirthDeathRecordsReportCriteria()
+        Dim reportCriteria As New BrateNo.Common.ReportCriteriaForms.BirthDeathRecordsReportCriteria()
 
         If BirthRadioButton.Checked = True Then
-            reportCriteria.RecordType = AlbeTec.ReportCriteriaForms.BirthDeathRecordsReportCriteria.RecordTypes.Birth
+            reportCriteria.RecordType = BrateNo.Common.ReportCriteriaForms.BirthDeathRecordsReportCriteria.RecordTypes.Birth
         ElseIf DeathRadioButton.Checked = True Then
-            reportCriteria.RecordType = AlbeTec.ReportCriteriaForms.BirthDeathRecordsReportCriteria.RecordTypes.Death
+            reportCriteria.RecordType = BrateNo.Common.ReportCriteriaForms.BirthDeathRecordsReportCriteria.RecordTypes.Death
         Else
-            reportCriteria.RecordType = AlbeTec.ReportCriteriaForms.BirthDeathRecordsReportCriteria.RecordTypes.BirthAndDeath
+            reportCriteria.RecordType = BrateNo.Common.ReportCriteriaForms.BirthDeathRecordsReportCriteria.RecordTypes.BirthAndDeath
         End If
 
         ' A range with only one end filled is completed with today. A lone From becomes From to
@@ -198,11 +198,11 @@ Partial Public Class BirthDeathRecordReportCriteriaForm
         If reportCriteria.RecordDateTo.HasValue Then reportCriteria.RecordDateTo = Date.Parse(reportCriteria.RecordDateTo.Value.ToShortDateString + " 11:59:59 PM")
 
         If SortBirthDateRadioButton.Checked Then
-            reportCriteria.SortType = AlbeTec.ReportCriteriaForms.BirthDeathRecordsReportCriteria.SortTypes.BirthDate
+            reportCriteria.SortType = BrateNo.Common.ReportCriteriaForms.BirthDeathRecordsReportCriteria.SortTypes.BirthDate
         ElseIf SortDeathDateRadioButton.Checked Then
-            reportCriteria.SortType = AlbeTec.ReportCriteriaForms.BirthDeathRecordsReportCriteria.SortTypes.DeathDate
+            reportCriteria.SortType = BrateNo.Common.ReportCriteriaForms.BirthDeathRecordsReportCriteria.SortTypes.DeathDate
         Else
-            reportCriteria.SortType = AlbeTec.ReportCriteriaForms.BirthDeathRecordsReportCriteria.SortTypes.DocumentNum
+            reportCriteria.SortType = BrateNo.Common.ReportCriteriaForms.BirthDeathRecordsReportCriteria.SortTypes.DocumentNum
         End If
 
         rpt = New BirthDeathRecordsReport(reportCriteria)

@@ -62,10 +62,10 @@ Public Class BusinessRegistrationRenewalNoticesPreview
             Dim message As String = String.Format("Would you like to write event log entries showing renewal notices have been sent for the {0} {1} generated?", numberOfRenewalsGenerated, occurrencesString)
             If MessageBox.Show(message, "Write Event Logs", MessageBoxButtons.YesNo, MessageBoxIcon.Information) = Windows.Forms.DialogResult.Yes Then
                 Dim _service = New Services.UtilitiesService(SqlConnectionString)
-                Dim eventLog = New AlbeTec.Arguments.EventLogArgs
+                Dim eventLog = New BrateNo.Common.Arguments.EventLogArgs
                 eventLog.Title = "Renewal Notice Generated"
                 eventLog.UserId = CurrentUser.UserID
-                eventLog.ItemType = AlbeTec.Enums.EventItemTypes.DocumentRecord
+                eventLog.ItemType = BrateNo.Common.Enums.EventItemTypes.DocumentRecord
                 eventLog.Workstation = GetMachineName()
                 ' One EventLogArgs object is reused for every entry; only EntryDateTime and ItemId
                 ' change per registration.

@@ -2,7 +2,7 @@ Imports BrateNo.Classes.ReportDesigner.Reports
 Imports BrateNo.Forms.Core
 Imports GrapeCity.ActiveReports
 Imports GrapeCity.ActiveReports.SectionReportModel
-Imports AlbeTec.Enums
+Imports BrateNo.Common.Enums
 
 Namespace BrateNo.Forms.ReportDialogs
 ''' <summary>
@@ -55,7 +55,7 @@ Public Class CPLRenewalNoticesPreview
             Dim messageBoxResult = MessageBox.Show(message, "Write Event Logs", MessageBoxButtons.YesNo, MessageBoxIcon.Question)
             If messageBoxResult = Windows.Forms.DialogResult.Yes Then
                 Dim utility As New Services.UtilitiesService(SqlConnectionString)
-                Dim eventArgs As New AlbeTec.Arguments.EventLogArgs
+                Dim eventArgs As New BrateNo.Common.Arguments.EventLogArgs
                 eventArgs.Title = "Renewal Notice Generated"
                 eventArgs.UserId = CurrentUser.UserID
                 eventArgs.ItemType = EventItemTypes.CPL

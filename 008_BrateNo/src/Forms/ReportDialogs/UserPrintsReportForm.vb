@@ -36,7 +36,7 @@ Public Class UserPrintsReportForm
         ' values.
         startDate = PrintDateFromPicker.Date & " " & txtStartTime.Text
         endDate = PrintDateToPicker.Date & " " & txtEndTime.Text
-        crit = "Print Date Range: " & startDate & " - " & endDate & "; User: " & CType(ComboBoxUsers.SelectedItem, AlbeTec.POCO.Lookups.StandardComboBoxItem).DisplayText
+        crit = "Print Date Range: " & startDate & " - " & endDate & "; User: " & CType(ComboBoxUsers.SelectedItem, BrateNo.Common.POCO.Lookups.StandardComboBoxItem).DisplayText
 
         RptClass = New UserPrintsSummaryReport()
         NewForm = New frmPreview(Me)
@@ -59,7 +59,7 @@ Public Class UserPrintsReportForm
 
         startDate = PrintDateFromPicker.Date & " " & txtStartTime.Text
         endDate = PrintDateToPicker.Date & " " & txtEndTime.Text
-        crit = "Print Date Range: " & startDate & " - " & endDate & "; User: " & CType(ComboBoxUsers.SelectedItem, AlbeTec.POCO.Lookups.StandardComboBoxItem).DisplayText
+        crit = "Print Date Range: " & startDate & " - " & endDate & "; User: " & CType(ComboBoxUsers.SelectedItem, BrateNo.Common.POCO.Lookups.StandardComboBoxItem).DisplayText
 
         RptClass = New UserPrintsDetailReport()
         NewForm = New frmPreview(Me)
@@ -313,8 +313,8 @@ Public Class UserPrintsReportForm
 
         ' When the result is not the expected type, the combo box stays unbound and no saved state
         ' is applied.
-        If TypeOf e.Result Is AlbeTec.Reports.InitializationInfo.UserPrintsReportCriteriaFormInitializationInfo Then
-            Dim info = CType(e.Result, AlbeTec.Reports.InitializationInfo.UserPrintsReportCriteriaFormInitializationInfo)
+        If TypeOf e.Result Is BrateNo.Common.Reports.InitializationInfo.UserPrintsReportCriteriaFormInitializationInfo Then
+            Dim info = CType(e.Result, BrateNo.Common.Reports.InitializationInfo.UserPrintsReportCriteriaFormInitializationInfo)
 
             ComboBoxUsers.DataSource = info.UserFilters
 
@@ -341,7 +341,7 @@ Public Class UserPrintsReportForm
 
 
     Private Sub _formInitializationWorker_DoWork(sender As Object, e As System.ComponentModel.DoWorkEventArgs)
-        Dim initInfo As AlbeTec.Reports.InitializationInfo.UserPrintsReportCriteriaFormInitializationInfo
+        Dim initInfo As BrateNo.Common.Reports.InitializationInfo.UserPrintsReportCriteriaFormInitializationInfo
 
         Dim service = New Services.ReportsService(SqlConnectionString)
         initInfo = service.GetUserPrintsCriteriaFormInitializationInfo(CurrentUser.UserID)

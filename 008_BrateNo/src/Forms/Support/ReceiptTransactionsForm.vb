@@ -2,8 +2,8 @@ Imports DevExpress.Utils
 Imports DevExpress.XtraGrid.Views.Base
 Imports BrateNo.Classes.Common
 Imports BrateNo.Classes.Core
-Imports AlbeTec.Enums
-Imports AlbeTec.POCO
+Imports BrateNo.Common.Enums
+Imports BrateNo.Common.POCO
 Imports System.ComponentModel
 Imports DevExpress.XtraGrid.Views.Grid
 

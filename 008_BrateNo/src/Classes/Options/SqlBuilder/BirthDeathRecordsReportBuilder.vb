@@ -1,5 +1,5 @@
-Imports AlbeTec.Reports.POCO
-Imports AlbeTec.ReportCriteriaForms
+Imports BrateNo.Common.Reports.POCO
+Imports BrateNo.Common.ReportCriteriaForms
 
 Namespace BrateNo.Classes.Options.SqlBuilder
     ''' <summary>

@@ -1,7 +1,7 @@
 Imports System.ComponentModel
-Imports AlbeTec.Reports.Criteria
-Imports AlbeTec.Reports.Interfaces
-Imports AlbeTec.Reports.POCO
+Imports BrateNo.Common.Reports.Criteria
+Imports BrateNo.Common.Reports.Interfaces
+Imports BrateNo.Common.Reports.POCO
 
 Namespace BrateNo.Classes.Options.SqlBuilder
  ''' <summary>
@@ -14,20 +14,20 @@ Namespace BrateNo.Classes.Options.SqlBuilder
 	Private ReadOnly _criteria As FeeAndReceptionReportCriteria(Of FeeAndReceptionReportIntermediateItem)
 	Private ReadOnly _report As IFeeAndReceptionReport
 
-	Event ProcessFailed As EventHandler(Of System.ComponentModel.RunWorkerCompletedEventArgs) Implements AlbeTec.Reports.Interfaces.IProgressable.ProcessFailed
-	Event ProcessProgressed As EventHandler(Of System.ComponentModel.ProgressChangedEventArgs) Implements AlbeTec.Reports.Interfaces.IProgressable.ProcessProgressed
-	ReadOnly Property Span As Integer Implements AlbeTec.Reports.Interfaces.IProgressable.Span
+	Event ProcessFailed As EventHandler(Of System.ComponentModel.RunWorkerCompletedEventArgs) Implements IProgressable.ProcessFailed
+	Event ProcessProgressed As EventHandler(Of System.ComponentModel.ProgressChangedEventArgs) Implements IProgressable.ProcessProgressed
+	ReadOnly Property Span As Integer Implements IProgressable.Span
 		Get
 		End Get
 	End Property
-	Event StepFailed As EventHandler(Of System.ComponentModel.RunWorkerCompletedEventArgs) Implements AlbeTec.Reports.Interfaces.IProgressable.StepFailed
-	ReadOnly Property Title As String Implements AlbeTec.Reports.Interfaces.IProgressable.Title
+	Event StepFailed As EventHandler(Of System.ComponentModel.RunWorkerCompletedEventArgs) Implements IProgressable.StepFailed
+	ReadOnly Property Title As String Implements IProgressable.Title
 		Get
 			Return "Fee and Reception Report"
 		End Get
 	End Property
-	Event ProcessComplete As EventHandler(Of System.ComponentModel.RunWorkerCompletedEventArgs) Implements AlbeTec.Reports.Interfaces.IProgressable.ProcessComplete
-	Event ProcessStarting As EventHandler(Of System.ComponentModel.DoWorkEventArgs) Implements AlbeTec.Reports.Interfaces.IProgressable.ProcessStarting
+	Event ProcessComplete As EventHandler(Of System.ComponentModel.RunWorkerCompletedEventArgs) Implements IProgressable.ProcessComplete
+	Event ProcessStarting As EventHandler(Of System.ComponentModel.DoWorkEventArgs) Implements IProgressable.ProcessStarting
 
 
 	Public Sub New(ByVal criteria As FeeAndReceptionReportCriteria(Of FeeAndReceptionReportIntermediateItem), ByVal report As GrapeCity.ActiveReports.SectionReport)

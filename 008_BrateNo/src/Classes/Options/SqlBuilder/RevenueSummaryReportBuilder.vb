@@ -9,7 +9,7 @@ Namespace BrateNo.Classes.Options.SqlBuilder
 Public Class RevenueSummaryReportBuilder
     Implements IProgressable
 
-    Public Property Criteria As AlbeTec.Reports.Criteria.RevenueSummaryReportCriteria(Of AlbeTec.Reports.POCO.RevenueSummaryReportItem)
+    Public Property Criteria As BrateNo.Common.Reports.Criteria.RevenueSummaryReportCriteria(Of BrateNo.Common.Reports.POCO.RevenueSummaryReportItem)
 
     Public Property Report As GrapeCity.ActiveReports.SectionReport
 
