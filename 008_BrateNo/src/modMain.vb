@@ -23,7 +23,8 @@ Public Module modMain
     ''' <summary>An open connection to the selected database, shared by the OleDb code.</summary>
     Public SharedConnection As OleDbConnection
     Public ProcessesRunning As New List(Of BackgroundProcess)
-    Public ApplicationId As Guid = Guid.NewGuid()
+    ''' <summary>This run of the program, as the check-out records name it.</summary>
+    Public ApplicationId As String = Guid.NewGuid().ToString()
 
     Public BookLabel As String = "Book"
     Public PageLabel As String = "Page"
@@ -189,6 +190,66 @@ Public Module modMain
     Public Function GetCityStateFromZip(ByVal zipCode As String) As EnumsAndStructs.CityState
         Dim found = New Services.UtilitiesService(SqlConnectionString).GetCityStateFromZip(zipCode)
         Return New EnumsAndStructs.CityState With {.City = If(found?.City, String.Empty), .State = If(found?.State, String.Empty)}
+    End Function
+
+    ''' <summary>
+    ''' Shows a short message near the bottom right of the main window (or the screen) that closes
+    ''' itself after the given milliseconds.
+    ''' </summary>
+    Public Sub ShowToast(ByVal message As String, ByVal milliseconds As Integer)
+        Dim toast As New Form With {.FormBorderStyle = FormBorderStyle.FixedSingle, .ControlBox = False, .ShowInTaskbar = False,
+                                    .StartPosition = FormStartPosition.Manual, .TopMost = True, .Size = New Size(320, 70),
+                                    .BackColor = SystemColors.Info}
+        toast.Controls.Add(New Label With {.Text = message, .Dock = DockStyle.Fill, .TextAlign = ContentAlignment.MiddleCenter,
+                                           .ForeColor = SystemColors.InfoText})
+        Dim area As Rectangle = If(MainForm IsNot Nothing, MainForm.Bounds, Screen.PrimaryScreen.WorkingArea)
+        toast.Location = New Point(area.Right - toast.Width - 16, area.Bottom - toast.Height - 16)
+        Dim timer As New Timer With {.Interval = Math.Max(1, milliseconds)}
+        AddHandler timer.Tick, Sub()
+                                   timer.Dispose()
+                                   toast.Close()
+                               End Sub
+        toast.Show()
+        timer.Start()
+    End Sub
+
+    ''' <summary>
+    ''' False when one of the document's image files is in use elsewhere (it can't be opened for
+    ''' writing), so the document must not be opened.
+    ''' </summary>
+    Public Function CanOpenDoc(ByVal docId As Integer) As Boolean
+        Return Not _DocImagePaths(docId).Any(AddressOf _IsFileInUse)
+    End Function
+
+    ''' <summary>False when one of the document's image files is in use elsewhere, so it can't be saved.</summary>
+    Public Function CanSaveDoc(ByVal docId As Integer) As Boolean
+        Return CanOpenDoc(docId)
+    End Function
+
+    ''' <summary>The image files of the document: resource_path\Images\RelativePath\Filename.</summary>
+    Private Function _DocImagePaths(ByVal docId As Integer) As List(Of String)
+        Dim paths As New List(Of String)
+        Dim imagesFolder As String = System.IO.Path.Combine(AppOptions.GetOption("resource_path"), "Images")
+        Using cmd As New OleDbCommand("SELECT RelativePath, Filename FROM Images WHERE DocID = ?", SharedConnection)
+            cmd.Parameters.AddWithValue("@DocID", docId)
+            Using rdr As OleDbDataReader = cmd.ExecuteReader()
+                While rdr.Read()
+                    paths.Add(System.IO.Path.Combine(imagesFolder, rdr("RelativePath").ToString(), rdr("Filename").ToString()))
+                End While
+            End Using
+        End Using
+        Return paths
+    End Function
+
+    Private Function _IsFileInUse(ByVal path As String) As Boolean
+        If Not System.IO.File.Exists(path) Then Return False
+        Try
+            Using System.IO.File.Open(path, System.IO.FileMode.Open, System.IO.FileAccess.ReadWrite, System.IO.FileShare.None)
+            End Using
+            Return False
+        Catch ex As System.IO.IOException
+            Return True
+        End Try
     End Function
 
 End Module
