@@ -116,7 +116,7 @@ Partial Public Class MelriBexcessor
 	''' be added to each loader's initializer to survive every pass.
 	''' </summary>
 	Private Sub _LoadClassesForExport(ByRef baseResults As List(Of DocumentExportResult))
-		Dim foundClasses As List(Of DocumentClass)
+		Dim foundClasses As List(Of BrateNo.Common.iDocSync.DocumentClass)
 		foundClasses = _idocSyncDal.Value.GetClassesForDocuments(baseResults.Select(Function(item) item.DocumentId).ToList(), Nothing)
 
 		baseResults = baseResults.GroupJoin(
@@ -134,7 +134,7 @@ Partial Public Class MelriBexcessor
 				.Consideration = d.result.Consideration, .UCCDescription = d.result.UCCDescription, .FileNumber = d.result.FileNumber, .ReleasedBy = d.result.ReleasedBy,
 				.ExpirationDate = d.result.ExpirationDate, .MortgageAmount = d.result.MortgageAmount, .InstrumentId = d.result.InstrumentId, .BookTypeName = d.result.BookTypeName, .DepartmentName = d.result.DepartmentName,
 				.FieldGroupID = d.result.FieldGroupID, .Images = d.result.Images, .RelatedToDocuments = d.result.RelatedToDocuments, .RelatedFromDocuments = d.result.RelatedFromDocuments, .Parties = d.result.Parties, .Legals = d.result.Legals,
-				.Assessors = d.result.Assessors, .Collaterals = d.result.Collaterals, .CustomFields = d.result.CustomFields, .Classes = d.foundClasses.ToList()
+				.Assessors = d.result.Assessors, .Collaterals = d.result.Collaterals, .CustomFields = d.result.CustomFields, .Classes = d.foundClasses.Select(Function(c) New POCO.DocumentClass With {.ClassID = c.ClassId, .ClassName = c.ClassName, .DocumentId = c.DocumentId}).ToList()
 			}).DistinctBy(Function(item) item.DocumentId).ToList()
 	End Sub
 

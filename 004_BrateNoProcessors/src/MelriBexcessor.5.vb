@@ -423,7 +423,7 @@ Partial Public Class MelriBexcessor
     End Function
 
     <ExcludeFromCodeCoverage(ExcludeFromCodeCoverageReasons.DalPassThrough)>
-    Public Function GetDocumentClasses(documentId As Integer) As List(Of DocumentClass)
+    Public Function GetDocumentClasses(documentId As Integer) As List(Of BrateNo.Common.POCO.DocumentClass)
         ' The DAL takes a list, so the single document id is wrapped in one.
         Dim departmentIds = New List(Of Integer)
         departmentIds.Add(documentId)

@@ -211,7 +211,7 @@ Partial Public Class MelriBexcessor
                 document.Assessors = dal.GetAssessorNumbersForDocuments(idList, dataContext)
                 For Each i In document.Assessors
                     xItem = xDoc.CreateElement("Assessor")
-                    xItem.SetAttribute("Number", XmlHelpers.CleanInvalidXmlChars(i.Number))
+                    xItem.SetAttribute("Number", XmlHelpers.CleanInvalidXmlChars(i.AssessorNumber1))
                     xItem.SetAttribute("Sort", XmlHelpers.CleanInvalidXmlChars(i.Sort))
                     xMain.AppendChild(xItem)
                 Next
@@ -246,7 +246,7 @@ Partial Public Class MelriBexcessor
                                 xItem.SetAttribute("Max", f.Max)
                                 xItem.SetAttribute("List", f.List)
                                 xItem.SetAttribute("Sort", f.Sort)
-                                xItem.SetAttribute("Value", f.Value)
+                                xItem.SetAttribute("Value", f.FieldValue)
                                 xExtItem.AppendChild(xItem)
                             Next
                         End If
@@ -258,7 +258,7 @@ Partial Public Class MelriBexcessor
                 document.Classes = dal.GetClassesForDocuments(idList, dataContext)
                 For Each cl In document.Classes
                     xItem = xDoc.CreateElement("Class")
-                    xItem.SetAttribute("Name", XmlHelpers.CleanInvalidXmlChars(cl.Name))
+                    xItem.SetAttribute("Name", XmlHelpers.CleanInvalidXmlChars(cl.ClassName))
                     xMain.AppendChild(xItem)
                 Next
 
@@ -277,7 +277,7 @@ Partial Public Class MelriBexcessor
             Dim fileName As String
             Dim modifiedTime As Date?
             Dim newFileId As String = String.Empty
-            Dim documentImage As DocumentImage
+            Dim documentImage As POCO.DocumentImage
             Dim newModifiedTime As Boolean
             'Get only the documents that have matching settings for export
             document.Images = dal.GetDocumentImagesForExport(args.DocumentId, dataContext)

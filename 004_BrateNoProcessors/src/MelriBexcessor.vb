@@ -405,9 +405,9 @@ Partial Public Class MelriBexcessor
     <ExcludeFromCodeCoverage(ExcludeFromCodeCoverageReasons.NeedsRefactoring)>
     Private Function _LoadDocumentAPIImages(documentId As Integer, documentCreateDate As Date, includeImages As Boolean, authorizedToViewPrivateImages As Boolean,
                                             authorizedToViewNonValidatedImages As Boolean, isDocumentValidated As Boolean) _
-                                            As Document.documentSetDocumentAttachments
+                                            As documentSetDocumentAttachments
 
-        Dim attachments = New Document.documentSetDocumentAttachments()
+        Dim attachments = New documentSetDocumentAttachments()
         Dim imageFiles As List(Of Entities.ImageEntity) = _documentDal.Value.GetImagesForDocument(documentId)
         Dim privateImageTypeIds As New List(Of Integer)
         ' With no image rows, multiimage stays Nothing and the attachments come back empty.

@@ -155,6 +155,34 @@ Namespace DAL
             End Using
         End Function
 
+        ''' <summary>
+        ''' The document's images whose image type is exported, in page order. A context passed
+        ''' in stays open.
+        ''' </summary>
+        Public Function GetDocumentImagesForExport(documentId As Integer, Optional outsideContext As BrateNoDataContext = Nothing) As List(Of Common.POCO.DocumentImage)
+            If outsideContext Is Nothing Then
+                Using ctx As New BrateNoDataContext(_connectionString)
+                    Return _GetDocumentImagesForExport(documentId, ctx)
+                End Using
+            Else
+                Return _GetDocumentImagesForExport(documentId, outsideContext)
+            End If
+        End Function
+
+        Private Function _GetDocumentImagesForExport(documentId As Integer, dbContext As BrateNoDataContext) As List(Of Common.POCO.DocumentImage)
+            Return (From image In dbContext.ImageEntities
+                    Join imageType In dbContext.ImageTypeEntities On image.ImageTypeId Equals imageType.ImageTypeId
+                    Where image.DocumentId = documentId AndAlso imageType.ExportToiDoc
+                    Order By image.PageNumber
+                    Select New Common.POCO.DocumentImage With {
+                        .DocumentId = documentId,
+                        .FileName = image.Filename,
+                        .ImagePath = image.RelativePath,
+                        .PageNumber = If(image.PageNumber, 0),
+                        .IsPrivate = imageType.IsPrivate,
+                        .LastModifiedDate = image.LastModified}).ToList()
+        End Function
+
     End Class
 
 End Namespace

@@ -72,5 +72,32 @@ Public Class DocumentLegal
     Public Property CityId As Integer? Implements IProtectedCity.CityId
 
     Public Property SubdivisionId As Integer? Implements IProtectedSubdivision.SubdivisionId
+
+    ' The single document export names the city, subdivision, legal and legal compare fields
+    ' City, Subdivision, Description and LegalMatrix.
+    <XmlIgnoreAttribute>
+    Public ReadOnly Property City As String
+        Get
+            Return CityName
+        End Get
+    End Property
+    <XmlIgnoreAttribute>
+    Public ReadOnly Property Subdivision As String
+        Get
+            Return SubdivisionName
+        End Get
+    End Property
+    <XmlIgnoreAttribute>
+    Public ReadOnly Property Description As String
+        Get
+            Return Legal
+        End Get
+    End Property
+    <XmlIgnoreAttribute>
+    Public ReadOnly Property LegalMatrix As String
+        Get
+            Return LegalCompare
+        End Get
+    End Property
 End Class
 End Namespace

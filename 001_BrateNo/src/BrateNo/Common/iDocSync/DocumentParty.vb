@@ -46,5 +46,31 @@ Public Class DocumentParty
 
     <XmlIgnoreAttribute>
     Public Property PartyInformation As String Implements IProtectedParty.PartyInformation
+
+    ' The single document export names the party fields Name, Address1, Address2 and Zip.
+    <XmlIgnoreAttribute>
+    Public ReadOnly Property Name As String
+        Get
+            Return PartyName
+        End Get
+    End Property
+    <XmlIgnoreAttribute>
+    Public ReadOnly Property Address1 As String
+        Get
+            Return AddressLine1
+        End Get
+    End Property
+    <XmlIgnoreAttribute>
+    Public ReadOnly Property Address2 As String
+        Get
+            Return AddressLine2
+        End Get
+    End Property
+    <XmlIgnoreAttribute>
+    Public ReadOnly Property Zip As String
+        Get
+            Return ZipCode
+        End Get
+    End Property
 End Class
 End Namespace
