@@ -18,9 +18,9 @@ Partial Public Class DatabaseVersion
     ''' </summary>
     Private Sub _GetWashingtonMarriageStateFieldsInsertStatements(stringBuilderInserts As System.Text.StringBuilder)
 
-        _GetStandardMarriageLicenseApplicationInformationInserts(stringBuilderInserts, Enums.MarriageStates.Washington, True, True, False)
+        _GetStandardMarriageLicenseApplicationInformationInserts(stringBuilderInserts, Common.Enums.MarriageStates.Washington, True, True, False)
 
-        _GetStandardOfficientFieldsInsertStatements(stringBuilderInserts, Enums.MarriageStates.Washington, True, False)
+        _GetStandardOfficientFieldsInsertStatements(stringBuilderInserts, Common.Enums.MarriageStates.Washington, True, False)
 
         ' These rows use a literal 4 for MarriageStateID, while the helper calls pass
         ' Enums.MarriageStates.Washington. Both have to give the same ID, or this state's rows end
@@ -45,7 +45,7 @@ Partial Public Class DatabaseVersion
         stringBuilderInserts.Append(String.Format("INSERT INTO MarriageStateFields (MarriageStateID, MarriageFieldID, MarriageFieldTypeID, FieldLabel, SortOrder) Values ({0}, {1}, {2}, '{3}', {4})", 4, 50, 2, "State/Country of Birth", 17))
         stringBuilderInserts.Append(String.Format("INSERT INTO MarriageStateFields (MarriageStateID, MarriageFieldID, MarriageFieldTypeID, FieldLabel, SortOrder) Values ({0}, {1}, {2}, '{3}', {4})", 4, 98, 2, "Marital Status", 18))
 
-        _GetStandardPartyAddressFieldsInsertStatements(stringBuilderInserts, Enums.MarriageStates.Washington)
+        _GetStandardPartyAddressFieldsInsertStatements(stringBuilderInserts, Common.Enums.MarriageStates.Washington)
 
         stringBuilderInserts.Append(String.Format("INSERT INTO MarriageStateFields (MarriageStateID, MarriageFieldID, MarriageFieldTypeID, FieldLabel, SortOrder) Values ({0}, {1}, {2}, '{3}', {4})", 4, 66, 4, "Street", 60))
         stringBuilderInserts.Append(String.Format("INSERT INTO MarriageStateFields (MarriageStateID, MarriageFieldID, MarriageFieldTypeID, FieldLabel, SortOrder) Values ({0}, {1}, {2}, '{3}', {4})", 4, 67, 4, "City", 61))
@@ -62,7 +62,7 @@ Partial Public Class DatabaseVersion
 
         ' The witness helper writes its rows at 130–133, which places them after this state's
         ' ceremony rows at 120–124.
-        _GetStandardMarriageWitnessFieldsInsertStatements(stringBuilderInserts, Enums.MarriageStates.Washington)
+        _GetStandardMarriageWitnessFieldsInsertStatements(stringBuilderInserts, Common.Enums.MarriageStates.Washington)
     End Sub
 
     ''' <summary>
@@ -71,11 +71,11 @@ Partial Public Class DatabaseVersion
     ''' </summary>
     Private Sub _GetWyomingMarriageStateFieldsInsertStatements(stringBuilderInserts As System.Text.StringBuilder)
 
-        _GetStandardMarriageLicenseApplicationInformationInserts(stringBuilderInserts, Enums.MarriageStates.Wyoming, True, True, False)
+        _GetStandardMarriageLicenseApplicationInformationInserts(stringBuilderInserts, Common.Enums.MarriageStates.Wyoming, True, True, False)
 
         ' With both flags False, only officiant fields 117–123 are added, at SortOrder 100–106.
         ' There is no Phone or Credentials row.
-        _GetStandardOfficientFieldsInsertStatements(stringBuilderInserts, Enums.MarriageStates.Wyoming, False, False)
+        _GetStandardOfficientFieldsInsertStatements(stringBuilderInserts, Common.Enums.MarriageStates.Wyoming, False, False)
 
         ' Wyoming's ceremony block uses 110–116. It has no Ceremony County (15) but adds fields
         ' 18, 19 and 20. Its "Title" is field 20 of type 10, a different field from the
@@ -98,7 +98,7 @@ Partial Public Class DatabaseVersion
         stringBuilderInserts.Append(String.Format("INSERT INTO MarriageStateFields (MarriageStateID, MarriageFieldID, MarriageFieldTypeID, FieldLabel, SortOrder) Values ({0}, {1}, {2}, '{3}', {4})", 5, 97, 2, "Age", 15))
         stringBuilderInserts.Append(String.Format("INSERT INTO MarriageStateFields (MarriageStateID, MarriageFieldID, MarriageFieldTypeID, FieldLabel, SortOrder) Values ({0}, {1}, {2}, '{3}', {4})", 5, 50, 2, "POB", 16))
 
-        _GetStandardPartyAddressFieldsInsertStatements(stringBuilderInserts, Enums.MarriageStates.Wyoming)
+        _GetStandardPartyAddressFieldsInsertStatements(stringBuilderInserts, Common.Enums.MarriageStates.Wyoming)
 
         ' SSN is a type 2 party field, but SortOrder 60 places it after the other party fields at
         ' 10–16 instead of among them as in Washington.
@@ -129,7 +129,7 @@ Partial Public Class DatabaseVersion
     ''' leaves a gap but does not renumber anything: True, False gives 100–107, and False, True
     ''' gives 100–106 plus 108.
     ''' </summary>
-    Private Sub _GetStandardOfficientFieldsInsertStatements(stringBuilderInserts As System.Text.StringBuilder, marriageState As Enums.MarriageStates, includePhone As Boolean, includeCredentials As Boolean)
+    Private Sub _GetStandardOfficientFieldsInsertStatements(stringBuilderInserts As System.Text.StringBuilder, marriageState As Common.Enums.MarriageStates, includePhone As Boolean, includeCredentials As Boolean)
 
         ' CInt turns the enum member into its numeric value, which is stored as MarriageStateID.
         stringBuilderInserts.Append(String.Format("INSERT INTO MarriageStateFields (MarriageStateID, MarriageFieldID, MarriageFieldTypeID, FieldLabel, SortOrder) Values ({0}, {1}, {2}, '{3}', {4})", CInt(marriageState), 117, 12, "First Name", 100))
@@ -152,7 +152,7 @@ Partial Public Class DatabaseVersion
     ''' Appends ceremony City, County and Date (type 10) at SortOrder 120–122. It writes no Ceremony
     ''' Type or Ceremony State row.
     ''' </summary>
-    Private Sub _GetStandardCeremonyOtherFieldsInsertStatements(stringBuilderInserts As System.Text.StringBuilder, marriageState As Enums.MarriageStates)
+    Private Sub _GetStandardCeremonyOtherFieldsInsertStatements(stringBuilderInserts As System.Text.StringBuilder, marriageState As Common.Enums.MarriageStates)
 
         stringBuilderInserts.Append(String.Format("INSERT INTO MarriageStateFields (MarriageStateID, MarriageFieldID, MarriageFieldTypeID, FieldLabel, SortOrder) Values ({0}, {1}, {2}, '{3}', {4})", CInt(marriageState), 14, 10, "Ceremony City", 120))
         stringBuilderInserts.Append(String.Format("INSERT INTO MarriageStateFields (MarriageStateID, MarriageFieldID, MarriageFieldTypeID, FieldLabel, SortOrder) Values ({0}, {1}, {2}, '{3}', {4})", CInt(marriageState), 15, 10, "Ceremony County", 121))
@@ -163,7 +163,7 @@ Partial Public Class DatabaseVersion
     ''' <summary>
     ''' Appends the four witness fields (113–116, type 14), including County, at SortOrder 130–133.
     ''' </summary>
-    Private Sub _GetStandardMarriageWitnessFieldsInsertStatements(stringBuilderInserts As System.Text.StringBuilder, marriageState As Enums.MarriageStates)
+    Private Sub _GetStandardMarriageWitnessFieldsInsertStatements(stringBuilderInserts As System.Text.StringBuilder, marriageState As Common.Enums.MarriageStates)
 
         stringBuilderInserts.Append(String.Format("INSERT INTO MarriageStateFields (MarriageStateID, MarriageFieldID, MarriageFieldTypeID, FieldLabel, SortOrder) Values ({0}, {1}, {2}, '{3}', {4})", CInt(marriageState), 113, 14, "Full Name", 130))
         stringBuilderInserts.Append(String.Format("INSERT INTO MarriageStateFields (MarriageStateID, MarriageFieldID, MarriageFieldTypeID, FieldLabel, SortOrder) Values ({0}, {1}, {2}, '{3}', {4})", CInt(marriageState), 114, 14, "City", 131))

@@ -194,7 +194,7 @@ Partial Public Class frmExport
         Dim docIds As List(Of Integer) = docIdCollection.Cast(Of Object).Select(Function(c) CInt(c)).ToList()
         If chkExportXML.Checked Then
             If radOther.Checked Then
-                If cboFormat.SelectedValue = Enums.ExportFormats.ExtractSystems Then
+                If cboFormat.SelectedValue = Common.Enums.ExportFormats.ExtractSystems Then
                     Try
                         exporter.ExportText(docIds, exportConnection, True)
                     Catch ex As Exception
@@ -206,7 +206,7 @@ Partial Public Class frmExport
                             Throw ex
                         End If
                     End Try
-                ElseIf cboFormat.SelectedValue = Enums.ExportFormats.SVQTextFile Then
+                ElseIf cboFormat.SelectedValue = Common.Enums.ExportFormats.SVQTextFile Then
                     Try
                         exporter.ExportSVCFile(docIds, AppOptions.GetOption("county_number"), exportConnection)
                     Catch ex As Exception
@@ -216,7 +216,7 @@ Partial Public Class frmExport
                             Throw ex
                         End If
                     End Try
-                ElseIf cboFormat.SelectedValue = Enums.ExportFormats.LoneTreeEnergy Then
+                ElseIf cboFormat.SelectedValue = Common.Enums.ExportFormats.LoneTreeEnergy Then
                     Try
                         exporter.ExportSybeVioFile(docIds, exportConnection)
                     Catch ex As Exception
@@ -226,7 +226,7 @@ Partial Public Class frmExport
                             Throw ex
                         End If
                     End Try
-                ElseIf cboFormat.SelectedValue = Enums.ExportFormats.TextFiles Then
+                ElseIf cboFormat.SelectedValue = Common.Enums.ExportFormats.TextFiles Then
                     Try
                         exporter.ExportText(docIds, exportConnection, False)
                     Catch ex As Exception
@@ -236,7 +236,7 @@ Partial Public Class frmExport
                             Throw ex
                         End If
                     End Try
-                ElseIf cboFormat.SelectedValue = Enums.ExportFormats.GrantorGranteeCSV Then
+                ElseIf cboFormat.SelectedValue = Common.Enums.ExportFormats.GrantorGranteeCSV Then
 
                     Try
 

@@ -78,16 +78,16 @@ Namespace BrateNo.Classes.ViewModels
             If validationResult.Errors.Any Then
                 ' Errors take precedence, so warnings are not shown when any error exists.
                 results.AddRange((From errorMessage In validationResult.Errors
-                                Select New ValidationItem With {.Message = errorMessage, .Severity = Enums.ErrorSeverity.Error}))
+                                Select New ValidationItem With {.Message = errorMessage, .Severity = Common.Enums.ErrorSeverity.Error}))
             ElseIf validationResult.Warnings.Any Then
                 results.AddRange((From warning In validationResult.Warnings
-                                Select New ValidationItem With {.Message = warning, .Severity = Enums.ErrorSeverity.Warning}))
+                                Select New ValidationItem With {.Message = warning, .Severity = Common.Enums.ErrorSeverity.Warning}))
 
                 'Determine if we should continue
                 If validationResult.AllowAllDocumentsOption = False AndAlso validationResult.AllowSelectedDocumentsOption = False Then
                     ' Warnings that disable both options leave nothing to send, so they become a
                     ' blocking error.
-                    results.Add(New ValidationItem With {.Message = "Neither the search results or the selected documents can be emailed through batch email (see above warnings). Cannot continue.", .Severity = Enums.ErrorSeverity.Error})
+                    results.Add(New ValidationItem With {.Message = "Neither the search results or the selected documents can be emailed through batch email (see above warnings). Cannot continue.", .Severity = Common.Enums.ErrorSeverity.Error})
                 End If
             End If
 

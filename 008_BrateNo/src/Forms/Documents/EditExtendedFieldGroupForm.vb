@@ -232,10 +232,10 @@ Public Class EditExtendedFieldGroupForm
     End Sub
 
     Private Sub GridControFields_ProcessGridKey(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles GridControlFields.ProcessGridKey
-        Dim keyData As Keys = e.KeyCode
+        Dim keyData As System.Windows.Forms.Keys = e.KeyCode
         ' Tab moves to the next row and wraps from the last row to row 0. Handled stops the grid's
         ' own Tab handling.
-        If keyData = Keys.Tab Then
+        If keyData = System.Windows.Forms.Keys.Tab Then
             Dim view As ColumnView = TryCast(GridControlFields.FocusedView, ColumnView)
             If view IsNot Nothing Then
                 If view.FocusedRowHandle = GridViewFields.RowCount - 1 Then

@@ -202,7 +202,7 @@ Public Class AdjustmentTypesList
     ''' grid's own Tab handling.
     ''' </summary>
     Private Sub GridControlAdjustmentTypes_ProcessGridKey(sender As Object, e As KeyEventArgs) Handles GridControlAdjustmentTypes.ProcessGridKey
-        If e.KeyCode = Keys.Tab Then
+        If e.KeyCode = System.Windows.Forms.Keys.Tab Then
             Dim view = TryCast(GridControlAdjustmentTypes.FocusedView, ColumnView)
             If view IsNot Nothing Then
                 If view.FocusedRowHandle = GridViewAdjustmentTypes.RowCount - 1 Then

@@ -174,7 +174,7 @@ Public Class CashDrawerList
     End Sub
 
     Private Sub GridControlAdjustmentTypes_ProcessGridKey(ByVal sender As Object, ByVal e As KeyEventArgs) Handles GridControlCashDrawers.ProcessGridKey
-        If (e.KeyCode = Keys.Tab) Then
+        If (e.KeyCode = System.Windows.Forms.Keys.Tab) Then
             ' whether the Tab key was pressed now is determined
             Dim view As ColumnView = TryCast(GridControlCashDrawers.FocusedView, ColumnView)
             If (view IsNot Nothing) Then
