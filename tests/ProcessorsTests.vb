@@ -189,4 +189,99 @@ Public Class ProcessorsTests
         Assert.True(email.AreAnyEmailAddressesInvalid(New List(Of String) From {"Clerk <clerk@county.example>"}))
     End Sub
 
+    Private Shared Function NewCashReceipt(documentNumber As String, ParamArray payments() As ReceiptPayment) As Common.Arguments.SaveReceiptArgs
+        Dim args As New Common.Arguments.SaveReceiptArgs With {.UserId = 1, .MachineName = "FRONT-DESK", .ChangePaymentType = "Cash", .NextReceiptNumber = 1041,
+                                                               .DetailReturnToItems = New List(Of Common.Arguments.EntryReturnTo)}
+        args.Receipt = New ReceiptEntity With {.ReceiptNumber = "1041", .Type = "Receipt", .CustomerName = "WALK IN", .ReceiptDateTime = Now, .CreateDateTime = Now, .LastModDateTime = Now, .CashDrawerId = 0, .UserId = 1}
+        args.ReceiptItems.Add(New SaveReceiptItem With {.EntryId = 1, .EntryType = "Copies", .DocumentNumber = documentNumber, .ChargeTotal = 15D, .SortOrder = 1, .DepartmentId = 1})
+        args.Fees.Add(New Common.Arguments.ReceiptCreationFeeItem With {.EntryId = 1, .FeeItemId = 1, .AccountId = 1, .Total = 10D})
+        args.Fees.Add(New Common.Arguments.ReceiptCreationFeeItem With {.EntryId = 1, .FeeItemId = 2, .AccountId = 2, .Total = 5D})
+        args.NewPayments.AddRange(payments)
+        Return args
+    End Function
+
+    <Fact>
+    Public Sub AReceiptsFeesArePaidFromItsPaymentsTheRestIsRefundedAndAVoidClearsItsTotals()
+        Dim connectionString = TestDatabase.Create()
+        Using context As New BrateNoDataContext(connectionString)
+            context.OptionEntities.Add(New OptionEntity With {.OptionKey = "next_receipt_number", .OptionValue = "1041"})
+            context.SaveChanges()
+        End Using
+        Dim receipts As New ReceiptProcessor(connectionString)
+
+        Dim results = receipts.SaveReceipt(NewCashReceipt("", New ReceiptPayment With {.PaymentType = "Cash", .Amount = 20D, .Reference = ""}))
+
+        Dim transactions = receipts.GetReceiptTransactionsInfo(results.ReceiptId)
+        Assert.Equal(-15D, transactions.Where(Function(t) t.PaymnetType = "Charge").Sum(Function(t) t.Amount))
+        Assert.Equal(New Decimal() {10D, 5D}, transactions.Where(Function(t) t.PaymnetType = "Cash" AndAlso t.TransactionType = "Copies").Select(Function(t) t.Amount).ToArray())
+        Assert.Equal(5D, transactions.Single(Function(t) t.TransactionType = "Change").Amount)
+        Assert.Equal(-5D, transactions.Single(Function(t) t.TransactionType = "Refund").Amount)
+        Assert.Equal(0D, transactions.Sum(Function(t) t.Amount))
+        Assert.Equal("1042", New UtilitiesProcessor(connectionString).GetOption(New Common.Criteria.OptionCriteria("next_receipt_number")))
+
+        receipts.VoidAdjustmentAndRelatedTransactions(New Common.Arguments.VoidAdjustmentArgs With {.ReceiptId = results.ReceiptId, .UserId = 1, .Workstation = "FRONT-DESK",
+                                                      .VoidReason = "Keyed twice", .TransactionIds = transactions.Select(Function(t) t.TransactionId).ToList()})
+
+        Assert.Empty(receipts.GetReceiptTransactionsInfo(results.ReceiptId))
+        Assert.True(receipts.GetReceiptById(results.ReceiptId).Void)
+    End Sub
+
+    <Fact>
+    Public Sub PaymentsAreUsedUpInOrderAndWhatNoPaymentCoversStaysUnpaid()
+        Dim connectionString = TestDatabase.Create()
+        Dim receipts As New ReceiptProcessor(connectionString)
+
+        Dim results = receipts.SaveReceipt(NewCashReceipt("", New ReceiptPayment With {.PaymentType = "Cash", .Amount = 8D, .Reference = ""},
+                                                              New ReceiptPayment With {.PaymentType = "Check", .Amount = 4D, .Reference = "1201"}))
+
+        Dim payments = receipts.GetReceiptTransactionsInfo(results.ReceiptId).Where(Function(t) t.PaymnetType <> "Charge").
+            Select(Function(t) t.PaymnetType & " " & t.Amount.ToString("0")).ToArray()
+        Assert.Equal(New String() {"Cash 8", "Check 2", "Check 2"}, payments)
+    End Sub
+
+    <Fact>
+    Public Sub TheNextDocumentNumberFollowsTheDepartmentsFormatAndMovesOnOnlyWhenAsked()
+        Dim connectionString = TestDatabase.Create()
+        Using context As New BrateNoDataContext(connectionString)
+            Dim department = context.DepartmentEntities.Single(Function(d) d.DepartmentId = 1)
+            department.UseAutoNumber = True
+            department.NextAvailableNumber = 41
+            department.DocumentNumberFormat = "R[inc:6]"
+            context.SaveChanges()
+        End Using
+        Dim departments As New DepartmentProcessor(connectionString)
+        Dim documents As New MelriBexcessor(connectionString)
+        Dim autoBook As AutoBookInfo = Nothing
+        Dim args As New Common.Arguments.GetNextDocNumberArgs With {.DepartmentId = 1, .AutoBookArgs = New Common.Arguments.AutoBookArgs()}
+
+        Assert.Equal("R000041", departments.GetNextDocumentNumber(args, autoBook))
+        args.UpdateNextAvailable = True
+        Dim documentNumber = departments.GetNextDocumentNumber(args, autoBook)
+        documents.AddDocumentEntity(New DocumentEntity With {.DocumentNumber = documentNumber, .DepartmentId = 1, .DateRecorded = Now})
+
+        Assert.Equal("R000041", documentNumber)
+        Assert.True(documents.GetDocumentIdByNumber("R000041") > 0)
+        args.UpdateNextAvailable = False
+        Assert.Equal("R000042", departments.GetNextDocumentNumber(args, autoBook))
+    End Sub
+
+    <Fact>
+    Public Sub AnAutoRollKeepsTheDocumentInItsBookWithOverageSpansBooksOrElseMovesItToTheNextBook()
+        Dim documents As New MelriBexcessor(TestDatabase.Create())
+
+        Dim overage = documents.GetBookTypeAutoRollInfo("12", "99", 100, True, True, False, 100, 3, IncrementTypes.Pages, False, "", Nothing)
+        Assert.Equal({"12", "99", "13", "1"}, {overage.DocumentBookNumber, overage.DocumentPageNumber, overage.BookTypeNextBookNumber.ToString(), overage.BookTypeNextAvailablePage.ToString()})
+
+        Dim spanning = documents.GetBookTypeAutoRollInfo("12", "99", 100, True, False, True, 100, 3, IncrementTypes.Pages, False, "", Nothing)
+        Assert.Equal({"12", "99", "13", "2"}, {spanning.DocumentBookNumber, spanning.DocumentPageNumber, spanning.BookTypeNextBookNumber.ToString(), spanning.BookTypeNextAvailablePage.ToString()})
+
+        Dim moved = documents.GetBookTypeAutoRollInfo("12", "99", 100, False, False, False, 100, 3, IncrementTypes.Pages, False, "", Nothing)
+        Assert.Equal({"13", "1", "13", "4"}, {moved.DocumentBookNumber, moved.DocumentPageNumber, moved.BookTypeNextBookNumber.ToString(), moved.BookTypeNextAvailablePage.ToString()})
+        Assert.True(moved.BookNumberRolled)
+
+        Dim notNumeric = documents.GetBookTypeAutoRollInfo("A", "99", 100, True, True, False, 100, 3, IncrementTypes.Pages, False, "", Nothing)
+        Assert.False(notNumeric.BookNumberRolled)
+        Assert.Equal(100, notNumeric.BookTypeNextAvailablePage)
+    End Sub
+
 End Class
