@@ -92,6 +92,8 @@ Public Class ModulesTests
         current.ExpirationDate = Today.AddDays(-1)
         provider.Update(current)
         Assert.Equal("", provider.GetReason("1FTSW21P34ED12345"))
+        Assert.Empty(provider.GetAll(False))
+        Assert.Equal({"Old theft report", "Court hold"}, provider.GetAll(True).Select(Function(v) v.Reason))
     End Sub
 
     <Fact>

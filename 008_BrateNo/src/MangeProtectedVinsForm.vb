@@ -15,6 +15,20 @@ Public Class MangeProtectedVinsForm
         LoadData()
     End Sub
 
+    ''' <summary>Lists the protected VINs, the expired ones only while Show Expired is checked.</summary>
+    Private Sub LoadData()
+        ProtectedVinListView.Items.Clear()
+        For Each protectedVin As CSA.Titles.Domain.ProtectedVin In repo.ProtectedVinProvider.GetAll(ShowExpiredCheckBox.Checked)
+            Dim item As New ListViewItem(protectedVin.VIN)
+            item.SubItems.Add(If(protectedVin.StartDate.HasValue, protectedVin.StartDate.Value.ToShortDateString(), ""))
+            item.SubItems.Add(If(protectedVin.ExpirationDate.HasValue, protectedVin.ExpirationDate.Value.ToShortDateString(), ""))
+            item.SubItems.Add(protectedVin.Reason)
+            item.Tag = protectedVin
+            ProtectedVinListView.Items.Add(item)
+        Next
+        btnEdit.Enabled = False
+    End Sub
+
     Private Sub btnAdd_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnAdd.Click
         Dim pvEdit As New ProtectedVinEditForm()
 

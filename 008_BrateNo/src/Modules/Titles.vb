@@ -217,6 +217,25 @@ Namespace CSA.Titles
                 Return String.Join(Environment.NewLine, reasons)
             End Function
 
+            ''' <summary>The protected VINs by VIN; those past their expiration only when asked for.</summary>
+            Public Function GetAll(ByVal includeExpired As Boolean) As List(Of Domain.ProtectedVin)
+                Dim vins As New List(Of Domain.ProtectedVin)
+                Using cn = DataManager.OpenConnection(), cmd As New OleDbCommand("SELECT * FROM ProtectedVins WHERE ? = 1 OR ExpirationDate IS NULL OR ExpirationDate >= ? ORDER BY VIN, StartDate", cn)
+                    cmd.Parameters.AddWithValue("?", If(includeExpired, 1, 0))
+                    cmd.Parameters.AddWithValue("?", Today)
+                    Using dr = cmd.ExecuteReader()
+                        While dr.Read()
+                            vins.Add(New Domain.ProtectedVin With {.ProtectedVinID = CInt(dr("ProtectedVinID")), .VIN = dr("VIN") & "", .Reason = dr("Reason") & "",
+                                .StartDate = If(IsDBNull(dr("StartDate")), Nothing, CType(CDate(dr("StartDate")), Date?)),
+                                .ExpirationDate = If(IsDBNull(dr("ExpirationDate")), Nothing, CType(CDate(dr("ExpirationDate")), Date?)),
+                                .UserID = If(IsDBNull(dr("UserID")), 0, CInt(dr("UserID"))),
+                                .DateStamp = If(IsDBNull(dr("DateStamp")), Nothing, CType(CDate(dr("DateStamp")), Date?))})
+                        End While
+                    End Using
+                End Using
+                Return vins
+            End Function
+
             Public Sub Add(ByVal vin As Domain.ProtectedVin)
                 Using cn = DataManager.OpenConnection(), cmd As New OleDbCommand("INSERT INTO ProtectedVins (VIN, StartDate, ExpirationDate, Reason, UserID, DateStamp) VALUES (?, ?, ?, ?, ?, ?)", cn)
                     AddValues(cmd, vin)
