@@ -67,7 +67,7 @@ Namespace BrateNo.Classes.Options.SqlBuilder
 	''' <summary>
 	''' Runs synchronously, so every event is raised on the caller's thread before this returns.
 	''' </summary>
-	Public Sub Start()
+	Public Sub Start() Implements IProgressable.Start
 		_GetReportData()
 	End Sub
 
