@@ -204,4 +204,23 @@ Public Class StartTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub EveryWindowTheMenusOfferOpensInTheMainWindow()
+        SelectFreshDatabase()
+        modMain.CurrentUser = BrateNo.CurrentUserInfo.Login("admin", "admin")
+        modMain.CurrentConnectionInfo = New BrateNo.Common.Core.DatabaseConnectionInfo With {.Name = "BrateNo", .Server = "(local)", .Database = "BrateNo"}
+
+        Using main As New BrateNo.frmMain
+            modMain.MainForm = main
+            main.Show()
+            Dim items = main.MainMenuStrip.Items.OfType(Of ToolStripMenuItem)().SelectMany(Function(m) m.DropDownItems.OfType(Of ToolStripMenuItem)()).
+                Where(Function(i) TypeOf i.Tag Is BrateNo.Common.Enums.MenuItems AndAlso CType(i.Tag, BrateNo.Common.Enums.MenuItems) <> BrateNo.Common.Enums.MenuItems.InstrumentListReport).ToList()
+            For Each item In items
+                Dim before = main.MdiChildren.Length
+                item.PerformClick()
+                Assert.True(main.MdiChildren.Length = before + 1, item.Text)
+            Next
+        End Using
+    End Sub
+
 End Class

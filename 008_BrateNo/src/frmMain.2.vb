@@ -7,13 +7,21 @@ Namespace BrateNo
         ''' Opens what a menu item stands for (its Tag is the MenuItems value): a window of the main
         ''' window, or a dialog it owns.
         ''' </summary>
-        Private Sub FormMenuItem_Click(sender As Object, e As EventArgs) Handles InstrumentListReportMenuItem.Click
+        Private Sub FormMenuItem_Click(sender As Object, e As EventArgs) Handles ManageWorkstationsSettingsMenuItem.Click, LockedRecordAdminMenuItem.Click,
+                InstrumentListReportMenuItem.Click, ReceiptAuditLogReportMenuItem.Click
+            Dim form As Form = Nothing
             Select Case CType(CType(sender, ToolStripMenuItem).Tag, MenuItems)
+                Case MenuItems.ManageWorkstationsSettings : form = New Global.BrateNo.Forms.OptionsHardwareSystemSetup.WorkstationSettingsForm
+                Case MenuItems.LockedRecordAdmin : form = New Global.BrateNo.CheckOutAdminForm
                 Case MenuItems.InstrumentListReport
-                    Using dialog As New frmInstrumentList
+                    Using dialog As New Global.BrateNo.frmInstrumentList
                         dialog.ShowDialog(Me)
                     End Using
+                Case MenuItems.ReceiptAuditLogReport : form = New Global.BrateNo.frmReceiptAuditReport
             End Select
+            If form Is Nothing Then Return
+            form.MdiParent = Me
+            form.Show()
         End Sub
 
     End Class

@@ -16,7 +16,11 @@ Namespace BrateNo
     Friend WithEvents StartPageMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ExitMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ReportsMenu As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents SetupMenu As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ManageWorkstationsSettingsMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents LockedRecordAdminMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents InstrumentListReportMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ReceiptAuditLogReportMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents WindowMenu As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents CascadeMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents TileMenuItem As System.Windows.Forms.ToolStripMenuItem
@@ -33,7 +37,11 @@ Namespace BrateNo
         Me.StartPageMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.ExitMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.ReportsMenu = New System.Windows.Forms.ToolStripMenuItem()
+        Me.SetupMenu = New System.Windows.Forms.ToolStripMenuItem()
+        Me.ManageWorkstationsSettingsMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.LockedRecordAdminMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.InstrumentListReportMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.ReceiptAuditLogReportMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.WindowMenu = New System.Windows.Forms.ToolStripMenuItem()
         Me.CascadeMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.TileMenuItem = New System.Windows.Forms.ToolStripMenuItem()
@@ -48,7 +56,7 @@ Namespace BrateNo
         '
         'MainMenu
         '
-        Me.MainMenu.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.FileMenu, Me.ReportsMenu, Me.WindowMenu, Me.HelpMenu})
+        Me.MainMenu.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.FileMenu, Me.ReportsMenu, Me.SetupMenu, Me.WindowMenu, Me.HelpMenu})
         Me.MainMenu.MdiWindowListItem = Me.WindowMenu
         Me.MainMenu.Name = "MainMenu"
         '
@@ -70,7 +78,7 @@ Namespace BrateNo
         '
         'ReportsMenu
         '
-        Me.ReportsMenu.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.InstrumentListReportMenuItem})
+        Me.ReportsMenu.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.InstrumentListReportMenuItem, Me.ReceiptAuditLogReportMenuItem})
         Me.ReportsMenu.Name = "ReportsMenu"
         Me.ReportsMenu.Text = "&Reports"
         '
@@ -79,6 +87,30 @@ Namespace BrateNo
         Me.InstrumentListReportMenuItem.Name = "InstrumentListReportMenuItem"
         Me.InstrumentListReportMenuItem.Tag = Global.BrateNo.Common.Enums.MenuItems.InstrumentListReport
         Me.InstrumentListReportMenuItem.Text = "Instrument List Report"
+        '
+        'ReceiptAuditLogReportMenuItem
+        '
+        Me.ReceiptAuditLogReportMenuItem.Name = "ReceiptAuditLogReportMenuItem"
+        Me.ReceiptAuditLogReportMenuItem.Tag = Global.BrateNo.Common.Enums.MenuItems.ReceiptAuditLogReport
+        Me.ReceiptAuditLogReportMenuItem.Text = "Receipt Audit Log Report"
+        '
+        'SetupMenu
+        '
+        Me.SetupMenu.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ManageWorkstationsSettingsMenuItem, Me.LockedRecordAdminMenuItem})
+        Me.SetupMenu.Name = "SetupMenu"
+        Me.SetupMenu.Text = "&Setup"
+        '
+        'ManageWorkstationsSettingsMenuItem
+        '
+        Me.ManageWorkstationsSettingsMenuItem.Name = "ManageWorkstationsSettingsMenuItem"
+        Me.ManageWorkstationsSettingsMenuItem.Tag = Global.BrateNo.Common.Enums.MenuItems.ManageWorkstationsSettings
+        Me.ManageWorkstationsSettingsMenuItem.Text = "Manage Workstations Settings"
+        '
+        'LockedRecordAdminMenuItem
+        '
+        Me.LockedRecordAdminMenuItem.Name = "LockedRecordAdminMenuItem"
+        Me.LockedRecordAdminMenuItem.Tag = Global.BrateNo.Common.Enums.MenuItems.LockedRecordAdmin
+        Me.LockedRecordAdminMenuItem.Text = "Locked Record Admin"
         '
         'WindowMenu
         '
