@@ -466,7 +466,7 @@ Partial Public Class frmDocument
 
     Private Sub frmDocument_MouseWheel(sender As Object, e As MouseEventArgs)
         ' Zoom changes only while Ctrl is held. A Delta of 0 changes nothing.
-        If (ModifierKeys And Keys.Control) = Keys.Control Then
+        If (ModifierKeys And System.Windows.Forms.Keys.Control) = System.Windows.Forms.Keys.Control Then
             If e.Delta > 0 Then
                 ZoomIn()
             ElseIf e.Delta < 0 Then
