@@ -1,3 +1,4 @@
+Imports System.Data
 Imports System.IO
 Imports System.Windows.Forms
 Imports Xunit
@@ -138,6 +139,22 @@ Public Class ModulesTests
         Assert.True(eRecording.ShouldBeNotified(4))
         Assert.False(eRecording.ShouldBeNotified(2))
         Assert.Equal({"Closing at noon"}, broadcasts)
+    End Sub
+
+    <Fact>
+    Public Sub DealersTitleReportListsTheTitlesIssuedInTheRangeByNumber()
+        SelectFreshDatabase()
+        Execute("INSERT INTO Titles (Number, IssueDate, Make1, VIN, OwnerName) VALUES ('T-102', '2026-03-31 16:30:00', 'FORD', '1FAFP40634F172825', 'SMITH JOHN')",
+                "INSERT INTO Titles (Number, IssueDate, Make1, VIN, OwnerName) VALUES ('T-101', '2026-03-01 09:00:00', 'CHEV', '1GCEK19T3XE123456', 'DOE JANE')",
+                "INSERT INTO Titles (Number, IssueDate, Make1, VIN, OwnerName) VALUES ('T-103', '2026-04-01 08:00:00', 'DODGE', '1B7HF16Y0WS123456', 'ROE RICHARD')")
+
+        Dim report As New BrateNo.DealersTitleReport
+        report.DataSource = New CSA.Titles.Data.Repository().TitlesReports.GetDealerReport(#3/1/2026#, #3/31/2026#)
+        report.Run()
+
+        Dim rows = CType(report.DataSource, DataTable).Rows.Cast(Of DataRow)()
+        Assert.Equal({"T-101", "T-102"}, rows.Select(Function(r) CStr(r("Number"))))
+        Assert.Equal("SMITH JOHN", rows.Last()("OwnerName"))
     End Sub
 
 End Class

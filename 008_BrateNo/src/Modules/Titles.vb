@@ -1,3 +1,4 @@
+Imports System.Data
 Imports System.Data.OleDb
 Imports System.Reflection
 
@@ -93,6 +94,29 @@ Namespace CSA.Titles
     End Namespace
 
     Namespace Domain
+
+        ''' <summary>The user the titles module records its changes under.</summary>
+        Public Class BrateNoUser
+            Public Sub New(ByVal userName As String, ByVal userId As Integer, ByVal fullName As String, ByVal department As String, ByVal departmentId As Integer, ByVal cashDrawerId As Integer)
+                Me.UserName = userName
+                Me.UserID = userId
+                Me.FullName = fullName
+                Me.Department = department
+                Me.DepartmentID = departmentId
+                Me.CashDrawerID = cashDrawerId
+            End Sub
+
+            Public ReadOnly Property UserName As String
+            Public ReadOnly Property UserID As Integer
+            Public ReadOnly Property FullName As String
+            Public ReadOnly Property Department As String
+            Public ReadOnly Property DepartmentID As Integer
+            Public ReadOnly Property CashDrawerID As Integer
+        End Class
+
+        Public NotInheritable Class EventManager
+            Public Shared Property CurrentUser As BrateNoUser
+        End Class
 
         ''' <summary>The kind of title: a regular (automobile) title or a watercraft title.</summary>
         Public Enum TitleTypes
@@ -195,7 +219,28 @@ Namespace CSA.Titles
             Public ReadOnly Property Makes As New LookupRepository(Of Domain.TitleMake)("TitleMakes", Domain.LookupType.TitleMakes, "Code", "Name", "Active")
             Public ReadOnly Property Models As New LookupRepository(Of Domain.TitleModel)("TitleModels", Domain.LookupType.TitleModels, "Code", "Name", "Active")
             Public ReadOnly Property ProtectedVinProvider As New ProtectedVinProvider
+            Public ReadOnly Property TitlesReports As New TitlesReports
             Public ReadOnly Property OdometerFlags As New LookupRepository(Of Domain.TitleOdometerFlag)("TitleOdometerFlags", Domain.LookupType.TitleOdometerFlags, "Code", "Name", "Active")
+        End Class
+
+        ''' <summary>The data of the titles reports.</summary>
+        Public Class TitlesReports
+            ''' <summary>The titles issued in the date range (either end open when not given), by number: the dealer's title index.</summary>
+            Public Function GetDealerReport(ByVal fromDate As Date?, ByVal toDate As Date?) As DataTable
+                Dim sql = "SELECT Number, Make1, VIN, Year, Body, IssueDate, OwnerName FROM Titles WHERE (? IS NULL OR IssueDate >= ?) AND (? IS NULL OR IssueDate < ?) ORDER BY Number"
+                Dim table As New DataTable("Titles")
+                Using cn = DataManager.OpenConnection(), cmd As New OleDbCommand(sql, cn)
+                    Dim fromValue As Object = If(fromDate.HasValue, CObj(fromDate.Value.Date), DBNull.Value)
+                    Dim toValue As Object = If(toDate.HasValue, CObj(toDate.Value.Date.AddDays(1)), DBNull.Value)
+                    For Each value In {fromValue, fromValue, toValue, toValue}
+                        cmd.Parameters.AddWithValue("?", value)
+                    Next
+                    Using adapter As New OleDbDataAdapter(cmd)
+                        adapter.Fill(table)
+                    End Using
+                End Using
+                Return table
+            End Function
         End Class
 
         ''' <summary>VINs flagged as protected: a title with one needs leave to change it while the flag is in force.</summary>
