@@ -252,4 +252,16 @@ Public Module modMain
         End Try
     End Function
 
+    ''' <summary>
+    ''' The name and address as a label shows them: one line each, the second address line only
+    ''' when there is one, then "City, ST Zip".
+    ''' </summary>
+    Public Function FormatAddress(ByVal info As EnumsAndStructs.CustomerInfo) As String
+        Dim lines As New List(Of String) From {info.Name, info.Address1, info.Address2}
+        Dim place As String = (If(info.City, "").Trim() & If(String.IsNullOrWhiteSpace(info.City) OrElse String.IsNullOrWhiteSpace(info.State), "", ", ") &
+                               If(info.State, "").Trim() & " " & If(info.Zip, "").Trim()).Trim()
+        lines.Add(place)
+        Return String.Join(vbCrLf, lines.Where(Function(l) Not String.IsNullOrWhiteSpace(l)).Select(Function(l) l.Trim()))
+    End Function
+
 End Module
