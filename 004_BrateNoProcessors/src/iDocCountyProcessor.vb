@@ -199,12 +199,12 @@ Public Class iDocCountyProcessor
     End Sub
 
     <ExcludeFromCodeCoverage(ExcludeFromCodeCoverageReasons.NoMethodsChanged)>
-    Public Sub UpdateDocument(iDocDocument As DocumentEntity, images As List(Of DocumentImage), countyImagePath As String, ByRef response As UpdateIDMParentObjectResponse)
+    Public Sub UpdateDocument(iDocDocument As DocumentEntity, images As List(Of Common.iDocSync.DocumentImage), countyImagePath As String, ByRef response As UpdateIDMParentObjectResponse)
         iDocCountyDal.Value.UpdateDocument(iDocDocument)
         Dim imageEntities As List(Of ImageEntity) = iDocCountyDal.Value.GetDocumentImages(iDocDocument.DocumentId)
 
         For Each imageEntity As ImageEntity In imageEntities
-            Dim image As DocumentImage = Nothing
+            Dim image As Common.iDocSync.DocumentImage = Nothing
             ' Blank parts become empty strings, which Path.Combine skips, so the path is built
             ' from the remaining parts.
             Dim imageFilename As String = If(String.IsNullOrWhiteSpace(imageEntity.Filename), String.Empty, imageEntity.Filename)

@@ -248,5 +248,23 @@ Namespace DAL
             End Using
         End Function
 
+        ''' <summary>
+        ''' The license's number, documents and dates, or Nothing when no license has this id.
+        ''' </summary>
+        Public Function GetMinimalMarriageInfo(licenseId As Integer) As Common.POCO.MarriageInfoMinimal
+            Using brateNoDataContext As New BrateNoDataContext(_connectionString)
+                Return brateNoDataContext.MarriageLicenseEntities _
+                    .Where(Function(marriageLicenseEntity) marriageLicenseEntity.LicenseID = licenseId) _
+                    .Select(Function(marriageLicenseEntity) New Common.POCO.MarriageInfoMinimal With {
+                                .LicenseId = marriageLicenseEntity.LicenseID,
+                                .LicenseNumber = marriageLicenseEntity.LicenseNumber,
+                                .DocumentId = marriageLicenseEntity.DocumentID,
+                                .RecordedDocumentId = marriageLicenseEntity.RecordedDocID,
+                                .IssueDate = marriageLicenseEntity.IssueDate,
+                                .MarriageDate = marriageLicenseEntity.MarriageDate}) _
+                    .FirstOrDefault()
+            End Using
+        End Function
+
     End Class
 End Namespace
