@@ -312,6 +312,65 @@ Namespace DAL
         ''' <summary>
         ''' The ID is copied as is. An ID of 0 is how the update methods recognise a new item.
         ''' </summary>
+        ''' <summary>
+        ''' The print queues submitted within the criteria's dates (each end inclusive, a missing
+        ''' end leaves that side open) and of its status, newest first, with their items, user
+        ''' and receipt.
+        ''' </summary>
+        Public Function GetPrintQueues(criteria As Common.Criteria.PrintQueueCriteria) As List(Of Common.POCO.PrintQueue)
+            Using dbContext = New BrateNoDataContext(_connectionString)
+                Dim query = dbContext.PrintQueueEntities.Include(Function(queue) queue.PrintQueueItems).AsQueryable()
+                If criteria.BeginDate.HasValue Then
+                    Dim beginDate = criteria.BeginDate.Value.Date
+                    query = query.Where(Function(queue) queue.SubmittedDate >= beginDate)
+                End If
+                If criteria.EndDate.HasValue Then
+                    Dim endDate = criteria.EndDate.Value.Date.AddDays(1)
+                    query = query.Where(Function(queue) queue.SubmittedDate < endDate)
+                End If
+                If criteria.Status.HasValue Then
+                    Dim statusId = CLng(criteria.Status.Value)
+                    query = query.Where(Function(queue) queue.PrintQueueStatusID = statusId)
+                End If
+                Dim rows = (From queue In query
+                            Group Join user In dbContext.UserEntities On queue.UserID Equals user.UserId Into foundUsers = Group
+                            From user In foundUsers.DefaultIfEmpty()
+                            Group Join receipt In dbContext.ReceiptEntities On queue.ReceiptID Equals receipt.ReceiptId Into foundReceipts = Group
+                            From receipt In foundReceipts.DefaultIfEmpty()
+                            Order By queue.SubmittedDate Descending
+                            Select queue, UserName = user.UserName, ReceiptNumber = receipt.ReceiptNumber, ReceiptDate = receipt.ReceiptDateTime).ToList()
+                Return rows.Select(Function(row) New Common.POCO.PrintQueue With {
+                                       .PrintQueueID = row.queue.PrintQueueID,
+                                       .PrintQueueStatusID = row.queue.PrintQueueStatusID,
+                                       .UserID = row.queue.UserID,
+                                       .UserName = row.UserName,
+                                       .Workstation = row.queue.Workstation,
+                                       .ConfirmationName = row.queue.ConfirmationName,
+                                       .Notes = row.queue.Notes,
+                                       .SubmittedDate = row.queue.SubmittedDate,
+                                       .SubmittedByID = row.queue.SubmittedByID,
+                                       .ReceiptID = row.queue.ReceiptID,
+                                       .ReceiptNumber = row.ReceiptNumber,
+                                       .ReceiptDate = row.ReceiptDate,
+                                       .SelfCheckout = row.queue.SelfCheckout,
+                                       .PrintQueueItems = row.queue.PrintQueueItems.Select(Function(item) New Common.POCO.PrintQueueItem With {
+                                           .PrintQueueItemID = item.PrintQueueItemID,
+                                           .PrintQueueID = item.PrintQueueID,
+                                           .ItemID = item.ItemID,
+                                           .ItemTypeID = item.ItemTypeId,
+                                           .NumberOfPages = item.NumberOfPages,
+                                           .Printed = item.Printed,
+                                           .Amount = item.Amount,
+                                           .DateStamp = item.DateStamp,
+                                           .Description = item.Description,
+                                           .Pages = item.Pages,
+                                           .RequiresCertification = item.RequiresCertification,
+                                           .ReceiptId = row.queue.ReceiptID,
+                                           .ReceiptNumber = row.ReceiptNumber}).ToList()}).ToList()
+            End Using
+        End Function
+
+
         Private Function _TranslatePrintQueueItemToEntity(printQueueItem As Common.POCO.PrintQueueItem) As PrintQueueItemEntity
             Dim result As New PrintQueueItemEntity With {
                 .PrintQueueItemID = printQueueItem.PrintQueueItemID,

@@ -4,5 +4,6 @@ Namespace BrateNo.Common.Interfaces
 ''' </summary>
 Public Interface IProtectedGrantee
     Property PartyName() As String
+    Property GranteeInformation() As String
 End Interface
 End Namespace

@@ -4,5 +4,6 @@ Namespace BrateNo.Common.Interfaces
 ''' </summary>
 Public Interface IProtectedGrantor
     Property PartyName() As String
+    Property GrantorInformation() As String
 End Interface
 End Namespace

@@ -150,11 +150,11 @@ Namespace BrateNo.Common.POCO
         Public Overloads Property Parcels As List(Of AssessorNumber)
         Public Overloads Property Parties As List(Of DocumentsGridParty)
         Public Overloads Property Legals As List(Of LegalRow)
-        Public Property GrantorInformation As String
+        Public Property GrantorInformation As String Implements IProtectedGrantor.GrantorInformation
         Public Overloads Property LegalCompare As String
         Public Property CityId As Integer? Implements IProtectedCity.CityId
         Public Property SubdivisionId As Integer? Implements IProtectedSubdivision.SubdivisionId
-        Public Property GranteeInformation As String
+        Public Property GranteeInformation As String Implements IProtectedGrantee.GranteeInformation
 
         ''' <summary>
         ''' Builds a sort key whose leading digits are zero-padded so that text order matches

@@ -312,10 +312,10 @@ Namespace BrateNo.Common.POCO.Results
         <Display(AutoGenerateField:=False)>
         Public Property ReturnZip As String Implements IProtectedDocument.ReturnZip
         Public Property LegalCompare As String
-        Public Property GranteeInformation As String
+        Public Property GranteeInformation As String Implements IProtectedGrantee.GranteeInformation
 
         <Display(AutoGenerateField:=False)>
-        Private Property IProtectedGrantor_PartyInformation As String
+        Private Property IProtectedGrantor_PartyInformation As String Implements IProtectedGrantor.GrantorInformation
         <Display(AutoGenerateField:=False)>
         Public Property CityId As Integer? Implements IProtectedCity.CityId
         <Display(AutoGenerateField:=False)>

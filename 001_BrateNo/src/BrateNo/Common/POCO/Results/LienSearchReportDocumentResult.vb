@@ -41,8 +41,8 @@ Namespace BrateNo.Common.POCO.Results
         Public Property InstrumentName As String
         Public Property Fees As String
         Public Property Collateral As String
-        Public Property GrantorInformation As String
-        Public Property GranteeInformation As String
+        Public Property GrantorInformation As String Implements IProtectedGrantor.GrantorInformation
+        Public Property GranteeInformation As String Implements IProtectedGrantee.GranteeInformation
         ''' <summary>
         ''' Mortgage Amount
         ''' </summary>

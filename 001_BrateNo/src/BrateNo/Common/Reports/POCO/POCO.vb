@@ -79,7 +79,8 @@ Namespace BrateNo.Common.Reports.POCO
         Public Property VolOrder As String
         Private Property GranteeAttentionTo As String
         Public Property MortgageAmount As String Implements IProtectedDocument.MortgageAmount
-        Public Property GrantorInformation As String
+        Public Property GrantorInformation As String Implements IProtectedGrantor.GrantorInformation
+        Public Property GranteeInformation As String Implements IProtectedGrantee.GranteeInformation
 
     End Class
 
