@@ -728,7 +728,7 @@ Public Class ReceiptService
 
     <ExcludeFromCodeCoverage(ExcludeFromCodeCoverageReasons.ServiceLevelMethodForNonSecureMethodsTestedAtProcessorLayer)>
     Public Function GetReceiptItemReturnTo(receiptItemReturnToId As Integer) _
-        As ReceiptItemReturnTo
+        As ReceiptItemReturnToEntity
         Return _receiptProcessor.Value.GetReceiptItemReturnTo(receiptItemReturnToId)
     End Function
 
