@@ -64,10 +64,10 @@ Public Class ReturnAndValidationBatchesProcessor
                                        If(doc.Type = "Validate",
                                           doc.OriginalValidationDate,
                                           Nothing)),
-                   .RecordDate = _documentDal.GetDocumentEntity(doc.DocumentId).DateRecorded,
-                   .Volcert = _documentDal.GetPrimaryDocumentInstrumentEntity(doc.DocumentId).VolCert,
-                   .Book = _documentDal.GetPrimaryDocumentInstrumentEntity(doc.DocumentId).Book,
-                   .Page = _documentDal.GetPrimaryDocumentInstrumentEntity(doc.DocumentId).Page,
+                   .RecordDate = _documentDal.GetDocumentEntity(doc.DocumentId, False).DateRecorded,
+                   .Volcert = _documentDal.GetPrimaryDocumentInstrumentEntity(doc.DocumentId, False).VolCert,
+                   .Book = _documentDal.GetPrimaryDocumentInstrumentEntity(doc.DocumentId, False).Book,
+                   .Page = _documentDal.GetPrimaryDocumentInstrumentEntity(doc.DocumentId, False).Page,
                    .Type = doc.Type
                 }).ToList
 
@@ -107,7 +107,7 @@ Public Class ReturnAndValidationBatchesProcessor
                     ' is fully reversed, removed from the batch and logged, so none is left half
                     ' done.
                     If Not _isCancelling Then
-                        Dim docEntity As DocumentEntity = _documentDal.GetDocumentEntity(document.DocumentId)
+                        Dim docEntity As DocumentEntity = _documentDal.GetDocumentEntity(document.DocumentId, False)
                         Dim eventLogEntity As New EventLogEntity
 
                         ' The "from" date is read from the live document before the update. It
@@ -155,7 +155,7 @@ Public Class ReturnAndValidationBatchesProcessor
                 If args.ReverseValidations AndAlso _HasValidations Then
                     For Each document In batchEntity.BatchDocuments.Where(Function(doc) doc.Type = "Validate").ToList()
                         If Not _isCancelling Then
-                            Dim docEntity As DocumentEntity = _documentDal.GetDocumentEntity(document.DocumentId)
+                            Dim docEntity As DocumentEntity = _documentDal.GetDocumentEntity(document.DocumentId, False)
                             Dim eventLogEntity As New EventLogEntity
 
                             Dim originalValidationDate = If(docEntity IsNot Nothing,

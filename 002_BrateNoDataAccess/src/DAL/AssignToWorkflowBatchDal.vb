@@ -57,6 +57,55 @@ Namespace DAL
             Return list
         End Function
 
+        ''' <summary>
+        ''' The batch's task, user, document range, department, time and number of documents, or
+        ''' Nothing when no batch has this id.
+        ''' </summary>
+        Public Function GetBatchInformation(batchId As Integer) As AssignToWorkFlowBatchInformation
+            Using context As New BrateNoDataContext(_connectionString)
+                Return (From batch In context.AssignToWorkflowBatchEntities
+                        Where batch.BatchId = batchId
+                        Select New AssignToWorkFlowBatchInformation With {
+                            .BatchId = batch.BatchId,
+                            .TaskAssigned = context.WorkflowTaskEntities.Where(Function(task) task.TaskId = batch.WorkflowTaskAssignedTo).Select(Function(task) task.TaskName).FirstOrDefault(),
+                            .Username = batch.UserName,
+                            .BeginDocumentNumber = batch.FromDocument,
+                            .EndDocumentNumber = batch.ToDocument,
+                            .Department = batch.DepartmentName,
+                            .Timestamp = batch.Timestamp,
+                            .DocsAssigned = context.AssignToWorkflowBatchDocumentEntities.Count(Function(document) document.BatchId = batch.BatchId)}).FirstOrDefault()
+            End Using
+        End Function
+
+        ''' <summary>
+        ''' The batch's documents in document number order: department, primary instrument, the
+        ''' task each was assigned from and to, and the task it waits on now.
+        ''' </summary>
+        Public Function GetBatchDocumentsForPreview(batchId As Integer) As List(Of WorkflowBatchAssignmentReversalPreviewListing)
+            Using context As New BrateNoDataContext(_connectionString)
+                Return (From batchDocument In context.AssignToWorkflowBatchDocumentEntities
+                        Join batch In context.AssignToWorkflowBatchEntities On batchDocument.BatchId Equals batch.BatchId
+                        Join document In context.DocumentEntities On batchDocument.DocumentId Equals document.DocumentId
+                        Where batchDocument.BatchId = batchId
+                        Order By document.DocumentNumber
+                        Select New WorkflowBatchAssignmentReversalPreviewListing With {
+                            .DocId = document.DocumentId,
+                            .DocNumber = document.DocumentNumber,
+                            .Department = context.DepartmentEntities.Where(Function(department) department.DepartmentId = document.DepartmentId).Select(Function(department) department.DepartmentName).FirstOrDefault(),
+                            .Instrument = (From documentInstrument In context.DocumentInstrumentEntities
+                                           Join instrument In context.InstrumentEntities On documentInstrument.InstrumentId Equals instrument.InstrumentId
+                                           Where documentInstrument.DocumentId = document.DocumentId AndAlso documentInstrument.IsPrimary
+                                           Select instrument.Name).FirstOrDefault(),
+                            .WorkflowTaskAssignedFrom = context.WorkflowTaskEntities.Where(Function(task) task.TaskId = batchDocument.WorkflowTaskAssignedFrom).Select(Function(task) task.TaskName).FirstOrDefault(),
+                            .WorkflowTaskAssignedTo = context.WorkflowTaskEntities.Where(Function(task) task.TaskId = batch.WorkflowTaskAssignedTo).Select(Function(task) task.TaskName).FirstOrDefault(),
+                            .CurrentWorkFlowTask = (From entry In context.EventLogEntities
+                                                    Join task In context.WorkflowTaskEntities On entry.WorkflowTaskId Equals task.TaskId
+                                                    Where entry.ItemId = document.DocumentId AndAlso Not entry.EventDateTime.HasValue
+                                                    Select task.TaskName).FirstOrDefault()}).ToList()
+            End Using
+        End Function
+
+
         <ExcludeFromCodeCoverageAttribute(ExcludeFromCodeCoverageReasons.IsDataContextOperation)>
         Public Function GetBatchEntityWithDocuments(batchId As Integer) As AssignToWorkflowBatchEntity
 

@@ -40,6 +40,35 @@ Public Class ReturnAndValidationBatchesDal
         End Using
     End Function
 
+    ''' <summary>
+    ''' The batch's new dates, user, criteria and time, with how many of its documents were
+    ''' returned and validated, or Nothing when no batch has this id.
+    ''' </summary>
+    Public Function GetBatchInformation(batchId As Integer) As ReturnAndValidationBatchInformation
+        Using context As New Data.BrateNoDataContext(_connectionString)
+            Return (From batch In context.ReturnValidationBatchEntities
+                    Where batch.BatchId = batchId
+                    Select New ReturnAndValidationBatchInformation With {
+                        .BatchId = batch.BatchId,
+                        .NewValidationDate = batch.NewValidationDate,
+                        .NewReturnDate = batch.NewReturnDate,
+                        .Username = batch.Username,
+                        .BeginDocumentNumber = batch.CriteriaBeginDocumentNumber,
+                        .EndDocumentNumber = batch.CriteriaEndDocumentNumber,
+                        .BeginRecordDate = batch.CriteriaBeginRecordDateTime,
+                        .EndRecordDate = batch.CriteriaEndRecordDateTime,
+                        .Department = batch.CriteriaDepartment,
+                        .Timestamp = batch.Timestamp,
+                        .Volcert = batch.CriteriaVolCert,
+                        .Book = batch.CriteriaBook,
+                        .StartPage = batch.CriteriaStartPage,
+                        .EndPage = batch.CriteriaEndPage,
+                        .ReturnedDocumentCount = context.ReturnValidationBatchDocumentEntities.Count(Function(document) document.BatchId = batch.BatchId AndAlso document.Type = "Return"),
+                        .ValidatedDocumentCount = context.ReturnValidationBatchDocumentEntities.Count(Function(document) document.BatchId = batch.BatchId AndAlso document.Type = "Validate")}).FirstOrDefault()
+        End Using
+    End Function
+
+
     <ExcludeFromCodeCoverage(ExcludeFromCodeCoverageReasons.DataAccess)>
     Public Function GetBatchEntityWithDocuments(batchId As Integer) As ReturnValidationBatchEntity
         Using context As New Data.BrateNoDataContext(_connectionString)
