@@ -24,7 +24,7 @@ Public Class ModulesTests
         Next
     End Sub
 
-    Private Shared Function Find(Of T As Control)(ByVal form As Form, ByVal name As String) As T
+    Private Shared Function Find(Of T As Control)(ByVal form As Control, ByVal name As String) As T
         Return CType(form.Controls.Find(name, True).Single(), T)
     End Function
 
@@ -155,6 +155,30 @@ Public Class ModulesTests
         Dim rows = CType(report.DataSource, DataTable).Rows.Cast(Of DataRow)()
         Assert.Equal({"T-101", "T-102"}, rows.Select(Function(r) CStr(r("Number"))))
         Assert.Equal("SMITH JOHN", rows.Last()("OwnerName"))
+    End Sub
+
+    <Fact>
+    Public Sub BirthDeathSearchBarFindsTheBirthsByTheNameTyped()
+        SelectFreshDatabase()
+        Execute("INSERT INTO Documents (DocID, DocNumber) VALUES (1, '2026-000001')",
+                "INSERT INTO BirthAndDeath (DocID, RecordType, FirstName, LastName) VALUES (1, 'Birth', 'Anna', 'Larson')",
+                "INSERT INTO BirthAndDeath (DocID, RecordType, FirstName, LastName) VALUES (1, 'Death', 'Carl', 'Larson')")
+
+        Dim found As List(Of Tyler.BirthAndDeath.Domain.BirthAndDeath) = Nothing
+        Using searchBar As New BrateNo.BirthDeathSearchControl
+            AddHandler searchBar.FoundBirthDeath, Sub(records, criteria) If records.Count > 0 Then found = records
+            Find(Of TextBox)(searchBar, "LastNameTextBox").Text = "Lars"
+            Find(Of ComboBox)(searchBar, "LastNameSearchTypeComboBox").Text = "Starts With"
+            Find(Of RadioButton)(searchBar, "BirthRadioButton").Checked = True
+            searchBar.StartSearch()
+            Dim waited = Stopwatch.StartNew()
+            While found Is Nothing AndAlso waited.Elapsed.TotalSeconds < 20
+                Application.DoEvents()
+                Threading.Thread.Sleep(20)
+            End While
+        End Using
+
+        Assert.Equal("Anna", found.Single().FirstName)
     End Sub
 
 End Class

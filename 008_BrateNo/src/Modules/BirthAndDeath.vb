@@ -134,7 +134,8 @@ Namespace Tyler.BirthAndDeath
                 addText("b.LastName", criteria.LastName, criteria.LastNameTypeSearch)
                 addText("b.Mother", criteria.Mother, criteria.MotherTypeSearch)
                 addText("b.Father", criteria.Father, criteria.FatherTypeSearch)
-                If Not String.IsNullOrEmpty(criteria.DecryptedSsn) Then add("b.Ssn = ?", criteria.DecryptedSsn)
+                ' The search bar's SSN box sends its mask ("   -  -") when left empty: only digits make it a criterion.
+                If criteria.DecryptedSsn IsNot Nothing AndAlso criteria.DecryptedSsn.Any(AddressOf Char.IsDigit) Then add("b.Ssn = ?", criteria.DecryptedSsn.Trim())
                 sql.Append(" ORDER BY b.LastName, b.FirstName, d.DocNumber")
 
                 Dim records As New List(Of Domain.BirthAndDeath)

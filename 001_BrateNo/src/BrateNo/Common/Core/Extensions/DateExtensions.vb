@@ -3,13 +3,19 @@ Imports System.Runtime.CompilerServices
 Namespace BrateNo.Common.Core.Extensions
     ''' <summary>
     ''' Calendar bounds of a date. Weeks run Sunday to Saturday, as the day keywords of
-    ''' FormatHelpers count them; every result is a date at midnight.
+    ''' FormatHelpers count them; every result is a date at midnight, except EndOfDay, the day's
+    ''' last moment (the inclusive end of a date range).
     ''' </summary>
     Public Module DateExtensions
 
         <Extension()>
         Public Function BeginningOfDay(value As Date) As Date
             Return value.Date
+        End Function
+
+        <Extension()>
+        Public Function EndOfDay(value As Date) As Date
+            Return value.Date.AddDays(1).AddTicks(-1)
         End Function
 
         <Extension()>
