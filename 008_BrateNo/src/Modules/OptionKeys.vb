@@ -21,3 +21,52 @@ Namespace Utilities.OptionKeys
     End Class
 
 End Namespace
+
+' The option keys of the eRecording options, the name formats and the resource folders.
+Namespace Utilities.Keys
+
+    Public Module Resources
+        Public Const BrateNoResourcePath As String = BrateNo.Common.Keys.ERecordingOptionKeys.BrateNoResourcePath
+        ''' <summary>The labels folder under the resource folder.</summary>
+        Public Const LabelsSubPath As String = "\Labels"
+    End Module
+
+    Public Module Formatting
+        Public Const eRecordingNameFormat As String = BrateNo.Common.Keys.ERecordingOptionKeys.eRecordingPartyNameCasing
+    End Module
+
+    ''' <summary>eRecording options, each kept under "eRecording_" and its name.</summary>
+    Public Module eRecording
+        Public Const BlankPageInFrontOrBack As String = BrateNo.Common.Keys.ERecordingOptionKeys.eRecordingBlankPageInFrontOrBack
+        Public Const UseDefaultPackageTime As String = "eRecording_UseDefaultPackageTime"
+        Public Const DeedTaxFormula As String = "eRecording_DeedTaxFormula"
+        Public Const DeedTaxPRIADescription As String = "eRecording_DeedTaxPRIADescription"
+        Public Const MortgageTaxFormula As String = "eRecording_MortgageTaxFormula"
+        Public Const MortgageTaxPRIADescription As String = "eRecording_MortgageTaxPRIADescription"
+        Public Const PublicTrustTaxFormula As String = "eRecording_PublicTrustTaxFormula"
+        Public Const PublicTrustTaxPRIADescription As String = "eRecording_PublicTrustTaxPRIADescription"
+    End Module
+
+End Namespace
+
+' The options as the utilities read them: the office's, or a user's.
+Namespace Utilities.Repository
+
+    Public NotInheritable Class Options
+        Public Shared Function GetValueFromOptions(ByVal key As String) As String
+            Return modMain.AppOptions.GetOption(key)
+        End Function
+
+        Public Shared Function GetValueFromOptions(ByVal userId As Integer, ByVal key As String) As String
+            Return modMain.AppOptions.GetOptionByUser(key, userId)
+        End Function
+
+        ''' <summary>The user's option as T; the type's default when it is not set.</summary>
+        Public Shared Function GetValueFromOptions(Of T)(ByVal userId As Integer, ByVal key As String) As T
+            Dim value = GetValueFromOptions(userId, key)
+            If String.IsNullOrEmpty(value) Then Return Nothing
+            Return CType(Convert.ChangeType(value, GetType(T)), T)
+        End Function
+    End Class
+
+End Namespace
