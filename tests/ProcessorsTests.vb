@@ -284,4 +284,46 @@ Public Class ProcessorsTests
         Assert.Equal(100, notNumeric.BookTypeNextAvailablePage)
     End Sub
 
+    <Fact>
+    Public Sub ADocumentReceiptedUnderAWorkflowInstrumentWaitsOnItsSchemasNextTask()
+        Dim connectionString = TestDatabase.Create()
+        Dim deedId As Integer
+        Using context As New BrateNoDataContext(connectionString)
+            Dim department = context.DepartmentEntities.Single(Function(d) d.DepartmentId = 1)
+            department.UseAutoNumber = True
+            department.NextAvailableNumber = 7
+            department.DocumentNumberFormat = "W[inc:4]"
+            Dim created As New WorkflowTaskEntity With {.TaskName = "Created", .TaskKey = WorkflowTaskKeys.Created, .WorkflowTaskTypeId = 1}
+            Dim indexed As New WorkflowTaskEntity With {.TaskName = "Indexed", .TaskKey = WorkflowTaskKeys.Indexed, .WorkflowTaskTypeId = 1}
+            context.WorkflowTaskEntities.Add(created)
+            context.WorkflowTaskEntities.Add(indexed)
+            Dim schema As New WorkflowSchemaEntity With {.SchemaName = "Recording"}
+            context.WorkflowSchemaEntities.Add(schema)
+            context.SaveChanges()
+            context.WorkflowSchemaTaskEntities.Add(New WorkflowSchemaTaskEntity With {.SchemaId = schema.SchemaId, .TaskId = created.TaskId, .TaskOrder = 1})
+            context.WorkflowSchemaTaskEntities.Add(New WorkflowSchemaTaskEntity With {.SchemaId = schema.SchemaId, .TaskId = indexed.TaskId, .TaskOrder = 2})
+            context.UserWorkflowTaskEntities.Add(New UserWorkflowTaskEntity With {.UserId = 1, .TaskId = indexed.TaskId})
+            Dim deed As New InstrumentEntity With {.Name = "Deed", .Code = "DEED", .WorkflowSchemaId = schema.SchemaId}
+            context.InstrumentEntities.Add(deed)
+            context.SaveChanges()
+            deedId = deed.InstrumentId
+        End Using
+        Dim args = NewCashReceipt("", New ReceiptPayment With {.PaymentType = "Cash", .Amount = 15D, .Reference = ""})
+        args.ReceiptItems(0).EntryType = "Document"
+        args.ReceiptItems(0).InstrumentId = deedId
+        args.ReturnToCustomer = New Common.POCO.CustomerInfo()
+
+        Dim results = New ReceiptProcessor(connectionString).SaveReceipt(args)
+
+        Assert.Equal(WorkflowTaskKeys.Indexed, results.NextTask)
+        Dim workflow As New WorkflowProcessor(connectionString)
+        Assert.True(workflow.DocumentHasSchema(Assert.Single(results.DocumentIds)))
+        Assert.Equal(1, workflow.GetPendingTaskCount(New Common.Criteria.PendingWorkflowTasksCriteria With {.UserId = 1, .TaskKey = WorkflowTaskKeys.Indexed}))
+        Dim waiting = Assert.Single(workflow.GetWorflowGridResults(New Common.Criteria.WorkflowCriteria With {.UserId = 1, .ValidateOwnWork = True}))
+        Assert.Equal("W0007", waiting.DocNumber)
+        Assert.Equal("Indexed", waiting.Task)
+        Assert.Equal("Deed", waiting.Instrument)
+        Assert.Equal(0, workflow.GetPendingTaskCount(New Common.Criteria.PendingWorkflowTasksCriteria With {.UserId = 2, .TaskKey = WorkflowTaskKeys.Indexed}))
+    End Sub
+
 End Class

@@ -53,26 +53,18 @@ Partial Public Class WorkflowDal
     ''' <summary>
     ''' The documents waiting on a workflow task, one row per waiting entry: the task and when it
     ''' is due, the document's index fields, who created and indexed it and who has it checked
-    ''' out. Only tasks the user may work and documents of the criteria's departments show; unless
-    ''' the user validates their own work, documents they indexed are left out of validation.
+    ''' out. Only tasks the user may work and documents of the criteria's departments show.
     ''' </summary>
     Public Function GetWorflowGridResults(criteria As WorkflowCriteria) As List(Of WorkflowGridResult)
         Using ctx = New BrateNoDataContext(_connectionString)
             Dim userId = criteria.UserId
             Dim departments = If(criteria.DepartmentFilters, New List(Of Integer))
-            Dim indexedKey = CInt(WorkflowTaskKeys.Indexed)
-            Dim validatedKey = CInt(WorkflowTaskKeys.Validated)
             Dim query = From entry In ctx.EventLogEntities
                         Join task In ctx.WorkflowTaskEntities On entry.WorkflowTaskId Equals task.TaskId
                         Join document In ctx.DocumentEntities On entry.ItemId Equals document.DocumentId
                         Where Not entry.EventDateTime.HasValue AndAlso entry.ItemType = CInt(EventItemTypes.Document) AndAlso
                               ctx.UserWorkflowTaskEntities.Any(Function(userTask) userTask.TaskId = task.TaskId AndAlso userTask.UserId = userId)
-                        Select entry, task, document,
-                               IndexedById = ctx.EventLogEntities.Where(Function(done) done.ItemId = document.DocumentId AndAlso done.EventDateTime.HasValue AndAlso
-                                                                           ctx.WorkflowTaskEntities.Any(Function(doneTask) doneTask.TaskId = done.WorkflowTaskId AndAlso doneTask.TaskKey = indexedKey)).
-                                                                     OrderByDescending(Function(done) done.EventDateTime).Select(Function(done) done.UserId).FirstOrDefault(),
-                               CreatedById = ctx.EventLogEntities.Where(Function(done) done.ItemId = document.DocumentId AndAlso done.Title = "Created").
-                                                                     OrderBy(Function(done) done.EntryId).Select(Function(done) done.UserId).FirstOrDefault()
+                        Select entry, task, document
             If departments.Any() Then
                 query = query.Where(Function(row) row.document.DepartmentId.HasValue AndAlso departments.Contains(row.document.DepartmentId.Value))
             End If
@@ -80,41 +72,64 @@ Partial Public Class WorkflowDal
                 Dim taskId = criteria.WorkflowTaskId.Value
                 query = query.Where(Function(row) row.task.TaskId = taskId)
             End If
-            If Not criteria.ValidateOwnWork Then
-                query = query.Where(Function(row) Not (row.task.TaskKey = validatedKey AndAlso row.IndexedById = userId))
-            End If
+            Dim rows = query.ToList()
+            Dim documentIds = rows.Select(Function(row) row.document.DocumentId).Distinct().ToList()
 
-            Return (From row In query
-                    Let primary = ctx.DocumentInstrumentEntities.FirstOrDefault(Function(item) item.DocumentId = row.document.DocumentId AndAlso item.IsPrimary)
-                    Let checkout = ctx.DocumentCheckoutEntities.FirstOrDefault(Function(item) item.DocumentID = row.document.DocumentId AndAlso Not (item.CheckedIn = True))
-                    Order By row.entry.DueDateTime, row.document.DocumentNumber
-                    Select New WorkflowGridResult With {
-                        .eRecorded = If(row.document.IsERecorded, False),
-                        .Task = row.task.TaskName,
-                        .TaskName = row.task.TaskName,
-                        .TaskKey = row.task.TaskKey,
-                        .WorkflowTaskId = row.task.TaskId,
-                        .DocID = row.document.DocumentId,
-                        .DepartmentId = If(row.document.DepartmentId, 0),
-                        .Department = ctx.DepartmentEntities.Where(Function(department) department.DepartmentId = row.document.DepartmentId).Select(Function(department) department.DepartmentName).FirstOrDefault(),
-                        .IndexedBy = ctx.UserEntities.Where(Function(user) user.UserId = row.IndexedById).Select(Function(user) user.UserName).FirstOrDefault(),
-                        .CreatedBy = ctx.UserEntities.Where(Function(user) user.UserId = row.CreatedById).Select(Function(user) user.UserName).FirstOrDefault(),
-                        .Due = If(row.entry.DueDateTime, Date.MinValue),
-                        .DocNumber = row.document.DocumentNumber,
-                        .Recorded = row.document.DateRecorded,
-                        .RecordTime = row.document.DateRecorded,
-                        .Pages = If(row.document.Pages, 0),
-                        .Book = primary.Book,
-                        .Page = primary.Page,
-                        .VolCert = primary.VolCert,
-                        .Instrument = ctx.InstrumentEntities.Where(Function(instrument) instrument.InstrumentId = primary.InstrumentId).Select(Function(instrument) instrument.Name).FirstOrDefault(),
-                        .Returned = row.document.DateReturned,
-                        .Validated = row.document.ValidatedDate,
-                        .Grantor = ctx.PartyEntities.Where(Function(party) party.DocumentId = row.document.DocumentId AndAlso party.PartyType = CInt(PartyTypes.Grantor)).OrderBy(Function(party) party.SortOrder).Select(Function(party) party.PartyName).FirstOrDefault(),
-                        .Grantee = ctx.PartyEntities.Where(Function(party) party.DocumentId = row.document.DocumentId AndAlso party.PartyType = CInt(PartyTypes.Grantee)).OrderBy(Function(party) party.SortOrder).Select(Function(party) party.PartyName).FirstOrDefault(),
-                        .Notes = row.document.Notes,
-                        .CheckoutUserID = checkout.UserID,
-                        .CheckedOut = ctx.UserEntities.Where(Function(user) user.UserId = checkout.UserID).Select(Function(user) user.UserName).FirstOrDefault()}).ToList()
+            ' The lookups are read once for all the documents and joined here.
+            Dim users = ctx.UserEntities.ToDictionary(Function(user) user.UserId, Function(user) user.UserName)
+            Dim departmentNames = ctx.DepartmentEntities.ToDictionary(Function(department) department.DepartmentId, Function(department) department.DepartmentName)
+            Dim primaries = (From documentInstrument In ctx.DocumentInstrumentEntities
+                             Join instrument In ctx.InstrumentEntities On documentInstrument.InstrumentId Equals instrument.InstrumentId
+                             Where documentIds.Contains(documentInstrument.DocumentId) AndAlso documentInstrument.IsPrimary
+                             Select documentInstrument, instrument.Name).ToList().
+                             GroupBy(Function(item) item.documentInstrument.DocumentId).ToDictionary(Function(group) group.Key, Function(group) group.First())
+            Dim parties = ctx.PartyEntities.Where(Function(party) documentIds.Contains(party.DocumentId)).OrderBy(Function(party) party.SortOrder).ToList()
+            Dim checkouts = ctx.DocumentCheckoutEntities.Where(Function(item) documentIds.Contains(item.DocumentID.Value) AndAlso Not (item.CheckedIn = True)).ToList()
+            Dim doneEntries = (From done In ctx.EventLogEntities
+                               Join doneTask In ctx.WorkflowTaskEntities On done.WorkflowTaskId Equals doneTask.TaskId
+                               Where documentIds.Contains(done.ItemId) AndAlso done.EventDateTime.HasValue
+                               Select done, doneTask.TaskKey).ToList()
+            Dim createdEntries = ctx.EventLogEntities.Where(Function(done) documentIds.Contains(done.ItemId) AndAlso done.Title = "Created").ToList()
+
+            Dim results As New List(Of WorkflowGridResult)
+            For Each row In rows.OrderBy(Function(item) item.entry.DueDateTime).ThenBy(Function(item) item.document.DocumentNumber)
+                Dim documentId = row.document.DocumentId
+                Dim indexedById = doneEntries.Where(Function(done) done.done.ItemId = documentId AndAlso done.TaskKey = CInt(WorkflowTaskKeys.Indexed)).
+                    OrderByDescending(Function(done) done.done.EventDateTime).Select(Function(done) done.done.UserId).FirstOrDefault()
+                ' Unless users validate their own work, a document they indexed is not theirs to validate.
+                If Not criteria.ValidateOwnWork AndAlso row.task.TaskKey = CInt(WorkflowTaskKeys.Validated) AndAlso indexedById = userId Then Continue For
+                Dim createdById = createdEntries.Where(Function(done) done.ItemId = documentId).OrderBy(Function(done) done.EntryId).Select(Function(done) done.UserId).FirstOrDefault()
+                Dim primary = If(primaries.ContainsKey(documentId), primaries(documentId), Nothing)
+                Dim checkout = checkouts.FirstOrDefault(Function(item) item.DocumentID = documentId)
+                results.Add(New WorkflowGridResult With {
+                    .eRecorded = If(row.document.IsERecorded, False),
+                    .Task = row.task.TaskName,
+                    .TaskName = row.task.TaskName,
+                    .TaskKey = row.task.TaskKey,
+                    .WorkflowTaskId = row.task.TaskId,
+                    .DocID = documentId,
+                    .DepartmentId = If(row.document.DepartmentId, 0),
+                    .Department = If(row.document.DepartmentId.HasValue AndAlso departmentNames.ContainsKey(row.document.DepartmentId.Value), departmentNames(row.document.DepartmentId.Value), Nothing),
+                    .IndexedBy = If(indexedById.HasValue AndAlso users.ContainsKey(indexedById.Value), users(indexedById.Value), Nothing),
+                    .CreatedBy = If(createdById.HasValue AndAlso users.ContainsKey(createdById.Value), users(createdById.Value), Nothing),
+                    .Due = If(row.entry.DueDateTime, Date.MinValue),
+                    .DocNumber = row.document.DocumentNumber,
+                    .Recorded = row.document.DateRecorded,
+                    .RecordTime = row.document.DateRecorded,
+                    .Pages = If(row.document.Pages, 0),
+                    .Book = primary?.documentInstrument.Book,
+                    .Page = primary?.documentInstrument.Page,
+                    .VolCert = primary?.documentInstrument.VolCert,
+                    .Instrument = primary?.Name,
+                    .Returned = row.document.DateReturned,
+                    .Validated = row.document.ValidatedDate,
+                    .Grantor = parties.Where(Function(party) party.DocumentId = documentId AndAlso party.PartyType = CInt(PartyTypes.Grantor)).Select(Function(party) party.PartyName).FirstOrDefault(),
+                    .Grantee = parties.Where(Function(party) party.DocumentId = documentId AndAlso party.PartyType = CInt(PartyTypes.Grantee)).Select(Function(party) party.PartyName).FirstOrDefault(),
+                    .Notes = row.document.Notes,
+                    .CheckoutUserID = checkout?.UserID,
+                    .CheckedOut = If(checkout IsNot Nothing AndAlso checkout.UserID.HasValue AndAlso users.ContainsKey(checkout.UserID.Value), users(checkout.UserID.Value), Nothing)})
+            Next
+            Return results
         End Using
     End Function
 
