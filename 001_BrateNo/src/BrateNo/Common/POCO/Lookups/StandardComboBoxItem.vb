@@ -15,5 +15,11 @@ Public Class StandardComboBoxItem
 
     Public Property DisplayText As String
     Public Property Value As Integer?
+    ' What the instrument selection lists carry of each instrument.
+    Public Property InstrumentId As Integer
+    Public Property Active As Boolean
+    Public Property BookType As Integer?
+    Public Property IsDocumentType As Boolean
+    Public Property InstrumentGroupIds As List(Of Integer)
 End Class
 End Namespace
