@@ -15,13 +15,15 @@ Public Class SaveInstrumentArgs
     Public Property AdditionalDocumentReports As List(Of AdditionalDocumentReportEntity)
     Public Property OriginalInstrumentName As String
     Public Property RemovedInstrumentGroups As List(Of Int32)
+    Public Property RemovedDepartmentInstruments As List(Of Int32)
     Public Property OtherInstrumentCodes As List(Of String)
 
     <Diagnostics.CodeAnalysis.ExcludeFromCodeCoverage>
     Public Sub New()
-        ' Only RemovedInstrumentGroups and AdditionalDocumentReports are created here;
+        ' Only the removal lists and AdditionalDocumentReports are created here;
         ' OtherInstrumentCodes stays Nothing until assigned.
         RemovedInstrumentGroups = New List(Of Integer)
+        RemovedDepartmentInstruments = New List(Of Integer)
         AdditionalDocumentReports = New List(Of AdditionalDocumentReportEntity)
 
     End Sub
