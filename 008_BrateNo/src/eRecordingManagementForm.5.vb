@@ -20,7 +20,7 @@ Partial Public Class eRecordingManagementForm
             UncheckListViewItems(UserTasksListView)
         Else
 
-            Using Context = New Services.ServerDataDC
+            Using Context = New ServerDataDC
 
                 Dim tasks = (From uwt In Context.UserWorkflowTasks
                              Join wt In Context.WorkflowTasks On uwt.TaskID Equals wt.TaskID
@@ -28,7 +28,7 @@ Partial Public Class eRecordingManagementForm
                              Select uwt Distinct).ToList
 
                 ' If several rows are flagged as default, the first one returned wins.
-                Dim defaultView = tasks.Where(Function(task) task.IsDefault = True).FirstOrDefault
+                Dim defaultView = tasks.Where(Function(task) task.DefaultView = True).FirstOrDefault
 
                 ' CInt cannot meet a null TaskID here, because the query already excludes rows
                 ' with a null TaskID.
@@ -60,7 +60,7 @@ Partial Public Class eRecordingManagementForm
             UncheckListViewItems(UserStampsListView)
         Else
 
-            Using Context As New Services.ServerDataDC
+            Using Context As New ServerDataDC
 
                 Dim userStamps = (From us In Context.UserStamps
                                   Where us.UserID = userId Select us.Filename).ToList
@@ -100,7 +100,7 @@ Partial Public Class eRecordingManagementForm
             ActionItemTypeComboBox.SelectedValue = item.Type
             ActionItemSaveButton.Text = "Update"
             ActionItemDeleteButton.Visible = True
-            Using context = New Services.ServerDataDC
+            Using context = New ServerDataDC
                 ' Delete is enabled only when no workflow task refers to this action item.
                 ActionItemDeleteButton.Enabled = Not context.WorkflowTaskActionItems.Where(Function(wtai) wtai.ActionItemID = item.ID).Any
             End Using
