@@ -178,13 +178,13 @@ Public Class StartTests
     End Sub
 
     <Fact>
-    Public Sub WorkflowGridListsTheDocumentsWhoseLatestStepIsTheTask()
+    Public Sub WorkflowGridListsTheDocumentsWaitingInTheTask()
         SelectFreshDatabase()
         modMain.CurrentUser = BrateNo.CurrentUserInfo.Login("admin", "admin")
         For Each statement In {"INSERT INTO WorkflowTasks (TaskID, TaskName, ReportSort, TaskKey) VALUES (3, 'Need to be Indexed', 1, 3), (4, 'Need to be Validated', 2, 4)",
                                "INSERT INTO UserWorkflowTasks (UserID, TaskID) VALUES (1, 3), (1, 4)",
                                "INSERT INTO Documents (DocID, DocNumber) VALUES (10, 'D10'), (11, 'D11')",
-                               "INSERT INTO EventLog (EntryID, ItemType, ItemID, WorkflowTaskID) VALUES (1, 2, 10, 3), (2, 2, 11, 3), (3, 2, 11, 4)"}
+                               "INSERT INTO EventLog (EntryID, ItemType, ItemID, WorkflowTaskID, EventDateTime) VALUES (1, 2, 10, 3, NULL), (2, 2, 11, 3, '2026-01-05 10:00:00'), (3, 2, 11, 4, NULL)"}
             Using command = modMain.SharedConnection.CreateCommand()
                 command.CommandText = statement
                 command.ExecuteNonQuery()

@@ -35,15 +35,14 @@ Namespace BrateNo
         End Sub
 
         ''' <summary>
-        ''' Shows the documents that wait in the task: those whose latest workflow event names it, the
-        ''' soonest due first.
+        ''' Shows the documents that wait in the task: those with a step in it not done yet (no event
+        ''' time), the soonest due first.
         ''' </summary>
         Public Sub LoadWorkflow(ByVal taskId As Integer)
             Dim sql As String = "SELECT Documents.DocID, Documents.DocNumber, EventLog.DueDateTime AS Due, Documents.RecordDateTime AS Recorded, Documents.Pages " &
                                 "FROM EventLog INNER JOIN Documents ON EventLog.ItemID = Documents.DocID " &
-                                "WHERE EventLog.ItemType = ? AND EventLog.WorkflowTaskID = ? AND EventLog.EntryID = " &
-                                "(SELECT MAX(Latest.EntryID) FROM EventLog AS Latest WHERE Latest.ItemType = EventLog.ItemType AND Latest.ItemID = EventLog.ItemID AND Latest.WorkflowTaskID IS NOT NULL) " &
-                                "ORDER BY EventLog.DueDateTime"
+                                "WHERE EventLog.ItemType = ? AND EventLog.WorkflowTaskID = ? AND EventLog.EventDateTime IS NULL " &
+                                "ORDER BY EventLog.DueDateTime, Documents.DocNumber"
             Dim documents As New DataTable
             Using cmd As New OleDbCommand(sql, SharedConnection)
                 cmd.Parameters.AddWithValue("@ItemType", CInt(EventItemTypes.Document))
