@@ -49,8 +49,8 @@ Public Module modMain
     End Sub
 
     ''' <summary>
-    ''' Points the connection globals at the database on the server (made first if it is new) and opens the shared
-    ''' connection. Returns False when the database can't be opened.
+    ''' Points the connection globals at the database on the server (made first if it is new) and
+    ''' opens the shared connection. Returns False when the database can't be opened.
     ''' </summary>
     Public Function SetDatabase(ByVal server As String, ByVal database As String) As Boolean
         Dim sql As New SqlConnectionStringBuilder With {.DataSource = server, .InitialCatalog = database, .IntegratedSecurity = True}
