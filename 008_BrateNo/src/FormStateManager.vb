@@ -79,19 +79,19 @@ Public Class FormStateManager
             If value Then
 
                 Select Case state
-                    Case FormControlStates.Edit
+                    Case FormControlStates.Normal
                         key.Enabled = True
                         If TypeOf key Is TextBox Then
                             DirectCast(key, TextBox).ReadOnly = False
                         End If
 
                     ' TextBox.ReadOnly is left as it was.
-                    Case FormControlStates.View
+                    Case FormControlStates.Disabled
                         key.Enabled = False
 
                     ' Enabled is left unchanged here, so a control disabled by View stays
                     ' disabled.
-                    Case FormControlStates.Read_Only
+                    Case FormControlStates.[ReadOnly]
                         If TypeOf key Is TextBox Then
                             DirectCast(key, TextBox).ReadOnly = True
                         End If
