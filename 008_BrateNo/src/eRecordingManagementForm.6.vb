@@ -224,7 +224,7 @@ Partial Public Class eRecordingManagementForm
     ''' and are not submitted here, so the caller must call SubmitChanges.
     ''' </summary>
     Private Sub ReCreateOrDeleteQCSteps(dc As ServerDataDC, ByVal WorkflowTaskID As Integer, ByVal stepID As Integer)
-        Dim qcs As QCStep = (From s In dc.QCSteps Join ca In dc.WorkflowStepActionItems On ca.ID Equals s.WorkflowStepActionItemID Where ca.WorkflowStepID = stepID).FirstOrDefault
+        Dim qcs As QCStep = (From s In dc.QCSteps Join ca In dc.WorkflowStepActionItems On ca.ID Equals s.WorkflowStepActionItemID Where ca.WorkflowStepID = stepID Select s).FirstOrDefault
 
         If qcs IsNot Nothing Then
             'Now create or delete the qcTask
