@@ -326,4 +326,27 @@ Public Class ProcessorsTests
         Assert.Equal(0, workflow.GetPendingTaskCount(New Common.Criteria.PendingWorkflowTasksCriteria With {.UserId = 2, .TaskKey = WorkflowTaskKeys.Indexed}))
     End Sub
 
+    <Fact>
+    Public Sub TheInstrumentListShowsTheDepartmentsActiveInstrumentsAndAFirstItemOnlyWhenItHasText()
+        Dim connectionString = TestDatabase.Create()
+        Using context As New BrateNoDataContext(connectionString)
+            Dim deed As New InstrumentEntity With {.Name = "Deed", .Code = "DEED", .Active = True, .IsDocumentType = True}
+            Dim copies As New InstrumentEntity With {.Name = "Copies", .Code = "COPY", .Active = True, .IsDocumentType = False}
+            Dim retired As New InstrumentEntity With {.Name = "Abstract", .Code = "ABS", .Active = False, .IsDocumentType = True}
+            context.InstrumentEntities.AddRange({deed, copies, retired})
+            context.SaveChanges()
+            context.DepartmentInstrumentEntities.Add(New DepartmentInstrumentEntity With {.DepartmentId = 1, .InstrumentID = deed.InstrumentId})
+            context.DepartmentInstrumentEntities.Add(New DepartmentInstrumentEntity With {.DepartmentId = 1, .InstrumentID = retired.InstrumentId})
+            context.SaveChanges()
+        End Using
+        Dim instruments As New InstrumentProcessor(connectionString)
+
+        Dim all = instruments.GetInstrumentListing(New Common.Criteria.InstrumentCriteria With {.DepartmentFilters = New List(Of Integer), .IncludeAdditionalItemFirst = True, .AdditionalItemFirstText = "(All)"})
+        Assert.Equal({"(All)", "Copies", "Deed"}, all.Select(Function(item) item.InstrumentName).ToArray())
+        Assert.True(all(1).ReceiptItemOnly)
+
+        Dim department = instruments.GetInstrumentListing(New Common.Criteria.InstrumentCriteria With {.DepartmentFilters = New List(Of Integer) From {1}, .IncludeInactive = True, .IncludeAdditionalItemFirst = True, .AdditionalItemFirstText = " "})
+        Assert.Equal({"Abstract", "Deed"}, department.Select(Function(item) item.InstrumentName).ToArray())
+    End Sub
+
 End Class
