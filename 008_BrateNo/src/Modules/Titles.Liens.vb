@@ -22,14 +22,19 @@ Namespace CSA.Titles
 
         ''' <summary>A problem found checking a title; an error stops the save, a warning asks.</summary>
         Public Class ValidationError
-            Public Sub New(ByVal message As String, ByVal isError As Boolean)
+            Public Sub New(ByVal message As String, ByVal isCritical As Boolean)
                 Me.Message = message
-                Me.IsError = isError
+                Me.IsCritical = isCritical
             End Sub
 
             Public ReadOnly Property Message As String
-            Public ReadOnly Property IsError As Boolean
+            Public ReadOnly Property IsCritical As Boolean
         End Class
+
+        ''' <summary>The kind of record a checkout holds (the event log's item types).</summary>
+        Public Enum ModuleEnum
+            Titles = BrateNo.EventLogItemType.Title
+        End Enum
 
         ''' <summary>One lien on a title: a row of dbo.TitleLiens and what the form keeps while editing it.</summary>
         Public Class TitleLien

@@ -306,7 +306,7 @@ Partial Public Class TitleForm : Inherits BratenoFormTemplate
         ' Locking checks in by title and module alone. Otherwise the current user, machine and
         ' application are passed.
         If isLocking Then
-            checkOutService.CheckIn(_title.ID, ModuleEnum.Titles)
+            checkOutService.CheckInByItemIdAndType(_title.ID, ModuleEnum.Titles)
         Else
             checkOutService.CheckIn(_title.ID, ModuleEnum.Titles, CurrentUser.UserID, GetMachineName(), ApplicationId)
         End If
