@@ -47,6 +47,22 @@ Public Class TitlesTests
     End Sub
 
     <Fact>
+    Public Sub ValidatorReportsMissingRequiredFieldsAsCriticalAndAnActiveVinAsAWarning()
+        SelectFreshDatabase()
+        Dim repo As New CSA.Titles.Data.Repository()
+        repo.Titles.Save(New BrateNo.Title With {.Number = "T-300", .VIN = "VIN300"})
+        Dim title As New BrateNo.Title With {.TitleType = TitleTypes.Regular, .VIN = "VIN300", .IssueDate = Today}
+
+        Dim v As New CSA.Titles.Validation.TitleValidator(title) With {.RequireOwnerName = True, .RequireIssueDate = True, .WarnIfVinActive = True}
+        Assert.False(v.Validate())
+        Assert.Equal({"Please enter the owner's name.|True", "The VIN is on active title # T-300.|False"}, v.Errors.Select(Function(e) e.Message & "|" & e.IsCritical))
+
+        title.OwnerName = "Ann Lee"
+        title.VIN = "VIN301"
+        Assert.True(v.Validate())
+    End Sub
+
+    <Fact>
     Public Sub TransferCarriesTheVehicleAndItsUnreleasedLiensToTheNewOwner()
         SelectFreshDatabase()
         Dim repo As New CSA.Titles.Data.Repository()
