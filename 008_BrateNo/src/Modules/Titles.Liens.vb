@@ -31,6 +31,12 @@ Namespace CSA.Titles
             Public ReadOnly Property IsCritical As Boolean
         End Class
 
+        ''' <summary>What a save did to a title, as its event log records it.</summary>
+        Public Enum LogActionTypes
+            Insert
+            Update
+        End Enum
+
         ''' <summary>The kind of record a checkout holds (the event log's item types).</summary>
         Public Enum ModuleEnum
             Titles = BrateNo.EventLogItemType.Title
@@ -85,6 +91,17 @@ Namespace CSA.Titles
 
             ''' <summary>The names of the stored columns, in the order the repository writes them.</summary>
             Friend Shared ReadOnly Columns As String() = {"TitleID", "Number", "Line1", "Line2", "Line3", "Line4", "Released", "ReleaseDateTime", "Notes", "DocID", "Amount", "Pages", "LienHolder", "NumberOfTitles", "TermDocID", "ReceivedDate", "IsMobileHome", "LienHolderSelectionName"}
+
+            ''' <summary>The number of the lien's recorded document; empty when it has none.</summary>
+            Public ReadOnly Property LienDocNum As String
+                Get
+                    If DocID.GetValueOrDefault() = 0 Then Return ""
+                    Using cn = DataManager.OpenConnection(), cmd As New OleDbCommand("SELECT DocNumber FROM Documents WHERE DocID = ?", cn)
+                        cmd.Parameters.AddWithValue("?", DocID.Value)
+                        Return cmd.ExecuteScalar() & ""
+                    End Using
+                End Get
+            End Property
 
             Public Function HasTermDoc() As Boolean
                 Return TermDocID.HasValue AndAlso TermDocID.Value <> 0
@@ -180,6 +197,15 @@ Namespace CSA.Titles
                             title.ID = CInt(cmd.ExecuteScalar())
                         End If
                     End Using
+                    Dim action = If(title.TitleAction, If(sql.StartsWith("INSERT"), Domain.LogActionTypes.Insert, Domain.LogActionTypes.Update))
+                    Using cmd As New OleDbCommand("INSERT INTO TitlesEventLog (Title, UserID, EventDateTime, Details, TitleID, Workstation, EntryDateTime, ActionType) VALUES (?, ?, ?, ?, ?, ?, ?, ?)", cn)
+                        Dim user = Domain.EventManager.CurrentUser
+                        For Each value As Object In {title.Number, If(user IsNot Nothing, user.UserID, title.IssuedBy.GetValueOrDefault()), Now, "Title " & title.Number & " saved.", title.ID, Environment.MachineName, Now, action.ToString()}
+                            cmd.Parameters.AddWithValue("?", If(value, DBNull.Value))
+                        Next
+                        cmd.ExecuteNonQuery()
+                    End Using
+                    title.TitleAction = Nothing
                     For Each lien In title.TitleLiens
                         lien.TitleID = title.ID
                         If lien.Number Is Nothing Then lien.Number = title.Number
@@ -349,6 +375,9 @@ Namespace BrateNo
                 TypeCode = If(value = CSA.Titles.Domain.TitleTypes.Watercraft, "W"c, "A"c)
             End Set
         End Property
+
+        ''' <summary>What the next save logs it did; an insert or update by the row when not set.</summary>
+        Public Property TitleAction As CSA.Titles.Domain.LogActionTypes?
 
         ''' <summary>Add-ins still read the full return-to and seller names under these names.</summary>
         Public Property LongReturn As String

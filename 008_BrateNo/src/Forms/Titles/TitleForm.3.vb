@@ -4,6 +4,7 @@ Imports DevExpress.XtraEditors
 Imports PureComponents.EntrySet
 Imports BrateNo.Common
 Imports DevExpress.XtraGrid.Views.Grid
+Imports Keys = System.Windows.Forms.Keys
 
 Namespace BrateNo.Forms.Titles
 Partial Public Class TitleForm

@@ -215,17 +215,17 @@ Partial Public Class TitleForm
 				Select Case _action
 					' Each action writes its own cancellation description and comment on the
 					' previous title.
-					Case TitleActionTypes.Duplicate
+					Case TitleActionTypes.Transfer
 						_previousTitle.Cancelled = True
 						_previousTitle.CancelledDateTime = Now
 						_previousTitle.CancelledDescription = "TITLE TRANSFERRED"
 						_previousTitle.GUIComments = String.Format("Title transferred to Title # {0}", _title.Number)
-					Case TitleActionTypes.InLiew
+					Case TitleActionTypes.InLieuOf
 						_previousTitle.Cancelled = True
 						_previousTitle.CancelledDateTime = Now
 						_previousTitle.CancelledDescription = "IN LIEU OF TITLE CREATED"
 						_previousTitle.GUIComments = String.Format("Title in lieu of to Title # {0}", _title.Number)
-					Case TitleActionTypes.Replacement
+					Case TitleActionTypes.Duplicate
 						_previousTitle.Cancelled = True
 						_previousTitle.CancelledDateTime = Now
 						_previousTitle.CancelledDescription = "TITLE DUPLICATED"
