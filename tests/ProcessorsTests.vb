@@ -349,4 +349,32 @@ Public Class ProcessorsTests
         Assert.Equal({"Abstract", "Deed"}, department.Select(Function(item) item.InstrumentName).ToArray())
     End Sub
 
+    <Fact>
+    Public Sub ACitysSubdivisionsAreListedByNameWithTheirFirstNoteLineAndUnitAndAliasCounts()
+        Dim connectionString = TestDatabase.Create()
+        Dim cityId As Integer
+        Using context As New BrateNoDataContext(connectionString)
+            Dim city As New CityEntity With {.CityName = "Lakeview"}
+            context.CityEntities.Add(city)
+            context.SaveChanges()
+            cityId = city.CityId
+            Dim oaks As New SubdivisionEntity With {.CityId = cityId, .Name = "Oak Hills", .Code = "OH", .Notes = "Platted 1974" & vbCrLf & "Replatted 1990"}
+            context.SubdivisionEntities.Add(oaks)
+            context.SubdivisionEntities.Add(New SubdivisionEntity With {.CityId = cityId, .Name = "Birch Run", .Code = Nothing, .Notes = New String("x"c, 150)})
+            context.SubdivisionEntities.Add(New SubdivisionEntity With {.CityId = Nothing, .Name = "Rural Acres"})
+            context.SaveChanges()
+            context.SubdivisionAliasEntities.Add(New SubdivisionAliasEntity With {.SubdivisionId = oaks.SubdivisionId, .AliasText = "THE OAKS"})
+            context.SaveChanges()
+        End Using
+
+        Dim items = New LegalsProcessor(connectionString).GetSubdivisionGridItems(cityId)
+
+        Assert.Equal({"Birch Run", "Oak Hills"}, items.Select(Function(item) item.Name).ToArray())
+        Assert.Equal("", items(0).Code)
+        Assert.Equal(New String("x"c, 97) & "...", items(0).NotesTruncated)
+        Assert.Equal("Platted 1974...", items(1).NotesTruncated)
+        Assert.Equal(1, items(1).AliasCount)
+        Assert.Equal(0, items(1).UnitsCount)
+    End Sub
+
 End Class
