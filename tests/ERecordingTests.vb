@@ -63,4 +63,46 @@ Public Class ERecordingTests
         Assert.Equal({13}, ERecordingModule.Repository.Workflows.GetUsersAllowedAccessToQueue(4))
     End Sub
 
+    Private Shared Function Find(Of T As Control)(ByVal form As Control, ByVal name As String) As T
+        Return CType(form.Controls.Find(name, True).Single(), T)
+    End Function
+
+    Private Shared Sub Check(ByVal list As ListView, ByVal text As String)
+        list.Items.Cast(Of ListViewItem).Single(Function(item) item.Text = text).Checked = True
+    End Sub
+
+    <Fact>
+    Public Sub QueueAddedInTheWorkflowManagementWindowGivesItsUserAccessToThePackagesInIt()
+        SelectFreshDatabase()
+        Dim resources = Path.Combine(Path.GetTempPath(), Path.GetRandomFileName())
+        Directory.CreateDirectory(Path.Combine(resources, "Labels"))
+        modMain.AppOptions.SetOption("resource_path", resources)
+        Execute("INSERT INTO Users (UserID, UserName, Active, SystemUser) VALUES (11, 'clerk', 1, 0)",
+                "INSERT INTO UserRoles (UserID, RoleID) VALUES (11, 5)",
+                "INSERT INTO RoleKeys (RoleID, KeyID) VALUES (5, 'er_access')",
+                "INSERT INTO ActionItems (ID, Title, Active, Sort, Type) VALUES (1, 'Check legal description', 1, 1, 1)",
+                "INSERT INTO WorkflowSteps (ID, Name, Active, Sort) VALUES (4, 'Move To Next Queue', 1, 4)",
+                "INSERT INTO WorkflowTasks (TaskID, TaskName, Type, ReportSort, [Group]) VALUES (3, 'Receipt', 2, 99, 1)")
+
+        Using form As New BrateNo.eRecordingManagementForm
+            form.Show()
+            Find(Of TextBox)(form, "TaskNameTextBox").Text = "Review"
+            Find(Of TextBox)(form, "TaskSortTextBox").Text = "2"
+            Find(Of TextBox)(form, "TaskGroupTextBox").Text = "1"
+            Check(Find(Of ListView)(form, "TaskActionItemsListView"), "Check legal description")
+            Check(Find(Of ListView)(form, "TaskStepsListView"), "Move To Next Queue")
+            Check(Find(Of ListView)(form, "TaskUsersListView"), "clerk")
+            Find(Of Button)(form, "TaskSaveButton").PerformClick()
+
+            Assert.Equal("Queue Saved.", Find(Of Label)(form, "StatusLabel").Text)
+            Assert.Equal({"Review", "Receipt"}, Find(Of TreeView)(form, "ItemTreeView").Nodes("TaskNode").Nodes.Cast(Of TreeNode).Select(Function(n) n.Text))
+            form.Close()
+        End Using
+
+        Dim queueId = CInt(Scalar("SELECT TaskID FROM WorkflowTasks WHERE TaskName = 'Review' AND Type = 2"))
+        Assert.Equal(1L, CLng(Scalar("SELECT COUNT(*) FROM WorkflowTaskActionItems WHERE TaskID = " & queueId & " AND ActionItemID = 1")))
+        Assert.Equal(1L, CLng(Scalar("SELECT COUNT(*) FROM WorkflowTaskSteps WHERE WorkflowTaskID = " & queueId & " AND WorkflowStepID = 4")))
+        Assert.Equal({11}, ERecordingModule.Repository.Workflows.GetUsersAllowedAccessToQueue(queueId))
+    End Sub
+
 End Class
