@@ -110,12 +110,23 @@ Public Module TSql
             If t.Text = ";" AndAlso depth = 0 Then
                 result.Add(current)
                 current = New List(Of Token)
+            ElseIf depth = 0 AndAlso t.Kind = "w" AndAlso t.Upper = "SELECT" AndAlso EndsInsertValues(current) Then
+                ' T-SQL needs no ";" between statements: LINQ to SQL sends an insert's VALUES (...)
+                ' and then the SELECT that reads the new identity.
+                result.Add(current)
+                current = New List(Of Token) From {t}
             Else
                 current.Add(t)
             End If
         Next
         result.Add(current)
         Return result
+    End Function
+
+    Private Function EndsInsertValues(statement As List(Of Token)) As Boolean
+        Dim w = Words(statement)
+        Return w.Count > 0 AndAlso w(0).Upper = "INSERT" AndAlso w(w.Count - 1).Text = ")" AndAlso
+            w.Any(Function(x) x.Kind = "w" AndAlso x.Upper = "VALUES")
     End Function
 
     Private Function Words(tokens As List(Of Token)) As List(Of Token)
