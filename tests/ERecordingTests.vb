@@ -105,4 +105,23 @@ Public Class ERecordingTests
         Assert.Equal({11}, ERecordingModule.Repository.Workflows.GetUsersAllowedAccessToQueue(queueId))
     End Sub
 
+    <Fact>
+    Public Sub VendorsAreListedAndAKnownVendorAlreadySetUpIsNotOfferedAgain()
+        SelectFreshDatabase()
+        Execute("INSERT INTO eVendors (eVendorID, VendorName, VendorCode, PaymentType, Username) VALUES (1, 'Simpifile', 'SIMP', 'Charge', 'simp')")
+
+        Using list As New BrateNo.eRecordingManageVendorsForm
+            list.LoadVendors()
+            Dim row = Find(Of ListView)(list, "VendorListView").Items.Cast(Of ListViewItem).Single()
+            Assert.Equal({"Simpifile", "SIMP", "Charge", "simp"}, row.SubItems.Cast(Of ListViewItem.ListViewSubItem).Select(Function(s) s.Text))
+        End Using
+
+        Using editor As New BrateNo.eRecordingVendorEditorForm
+            Dim offered = Find(Of ComboBox)(editor, "NameComboBox").Items.Cast(Of KeyValuePair(Of String, String)).Select(Function(v) v.Value).ToList()
+            Assert.DoesNotContain("SIMP", offered)
+            Assert.Contains("INGEO", offered)
+            Assert.Equal("Add eVendor", editor.Text)
+        End Using
+    End Sub
+
 End Class
