@@ -8,11 +8,13 @@ Namespace BrateNo
         ''' window, or a dialog it owns.
         ''' </summary>
         Private Sub FormMenuItem_Click(sender As Object, e As EventArgs) Handles ManageWorkstationsSettingsMenuItem.Click, LockedRecordAdminMenuItem.Click,
-                InstrumentListReportMenuItem.Click, ReceiptAuditLogReportMenuItem.Click
+                ManageERecordingVendorsMenuItem.Click, InstrumentListReportMenuItem.Click,
+                ReceiptAuditLogReportMenuItem.Click
             Dim form As Form = Nothing
             Select Case CType(CType(sender, ToolStripMenuItem).Tag, MenuItems)
                 Case MenuItems.ManageWorkstationsSettings : form = New Global.BrateNo.Forms.OptionsHardwareSystemSetup.WorkstationSettingsForm
                 Case MenuItems.LockedRecordAdmin : form = New Global.BrateNo.CheckOutAdminForm
+                Case MenuItems.ManageERecordingVendors : form = New Global.BrateNo.eRecordingManageVendorsForm
                 Case MenuItems.InstrumentListReport
                     Using dialog As New Global.BrateNo.frmInstrumentList
                         dialog.ShowDialog(Me)

@@ -19,6 +19,7 @@ Namespace BrateNo
     Friend WithEvents SetupMenu As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ManageWorkstationsSettingsMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents LockedRecordAdminMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ManageERecordingVendorsMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents InstrumentListReportMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ReceiptAuditLogReportMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents WindowMenu As System.Windows.Forms.ToolStripMenuItem
@@ -40,6 +41,7 @@ Namespace BrateNo
         Me.SetupMenu = New System.Windows.Forms.ToolStripMenuItem()
         Me.ManageWorkstationsSettingsMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.LockedRecordAdminMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.ManageERecordingVendorsMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.InstrumentListReportMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.ReceiptAuditLogReportMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.WindowMenu = New System.Windows.Forms.ToolStripMenuItem()
@@ -96,7 +98,7 @@ Namespace BrateNo
         '
         'SetupMenu
         '
-        Me.SetupMenu.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ManageWorkstationsSettingsMenuItem, Me.LockedRecordAdminMenuItem})
+        Me.SetupMenu.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ManageWorkstationsSettingsMenuItem, Me.LockedRecordAdminMenuItem, Me.ManageERecordingVendorsMenuItem})
         Me.SetupMenu.Name = "SetupMenu"
         Me.SetupMenu.Text = "&Setup"
         '
@@ -111,6 +113,12 @@ Namespace BrateNo
         Me.LockedRecordAdminMenuItem.Name = "LockedRecordAdminMenuItem"
         Me.LockedRecordAdminMenuItem.Tag = Global.BrateNo.Common.Enums.MenuItems.LockedRecordAdmin
         Me.LockedRecordAdminMenuItem.Text = "Locked Record Admin"
+        '
+        'ManageERecordingVendorsMenuItem
+        '
+        Me.ManageERecordingVendorsMenuItem.Name = "ManageERecordingVendorsMenuItem"
+        Me.ManageERecordingVendorsMenuItem.Tag = Global.BrateNo.Common.Enums.MenuItems.ManageERecordingVendors
+        Me.ManageERecordingVendorsMenuItem.Text = "Manage eRecording Vendors"
         '
         'WindowMenu
         '
