@@ -264,4 +264,40 @@ Public Module modMain
         Return String.Join(vbCrLf, lines.Where(Function(l) Not String.IsNullOrWhiteSpace(l)).Select(Function(l) l.Trim()))
     End Function
 
+    ''' <summary>Checks the document back in for the user (-1: the logged in user).</summary>
+    Public Sub CheckInDoc(ByVal docId As Integer, ByVal userId As Integer)
+        Using cmd As New OleDbCommand("UPDATE DocumentCheckout SET CheckedIn = 1 WHERE DocID = ? AND UserID = ? AND (CheckedIn = 0 OR CheckedIn IS NULL)", SharedConnection)
+            cmd.Parameters.AddWithValue("@DocID", docId)
+            cmd.Parameters.AddWithValue("@UserID", If(userId = -1, CurrentUser.UserID, userId))
+            cmd.ExecuteNonQuery()
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' The department's next document number as it formats it; updateNextAvailable moves the
+    ''' department's next number on. The number comes from the department service, which opens
+    ''' its own connection.
+    ''' </summary>
+    Public Function GetNextDocNumber(ByVal con As OleDbConnection, ByVal txn As OleDbTransaction, ByVal departmentId As Integer, ByVal instrumentId As Integer,
+                                     ByVal pageCount As Integer, ByVal autoBook As BrateNo.Common.POCO.AutoBookInfo, ByVal updateNextAvailable As Boolean, ByVal count As Integer) As String
+        Dim args As New BrateNo.Common.Arguments.GetNextDocNumberArgs With {.DepartmentId = departmentId, .UpdateNextAvailable = updateNextAvailable, .Count = count,
+            .AutoBookArgs = New BrateNo.Common.Arguments.AutoBookArgs With {.InstrumentId = instrumentId, .PageCount = pageCount}}
+        Return New BrateNo.Services.DepartmentService(SqlConnectionString).GetNextDocumentNumber(args, autoBook)
+    End Function
+
+    ''' <summary>True when the instrument's book type numbers its books and pages itself.</summary>
+    Public Function UseAutoBook(ByVal instrumentId As Integer) As Boolean
+        Using cmd As New OleDbCommand("SELECT COUNT(*) FROM Instruments INNER JOIN BookTypes ON BookTypes.BookTypeID = Instruments.BookTypeID " _
+                                      & "WHERE Instruments.InstrumentID = ? AND BookTypes.AutoBookEnabled = 1", SharedConnection)
+            cmd.Parameters.AddWithValue("@InstrumentID", instrumentId)
+            Return Val(cmd.ExecuteScalar() & "") > 0
+        End Using
+    End Function
+
+    ''' <summary>The name of the instrument's book type.</summary>
+    Public Function GetBookType(ByVal instrumentId As Integer) As String
+        Dim autoBook = New BrateNo.Services.DepartmentService(SqlConnectionString).GetAutoBook(New BrateNo.Common.Arguments.AutoBookArgs With {.InstrumentId = instrumentId})
+        Return If(autoBook Is Nothing, String.Empty, autoBook.BookType & "")
+    End Function
+
 End Module
