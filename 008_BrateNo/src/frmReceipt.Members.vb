@@ -1,0 +1,294 @@
+Namespace BrateNo
+Partial Public Class frmReceipt
+
+    ' Filled by frmReceiptPayment when its OK is pressed.
+    Friend ciReturnTo As EnumsAndStructs.CustomerInfo
+    Public dtPayments As DataTable
+    Public dChange As Decimal
+    Public sChangeType As String
+
+    ' One row per receipt item shown in gridEntries. EntryID ties an entry to its rows in
+    ' dtInputs; ReceiptItemID is set once the item is saved.
+    Public dtEntries As DataTable
+
+    Public Sub New()
+        InitializeComponent()
+
+        dtEntries = New DataTable
+        dtEntries.Columns.Add("EntryID", GetType(Integer))
+        dtEntries.Columns.Add("ReceiptItemID", GetType(Integer))
+        dtEntries.Columns.Add("DocumentID", GetType(Integer))
+        dtEntries.Columns.Add("InstrumentID", GetType(Integer))
+        dtEntries.Columns.Add("AccountID", GetType(Integer))
+        dtEntries.Columns.Add("Description")
+        dtEntries.Columns.Add("ChargeTotal", GetType(Decimal))
+
+        dtInputs = New DataTable
+        dtInputs.Columns.Add("EntryID", GetType(Integer))
+        dtInputs.Columns.Add("InternalType")
+        dtInputs.Columns.Add("Value")
+
+        dtPayments = New DataTable
+        dtPayments.Columns.Add("PaymentType")
+        dtPayments.Columns.Add("Amount", GetType(Decimal))
+        dtPayments.Columns.Add("Reference")
+
+        gridEntries.DataSource = dtEntries
+    End Sub
+
+    Private Sub frmReceipt_Load(sender As Object, e As EventArgs) Handles Me.Load
+        LoadInstruments()
+        If iReceiptID = 0 Then
+            ReceiptDatePicker.Date = Today
+            txtReceiptTime.Text = Now.ToShortTimeString
+        End If
+        ShowTotals()
+    End Sub
+
+    ''' <summary>
+    ''' Fills the instrument list from the Instruments table, by name.
+    ''' </summary>
+    Public Sub LoadInstruments()
+        Dim con As New OleDb.OleDbConnection(DBConStr)
+        Dim da As New OleDb.OleDbDataAdapter("SELECT InstrumentID, Name FROM Instruments ORDER BY Name", con)
+        Dim dt As New DataTable
+        da.Fill(dt)
+        cboInstrumentType.DisplayMember = "Name"
+        cboInstrumentType.ValueMember = "InstrumentID"
+        cboInstrumentType.DataSource = dt
+        con.Dispose()
+    End Sub
+
+    ''' <summary>
+    ''' The entry that holds a saved receipt item, or 0 when none does.
+    ''' </summary>
+    Function GetEntryID(iReceiptItemID As Integer) As Integer
+        For Each dr As DataRow In dtEntries.Rows
+            If dr.RowState <> DataRowState.Deleted AndAlso Val(dr("ReceiptItemID") & "") = iReceiptItemID Then
+                Return dr("EntryID")
+            End If
+        Next
+        Return 0
+    End Function
+
+    Function ReceiptTotal() As Decimal
+        Dim total As Decimal = 0
+        For Each dr As DataRow In dtEntries.Rows
+            If dr.RowState <> DataRowState.Deleted Then total += Val(dr("ChargeTotal") & "")
+        Next
+        Return total
+    End Function
+
+    Function PaymentTotal() As Decimal
+        Dim total As Decimal = 0
+        For Each dr As DataRow In dtPayments.Rows
+            If dr.RowState <> DataRowState.Deleted Then total += Val(dr("Amount") & "")
+        Next
+        Return total
+    End Function
+
+    Sub ShowTotals()
+        lvPayments.Items.Clear()
+        For Each dr As DataRow In dtPayments.Rows
+            If dr.RowState = DataRowState.Deleted Then Continue For
+            Dim item As ListViewItem = lvPayments.Items.Add(dr("PaymentType") & "")
+            item.SubItems.Add(Format(Val(dr("Amount") & ""), "Currency"))
+            item.SubItems.Add(dr("Reference") & "")
+        Next
+        lblReceiptTotal.Text = Format(ReceiptTotal, "Currency")
+        lblPaymentTotal.Text = Format(PaymentTotal, "Currency")
+        lblProof.Text = Format(ReceiptTotal - PaymentTotal, "Currency")
+        lblItemCount.Text = dtEntries.Rows.Count & " Item(s)"
+    End Sub
+
+    ''' <summary>
+    ''' Loads a saved receipt: its header, items with their charges, and its payments.
+    ''' </summary>
+    Public Sub OpenReceipt(receiptId As Integer)
+        Dim con As New OleDb.OleDbConnection(DBConStr)
+        Dim cmd As New OleDb.OleDbCommand
+        Dim rdr As OleDb.OleDbDataReader
+
+        iReceiptID = receiptId
+        con.Open()
+        cmd.Connection = con
+
+        cmd.CommandText = "SELECT * FROM Receipts WHERE ReceiptID = " & receiptId
+        rdr = cmd.ExecuteReader
+        If rdr.Read Then
+            txtReceiptNumber.Text = rdr("ReceiptNumber") & ""
+            If IsDate(rdr("ReceiptDateTime") & "") Then
+                ReceiptDatePicker.Date = CDate(rdr("ReceiptDateTime")).Date
+                txtReceiptTime.Text = CDate(rdr("ReceiptDateTime")).ToShortTimeString
+            End If
+            ciCustomer = Nothing
+            ciCustomer.CustomerID = rdr("CustomerID") & ""
+            ciCustomer.Name = rdr("CustomerName") & ""
+            ciCustomer.Address1 = rdr("CustomerAdd1") & ""
+            ciCustomer.Address2 = rdr("CustomerAdd2") & ""
+            ciCustomer.City = rdr("CustomerCity") & ""
+            ciCustomer.State = rdr("CustomerState") & ""
+            ciCustomer.Zip = rdr("CustomerZip") & ""
+            ciCustomer.Email = rdr("CustomerEmail") & ""
+            ciReturnTo = Nothing
+            ciReturnTo.Name = rdr("ReturnName") & ""
+            ciReturnTo.Address1 = rdr("ReturnAdd1") & ""
+            ciReturnTo.Address2 = rdr("ReturnAdd2") & ""
+            ciReturnTo.City = rdr("ReturnCity") & ""
+            ciReturnTo.State = rdr("ReturnState") & ""
+            ciReturnTo.Zip = rdr("ReturnZip") & ""
+            txtReceivedFrom.Text = ciCustomer.Name
+            lblCustomer.Text = FormatAddress(ciCustomer)
+            lblReturnTo.Text = FormatAddress(ciReturnTo)
+            txtMemo.Text = rdr("Memo") & ""
+            lblVoid.Visible = CBool(Val(rdr("Void") & ""))
+        End If
+        rdr.Close()
+
+        dtEntries.Rows.Clear()
+        cmd.CommandText = SQLCompat("SELECT ReceiptItems.ReceiptItemID, ReceiptItems.DocID, ReceiptItems.InstrumentID, ReceiptItems.Description, " & _
+            "(SELECT Sum(-Amount) FROM Transactions WHERE Transactions.ReceiptItemID = ReceiptItems.ReceiptItemID AND PaymentType = 'Charge' AND Void = <FALSE />) AS Charges, " & _
+            "(SELECT Max(AccountID) FROM Transactions WHERE Transactions.ReceiptItemID = ReceiptItems.ReceiptItemID AND PaymentType = 'Charge') AS AccountID " & _
+            "FROM ReceiptItems WHERE ReceiptID = " & receiptId & " ORDER BY SortOrder")
+        rdr = cmd.ExecuteReader
+        While rdr.Read
+            Dim dr As DataRow = dtEntries.NewRow
+            dr("EntryID") = dtEntries.Rows.Count + 1
+            dr("ReceiptItemID") = rdr("ReceiptItemID")
+            dr("DocumentID") = Val(rdr("DocID") & "")
+            dr("InstrumentID") = Val(rdr("InstrumentID") & "")
+            dr("AccountID") = Val(rdr("AccountID") & "")
+            dr("Description") = rdr("Description") & ""
+            dr("ChargeTotal") = Val(rdr("Charges") & "")
+            dtEntries.Rows.Add(dr)
+        End While
+        rdr.Close()
+
+        dtPayments.Rows.Clear()
+        cmd.CommandText = SQLCompat("SELECT PaymentType, Amount, PaymentReference FROM Transactions WHERE ReceiptID = " & receiptId & _
+            " AND PaymentType <> 'Charge' AND TransactionType = 'Payment' AND Void = <FALSE /> ORDER BY TransactionID")
+        rdr = cmd.ExecuteReader
+        While rdr.Read
+            dtPayments.Rows.Add(rdr("PaymentType") & "", Val(rdr("Amount") & ""), rdr("PaymentReference") & "")
+        End While
+        rdr.Close()
+        con.Close()
+
+        Me.Text = "Receipt " & txtReceiptNumber.Text
+        ShowTotals()
+    End Sub
+
+    ''' <summary>
+    ''' Saves the receipt in one transaction: the header, one item per entry with its charge
+    ''' (stored negative, PaymentType 'Charge'), the payments and any change, then pays what is
+    ''' still owing from the customer's prepaid balances. A receipt already saved has its items
+    ''' and transactions rewritten. Returns False when nothing was saved.
+    ''' </summary>
+    Function ProcessReceipt() As Boolean
+        Dim con As New OleDb.OleDbConnection, cmd As New OleDb.OleDbCommand
+        Dim trans As OleDb.OleDbTransaction
+        Dim sSQL As String, receiptDate As String, receiptNumber As Integer
+        Dim bNew As Boolean = (iReceiptID = 0)
+
+        If dtEntries.Rows.Count = 0 Then
+            MessageBox.Show("There are no items on this receipt.", "Receipt", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            Return False
+        End If
+
+        receiptDate = If(ReceiptDatePicker.Date.HasValue, ReceiptDatePicker.Date.Value, Today).ToShortDateString & " " & txtReceiptTime.Text
+        If Not IsDate(receiptDate) Then receiptDate = Now.ToShortDateString & " " & Now.ToShortTimeString
+        If String.IsNullOrEmpty(ciCustomer.Name) Then ciCustomer.Name = txtReceivedFrom.Text
+
+        con.ConnectionString = DBConStr
+        con.Open()
+        trans = con.BeginTransaction
+        cmd.Connection = con
+        cmd.Transaction = trans
+
+        Try
+            If bNew Then
+                receiptNumber = Val(AppOptions.GetOption("next_receipt_number") & "")
+                If receiptNumber = 0 Then receiptNumber = 1
+                sSQL = "INSERT INTO Receipts ([CashDrawerID], [UserID], [ReceiptNumber], [ReceiptDateTime], [CustomerID], [CustomerName], [CustomerAdd1], [CustomerAdd2], [CustomerCity], " & _
+                    "[CustomerState], [CustomerZip], [CustomerEmail], [Memo], [ReturnName], [ReturnAdd1], [ReturnAdd2], [ReturnCity], [ReturnState], [ReturnZip], [Type], [Void], [CreateDateTime]) " & _
+                    "VALUES (" & Val(cboCashDrawers.SelectedValue & "") & ", " & CurrentUser.UserID & ", '" & receiptNumber & "', <DT>" & receiptDate & "</DT>, " & Val(ciCustomer.CustomerID & "") & _
+                    ", ?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?, 'Receipt', <FALSE />, <DT>" & Now & "</DT>)"
+            Else
+                sSQL = "UPDATE Receipts SET [ReceiptDateTime] = <DT>" & receiptDate & "</DT>, [CustomerID] = " & Val(ciCustomer.CustomerID & "") & ", [CustomerName] = ?, [CustomerAdd1] = ?, " & _
+                    "[CustomerAdd2] = ?, [CustomerCity] = ?, [CustomerState] = ?, [CustomerZip] = ?, [CustomerEmail] = ?, [Memo] = ?, [ReturnName] = ?, [ReturnAdd1] = ?, " & _
+                    "[ReturnAdd2] = ?, [ReturnCity] = ?, [ReturnState] = ?, [ReturnZip] = ?, [Changed] = <TRUE />, [LastModDateTime] = <DT>" & Now & "</DT> WHERE ReceiptID = " & iReceiptID
+            End If
+            cmd.CommandText = SQLCompat(sSQL)
+            cmd.Parameters.Clear()
+            For Each value In {ciCustomer.Name, ciCustomer.Address1, ciCustomer.Address2, ciCustomer.City, ciCustomer.State, ciCustomer.Zip, ciCustomer.Email, txtMemo.Text,
+                               ciReturnTo.Name, ciReturnTo.Address1, ciReturnTo.Address2, ciReturnTo.City, ciReturnTo.State, ciReturnTo.Zip}
+                cmd.Parameters.AddWithValue("?", value & "")
+            Next
+            cmd.ExecuteNonQuery()
+            cmd.Parameters.Clear()
+
+            If bNew Then
+                cmd.CommandText = "SELECT TOP 1 ReceiptID FROM Receipts ORDER BY ReceiptID DESC"
+                iReceiptID = CInt(cmd.ExecuteScalar())
+            Else
+                'Remove items and transactions before re-saving
+                cmd.CommandText = "DELETE FROM Transactions WHERE ReceiptID = " & iReceiptID
+                cmd.ExecuteNonQuery()
+                cmd.CommandText = "DELETE FROM ReceiptItems WHERE ReceiptID = " & iReceiptID
+                cmd.ExecuteNonQuery()
+            End If
+
+            Dim sortOrder As Integer = 0
+            For Each dr As DataRow In dtEntries.Rows
+                If dr.RowState = DataRowState.Deleted Then Continue For
+                sortOrder += 1
+                cmd.CommandText = "INSERT INTO ReceiptItems ([ReceiptID], [DocID], [InstrumentID], [Description], [ChargeTotal], [SortOrder], [DepartmentID]) VALUES (" & _
+                    iReceiptID & ", " & Val(dr("DocumentID") & "") & ", " & Val(dr("InstrumentID") & "") & ", ?, " & Val(dr("ChargeTotal") & "") & ", " & sortOrder & ", " & CurrentUser.CurrentDeptID & ")"
+                cmd.Parameters.Clear()
+                cmd.Parameters.AddWithValue("@Description", dr("Description") & "")
+                cmd.ExecuteNonQuery()
+                cmd.Parameters.Clear()
+                cmd.CommandText = "SELECT TOP 1 ReceiptItemID FROM ReceiptItems ORDER BY ReceiptItemID DESC"
+                dr("ReceiptItemID") = CInt(cmd.ExecuteScalar())
+
+                cmd.CommandText = "INSERT INTO Transactions ([ReceiptID], [ReceiptItemID], [AccountID], [Amount], [DocumentID], [TransactionType], [PaymentType], [Void], [ReceiptVoid], CreatedDateStamp) VALUES (" & _
+                    iReceiptID & ", " & dr("ReceiptItemID") & ", " & Val(dr("AccountID") & "") & ", " & -Val(dr("ChargeTotal") & "") & ", " & Val(dr("DocumentID") & "") & _
+                    ", 'Document', 'Charge', 0, 0, '" & Now & "')"
+                cmd.ExecuteNonQuery()
+            Next
+
+            For Each dr As DataRow In dtPayments.Rows
+                If dr.RowState = DataRowState.Deleted Then Continue For
+                ' Change comes back from the payment dialog as a negative row.
+                cmd.CommandText = "INSERT INTO Transactions ([ReceiptID], [Amount], [TransactionType], [PaymentType], [PaymentReference], [Void], [ReceiptVoid], CreatedDateStamp) VALUES (" & _
+                    iReceiptID & ", " & Val(dr("Amount") & "") & ", '" & If(Val(dr("Amount") & "") < 0, "Change", "Payment") & "', ?, ?, 0, 0, '" & Now & "')"
+                cmd.Parameters.Clear()
+                cmd.Parameters.AddWithValue("@PaymentType", dr("PaymentType") & "")
+                cmd.Parameters.AddWithValue("@PaymentReference", dr("Reference") & "")
+                cmd.ExecuteNonQuery()
+                cmd.Parameters.Clear()
+            Next
+
+            DoDebitPayoff(con, trans)
+
+            trans.Commit()
+        Catch ex As Exception
+            trans.Rollback()
+            If bNew Then iReceiptID = 0
+            con.Close()
+            MessageBox.Show("The receipt could not be saved." & vbCrLf & ex.Message, "Receipt", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Return False
+        End Try
+        con.Close()
+
+        If bNew Then
+            txtReceiptNumber.Text = receiptNumber
+            AppOptions.SetOption("next_receipt_number", (receiptNumber + 1).ToString, Nothing, Nothing)
+        End If
+
+        If TypeOf MainForm Is frmMain Then CType(MainForm, frmMain).fStart.InvalidateReceipts()
+        Return True
+    End Function
+
+End Class
+End Namespace
