@@ -377,4 +377,51 @@ Public Class ProcessorsTests
         Assert.Equal(0, items(1).UnitsCount)
     End Sub
 
+    <Fact>
+    Public Sub TheFeeAndReceptionReportListsTheDocumentsRecordedInTheRangeWithTheirUnvoidedFees()
+        Dim connectionString = TestDatabase.Create()
+        Dim mortgageClassId As Integer
+        Using context As New BrateNoDataContext(connectionString)
+            Dim deed As New InstrumentEntity With {.Name = "Deed", .Code = "DEED"}
+            Dim sealed As New InstrumentEntity With {.Name = "Sealed", .Code = "SEAL", .Restricted = True}
+            Dim mortgage As New ClassEntity With {.ClassName = "Mortgage"}
+            context.InstrumentEntities.Add(deed)
+            context.InstrumentEntities.Add(sealed)
+            context.ClassEntities.Add(mortgage)
+            context.SaveChanges()
+            mortgageClassId = mortgage.ClassId
+            For Each row In {New With {.Number = "100", .Instrument = deed, .Classed = True, .Recorded = New Date(2024, 3, 4)},
+                             New With {.Number = "101", .Instrument = deed, .Classed = False, .Recorded = New Date(2024, 3, 5)},
+                             New With {.Number = "102", .Instrument = sealed, .Classed = True, .Recorded = New Date(2024, 3, 6)},
+                             New With {.Number = "099", .Instrument = deed, .Classed = True, .Recorded = New Date(2024, 4, 2)}}
+                Dim document As New DocumentEntity With {.DocumentNumber = row.Number, .DepartmentId = 1, .DateRecorded = row.Recorded, .Pages = 2}
+                context.DocumentEntities.Add(document)
+                context.SaveChanges()
+                context.DocumentInstrumentEntities.Add(New DocumentInstrumentEntity With {.DocumentId = document.DocumentId, .InstrumentId = row.Instrument.InstrumentId, .IsPrimary = True, .Book = "12", .Page = "34"})
+                If row.Classed Then context.DocumentClassEntities.Add(New DocumentClassEntity With {.DocumentId = document.DocumentId, .ClassId = mortgageClassId})
+                context.SaveChanges()
+            Next
+        End Using
+        Dim documentId = New ReportsProcessor(connectionString).GetFeeAndReceptionReportDocumentIds(
+            New Common.Reports.Criteria.FeeAndReceptionReportCriteria(Of Common.Reports.POCO.FeeAndReceptionReportIntermediateItem) With {
+                .BeginDocumentNumber = "100", .EndDocumentNumber = "100", .IncludeRestrictedDocuments = True}).Single()
+        AddReceiptTransactions(connectionString, 1, New Date(2024, 3, 4),
+                               New TransactionEntity With {.DocumentId = documentId, .TransactionType = "Fee", .Amount = -10D},
+                               New TransactionEntity With {.DocumentId = documentId, .TransactionType = "Fee", .Amount = -5D},
+                               New TransactionEntity With {.DocumentId = documentId, .TransactionType = "Fee", .Amount = -3D, .Void = True},
+                               New TransactionEntity With {.DocumentId = documentId, .TransactionType = "Payment", .PaymentType = "Cash", .Amount = 15D})
+        Dim criteria As New Common.Reports.Criteria.FeeAndReceptionReportCriteria(Of Common.Reports.POCO.FeeAndReceptionReportIntermediateItem) With {
+            .BeginDate = New Date(2024, 3, 1), .EndDate = New Date(2024, 3, 31), .SortOrder = Common.Reports.Enums.FeeAndReceptionReportSortOrder.DocumentNumber}
+        Dim processor As New ReportsProcessor(connectionString)
+
+        Assert.Equal({"100", "101"}, processor.GetFeeAndReceptionReportDocuments(criteria).Select(Function(item) item.DocumentNumber))
+        criteria.IncludeRestrictedDocuments = True
+        criteria.RestrictByClasses = New List(Of Integer) From {mortgageClassId}
+        Dim documents = processor.GetFeeAndReceptionReportDocuments(criteria)
+        Assert.Equal({"100", "102"}, documents.Select(Function(item) item.DocumentNumber))
+        Assert.Equal(15D, documents(0).Fees)
+        Assert.Equal("Deed", documents(0).Instrument)
+        Assert.Equal({"Mortgage"}, documents(0).Classes)
+    End Sub
+
 End Class
