@@ -22,7 +22,7 @@ Partial Public Class frmDocument
     Private ReadOnly Property BirthInstrument() As String
         Get
             If _birthInstrument Is Nothing Then
-                _birthInstrument = AppOptions.GetOption(Ixrolia.BirthAndDeath.Options.Keys.BirthInstrument) & ""
+                _birthInstrument = AppOptions.GetOption(Tyler.BirthAndDeath.Options.Keys.BirthInstrument) & ""
             End If
             ' The & "" also covers a Nothing cache, so the fallback applies to both unset and
             ' blank options.
@@ -54,7 +54,7 @@ Partial Public Class frmDocument
     Private ReadOnly Property DeathInstrument() As String
         Get
             If _deathInstrument Is Nothing Then
-                _deathInstrument = AppOptions.GetOption(Ixrolia.BirthAndDeath.Options.Keys.DeathInstrument) & ""
+                _deathInstrument = AppOptions.GetOption(Tyler.BirthAndDeath.Options.Keys.DeathInstrument) & ""
             End If
             If _deathInstrument & "" = "" Then
                 _deathInstrument = CStr(-1)

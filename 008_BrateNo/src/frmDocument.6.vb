@@ -193,9 +193,9 @@ Partial Public Class frmDocument
             newInfo.Subdivision = lg.SubdivisionName
             newInfo.Lot = lg.Lot
             newInfo.Block = lg.Block
-            newInfo.Twp = lg.Twp
-            newInfo.Rge = lg.Rge
-            newInfo.Sec = lg.Sec
+            newInfo.Twp = lg.Township
+            newInfo.Rge = lg.Range
+            newInfo.Sec = lg.Section
             newInfo.Abstract = lg.AbstractNumber
             newInfo.Survey = lg.SurveyName
             newInfo.Legal = lg.Legal

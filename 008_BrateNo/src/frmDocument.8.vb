@@ -20,7 +20,7 @@ Partial Public Class frmDocument
         If _birthDeath IsNot Nothing Then
             ' Birth and death records are checked against the department set in the options for
             ' their type, not the user's department. A non-numeric option value gives Val 0.
-            Dept = Val(AppOptions.GetOption(If(_birthDeath.Type = Ixrolia.BirthAndDeath.Enums.Types.Birth, Ixrolia.BirthAndDeath.Options.Keys.BirthDepartment, Ixrolia.BirthAndDeath.Options.Keys.DeathDepartment)))
+            Dept = Val(AppOptions.GetOption(If(_birthDeath.Type = Tyler.BirthAndDeath.Enums.Types.Birth, Tyler.BirthAndDeath.Options.Keys.BirthDepartment, Tyler.BirthAndDeath.Options.Keys.DeathDepartment)))
         End If
         Dim nextDocNumber As String = String.Empty
         Dim tranTxn As OleDbTransaction = Nothing

@@ -317,14 +317,14 @@ Partial Public Class frmDocument
             If SubdivisionAliasPictureBox.Visible AndAlso cboSubdiv.SelectedItem IsNot Nothing AndAlso cboSubdiv.Text.Trim <> "" Then
                 ' Alias handling runs only in edit mode. Every database change in this block is
                 ' sent in the single SubmitChanges call at the end.
-                Using dc As New BrateNoControlLibrary.ServerDataDC
+                Using dc As New ServerDataDC
                     Dim strAlias As String = SubdivisionAliasPictureBox.Tag
                     ' A selected value of -1 means a new subdivision and is stored here as 0.
                     Dim subdivisionid As Integer = If(cboSubdiv.SelectedValue <> -1, cboSubdiv.SelectedValue, 0)
                     Dim subdivision As String = cboSubdiv.Text
                     Dim cityid = CInt(cboCity.SelectedValue)
                     Dim cityname = CStr(cboCity.Text)
-                    Dim legalid As Integer = CType(lvwLegals.SelectedItems(0).Tag, BrateNoControlLibrary.EnumsAndStructs.LegalInfo).LegalID
+                    Dim legalid As Integer = CType(lvwLegals.SelectedItems(0).Tag, EnumsAndStructs.LegalInfo).LegalID
                     Dim legalsUpdated As New List(Of Integer)()
                     ' A value over 100 characters is not offered as an alias. Its prompt is still
                     ' marked handled in the Else branch.
@@ -383,8 +383,8 @@ Partial Public Class frmDocument
                             If legalsUpdated.Count > 0 Then
                                 lvwLegals.BeginUpdate()
                                 For Each itemModify As ListViewItem In lvwLegals.Items
-                                    Dim tempLegal As BrateNoControlLibrary.EnumsAndStructs.LegalInfo
-                                    tempLegal = CType(itemModify.Tag, BrateNoControlLibrary.EnumsAndStructs.LegalInfo)
+                                    Dim tempLegal As EnumsAndStructs.LegalInfo
+                                    tempLegal = CType(itemModify.Tag, EnumsAndStructs.LegalInfo)
                                     If legalsUpdated.Contains(tempLegal.LegalID) Then
                                         ' Only rows that still have no subdivision (ID 0) are
                                         ' changed; rows that already have one are left as they

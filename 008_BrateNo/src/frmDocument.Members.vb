@@ -512,5 +512,125 @@ Partial Public Class frmDocument
 
 #End Region
 
+#Region "Open"
+
+    ''' <summary>
+    ''' Loads a stored document into the form: its number, department, primary instrument with
+    ''' book and page, dates, return-to, notes, then its parties, legals, related documents,
+    ''' classes, assessor numbers, collateral, extended fields and images. The form opens locked.
+    ''' </summary>
+    Public Sub OpenDoc(ByVal docId As Long)
+        Dim cmd As New OleDbCommand
+        Dim rs As OleDbDataReader
+
+        lDocID = docId
+        bIsNewDoc = False
+        If dtImages Is Nothing Then InitTables()
+
+        cmd.Connection = SharedConnection
+        cmd.CommandText = "SELECT * FROM Documents WHERE DocID = ?"
+        cmd.Parameters.AddWithValue("@DocID", docId)
+        rs = cmd.ExecuteReader
+        If rs.Read Then
+            DocNumber = rs("DocNumber") & ""
+            txtDocID.Text = DocNumber
+            iDeptID = Val(rs("DepartmentID") & "")
+            iOriginalDeptID = iDeptID
+            iReceiptID = Val(rs("ReceiptID") & "")
+            txtPages.Text = rs("Pages") & ""
+            RecordDatePicker.Text = rs("RecordDateTime") & ""
+            sReturnedDate = rs("DateReturned") & ""
+            ReturnedDatePicker.Text = sReturnedDate
+            sValidatedDate = rs("ValidatedDate") & ""
+            ValidatedDatePicker.Text = sValidatedDate
+            txtNotes.Text = rs("Notes") & ""
+            TextBoxInternalNotes.Text = rs("InternalNotes") & ""
+            eRecorded = (rs("eRecorded") & "" = SQL_TRUE Or rs("eRecorded") & "" = "True")
+            mReturnTo.CustomerID = rs("CustomerID") & ""
+            mReturnTo.Name = rs("ReturnTo") & ""
+            mReturnTo.Address1 = rs("ReturnAdd1") & ""
+            mReturnTo.Address2 = rs("ReturnAdd2") & ""
+            mReturnTo.City = rs("ReturnCity") & ""
+            mReturnTo.State = rs("ReturnState") & ""
+            mReturnTo.Zip = rs("ReturnZip") & ""
+            lblReturnTo.Text = modMain.FormatAddress(mReturnTo)
+        End If
+        rs.Close()
+
+        ' The instruments: the primary one fills the form, every one goes into colInstruments.
+        colInstruments = New Collection
+        cmd.Parameters.Clear()
+        cmd.CommandText = "SELECT DocInstruments.*, Instruments.Name FROM DocInstruments LEFT JOIN Instruments ON " _
+            & "Instruments.InstrumentID = DocInstruments.InstrumentID WHERE DocInstruments.DocID = ?"
+        cmd.Parameters.AddWithValue("@DocID", docId)
+        rs = cmd.ExecuteReader
+        Do While rs.Read
+            Dim ii As New InstrumentInfo
+            ii.Instrument = rs("Name") & ""
+            ii.InstrumentID = Val(rs("InstrumentID") & "")
+            ii.Book = rs("Book") & ""
+            ii.Page = rs("Page") & ""
+            ii.VolCert = rs("VolCert") & ""
+            ii.Primary = (rs("IsPrimary") & "" = SQL_TRUE Or rs("IsPrimary") & "" = "True")
+            colInstruments.Add(ii)
+            If ii.Primary Then
+                iiPrimary = ii
+                sMainInstrument = ii.Instrument
+                _originalInstrumentID = ii.InstrumentID
+                cboInstrument.SelectedValue = CInt(ii.InstrumentID)
+                txtBook.Text = ii.Book
+                txtPage.Text = ii.Page
+                VolCertTextBox.Text = ii.VolCert
+            End If
+        Loop
+        rs.Close()
+
+        lvwAssessors.Items.Clear()
+        cmd.Parameters.Clear()
+        cmd.CommandText = "SELECT * FROM AssessorNumbers WHERE DocID = ? ORDER BY Sort"
+        cmd.Parameters.AddWithValue("@DocID", docId)
+        rs = cmd.ExecuteReader
+        Do While rs.Read
+            Dim itm As New ListViewItem(CStr(rs("AssessorNumber") & ""))
+            itm.Tag = CInt(rs("AssessorID"))
+            lvwAssessors.Items.Add(itm)
+        Loop
+        rs.Close()
+
+        lvwCollateral.Items.Clear()
+        cmd.Parameters.Clear()
+        cmd.CommandText = "SELECT * FROM Collateral WHERE DocID = ?"
+        cmd.Parameters.AddWithValue("@DocID", docId)
+        rs = cmd.ExecuteReader
+        Do While rs.Read
+            Dim itm As New ListViewItem(CStr(rs("Year") & ""))
+            itm.SubItems.Add(rs("Make") & "")
+            itm.SubItems.Add(rs("VIN") & "")
+            itm.SubItems.Add(rs("Notes") & "")
+            itm.Tag = CInt(rs("CollateralID"))
+            lvwCollateral.Items.Add(itm)
+        Loop
+        rs.Close()
+        cmd.Dispose()
+
+        LoadParties(PartyType.GrantorType)
+        LoadParties(PartyType.GranteeType)
+        LoadLegals()
+        LoadRelated()
+        LoadDocClasses()
+        LoadCustomFields()
+        LoadCustomFieldValues()
+        _LoadImages()
+
+        ShowAssessorCount()
+        _documentOpened = Now
+        bDirty = False
+        SetControlLockState(True)
+        UpdateTools()
+        _BoldTabsWithData()
+    End Sub
+
+#End Region
+
 End Class
 End Namespace

@@ -373,7 +373,7 @@ Partial Public Class frmDocument
 
 #Region "Birth Death Members"
 
-    Private _birthDeath As BirthAndDeath
+    Private _birthDeath As Tyler.BirthAndDeath.Domain.BirthAndDeath
 
     ''' <summary>
     ''' A Date field holds Date.MinValue until assigned. Code that measures elapsed time from it
