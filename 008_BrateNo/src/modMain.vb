@@ -300,4 +300,15 @@ Public Module modMain
         Return If(autoBook Is Nothing, String.Empty, autoBook.BookType & "")
     End Function
 
+    ''' <summary>A new collection holding the same items (structures are copied), so edits to it leave the source alone.</summary>
+    Public Function CopyCollection(ByVal source As Collection) As Collection
+        Dim copy As New Collection
+        If source IsNot Nothing Then
+            For Each item As Object In source
+                copy.Add(item)
+            Next
+        End If
+        Return copy
+    End Function
+
 End Module

@@ -42,8 +42,8 @@ Public Class NewBusinessRegistrationReceiptPrintForm
     Private Sub _LoadSettings()
         ' Only the exact value "no" turns printing off; any other value, including empty, selects
         ' Print. Checking Print clears Off in the same panel.
-        RadioButtonPrintReceipt.Checked = If(BrateNo.AppOptions.GetOptionByWorkstation("print_receipt_onnew") = "no", False, True)
-        RadioButtonPrintLabels.Checked = If(BrateNo.AppOptions.GetOptionByWorkstation("print_label_onnew") = "no", False, True)
+        RadioButtonPrintReceipt.Checked = If(AppOptions.GetOptionByWorkstation("print_receipt_onnew") = "no", False, True)
+        RadioButtonPrintLabels.Checked = If(AppOptions.GetOptionByWorkstation("print_label_onnew") = "no", False, True)
     End Sub
 
     ''' <summary>
