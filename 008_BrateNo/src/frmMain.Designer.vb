@@ -20,6 +20,9 @@ Namespace BrateNo
     Friend WithEvents ManageWorkstationsSettingsMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents LockedRecordAdminMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ManageERecordingVendorsMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ManageAdjustmentTypesMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ManageCashDrawersMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ManagePaymentTypesMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents InstrumentListReportMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ReceiptAuditLogReportMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents WindowMenu As System.Windows.Forms.ToolStripMenuItem
@@ -42,6 +45,9 @@ Namespace BrateNo
         Me.ManageWorkstationsSettingsMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.LockedRecordAdminMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.ManageERecordingVendorsMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.ManageAdjustmentTypesMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.ManageCashDrawersMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.ManagePaymentTypesMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.InstrumentListReportMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.ReceiptAuditLogReportMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.WindowMenu = New System.Windows.Forms.ToolStripMenuItem()
@@ -98,7 +104,7 @@ Namespace BrateNo
         '
         'SetupMenu
         '
-        Me.SetupMenu.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ManageWorkstationsSettingsMenuItem, Me.LockedRecordAdminMenuItem, Me.ManageERecordingVendorsMenuItem})
+        Me.SetupMenu.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ManageWorkstationsSettingsMenuItem, Me.LockedRecordAdminMenuItem, Me.ManageERecordingVendorsMenuItem, Me.ManageAdjustmentTypesMenuItem, Me.ManageCashDrawersMenuItem, Me.ManagePaymentTypesMenuItem})
         Me.SetupMenu.Name = "SetupMenu"
         Me.SetupMenu.Text = "&Setup"
         '
@@ -119,6 +125,24 @@ Namespace BrateNo
         Me.ManageERecordingVendorsMenuItem.Name = "ManageERecordingVendorsMenuItem"
         Me.ManageERecordingVendorsMenuItem.Tag = Global.BrateNo.Common.Enums.MenuItems.ManageERecordingVendors
         Me.ManageERecordingVendorsMenuItem.Text = "Manage eRecording Vendors"
+        '
+        'ManageAdjustmentTypesMenuItem
+        '
+        Me.ManageAdjustmentTypesMenuItem.Name = "ManageAdjustmentTypesMenuItem"
+        Me.ManageAdjustmentTypesMenuItem.Tag = Global.BrateNo.Common.Enums.MenuItems.ManageAdjustmentTypes
+        Me.ManageAdjustmentTypesMenuItem.Text = "Manage Adjustment Types"
+        '
+        'ManageCashDrawersMenuItem
+        '
+        Me.ManageCashDrawersMenuItem.Name = "ManageCashDrawersMenuItem"
+        Me.ManageCashDrawersMenuItem.Tag = Global.BrateNo.Common.Enums.MenuItems.ManageCashDrawers
+        Me.ManageCashDrawersMenuItem.Text = "Manage Cash Drawers"
+        '
+        'ManagePaymentTypesMenuItem
+        '
+        Me.ManagePaymentTypesMenuItem.Name = "ManagePaymentTypesMenuItem"
+        Me.ManagePaymentTypesMenuItem.Tag = Global.BrateNo.Common.Enums.MenuItems.ManagePaymentTypes
+        Me.ManagePaymentTypesMenuItem.Text = "Manage Payment Types"
         '
         'WindowMenu
         '

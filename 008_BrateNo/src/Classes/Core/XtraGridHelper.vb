@@ -19,7 +19,7 @@ Public Module XtraGridHelper
     ''' <param name="row"></param>
     ''' <returns></returns>
     ''' <remarks></remarks>
-    Public Function FindRowHandleByRowObject(ByVal view As GridView, ByVal row As Object) As Integer
+    Public Function FindRowHandleByRowObject(ByVal view As Views.Grid.GridView, ByVal row As Object) As Integer
         ' A Nothing row is never searched and returns the not-found value.
         If row IsNot Nothing Then
             ' Only data rows 0..DataRowCount-1 are compared, and the first row for which Equals is
@@ -75,7 +75,7 @@ Public Module XtraGridHelper
     ''' <summary>
     ''' A blank or Nothing string leaves the layout and the column filter untouched.
     ''' </summary>
-    Public Sub RestoreGridViewSettings(ByVal settingsXmlString As String, gridViewToRestoreTo As GridView)
+    Public Sub RestoreGridViewSettings(ByVal settingsXmlString As String, gridViewToRestoreTo As Views.Grid.GridView)
         Using memStream = New MemoryStream()
             Using stmWriter = New StreamWriter(memStream)
                 Dim options As New OptionsLayoutGrid()
@@ -105,7 +105,7 @@ Public Module XtraGridHelper
         End Using
     End Sub
 
-    Public Sub SaveGridLayoutToOptions(gridView As GridView, userOptionKeyToSaveTo As String)
+    Public Sub SaveGridLayoutToOptions(gridView As Views.Grid.GridView, userOptionKeyToSaveTo As String)
         Using memStream As New MemoryStream
             'Save Grid Layout to Memory Stream
             Dim options = New OptionsLayoutGrid()

@@ -88,7 +88,7 @@ Partial Public Class AccountGroupsList
 
     End Function
 
-    Private Sub _HandleRowDoubleClick(gridView As GridView, cursorPosition As Point)
+    Private Sub _HandleRowDoubleClick(gridView As DevExpress.XtraGrid.Views.Grid.GridView, cursorPosition As Point)
 
         Dim hitInfo As GridHitInfo = gridView.CalcHitInfo(cursorPosition)
 
@@ -118,7 +118,7 @@ Partial Public Class AccountGroupsList
 
     Private Sub GridViewAccounts_DoubleClick(sender As Object, e As EventArgs) Handles GridViewAccountGroups.DoubleClick
 
-        Dim gridView As GridView = CType(sender, GridView)
+        Dim gridView As DevExpress.XtraGrid.Views.Grid.GridView = CType(sender, DevExpress.XtraGrid.Views.Grid.GridView)
 
         ' Control.MousePosition is in screen coordinates, but CalcHitInfo needs coordinates
         ' relative to the grid control.
@@ -169,6 +169,16 @@ Partial Public Class AccountGroupsList
             ' edit the account group 
             _EditRecord(selectedGroup, rowHandle)
         End If
+
+    End Sub
+
+    Private Sub AddAccountButton_Click(sender As Object, e As EventArgs)
+
+        Using editAccountGroup As New EditAccountGroupForm(True, New AccountGroup())
+            If editAccountGroup.ShowDialog(Me) = DialogResult.OK Then
+                _LoadGrid()
+            End If
+        End Using
 
     End Sub
 

@@ -43,7 +43,7 @@ Public Class AdjustmentTypesList
 
     End Sub
 
-    Private Sub _HandleRowDoubleClick(ByVal gridView As GridView, cursorPosition As Point)
+    Private Sub _HandleRowDoubleClick(ByVal gridView As DevExpress.XtraGrid.Views.Grid.GridView, cursorPosition As Point)
         Dim hi As ViewInfo.GridHitInfo = gridView.CalcHitInfo(cursorPosition)
         ' Double-clicks on headers, the find panel or empty space are ignored.
         If hi.InRow OrElse hi.InRowCell Then
@@ -115,7 +115,7 @@ Public Class AdjustmentTypesList
     End Sub
 
     Private Sub GridViewAdjustmentTypes_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles GridViewAdjustmentTypes.DoubleClick
-        Dim view As GridView = CType(sender, GridView)
+        Dim view As DevExpress.XtraGrid.Views.Grid.GridView = CType(sender, DevExpress.XtraGrid.Views.Grid.GridView)
         ' DoubleClick gives no location, so the current mouse position is taken from screen
         ' coordinates and converted to grid client coordinates for CalcHitInfo.
         Dim pt As Point = GridViewAdjustmentTypes.GridControl.PointToClient(MousePosition)

@@ -100,7 +100,7 @@ Public Class CashDrawerList
         End If
     End Sub
 
-    Private Sub _HandleRowDoubleClick(ByVal gridView As GridView, ByVal cursorPosition As Point)
+    Private Sub _HandleRowDoubleClick(ByVal gridView As DevExpress.XtraGrid.Views.Grid.GridView, ByVal cursorPosition As Point)
         Dim hitInfo As GridHitInfo = gridView.CalcHitInfo(cursorPosition)
         ' Double-clicks on headers or empty space are ignored.
         If (hitInfo.InRow OrElse hitInfo.InRowCell) Then
@@ -192,7 +192,7 @@ Public Class CashDrawerList
 
     Private Sub GridViewCashDrawers_DoubleClick(ByVal sender As Object, ByVal e As EventArgs) Handles GridViewCashDrawers.DoubleClick
         ' Gets the associated record
-        Dim view As GridView = CType(sender, GridView)
+        Dim view As DevExpress.XtraGrid.Views.Grid.GridView = CType(sender, DevExpress.XtraGrid.Views.Grid.GridView)
         ' DoubleClick carries no position, so the mouse position is turned into grid client
         ' coordinates.
         Dim cursorPosition As Point = GridViewCashDrawers.GridControl.PointToClient(Control.MousePosition)

@@ -8,13 +8,13 @@ Public Class EditPaymentType
     ''' Snapshot of the caller's payment type, taken before any edit, so Cancel can undo values
     ''' written by an OK attempt that left the dialog open.
     ''' </summary>
-    Private ReadOnly _originalPaymentType As PaymentType
-    Private ReadOnly _paymentType As PaymentType
+    Private ReadOnly _originalPaymentType As Common.POCO.PaymentType
+    Private ReadOnly _paymentType As Common.POCO.PaymentType
 
-    Public Sub New(isNew As Boolean, paymentType As PaymentType)
+    Public Sub New(isNew As Boolean, paymentType As Common.POCO.PaymentType)
         InitializeComponent()
         _paymentType = paymentType
-        _originalPaymentType = New PaymentType()
+        _originalPaymentType = New Common.POCO.PaymentType()
         _originalPaymentType.PaymentTypeID = _paymentType.PaymentTypeID
         _originalPaymentType.ChargeDefault = _paymentType.ChargeDefault
         _originalPaymentType.DefaultRefund = _paymentType.DefaultRefund

@@ -24,13 +24,13 @@ Public Class PaymentTypesList
         _LoadGrid()
     End Sub
 
-    Private Sub _EditRecord(selectedPaymentType As PaymentType)
+    Private Sub _EditRecord(selectedPaymentType As Common.POCO.PaymentType)
 
         Dim editPaymentTypeForm As New EditPaymentType(False, selectedPaymentType)
         editPaymentTypeForm.ShowDialog(Me)
     End Sub
 
-    Private Function _FindRowHandleByRowObject(row As PaymentType) As Integer
+    Private Function _FindRowHandleByRowObject(row As Common.POCO.PaymentType) As Integer
         If row Is Nothing Then
             ' Integer.MinValue equals GridControl.InvalidRowHandle. Focusing it leaves no row
             ' focused, whereas 0 is a real row.
@@ -57,13 +57,13 @@ Public Class PaymentTypesList
         Return Nothing
     End Function
 
-    Private Sub _HandleRowDoubleClick(gridView As GridView, cursorPosition As Point)
+    Private Sub _HandleRowDoubleClick(gridView As DevExpress.XtraGrid.Views.Grid.GridView, cursorPosition As Point)
         Dim hitInfo As GridHitInfo = gridView.CalcHitInfo(cursorPosition)
 
         ' Double-clicks on headers, the find panel or empty space are ignored.
         If hitInfo.InRow OrElse hitInfo.InRowCell Then
             Dim rowHandle As Integer = hitInfo.RowHandle
-            Dim paymentType As PaymentType = TryCast(GridViewPaymentTypes.GetRow(rowHandle), PaymentType)
+            Dim paymentType As Common.POCO.PaymentType = TryCast(GridViewPaymentTypes.GetRow(rowHandle), Common.POCO.PaymentType)
             If paymentType IsNot Nothing Then
                 _EditRecord(paymentType)
             End If
@@ -78,12 +78,12 @@ Public Class PaymentTypesList
         ' left out.
         criteria.OnlyIncludeFlaggedAsRefund = False
 
-        Dim paymentTypes As List(Of PaymentType) = _receiptService.GetPaymentTypes(criteria)
+        Dim paymentTypes As List(Of Common.POCO.PaymentType) = _receiptService.GetPaymentTypes(criteria)
         GridControlPaymentTypes.DataSource = paymentTypes
         GridViewPaymentTypes.BestFitColumns()
     End Sub
 
-    Private Sub _UpdateGridRowFromPaymentType(adjustmentType As PaymentType, rowHandleToUpdate As Integer)
+    Private Sub _UpdateGridRowFromPaymentType(adjustmentType As Common.POCO.PaymentType, rowHandleToUpdate As Integer)
         GridViewPaymentTypes.SetRowCellValue(rowHandleToUpdate, GridViewPaymentTypes.Columns("ChargeDefault"), adjustmentType.ChargeDefault)
         GridViewPaymentTypes.SetRowCellValue(rowHandleToUpdate, GridViewPaymentTypes.Columns("DefaultRefund"), adjustmentType.DefaultRefund)
         GridViewPaymentTypes.SetRowCellValue(rowHandleToUpdate, GridViewPaymentTypes.Columns("IsRefundType"), adjustmentType.IsRefundType)
@@ -96,7 +96,7 @@ Public Class PaymentTypesList
     End Sub
 
     Private Sub GridViewAdjustmentTypes_DoubleClick(sender As Object, e As EventArgs) Handles GridViewPaymentTypes.DoubleClick
-        Dim gridView As GridView = CType(sender, GridView)
+        Dim gridView As DevExpress.XtraGrid.Views.Grid.GridView = CType(sender, DevExpress.XtraGrid.Views.Grid.GridView)
         ' DoubleClick carries no position, so the mouse position is converted to grid coordinates
         ' for hit testing.
         Dim cursorPosition As Point = GridViewPaymentTypes.GridControl.PointToClient(MousePosition)
@@ -107,7 +107,7 @@ Public Class PaymentTypesList
         ' The in-place button editor opens in the focused cell, so the focused row is the row
         ' whose button was pressed.
         Dim rowIndex As Integer = GridViewPaymentTypes.FocusedRowHandle
-        Dim paymentType As PaymentType = TryCast(GridViewPaymentTypes.GetRow(rowIndex), PaymentType)
+        Dim paymentType As Common.POCO.PaymentType = TryCast(GridViewPaymentTypes.GetRow(rowIndex), Common.POCO.PaymentType)
 
         ' Tag values match the designer's button tags: "3" is the delete button and "2" is the
         ' edit button. Changing a tag there requires changing it here too.
@@ -135,14 +135,14 @@ Public Class PaymentTypesList
     End Sub
 
     Private Sub ButtonAddAdjustmentTypeTop_Click(sender As Object, e As EventArgs) Handles ButtonAddAdjustmentTypeTop.Click
-        Dim paymentType As New PaymentType(),
+        Dim paymentType As New Common.POCO.PaymentType(),
             editAdjTypeForm As New EditPaymentType(True, paymentType),
             dr As DialogResult = editAdjTypeForm.ShowDialog(Me)
 
         If dr = DialogResult.OK Then
             ' The new type is appended, then the grid is rebound to a list sorted by name. Row
             ' handles change on rebinding, so the row is looked up only afterwards.
-            Dim data As List(Of PaymentType) = CType(GridViewPaymentTypes.DataSource, List(Of PaymentType))
+            Dim data As List(Of Common.POCO.PaymentType) = CType(GridViewPaymentTypes.DataSource, List(Of Common.POCO.PaymentType))
 
             data.Add(paymentType)
             GridControlPaymentTypes.DataSource = data.OrderBy(Function(item) item.Name).ToList()

@@ -1,0 +1,68 @@
+Imports System.IO
+Imports System.Windows.Forms
+Imports Xunit
+
+''' <summary>
+''' The setup windows of the Setup menu: a record saved through its edit dialog's OK is listed by
+''' its list window, on a fresh database. The forms need a display (xvfb).
+''' </summary>
+<Collection("modMain")>
+Public Class SetupTests
+
+    Private Shared Sub SelectFreshDatabase()
+        Dim file As String = New System.Data.Common.DbConnectionStringBuilder With {.ConnectionString = TestDatabase.Create()}("Data Source").ToString()
+        SqlServer.SqliteFiles.DataFolder = Path.GetDirectoryName(file)
+        Assert.True(modMain.SetDatabase("(local)", "BrateNo"))
+    End Sub
+
+    Private Shared Function Find(Of T As Control)(ByVal form As Control, ByVal name As String) As T
+        Return CType(form.Controls.Find(name, True).Single(), T)
+    End Function
+
+    ''' <summary>Fills the dialog's text boxes and presses its OK button as the user would.</summary>
+    Private Shared Sub SaveThrough(ByVal dialog As Form, ByVal okButton As String, ParamArray fields As String())
+        dialog.Show()
+        For i = 0 To fields.Length - 1 Step 2
+            Find(Of TextBox)(dialog, fields(i)).Text = fields(i + 1)
+        Next
+        Find(Of Button)(dialog, okButton).PerformClick()
+        dialog.Close()
+    End Sub
+
+    Private Shared Function Listed(ByVal list As Form, ByVal grid As String) As IEnumerable(Of Object)
+        Return CType(Find(Of DevExpress.XtraGrid.GridControl)(list, grid).DataSource, IEnumerable).Cast(Of Object)()
+    End Function
+
+    <Fact>
+    Public Sub PaymentTypeSavedByItsEditorIsListed()
+        SelectFreshDatabase()
+
+        Using editor As New BrateNo.Forms.ReceiptingAndPayments.EditPaymentType(True, New BrateNo.Common.POCO.PaymentType())
+            Assert.Equal("Add Payment Type", editor.Text)
+            Find(Of CheckBox)(editor, "CheckBoxReferenceRequired").Checked = True
+            SaveThrough(editor, "ButtonOK", "TextBoxName", " Money Order ", "TextBoxReference", "MO #")
+        End Using
+
+        Using list As New BrateNo.Forms.ReceiptingAndPayments.PaymentTypesList
+            Dim saved = Listed(list, "GridControlPaymentTypes").Cast(Of BrateNo.Common.POCO.PaymentType).Single(Function(p) p.Name = "Money Order")
+            Assert.Equal("MO #", saved.Reference)
+            Assert.True(saved.ReferenceRequired)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub CashDrawerSavedByItsEditorIsListed()
+        SelectFreshDatabase()
+
+        Using editor As New BrateNo.Forms.ReceiptingAndPayments.EditCashDrawer(True, New BrateNo.Common.POCO.CashDrawer())
+            Find(Of CheckBox)(editor, "CheckboxActive").Checked = True
+            SaveThrough(editor, "ButtonOK", "TextBoxName", "Front Counter", "TextBoxWorkstation", "REC-01")
+        End Using
+
+        Using list As New BrateNo.Forms.ReceiptingAndPayments.CashDrawerList
+            Dim saved = Listed(list, "GridControlCashDrawers").Cast(Of BrateNo.Common.POCO.CashDrawer).Single(Function(d) d.Name = "Front Counter")
+            Assert.Equal("REC-01", saved.Workstation)
+        End Using
+    End Sub
+
+End Class
