@@ -107,6 +107,13 @@ Public Class ReportsProcessor
         Return _reportsDal.Value.GetAutoIndexedLegalItemIds(documentId)
     End Function
 
+    ''' <summary>
+    ''' The PT-55 rows of the documents recorded between the criteria's dates.
+    ''' </summary>
+    Public Function GetPT55ReportData(criteria As PT55ReportArgs) As PT55AllReportsResult
+        Return _reportsDal.Value.GetPT55ReportResults(criteria)
+    End Function
+
     Public Function DeathNumberExists(documentNumber As String) As Boolean
         Return _reportsDal.Value.DeathNumberExists(documentNumber)
     End Function

@@ -33,6 +33,9 @@ Namespace DAL
                        (PT55IntermediaryReportSql, New SqlParameter("startDate", pt55Args.StartDate),
                         New SqlParameter("endDate", pt55Args.EndDate)).ToList
 
+            ' The legals go on before the parties: _LoadPT55Legals rebuilds the rows without them.
+            pt55IntermediaryResults = _LoadPT55Parties(_LoadPT55Legals(pt55IntermediaryResults))
+
             'bring the query into the application and do a group by depending on what the user selects
             If pt55Args.PrintAdditionalLegalsPerInstrument Then
                 ' Inside this initializer .ParcelResult and .LegalResult are read back by the

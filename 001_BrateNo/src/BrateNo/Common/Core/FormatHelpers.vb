@@ -379,7 +379,7 @@ Public Module FormatHelpers
     ''' [ADDRESS LINE 2][NEWLINE]
     ''' [CITY], [STATE] [ZIPCODE]
     ''' </summary>
-    Function FormatAddress(addressLine1 As String, addressLine2 As String, city As String, state As String, zipCode As String, name As String) As String
+    Function FormatAddress(addressLine1 As String, addressLine2 As String, city As String, state As String, zipCode As String, Optional name As String = Nothing) As String
         Dim addressString As String = String.Empty
 
         'NAME

@@ -24,6 +24,8 @@ Public Class PT55ReportArgs
     Public Property Custom3Label As String
     Public Property NotesLabel As String
     Public Property UseDocumentNotesAsMemo As Boolean
+    ''' <summary>One row per filing with its additional legals; otherwise filings are grouped by legal description.</summary>
+    Public Property PrintAdditionalLegalsPerInstrument As Boolean
 
 End Class
 End Namespace
