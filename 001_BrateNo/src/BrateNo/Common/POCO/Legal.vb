@@ -22,6 +22,7 @@ Namespace BrateNo.Common.POCO
         Public Property Custom1 As String
         Public Property Custom2 As String
         Public Property Custom3 As String
+        Public Property Page As Integer
         Public Property CityId As Integer? Implements IProtectedCity.CityId
         Public Property CityName As String
         Public Property SubdivisionId As Integer? Implements IProtectedSubdivision.SubdivisionId
