@@ -65,4 +65,26 @@ Public Class SetupTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub AccountGroupSavedByItsEditorIsListedWithItsAccount()
+        SelectFreshDatabase()
+        Using command = modMain.SharedConnection.CreateCommand()
+            command.CommandText = "INSERT INTO Accounts (AccountID, Name, AccountNumber, Active, SortOrder, AccountType) VALUES (3, 'Recording Fees', '100-300', 1, 1, 1)"
+            command.ExecuteNonQuery()
+        End Using
+
+        Using editor As New BrateNo.Forms.Customers.EditAccountGroupForm(True, New BrateNo.Common.POCO.AccountGroup())
+            Find(Of ListView)(editor, "ListViewRevenueAccounts").Items.Cast(Of ListViewItem).Single(Function(i) i.Text = "Recording Fees").Checked = True
+            Find(Of DevExpress.XtraEditors.TextEdit)(editor, "TextEditSortOrder").Text = "5"
+            SaveThrough(editor, "ButtonOK", "TextBoxDescription", "County fees", "TextBoxReportName", "COUNTY")
+        End Using
+
+        Using list As New BrateNo.Forms.Customers.AccountGroupsList
+            Dim saved = Listed(list, "GridControlAccountGroups").Cast(Of BrateNo.Common.Entities.AccountGroupEntity).Single()
+            Assert.Equal({"County fees", "COUNTY"}, {saved.Description, saved.ReportName})
+            Assert.Equal(5, saved.Sort)
+            Assert.Equal(3, New BrateNo.Services.AccountService(modMain.SqlConnectionString).GetAccountGroup(saved.Id).AssociatedRevenueAccounts.Single().AccountId)
+        End Using
+    End Sub
+
 End Class
