@@ -424,4 +424,40 @@ Public Class ProcessorsTests
         Assert.Equal({"Mortgage"}, documents(0).Classes)
     End Sub
 
+    <Fact>
+    Public Sub ThePT55ReportShowsEachTransferRecordedInTheRangeWithItsPartiesParcelsAndFee()
+        Dim connectionString = TestDatabase.Create()
+        Dim documentId = AddDocument(connectionString, "2024-17")
+        AddDocument(connectionString, "2024-18")
+        Using context As New BrateNoDataContext(connectionString)
+            Dim deed As New InstrumentEntity With {.Name = "Deed", .Code = "DEED", .PT55 = True}
+            context.InstrumentEntities.Add(deed)
+            context.SaveChanges()
+            context.DocumentInstrumentEntities.Add(New DocumentInstrumentEntity With {.DocumentId = documentId, .InstrumentId = deed.InstrumentId, .IsPrimary = True, .Book = "12", .Page = "34"})
+            context.Pt55Entities.Add(New Pt55Entity With {.DocId = documentId, .SeqNumber = "7", .ParcelNo = "01-002;01-003", .Memo = "Sale"})
+            Dim seller As New PartyEntity With {.DocumentId = documentId, .PartyName = "SMITH JOHN", .PartyType = PartyTypes.Grantor, .SortOrder = 1}
+            context.PartyEntities.Add(seller)
+            context.PartyEntities.Add(New PartyEntity With {.DocumentId = documentId, .PartyName = "DOE JANE", .PartyType = PartyTypes.Grantee, .SortOrder = 1})
+            context.SaveChanges()
+            context.PartyAddressEntities.Add(New PartyAddressEntity With {.PartyId = seller.PartyId, .AddressLine1 = "1 Main St", .City = "Springfield", .State = "IL", .ZipCode = "62701"})
+            context.SaveChanges()
+        End Using
+        AddReceiptTransactions(connectionString, 1, New Date(2024, 3, 4),
+                               New TransactionEntity With {.DocumentId = documentId, .TransactionType = "Fee", .Amount = -12D},
+                               New TransactionEntity With {.DocumentId = documentId, .TransactionType = "Fee", .Amount = -4D, .Void = True})
+
+        Dim report = New ReportsProcessor(connectionString).GetPT55ReportData(New Common.Reports.Criteria.PT55ReportArgs With {
+            .StartDate = New Date(2024, 3, 1), .EndDate = New Date(2024, 3, 31), .PrintAdditionalLegalsPerInstrument = True, .LegalFormat = "[lot]"})
+
+        Dim row = Assert.Single(report.LargeReportResults)
+        Assert.Equal("2024-17", row.DocumentNumber)
+        Assert.Equal("Deed", row.InstrumentName)
+        Assert.Equal("01-002; 01-003", row.ParcelNumber)
+        Assert.Equal(12D, row.TransferFee)
+        Assert.Equal("SMITH JOHN", row.GrantorName)
+        Assert.Equal("DOE JANE", row.GranteeName)
+        Assert.Contains("Springfield, IL 62701", row.GrantorInfo)
+        Assert.Same(row, Assert.Single(report.SmallReportResults))
+    End Sub
+
 End Class
