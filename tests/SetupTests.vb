@@ -87,4 +87,33 @@ Public Class SetupTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub AdjustmentTypeSavedByItsEditorIsListedWithItsChargeAccount()
+        SelectFreshDatabase()
+        Using command = modMain.SharedConnection.CreateCommand()
+            command.CommandText = "INSERT INTO Accounts (AccountID, Name, AccountNumber, Active, SortOrder, AccountType) VALUES (4, 'Returned Checks', '100-400', 1, 1, 3)"
+            command.ExecuteNonQuery()
+        End Using
+
+        Using editor As New BrateNo.Forms.ReceiptingAndPayments.EditAdjustmentType(True, New BrateNo.Common.POCO.ReceiptAdjustmentType())
+            editor.Show()
+            Dim accounts = Find(Of ComboBox)(editor, "ComboBoxRevenueAccounts")
+            Dim waited = Stopwatch.StartNew()
+            While accounts.DataSource Is Nothing AndAlso waited.Elapsed.TotalSeconds < 20
+                Application.DoEvents()
+            End While
+            accounts.SelectedValue = 4
+            Find(Of RadioButton)(editor, "RadioButtonNegative").Checked = True
+            Find(Of RadioButton)(editor, "RadioButtonAffectsCashFalse").Checked = True
+            SaveThrough(editor, "ButtonOk", "TextBoxName", "NSF", "TextBoxDescription", "Returned check")
+        End Using
+
+        Using list As New BrateNo.Forms.ReceiptingAndPayments.AdjustmentTypesList
+            Dim saved = Listed(list, "GridControlAdjustmentTypes").Cast(Of BrateNo.Common.POCO.ReceiptAdjustmentType).Single(Function(a) a.Name = "NSF")
+            Assert.Equal(4, saved.RevenueAccountID)
+            Assert.True(saved.IsNegative)
+            Assert.False(saved.AffectsCash)
+        End Using
+    End Sub
+
 End Class
