@@ -9,12 +9,16 @@ Namespace BrateNo
         ''' </summary>
         Private Sub FormMenuItem_Click(sender As Object, e As EventArgs) Handles ManageWorkstationsSettingsMenuItem.Click, LockedRecordAdminMenuItem.Click,
                 ManageERecordingVendorsMenuItem.Click, InstrumentListReportMenuItem.Click,
-                ReceiptAuditLogReportMenuItem.Click
+                ReceiptAuditLogReportMenuItem.Click, ManageAdjustmentTypesMenuItem.Click, ManageCashDrawersMenuItem.Click,
+                ManagePaymentTypesMenuItem.Click
             Dim form As Form = Nothing
             Select Case CType(CType(sender, ToolStripMenuItem).Tag, MenuItems)
                 Case MenuItems.ManageWorkstationsSettings : form = New Global.BrateNo.Forms.OptionsHardwareSystemSetup.WorkstationSettingsForm
                 Case MenuItems.LockedRecordAdmin : form = New Global.BrateNo.CheckOutAdminForm
                 Case MenuItems.ManageERecordingVendors : form = New Global.BrateNo.eRecordingManageVendorsForm
+                Case MenuItems.ManageAdjustmentTypes : form = New Global.BrateNo.Forms.ReceiptingAndPayments.AdjustmentTypesList
+                Case MenuItems.ManageCashDrawers : form = New Global.BrateNo.Forms.ReceiptingAndPayments.CashDrawerList
+                Case MenuItems.ManagePaymentTypes : form = New Global.BrateNo.Forms.ReceiptingAndPayments.PaymentTypesList
                 Case MenuItems.InstrumentListReport
                     Using dialog As New Global.BrateNo.frmInstrumentList
                         dialog.ShowDialog(Me)
