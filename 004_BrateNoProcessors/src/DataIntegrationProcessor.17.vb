@@ -29,7 +29,7 @@ Partial Public Class DataIntegrationProcessor
             document.MappedInstrument = fieldValue
             document.FinalInstrument = fieldValue
           Else
-            If _wizardData.SharedSettingsPage2.InvalidMappedInstrumentOption = [Use] Then
+            If _wizardData.SharedSettingsPage2.InvalidMappedInstrumentOption = DataIntegrationWizardInvalidInstrumentOptions.UseDefaultAndLog Then
               args.DocInstrument.InstrumentId = _wizardData.SharedSettingsPage1.InstrumentId
               document.HasValidInstrument = False
               document.MappedInstrument = fieldValue
@@ -41,7 +41,7 @@ Partial Public Class DataIntegrationProcessor
             End If
           End If
         Else
-          If _wizardData.SharedSettingsPage2.InvalidMappedInstrumentOption = [Use] Then
+          If _wizardData.SharedSettingsPage2.InvalidMappedInstrumentOption = DataIntegrationWizardInvalidInstrumentOptions.UseDefaultAndLog Then
             args.DocInstrument.InstrumentId = _wizardData.SharedSettingsPage1.InstrumentId
             document.HasValidInstrument = True
             document.MappedInstrument = fieldValue
@@ -226,7 +226,7 @@ Partial Public Class DataIntegrationProcessor
           ' Instruments are created only outside the IsDoc choice. While validating, the value is
           ' only listed in AddedInstruments, so a dry run inserts nothing.
           If _wizardData.Step2Choice <> DataIntegrationWizardStep2Choice.IsDoc AndAlso
-           _wizardData.SharedSettingsPage2.InvalidMappedInstrumentOption = DataIntegrationWizardInvalidInstrumentOptions.Add Then
+           _wizardData.SharedSettingsPage2.InvalidMappedInstrumentOption = DataIntegrationWizardInvalidInstrumentOptions.AddAndLog Then
             If Not results.AddedInstruments.Contains(fieldValue) Then
               results.AddedInstruments.Add(fieldValue)
             End If
@@ -243,7 +243,7 @@ Partial Public Class DataIntegrationProcessor
               ' The document takes whatever id AddInstrument leaves on instEntity.
               args.DocInstrument.InstrumentId = instEntity.InstrumentId
             End If
-          ElseIf _wizardData.Step2Choice <> DataIntegrationWizardStep2Choice.IsDoc AndAlso _wizardData.SharedSettingsPage2.InvalidMappedInstrumentOption = DataIntegrationWizardInvalidInstrumentOptions.[Use] Then
+          ElseIf _wizardData.Step2Choice <> DataIntegrationWizardStep2Choice.IsDoc AndAlso _wizardData.SharedSettingsPage2.InvalidMappedInstrumentOption = DataIntegrationWizardInvalidInstrumentOptions.UseDefaultAndLog Then
             ' The fallback instrument from settings page 1 replaces the unknown one. Its stored
             ' name becomes the final instrument shown.
             args.DocInstrument.InstrumentId = _wizardData.SharedSettingsPage1.InstrumentId

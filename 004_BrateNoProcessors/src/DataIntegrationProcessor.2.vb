@@ -56,7 +56,7 @@ Partial Public Class DataIntegrationProcessor
         eventLog.UserId = 1
         eventLog.EventDateTime = Now
         eventLog.Details = "Document was converted into MelriBex."
-        eventLog.ItemType = EventLogType.Document
+        eventLog.ItemType = EventItemTypes.Document
         eventLog.Workstation = _GetMachineName()
 
         Dim documentInst As New DocumentInstrumentEntity

@@ -137,7 +137,7 @@ Partial Public Class DataIntegrationProcessor
             End If
             ' The missing-name report is written only when Customer Name is mapped, since
             ' without that mapping the flag has no meaning.
-            If _wizardData.MappedFieldSettings.MappedFields.Where(Function(item) item.MappedMelriBexField IsNot Nothing AndAlso item.MappedMelriBexField.Field = MelriBexField.CustomerName).Any AndAlso results.Customers.Any(Function(s) s.MissingCustomerName) Then
+            If _wizardData.MappedFieldSettings.MappedFields.Where(Function(item) item.MappedMelriBexField IsNot Nothing AndAlso item.MappedMelriBexField.Field = DataIntegrationWizardMelriBexFields.CustomerName).Any AndAlso results.Customers.Any(Function(s) s.MissingCustomerName) Then
                 _WriteAnalyzeImportCustomersMissingCustomerNameResults(args, results)
             End If
         End If
@@ -175,7 +175,7 @@ Partial Public Class DataIntegrationProcessor
                 s.AppendLine($"Number of lines duplicated in the source file: {results.DuplicateLines.Count:N0}")
                 s.AppendLine($"Number of lines with incorrect field counts (does not match 1st row): {results.LinesWithExtraFields.Count + results.LinesWithMissingFields.Count:N0}")
                 s.AppendLine($"Number of customers where data {If(args.IsValidating, "would be", "was")} truncated: {results.TruncatedFields.Count:N0}")
-                If _wizardData.MappedFieldSettings.MappedFields.Where(Function(item) item.MappedMelriBexField IsNot Nothing AndAlso item.MappedMelriBexField.Field = MelriBexField.CustomerName).Any Then
+                If _wizardData.MappedFieldSettings.MappedFields.Where(Function(item) item.MappedMelriBexField IsNot Nothing AndAlso item.MappedMelriBexField.Field = DataIntegrationWizardMelriBexFields.CustomerName).Any Then
                     s.AppendLine($"Number of customers with a missing Customer Name: {results.Customers.Where(Function(item) item.MissingCustomerName).Count:N0}")
                 End If
             ElseIf _wizardData.Step2Choice = DataIntegrationWizardStep2Choice.ImportCustomers Then
@@ -189,7 +189,7 @@ Partial Public Class DataIntegrationProcessor
                 ' The indented lines break down the "not created" total above them.
                 s.AppendLine($"     Number of customers with data conversion errors: {results.Customers.Where(Function(item) Not item.WasFoundInSystemOrSource AndAlso item.DataTypeValidationError).Count:N0}")
                 s.AppendLine($"     Number of customers already in system: {results.Customers.Where(Function(item) item.WasFoundInSystemOrSource).Count:N0}")
-                If _wizardData.MappedFieldSettings.MappedFields.Where(Function(item) item.MappedMelriBexField IsNot Nothing AndAlso item.MappedMelriBexField.Field = MelriBexField.CustomerName).Any Then
+                If _wizardData.MappedFieldSettings.MappedFields.Where(Function(item) item.MappedMelriBexField IsNot Nothing AndAlso item.MappedMelriBexField.Field = DataIntegrationWizardMelriBexFields.CustomerName).Any Then
                     s.AppendLine($"     Number of customers with a missing Customer Name: {results.Customers.Where(Function(item) item.MissingCustomerName).Count:N0}")
                 End If
             End If

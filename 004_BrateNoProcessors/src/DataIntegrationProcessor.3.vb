@@ -47,7 +47,7 @@ Partial Public Class DataIntegrationProcessor
 
                 ' SingleOrDefault throws if two source entries share a folder name; entries match
                 ' on folder name only, not full path.
-                Dim existingSource = results.SourceFilesListing.SingleOrDefault(Function(s) s.Text = imageFile.Directory.Name)
+                Dim existingSource = results.SourceFilesListing.SingleOrDefault(Function(s) s.DisplayText = imageFile.Directory.Name)
                 _SetSourceAndCheckForDuplicateSourceFile(results, imageFile, existingSource)
                 _SetFileType(results, imageFile)
 

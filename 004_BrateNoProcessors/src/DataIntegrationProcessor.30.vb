@@ -147,7 +147,7 @@ Partial Public Class DataIntegrationProcessor
         If Not String.IsNullOrWhiteSpace(checkForUniqueness) Then
             ' Only the first row with a given identifier is stored. Later rows reuse that
             ' stored item below, so its values, not the repeated row's, build the entity.
-            Dim isDuplicate As Boolean = results.Subdivisions.Any(Function(item) item.Identifier = checkForUniqueness)
+            Dim isDuplicate As Boolean = results.Subdivisions.Any(Function(item) item.SubdivisionIdentifier = checkForUniqueness)
             Dim validatedSubdivisionFound As Boolean
             If cityId IsNot Nothing Then
                 cityIdValue = lineParts(cityId.FieldIndex).Trim()
@@ -188,7 +188,7 @@ Partial Public Class DataIntegrationProcessor
             End If
         End If
         ' This looks up by identifier so that repeated rows resolve to the single stored item.
-        Dim currentSubdivision As DataIntegrationWizardImportedSubdivision = results.Subdivisions.SingleOrDefault(Function(item) item.Identifier = checkForUniqueness)
+        Dim currentSubdivision As DataIntegrationWizardImportedSubdivision = results.Subdivisions.SingleOrDefault(Function(item) item.SubdivisionIdentifier = checkForUniqueness)
         Dim currentSubdivisionEntity As New SubdivisionEntity
         If IsNumeric(currentSubdivision.SubdivisionId) Then
             currentSubdivisionEntity.SubdivisionId = CInt(currentSubdivision.SubdivisionId)
@@ -248,7 +248,7 @@ Partial Public Class DataIntegrationProcessor
     ''' </summary>
     Private Function _AnalyzeOrValidateSubdivisionImportData(ByVal results As DataIntegrationWorkerImportSubdivisionResults, ByVal lineParts() As String, ByVal subdivisionIdentifier As String) As Boolean
         Dim currentSubdivisionEntity As New SubdivisionEntity
-        Dim currentSubdivision As DataIntegrationWizardImportedSubdivision = results.Subdivisions.SingleOrDefault(Function(item) item.Identifier = subdivisionIdentifier)
+        Dim currentSubdivision As DataIntegrationWizardImportedSubdivision = results.Subdivisions.SingleOrDefault(Function(item) item.SubdivisionIdentifier = subdivisionIdentifier)
         Dim dataTypeValidationError As Boolean = _IterateMappedSubdivisionFields(lineParts, currentSubdivisionEntity)
         If dataTypeValidationError Then
             currentSubdivision.WasOrWillBeAdded = False

@@ -78,9 +78,9 @@ Partial Class DataIntegrationProcessor
         ' same number. Without an id it matches on number alone. SingleOrDefault throws if more
         ' than one document matches.
         If documentId.HasValue AndAlso documentId.Value > 0 Then
-            document = results.Documents.SingleOrDefault(Function(d) d.DocumentId IsNot Nothing AndAlso d.DocumentId = documentId.Value)
+            document = results.Documents.SingleOrDefault(Function(d) d.DocumentId <> 0 AndAlso d.DocumentId = documentId.Value)
             If document Is Nothing Then
-                document = results.Documents.SingleOrDefault(Function(d) d.DocumentId Is Nothing AndAlso d.DocumentNumber IsNot Nothing AndAlso d.DocumentNumber = documentNumber)
+                document = results.Documents.SingleOrDefault(Function(d) d.DocumentId = 0 AndAlso d.DocumentNumber IsNot Nothing AndAlso d.DocumentNumber = documentNumber)
             End If
         Else
             document = results.Documents.SingleOrDefault(Function(d) d.DocumentNumber IsNot Nothing AndAlso d.DocumentNumber = documentNumber)

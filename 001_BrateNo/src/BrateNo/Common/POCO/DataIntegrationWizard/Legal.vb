@@ -24,6 +24,7 @@ Public Class Legal
     Public Property DocumentId As Integer
     Public Property SubdivisionName As String
     Public Property CityName As String
+    Public Property Legal As String
 
 
     ''' <summary>
