@@ -116,4 +116,33 @@ Public Class SetupTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub DepartmentSavedByItsEditorIsListedWithItsInstruments()
+        SelectFreshDatabase()
+        Using command = modMain.SharedConnection.CreateCommand()
+            command.CommandText = "INSERT INTO Instruments (InstrumentID, Name, Active) VALUES (5, 'Warranty Deed', 1)"
+            command.ExecuteNonQuery()
+        End Using
+
+        Using editor As New BrateNo.Forms.OptionsHardwareSystemSetup.EditDepartment(True, 0)
+            Dim instruments = Find(Of CheckedListBox)(editor, "CheckedListBoxInstruments")
+            instruments.SetItemChecked(instruments.FindStringExact("Warranty Deed"), True)
+            Find(Of CheckBox)(editor, "CheckBoxUseAutoNumbering").Checked = True
+            SaveThrough(editor, "ButtonOK", "TextBoxName", "Land Records", "TextBoxCode", "LR", "TextBoxFormat", "LR-[YYYY]-", "TextBoxNextIncremental", "17")
+        End Using
+
+        Using list As New BrateNo.Forms.OptionsHardwareSystemSetup.DepartmentsList
+            Dim grid = Find(Of DevExpress.XtraGrid.GridControl)(list, "GridControlDepartments")
+            Dim waited = Stopwatch.StartNew()
+            While grid.DataSource Is Nothing AndAlso waited.Elapsed.TotalSeconds < 20
+                Application.DoEvents()
+            End While
+            Dim saved = Listed(list, "GridControlDepartments").Cast(Of BrateNo.Common.POCO.DepartmentListItem).Single(Function(d) d.Name = "Land Records")
+            Assert.Equal({"LR", "LR-[YYYY]-"}, {saved.Code, saved.Format})
+            Assert.Equal(17, saved.NextIncremental)
+            Dim stored = New BrateNo.Services.DepartmentService(modMain.SqlConnectionString).GetDepartment(saved.DepartmentId)
+            Assert.Equal(5, stored.Instruments.Single().InstrumentId)
+        End Using
+    End Sub
+
 End Class

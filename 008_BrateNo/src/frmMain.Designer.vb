@@ -23,6 +23,7 @@ Namespace BrateNo
     Friend WithEvents ManageAdjustmentTypesMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ManageCashDrawersMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ManagePaymentTypesMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ManageDepartmentsMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents InstrumentListReportMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ReceiptAuditLogReportMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents WindowMenu As System.Windows.Forms.ToolStripMenuItem
@@ -48,6 +49,7 @@ Namespace BrateNo
         Me.ManageAdjustmentTypesMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.ManageCashDrawersMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.ManagePaymentTypesMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.ManageDepartmentsMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.InstrumentListReportMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.ReceiptAuditLogReportMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.WindowMenu = New System.Windows.Forms.ToolStripMenuItem()
@@ -104,7 +106,7 @@ Namespace BrateNo
         '
         'SetupMenu
         '
-        Me.SetupMenu.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ManageWorkstationsSettingsMenuItem, Me.LockedRecordAdminMenuItem, Me.ManageERecordingVendorsMenuItem, Me.ManageAdjustmentTypesMenuItem, Me.ManageCashDrawersMenuItem, Me.ManagePaymentTypesMenuItem})
+        Me.SetupMenu.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ManageWorkstationsSettingsMenuItem, Me.LockedRecordAdminMenuItem, Me.ManageERecordingVendorsMenuItem, Me.ManageAdjustmentTypesMenuItem, Me.ManageCashDrawersMenuItem, Me.ManagePaymentTypesMenuItem, Me.ManageDepartmentsMenuItem})
         Me.SetupMenu.Name = "SetupMenu"
         Me.SetupMenu.Text = "&Setup"
         '
@@ -143,6 +145,12 @@ Namespace BrateNo
         Me.ManagePaymentTypesMenuItem.Name = "ManagePaymentTypesMenuItem"
         Me.ManagePaymentTypesMenuItem.Tag = Global.BrateNo.Common.Enums.MenuItems.ManagePaymentTypes
         Me.ManagePaymentTypesMenuItem.Text = "Manage Payment Types"
+        '
+        'ManageDepartmentsMenuItem
+        '
+        Me.ManageDepartmentsMenuItem.Name = "ManageDepartmentsMenuItem"
+        Me.ManageDepartmentsMenuItem.Tag = Global.BrateNo.Common.Enums.MenuItems.ManageDepartments
+        Me.ManageDepartmentsMenuItem.Text = "Manage Departments"
         '
         'WindowMenu
         '

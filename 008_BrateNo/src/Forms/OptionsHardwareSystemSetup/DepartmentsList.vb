@@ -95,7 +95,7 @@ Public Class DepartmentsList
         End If
     End Sub
 
-    Private Sub _HandleRowDoubleClick(gridView As GridView, cursorPosition As Point)
+    Private Sub _HandleRowDoubleClick(gridView As DevExpress.XtraGrid.Views.Grid.GridView, cursorPosition As Point)
         Dim hitInfo As GridHitInfo = gridView.CalcHitInfo(cursorPosition)
         ' Double-clicks on headers, the find panel or empty space are ignored.
         If hitInfo.InRow OrElse hitInfo.InRowCell Then
@@ -114,7 +114,7 @@ Public Class DepartmentsList
     ''' <param name="rowHandleToUpdate">
     '''   The specific row index in the <see cref="GridViewDepartments" /> grid control to update.
     ''' </param>
-    Private Sub _UpdateGridRowFromDepartment(department As Department, rowHandleToUpdate As Integer)
+    Private Sub _UpdateGridRowFromDepartment(department As Common.POCO.Department, rowHandleToUpdate As Integer)
         ' Rather than refreshing the entire grid, this approach takes a more efficient path -- to only update the row values which have changed during the edit.
         GridViewDepartments.SetRowCellValue(rowHandleToUpdate, GridViewDepartments.Columns("Name"), department.Name)
         GridViewDepartments.SetRowCellValue(rowHandleToUpdate, GridViewDepartments.Columns("Code"), department.Code)
@@ -132,7 +132,7 @@ Public Class DepartmentsList
 #End Region
 
     Private Sub GridViewDepartments_DoubleClick(sender As Object, e As EventArgs) Handles GridViewDepartments.DoubleClick
-        Dim view = DirectCast(sender, GridView)
+        Dim view = DirectCast(sender, DevExpress.XtraGrid.Views.Grid.GridView)
         ' CalcHitInfo expects a point in the grid control's client coordinates, not screen
         ' coordinates.
         Dim pt As Point = GridViewDepartments.GridControl.PointToClient(Control.MousePosition)
