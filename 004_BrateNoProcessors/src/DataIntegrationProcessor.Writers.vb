@@ -1,6 +1,9 @@
 Imports System.IO
 Imports System.Text
 Imports System.Text.RegularExpressions
+Imports BrateNo.Common.Arguments
+Imports BrateNo.Common.Enums
+Imports BrateNo.Common.POCO.DataIntegrationWizard
 
 Partial Public Class DataIntegrationProcessor
 
@@ -50,6 +53,113 @@ Partial Public Class DataIntegrationProcessor
 
                 _WriteAllTextToFile(sb.ToString(), outputFilePath)
             End If
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Lists the customers of the source file found in MelriBex when analyzing, or those that
+    ''' were (or would be) left uncreated when importing. Nothing is written when none would be listed.
+    ''' </summary>
+    Private Sub _WriteImportCustomersFoundCustomersResults(args As DataIntegrationWizardDataArgs, results As DataIntegrationWorkerImportCustomerResults)
+        If _wizardData Is Nothing OrElse results Is Nothing Then Return
+        Dim foundOrNotCreated = results.Customers.Any(Function(item) (_wizardData.Step2Choice = DataIntegrationWizardStep2Choice.AnalyzeCustomers AndAlso item.WasFoundInSystemOrSource) OrElse
+                   (_wizardData.Step2Choice = DataIntegrationWizardStep2Choice.ImportCustomers AndAlso Not item.WasOrWillBeAdded))
+        If Not foundOrNotCreated Then Return
+        Dim outputTxtFileName As String = String.Empty
+        If _wizardData.Step2Choice = DataIntegrationWizardStep2Choice.AnalyzeCustomers Then
+            outputTxtFileName = $"customer_import_analyze_customers_found_{StartTime.ToString("yyyyMMddhhmmss")}.txt"
+        ElseIf _wizardData.Step2Choice = DataIntegrationWizardStep2Choice.ImportCustomers Then
+            outputTxtFileName = $"{If(args.IsValidating, "customer_import_create_validate_customers_not_created", "customer_import_create_customers_not_created")}_{StartTime.ToString("yyyyMMddhhmmss")}.txt"
+        End If
+        Dim outputTxtFilePath As String = Path.Combine(_wizardData.SharedSettingsPage1.OutputFileFolder, outputTxtFileName)
+        Dim sb As New StringBuilder
+        sb.AppendLine(Regex.Replace(GetFormattedReviewText(args.BaseTitle, args.SecondaryTitle, args.ConnectionText, True), "<.*?>", String.Empty))
+        If _wizardData.Step2Choice = DataIntegrationWizardStep2Choice.AnalyzeCustomers Then
+            sb.AppendLine($"Number of customers found in MelriBex (Customer ID or Code depending on mapping): {results.Customers.Where(Function(item) item.WasFoundInSystemOrSource).Count.ToString("N0")}")
+            sb.AppendLine()
+            For Each c In results.Customers.Where(Function(item) item.WasFoundInSystemOrSource).ToList
+                sb.AppendLine($"     {c.CustomerName} - ID: {c.CustomerId}")
+            Next
+        ElseIf _wizardData.Step2Choice = DataIntegrationWizardStep2Choice.ImportCustomers Then
+            sb.AppendLine($"Number of customers {If(args.IsValidating, "that would not be ", "not ")}created: {results.Customers.Where(Function(item) Not item.WasOrWillBeAdded).Count.ToString("N0")}")
+            sb.AppendLine()
+            For Each c In results.Customers.Where(Function(item) Not item.WasOrWillBeAdded).ToList
+                sb.AppendLine($"     {c.CustomerName} - ID: {c.CustomerId}")
+            Next
+        End If
+        _WriteAllTextToFile(sb.ToString, outputTxtFilePath)
+    End Sub
+
+    ''' <summary>
+    ''' Lists the customers of the source file not found in MelriBex when analyzing, or those
+    ''' created (or that would be) when importing. Nothing is written when none would be listed.
+    ''' </summary>
+    Private Sub _WriteImportCustomersNotFoundCustomersResults(args As DataIntegrationWizardDataArgs, results As DataIntegrationWorkerImportCustomerResults)
+        If _wizardData Is Nothing OrElse results Is Nothing Then Return
+        Dim notFoundOrToBeCreated = results.Customers.Any(Function(item) (_wizardData.Step2Choice = DataIntegrationWizardStep2Choice.AnalyzeCustomers AndAlso Not item.WasFoundInSystemOrSource) OrElse
+                   (_wizardData.Step2Choice = DataIntegrationWizardStep2Choice.ImportCustomers AndAlso item.WasOrWillBeAdded))
+        If Not notFoundOrToBeCreated Then Return
+        Dim outputTxtFileName As String = String.Empty
+        If _wizardData.Step2Choice = DataIntegrationWizardStep2Choice.AnalyzeCustomers Then
+            outputTxtFileName = $"customer_import_analyze_customers_not_found_{StartTime.ToString("yyyyMMddhhmmss")}.txt"
+        ElseIf _wizardData.Step2Choice = DataIntegrationWizardStep2Choice.ImportCustomers Then
+            outputTxtFileName = $"{If(args.IsValidating, "customer_import_create_validate_customers_created", "customer_import_create_customers_created")}_{StartTime.ToString("yyyyMMddhhmmss")}.txt"
+        End If
+        Dim outputTxtFilePath As String = Path.Combine(_wizardData.SharedSettingsPage1.OutputFileFolder, outputTxtFileName)
+        Dim sb As New StringBuilder
+        sb.AppendLine(Regex.Replace(GetFormattedReviewText(args.BaseTitle, args.SecondaryTitle, args.ConnectionText, True), "<.*?>", String.Empty))
+        If _wizardData.Step2Choice = DataIntegrationWizardStep2Choice.AnalyzeCustomers Then
+            sb.AppendLine($"Number of customers not found in MelriBex (Customer ID or Code depending on mapping): {results.Customers.Where(Function(item) Not item.WasFoundInSystemOrSource).Count.ToString("N0")}")
+            sb.AppendLine()
+            For Each c In results.Customers.Where(Function(item) Not item.WasFoundInSystemOrSource).ToList
+                sb.AppendLine($"     {c.CustomerName} - ID: {c.CustomerId}")
+            Next
+        ElseIf _wizardData.Step2Choice = DataIntegrationWizardStep2Choice.ImportCustomers Then
+            sb.AppendLine($"Number of customers {If(args.IsValidating, "that would be ", String.Empty)}created: {results.Customers.Where(Function(item) item.WasOrWillBeAdded).Count.ToString("N0")}")
+            sb.AppendLine()
+            For Each c In results.Customers.Where(Function(item) item.WasOrWillBeAdded).ToList
+                sb.AppendLine($"     {c.CustomerName} - ID: {c.CustomerId}")
+            Next
+        End If
+        _WriteAllTextToFile(sb.ToString, outputTxtFilePath)
+    End Sub
+
+    ''' <summary>
+    ''' The instrument import's summary: the source file's counts, and what was found in MelriBex
+    ''' (analyzing) or created and left uncreated (creating).
+    ''' </summary>
+    Private Sub _WriteImportInstrumentsMainResults(args As DataIntegrationWizardDataArgs, results As DataIntegrationWorkerImportInstrumentResults)
+        If results IsNot Nothing AndAlso _wizardData IsNot Nothing Then
+            Dim fileName As String = String.Empty
+            If _wizardData.Step2Choice = DataIntegrationWizardStep2Choice.AnalyzeInstrumentImport Then
+                fileName = $"instrument_import_analyze_{StartTime.ToString("yyyyMMddhhmmss")}.txt"
+            ElseIf _wizardData.Step2Choice = DataIntegrationWizardStep2Choice.CreateInstruments Then
+                fileName = $"instrument_import_create_{If(args.IsValidating, "validate_", String.Empty)}summary_{StartTime.ToString("yyyyMMddhhmmss")}.txt"
+            End If
+
+            Dim outputFilePath As String = Path.Combine(_wizardData.SharedSettingsPage1.OutputFileFolder, fileName)
+
+            Dim s As New StringBuilder
+            s.AppendLine(Regex.Replace(GetFormattedReviewText(args.BaseTitle, args.SecondaryTitle, args.ConnectionText, True), "<.*?>", String.Empty))
+            s.AppendLine($"Number of records in source file: {results.RecordCount:N0}")
+            s.AppendLine($"Number of instruments found in source files: {results.Instruments.Count:N0}")
+            If _wizardData.Step2Choice = DataIntegrationWizardStep2Choice.AnalyzeInstrumentImport Then
+                s.AppendLine($"Number of instruments found in MelriBex (ID or Code depending on mapping): {results.Instruments.Where(Function(item) item.WasFoundInSystemOrSource).Count:N0}")
+                s.AppendLine($"Number of instruments not found in MelriBex (ID or Code depending on mapping): {results.Instruments.Where(Function(item) Not item.WasFoundInSystemOrSource).Count:N0}")
+            End If
+            s.AppendLine($"Number of lines duplicated in the source file: {results.DuplicateLines.Count:N0}")
+            s.AppendLine($"Number of lines with incorrect field counts (does not match 1st row): {results.LinesWithExtraFields.Count + results.LinesWithMissingFields.Count:N0}")
+            s.AppendLine($"Number of instruments where data {If(args.IsValidating, "would be", "was")} truncated: {results.TruncatedFields.Count:N0}")
+            s.AppendLine($"Number of instruments with a book type that does not exist: {results.Instruments.Where(Function(item) item.HasNonExistentBookTypeId).Count:N0}")
+            s.AppendLine($"Number of instruments with a missing instrument code: {results.Instruments.Where(Function(item) item.MissingInstrumentCode).Count:N0}")
+            If _wizardData.Step2Choice = DataIntegrationWizardStep2Choice.CreateInstruments Then
+                s.AppendLine($"Number of instruments {If(args.IsValidating, "that would be ", String.Empty)}created: {results.Instruments.Where(Function(item) item.WasOrWillBeAdded).Count:N0}")
+                s.AppendLine($"Number of instruments {If(args.IsValidating, "that would not be ", "not ")}created: {results.Instruments.Where(Function(item) Not item.WasOrWillBeAdded).Count:N0}")
+                s.AppendLine($"     Number of instruments with data conversion errors: {results.Instruments.Where(Function(item) Not item.WasOrWillBeAdded AndAlso item.DataTypeValidationError).Count:N0}")
+                s.AppendLine($"     Number of instruments already in system: {results.Instruments.Where(Function(item) item.WasFoundInSystemOrSource).Count:N0}")
+            End If
+
+            _WriteAllTextToFile(s.ToString, outputFilePath)
         End If
     End Sub
 
