@@ -163,4 +163,61 @@ Partial Public Class DataIntegrationProcessor
         End If
     End Sub
 
+    ''' <summary>
+    ''' Lists the customers of the source file whose line gives no customer name.
+    ''' </summary>
+    Private Sub _WriteAnalyzeImportCustomersMissingCustomerNameResults(args As DataIntegrationWizardDataArgs, results As DataIntegrationWorkerImportCustomerResults)
+        If _wizardData Is Nothing OrElse results Is Nothing Then
+            Exit Sub
+        End If
+
+        Dim outputFileName = $"customer_import_analyze_missing_customer_name_{StartTime.ToString("yyyyMMddhhmmss")}.txt"
+
+        Dim outputFile = Path.Combine(_wizardData.SharedSettingsPage1.OutputFileFolder, outputFileName)
+
+        Dim sb As New StringBuilder()
+        sb.AppendLine(Regex.Replace(GetFormattedReviewText(args.BaseTitle, args.SecondaryTitle, args.ConnectionText, True), "<.*?>", String.Empty))
+
+        sb.AppendLine($"Number of Customers with no Customer Name: {results.Customers.Where(Function(c) c.MissingCustomerName).Count.ToString("N0")}")
+        sb.AppendLine()
+
+        For Each c In results.Customers.Where(Function(item) item.MissingCustomerName).ToList()
+            sb.AppendLine($"     {c.CustomerIdOrName} - ID: {c.CustomerId}")
+        Next
+
+        _WriteAllTextToFile(sb.ToString(), outputFile)
+    End Sub
+
+    ''' <summary>
+    ''' Lists the documents whose legals name a city that does not exist in MelriBex, with the
+    ''' cities added (or that would be) and those not added.
+    ''' </summary>
+    Private Sub _WriteDataInvalidCitiesResults(args As DataIntegrationWizardDataArgs, results As DataIntegrationWorkerReadFileResults)
+        If _wizardData IsNot Nothing AndAlso results IsNot Nothing Then
+            Dim fileName As String = $"{If(args.IsValidating, "data_validate_invalid_city_mappings", "data_invalid_city_mappings")}_{StartTime.ToString("yyyyMMddhhmmss")}.txt"
+            Dim filePath As String = IO.Path.Combine(_wizardData.SharedSettingsPage1.OutputFileFolder, fileName)
+            Dim stringBuilder As New Text.StringBuilder
+            stringBuilder.AppendLine(Regex.Replace(GetFormattedReviewText(args.BaseTitle, args.SecondaryTitle, args.ConnectionText, True), "<.*?>", String.Empty))
+
+            stringBuilder.AppendLine($"Number of documents containing invalid city mappings: {results.Documents.Where(Function(d) d.LegalsWithInvalidCities.Any()).Count.ToString("N0")}")
+            stringBuilder.AppendLine($"Number of invalid city mappings: {results.Documents.Sum(Function(d) d.LegalsWithInvalidCities.Count).ToString("N0")}")
+            stringBuilder.AppendLine($"Number of cities with invalid mappings {If(args.IsValidating, "that would be ", String.Empty)}added to MelriBex: {results.AddedCities.Count.ToString("N0")}")
+            stringBuilder.AppendLine($"Number of cities with invalid mappings {If(args.IsValidating, "that would NOT be ", "NOT ")}added to MelriBex: {results.CitiesNotAdded.Count.ToString("N0")}")
+            stringBuilder.AppendLine()
+            stringBuilder.AppendLine()
+
+            stringBuilder.AppendLine("Documents with a city that does not exist in MelriBex: ")
+            stringBuilder.AppendLine()
+            For Each document In results.Documents.Where(Function(doc) doc.LegalsWithInvalidCities.Any()).OrderBy(Function(r) r.DocumentNumber).ToList
+                stringBuilder.AppendLine($"Document: {document.DocumentNumber}")
+                For Each invalidCity In document.LegalsWithInvalidCities.OrderBy(Function(r) r).ToList
+                    stringBuilder.AppendLine($"     Invalid City: {invalidCity}")
+                Next
+                stringBuilder.AppendLine()
+            Next
+
+            _WriteAllTextToFile(stringBuilder.ToString(), filePath)
+        End If
+    End Sub
+
 End Class
