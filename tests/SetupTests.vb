@@ -145,4 +145,22 @@ Public Class SetupTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub CustomFieldSetSavedByItsEditorIsListed()
+        SelectFreshDatabase()
+        Dim fieldSet As New BrateNo.Common.POCO.CustomFieldGroup
+        fieldSet.Fields.Add(New BrateNo.Common.POCO.CustomField With {.FieldName = "Parcel Number", .FieldType = BrateNo.Common.Enums.DataTypes.Text.ToString, .MaxLength = 20, .SortOrder = 1})
+
+        Using editor As New BrateNo.Forms.Documents.EditExtendedFieldGroupForm(True, fieldSet)
+            Assert.Equal("Add Field Set", editor.Text)
+            SaveThrough(editor, "ButtonOk", "TextBoxFieldSetName", "Assessor", "TextBoxTabLabel", "Parcel")
+        End Using
+
+        Using list As New BrateNo.Forms.Documents.ExtendedFieldGroupList
+            Dim saved = Listed(list, "GridControFieldGroups").Cast(Of BrateNo.Common.POCO.CustomFieldGroup).Single()
+            Assert.Equal({"Assessor", "Parcel"}, {saved.GroupName, saved.TabName})
+            Assert.Equal(1, saved.FieldCount)
+        End Using
+    End Sub
+
 End Class

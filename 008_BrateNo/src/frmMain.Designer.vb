@@ -24,6 +24,7 @@ Namespace BrateNo
     Friend WithEvents ManageCashDrawersMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ManagePaymentTypesMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ManageDepartmentsMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ManageExtendedFieldsMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents InstrumentListReportMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ReceiptAuditLogReportMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents WindowMenu As System.Windows.Forms.ToolStripMenuItem
@@ -50,6 +51,7 @@ Namespace BrateNo
         Me.ManageCashDrawersMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.ManagePaymentTypesMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.ManageDepartmentsMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.ManageExtendedFieldsMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.InstrumentListReportMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.ReceiptAuditLogReportMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.WindowMenu = New System.Windows.Forms.ToolStripMenuItem()
@@ -106,7 +108,7 @@ Namespace BrateNo
         '
         'SetupMenu
         '
-        Me.SetupMenu.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ManageWorkstationsSettingsMenuItem, Me.LockedRecordAdminMenuItem, Me.ManageERecordingVendorsMenuItem, Me.ManageAdjustmentTypesMenuItem, Me.ManageCashDrawersMenuItem, Me.ManagePaymentTypesMenuItem, Me.ManageDepartmentsMenuItem})
+        Me.SetupMenu.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ManageWorkstationsSettingsMenuItem, Me.LockedRecordAdminMenuItem, Me.ManageERecordingVendorsMenuItem, Me.ManageAdjustmentTypesMenuItem, Me.ManageCashDrawersMenuItem, Me.ManagePaymentTypesMenuItem, Me.ManageDepartmentsMenuItem, Me.ManageExtendedFieldsMenuItem})
         Me.SetupMenu.Name = "SetupMenu"
         Me.SetupMenu.Text = "&Setup"
         '
@@ -151,6 +153,12 @@ Namespace BrateNo
         Me.ManageDepartmentsMenuItem.Name = "ManageDepartmentsMenuItem"
         Me.ManageDepartmentsMenuItem.Tag = Global.BrateNo.Common.Enums.MenuItems.ManageDepartments
         Me.ManageDepartmentsMenuItem.Text = "Manage Departments"
+        '
+        'ManageExtendedFieldsMenuItem
+        '
+        Me.ManageExtendedFieldsMenuItem.Name = "ManageExtendedFieldsMenuItem"
+        Me.ManageExtendedFieldsMenuItem.Tag = Global.BrateNo.Common.Enums.MenuItems.ManageExtendedFields
+        Me.ManageExtendedFieldsMenuItem.Text = "Manage Extended Fields"
         '
         'WindowMenu
         '

@@ -12,8 +12,8 @@ Namespace BrateNo.Forms.Documents
 Public Class EditExtendedFieldForm
 #Region " PRIVATE FIELDS "
 
-    Private ReadOnly _extendedField As CustomField
-    Private ReadOnly _originalExtendedField As CustomField
+    Private ReadOnly _extendedField As Common.POCO.CustomField
+    Private ReadOnly _originalExtendedField As Common.POCO.CustomField
     Private ReadOnly _otherFieldNames As List(Of String)
     Private ReadOnly _otherSortOrders As List(Of Integer)
 
@@ -116,11 +116,11 @@ Public Class EditExtendedFieldForm
 
 #Region " CONSTRUCTOR "
 
-    Public Sub New(customField As CustomField, otherFieldNames As List(Of String), otherSortOrders As List(Of Integer), isNew As Boolean)
+    Public Sub New(customField As Common.POCO.CustomField, otherFieldNames As List(Of String), otherSortOrders As List(Of Integer), isNew As Boolean)
         Me.InitializeComponent()
 
         _extendedField = customField
-        _originalExtendedField = New CustomField()
+        _originalExtendedField = New Common.POCO.CustomField()
         _otherFieldNames = otherFieldNames
         _otherSortOrders = otherSortOrders
 
@@ -155,7 +155,7 @@ Public Class EditExtendedFieldForm
     ''' <summary>
     ''' Copies field by field. Any property not listed here is not restored on cancel.
     ''' </summary>
-    Private Sub _CopyCustomField(source As CustomField, target As CustomField)
+    Private Sub _CopyCustomField(source As Common.POCO.CustomField, target As Common.POCO.CustomField)
         target.CustomFieldId = source.CustomFieldId
         target.FieldGroupId = source.FieldGroupId
         target.FieldName = source.FieldName
@@ -191,7 +191,7 @@ Public Class EditExtendedFieldForm
 
     Private Sub _SetControlState()
         ' Compares by enum member name, so the data-type values must match the DataTypes names.
-        If ComboBoxFieldType.SelectedValue.ToString = DataTypes.Char.ToString Then
+        If ComboBoxFieldType.SelectedValue.ToString = DataTypes.Text.ToString Then
             TextBoxMaxLength.Enabled = True
             Label2.Enabled = True
         Else

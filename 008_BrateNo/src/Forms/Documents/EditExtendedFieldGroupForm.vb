@@ -17,8 +17,8 @@ Namespace BrateNo.Forms.Documents
 ''' source. _originalFieldGroup holds a snapshot so Cancel can put the caller's object back.
 ''' </summary>
 Public Class EditExtendedFieldGroupForm
-    Private ReadOnly _fieldGroup As CustomFieldGroup
-    Private ReadOnly _originalFieldGroup As CustomFieldGroup
+    Private ReadOnly _fieldGroup As Common.POCO.CustomFieldGroup
+    Private ReadOnly _originalFieldGroup As Common.POCO.CustomFieldGroup
     Private ReadOnly _otherAssignedInstruments As List(Of Int32)
     Private ReadOnly _nonDocumentInstruments As List(Of AssociatedInstrument)
 
@@ -29,7 +29,7 @@ Public Class EditExtendedFieldGroupForm
     Private ReadOnly Property OtherFieldNames As List(Of String)
         Get
             Dim fieldNames As New List(Of String)
-            For Each f As CustomField In _fieldGroup.Fields
+            For Each f As Common.POCO.CustomField In _fieldGroup.Fields
                 fieldNames.Add(f.FieldName)
             Next
             Return fieldNames
@@ -42,7 +42,7 @@ Public Class EditExtendedFieldGroupForm
     Private ReadOnly Property OtherSortOrders As List(Of Int32)
         Get
             Dim sortOrders As New List(Of Int32)
-            For Each f As CustomField In _fieldGroup.Fields
+            For Each f As Common.POCO.CustomField In _fieldGroup.Fields
                 If f.SortOrder.HasValue Then
                     sortOrders.Add(f.SortOrder.Value)
                 End If
@@ -51,13 +51,13 @@ Public Class EditExtendedFieldGroupForm
         End Get
     End Property
 
-    Public Sub New(ByVal isNew As Boolean, ByVal fieldGroup As CustomFieldGroup)
+    Public Sub New(ByVal isNew As Boolean, ByVal fieldGroup As Common.POCO.CustomFieldGroup)
         ' This call is required by the Windows Form Designer.
         InitializeComponent()
 
         ' Add any initialization after the InitializeComponent() call.
         _fieldGroup = fieldGroup
-        _originalFieldGroup = New CustomFieldGroup
+        _originalFieldGroup = New Common.POCO.CustomFieldGroup
         _otherAssignedInstruments = New List(Of Int32)
 
         ' The snapshot is taken before any edit, so Cancel restores the state the dialog opened
@@ -82,7 +82,7 @@ Public Class EditExtendedFieldGroupForm
     ''' and fields rather than appending to them. Instruments and fields are rebuilt as new objects,
     ''' so later edits to one group's items do not touch the other's.
     ''' </summary>
-    Private Sub _CopyFieldGroup(ByVal source As CustomFieldGroup, ByVal target As CustomFieldGroup)
+    Private Sub _CopyFieldGroup(ByVal source As Common.POCO.CustomFieldGroup, ByVal target As Common.POCO.CustomFieldGroup)
         target.TabName = source.TabName
         target.GroupName = source.GroupName
         target.FieldGroupId = source.FieldGroupId
@@ -95,8 +95,8 @@ Public Class EditExtendedFieldGroupForm
             target.AssociatedInstruments.Add(New InstrumentLite With {.InstrumentId = instrument.InstrumentId, .InstrumentName = instrument.InstrumentName})
         Next
 
-        For Each field As CustomField In source.Fields
-            Dim newField As New CustomField
+        For Each field As Common.POCO.CustomField In source.Fields
+            Dim newField As New Common.POCO.CustomField
             newField.CustomFieldId = field.CustomFieldId
             newField.FieldGroupId = field.FieldGroupId
             newField.FieldName = field.FieldName
@@ -108,7 +108,7 @@ Public Class EditExtendedFieldGroupForm
         Next
     End Sub
 
-    Private Function _EditField(ByVal selectedFieldGroup As CustomField) As DialogResult
+    Private Function _EditField(ByVal selectedFieldGroup As Common.POCO.CustomField) As DialogResult
         Using editExtendedFieldForm As New EditExtendedFieldForm(selectedFieldGroup, OtherFieldNames, OtherSortOrders, False)
             Return editExtendedFieldForm.ShowDialog(Me)
         End Using
@@ -117,7 +117,7 @@ Public Class EditExtendedFieldGroupForm
     ''' <summary>
     ''' Returns Int32.MinValue when row is Nothing or matches no data row in 0..DataRowCount-1.
     ''' </summary>
-    Private Function _FindRowHandleByRowObject(ByVal row As CustomField) As Int32
+    Private Function _FindRowHandleByRowObject(ByVal row As Common.POCO.CustomField) As Int32
         If row IsNot Nothing Then
             For rowHandle As Int32 = 0 To GridViewFields.DataRowCount - 1
                 If row.Equals(GridViewFields.GetRow(rowHandle)) Then
@@ -128,11 +128,11 @@ Public Class EditExtendedFieldGroupForm
         Return Int32.MinValue
     End Function
 
-    Private Sub _HandleRowDoubleClick(ByVal gridView As GridView, ByVal cursorPosition As Point)
+    Private Sub _HandleRowDoubleClick(ByVal gridView As DevExpress.XtraGrid.Views.Grid.GridView, ByVal cursorPosition As Point)
         Dim info As GridHitInfo = gridView.CalcHitInfo(cursorPosition)
         If info.InRow OrElse info.InRowCell Then
             Dim rowHandle As Int32 = info.RowHandle
-            Dim row As CustomField = TryCast(GridViewFields.GetRow(rowHandle), CustomField)
+            Dim row As Common.POCO.CustomField = TryCast(GridViewFields.GetRow(rowHandle), Common.POCO.CustomField)
             If row IsNot Nothing Then
                 If _EditField(row) = System.Windows.Forms.DialogResult.OK Then
                     GridViewFields.RefreshData()
@@ -175,7 +175,7 @@ Public Class EditExtendedFieldGroupForm
     End Sub
 
     Private Sub ButtonAddField_Click(sender As System.Object, e As System.EventArgs) Handles ButtonAddField.Click
-        Dim newField As New CustomField
+        Dim newField As New Common.POCO.CustomField
 
         Using dlg As New EditExtendedFieldForm(newField, OtherFieldNames, OtherSortOrders, True)
             Dim answer As DialogResult = dlg.ShowDialog(Me)
@@ -249,7 +249,7 @@ Public Class EditExtendedFieldGroupForm
     End Sub
 
     Private Sub GridViewFields_DoubleClick(sender As Object, e As System.EventArgs) Handles GridViewFields.DoubleClick
-        Dim gridView As GridView = DirectCast(sender, GridView)
+        Dim gridView As DevExpress.XtraGrid.Views.Grid.GridView = DirectCast(sender, DevExpress.XtraGrid.Views.Grid.GridView)
         ' MousePosition is in screen coordinates, and CalcHitInfo needs grid client coordinates.
         Dim cursorPosition As Point = GridViewFields.GridControl.PointToClient(MousePosition)
         _HandleRowDoubleClick(gridView, cursorPosition)
@@ -299,7 +299,7 @@ Public Class EditExtendedFieldGroupForm
 
     Private Sub RepositoryItemButtonEditControls_ButtonPressed(sender As Object, e As DevExpress.XtraEditors.Controls.ButtonPressedEventArgs) Handles RepositoryItemButtonEditControls.ButtonPressed
         Dim handle As Int32 = GridViewFields.FocusedRowHandle
-        Dim row As CustomField = TryCast(GridViewFields.GetRow(handle), CustomField)
+        Dim row As Common.POCO.CustomField = TryCast(GridViewFields.GetRow(handle), Common.POCO.CustomField)
         ' The tags match the designer's buttons: "2" is Edit Record and "3" is Delete Record.
         ' Delete removes the focused row with no confirmation.
         If CInt(e.Button.Tag) = 3 Then

@@ -27,7 +27,7 @@ Public Class ExtendedFieldGroupList
         End Using
     End Sub
 
-    Private Sub _HandleRowDoubleClick(gridView As GridView, cursorPosition As Point)
+    Private Sub _HandleRowDoubleClick(gridView As DevExpress.XtraGrid.Views.Grid.GridView, cursorPosition As Point)
         Dim p = gridView.CalcHitInfo(cursorPosition)
         ' Double-clicks on headers, the find panel or empty space are ignored.
         If p.InRow OrElse p.InRowCell Then
@@ -54,7 +54,7 @@ Public Class ExtendedFieldGroupList
     End Sub
 
     Private Sub GridViewFieldGroups_DoubleClick(sender As Object, e As EventArgs) Handles GridViewFieldGroups.DoubleClick
-        Dim view = DirectCast(sender, GridView)
+        Dim view = DirectCast(sender, DevExpress.XtraGrid.Views.Grid.GridView)
         ' DoubleClick carries no coordinates, so the mouse position is converted to grid client
         ' coordinates.
         Dim pt = GridViewFieldGroups.GridControl.PointToClient(Control.MousePosition)
