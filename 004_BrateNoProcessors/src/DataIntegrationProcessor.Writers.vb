@@ -2,6 +2,7 @@ Imports System.IO
 Imports System.Text
 Imports System.Text.RegularExpressions
 Imports BrateNo.Common.Arguments
+Imports BrateNo.Common.Core
 Imports BrateNo.Common.Enums
 Imports BrateNo.Common.POCO.DataIntegrationWizard
 
@@ -217,6 +218,85 @@ Partial Public Class DataIntegrationProcessor
             Next
 
             _WriteAllTextToFile(stringBuilder.ToString(), filePath)
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Lists the lines that stand more than once in the data file, with their counts. Nothing is
+    ''' written when there are none.
+    ''' </summary>
+    Private Sub _WriteAnalyzeDataDuplicateLineResults(args As DataIntegrationWizardDataArgs, results As DataIntegrationWorkerReadFileResults)
+        If _wizardData IsNot Nothing AndAlso results IsNot Nothing AndAlso results.DuplicateLines.Any Then
+            Dim reportTitle As String = If(_wizardData.Step2Choice = DataIntegrationWizardStep2Choice.AnalyzeData,
+                                           "data_analyze_duplicated_lines",
+                                           If(args.IsValidating, "data_validate_duplicated_lines", "data_duplicated_lines"))
+            Dim reportOutputFilePath As String = IO.Path.Combine(_wizardData.SharedSettingsPage1.OutputFileFolder, $"{reportTitle}_{StartTime.ToString("yyyyMMddhhmmss")}.txt")
+
+            Dim sb As New StringBuilder()
+            sb.AppendLine(Regex.Replace(GetFormattedReviewText(args.BaseTitle, args.SecondaryTitle, args.ConnectionText, True), "<.*?>", String.Empty))
+            sb.AppendLine(String.Format("Number of lines duplicated in source file: {0}", results.DuplicateLines.Count.ToString("N0")))
+            sb.AppendLine()
+
+            For Each item In results.DuplicateLines
+                sb.AppendLine(String.Format("Line: {0} - Duplicates: {1}", item.StringValue, item.IntegerValue))
+            Next
+
+            _WriteAllTextToFile(sb.ToString(), reportOutputFilePath)
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Lists the date values of the data file that lie in the future, by line identifier and field.
+    ''' Nothing is written when there are none.
+    ''' </summary>
+    Private Sub _WriteAnalyzeDataFutureDateFieldValuesResults(args As DataIntegrationWizardDataArgs, results As DataIntegrationWorkerReadFileResults)
+        If _wizardData IsNot Nothing AndAlso results IsNot Nothing AndAlso results.FutureDateFields.Any Then
+            Dim reportTitle As String = If(_wizardData.Step2Choice = DataIntegrationWizardStep2Choice.AnalyzeData,
+                                           "data_analyze_future_dates",
+                                           If(args.IsValidating, "data_validate_future_dates", "data_future_dates"))
+            Dim reportOutputFilePath As String = IO.Path.Combine(_wizardData.SharedSettingsPage1.OutputFileFolder, $"{reportTitle}_{StartTime.ToString("yyyyMMddhhmmss")}.txt")
+
+            Dim sb As New StringBuilder()
+            sb.AppendLine(Regex.Replace(GetFormattedReviewText(args.BaseTitle, args.SecondaryTitle, args.ConnectionText, True), "<.*?>", String.Empty))
+            sb.AppendLine(String.Format("Number of fields with a date in the future: {0}", results.FutureDateFields.Count.ToString("N0")))
+            sb.AppendLine()
+
+            For Each future In results.FutureDateFields
+                sb.AppendLine(String.Format("Identifier: {0}", future.Identifier))
+                sb.AppendLine(String.Format("    Field: {0}", EnumHelpers.GetEnumDescription(future.MelriBexField)))
+                sb.AppendLine(String.Format("    Value: {0}", future.FieldValue))
+                sb.AppendLine()
+            Next
+
+            _WriteAllTextToFile(sb.ToString(), reportOutputFilePath)
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Lists the documents whose related document numbers were not found in MelriBex. Nothing is
+    ''' written when there are none.
+    ''' </summary>
+    Private Sub _WriteAnalyzeDataMissingRelatedFieldValuesResults(args As DataIntegrationWizardDataArgs, results As DataIntegrationWorkerReadFileResults)
+        If _wizardData IsNot Nothing AndAlso results IsNot Nothing AndAlso results.Documents.Any(Function(d) d.MissingRelatedDocNumbers.Any()) Then
+            Dim reportTitle As String = If(_wizardData.Step2Choice = DataIntegrationWizardStep2Choice.AnalyzeData,
+                                           "data_analyze_missing_related_documents",
+                                           If(args.IsValidating, "data_validate_missing_related_documents", "data_missing_related_documents"))
+            Dim reportOutputFilePath As String = IO.Path.Combine(_wizardData.SharedSettingsPage1.OutputFileFolder, $"{reportTitle}_{StartTime.ToString("yyyyMMddhhmmss")}.txt")
+
+            Dim sb As New StringBuilder()
+            sb.AppendLine(Regex.Replace(GetFormattedReviewText(args.BaseTitle, args.SecondaryTitle, args.ConnectionText, True), "<.*?>", String.Empty))
+            sb.AppendLine(String.Format("Number of documents with related documents not found in MelriBex: {0}", results.Documents.Where(Function(d) d.MissingRelatedDocNumbers.Any()).Count.ToString("N0")))
+            sb.AppendLine()
+
+            For Each document In results.Documents.Where(Function(d) d.MissingRelatedDocNumbers.Any()).OrderBy(Function(d) d.DocumentNumber).ToList()
+                sb.AppendLine($"Document: {document.DocumentNumber}")
+                For Each related In document.MissingRelatedDocNumbers.OrderBy(Function(r) r).ToList()
+                    sb.AppendLine($"     Related document not found: {related}")
+                Next
+                sb.AppendLine()
+            Next
+
+            _WriteAllTextToFile(sb.ToString(), reportOutputFilePath)
         End If
     End Sub
 
