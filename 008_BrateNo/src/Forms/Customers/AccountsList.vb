@@ -54,7 +54,7 @@ Public Class AccountsList
         Return Integer.MinValue
     End Function
 
-    Private Sub _HandleRowDoubleClick(gridView As GridView, cursorPosition As Point)
+    Private Sub _HandleRowDoubleClick(gridView As DevExpress.XtraGrid.Views.Grid.GridView, cursorPosition As Point)
         Dim info = gridView.CalcHitInfo(cursorPosition)
 
         ' Double-clicks outside a data row, such as on headers, are ignored.
@@ -73,7 +73,7 @@ Public Class AccountsList
     End Sub
 
     Private Sub GridViewAccounts_DoubleClick(sender As Object, e As EventArgs) Handles GridViewAccounts.DoubleClick
-        Dim grid As GridView = CType(sender, GridView)
+        Dim grid As DevExpress.XtraGrid.Views.Grid.GridView = CType(sender, DevExpress.XtraGrid.Views.Grid.GridView)
 
         ' DoubleClick gives no position, so the mouse position is converted to grid client
         ' coordinates.

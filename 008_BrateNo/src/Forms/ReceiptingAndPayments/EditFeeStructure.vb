@@ -13,8 +13,8 @@ Namespace BrateNo.Forms.ReceiptingAndPayments
 ''' </summary>
 Public Class EditFeeStructure
     Private Const CANNOT_DISABLE_FEE_STRUCTURE_WARNING As String = "This Fee Structure is associated with one or more department instruments and cannot be made inactive."
-    Private ReadOnly _feeStructure As FeeStructure
-    Private ReadOnly _originalFeeStructure As FeeStructure
+    Private ReadOnly _feeStructure As Common.POCO.FeeStructure
+    Private ReadOnly _originalFeeStructure As Common.POCO.FeeStructure
     Private ReadOnly _formLoadingBackgroundWorker As BackgroundWorker
     ''' <summary>
     ''' Instruments the user unchecked. Saving sets their fee structure id to 0.
@@ -33,12 +33,12 @@ Public Class EditFeeStructure
         InitializeComponent()
     End Sub
 
-    Public Sub New(ByVal isNew As Boolean, ByVal feeStructure As FeeStructure)
+    Public Sub New(ByVal isNew As Boolean, ByVal feeStructure As Common.POCO.FeeStructure)
         InitializeComponent()
         _feeStructure = feeStructure
         ' Snapshot used by Cancel. Fee items are copied field by field because the dialog edits
         ' the shared FeeItem objects in place, and the snapshot must not see those edits.
-        _originalFeeStructure = New FeeStructure()
+        _originalFeeStructure = New Common.POCO.FeeStructure()
         _originalFeeStructure.IsActive = _feeStructure.IsActive
         If _feeStructure.DepartmentInstruments IsNot Nothing Then
             ' A separate list is needed because ItemChecked adds to and removes from the live
@@ -49,8 +49,8 @@ Public Class EditFeeStructure
         End If
 
         ' Assumes FeeItems is not Nothing.
-        For Each fee As FeeItem In _feeStructure.FeeItems
-            Dim feeItem As New FeeItem()
+        For Each fee As Common.POCO.FeeItem In _feeStructure.FeeItems
+            Dim feeItem As New Common.POCO.FeeItem()
             feeItem.AccountId = fee.AccountId
             feeItem.AccountName = fee.AccountName
             feeItem.FeeItemId = fee.FeeItemId
@@ -115,7 +115,7 @@ Public Class EditFeeStructure
     End Sub
 
     Private Sub ButtonAddFee_Click(ByVal sender As Object, ByVal e As EventArgs) Handles ButtonAddFee.Click
-        Dim addFeeItem As New FeeItem()
+        Dim addFeeItem As New Common.POCO.FeeItem()
 
         addFeeItem.FeeStructureId = _feeStructure.FeeStructureId
         addFeeItem.IsActive = True
@@ -133,7 +133,7 @@ Public Class EditFeeStructure
             _feeStructure.FeeItems.Add(addFeeItem)
             'let's populate the feeItems in alphabetical sequence for a later save
             _feeStructure.FeeItems = _feeStructure.FeeItems.OrderBy(
-                Function(item As FeeItem) item.Name).ToList()
+                Function(item As Common.POCO.FeeItem) item.Name).ToList()
         End If
     End Sub
 
@@ -149,12 +149,12 @@ Public Class EditFeeStructure
     End Sub
 
     Private Sub ButtonDisableEnable_Click(ByVal sender As Object, ByVal e As EventArgs) Handles ButtonDisableEnable.Click
-        Dim feeItem As FeeItem
+        Dim feeItem As Common.POCO.FeeItem
         Dim listItem As ListViewItem
 
         If (ListViewFeeItems.SelectedItems.Count = 1) Then
             listItem = ListViewFeeItems.SelectedItems(0)
-            feeItem = DirectCast(listItem.Tag, FeeItem)
+            feeItem = DirectCast(listItem.Tag, Common.POCO.FeeItem)
 
             'Disable/Enable feeItem
             If (feeItem.IsActive = True) Then
@@ -186,12 +186,12 @@ Public Class EditFeeStructure
         _feeStructure.RequirePagesInput = CheckBoxRequirePages.Checked
 
         For Each listItem As ListViewItem In ListViewFeeItems.Items
-            Dim feeItem = DirectCast(listItem.Tag, FeeItem)
+            Dim feeItem = DirectCast(listItem.Tag, Common.POCO.FeeItem)
             _feeStructure.FeeItems.Add(feeItem)
         Next
 
         _feeStructure.FeeItems = _feeStructure.FeeItems.OrderBy(
-            Function(item As FeeItem) item.Name).ToList()
+            Function(item As Common.POCO.FeeItem) item.Name).ToList()
         Dim receiptService = New Services.ReceiptService(SqlConnectionString)
         ' When this returns no items, it is the only save call made. The second call, with False,
         ' runs only after the user accepts the warnings with OK.
@@ -279,12 +279,12 @@ Public Class EditFeeStructure
     End Sub
 
     Private Sub ListViewFeeItems_DoubleClick(ByVal sender As Object, ByVal e As EventArgs) Handles ListViewFeeItems.DoubleClick
-        Dim feeItem As FeeItem
+        Dim feeItem As Common.POCO.FeeItem
         Dim listItem As ListViewItem
 
         If (ListViewFeeItems.SelectedItems.Count = 1) Then
             listItem = ListViewFeeItems.SelectedItems(0)
-            feeItem = DirectCast(listItem.Tag, FeeItem)
+            feeItem = DirectCast(listItem.Tag, Common.POCO.FeeItem)
 
             If (feeItem.IsActive) Then
                 _EditSelectedFeeItem()
@@ -330,12 +330,12 @@ Public Class EditFeeStructure
     End Sub
 
     Private Sub _EditSelectedFeeItem()
-        Dim feeItem As FeeItem
+        Dim feeItem As Common.POCO.FeeItem
         Dim listItem As ListViewItem
 
         If (ListViewFeeItems.SelectedItems.Count = 1) Then
             listItem = ListViewFeeItems.SelectedItems(0)
-            feeItem = DirectCast(listItem.Tag, FeeItem)
+            feeItem = DirectCast(listItem.Tag, Common.POCO.FeeItem)
             ' The edited item's own name is excluded, so keeping the name unchanged does not count
             ' as a duplicate.
             Dim editFeeItemForm = New EditFeeItem(False, feeItem, _GetFeeItemNamesForValidation(feeItem.Name))
@@ -351,12 +351,12 @@ Public Class EditFeeStructure
         End If
     End Sub
 
-    Private Function _GetFeeItemNamesForValidation(ByVal nameOfFeeItemToExclude As String) As List(Of FeeItem)
+    Private Function _GetFeeItemNamesForValidation(ByVal nameOfFeeItemToExclude As String) As List(Of Common.POCO.FeeItem)
 
-        Dim feeItems As New List(Of FeeItem)
+        Dim feeItems As New List(Of Common.POCO.FeeItem)
 
         For Each listItem As ListViewItem In ListViewFeeItems.Items
-            Dim feeItem = DirectCast(listItem.Tag, FeeItem)
+            Dim feeItem = DirectCast(listItem.Tag, Common.POCO.FeeItem)
 
             ' Case-insensitive, so "Filing" excludes "filing" too. Assumes Name is not Nothing.
             If (Not feeItem.Name.Equals(nameOfFeeItemToExclude, StringComparison.OrdinalIgnoreCase)) Then
@@ -389,12 +389,12 @@ Public Class EditFeeStructure
     End Sub
 
     Private Sub _SetFeeItemActiveStatus(ByVal isActive As Boolean)
-        Dim fee As FeeItem
+        Dim fee As Common.POCO.FeeItem
         Dim listItem As ListViewItem
 
         If (ListViewFeeItems.SelectedItems.Count = 1) Then
             listItem = ListViewFeeItems.SelectedItems(0)
-            fee = DirectCast(listItem.Tag, FeeItem)
+            fee = DirectCast(listItem.Tag, Common.POCO.FeeItem)
             fee.IsActive = isActive
             listItem.Tag = fee
             If isActive Then
@@ -411,7 +411,7 @@ Public Class EditFeeStructure
         CheckBoxActive.Checked = _feeStructure.IsActive
         CheckBoxRequirePages.Checked = _feeStructure.RequirePagesInput
 
-        For Each fee As FeeItem In _feeStructure.FeeItems
+        For Each fee As Common.POCO.FeeItem In _feeStructure.FeeItems
             Dim listItem As New ListViewItem()
             listItem.Text = fee.Name
             listItem.SubItems.Add(fee.Formula)
@@ -444,12 +444,12 @@ Public Class EditFeeStructure
     Private Sub _UpdateEditAndDisableButtonDisplay()
         ButtonEditFee.Enabled = False
         ButtonDisableEnable.Enabled = False
-        Dim feeItem As FeeItem
+        Dim feeItem As Common.POCO.FeeItem
         Dim listItem As ListViewItem
 
         If (ListViewFeeItems.SelectedItems.Count = 1) Then
             listItem = ListViewFeeItems.SelectedItems(0)
-            feeItem = DirectCast(listItem.Tag, FeeItem)
+            feeItem = DirectCast(listItem.Tag, Common.POCO.FeeItem)
 
             If feeItem.IsActive = True Then
                 ButtonDisableEnable.Text = "Disable Fee Item"

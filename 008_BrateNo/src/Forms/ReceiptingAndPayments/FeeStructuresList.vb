@@ -89,7 +89,7 @@ Public Class FeeStructuresList
 
 #Region "Functions"
 
-    Private Sub _EditFeeInputRecord(ByVal selectedFeeInput As FeeInput)
+    Private Sub _EditFeeInputRecord(ByVal selectedFeeInput As Common.POCO.FeeInput)
         ' One shared initialization object is mutated and reused for every fee input edit. IsNew
         ' and FeeInput are overwritten on each call.
         _feeInputInitializationInfo.IsNew = False
@@ -100,12 +100,12 @@ Public Class FeeStructuresList
         editFeeInputForm.ShowDialog(Me)
     End Sub
 
-    Private Sub _EditFeeStructureRecord(ByVal selectedFeeStructure As FeeStructure)
+    Private Sub _EditFeeStructureRecord(ByVal selectedFeeStructure As Common.POCO.FeeStructure)
         Dim editFeeStructureForm As New EditFeeStructure(False, selectedFeeStructure)
         editFeeStructureForm.ShowDialog(Me)
     End Sub
 
-    Private Function _FindFeeInputRowHandleByRowObject(ByVal row As FeeInput) As Integer
+    Private Function _FindFeeInputRowHandleByRowObject(ByVal row As Common.POCO.FeeInput) As Integer
         If row IsNot Nothing Then
             For i As Integer = 0 To GridViewFeeInputs.DataRowCount - 1
                 ' The loop index is passed to GetRow as a row handle, so the returned value can be
@@ -118,7 +118,7 @@ Public Class FeeStructuresList
         Return Integer.MinValue
     End Function
 
-    Private Function _FindFeeStructureRowHandleByRowObject(ByVal row As FeeStructure) As Integer
+    Private Function _FindFeeStructureRowHandleByRowObject(ByVal row As Common.POCO.FeeStructure) As Integer
         If row IsNot Nothing Then
             For i As Integer = 0 To GridViewFeeStructures.DataRowCount - 1
                 If row.Equals(GridViewFeeStructures.GetRow(i)) Then Return i
@@ -138,7 +138,7 @@ Public Class FeeStructuresList
         Return Nothing
     End Function
 
-    Private Sub _HandleFeeStructureDelete(ByVal rowHandle As Integer, ByVal selectedItem As FeeStructure)
+    Private Sub _HandleFeeStructureDelete(ByVal rowHandle As Integer, ByVal selectedItem As Common.POCO.FeeStructure)
         Dim deleteDialogResult = MessageBox.Show("Are you sure you want to permanently delete this Fee Structure and all associated Fee Items?", "Delete Fee Structure", MessageBoxButtons.YesNo, MessageBoxIcon.Exclamation)
         If deleteDialogResult = DialogResult.Yes Then
             ' A non-empty ValidationItems means the structure was not deleted. CanDisable then
@@ -168,26 +168,26 @@ Public Class FeeStructuresList
         End If
     End Sub
 
-    Private Sub _HandleFeeInputRowDoubleClick(ByVal gridView As GridView, ByVal cursorPosition As Point)
+    Private Sub _HandleFeeInputRowDoubleClick(ByVal gridView As DevExpress.XtraGrid.Views.Grid.GridView, ByVal cursorPosition As Point)
         Dim hitInfo As GridHitInfo
 
         hitInfo = gridView.CalcHitInfo(cursorPosition)
         If hitInfo.InRow OrElse hitInfo.InRowCell Then
             Dim rowHandle As Integer = hitInfo.RowHandle
-            Dim selectedRow As FeeInput = TryCast(GridViewFeeInputs.GetRow(rowHandle), FeeInput)
+            Dim selectedRow As Common.POCO.FeeInput = TryCast(GridViewFeeInputs.GetRow(rowHandle), Common.POCO.FeeInput)
             If selectedRow IsNot Nothing Then
                 _EditFeeInputRecord(selectedRow)
             End If
         End If
     End Sub
 
-    Private Sub _HandleFeeStructureRowDoubleClick(ByVal gridView As GridView, ByVal cursorPosition As Point)
+    Private Sub _HandleFeeStructureRowDoubleClick(ByVal gridView As DevExpress.XtraGrid.Views.Grid.GridView, ByVal cursorPosition As Point)
         Dim hitInfo As GridHitInfo
 
         hitInfo = gridView.CalcHitInfo(cursorPosition)
         If hitInfo.InRow OrElse hitInfo.InRowCell Then
             Dim rowHandle As Integer = hitInfo.RowHandle
-            Dim selectedRow As FeeStructure = TryCast(GridViewFeeStructures.GetRow(rowHandle), FeeStructure)
+            Dim selectedRow As Common.POCO.FeeStructure = TryCast(GridViewFeeStructures.GetRow(rowHandle), Common.POCO.FeeStructure)
             If selectedRow IsNot Nothing Then
                 _EditFeeStructureRecord(selectedRow)
             End If
@@ -198,7 +198,7 @@ Public Class FeeStructuresList
         XtraGridHelper.HideNonUsedContextMenuItems(e)
     End Sub
 
-    Private Sub _ProcessGridKey(ByVal e As KeyEventArgs, ByVal gridControl As GridControl, ByVal gridView As GridView)
+    Private Sub _ProcessGridKey(ByVal e As KeyEventArgs, ByVal gridControl As GridControl, ByVal gridView As DevExpress.XtraGrid.Views.Grid.GridView)
         If e.KeyCode = Keys.Tab Then
             ' The focused row is read from FocusedView but compared with the passed view's
             ' RowCount, which counts visible rows.
@@ -217,18 +217,18 @@ Public Class FeeStructuresList
     End Sub
 
     Private Sub _RefreshFeeInputsGrid()
-        Dim feeInputs As List(Of FeeInput) = _receiptService.GetFeeInputs()
+        Dim feeInputs As List(Of Common.POCO.FeeInput) = _receiptService.GetFeeInputs()
         Me.GridControlFeeInputs.DataSource = feeInputs
         Me.GridViewFeeInputs.BestFitColumns()
     End Sub
 
     Private Sub _RefreshFeeStructuresGrid()
-        Dim feeStructures As List(Of FeeStructure) = _receiptService.GetFeeStructures()
+        Dim feeStructures As List(Of Common.POCO.FeeStructure) = _receiptService.GetFeeStructures()
         Me.GridControlFeeStructures.DataSource = feeStructures
         Me.GridViewFeeStructures.BestFitColumns()
     End Sub
 
-    Private Sub _UpdateFeeInputGridRowFromFeeInput(ByVal feeStructure As FeeInput,
+    Private Sub _UpdateFeeInputGridRowFromFeeInput(ByVal feeStructure As Common.POCO.FeeInput,
                                                     ByVal rowHandleToUpdate As Integer)
         Me.GridViewFeeInputs.SetRowCellValue(rowHandleToUpdate, Me.GridViewFeeInputs.Columns("Code"), feeStructure.Code)
         Me.GridViewFeeInputs.SetRowCellValue(rowHandleToUpdate, Me.GridViewFeeInputs.Columns("Name"), feeStructure.Name)
@@ -238,7 +238,7 @@ Public Class FeeStructuresList
         Me.GridViewFeeInputs.SetRowCellValue(rowHandleToUpdate, Me.GridViewFeeInputs.Columns("InternalType"), feeStructure.InternalType)
     End Sub
 
-    Private Sub _UpdateFeeStructureGridRowFromFeeStructure(ByVal feeStructure As FeeStructure,
+    Private Sub _UpdateFeeStructureGridRowFromFeeStructure(ByVal feeStructure As Common.POCO.FeeStructure,
                                                     ByVal rowHandleToUpdate As Integer)
         ' Only IsActive and Name are pushed back. The fee item count columns keep their old values
         ' until the grid is refreshed.
@@ -251,13 +251,13 @@ Public Class FeeStructuresList
 #Region "Event Handlers"
 
     Private Sub ButtonAddFeeStructure_Click(ByVal sender As Object, ByVal e As EventArgs) Handles ButtonAddFeeStructure.Click
-        Dim newFeeStructure As New FeeStructure() With {.IsActive = True}
+        Dim newFeeStructure As New Common.POCO.FeeStructure() With {.IsActive = True}
         Dim editFeeStructureForm As New EditFeeStructure(True, newFeeStructure)
         Dim dialogResult = editFeeStructureForm.ShowDialog(Me)
         If dialogResult = DialogResult.OK Then
             ' The new structure is added to the bound list. Rebinding to a fresh list sorted by
             ' Name puts it in alphabetical position, so its handle has to be looked up again.
-            Dim dataSource As List(Of FeeStructure) = GridViewFeeStructures.DataSource
+            Dim dataSource As List(Of Common.POCO.FeeStructure) = GridViewFeeStructures.DataSource
             dataSource.Add(newFeeStructure)
 
             Me.GridControlFeeStructures.DataSource = (From m In dataSource Order By m.Name Select m).ToList()
@@ -280,7 +280,7 @@ Public Class FeeStructuresList
 
                 Dim selectedFeeStructureHandles = GridViewFeeStructures.GetSelectedRows()
                 For Each selectedFeeStructureHandle As Integer In selectedFeeStructureHandles
-                    Dim selectedFeeStructure = TryCast(GridViewFeeStructures.GetRow(selectedFeeStructureHandle), FeeStructure)
+                    Dim selectedFeeStructure = TryCast(GridViewFeeStructures.GetRow(selectedFeeStructureHandle), Common.POCO.FeeStructure)
                     ' Only active structures among the selected rows are exported. If every
                     ' selected row is inactive, an empty ID list is passed on.
                     If selectedFeeStructure.IsActive Then
@@ -396,7 +396,7 @@ Public Class FeeStructuresList
     End Sub
 
     Private Sub GridViewFeeInputs_DoubleClick(sender As Object, e As EventArgs) Handles GridViewFeeInputs.DoubleClick
-        Dim gridView As GridView = DirectCast(sender, GridView)
+        Dim gridView As DevExpress.XtraGrid.Views.Grid.GridView = DirectCast(sender, DevExpress.XtraGrid.Views.Grid.GridView)
 
         ' MousePosition is in screen coordinates and is converted to grid client coordinates
         ' before hit testing.
@@ -406,7 +406,7 @@ Public Class FeeStructuresList
 
         ' The row object is captured before the edit dialog opens, so the values edited on that
         ' object are written back to the same handle afterwards.
-        Dim selectedRow As FeeInput = TryCast(gridView.GetRow(rowHandleToUpdate), FeeInput)
+        Dim selectedRow As Common.POCO.FeeInput = TryCast(gridView.GetRow(rowHandleToUpdate), Common.POCO.FeeInput)
         _HandleFeeInputRowDoubleClick(gridView, cursorPosition)
         If selectedRow IsNot Nothing Then
             _UpdateFeeInputGridRowFromFeeInput(selectedRow, hitInfo.RowHandle)
@@ -418,13 +418,13 @@ Public Class FeeStructuresList
     End Sub
 
     Private Sub GridViewFeeStructures_DoubleClick(sender As Object, e As EventArgs) Handles GridViewFeeStructures.DoubleClick
-        Dim gridView As GridView = DirectCast(sender, GridView)
+        Dim gridView As DevExpress.XtraGrid.Views.Grid.GridView = DirectCast(sender, DevExpress.XtraGrid.Views.Grid.GridView)
 
         Dim cursorPosition As Point = gridView.GridControl.PointToClient(MousePosition)
         Dim hitInfo As GridHitInfo = gridView.CalcHitInfo(cursorPosition)
         Dim rowHandleToUpdate As Integer = hitInfo.RowHandle
 
-        Dim selectedRow As FeeStructure = TryCast(gridView.GetRow(rowHandleToUpdate), FeeStructure)
+        Dim selectedRow As Common.POCO.FeeStructure = TryCast(gridView.GetRow(rowHandleToUpdate), Common.POCO.FeeStructure)
         _HandleFeeStructureRowDoubleClick(gridView, cursorPosition)
         If selectedRow IsNot Nothing Then
             _UpdateFeeStructureGridRowFromFeeStructure(selectedRow, hitInfo.RowHandle)
@@ -439,7 +439,7 @@ Public Class FeeStructuresList
 
     Private Sub RepositoryItemButtonEditControlsFeeInput_ButtonPressed(sender As Object, e As ButtonPressedEventArgs) Handles RepositoryItemButtonEditControlsFeeInput.ButtonPressed
         Dim focusedRowHandle As Integer = GridViewFeeInputs.FocusedRowHandle
-        Dim selectedItem As FeeInput = TryCast(GridViewFeeInputs.GetRow(focusedRowHandle), FeeInput)
+        Dim selectedItem As Common.POCO.FeeInput = TryCast(GridViewFeeInputs.GetRow(focusedRowHandle), Common.POCO.FeeInput)
 
         ' Tags "2" (Edit) and "3" (Delete) come from the designer's button definitions, and CInt
         ' converts the string tag.
@@ -467,7 +467,7 @@ Public Class FeeStructuresList
 
     Private Sub RepositoryItemButtonEditControlsFeeStructure_ButtonPressed(sender As Object, e As ButtonPressedEventArgs) Handles RepositoryItemButtonEditControlsFeeStructure.ButtonPressed
         Dim focusedRowHandle As Integer = GridViewFeeStructures.FocusedRowHandle
-        Dim selectedItem As FeeStructure = TryCast(GridViewFeeStructures.GetRow(focusedRowHandle), FeeStructure)
+        Dim selectedItem As Common.POCO.FeeStructure = TryCast(GridViewFeeStructures.GetRow(focusedRowHandle), Common.POCO.FeeStructure)
 
         If CInt(e.Button.Tag) = 3 Then
             _HandleFeeStructureDelete(focusedRowHandle, selectedItem)
