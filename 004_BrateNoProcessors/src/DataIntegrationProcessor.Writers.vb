@@ -1,6 +1,7 @@
 Imports System.IO
 Imports System.Text
 Imports System.Text.RegularExpressions
+Imports BrateNo.Common
 Imports BrateNo.Common.Arguments
 Imports BrateNo.Common.Core
 Imports BrateNo.Common.Enums
@@ -293,6 +294,68 @@ Partial Public Class DataIntegrationProcessor
                 For Each related In document.MissingRelatedDocNumbers.OrderBy(Function(r) r).ToList()
                     sb.AppendLine($"     Related document not found: {related}")
                 Next
+                sb.AppendLine()
+            Next
+
+            _WriteAllTextToFile(sb.ToString(), reportOutputFilePath)
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Lists the data file's values too long for their field, with the length each allows.
+    ''' Nothing is written when there are none.
+    ''' </summary>
+    Private Sub _WriteAnalyzeDataTruncatedFieldsResults(args As DataIntegrationWizardDataArgs, results As DataIntegrationWorkerReadFileResults)
+        If _wizardData IsNot Nothing AndAlso results IsNot Nothing AndAlso results.TruncatedFields.Any Then
+            Dim reportTitle As String = If(_wizardData.Step2Choice = DataIntegrationWizardStep2Choice.AnalyzeData,
+                                           "data_analyze_truncated_fields",
+                                           If(args.IsValidating, "data_validate_truncated_fields", "data_truncated_fields"))
+            Dim reportOutputFilePath As String = IO.Path.Combine(_wizardData.SharedSettingsPage1.OutputFileFolder, $"{reportTitle}_{StartTime.ToString("yyyyMMddhhmmss")}.txt")
+
+            Dim sb As New StringBuilder()
+            sb.AppendLine(Regex.Replace(GetFormattedReviewText(args.BaseTitle, args.SecondaryTitle, args.ConnectionText, True), "<.*?>", String.Empty))
+            sb.AppendLine(String.Format("Number of fields that would be truncated: {0}", results.TruncatedFields.Count.ToString("N0")))
+            sb.AppendLine()
+
+            For Each field In results.TruncatedFields
+                sb.AppendLine(String.Format("Document: {0}", field.DocumentNumber))
+                sb.AppendLine(String.Format("    Field: {0}", EnumHelpers.GetEnumDescription(field.MelriBexField)))
+                sb.AppendLine(String.Format("    Max Length: {0}", field.MaxLength))
+                sb.AppendLine(String.Format("    Field Value: {0}", field.FieldValue))
+                sb.AppendLine(String.Format("    Length of Value: {0}", field.FieldValue.Length.ToString))
+                sb.AppendLine()
+            Next
+
+            _WriteAllTextToFile(sb.ToString(), reportOutputFilePath)
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Lists the data file's values that do not convert to their field's type, with the type's
+    ''' valid range. Nothing is written when there are none.
+    ''' </summary>
+    Private Sub _WriteAnalyzeDataInvalidFieldValuesResults(args As DataIntegrationWizardDataArgs, results As DataIntegrationWorkerReadFileResults)
+        If _wizardData IsNot Nothing AndAlso results IsNot Nothing AndAlso results.InvalidFields.Any Then
+            Dim reportTitle As String = If(_wizardData.Step2Choice = DataIntegrationWizardStep2Choice.AnalyzeData,
+                                           "data_analyze_invalid_data",
+                                           If(args.IsValidating, "data_validate_invalid_data", "data_invalid_data"))
+            Dim reportOutputFilePath As String = IO.Path.Combine(_wizardData.SharedSettingsPage1.OutputFileFolder, $"{reportTitle}_{StartTime.ToString("yyyyMMddhhmmss")}.txt")
+
+            Dim sb As New StringBuilder()
+            sb.AppendLine(Regex.Replace(GetFormattedReviewText(args.BaseTitle, args.SecondaryTitle, args.ConnectionText, True), "<.*?>", String.Empty))
+            sb.AppendLine(String.Format("Number of fields with invalid data: {0}", results.InvalidFields.Count.ToString("N0")))
+            sb.AppendLine()
+
+            For Each invalid In results.InvalidFields
+                sb.AppendLine(String.Format("Identifier: {0}", invalid.Identifier))
+                sb.AppendLine(String.Format("    Field: {0}", EnumHelpers.GetEnumDescription(invalid.MelriBexField)))
+                sb.AppendLine(String.Format("    Data Type Expected: {0}", invalid.DataType))
+                If invalid.DataType.Equals("int", StringComparison.OrdinalIgnoreCase) Then
+                    sb.AppendLine(String.Format("    Valid Range: {0} through {1}", sql_server_min_int_value.ToString, sql_server_max_int_value.ToString))
+                ElseIf invalid.DataType.ToLower.Contains(CoreConstants.DATETIME.ToLower) Then
+                    sb.AppendLine(String.Format("    Valid Range: {0} through {1}", Data.SqlTypes.SqlDateTime.MinValue.ToString, Data.SqlTypes.SqlDateTime.MaxValue.ToString))
+                End If
+                sb.AppendLine(String.Format("    Field Value: {0}", invalid.FieldValue))
                 sb.AppendLine()
             Next
 
