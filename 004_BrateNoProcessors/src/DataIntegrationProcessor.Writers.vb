@@ -5,6 +5,7 @@ Imports BrateNo.Common
 Imports BrateNo.Common.Arguments
 Imports BrateNo.Common.Core
 Imports BrateNo.Common.Enums
+Imports BrateNo.Common.POCO
 Imports BrateNo.Common.POCO.DataIntegrationWizard
 
 Partial Public Class DataIntegrationProcessor
@@ -361,6 +362,26 @@ Partial Public Class DataIntegrationProcessor
 
             _WriteAllTextToFile(sb.ToString(), reportOutputFilePath)
         End If
+    End Sub
+
+    ''' <summary>
+    ''' Counts the image file under its extension (lower case) in the run's file types.
+    ''' </summary>
+    Private Sub _SetFileType(results As ImageResults, imageFile As FileInfo)
+        Dim extension = imageFile.Extension.ToLower()
+        Dim fileType = results.FileTypes.SingleOrDefault(Function(item) item.StringValue = extension)
+        If fileType Is Nothing Then
+            results.FileTypes.Add(New StringIntegerContainer With {.StringValue = extension, .IntegerValue = 1})
+        Else
+            fileType.IntegerValue += 1
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Records the mapped image file's extension (lower case) on its document, one entry a file.
+    ''' </summary>
+    Private Sub _SetFileTypeForMappedImage(document As DataIntegrationWizardDocument, imageFile As FileInfo)
+        document.FileTypes.Add(New StringIntegerContainer With {.StringValue = imageFile.Extension.ToLower(), .IntegerValue = 1})
     End Sub
 
 End Class
