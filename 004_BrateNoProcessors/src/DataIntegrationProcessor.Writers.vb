@@ -460,4 +460,65 @@ Partial Public Class DataIntegrationProcessor
         End If
     End Sub
 
+    ''' <summary>
+    ''' Lists the image files whose names do not give a document number and page in the expected
+    ''' form. Nothing is written when there are none.
+    ''' </summary>
+    Private Sub _WriteAnalyzeImagesInvalidFileFormatResults(args As DataIntegrationWizardDataArgs, results As ImageResults)
+        If _wizardData IsNot Nothing AndAlso results IsNot Nothing AndAlso results.ImagesWithInvalidFileNameFormats.Any() Then
+            Dim fileName As String = $"images_analyze_invalid_file_name_formats_{StartTime.ToString("yyyyMMddhhmmss")}.txt"
+            Dim outputFilePath As String = IO.Path.Combine(_wizardData.SharedSettingsPage1.OutputFileFolder, fileName)
+
+            Dim sb As New StringBuilder
+            sb.AppendLine(Regex.Replace(GetFormattedReviewText(args.BaseTitle, args.SecondaryTitle, args.ConnectionText, True), "<.*?>", String.Empty))
+            sb.AppendLine(String.Format("Number of images with an invalid file name format: {0}",
+                                        results.ImagesWithInvalidFileNameFormats.Count.ToString("N0")))
+            sb.AppendLine()
+
+            For Each image In results.ImagesWithInvalidFileNameFormats.OrderBy(Function(item) item)
+                sb.AppendLine(image)
+            Next
+
+            _WriteAllTextToFile(sb.ToString(), outputFilePath)
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Lists, by document, the mapped image files whose names do not give a document number and
+    ''' page in the expected form. Nothing is written when there are none.
+    ''' </summary>
+    Private Sub _WriteDataWithMappedImagesInvalidFileFormatResults(args As DataIntegrationWizardDataArgs, results As DataIntegrationWorkerReadFileResults)
+        If _wizardData Is Nothing OrElse results Is Nothing Then
+            Return
+        End If
+
+        If results.Documents.Any(Function(doc) doc.ImagesWithInvalidFileNameFormats.Any()) Then
+            Dim outputFileName As String
+            If _wizardData.Step2Choice = DataIntegrationWizardStep2Choice.IMAGES_ONLY_CREATE_NEW Then
+                outputFileName = $"data_analyze_invalid_image_file_name_formats_{StartTime.ToString("yyyyMMddhhmmss")}.txt"
+            ElseIf _wizardData.Step2Choice = DataIntegrationWizardStep2Choice.IMAGES_AND_DATA_CREATE_NEW Then
+                outputFileName = $"data_create_{If(args.IsValidating, "validate_", String.Empty)}invalid_image_file_name_formats_{StartTime.ToString("yyyyMMddhhmmss")}.txt"
+            Else
+                outputFileName = $"data_update_{If(args.IsValidating, "validate_", String.Empty)}invalid_image_file_name_formats_{StartTime.ToString("yyyyMMddhhmmss")}.txt"
+            End If
+            Dim filePath As String = Path.Combine(_wizardData.SharedSettingsPage1.OutputFileFolder, outputFileName)
+
+            Dim txt As New StringBuilder
+            txt.AppendLine(Regex.Replace(GetFormattedReviewText(args.BaseTitle, args.SecondaryTitle, args.ConnectionText, True), "<.*?>", String.Empty))
+            txt.AppendLine($"Total # of documents with images in an invalid file name format: {results.Documents.Where(Function(doc) doc.ImagesWithInvalidFileNameFormats.Any).Count.ToString("N0")}")
+            txt.AppendLine($"Total # of images in an invalid file name format: {results.Documents.Sum(Function(doc) doc.ImagesWithInvalidFileNameFormats.Count).ToString("N0")}")
+            txt.AppendLine()
+
+            For Each item As DataIntegrationWizardDocument In results.Documents.Where(Function(doc) doc.ImagesWithInvalidFileNameFormats.Any).OrderBy(Function(doc) doc.DocumentNumber).ToList
+                txt.AppendLine($"Document Number:{item.DocumentNumber}")
+                For Each image As String In item.ImagesWithInvalidFileNameFormats.OrderBy(Function(i) i).ToList
+                    txt.AppendLine($"    {vbTab}{image}")
+                Next
+                txt.AppendLine()
+            Next
+
+            _WriteAllTextToFile(txt.ToString, filePath)
+        End If
+    End Sub
+
 End Class
