@@ -229,9 +229,16 @@ Partial Public Class DataIntegrationProcessor
     ''' </summary>
     Private Sub _WriteAnalyzeDataDuplicateLineResults(args As DataIntegrationWizardDataArgs, results As DataIntegrationWorkerReadFileResults)
         If _wizardData IsNot Nothing AndAlso results IsNot Nothing AndAlso results.DuplicateLines.Any Then
-            Dim reportTitle As String = If(_wizardData.Step2Choice = DataIntegrationWizardStep2Choice.AnalyzeData,
-                                           "data_analyze_duplicated_lines",
-                                           If(args.IsValidating, "data_validate_duplicated_lines", "data_duplicated_lines"))
+            Dim reportTitle As String
+            If _wizardData.Step2Choice = DataIntegrationWizardStep2Choice.AnalyzeData Then
+                reportTitle = data_analyze_duplicated_lines_file_name
+            ElseIf _wizardData.Step2Choice = DataIntegrationWizardStep2Choice.Create Then
+                reportTitle = If(args.IsValidating, data_create_validate_duplicated_lines_file_name, data_create_duplicated_lines_file_name)
+            ElseIf _wizardData.Step2Choice = DataIntegrationWizardStep2Choice.DeleteExistingIndexData Then
+                reportTitle = If(args.IsValidating, data_delete_validate_duplicated_lines_file_name, data_delete_duplicated_lines_file_name)
+            Else
+                reportTitle = If(args.IsValidating, data_update_validate_duplicated_lines_file_name, data_update_duplicated_lines_file_name)
+            End If
             Dim reportOutputFilePath As String = IO.Path.Combine(_wizardData.SharedSettingsPage1.OutputFileFolder, $"{reportTitle}_{StartTime.ToString("yyyyMMddhhmmss")}.txt")
 
             Dim sb As New StringBuilder()
