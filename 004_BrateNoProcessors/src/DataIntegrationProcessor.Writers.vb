@@ -528,4 +528,39 @@ Partial Public Class DataIntegrationProcessor
         End If
     End Sub
 
+    ''' <summary>
+    ''' Lists the documents whose legals miss their city or subdivision, with how many of each.
+    ''' </summary>
+    Private Sub _WriteDataLegalIndexingResults(args As DataIntegrationWizardDataArgs, results As DataIntegrationWorkerReadFileResults)
+        If _wizardData Is Nothing OrElse results Is Nothing Then Return
+
+        Dim reportTitle As String
+        If _wizardData.Step2Choice = DataIntegrationWizardStep2Choice.AnalyzeData Then
+            reportTitle = data_analyze_missing_legal_indexing
+        ElseIf _wizardData.Step2Choice = DataIntegrationWizardStep2Choice.Create Then
+            reportTitle = If(args.IsValidating, data_create_validate_missing_legal_indexing, data_create_missing_legal_indexing)
+        Else
+            reportTitle = If(args.IsValidating, data_update_validate_missing_legal_indexing, data_update_missing_legal_indexing)
+        End If
+        Dim filePath As String = IO.Path.Combine(_wizardData.SharedSettingsPage1.OutputFileFolder, $"{reportTitle}_{StartTime.ToString("yyyyMMddhhmmss")}.txt")
+
+        Dim documents = results.Documents.Where(Function(doc) doc.LegalsWithMissingSubdivisions > 0 OrElse doc.LegalsWithMissingCities > 0).OrderBy(Function(doc) doc.DocumentNumber).ToList()
+
+        Dim sb As New StringBuilder
+        sb.AppendLine(Regex.Replace(GetFormattedReviewText(args.BaseTitle, args.SecondaryTitle, args.ConnectionText, True), "<.*?>", String.Empty))
+        sb.AppendLine($"Number of documents with legals missing a city or subdivision: {documents.Count.ToString("N0")}")
+        sb.AppendLine($"     Legals missing a subdivision: {documents.Sum(Function(doc) doc.LegalsWithMissingSubdivisions).ToString("N0")}")
+        sb.AppendLine($"     Legals missing a city: {documents.Sum(Function(doc) doc.LegalsWithMissingCities).ToString("N0")}")
+        sb.AppendLine()
+
+        For Each document In documents
+            sb.AppendLine($"Document: {document.DocumentNumber}")
+            If document.LegalsWithMissingSubdivisions > 0 Then sb.AppendLine($"     Legals missing a subdivision: {document.LegalsWithMissingSubdivisions}")
+            If document.LegalsWithMissingCities > 0 Then sb.AppendLine($"     Legals missing a city: {document.LegalsWithMissingCities}")
+            sb.AppendLine()
+        Next
+
+        _WriteAllTextToFile(sb.ToString(), filePath)
+    End Sub
+
 End Class
