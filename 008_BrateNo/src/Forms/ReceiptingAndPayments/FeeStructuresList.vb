@@ -250,6 +250,17 @@ Public Class FeeStructuresList
 
 #Region "Event Handlers"
 
+    Private Sub ButtonAddFeeInput_Click(ByVal sender As Object, ByVal e As EventArgs)
+        _feeInputInitializationInfo.IsNew = True
+        _feeInputInitializationInfo.FeeInput = New Common.POCO.FeeInput()
+        Dim editFeeInputForm As New EditFeeInput(_feeInputInitializationInfo)
+        If editFeeInputForm.ShowDialog(Me) = DialogResult.OK Then
+            _RefreshFeeInputsGrid()
+            GridViewFeeInputs.FocusedRowHandle = _FindFeeInputRowHandleByRowObject(
+                TryCast(GridViewFeeInputs.DataSource, List(Of Common.POCO.FeeInput)).FirstOrDefault(Function(m) m.FeeInputId = _feeInputInitializationInfo.FeeInput.FeeInputId))
+        End If
+    End Sub
+
     Private Sub ButtonAddFeeStructure_Click(ByVal sender As Object, ByVal e As EventArgs) Handles ButtonAddFeeStructure.Click
         Dim newFeeStructure As New Common.POCO.FeeStructure() With {.IsActive = True}
         Dim editFeeStructureForm As New EditFeeStructure(True, newFeeStructure)
@@ -360,8 +371,10 @@ Public Class FeeStructuresList
                     feeExportData = DirectCast(serializer.Deserialize(reader), FeeSetupExport)
                 End Using
 
-                Dim importFeeStructureForm As New ImportFeeStructuresForm(feeExportData)
-                importFeeStructureForm.ShowDialog()
+                ' The import window (ImportFeeStructuresForm) is not in the program's files, so the
+                ' validated file is read but nothing is imported yet.
+                'Dim importFeeStructureForm As New ImportFeeStructuresForm(feeExportData)
+                'importFeeStructureForm.ShowDialog()
                 ' Both grids are reloaded from the service after the import dialog closes,
                 ' whatever its result.
                 _RefreshFeeStructuresGrid()
