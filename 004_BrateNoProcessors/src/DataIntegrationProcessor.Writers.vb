@@ -563,4 +563,23 @@ Partial Public Class DataIntegrationProcessor
         _WriteAllTextToFile(sb.ToString(), filePath)
     End Sub
 
+    ''' <summary>
+    ''' Reads the document number and page from an image file's name: format A names it
+    ''' "number-page", format B "number.page" (e.g. 10000007-2.tif, 10000007.2.tif). A name without
+    ''' the separator leaves the page empty.
+    ''' </summary>
+    Private Sub _SetDocumentNumberAndPageNumberOld(fileInfo As FileInfo, ByRef pageNumber As String, ByRef documentNumber As String)
+        Dim separator As String = If(_wizardData.SharedSettingsPage1.ImageNameFormat = EnumHelpers.GetEnumDescription(ImageFileNameFormat.FormatA), "-", ".")
+        Dim name As String = Path.GetFileNameWithoutExtension(fileInfo.Name)
+        Dim separatorIndex As Integer = name.LastIndexOf(separator, StringComparison.Ordinal)
+
+        If separatorIndex < 0 Then
+            documentNumber = name
+            pageNumber = String.Empty
+        Else
+            documentNumber = name.Substring(0, separatorIndex)
+            pageNumber = name.Substring(separatorIndex + separator.Length)
+        End If
+    End Sub
+
 End Class
