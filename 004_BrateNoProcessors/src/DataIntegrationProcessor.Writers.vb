@@ -582,4 +582,51 @@ Partial Public Class DataIntegrationProcessor
         End If
     End Sub
 
+    ''' <summary>
+    ''' Counts a .tif file of the run as single or multi-page; one that cannot be read as an image
+    ''' is listed as invalid.
+    ''' </summary>
+    Private Sub _SetTifFileDetails(results As ImageResults, imageFile As FileInfo)
+        results.TifFilesOnDiskCount += 1
+        Dim pageCount As Integer = _GetTifPageCount(imageFile)
+        If pageCount = 0 Then
+            results.InvalidTIFImages.Add(imageFile.FullName)
+        ElseIf pageCount > 1 Then
+            results.MultiPageTiffCount += 1
+            results.MultiPageTiffFiles.Add(imageFile.FullName)
+        Else
+            results.SinglePageTiffCount += 1
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Counts a document's mapped .tif file as single or multi-page; one that cannot be read as an
+    ''' image is listed as invalid.
+    ''' </summary>
+    Private Sub _SetTifFileDetails(document As DataIntegrationWizardDocument, imageFile As FileInfo)
+        document.TifFilesOnDiskCount += 1
+        Dim pageCount As Integer = _GetTifPageCount(imageFile)
+        If pageCount = 0 Then
+            document.InvalidTIFImages.Add(imageFile.FullName)
+        ElseIf pageCount > 1 Then
+            document.MultiPageTiffCount += 1
+            document.MultiPageTiffFiles.Add(imageFile.FullName)
+        Else
+            document.SinglePageTiffCount += 1
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' The number of pages of a .tif file, or 0 when it cannot be read as an image.
+    ''' </summary>
+    Private Shared Function _GetTifPageCount(imageFile As FileInfo) As Integer
+        Try
+            Using tif = System.Drawing.Image.FromFile(imageFile.FullName)
+                Return tif.GetFrameCount(System.Drawing.Imaging.FrameDimension.Page)
+            End Using
+        Catch ex As Exception
+            Return 0
+        End Try
+    End Function
+
 End Class
