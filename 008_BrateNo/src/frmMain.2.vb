@@ -10,7 +10,7 @@ Namespace BrateNo
         Private Sub FormMenuItem_Click(sender As Object, e As EventArgs) Handles ManageWorkstationsSettingsMenuItem.Click, LockedRecordAdminMenuItem.Click,
                 ManageERecordingVendorsMenuItem.Click, InstrumentListReportMenuItem.Click,
                 ReceiptAuditLogReportMenuItem.Click, ManageAdjustmentTypesMenuItem.Click, ManageCashDrawersMenuItem.Click,
-                ManagePaymentTypesMenuItem.Click, ManageDepartmentsMenuItem.Click, ManageExtendedFieldsMenuItem.Click
+                ManagePaymentTypesMenuItem.Click, ManageFeeStructuresMenuItem.Click, ManageDepartmentsMenuItem.Click, ManageExtendedFieldsMenuItem.Click
             Dim form As Form = Nothing
             Select Case CType(CType(sender, ToolStripMenuItem).Tag, MenuItems)
                 Case MenuItems.ManageWorkstationsSettings : form = New Global.BrateNo.Forms.OptionsHardwareSystemSetup.WorkstationSettingsForm
@@ -19,6 +19,7 @@ Namespace BrateNo
                 Case MenuItems.ManageAdjustmentTypes : form = New Global.BrateNo.Forms.ReceiptingAndPayments.AdjustmentTypesList
                 Case MenuItems.ManageCashDrawers : form = New Global.BrateNo.Forms.ReceiptingAndPayments.CashDrawerList
                 Case MenuItems.ManagePaymentTypes : form = New Global.BrateNo.Forms.ReceiptingAndPayments.PaymentTypesList
+                Case MenuItems.ManageFeeStructures : form = New Global.BrateNo.Forms.ReceiptingAndPayments.FeeStructuresList
                 Case MenuItems.ManageDepartments : form = New Global.BrateNo.Forms.OptionsHardwareSystemSetup.DepartmentsList
                 Case MenuItems.ManageExtendedFields : form = New Global.BrateNo.Forms.Documents.ExtendedFieldGroupList
                 Case MenuItems.InstrumentListReport

@@ -23,6 +23,7 @@ Namespace BrateNo
     Friend WithEvents ManageAdjustmentTypesMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ManageCashDrawersMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ManagePaymentTypesMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ManageFeeStructuresMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ManageDepartmentsMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ManageExtendedFieldsMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents InstrumentListReportMenuItem As System.Windows.Forms.ToolStripMenuItem
@@ -50,6 +51,7 @@ Namespace BrateNo
         Me.ManageAdjustmentTypesMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.ManageCashDrawersMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.ManagePaymentTypesMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.ManageFeeStructuresMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.ManageDepartmentsMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.ManageExtendedFieldsMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.InstrumentListReportMenuItem = New System.Windows.Forms.ToolStripMenuItem()
@@ -108,7 +110,7 @@ Namespace BrateNo
         '
         'SetupMenu
         '
-        Me.SetupMenu.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ManageWorkstationsSettingsMenuItem, Me.LockedRecordAdminMenuItem, Me.ManageERecordingVendorsMenuItem, Me.ManageAdjustmentTypesMenuItem, Me.ManageCashDrawersMenuItem, Me.ManagePaymentTypesMenuItem, Me.ManageDepartmentsMenuItem, Me.ManageExtendedFieldsMenuItem})
+        Me.SetupMenu.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ManageWorkstationsSettingsMenuItem, Me.LockedRecordAdminMenuItem, Me.ManageERecordingVendorsMenuItem, Me.ManageAdjustmentTypesMenuItem, Me.ManageCashDrawersMenuItem, Me.ManagePaymentTypesMenuItem, Me.ManageFeeStructuresMenuItem, Me.ManageDepartmentsMenuItem, Me.ManageExtendedFieldsMenuItem})
         Me.SetupMenu.Name = "SetupMenu"
         Me.SetupMenu.Text = "&Setup"
         '
@@ -147,6 +149,12 @@ Namespace BrateNo
         Me.ManagePaymentTypesMenuItem.Name = "ManagePaymentTypesMenuItem"
         Me.ManagePaymentTypesMenuItem.Tag = Global.BrateNo.Common.Enums.MenuItems.ManagePaymentTypes
         Me.ManagePaymentTypesMenuItem.Text = "Manage Payment Types"
+        '
+        'ManageFeeStructuresMenuItem
+        '
+        Me.ManageFeeStructuresMenuItem.Name = "ManageFeeStructuresMenuItem"
+        Me.ManageFeeStructuresMenuItem.Tag = Global.BrateNo.Common.Enums.MenuItems.ManageFeeStructures
+        Me.ManageFeeStructuresMenuItem.Text = "Fee Structures"
         '
         'ManageDepartmentsMenuItem
         '
