@@ -163,4 +163,39 @@ Public Class SetupTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub FeeStructureSavedByItsEditorIsListedWithItsFeeItem()
+        SelectFreshDatabase()
+        Using command = modMain.SharedConnection.CreateCommand()
+            command.CommandText = "INSERT INTO Accounts (AccountID, Name, AccountNumber, Active, SortOrder, AccountType) VALUES (6, 'Recording Fees', '100-600', 1, 1, 1)"
+            command.ExecuteNonQuery()
+        End Using
+        Dim feeStructure As New BrateNo.Common.POCO.FeeStructure With {.IsActive = True}
+        Dim feeItem As New BrateNo.Common.POCO.FeeItem With {.IsActive = True}
+
+        Using editor As New BrateNo.Forms.ReceiptingAndPayments.EditFeeItem(True, feeItem, New List(Of BrateNo.Common.POCO.FeeItem))
+            Find(Of ComboBox)(editor, "ComboBoxAccount").SelectedValue = 6
+            SaveThrough(editor, "ButtonOK", "TextBoxName", "Recording", "TextBoxFormula", "[pages] * 5")
+        End Using
+        Assert.Equal("Recording Fees", feeItem.AccountName)
+        feeStructure.FeeItems.Add(feeItem)
+
+        Using editor As New BrateNo.Forms.ReceiptingAndPayments.EditFeeStructure(True, feeStructure)
+            SaveThrough(editor, "ButtonOk", "TextBoxFeeStructureName", "Deeds")
+        End Using
+
+        Using list As New BrateNo.Forms.ReceiptingAndPayments.FeeStructuresList
+            Dim grid = Find(Of DevExpress.XtraGrid.GridControl)(list, "GridControlFeeStructures")
+            Dim waited = Stopwatch.StartNew()
+            While grid.DataSource Is Nothing AndAlso waited.Elapsed.TotalSeconds < 20
+                Application.DoEvents()
+            End While
+            Dim saved = Listed(list, "GridControlFeeStructures").Cast(Of BrateNo.Common.POCO.FeeStructure).Single(Function(f) f.Name = "Deeds")
+            Assert.Equal(1, saved.ActiveFeeItemCount)
+            Dim storedItem = saved.FeeItems.Single()
+            Assert.Equal({"Recording", "[pages] * 5"}, {storedItem.Name, storedItem.Formula})
+            Assert.Equal(6, storedItem.AccountId)
+        End Using
+    End Sub
+
 End Class
