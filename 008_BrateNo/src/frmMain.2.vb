@@ -3,6 +3,12 @@ Imports BrateNo.Common.Enums
 Namespace BrateNo
     Partial Public Class frmMain
 
+        Friend WithEvents NewReceiptMenuItem As New ToolStripMenuItem With {.Name = "NewReceiptMenuItem", .Text = "New Receipt", .Tag = MenuItems.AddReceipt}
+
+        Private Sub frmMain_AddFileMenuItems(sender As Object, e As EventArgs) Handles MyBase.Load
+            FileMenu.DropDownItems.Insert(0, NewReceiptMenuItem)
+        End Sub
+
         ''' <summary>
         ''' Opens what a menu item stands for (its Tag is the MenuItems value): a window of the main
         ''' window, or a dialog it owns.
@@ -27,6 +33,7 @@ Namespace BrateNo
                         dialog.ShowDialog(Me)
                     End Using
                 Case MenuItems.ReceiptAuditLogReport : form = New Global.BrateNo.frmReceiptAuditReport
+                Case MenuItems.AddReceipt : form = New Global.BrateNo.frmReceipt
             End Select
             If form Is Nothing Then Return
             form.MdiParent = Me

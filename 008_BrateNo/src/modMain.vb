@@ -88,6 +88,8 @@ Public Module modMain
     ''' tokens become SQL_TRUE and SQL_FALSE.
     ''' </summary>
     Public Function SQLCompat(ByVal sql As String) As String
+        ' <DT>date</DT> marks a date literal: it becomes the quoted date as the database stores it.
+        sql = Text.RegularExpressions.Regex.Replace(sql, "<DT>(.*?)</DT>", Function(m) "'" & CDate(m.Groups(1).Value.Trim()).ToString("yyyy-MM-dd HH:mm:ss") & "'")
         Return sql.Replace("<TRUE />", SQL_TRUE).Replace("<FALSE />", SQL_FALSE)
     End Function
 

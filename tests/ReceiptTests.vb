@@ -1,0 +1,99 @@
+Imports System.IO
+Imports System.Windows.Forms
+Imports Xunit
+
+''' <summary>
+''' Receipts (frmReceipt): a receipt's charges and payments saved through the form's own save, and
+''' what is still owing paid from the customer's prepaid (POA) balance. Needs a display (xvfb).
+''' </summary>
+<Collection("modMain")>
+Public Class ReceiptTests
+
+    Private Shared Sub SelectFreshDatabase()
+        Dim file As String = New System.Data.Common.DbConnectionStringBuilder With {.ConnectionString = TestDatabase.Create()}("Data Source").ToString()
+        SqlServer.SqliteFiles.DataFolder = Path.GetDirectoryName(file)
+        Assert.True(modMain.SetDatabase("(local)", "BrateNo"))
+        modMain.CurrentUser = BrateNo.CurrentUserInfo.Login("admin", "admin")
+        modMain.MainForm = Nothing
+    End Sub
+
+    Private Shared Sub Execute(ParamArray statements As String())
+        For Each statement In statements
+            Using command = modMain.SharedConnection.CreateCommand()
+                command.CommandText = statement
+                command.ExecuteNonQuery()
+            End Using
+        Next
+    End Sub
+
+    Private Shared Function Scalar(ByVal sql As String) As Object
+        Using command = modMain.SharedConnection.CreateCommand()
+            command.CommandText = sql
+            Return command.ExecuteScalar()
+        End Using
+    End Function
+
+    Private Shared Function Control(Of T As Control)(form As Form, name As String) As T
+        Return CType(form.Controls.Find(name, True).Single(), T)
+    End Function
+
+    ''' <summary>Fills a new receipt with one item charging the fee, and the payments.</summary>
+    Private Shared Function NewReceipt(customerId As Integer, fee As Decimal, ParamArray payments As Object()()) As BrateNo.frmReceipt
+        Dim form As New BrateNo.frmReceipt
+        form.Show()
+        ' ciCustomer is what the payment dialog hands the receipt.
+        Dim customerField = GetType(BrateNo.frmReceipt).GetField("ciCustomer", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+        customerField.SetValue(form, New BrateNo.EnumsAndStructs.CustomerInfo With {.CustomerID = customerId, .Name = "SMITH JOHN"})
+        form.dtEntries.Rows.Add(1, DBNull.Value, 0, 5, 3, "Warranty Deed", fee)
+        For Each payment In payments
+            form.dtPayments.Rows.Add(payment)
+        Next
+        Return form
+    End Function
+
+    <Fact>
+    Public Sub SavedReceiptKeepsItsFeeAndPaymentAndOpensWithTheirTotals()
+        SelectFreshDatabase()
+        Execute("INSERT INTO Instruments (InstrumentID, Name) VALUES (5, 'Warranty Deed')")
+        modMain.AppOptions.SetOption("next_receipt_number", "1001")
+
+        Dim form = NewReceipt(0, 25D, New Object() {"Cash", 25D, ""})
+        Control(Of Button)(form, "btnSave").PerformClick()
+        Assert.True(form.IsDisposed)
+
+        Dim receiptId As Integer = CInt(Scalar("SELECT ReceiptID FROM Receipts WHERE ReceiptNumber = '1001'"))
+        Assert.Equal("1002", modMain.AppOptions.GetOption("next_receipt_number"))
+        Assert.Equal(-25D, CDec(Scalar("SELECT SUM(Amount) FROM Transactions WHERE PaymentType = 'Charge' AND ReceiptID = " & receiptId)))
+        Assert.Equal(25D, CDec(Scalar("SELECT SUM(Amount) FROM Transactions WHERE TransactionType = 'Payment' AND PaymentType = 'Cash' AND ReceiptID = " & receiptId)))
+        Assert.Equal(25D, CDec(Scalar("SELECT ChargeTotal FROM ReceiptItems WHERE ReceiptID = " & receiptId)))
+
+        Dim opened As New BrateNo.frmReceipt
+        opened.OpenReceipt(receiptId)
+        opened.Show()
+        Assert.Equal("1001", Control(Of TextBox)(opened, "txtReceiptNumber").Text)
+        Assert.Equal("SMITH JOHN", Control(Of TextBox)(opened, "txtReceivedFrom").Text)
+        Assert.Equal(Format(25D, "Currency"), Control(Of Label)(opened, "lblReceiptTotal").Text)
+        Assert.Equal(Format(25D, "Currency"), Control(Of Label)(opened, "lblPaymentTotal").Text)
+        Assert.Equal(Format(0D, "Currency"), Control(Of Label)(opened, "lblProof").Text)
+        opened.Close()
+    End Sub
+
+    <Fact>
+    Public Sub UnpaidChargeIsPaidFromTheCustomersPrepaidBalances()
+        SelectFreshDatabase()
+        ' Two prepaid receipts of customer 9: 10 left on the first, 100 on the second.
+        Execute("INSERT INTO Receipts (ReceiptID, ReceiptNumber, CustomerID, Type, Void) VALUES (50, '50', 9, 'POA', 0)",
+                "INSERT INTO Transactions (ReceiptID, Amount, TransactionType, PaymentType, POAReceiptID, Void) VALUES (50, 10, 'POA', 'Cash', 50, 0)",
+                "INSERT INTO Receipts (ReceiptID, ReceiptNumber, CustomerID, Type, Void) VALUES (51, '51', 9, 'POA', 0)",
+                "INSERT INTO Transactions (ReceiptID, Amount, TransactionType, PaymentType, POAReceiptID, Void) VALUES (51, 100, 'POA', 'Cash', 51, 0)")
+
+        Dim form = NewReceipt(9, 25D)
+        Control(Of Button)(form, "btnSave").PerformClick()
+
+        Dim receiptId As Integer = CInt(Scalar("SELECT MAX(ReceiptID) FROM Receipts"))
+        Assert.Equal(10D, CDec(Scalar("SELECT SUM(Amount) FROM Transactions WHERE PaymentType = 'On Account' AND POAReceiptID = 50 AND ReceiptID = " & receiptId)))
+        Assert.Equal(15D, CDec(Scalar("SELECT SUM(Amount) FROM Transactions WHERE PaymentType = 'On Account' AND POAReceiptID = 51 AND ReceiptID = " & receiptId)))
+        Assert.Equal(3L, CLng(Scalar("SELECT MIN(AccountID) FROM Transactions WHERE PaymentType = 'On Account' AND ReceiptID = " & receiptId)))
+    End Sub
+
+End Class
