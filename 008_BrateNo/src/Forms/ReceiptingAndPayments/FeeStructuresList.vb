@@ -47,6 +47,10 @@ Public Class FeeStructuresList
         ' This is wired here rather than with a Handles clause, so adding Handles
         ' ButtonAddFeeInput.Click as well would run the handler twice per click.
         AddHandler ButtonAddFeeInput.Click, AddressOf ButtonAddFeeInput_Click
+
+        ' Import stays off: its window (ImportFeeStructuresForm) and its schema
+        ' (XMLSchemas\FeeSetupExport.xsd) are not in the program's files.
+        ButtonImportFeeStructures.Enabled = False
     End Sub
 
 #End Region
@@ -371,8 +375,7 @@ Public Class FeeStructuresList
                     feeExportData = DirectCast(serializer.Deserialize(reader), FeeSetupExport)
                 End Using
 
-                ' The import window (ImportFeeStructuresForm) is not in the program's files, so the
-                ' validated file is read but nothing is imported yet.
+                ' ImportFeeStructuresForm is not in the program's files (the button is disabled in New).
                 'Dim importFeeStructureForm As New ImportFeeStructuresForm(feeExportData)
                 'importFeeStructureForm.ShowDialog()
                 ' Both grids are reloaded from the service after the import dialog closes,
