@@ -74,10 +74,10 @@ Namespace DAL
                         parcels.Where(Function(parcel) parcel.DocumentId = document.DocumentId).ToList()
                 If documentParcels.Count > 0 Then
                     ' The lowest parcel number becomes the primary one.
-                    document.AssessorNumber = documentParcels.OrderBy(Function(parcel) parcel.Number).First().Number
+                    document.AssessorNumber1 = documentParcels.OrderBy(Function(parcel) parcel.AssessorNumber1).First().AssessorNumber1
                     ' Every row with the primary number is left out, including duplicates from
                     ' IncludeDuplicates.
-                    document.Parcels = documentParcels.Where(Function(apn) apn.Number <> document.AssessorNumber).ToList()
+                    document.Parcels = documentParcels.Where(Function(apn) apn.AssessorNumber1 <> document.AssessorNumber1).ToList()
                 End If
 
                 'Populate document parties
@@ -89,6 +89,8 @@ Namespace DAL
                 'Populate document legals
                 Dim documentLegal =
                         legals.Where(Function(legal) legal.DocumentId = document.DocumentId).
+                        Select(Function(legal) New LegalRow With {.DocumentId = legal.DocumentId, .Block = legal.Block, .Lot = legal.Lot, .Township = legal.Township, .Range = legal.Range,
+                                                                  .Section = legal.Section, .CityName = legal.CityName, .SubdivisionName = legal.SubdivisionName, .Notes = legal.Notes}).
                         ToList()
                 If documentLegal.Count > 0 Then document.Legals = documentLegal
             Next
