@@ -16,6 +16,11 @@ Public Class SVQRemovalItem
     Public Property ExclusionReasons As String
     Public Property WasProcessed As Boolean
     Public Property RelatedDepartmentIds As String
+    Public Property Grantor As String
+    Public Property Grantee As String
+    Public Property InstrumentDescription As String
+    Public Property Dockets As String
+    Public Property Legals As String
 End Class
 
 ''' <summary>
