@@ -286,6 +286,8 @@ Partial Public Class frmReceipt
             AppOptions.SetOption("next_receipt_number", (receiptNumber + 1).ToString, Nothing, Nothing)
         End If
 
+        If chkPrintReceipt.Checked Then PrintReceipt(iReceiptID)
+
         If TypeOf MainForm Is frmMain Then CType(MainForm, frmMain).fStart.InvalidateReceipts()
         Return True
     End Function

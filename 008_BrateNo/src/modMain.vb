@@ -313,4 +313,31 @@ Public Module modMain
         Return copy
     End Function
 
+    ''' <summary>The customer's outstanding balance as of the date (charges are negative, payments positive).</summary>
+    Public Function GetCustomerBalance(ByVal customerId As Integer, ByVal asOfDate As Date) As Decimal
+        Return New BrateNo.Processors.CustomerProcessor(SqlConnectionString).GetCustomerBalance(customerId, asOfDate)
+    End Function
+
+    ''' <summary>
+    ''' Prints the receipt on the workstation's receipt printer in the workstation's receipt_size:
+    ''' "Letter" as the letter report, a layout file as that custom layout.
+    ''' </summary>
+    Public Sub PrintReceipt(ByVal receiptId As Integer)
+        Dim receiptSize As String = AppOptions.GetOptionByWorkstation("receipt_size")
+        Dim printer As New PrinterDefinition
+        printer.SetValue(AppOptions.GetOptionByWorkstation("receipt_printer"))
+        If receiptSize = "Letter" Then
+            Dim report As New rptReceiptLetter
+            report.GetReportData(receiptId)
+            report.Run()
+            report.Document.Name = "MelriBex Receipt"
+            report.Document.Printer.PrinterName = printer.PrinterName
+            report.Document.Print(False, True)
+        ElseIf receiptSize.EndsWith(".dpr") Then
+            Dim layout As New CustomLayouts.ReceiptLayout
+            layout.Open(receiptSize)
+            layout.Print(receiptId, False)
+        End If
+    End Sub
+
 End Module

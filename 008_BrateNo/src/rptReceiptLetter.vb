@@ -590,12 +590,12 @@ Public Class rptReceiptLetter
         If rd.Read Then
             CustInfo = New EnumsAndStructs.CustomerInfo
             CustInfo.CustomerID = Val(rd("CustomerID") & "")
-            CustInfo.Name() = rd("CustomerName") & ""
-            CustInfo.Address1() = rd("CustomerAdd1") & ""
-            CustInfo.Address2() = rd("CustomerAdd2") & ""
-            CustInfo.City() = rd("CustomerCity") & ""
-            CustInfo.State() = rd("CustomerState") & ""
-            CustInfo.Zip() = rd("CustomerZip") & ""
+            CustInfo.Name = rd("CustomerName") & ""
+            CustInfo.Address1 = rd("CustomerAdd1") & ""
+            CustInfo.Address2 = rd("CustomerAdd2") & ""
+            CustInfo.City = rd("CustomerCity") & ""
+            CustInfo.State = rd("CustomerState") & ""
+            CustInfo.Zip = rd("CustomerZip") & ""
             Me.lblReceiptTitle.Text = "Receipt #" & rd("ReceiptNumber") & ""
             Me.lblDateTime.Text = Format(rd("ReceiptDateTime"), "MM/dd/yyyy h:mm tt")
             Me.lblCounty.Text = AppOptions.GetOption("county_name") & " " & AppOptions.GetOption("office_name")
