@@ -14,6 +14,15 @@ Partial Public Class UserProcessor
 		End Using
 	End Function
 
+	''' <summary>
+	''' The user with this id, or Nothing.
+	''' </summary>
+	Public Function GetUserById(userId As Integer) As UserEntity
+		Using context = _NewDataContext()
+			Return context.UserEntities.FirstOrDefault(Function(u) u.UserId = userId)
+		End Using
+	End Function
+
 	Public Function IsUserInRole(userId As Integer, roleId As Integer) As Boolean
 		Return _userDal.IsUserInRole(userId, roleId)
 	End Function

@@ -859,7 +859,7 @@ Public Class DocumentService
     Public Function IsDocumentNumberInUseForDepartment(documentNumberToCheck As String, departmentId As Integer) As Boolean
         ' Both guards run before the processor is touched.
         documentNumberToCheck.IsNotNullOrWhiteSpace("documentNumberToCheck")
-        departmentId.IsNumericAndGreaterThanZero("departmentId")
+        Argument.IsNumericAndGreaterThanZero(departmentId, "departmentId")
         Return _melriBexcessor.Value.IsDocumentNumberInUseForDepartment(documentNumberToCheck, departmentId)
     End Function
     <ExcludeFromCodeCoverage(ExcludeFromCodeCoverageReasons.TRUSTED)>
