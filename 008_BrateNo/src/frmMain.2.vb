@@ -16,7 +16,8 @@ Namespace BrateNo
         Private Sub FormMenuItem_Click(sender As Object, e As EventArgs) Handles ManageWorkstationsSettingsMenuItem.Click, LockedRecordAdminMenuItem.Click,
                 ManageERecordingVendorsMenuItem.Click, InstrumentListReportMenuItem.Click,
                 ReceiptAuditLogReportMenuItem.Click, ManageAdjustmentTypesMenuItem.Click, ManageCashDrawersMenuItem.Click,
-                ManagePaymentTypesMenuItem.Click, ManageFeeStructuresMenuItem.Click, ManageDepartmentsMenuItem.Click, ManageExtendedFieldsMenuItem.Click
+                ManagePaymentTypesMenuItem.Click, ManageFeeStructuresMenuItem.Click, ManageDepartmentsMenuItem.Click, ManageExtendedFieldsMenuItem.Click,
+                NewReceiptMenuItem.Click
             Dim form As Form = Nothing
             Select Case CType(CType(sender, ToolStripMenuItem).Tag, MenuItems)
                 Case MenuItems.ManageWorkstationsSettings : form = New Global.BrateNo.Forms.OptionsHardwareSystemSetup.WorkstationSettingsForm
