@@ -98,7 +98,7 @@ Partial Public Class frmReceipt
         lblReceiptTotal.Text = Format(ReceiptTotal, "Currency")
         lblPaymentTotal.Text = Format(PaymentTotal, "Currency")
         lblProof.Text = Format(ReceiptTotal - PaymentTotal, "Currency")
-        lblItemCount.Text = dtEntries.Rows.Count & " Item(s)"
+        lblItemCount.Text = dtEntries.Select().Length & " Item(s)"
     End Sub
 
     ''' <summary>
@@ -190,7 +190,7 @@ Partial Public Class frmReceipt
         Dim sSQL As String, receiptDate As String, receiptNumber As Integer
         Dim bNew As Boolean = (iReceiptID = 0)
 
-        If dtEntries.Rows.Count = 0 Then
+        If dtEntries.Select().Length = 0 Then
             MessageBox.Show("There are no items on this receipt.", "Receipt", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             Return False
         End If
@@ -291,6 +291,37 @@ Partial Public Class frmReceipt
         If TypeOf MainForm Is frmMain Then CType(MainForm, frmMain).fStart.InvalidateReceipts()
         Return True
     End Function
+
+    Private Sub tbbSave_ItemClick(sender As Object, e As DevExpress.XtraBars.ItemClickEventArgs) Handles tbbSave.ItemClick
+        If ProcessReceipt() Then
+            Me.Close()
+        End If
+    End Sub
+
+    Private Sub tbbCancel_ItemClick(sender As Object, e As DevExpress.XtraBars.ItemClickEventArgs) Handles tbbCancel.ItemClick
+        Me.Close()
+    End Sub
+
+    Private Sub tbbPrintReceipt_ItemClick(sender As Object, e As DevExpress.XtraBars.ItemClickEventArgs) Handles tbbPrintReceipt.ItemClick
+        ' Only a saved receipt can be printed.
+        If iReceiptID <> 0 Then PrintReceipt(iReceiptID)
+    End Sub
+
+    Private Sub btnDeleteCharge_Click(sender As Object, e As EventArgs) Handles btnDeleteCharge.Click
+        ' The selected entries go with their inputs.
+        Dim rows As New List(Of DataRow)
+        For Each rowHandle As Integer In gvEntries.GetSelectedRows()
+            Dim dr As DataRow = gvEntries.GetDataRow(rowHandle)
+            If dr IsNot Nothing Then rows.Add(dr)
+        Next
+        For Each dr As DataRow In rows
+            For Each input As DataRow In dtInputs.Select("EntryID = " & Val(dr("EntryID") & ""))
+                input.Delete()
+            Next
+            dr.Delete()
+        Next
+        ShowTotals()
+    End Sub
 
 End Class
 End Namespace
