@@ -460,4 +460,31 @@ Public Class ProcessorsTests
         Assert.Same(row, Assert.Single(report.SmallReportResults))
     End Sub
 
+    <Fact>
+    Public Sub ADocumentSearchedByNumberThroughTheDocumentServiceComesBackWithItsInstrumentAndParties()
+        Dim connectionString = TestDatabase.Create()
+        Dim documentId = AddDocument(connectionString, "2024-17")
+        AddDocument(connectionString, "2024-18")
+        Using context As New BrateNoDataContext(connectionString)
+            Dim deed As New InstrumentEntity With {.Name = "Deed", .Code = "DEED"}
+            context.InstrumentEntities.Add(deed)
+            context.SaveChanges()
+            For Each id In context.DocumentEntities.Select(Function(document) document.DocumentId).ToList()
+                context.DocumentInstrumentEntities.Add(New DocumentInstrumentEntity With {.DocumentId = id, .InstrumentId = deed.InstrumentId, .IsPrimary = True, .Book = "12", .Page = "34"})
+            Next
+            context.PartyEntities.Add(New PartyEntity With {.DocumentId = documentId, .PartyName = "SMITH JOHN", .PartyType = 1, .SortOrder = 1})
+            context.PartyEntities.Add(New PartyEntity With {.DocumentId = documentId, .PartyName = "JONES MARY", .PartyType = 2, .SortOrder = 1})
+            context.SaveChanges()
+        End Using
+
+        Dim criteria As New Common.Criteria.DocumentSearchCriteria(Of DocumentsGridDocumentQueryableItem) With {.DocumentNumber = "2024-17", .DocumentNumberSearchOperator = SearchOperators.OperatorAnd,
+                                                                                                  .DepartmentFilters = New List(Of Integer)}
+        Dim found = New BrateNo.Services.DocumentService(connectionString).GetDocumentsForDocumentGrids(criteria).Single()
+
+        Assert.Equal(documentId, found.DocumentId)
+        Assert.Equal("Deed", found.InstrumentName)
+        Assert.Equal("12", found.Book)
+        Assert.Equal({"SMITH JOHN", "JONES MARY"}, found.Parties.Select(Function(party) party.PartyName))
+    End Sub
+
 End Class

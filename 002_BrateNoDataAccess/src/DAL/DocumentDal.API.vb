@@ -38,8 +38,9 @@ Partial Public Class DocumentDal
                             .ReturnAddressLine1 = documentEntity.ReturnAddressLine1,
                             .InstrumentCode = documentInstrumentEntity.InstrumentEntity.Code,
                             .RestrictedInstrument = documentInstrumentEntity.InstrumentEntity.Restricted,
-                            .InstrumentGroupIds = (From instrumentGroup In documentInstrumentEntity.InstrumentEntity.InstrumentGroups
-                                                   Select instrumentGroup.InstrumentGroupId).ToList(),
+                            .InstrumentGroupIds = (From member In uow.InstrumentGroupInstrumentEntities
+                                                   Where member.InstrumentId = documentInstrumentEntity.InstrumentId
+                                                   Select member.InstrumentGroupId).ToList(),
                             .AssesorNumbers = (From assessorNumber In documentEntity.AssessorNumbers
                                                Select assessorNumber.AssessorNumber1.ToLower()).ToList(),
                             .Book = documentInstrumentEntity.Book,

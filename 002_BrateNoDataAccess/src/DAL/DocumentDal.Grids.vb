@@ -23,7 +23,6 @@ Partial Public Class DocumentDal
                             .DocumentNumber = documentEntity.DocumentNumber,
                             .DocumentNumberPadded = documentEntity.DocumentNumberPadded,
                             .DepartmentId = documentEntity.DepartmentId.Value,
-                            .DepartmentName = uow.DepartmentEntities.Where(Function(department) department.DepartmentId = documentEntity.DepartmentId).Select(Function(department) department.DepartmentName).FirstOrDefault(),
                             .CreatorId = If(documentEntity.CreatorId, 0),
                             .DocumentDate = documentEntity.DocumentDate,
                             .RecordedDate = documentEntity.DateRecorded,
@@ -45,8 +44,9 @@ Partial Public Class DocumentDal
                             .InstrumentName = documentInstrumentEntity.InstrumentEntity.Name,
                             .InstrumentCode = documentInstrumentEntity.InstrumentEntity.Code,
                             .RestrictedInstrument = documentInstrumentEntity.InstrumentEntity.Restricted,
-                            .InstrumentGroupIds = (From instrumentGroup In documentInstrumentEntity.InstrumentEntity.InstrumentGroups
-                                                   Select instrumentGroup.InstrumentGroupId).ToList(),
+                            .InstrumentGroupIds = (From member In uow.InstrumentGroupInstrumentEntities
+                                                   Where member.InstrumentId = documentInstrumentEntity.InstrumentId
+                                                   Select member.InstrumentGroupId).ToList(),
                             .AssesorNumbers = (From assessorNumber In documentEntity.AssessorNumbers
                                                Select assessorNumber.AssessorNumber1.ToLower()).ToList(),
                             .Book = documentInstrumentEntity.Book,
@@ -61,10 +61,11 @@ Partial Public Class DocumentDal
                 query = query.Take(criteria.MaxRecords)
             End If
 
+            Dim departments = uow.DepartmentEntities.ToDictionary(Function(department) department.DepartmentId, Function(department) department.DepartmentName)
             results.AddRange(query.ToList().Select(Function(item) New DocumentsGridDocument With {
                 .DocumentId = item.DocumentId,
                 .DocumentNumber = item.DocumentNumber,
-                .DepartmentName = item.DepartmentName,
+                .DepartmentName = If(departments.ContainsKey(item.DepartmentId), departments(item.DepartmentId), Nothing),
                 .DocumentDate = item.DocumentDate,
                 .RecordedDate = item.RecordedDate,
                 .RecordedTime = If(item.RecordedDate.HasValue, item.RecordedDate.Value.ToString(If(criteria.UseLongTimeFormat, "hh:mm:ss tt", "hh:mm tt")), String.Empty),
