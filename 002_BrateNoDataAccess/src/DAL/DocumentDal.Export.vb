@@ -58,21 +58,28 @@ Partial Public Class DocumentDal
     ''' </summary>
     Public Function GetDocumentForExtract(documentId As Integer) As DocumentExtract
         Using context = New BrateNoDataContext(_connectionString)
-            Dim extract = (From document In context.DocumentEntities
-                           Where document.DocumentId = documentId
-                           Select New DocumentExtract With {
-                               .DocumentId = document.DocumentId,
-                               .DocumentNumber = document.DocumentNumber,
-                               .RecordDate = document.DateRecorded,
-                               .PrimaryInstrument = document.DocumentInstruments.Where(Function(di) di.IsPrimary).Select(Function(di) di.InstrumentEntity.Name).FirstOrDefault(),
-                               .Book = document.DocumentInstruments.Where(Function(di) di.IsPrimary).Select(Function(di) di.Book).FirstOrDefault(),
-                               .Page = document.DocumentInstruments.Where(Function(di) di.IsPrimary).Select(Function(di) di.Page).FirstOrDefault(),
-                               .Volume = document.DocumentInstruments.Where(Function(di) di.IsPrimary).Select(Function(di) di.VolCert).FirstOrDefault(),
-                               .FirstGrantor = document.Parties.Where(Function(party) party.PartyType = 1).OrderBy(Function(party) party.SortOrder).Select(Function(party) party.PartyName).FirstOrDefault(),
-                               .FirstGrantee = document.Parties.Where(Function(party) party.PartyType = 2).OrderBy(Function(party) party.SortOrder).Select(Function(party) party.PartyName).FirstOrDefault(),
-                               .NumberOfImages = context.ImageEntities.Count(Function(image) image.DocumentId = document.DocumentId),
-                               .DepartmentName = context.DepartmentEntities.Where(Function(department) department.DepartmentId = document.DepartmentId).Select(Function(department) department.DepartmentName).FirstOrDefault()
-                           }).FirstOrDefault()
+            Dim document = context.DocumentEntities.FirstOrDefault(Function(item) item.DocumentId = documentId)
+            If document Is Nothing Then Return Nothing
+            Dim primary = (From documentInstrument In context.DocumentInstrumentEntities
+                           Join instrument In context.InstrumentEntities On documentInstrument.InstrumentId Equals instrument.InstrumentId
+                           Where documentInstrument.DocumentId = documentId AndAlso documentInstrument.IsPrimary
+                           Select documentInstrument.Book, documentInstrument.Page, documentInstrument.VolCert, instrument.Name).FirstOrDefault()
+            Dim parties = context.PartyEntities.Where(Function(party) party.DocumentId = documentId).OrderBy(Function(party) party.SortOrder).ToList()
+            Dim extract As New DocumentExtract With {
+                .DocumentId = document.DocumentId,
+                .DocumentNumber = document.DocumentNumber,
+                .RecordDate = document.DateRecorded,
+                .FirstGrantor = parties.Where(Function(party) party.PartyType = 1).Select(Function(party) party.PartyName).FirstOrDefault(),
+                .FirstGrantee = parties.Where(Function(party) party.PartyType = 2).Select(Function(party) party.PartyName).FirstOrDefault(),
+                .NumberOfImages = context.ImageEntities.Count(Function(image) image.DocumentId = documentId),
+                .DepartmentName = context.DepartmentEntities.Where(Function(department) department.DepartmentId = document.DepartmentId).Select(Function(department) department.DepartmentName).FirstOrDefault()
+            }
+            If primary IsNot Nothing Then
+                extract.PrimaryInstrument = primary.Name
+                extract.Book = primary.Book
+                extract.Page = primary.Page
+                extract.Volume = primary.VolCert
+            End If
             Return extract
         End Using
     End Function
@@ -173,14 +180,15 @@ Partial Public Class DocumentDal
                 Dim departments = criteria.Departments
                 query = query.Where(Function(document) document.DepartmentId.HasValue AndAlso departments.Contains(document.DepartmentId.Value))
             End If
-            items = (From document In query
-                     Select New InitialRecordingVolumeBySourceDataPoint With {
-                         .DocumentId = document.DocumentId,
-                         .DateRecorded = document.DateRecorded.Value,
-                         .Source = document.Source,
-                         .IsERecorded = document.IsERecorded.HasValue AndAlso document.IsERecorded.Value,
-                         .ERecordingVendor = context.EVendorEntities.Where(Function(vendor) vendor.EVendorID = document.EVendorId).Select(Function(vendor) vendor.VendorName).FirstOrDefault()
-                     }).ToList()
+            Dim vendors = context.EVendorEntities.ToDictionary(Function(vendor) vendor.EVendorID, Function(vendor) vendor.VendorName)
+            items = query.Select(Function(document) New With {document.DocumentId, document.DateRecorded, document.Source, document.IsERecorded, document.EVendorId}).ToList().
+                Select(Function(document) New InitialRecordingVolumeBySourceDataPoint With {
+                    .DocumentId = document.DocumentId,
+                    .DateRecorded = document.DateRecorded.Value,
+                    .Source = document.Source,
+                    .IsERecorded = document.IsERecorded.HasValue AndAlso document.IsERecorded.Value,
+                    .ERecordingVendor = If(document.EVendorId.HasValue AndAlso vendors.ContainsKey(document.EVendorId.Value), vendors(document.EVendorId.Value), Nothing)
+                }).ToList()
         End Using
 
         Dim periodOf = Function(recorded As Date) As Date
@@ -256,18 +264,24 @@ Partial Public Class DocumentDal
                 query = query.Where(Function(item) names.Any(Function(party) party.DocumentId = item.document.DocumentId))
             End If
 
-            Return (From item In query
-                    Order By item.document.DocumentId
-                    Select New ERequestDocumentSearchResult With {
-                        .DocumentId = item.document.DocumentId,
-                        .DocumentNumber = item.document.DocumentNumber,
-                        .InstrumentName = item.documentInstrument.InstrumentEntity.Name,
-                        .RecordDate = item.document.DateRecorded,
-                        .DocumentDate = item.document.DocumentDate,
-                        .NumberOfPages = If(item.document.Pages, 0),
-                        .FirstGrantor = item.document.Parties.Where(Function(party) party.PartyType = 1).OrderBy(Function(party) party.SortOrder).Select(Function(party) party.PartyName).FirstOrDefault(),
-                        .FirstGrantee = item.document.Parties.Where(Function(party) party.PartyType = 2).OrderBy(Function(party) party.SortOrder).Select(Function(party) party.PartyName).FirstOrDefault()
-                    }).ToList()
+            Dim results = (From item In query
+                           Order By item.document.DocumentId
+                           Select New ERequestDocumentSearchResult With {
+                               .DocumentId = item.document.DocumentId,
+                               .DocumentNumber = item.document.DocumentNumber,
+                               .InstrumentName = item.documentInstrument.InstrumentEntity.Name,
+                               .RecordDate = item.document.DateRecorded,
+                               .DocumentDate = item.document.DocumentDate,
+                               .NumberOfPages = If(item.document.Pages, 0)
+                           }).ToList()
+            Dim documentIds = results.Select(Function(result) result.DocumentId).ToList()
+            Dim parties = context.PartyEntities.Where(Function(party) documentIds.Contains(party.DocumentId)).OrderBy(Function(party) party.SortOrder).ToList()
+            For Each result In results
+                Dim documentId = result.DocumentId
+                result.FirstGrantor = parties.Where(Function(party) party.DocumentId = documentId AndAlso party.PartyType = 1).Select(Function(party) party.PartyName).FirstOrDefault()
+                result.FirstGrantee = parties.Where(Function(party) party.DocumentId = documentId AndAlso party.PartyType = 2).Select(Function(party) party.PartyName).FirstOrDefault()
+            Next
+            Return results
         End Using
     End Function
 
