@@ -1,5 +1,5 @@
 ' Stands in for SQL Server's T-SQL dialect: the built-ins and spellings that the program's own SQL
-' uses, handed to SQLite. Functions SQLite can run as they are (GETDATE, GETUTCDATE, LEN) are
+' uses, handed to SQLite. Functions SQLite can run as they are (GETDATE, GETUTCDATE, LEN, CHARINDEX) are
 ' registered on every SQLite connection; what SQLite cannot parse is rewritten, token by token, so
 ' string literals and bracketed names are never touched.
 Imports System.Data.SQLite
@@ -17,6 +17,7 @@ Public Module TSql
         SQLiteFunction.RegisterFunction(GetType(GetDateFunction))
         SQLiteFunction.RegisterFunction(GetType(GetUtcDateFunction))
         SQLiteFunction.RegisterFunction(GetType(LenFunction))
+        SQLiteFunction.RegisterFunction(GetType(CharIndexFunction))
     End Sub
 
     ''' <summary>Opens a SQLite connection with the T-SQL functions registered.</summary>
@@ -51,6 +52,17 @@ Public Module TSql
         Public Overrides Function Invoke(args() As Object) As Object
             If args(0) Is Nothing OrElse TypeOf args(0) Is DBNull Then Return DBNull.Value
             Return Convert.ToString(args(0)).TrimEnd(" "c).Length
+        End Function
+    End Class
+
+    ' CHARINDEX(find, text): the 1-based place of find in text, 0 when it is not there; the match
+    ' ignores case, as SQL Server's default collation does.
+    <SQLiteFunction(Name:="CHARINDEX", Arguments:=2, FuncType:=FunctionType.Scalar)>
+    Private Class CharIndexFunction
+        Inherits SQLiteFunction
+        Public Overrides Function Invoke(args() As Object) As Object
+            If args(0) Is Nothing OrElse TypeOf args(0) Is DBNull OrElse args(1) Is Nothing OrElse TypeOf args(1) Is DBNull Then Return DBNull.Value
+            Return Convert.ToString(args(1)).IndexOf(Convert.ToString(args(0)), StringComparison.OrdinalIgnoreCase) + 1
         End Function
     End Class
 
