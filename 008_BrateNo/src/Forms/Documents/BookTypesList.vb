@@ -41,7 +41,7 @@ Public Partial Class BookTypesList
     ''' item.
     ''' </summary>
     Private Sub _EditRecord(selectedBookType As BookTypeListItem)
-        Dim bookType As BookType = Me._documentService.GetBookType(selectedBookType.BookTypeID)
+        Dim bookType As Common.POCO.BookType = Me._documentService.GetBookType(selectedBookType.BookTypeID)
 
         Using form As New EditBookTypeForm(False, bookType)
             form.ShowDialog(Me)
@@ -76,7 +76,7 @@ Public Partial Class BookTypesList
         Return Integer.MinValue
     End Function
 
-    Private Sub _HandleRowDoubleClick(gridView As GridView, cursorPosition As Point)
+    Private Sub _HandleRowDoubleClick(gridView As DevExpress.XtraGrid.Views.Grid.GridView, cursorPosition As Point)
         Dim hi As GridHitInfo = gridView.CalcHitInfo(cursorPosition)
         ' Only hits on a row or cell open the editor; double-clicks on headers, the find panel or
         ' empty space are ignored.
@@ -120,7 +120,7 @@ Public Partial Class BookTypesList
 #Region " Form Events "
 
     Private Sub GridViewBookTypes_DoubleClick(sender As Object, e As EventArgs) Handles GridViewBookTypes.DoubleClick
-        Dim gv As GridView = DirectCast(sender, GridView)
+        Dim gv As DevExpress.XtraGrid.Views.Grid.GridView = DirectCast(sender, DevExpress.XtraGrid.Views.Grid.GridView)
         ' MousePosition is in screen coordinates, and CalcHitInfo needs grid client coordinates.
         Dim pt As Point = Me.GridViewBookTypes.GridControl.PointToClient(MousePosition)
         Me._HandleRowDoubleClick(gv, pt)
@@ -156,7 +156,7 @@ Public Partial Class BookTypesList
     End Sub
 
     Private Sub ButtonAddBookType_Click(sender As Object, e As EventArgs) Handles ButtonAddBookType.Click
-        Dim bookType As New BookType()
+        Dim bookType As New Common.POCO.BookType()
         Using form As New EditBookTypeForm(True, bookType)
             Dim dr As DialogResult = form.ShowDialog(Me)
             If dr = Windows.Forms.DialogResult.OK Then

@@ -11,8 +11,8 @@ Namespace BrateNo.Forms.Documents
 Public Class EditBookTypeForm
 
     ReadOnly _bookLabel As String
-    ReadOnly _bookType As BookType
-    ReadOnly _originalBookType As BookType
+    ReadOnly _bookType As Common.POCO.BookType
+    ReadOnly _originalBookType As Common.POCO.BookType
     ReadOnly _pageLabel As String
     ReadOnly _nonDocumentInstruments As List(Of AssociatedInstrument)
     ReadOnly _otherAssignedInstruments As List(Of Integer)
@@ -21,12 +21,12 @@ Public Class EditBookTypeForm
     ''' isNew only changes the window title; a new type is recognised elsewhere by BookTypeID being
     ''' 0.
     ''' </summary>
-    Public Sub New(isNew As Boolean, bookType As BookType)
+    Public Sub New(isNew As Boolean, bookType As Common.POCO.BookType)
         InitializeComponent()
         _bookLabel = modMain.BookLabel
         _pageLabel = modMain.PageLabel
         _bookType = bookType
-        _originalBookType = New BookType()
+        _originalBookType = New Common.POCO.BookType()
 
         _otherAssignedInstruments = New List(Of Integer)()
 
@@ -53,7 +53,7 @@ Public Class EditBookTypeForm
 
 #Region "Private Methods"
 
-    Private Sub _CopyBookType(source As BookType, target As BookType)
+    Private Sub _CopyBookType(source As Common.POCO.BookType, target As Common.POCO.BookType)
         target.AutoRoll = source.AutoRoll
         target.AllowOverage = source.AllowOverage
         target.AutoBook = source.AutoBook
@@ -89,9 +89,9 @@ Public Class EditBookTypeForm
         CheckboxAutoBook.Checked = _bookType.AutoBook
         ' For any other IncrementType, the designer default "for each document page" stays
         ' selected.
-        If _bookType.IncrementType = IncrementTypes.PagePerDocumentPage Then
+        If _bookType.IncrementType = Common.Enums.IncrementTypes.PerImage Then
             RadioButtonPageForEachDocumentPage.Checked = True
-        ElseIf _bookType.IncrementType = IncrementTypes.PagePerDocument Then
+        ElseIf _bookType.IncrementType = Common.Enums.IncrementTypes.PerDocument Then
             RadioButtonPagePerDocument.Checked = True
         End If
 
@@ -175,7 +175,7 @@ Public Class EditBookTypeForm
         _bookType.AutoBook = CheckboxAutoBook.Checked
 
         ' Anything other than "per document" maps to PagePerDocumentPage.
-        _bookType.IncrementType = If(Not RadioButtonPagePerDocument.Checked, IncrementTypes.PagePerDocumentPage, IncrementTypes.PagePerDocument)
+        _bookType.IncrementType = If(Not RadioButtonPagePerDocument.Checked, Common.Enums.IncrementTypes.PerImage, Common.Enums.IncrementTypes.PerDocument)
 
         _bookType.TypeName = modMain.SQLSafe(TextBoxTypeName.Text, False)
         _bookType.CurrentVolCertName = modMain.SQLSafe(TextBoxCurrentVolCert.Text, False)
@@ -213,7 +213,7 @@ Public Class EditBookTypeForm
 
         ' The second call, with False, is made only when validation items exist and the user
         ' accepts them with OK.
-        Dim validationItems As List(Of ValidationItem) = documentService.SaveBookType(_bookType, True)
+        Dim validationItems As List(Of ValidationItem) = documentService.SaveBookType(_bookType, True).ValidationResults
 
         Dim result As DialogResult = DialogResult.OK
 
