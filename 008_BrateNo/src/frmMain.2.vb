@@ -16,7 +16,7 @@ Namespace BrateNo
         Private Sub FormMenuItem_Click(sender As Object, e As EventArgs) Handles ManageWorkstationsSettingsMenuItem.Click, LockedRecordAdminMenuItem.Click,
                 ManageERecordingVendorsMenuItem.Click, InstrumentListReportMenuItem.Click,
                 ReceiptAuditLogReportMenuItem.Click, ManageAdjustmentTypesMenuItem.Click, ManageCashDrawersMenuItem.Click,
-                ManagePaymentTypesMenuItem.Click, ManageFeeStructuresMenuItem.Click, ManageDepartmentsMenuItem.Click, ManageExtendedFieldsMenuItem.Click,
+                ManagePaymentTypesMenuItem.Click, ManageFeeStructuresMenuItem.Click, ManageDepartmentsMenuItem.Click, ManageExtendedFieldsMenuItem.Click, ManageBookTypesMenuItem.Click,
                 NewReceiptMenuItem.Click
             Dim form As Form = Nothing
             Select Case CType(CType(sender, ToolStripMenuItem).Tag, MenuItems)
@@ -29,6 +29,7 @@ Namespace BrateNo
                 Case MenuItems.ManageFeeStructures : form = New Global.BrateNo.Forms.ReceiptingAndPayments.FeeStructuresList
                 Case MenuItems.ManageDepartments : form = New Global.BrateNo.Forms.OptionsHardwareSystemSetup.DepartmentsList
                 Case MenuItems.ManageExtendedFields : form = New Global.BrateNo.Forms.Documents.ExtendedFieldGroupList
+                Case MenuItems.ManageBookTypes : form = New Global.BrateNo.Forms.Documents.BookTypesList
                 Case MenuItems.InstrumentListReport
                     Using dialog As New Global.BrateNo.frmInstrumentList
                         dialog.ShowDialog(Me)

@@ -26,6 +26,7 @@ Namespace BrateNo
     Friend WithEvents ManageFeeStructuresMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ManageDepartmentsMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ManageExtendedFieldsMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ManageBookTypesMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents InstrumentListReportMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ReceiptAuditLogReportMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents WindowMenu As System.Windows.Forms.ToolStripMenuItem
@@ -54,6 +55,7 @@ Namespace BrateNo
         Me.ManageFeeStructuresMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.ManageDepartmentsMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.ManageExtendedFieldsMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.ManageBookTypesMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.InstrumentListReportMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.ReceiptAuditLogReportMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.WindowMenu = New System.Windows.Forms.ToolStripMenuItem()
@@ -110,7 +112,7 @@ Namespace BrateNo
         '
         'SetupMenu
         '
-        Me.SetupMenu.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ManageWorkstationsSettingsMenuItem, Me.LockedRecordAdminMenuItem, Me.ManageERecordingVendorsMenuItem, Me.ManageAdjustmentTypesMenuItem, Me.ManageCashDrawersMenuItem, Me.ManagePaymentTypesMenuItem, Me.ManageFeeStructuresMenuItem, Me.ManageDepartmentsMenuItem, Me.ManageExtendedFieldsMenuItem})
+        Me.SetupMenu.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ManageWorkstationsSettingsMenuItem, Me.LockedRecordAdminMenuItem, Me.ManageERecordingVendorsMenuItem, Me.ManageAdjustmentTypesMenuItem, Me.ManageCashDrawersMenuItem, Me.ManagePaymentTypesMenuItem, Me.ManageFeeStructuresMenuItem, Me.ManageDepartmentsMenuItem, Me.ManageExtendedFieldsMenuItem, Me.ManageBookTypesMenuItem})
         Me.SetupMenu.Name = "SetupMenu"
         Me.SetupMenu.Text = "&Setup"
         '
@@ -167,6 +169,12 @@ Namespace BrateNo
         Me.ManageExtendedFieldsMenuItem.Name = "ManageExtendedFieldsMenuItem"
         Me.ManageExtendedFieldsMenuItem.Tag = Global.BrateNo.Common.Enums.MenuItems.ManageExtendedFields
         Me.ManageExtendedFieldsMenuItem.Text = "Manage Extended Fields"
+        '
+        'ManageBookTypesMenuItem
+        '
+        Me.ManageBookTypesMenuItem.Name = "ManageBookTypesMenuItem"
+        Me.ManageBookTypesMenuItem.Tag = Global.BrateNo.Common.Enums.MenuItems.ManageBookTypes
+        Me.ManageBookTypesMenuItem.Text = "Manage Book Types"
         '
         'WindowMenu
         '

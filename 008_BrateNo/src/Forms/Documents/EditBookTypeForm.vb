@@ -174,7 +174,7 @@ Public Class EditBookTypeForm
         _bookType.AllowOverage = CheckBoxAllowOverage.Checked
         _bookType.AutoBook = CheckboxAutoBook.Checked
 
-        ' Anything other than "per document" maps to PagePerDocumentPage.
+        ' Anything other than "per document" maps to PerImage.
         _bookType.IncrementType = If(Not RadioButtonPagePerDocument.Checked, Common.Enums.IncrementTypes.PerImage, Common.Enums.IncrementTypes.PerDocument)
 
         _bookType.TypeName = modMain.SQLSafe(TextBoxTypeName.Text, False)

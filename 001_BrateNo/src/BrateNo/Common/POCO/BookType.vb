@@ -9,7 +9,7 @@ Namespace BrateNo.Common.POCO
         Public Property AutoRoll As Boolean
         Public Property AllowOverage As Boolean
         Public Property AllowSpanMultipleBooks As Boolean
-        Public Property AutoBook As Boolean?
+        Public Property AutoBook As Boolean
         Public Property CurrentBookName As String
         Public Property CurrentVolCertName As String
         Public Property IncrementType As Integer
