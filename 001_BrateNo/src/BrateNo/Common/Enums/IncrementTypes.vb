@@ -7,6 +7,6 @@ Namespace BrateNo.Common.Enums
     Public Enum IncrementTypes
         <Description("Per image")> PerImage
         <Description("Per document")> PerDocument
-Pages
+        Pages
     End Enum
 End Namespace
