@@ -24,17 +24,18 @@ Namespace DAL
             End Using
         End Function
         ''' <summary>
-        ''' Returns Nothing when the package has no history entry with the Prior status.
+        ''' The prior package's rejection: its history entry with the Rejected status (ePackageStatus 4,
+        ''' as GetRejectedByUser reads it). Returns Nothing when the package has no such entry.
         ''' </summary>
         Public Function GetPriorPackageListing(priorPackageNumber As String) As PriorPackage
             Dim priorPackageListing As PriorPackage = Nothing
             Using context = New BrateNoDataContext(_connectionString)
-                ' There is no ordering, so when several Prior history entries exist, which one
+                ' There is no ordering, so when several Rejected history entries exist, which one
                 ' supplies RejectedOn and Details is not defined.
                 Dim findPackageNumberList = (From packages In context.EPackageEntities
                                              Join history In context.EPackageHistoryEntities
                                           On packages.EPackageID Equals history.ePackageID
-                                             Where (history.StatusID = EPackageStatus.Prior) AndAlso packages.PackageNumber = priorPackageNumber
+                                             Where (history.StatusID = EPackageStatus.Rejected) AndAlso packages.PackageNumber = priorPackageNumber
                                              Select New PriorPackage With {
                                                 .PackageNumber = packages.PackageNumber,
                                                 .RejectedOn = history.DateTime,
