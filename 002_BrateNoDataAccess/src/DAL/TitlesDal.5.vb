@@ -66,14 +66,12 @@ Partial Public Class TitlesDal
             Dim titles = titlesResult.ToList()
 
             ' Each title-lien pair collapses to one row per title. DistinctBy keeps the first, so
-            ' with 3 liens LienHolder is the code of whoever last modified the first lien, while
-            ' licensePlates still holds all 3.
+            ' with 3 liens LienHolder is the holder of the first lien (liens keep no user who
+            ' changed them), while licensePlates still holds all 3.
             Dim finalResult = (From t In titles
-                                Group Join l In ctx.TitleLienEntities On t.Id Equals l.TitleId Into licensePlates = Group
+                                Group Join l In ctx.TitleLienEntities On t.TitleId Equals l.TitleId Into licensePlates = Group
                                 From l In licensePlates.DefaultIfEmpty()
-                                Group Join u In ctx.UserEntities On CType(l.LastModifiedBy, Integer?) Equals u.Id Into users = Group
-                                From u In users.DefaultIfEmpty()
-                                Select t, licensePlates, LienHolder = u.Code).DistinctBy(Function(tr) tr.t.Id).ToList()
+                                Select t, licensePlates, LienHolder = If(l Is Nothing, Nothing, l.LienHolder)).DistinctBy(Function(tr) tr.t.TitleId).ToList()
 
             If finalResult IsNot Nothing AndAlso finalResult.Any() Then
                 Return (From fr In finalResult

@@ -63,6 +63,43 @@ Public Class TaxWiseSearchResultTitle
     Public Property OwnerName As String = String.Empty
     Public Property OwnerName2 As String = String.Empty
 
+    Private _title As Entities.TitleEntity
+
+    ''' <summary>
+    ''' The matching title as the titles search reads it; setting it fills the text fields above.
+    ''' </summary>
+    <XmlIgnore()>
+    Public Property Title As Entities.TitleEntity
+        Get
+            Return _title
+        End Get
+        Set(value As Entities.TitleEntity)
+            _title = value
+            If value Is Nothing Then Return
+            TitleId = value.TitleId.ToString()
+            Number = If(value.Number, String.Empty)
+            IssueDate = If(value.IssueDate.HasValue, value.IssueDate.Value.ToString(), String.Empty)
+            Color1 = If(value.Color1, String.Empty)
+            Color2 = If(value.Color2, String.Empty)
+            Make1 = If(value.Make1, String.Empty)
+            Year = If(value.Year.HasValue, value.Year.Value.ToString(), String.Empty)
+            Body = If(value.Body, String.Empty)
+            Model = If(value.Model, String.Empty)
+            VIN = If(value.VIN, String.Empty)
+            FactoryPrice = If(value.FactoryPrice.HasValue, value.FactoryPrice.Value.ToString(), String.Empty)
+            PurchaseDate = If(value.PurchaseDate.HasValue, value.PurchaseDate.Value.ToString(), String.Empty)
+            OwnerName = If(value.OwnerName, String.Empty)
+            OwnerName2 = If(value.OwnerName2, String.Empty)
+        End Set
+    End Property
+
+    ''' <summary>Code of the user who last changed the title's first lien.</summary>
+    Public Property LienHolder As String = String.Empty
+
+    ''' <summary>The title's liens.</summary>
+    <XmlIgnore()>
+    Public Property LienPlates As IEnumerable(Of Entities.TitleLienEntity)
+
 End Class
 
 <Serializable()>
