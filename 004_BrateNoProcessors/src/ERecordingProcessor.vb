@@ -179,7 +179,8 @@ Public Class ERecordingProcessor
 
             End Using
 
-            Call ImageHelper.ConvertImageToTIFF(workingPdfFull, workingTiffFull)
+            ' The converter writes the TIFF beside the PDF under the PDF's name, which is workingTiffFull.
+            Call New IxroliaAtalasoft.IxroliaAtalasoft().ConvertPdfToTiff(workingPdfFull, workingDirectory)
 
             Dim bm = Image.FromFile(workingTiffFull)
             Dim bytes As Byte()
@@ -310,7 +311,7 @@ Public Class ERecordingProcessor
         ' Each value is the member name, so it can be parsed back with that enum.
         For Each e In [Enum].GetValues(GetType(EVendors))
             Dim v As EVendors = e
-            Dim cboValue As New POCO.Lookups.StringValueComboBoxItem(v.ToString(), v.GetEnumDescription())
+            Dim cboValue As New POCO.Lookups.StringValueComboBoxItem(v.ToString(), EnumHelpers.GetEnumDescription(v))
             retList.Add(cboValue)
         Next
 
