@@ -1,7 +1,7 @@
 ' Stands in for SQL Server's T-SQL dialect: the built-ins and spellings that the program's own SQL
 ' uses, handed to SQLite. Functions SQLite can run as they are (GETDATE, GETUTCDATE, LEN, CHARINDEX) are
 ' registered on every SQLite connection; what SQLite cannot parse is rewritten, token by token, so
-' string literals and bracketed names are never touched.
+' bracketed names are never touched, and string literals only where they hold a date as culture text.
 Imports System.Data.SQLite
 Imports System.Text
 Imports System.Text.RegularExpressions
@@ -65,6 +65,36 @@ Public Module TSql
             Return Convert.ToString(args(1)).IndexOf(Convert.ToString(args(0)), StringComparison.OrdinalIgnoreCase) + 1
         End Function
     End Class
+
+#Region "Dates"
+
+    ' SQL Server turns a date written as text in the workstation's culture ('3/4/2024 9:30:00 AM')
+    ' into a datetime; SQLite keeps the text, which then neither sorts nor reads back as a date.
+    ' Such text goes in the way the provider stores datetime columns.
+    Private Function CultureDateFormats() As String()
+        Dim f = Globalization.CultureInfo.CurrentCulture.DateTimeFormat
+        Return {f.ShortDatePattern, f.ShortDatePattern & " " & f.LongTimePattern, f.ShortDatePattern & " " & f.ShortTimePattern,
+                f.ShortDatePattern & " H:mm:ss", f.ShortDatePattern & " h:mm:ss tt"}
+    End Function
+
+    Private Function IsCultureDate(text As String, ByRef value As Date) As Boolean
+        Return text.Length >= 6 AndAlso Char.IsDigit(text(0)) AndAlso
+            Date.TryParseExact(text.Trim(), CultureDateFormats(), Globalization.CultureInfo.CurrentCulture, Globalization.DateTimeStyles.AllowWhiteSpaces, value)
+    End Function
+
+    Private Function StoredDate(value As Date) As String
+        Return value.ToString(If(value.Millisecond = 0, "yyyy-MM-dd HH:mm:ss", "yyyy-MM-dd HH:mm:ss.fff"), Globalization.CultureInfo.InvariantCulture)
+    End Function
+
+    ''' <summary>A parameter's value as it is stored: a date given as culture text becomes a date.</summary>
+    Public Function StoreValue(value As Object) As Object
+        Dim text = TryCast(value, String)
+        Dim dateValue As Date
+        If text IsNot Nothing AndAlso IsCultureDate(text, dateValue) Then Return dateValue
+        Return value
+    End Function
+
+#End Region
 
 #Region "Rewrite"
 
@@ -237,6 +267,8 @@ Public Module TSql
             Select Case t.Kind
                 Case "s"
                     If t.Text.StartsWith("N", StringComparison.OrdinalIgnoreCase) Then t.Text = t.Text.Substring(1)
+                    Dim literalDate As Date
+                    If IsCultureDate(t.Text.Substring(1, t.Text.Length - 2), literalDate) Then t.Text = "'" & StoredDate(literalDate) & "'"
                 Case "w", "b"
                     Dim name = Unbracket(t.Upper)
                     If name = "DBO" AndAlso nextText = "." Then
