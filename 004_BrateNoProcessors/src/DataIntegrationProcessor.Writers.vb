@@ -629,4 +629,95 @@ Partial Public Class DataIntegrationProcessor
         End Try
     End Function
 
+    ''' <summary>
+    ''' Writes the city import's reports into the output folder, made first when missing.
+    ''' </summary>
+    Private Sub _WriteCityImportResultsToFiles(args As DataIntegrationWizardDataArgs, results As DataIntegrationWorkerImportCityResults)
+        If Not Directory.Exists(_wizardData.SharedSettingsPage1.OutputFileFolder) Then
+            Directory.CreateDirectory(_wizardData.SharedSettingsPage1.OutputFileFolder)
+        End If
+        _WriteImportCitiesMainResults(args, results)
+    End Sub
+
+    ''' <summary>
+    ''' Lists the data file's documents that MelriBex does not hold (by number and department). When the
+    ''' run wrote that list line by line already, the count goes above it.
+    ''' </summary>
+    Private Sub _WriteDataNotFoundDocumentsResults(args As DataIntegrationWizardDataArgs, results As DataIntegrationWorkerReadFileResults)
+        If _wizardData Is Nothing OrElse results Is Nothing Then Exit Sub
+        Dim notFound = results.Documents.Where(Function(item) Not item.WasFoundInSystemOrSource).OrderBy(Function(item) item.DocumentNumber).ToList()
+        If Not notFound.Any() Then Exit Sub
+
+        Dim filePath As String = Path.Combine(_wizardData.SharedSettingsPage1.OutputFileFolder, $"{data_analyze_docsnotfound_file_name}_{StartTime.ToString("yyyyMMddhhmmss")}.txt")
+        Dim sb As New StringBuilder
+        sb.AppendLine(Regex.Replace(GetFormattedReviewText(args.BaseTitle, args.SecondaryTitle, args.ConnectionText, True), "<.*?>", String.Empty))
+        sb.AppendLine($"Number of documents not found in MelriBex (Doc # + Department): {notFound.Count.ToString("N0")}")
+        sb.AppendLine()
+        If File.Exists(filePath) Then
+            _WriteAllTextToFile(sb.ToString() & File.ReadAllText(filePath), filePath)
+        Else
+            For Each document In notFound
+                sb.AppendLine($"{document.DocumentNumber} - Book: {document.Book} Page: {document.Page}")
+            Next
+            _WriteAllTextToFile(sb.ToString(), filePath)
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' The image analysis summary: the .tif files read, the file types, the documents found and not found
+    ''' and the images that could not be taken.
+    ''' </summary>
+    Private Sub _WriteAnalyzeImagesMainResults(args As DataIntegrationWizardDataArgs, results As ImageResults)
+        If _wizardData Is Nothing OrElse results Is Nothing Then Exit Sub
+        If Not Directory.Exists(_wizardData.SharedSettingsPage1.OutputFileFolder) Then
+            Directory.CreateDirectory(_wizardData.SharedSettingsPage1.OutputFileFolder)
+        End If
+        Dim filePath As String = Path.Combine(_wizardData.SharedSettingsPage1.OutputFileFolder, $"images_analyze_{StartTime.ToString("yyyyMMddhhmmss")}.txt")
+
+        Dim sb As New StringBuilder
+        sb.AppendLine(Regex.Replace(GetFormattedReviewText(args.BaseTitle, args.SecondaryTitle, args.ConnectionText, True), "<.*?>", String.Empty))
+        sb.AppendLine($"Number of .tif files found in source directory: {results.TifFilesOnDiskCount.ToString("N0")}")
+        sb.AppendLine($"     Single-page .tif files: {results.SinglePageTiffCount.ToString("N0")}")
+        sb.AppendLine($"     Multi-page .tif files: {results.MultiPageTiffCount.ToString("N0")}")
+        For Each fileType In results.FileTypes.OrderBy(Function(item) item.StringValue)
+            sb.AppendLine($"Number of {fileType.StringValue} files: {fileType.IntegerValue.ToString("N0")}")
+        Next
+        sb.AppendLine($"Number of documents found in source files: {results.DocumentsFromImagesOLD.Count.ToString("N0")}")
+        sb.AppendLine($"Number of documents found in MelriBex: {results.DocumentsFoundInMelriBex.Count.ToString("N0")}")
+        sb.AppendLine($"Number of documents not found in MelriBex: {results.DocumentsNotFoundInMelriBex.Count.ToString("N0")}")
+        sb.AppendLine($"Number of documents found in data file: {results.DocumentsFoundInDataFile.Count.ToString("N0")}")
+        sb.AppendLine($"Number of documents not found in data file: {results.DocumentsNotFoundInDataFile.Count.ToString("N0")}")
+        sb.AppendLine($"Number of images with an invalid file name format: {results.ImagesWithInvalidFileNameFormats.Count.ToString("N0")}")
+        sb.AppendLine($"Number of invalid .tif files: {results.InvalidTIFImages.Count.ToString("N0")}")
+        sb.AppendLine($"Number of images duplicated in the source location: {results.DuplicateSourceFiles.Count.ToString("N0")}")
+        sb.AppendLine($"Number of documents that have non-sequential pages: {results.NonSequentialPages.Count.ToString("N0")}")
+
+        _WriteAllTextToFile(sb.ToString(), filePath)
+    End Sub
+
+    ''' <summary>
+    ''' The images-only attach run's summary: the documents read from the image names, those found in
+    ''' MelriBex, and the images added, not added and removed.
+    ''' </summary>
+    Private Sub _WriteImagesOnlyAttachToExistingDocumentsSummaryFile(args As DataIntegrationWizardDataArgs)
+        If _imagesOnlyAttachToExistingResults Is Nothing OrElse _wizardData Is Nothing Then Exit Sub
+        If Not Directory.Exists(_wizardData.SharedSettingsPage1.OutputFileFolder) Then
+            Directory.CreateDirectory(_wizardData.SharedSettingsPage1.OutputFileFolder)
+        End If
+        Dim fileName As String = $"images_{If(_wizardData.Step2Choice = DataIntegrationWizardStep2Choice.ImagesOnlyAttachToExistingDocumentsRemoveFromSourceDirectory, "remove_and_attach_", "attach_")}{If(args.IsValidating, "validate_", String.Empty)}summary_{StartTime.ToString("yyyyMMddhhmmss")}.txt"
+        Dim filePath As String = Path.Combine(_wizardData.SharedSettingsPage1.OutputFileFolder, fileName)
+        Dim documents = _imagesOnlyAttachToExistingResults.DocumentsFromImages
+
+        Dim sb As New StringBuilder
+        sb.AppendLine(Regex.Replace(GetFormattedReviewText(args.BaseTitle, args.SecondaryTitle, args.ConnectionText, True), "<.*?>", String.Empty))
+        sb.AppendLine($"Number of .tif files found in source directory: {documents.Sum(Function(doc) doc.Pages.Count).ToString("N0")}")
+        sb.AppendLine($"Number of documents found in source files: {documents.Count.ToString("N0")}")
+        sb.AppendLine($"Number of documents found in MelriBex: {documents.Where(Function(doc) doc.FoundInMelriBex).Count.ToString("N0")}")
+        sb.AppendLine($"Number of images {If(args.IsValidating, "that would be added", "added")}: {documents.Sum(Function(doc) doc.Pages.Where(Function(page) page.AddToMelriBex).Count).ToString("N0")}")
+        sb.AppendLine($"Number of images {If(args.IsValidating, "that would not be added", "not added")}: {documents.Sum(Function(doc) doc.Pages.Where(Function(page) Not page.AddToMelriBex).Count).ToString("N0")}")
+        sb.AppendLine($"Number of existing images {If(args.IsValidating, "that would be removed", "removed")}: {documents.Sum(Function(doc) doc.ExistingPages.Where(Function(page) page.FoundOnDisk).Count).ToString("N0")}")
+
+        _WriteAllTextToFile(sb.ToString(), filePath)
+    End Sub
+
 End Class
