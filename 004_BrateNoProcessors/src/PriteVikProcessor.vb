@@ -39,7 +39,7 @@ Public Class PriteVikProcessor
         Return _priteVikDal.Value.DoesCustomerHaveiDocSyncHistory(customerId)
     End Function
 
-    Public Function SaveIDocSyncNotification(notification As Common.Entities.IDocSyncNotificationEntity, debugMode As Boolean) As Long
+    Public Function SaveIDocSyncNotification(notification As Common.Entities.PriteVik.IDocSyncNotificationEntity, debugMode As Boolean) As Long
         Dim processor As New iDocExportProcessor(String.Empty)
         processor.WriteToDebugLog("Entering SaveIDocSyncNotification", debugMode)
         ' An Id of 0 marks a new notification: it is inserted and the id returned by the DAL
@@ -66,7 +66,7 @@ Public Class PriteVikProcessor
         Return _priteVikDal.Value.SaveDocumentAlertNotification(entity)
     End Function
 
-    Public Function SaveiDocExportNotification(entity As Common.Entities.IDocSyncNotificationEntity) As Long
+    Public Function SaveiDocExportNotification(entity As Common.Entities.PriteVik.IDocSyncNotificationEntity) As Long
         Return _priteVikDal.Value.SaveiDocExportNotification(entity)
     End Function
 

@@ -93,9 +93,9 @@ Public Class RecordSyncQueueProcessor
                             .DocumentNumber = d.Number,
                             .DocumentID = d.DocumentId,
                             .DepartmentName = d.Department,
-                            .TypeID = RecordSyncQueueTypes.Document,
-                            .ActionID = RecordSyncQueueActions.Update,
-                            .ProcessID = RecordSyncQueueProcesses.Service,
+                            .TypeID = SyncItemTypes.Document,
+                            .ActionID = SyncActions.Update,
+                            .ProcessID = SyncProcesses.iDoc,
                             .BatchId = iDocExportCriteria.BatchId,
                             .BatchFromDate = CDate(iDocExportCriteria.LastSyncDateTime)
                         }
@@ -109,7 +109,7 @@ Public Class RecordSyncQueueProcessor
                             ' SingleOrDefault throws when two Update rows exist for the same
                             ' image. The Catch below then ends the scan for the rest of this
                             ' batch.
-                            Dim imageQueueRecord = currentRecords.Where(Function(qi) qi.DocumentID = d.DocumentId AndAlso qi.ImageID.HasValue AndAlso qi.ImageID.Value = di.ImageId AndAlso qi.ActionID = RecordSyncQueueActions.Update).SingleOrDefault
+                            Dim imageQueueRecord = currentRecords.Where(Function(qi) qi.DocumentID = d.DocumentId AndAlso qi.ImageID.HasValue AndAlso qi.ImageID.Value = di.ImageId AndAlso qi.ActionID = SyncActions.Update).SingleOrDefault
                             If imageQueueRecord IsNot Nothing AndAlso imageQueueRecord.BatchFromDate < CDate(iDocExportCriteria.LastSyncDateTime) Then
                                 imageQueueRecord.BatchId = iDocExportCriteria.BatchId
                                 imageQueueRecord.BatchFromDate = CDate(iDocExportCriteria.LastSyncDateTime)
@@ -120,9 +120,9 @@ Public Class RecordSyncQueueProcessor
                                             .DocumentID = d.DocumentId,
                                             .ImageID = di.ImageId,
                                             .DepartmentName = d.Department,
-                                            .TypeID = RecordSyncQueueTypes.Image,
-                                            .ActionID = RecordSyncQueueActions.Update,
-                                            .ProcessID = RecordSyncQueueProcesses.Service,
+                                            .TypeID = SyncItemTypes.Image,
+                                            .ActionID = SyncActions.Update,
+                                            .ProcessID = SyncProcesses.iDoc,
                                             .BatchId = iDocExportCriteria.BatchId,
                                             .BatchFromDate = CDate(iDocExportCriteria.LastSyncDateTime)
                                         }
@@ -175,9 +175,9 @@ Public Class RecordSyncQueueProcessor
                     ElseIf queueItem Is Nothing Then
                         Dim add = New HistoricalIndexRecordSyncQueueEntity With {
                          .HistoricalIndexListingID = index.MelriBexListingId,
-                         .ActionID = RecordSyncQueueActions.Update,
-                         .TypeID = RecordSyncQueueTypes.HistoricalIndexListing,
-                         .ProcessID = RecordSyncQueueProcesses.Service,
+                         .ActionID = SyncActions.Update,
+                         .TypeID = SyncItemTypes.HistoricalIndexListing,
+                         .ProcessID = SyncProcesses.iDoc,
                          .BatchId = iDocExportCriteria.BatchId,
                          .BatchFromDate = CDate(iDocExportCriteria.LastSyncDateTime)
                         }
@@ -188,7 +188,7 @@ Public Class RecordSyncQueueProcessor
                         If ii.LastModified Is Nothing OrElse iDocExportCriteria.LastSyncDateTime Is Nothing OrElse ii.LastModified >= CDate(iDocExportCriteria.LastSyncDateTime) Then
                             ' SingleOrDefault throws on duplicate Update rows for one image.
                             ' The Catch below then ends the scan for this batch.
-                            Dim imageQueueRecord = currentRecords.Where(Function(qi) qi.HistoricalIndexListingID = index.MelriBexListingId AndAlso qi.HistoricalIndexImageID.HasValue AndAlso qi.HistoricalIndexImageID.Value = ii.HistoricalIndexImageId AndAlso qi.ActionID = RecordSyncQueueActions.Update).SingleOrDefault()
+                            Dim imageQueueRecord = currentRecords.Where(Function(qi) qi.HistoricalIndexListingID = index.MelriBexListingId AndAlso qi.HistoricalIndexImageID.HasValue AndAlso qi.HistoricalIndexImageID.Value = ii.HistoricalIndexImageId AndAlso qi.ActionID = SyncActions.Update).SingleOrDefault()
                             If imageQueueRecord IsNot Nothing AndAlso imageQueueRecord.BatchFromDate < CDate(iDocExportCriteria.LastSyncDateTime) Then
                                 imageQueueRecord.BatchId = iDocExportCriteria.BatchId
                                 imageQueueRecord.BatchFromDate = CDate(iDocExportCriteria.LastSyncDateTime)
@@ -197,9 +197,9 @@ Public Class RecordSyncQueueProcessor
                                 Dim imageAdd As HistoricalIndexRecordSyncQueueEntity = New HistoricalIndexRecordSyncQueueEntity With {
                                     .HistoricalIndexListingID = index.MelriBexListingId,
                                     .HistoricalIndexImageID = ii.HistoricalIndexImageId,
-                                    .TypeID = RecordSyncQueueTypes.HistoricalIndexImage,
-                                    .ActionID = RecordSyncQueueActions.Update,
-                                    .ProcessID = RecordSyncQueueProcesses.Service,
+                                    .TypeID = SyncItemTypes.HistoricalIndexmage,
+                                    .ActionID = SyncActions.Update,
+                                    .ProcessID = SyncProcesses.iDoc,
                                     .BatchId = iDocExportCriteria.BatchId,
                                     .BatchFromDate = CDate(iDocExportCriteria.LastSyncDateTime)
                                 }
@@ -384,7 +384,7 @@ Public Class RecordSyncQueueProcessor
                 For Each r In removalsWithDistinctIDs
                     ' Removal rows get no BatchFromDate and are not checked against existing
                     ' queue rows.
-                    Dim add As New RecordSyncQueueEntity With {.DocumentNumber = r.Number, .DocumentID = r.DocumentId, .TypeID = RecordSyncQueueTypes.Document, .ActionID = RecordSyncQueueActions.Remove, .ProcessID = RecordSyncQueueProcesses.Service, .DepartmentName = r.Department, .BatchId = iDocExportCriteria.BatchId}
+                    Dim add As New RecordSyncQueueEntity With {.DocumentNumber = r.Number, .DocumentID = r.DocumentId, .TypeID = SyncItemTypes.Document, .ActionID = SyncActions.Delete, .ProcessID = SyncProcesses.iDoc, .DepartmentName = r.Department, .BatchId = iDocExportCriteria.BatchId}
                     _recordSyncQueueDal.Value.AddQueueItem(add)
                 Next
                 WriteEventLog("Done adding removals to queue...", EventLogEntryType.Information, iDocExportCriteria.EnableLogging)

@@ -1030,7 +1030,7 @@ Public Class iDocExportProcessor
     _WriteToCurrentExportLog("----------------------------------------------------------------------------------------------------", results)
     _WriteToFullLog("Errors:", results)
     _WriteToCurrentExportLog("Errors:", results)
-    For Each err In results.Errors
+    For Each err As String In results.Errors
       ' These calls leave out results, so a failed log write is not added to results.Errors.
       ' Adding to that list while the For Each walks it would throw InvalidOperationException.
       _WriteToFullLog(err)

@@ -76,11 +76,11 @@ Namespace DAL
       Using context As New BrateNoDataContext(_connectionString)
         ' A document entry is the row with no ImageID; an image entry must match both ids.
         ' SingleOrDefault throws if more than one row matches.
-        If queueRecord.TypeID = RecordSyncQueueTypes.Document Then
+        If queueRecord.TypeID = SyncItemTypes.Document Then
           foundRecord = context.RecordSyncQueueEntities.Where(Function(recordSyncQueueEntity) _
                                                                  recordSyncQueueEntity.DocumentID = queueRecord.DocumentID _
                                                                  And Not recordSyncQueueEntity.ImageID.HasValue).SingleOrDefault
-        ElseIf queueRecord.TypeID = RecordSyncQueueTypes.Image AndAlso queueRecord.ImageID.HasValue Then
+        ElseIf queueRecord.TypeID = SyncItemTypes.Image AndAlso queueRecord.ImageID.HasValue Then
           foundRecord = context.RecordSyncQueueEntities.Where(Function(recordSyncQueueEntity) _
                                                                  recordSyncQueueEntity.DocumentID = queueRecord.DocumentID _
                                                                  And recordSyncQueueEntity.ImageID = queueRecord.ImageID.Value).SingleOrDefault

@@ -83,6 +83,7 @@ Namespace DAL
                         Select value, field).ToList()
             Return rows.Select(Function(row) New DocumentCustomFieldsField With {
                                    .DocumentId = row.value.DocumentId.GetValueOrDefault(),
+                                   .FieldGroupId = row.field.FieldGroupId.GetValueOrDefault(),
                                    .Name = row.field.FieldName,
                                    .Type = row.field.FieldType,
                                    .Max = row.field.MaxLength.ToString(),
