@@ -6,7 +6,7 @@ Imports Atalasoft.Imaging
 Imports Utilities.Extensions
 
 Namespace BrateNo.Automation.Documents
-    Public Class Document
+    Partial Public Class Document
 
         Dim _feeInputs As New List(Of BrateNo.Automation.Receipts.FeeInput)
 
