@@ -62,7 +62,7 @@ Public Class MelriBexExportService
 
 #Region " iDocSyncExport Processing "
     <ExcludeFromCodeCoverage(ExcludeFromCodeCoverageReasons.PassThrough)>
-    Public Function DoExport(criteria As Common.Criteria.MelriBexExportCriteria) As Common.iDocSync.iDocSyncExportResults
+    Public Function DoExport(criteria As Common.Criteria.iDocExportCriteria) As Common.iDocSync.iDocExportResults
         ' criteria is dereferenced here, so passing Nothing fails before the export starts.
         ' This first read of .Value also creates the processor, so the entry log and the
         ' export always share one instance. criteria.EnableLogging is passed along as the
@@ -78,7 +78,7 @@ Public Class MelriBexExportService
     End Sub
 
     <ExcludeFromCodeCoverage(ExcludeFromCodeCoverageReasons.PassThrough)>
-    Public Function PerformInitialExportValidation(filter As String, filePath As String) As Common.iDocSync.iDocSyncExportResults
+    Public Function PerformInitialExportValidation(filter As String, filePath As String) As Common.iDocSync.iDocExportResults
         Return _iDocExportProcessor.Value.PerformInitialExportValidation(filter, filePath)
     End Function
 

@@ -85,14 +85,14 @@ Public Class RecordSyncQueueService
     End Sub
 
     <ExcludeFromCodeCoverage(ExcludeFromCodeCoverageReasons.CogniResComplexity)>
-    Public Sub PopulateRecordSyncQueue(melriBexExportCriteria As MelriBexExportCriteria)
+    Public Sub PopulateRecordSyncQueue(melriBexExportCriteria As iDocExportCriteria)
 
         _recordSyncQueueProcessor.Value.PopulateRecordSyncQueue(melriBexExportCriteria)
 
     End Sub
 
     <ExcludeFromCodeCoverage(ExcludeFromCodeCoverageReasons.CogniResComplexity)>
-    Public Sub PopulateHistoricalIndexSyncQueue(melriBexExportCriteria As MelriBexExportCriteria)
+    Public Sub PopulateHistoricalIndexSyncQueue(melriBexExportCriteria As iDocExportCriteria)
 
         _recordSyncQueueProcessor.Value.PopulateHistoricalIndexSyncQueue(melriBexExportCriteria)
 
