@@ -175,15 +175,15 @@ Partial Public Class TitlesOptionControl
         ' These later options are read by key through UtilitiesService, each with its own value
         ' for when the key is missing.
         Dim uService = New Services.UtilitiesService(SqlConnectionString)
-        CheckBoxRequireFactoryPrice.Checked = uService.GetBooleanOption(New Criteria.OptionCriteria With {.OptionKey = "titles_require_factory_price", .BooleanReturnValueIfOptionDoesntExist = False})
-        CheckBoxRequireOwnerName.Checked = uService.GetBooleanOption(New Criteria.OptionCriteria With {.OptionKey = "titles_require_owner_name", .BooleanReturnValueIfOptionDoesntExist = False})
-        CheckBoxRequireOwnerAddress.Checked = uService.GetBooleanOption(New Criteria.OptionCriteria With {.OptionKey = "titles_require_owner_address", .BooleanReturnValueIfOptionDoesntExist = False})
+        CheckBoxRequireFactoryPrice.Checked = uService.GetBooleanOption(New Criteria.OptionCriteria With {.OptionKey = "titles_require_factory_price", .DefaultBooleanValue = False})
+        CheckBoxRequireOwnerName.Checked = uService.GetBooleanOption(New Criteria.OptionCriteria With {.OptionKey = "titles_require_owner_name", .DefaultBooleanValue = False})
+        CheckBoxRequireOwnerAddress.Checked = uService.GetBooleanOption(New Criteria.OptionCriteria With {.OptionKey = "titles_require_owner_address", .DefaultBooleanValue = False})
         ' Hull, vessel and propulsion are required by default when their keys are missing; the
         ' other four default to not required.
-        CheckBoxRequireHull.Checked = uService.GetBooleanOption(New Criteria.OptionCriteria With {.OptionKey = "titles_require_hull", .BooleanReturnValueIfOptionDoesntExist = True})
-        CheckBoxRequireVessel.Checked = uService.GetBooleanOption(New Criteria.OptionCriteria With {.OptionKey = "titles_require_vessel", .BooleanReturnValueIfOptionDoesntExist = True})
-        CheckBoxRequirePropulsion.Checked = uService.GetBooleanOption(New Criteria.OptionCriteria With {.OptionKey = "titles_require_propulsion", .BooleanReturnValueIfOptionDoesntExist = True})
-        CheckBoxRequireFourDigitYear.Checked = uService.GetBooleanOption(New Criteria.OptionCriteria With {.OptionKey = "titles_require_four_digit_year", .BooleanReturnValueIfOptionDoesntExist = False})
+        CheckBoxRequireHull.Checked = uService.GetBooleanOption(New Criteria.OptionCriteria With {.OptionKey = "titles_require_hull", .DefaultBooleanValue = True})
+        CheckBoxRequireVessel.Checked = uService.GetBooleanOption(New Criteria.OptionCriteria With {.OptionKey = "titles_require_vessel", .DefaultBooleanValue = True})
+        CheckBoxRequirePropulsion.Checked = uService.GetBooleanOption(New Criteria.OptionCriteria With {.OptionKey = "titles_require_propulsion", .DefaultBooleanValue = True})
+        CheckBoxRequireFourDigitYear.Checked = uService.GetBooleanOption(New Criteria.OptionCriteria With {.OptionKey = "titles_require_four_digit_year", .DefaultBooleanValue = False})
 
         'fell back and set this default value for old titles purchase date, so I'm not breaking something else
         If TitlesWarnPurchaseDateMonthsTextBox.Text.Trim() = "" Then
