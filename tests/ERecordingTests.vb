@@ -124,4 +124,73 @@ Public Class ERecordingTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub VendorSavedThroughTheServiceIsListedWithItsCustomer()
+        Dim connectionString = TestDatabase.Create()
+        Dim service As New BrateNo.Services.ERecordingService(connectionString)
+        Dim vendor As New BrateNo.Common.POCO.EVendor With {
+            .VendorName = "Simplifile", .VendorCode = "SIMP", .CustomerID = 7, .PaymentType = "ACH",
+            .Username = "simp", .Password = "secret", .RetypePassword = "secret"}
+
+        Assert.Empty(service.SaveEVendor(vendor, True))
+
+        Assert.NotEqual(0, vendor.EVendorID)
+        Dim stored = service.GetEVendorFromCode("SIMP")
+        Assert.Equal({"Simplifile", "ACH", "simp"}, {stored.VendorName, stored.PaymentType, stored.Username})
+        Assert.Equal(7, stored.CustomerID)
+        Assert.Equal("Simplifile", service.GetEVendorName("SIMP"))
+    End Sub
+
+    <Fact>
+    Public Sub VendorWithATakenCodeOrNoCustomerOrUnmatchedPasswordsIsNotSaved()
+        Dim connectionString = TestDatabase.Create()
+        Dim service As New BrateNo.Services.ERecordingService(connectionString)
+        Assert.Empty(service.SaveEVendor(New BrateNo.Common.POCO.EVendor With {
+            .VendorName = "Simplifile", .VendorCode = "SIMP", .CustomerID = 7, .Username = "simp", .Password = "a", .RetypePassword = "a"}, True))
+
+        Dim clash As New BrateNo.Common.POCO.EVendor With {
+            .VendorName = "Other", .VendorCode = "SIMP", .CustomerID = 0, .Username = "other", .Password = "a", .RetypePassword = "b"}
+        Dim messages = service.SaveEVendor(clash, True).Select(Function(item) item.Message).ToList()
+
+        Assert.Equal({"A vendor already exists with this code. Please enter a different code.",
+                      "Customer is required. Please select a customer.",
+                      "Passwords do not match."}, messages)
+        Assert.Equal(0, clash.EVendorID)
+        Assert.Equal("Simplifile", service.GetEVendorName("SIMP"))
+    End Sub
+
+    <Fact>
+    Public Sub RejectedPackageKeepsItsReasonAndIsListedAsThePriorOfItsResubmission()
+        Dim connectionString = TestDatabase.Create()
+        Dim service As New BrateNo.Services.ERecordingService(connectionString)
+        Using connection = SqlServer.SqliteFiles.OpenConnection(connectionString)
+            Using command = connection.CreateCommand()
+                command.CommandText = "INSERT INTO Users (UserID, UserName, Active, SystemUser) VALUES (11, 'clerk', 1, 0);" &
+                    "INSERT INTO WorkflowTasks (TaskID, TaskName, Type, ReportSort, [Group]) VALUES (4, 'Receipt', 2, 99, 1);" &
+                    "INSERT INTO WorkflowTasks (TaskID, TaskName, Type, ReportSort, [Group]) VALUES (3, 'Review', 2, 1, 1);" &
+                    "INSERT INTO ePackage (ePackageID, StatusID, PackageNumber, WorkflowTaskID, GovToGovePackageFileName) VALUES (20, 1, 'PKG-20', 3, '');" &
+                    "INSERT INTO ePackage (ePackageID, StatusID, PackageNumber, WorkflowTaskID, GovToGovePackageFileName, PriorPackageNumber) VALUES (21, 1, 'PKG-21', 3, '', 'PKG-20')"
+                command.ExecuteNonQuery()
+            End Using
+        End Using
+
+        service.AddEPackageRejection(New BrateNo.Common.Entities.EPackageRejectionEntity With {
+            .EPackageId = 20, .DocumentSequence = 1, .ERejectionReasonId = 2, .ERejectionText = "Legal description missing"})
+        service.UpdatePackageStatus(20, BrateNo.Common.Enums.ePackageStatus.Rejected)
+        service.PostEPackageHistoryEntity(New BrateNo.Common.Entities.EPackageHistoryEntity With {
+            .ePackageID = 20, .StatusID = BrateNo.Common.Enums.ePackageStatus.Rejected, .UserID = 11,
+            .DateTime = New Date(2026, 3, 2, 10, 0, 0), .Title = "Rejected", .Details = "Returned to submitter"})
+
+        Assert.Equal("clerk", service.GetRejectedByUser(20))
+        Assert.Equal(3, service.GetStartingQueueForPackage(21))
+        Assert.Equal(1, service.GetRejectionCount("PKG-20"))
+        Dim prior = service.GetPriorPackageListing("PKG-20").Single()
+        Assert.Equal(New Date(2026, 3, 2, 10, 0, 0), prior.RejectedOn)
+        Assert.Equal("Returned to submitter", prior.Details)
+        Dim reason = prior.DocumentRejections.Single()
+        Assert.Equal(1, reason.DocumentSequence)
+        Assert.Equal("Legal description missing", reason.RejectedReason)
+        Assert.Empty(service.GetPriorPackageListing("PKG-21"))
+    End Sub
+
 End Class
