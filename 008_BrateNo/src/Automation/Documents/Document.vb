@@ -128,7 +128,7 @@ Namespace BrateNo.Automation.Documents
                 docImage.RecordDate = If(_RecordDateTime Is Nothing, Date.Now, _RecordDateTime)
                 ' Each image needs a BurnCallback, and it runs before Save. AddImage always
                 ' supplies the one it is given.
-                docImage.BurnCallback(docImage, db)
+                docImage.BurnCallback.Invoke(docImage, db)
                 docImage.Save(Me, db)
             Next
         End Function

@@ -17,7 +17,7 @@ Public Class RelatedDocument
     ''' </summary>
     Public Sub New(DocumentNumber As String)
         Using db As New ServerDataDC()
-            Dim docList As IQueryable(Of Document) = (From d As Document In db.Documents
+            Dim docList As IQueryable(Of BrateNo.Document) = (From d As BrateNo.Document In db.Documents
                                                       Where d.DocNumber = DocumentNumber)
             If docList.Any Then
                 ' Only primary instruments are used, and a null IsPrimary counts as false.
