@@ -180,7 +180,7 @@ Public Class Exporter
     ''' empty string when the document has no primary instrument row. The returned path is the same
     ''' even when the user declines the overwrite prompt.
     ''' </summary>
-    Public Function ExportDoc(ByVal DocID As Integer, ByVal con As OleDbConnection, Optional ByVal Path As String = "", Optional transaction As OleDbTransaction = Nothing, Optional appendExport As Boolean = True) As String
+    Public Function ExportDoc(ByVal DocID As Integer, ByVal con As System.Data.Common.DbConnection, Optional ByVal Path As String = "", Optional transaction As System.Data.Common.DbTransaction = Nothing, Optional appendExport As Boolean = True) As String
         Dim sql As New OleDbCommand
         Dim reader As OleDbDataReader
         Dim query As String
@@ -984,7 +984,7 @@ Public Class Exporter
     ''' fields. extractSystems drops the book, page, volcert, mortgage, expiration, file number, UCC
     ''' and legal survey and custom columns.
     ''' </summary>
-    Public Sub ExportText(ByVal docs As List(Of Integer), ByVal con As OleDbConnection, ByVal extractSystems As Boolean)
+    Public Sub ExportText(ByVal docs As List(Of Integer), ByVal con As System.Data.Common.DbConnection, ByVal extractSystems As Boolean)
         Dim sql As New OleDbCommand
         Dim reader As OleDbDataReader
         Dim query As String
@@ -1496,7 +1496,7 @@ Public Class Exporter
     ''' (SortOrder 1) appear. A document without legals still gives one row, and rows are ordered by
     ''' township, range, section and number.
     ''' </summary>
-    Public Sub ExportSybeVioFile(docs As List(Of Integer), con As OleDbConnection)
+    Public Sub ExportSybeVioFile(docs As List(Of Integer), con As System.Data.Common.DbConnection)
         Dim sql As New OleDbCommand
         Dim reader As OleDbDataReader
         Dim docIDs As List(Of Integer)
@@ -1693,7 +1693,7 @@ Public Class Exporter
     ''' <summary>
     ''' Writes a tab-delimited file with one line per document carrying up to two parcel numbers.
     ''' </summary>
-    Public Sub ExportSVCFile(ByVal docs As List(Of Integer), County As String, ByVal con As OleDbConnection)
+    Public Sub ExportSVCFile(ByVal docs As List(Of Integer), County As String, ByVal con As System.Data.Common.DbConnection)
         Dim sql As New OleDbCommand
         Dim reader As OleDbDataReader
         Dim query As String

@@ -23,6 +23,7 @@ Imports System.Xml.Serialization
 Imports DevExpress.XtraPrinting
 Imports BrateNo.DBInterface
 Imports BrateNoExternalFactory
+Imports BrateNo.Common.Core.Factories
 
 Namespace BrateNo
 Partial Public Class frmExport
@@ -245,7 +246,7 @@ Partial Public Class frmExport
 
 
                 Dim exporter As AExternalFactory = New ZipExportFTPFactory(connectionString, credentials)
-                Dim exportResult = exporter.Send(memoryWriteStream, ConversionType.Zip, If(UsePassiveFtpCheckBox.Checked, FTPClientProxy.FTPMode.Passive, FTPClientProxy.FTPMode.Active))
+                Dim exportResult = exporter.Send(memoryWriteStream, Common.Enums.ExternalFactoryConversionType.Zip, If(UsePassiveFtpCheckBox.Checked, FTPClientProxy.FTPMode.Passive, FTPClientProxy.FTPMode.Active))
                 Success = exportResult.Successful
                 If (Not Success) Then
                     Return exportResult.Message
@@ -342,7 +343,7 @@ Partial Public Class frmExport
         Return str
     End Function
 
-    Private Sub btnExport_Click(sender As Object, e As EventArgs)
+    Private Sub btnExport_Click(sender As Object, e As EventArgs) Handles btnExport.Click
         If btnExport.Text = _exportFolder Then
             If chkExportXML.Checked = True And radXML.Checked = False And radOther.Checked = False Then
                 MessageBox.Show("Please select a data export option", "Select Option", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)

@@ -114,14 +114,14 @@ Partial Public Class frmExport
     End Sub
 
 
-    Private Sub cboProfiles_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub cboProfiles_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cboProfiles.SelectedIndexChanged
         ' Cannot delete the first profile.
         ButtonDeleteProfile.Enabled = Not (cboProfiles.SelectedIndex = 0)
 
         LoadProfile()
     End Sub
 
-    Private Sub chkExportImages_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub chkExportImages_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chkExportImages.CheckedChanged
         chkBurnRedact.Enabled = chkExportImages.Checked
         chkMultiPageTIFFs.Enabled = chkExportImages.Checked
         SavePDFCheckBox.Enabled = chkExportImages.Checked
@@ -130,7 +130,7 @@ Partial Public Class frmExport
         chkExportPrivateImages.Enabled = chkExportImages.Checked AndAlso _authorizedToViewPrivateImages
     End Sub
 
-    Private Sub chkExportXML_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub chkExportXML_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chkExportXML.CheckedChanged
         chkIncludeParties.Enabled = radXML.Checked
         chkIncludeLegals.Enabled = radXML.Checked
         chkIncludeRelating.Enabled = radXML.Checked
@@ -157,7 +157,7 @@ Partial Public Class frmExport
         End If
     End Sub
 
-    Private Sub btnSaveProfile_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub btnSaveProfile_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnSaveProfile.Click
         Dim exportProfileName = cboProfiles.Text
         _saveExistingProfileAsForm = New SaveExportProfileAsForm(exportProfileName)
         AddHandler _saveExistingProfileAsForm.UserClosedForm, AddressOf _saveExistingProfileAsForm_UserClosedForm
@@ -216,7 +216,7 @@ Partial Public Class frmExport
         oConn.Dispose()
     End Sub
 
-    Private Sub btnDeptFilter_Click(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub btnDeptFilter_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnDeptFilter.Click
         Dim oDeptFilter As New frmExportDeptFilter
 
         oDeptFilter.FilterList = DeptFilterList
@@ -229,7 +229,7 @@ Partial Public Class frmExport
         End If
     End Sub
 
-    Private Sub btnClassFilter_Click(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub btnClassFilter_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnClassFilter.Click
 
         Dim ClassFilter As New frmExportClassFilter
         ClassFilter.ClassFilterList = ClassFilterList
@@ -241,11 +241,11 @@ Partial Public Class frmExport
         End If
     End Sub
 
-    Private Sub btnCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCancel.Click
         Me.Close()
     End Sub
 
-    Private Sub radExport_CheckedChanged(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub radExport_CheckedChanged(ByVal sender As Object, ByVal e As EventArgs) Handles radFileSystemExport.CheckedChanged, radExternalExport.CheckedChanged
 
         Dim oRad As RadioButton = CType(sender, RadioButton)
 
@@ -313,14 +313,14 @@ Partial Public Class frmExport
 
     End Sub
 
-    Private Sub radXML_CheckedChanged(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub radXML_CheckedChanged(ByVal sender As Object, ByVal e As EventArgs) Handles radXML.CheckedChanged
         chkIncludeExtended.Enabled = radXML.Checked
         chkIncludeLegals.Enabled = radXML.Checked
         chkIncludeParties.Enabled = radXML.Checked
         chkIncludeRelating.Enabled = radXML.Checked
     End Sub
 
-    Private Sub radOther_CheckedChanged(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub radOther_CheckedChanged(ByVal sender As Object, ByVal e As EventArgs) Handles radOther.CheckedChanged
         cboFormat.Enabled = radOther.Checked
         If radOther.Checked Then
             ' Other formats go only to the file system, so FTP is deselected and disabled while
@@ -354,7 +354,7 @@ Partial Public Class frmExport
 #Region "Controls"
 #End Region
 
-    Private Sub SavePDFCheckBox_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub SavePDFCheckBox_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SavePDFCheckBox.CheckedChanged
         ' PDF and multi-page TIFF are mutually exclusive. Each clears the other only when it is
         ' checked, so clearing does not bounce back.
         If SavePDFCheckBox.Checked = True Then
@@ -363,22 +363,22 @@ Partial Public Class frmExport
 
     End Sub
 
-    Private Sub chkMultiPageTIFFs_CheckedChanged(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub chkMultiPageTIFFs_CheckedChanged(ByVal sender As Object, ByVal e As EventArgs) Handles chkMultiPageTIFFs.CheckedChanged
         ' Mirror of the PDF rule. Setting the other box to False does not re-enter this branch.
         If chkMultiPageTIFFs.Checked = True Then
             SavePDFCheckBox.Checked = False
         End If
     End Sub
 
-    Private Sub txtPassword_Enter(sender As Object, e As EventArgs)
+    Private Sub txtPassword_Enter(sender As Object, e As EventArgs) Handles txtPassword.Enter
         SetCaps(True, _originalCapsOn)
     End Sub
 
-    Private Sub txtPassword_Leave(sender As Object, e As EventArgs)
+    Private Sub txtPassword_Leave(sender As Object, e As EventArgs) Handles txtPassword.Leave
         SetCaps(False, _originalCapsOn)
     End Sub
 
-    Private Sub ButtonDeleteProfile_Click(sender As Object, e As EventArgs)
+    Private Sub ButtonDeleteProfile_Click(sender As Object, e As EventArgs) Handles ButtonDeleteProfile.Click
         Dim answer = MessageBox.Show("Would you like to delete the current profile?", "Delete Profile",
                     MessageBoxButtons.YesNo, MessageBoxIcon.Question)
         If answer = DialogResult.Yes Then
@@ -390,7 +390,7 @@ Partial Public Class frmExport
         End If
     End Sub
 
-    Private Sub ButtonLoadOtherWorkstationProfile_Click(sender As Object, e As EventArgs)
+    Private Sub ButtonLoadOtherWorkstationProfile_Click(sender As Object, e As EventArgs) Handles ButtonLoadOtherWorkstationProfile.Click
         _selectExistingProfilesForm = New SelectExistingExportProfileForm()
         AddHandler _selectExistingProfilesForm.ExportProfileCopied, AddressOf _selectExistingProfilesForm_ExportProfileCopied
         _selectExistingProfilesForm.ShowDialog()

@@ -54,7 +54,7 @@ Partial Public Class frmExport
     Friend WithEvents chkFlattenImageStructure As System.Windows.Forms.CheckBox
     Friend WithEvents txtFtp As System.Windows.Forms.TextBox
 
-    Private Sub frmExport_Load(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub frmExport_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim ss As Services.SecurityService = New Services.SecurityService(SqlConnectionString)
         _authorizedToViewPrivateImages = ss.IsUserAuthorized(CurrentUser.UserName, "img_view_private")
 
@@ -146,7 +146,7 @@ Partial Public Class frmExport
         radBookFileStructure.Text = BookLabel & " structure (files in subfolders by " & BookLabel & ")"
     End Sub
 
-    Private Sub btnBrowse_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnBrowse_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnBrowse.Click
         With fbBrowse
             .Description = "Browse for export folder"
             ' The path changes only when the dialog is confirmed; cancelling keeps the current

@@ -292,6 +292,13 @@ Namespace Atalasoft.Imaging.WinControls
             End Using
         End Sub
 
+        ''' <summary>Saves one page of the list to a file of its own.</summary>
+        Public Sub Save(fileName As String, encoder As Codec.ImageEncoder, frameIndex As Integer)
+            Using fs As New FileStream(fileName, FileMode.Create, FileAccess.Write)
+                encoder.Save(fs, If(Images.Count > frameIndex, Images(frameIndex), Image), Nothing)
+            End Using
+        End Sub
+
         Public Sub Save(stream As Stream, encoder As Codec.ImageEncoder)
             If Images.Count > 0 Then
                 encoder.Save(stream, Images, Nothing)

@@ -12,7 +12,7 @@ Namespace Global.System.Data.OleDb
         Inherits DbCommand
         Implements ICloneable
 
-        Private _connection As OleDbConnection
+        Private _connection As DbConnection
         Private _transaction As OleDbTransaction
         Private ReadOnly _parameters As New OleDbParameterCollection
 
@@ -39,11 +39,12 @@ Namespace Global.System.Data.OleDb
         Public Overrides Property DesignTimeVisible As Boolean
         Public Overrides Property UpdatedRowSource As UpdateRowSource = UpdateRowSource.Both
 
-        Public Shadows Property Connection As OleDbConnection
+        ' Any stand-in connection, also one made by another project's linked copy (see SqlServer.IHandOnConnection).
+        Public Shadows Property Connection As DbConnection
             Get
                 Return _connection
             End Get
-            Set(value As OleDbConnection)
+            Set(value As DbConnection)
                 _connection = value
             End Set
         End Property
@@ -53,7 +54,7 @@ Namespace Global.System.Data.OleDb
                 Return _connection
             End Get
             Set(value As DbConnection)
-                _connection = CType(value, OleDbConnection)
+                _connection = value
             End Set
         End Property
 
@@ -97,22 +98,23 @@ Namespace Global.System.Data.OleDb
 
         ''' <summary>The SQLite command that runs this one: the text rewritten, the parameters unnamed and in order.</summary>
         Private Function _ToSqlite() As SQLiteCommand
-            If _connection Is Nothing OrElse _connection.Inner Is Nothing Then
+            Dim handOn = TryCast(_connection, SqlServer.IHandOnConnection)
+            If handOn Is Nothing OrElse handOn.SqliteConnection Is Nothing Then
                 Throw New InvalidOperationException("The command needs an open connection.")
             End If
-            Dim command As SQLiteCommand = _connection.Inner.CreateCommand()
+            Dim command As SQLiteCommand = handOn.SqliteConnection.CreateCommand()
             command.CommandText = SqlServer.TSql.Rewrite(CommandText)
             command.CommandTimeout = CommandTimeout
             If _transaction IsNot Nothing Then command.Transaction = _transaction.Inner
             ' Text with ? marks takes its parameters in order; other text (LINQ to SQL's @p0) by name.
             Dim byName As Boolean = Not CommandText.Contains("?")
             For Each p As OleDbParameter In _parameters
-                Dim value As Object = If(p.Value, DBNull.Value)
+                Dim value As Object = SqlServer.TSql.StoreValue(If(p.Value, DBNull.Value))
                 Dim parameter As New SQLiteParameter()
                 If byName Then parameter.ParameterName = p.ParameterName
                 ' Parameters named in the text (LINQ to SQL's @p0, @p1) are bound by name.
                 If Not String.IsNullOrEmpty(p.ParameterName) AndAlso p.ParameterName.StartsWith("@") AndAlso command.CommandText.Contains(p.ParameterName) Then parameter.ParameterName = p.ParameterName
-                If p.TypeSet Then parameter.DbType = p.DbType
+                If p.TypeSet AndAlso Not TypeOf value Is Date Then parameter.DbType = p.DbType
                 parameter.Value = value
                 command.Parameters.Add(parameter)
             Next
@@ -137,7 +139,7 @@ Namespace Global.System.Data.OleDb
 
         Public Shadows Function ExecuteReader(ByVal behavior As CommandBehavior) As OleDbDataReader
             Dim command = _ToSqlite()
-            Dim closeConnection As OleDbConnection = If((behavior And CommandBehavior.CloseConnection) <> 0, _connection, Nothing)
+            Dim closeConnection As DbConnection = If((behavior And CommandBehavior.CloseConnection) <> 0, _connection, Nothing)
             Return New OleDbDataReader(command, command.ExecuteReader(behavior And Not CommandBehavior.CloseConnection), closeConnection)
         End Function
 
@@ -152,7 +154,7 @@ Namespace Global.System.Data.OleDb
         End Sub
 
         Public Function Clone() As Object Implements ICloneable.Clone
-            Dim copy As New OleDbCommand(CommandText, _connection, _transaction) With {.CommandTimeout = CommandTimeout, .CommandType = CommandType}
+            Dim copy As New OleDbCommand(CommandText) With {.Connection = _connection, .Transaction = _transaction, .CommandTimeout = CommandTimeout, .CommandType = CommandType}
             For Each p As OleDbParameter In _parameters
                 Dim parameter = copy.Parameters.Add(New OleDbParameter(p.ParameterName, p.Value) With {.Direction = p.Direction, .Size = p.Size, .SourceColumn = p.SourceColumn, .SourceVersion = p.SourceVersion})
                 If p.TypeSet Then parameter.DbType = p.DbType

@@ -10,10 +10,16 @@ Namespace Global.System.Data.OleDb
 
     Public NotInheritable Class OleDbConnection
         Inherits DbConnection
-        Implements ICloneable
+        Implements ICloneable, SqlServer.IHandOnConnection
 
         Private _connectionString As String = String.Empty
         Friend Inner As SQLiteConnection
+
+        Private ReadOnly Property SqliteConnection As SQLiteConnection Implements SqlServer.IHandOnConnection.SqliteConnection
+            Get
+                Return Inner
+            End Get
+        End Property
 
         Public Sub New()
         End Sub

@@ -8,7 +8,7 @@ Namespace Global.System.Data.OleDb
     Public NotInheritable Class OleDbDataReader
         Inherits SqlServer.HandOnDataReader
 
-        Friend Sub New(ByVal command As SQLiteCommand, ByVal inner As SQLiteDataReader, ByVal closeConnection As OleDbConnection)
+        Friend Sub New(ByVal command As SQLiteCommand, ByVal inner As SQLiteDataReader, ByVal closeConnection As System.Data.Common.DbConnection)
             MyBase.New(command, inner, closeConnection)
         End Sub
 

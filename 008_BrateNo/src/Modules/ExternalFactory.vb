@@ -6,9 +6,10 @@ Namespace BrateNoExternalFactory
 
     Public Class FTPClientProxy
 
+        ' The values of BrateNo.Common.Enums.FTPMode, which the export factories take.
         Public Enum FTPMode
-            Active
-            Passive
+            Active = 2
+            Passive = 1
         End Enum
 
         ''' <summary>A login on an FTP server and a current folder there.</summary>

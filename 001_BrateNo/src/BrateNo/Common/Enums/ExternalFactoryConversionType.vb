@@ -12,5 +12,7 @@ Namespace BrateNo.Common.Enums
         DefinedType
         MissouriTextFile
         ComputerToComputer
+        ''' <summary>A zip of an export folder (the export window's FTP send).</summary>
+        Zip
     End Enum
 End Namespace
