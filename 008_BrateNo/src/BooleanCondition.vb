@@ -1,5 +1,5 @@
 Imports BrateNo
-Imports Ciloci.Flee
+Imports Flee.PublicTypes
 Namespace BrateNo
 Public Class BooleanCondition
     Implements ICondition

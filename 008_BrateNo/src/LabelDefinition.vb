@@ -287,7 +287,7 @@ Partial Public Class LabelDefinition
             If item.FontBold Then iStyle += FontStyle.Bold
             If item.FontItalic Then iStyle += FontStyle.Italic
             Select Case item.ItemType
-                Case LabelItem.LabelItemType.Text, LabelItem.LabelItemType.Field
+                Case LabelItem.LabelItemType.Text
                     textBrush = New SolidBrush(item.FontColor)
 
                     theFont = New Font(item.FontFace,
@@ -298,7 +298,7 @@ Partial Public Class LabelDefinition
                     sf = New StringFormat()
                     sf.Alignment = item.Alignment
                     g.DrawString(item.Value, theFont, textBrush, drawingRect, sf)
-                Case LabelItem.LabelItemType.Rectangle
+                Case LabelItem.LabelItemType.Box
                     p = New Pen(Color.Black, 2)
                     drawingRect = New Rectangle((item.Left * g.DpiX), (item.Top * g.DpiY), imageSize.Width, imageSize.Height)
                     g.DrawRectangle(p, drawingRect)
@@ -365,7 +365,7 @@ Partial Public Class LabelDefinition
             If item.FontBold Then iStyle += FontStyle.Bold
             If item.FontItalic Then iStyle += FontStyle.Italic
             Select Case item.ItemType
-                Case LabelItem.LabelItemType.Text, LabelItem.LabelItemType.Field
+                Case LabelItem.LabelItemType.Text
                     textBrush = New SolidBrush(item.FontColor)
 
                     theFont = New Font(item.FontFace,
@@ -380,7 +380,7 @@ Partial Public Class LabelDefinition
                     Else
                         g.DrawString(item.Text, theFont, textBrush, drawingRect, sf)
                     End If
-                Case LabelItem.LabelItemType.Rectangle
+                Case LabelItem.LabelItemType.Box
                     p = New Pen(Color.Black, 2)
                     drawingRect = New Rectangle((item.Left * g.DpiX), (item.Top * g.DpiY), item.Width * g.DpiX, item.Height * g.DpiY)
                     g.DrawRectangle(p, drawingRect)
@@ -762,6 +762,30 @@ Partial Public Class LabelDefinition
     Public Function AddLabelFees(ByVal col As Collection, ByVal DocID As Integer) As Collection
         Dim dc As New ServerDataDC
         Return AddLabelFees(col, DocID, dc)
+    End Function
+
+    ''' <summary>
+    ''' Each fee item with a label code is published with the document's charges for it, e.g. code
+    ''' REC charged 10 and 5 gives "[fee:REC]" = "15.00"; a fee not charged gives "0.00".
+    ''' </summary>
+    Public Function AddLabelFees(ByVal col As Collection, ByVal DocID As Integer, ByVal dc As ServerDataDC) As Collection
+        Dim charges = _DocCharges(DocID, dc)
+        For Each fee In (From f In dc.FeeItems Where f.LabelCode IsNot Nothing And f.LabelCode <> "" Select f.FeeItemID, f.LabelCode).ToList
+            Dim feeItemId As Integer = fee.FeeItemID
+            Dim amount As Decimal = charges.Where(Function(c) c.FeeItemID = feeItemId).Sum(Function(c) c.Amount.GetValueOrDefault())
+            col.Add(New NameValuePair("[fee:" & Replace(Replace(fee.LabelCode, "[", ""), "]", "") & "]", Format(amount, "0.00")))
+        Next
+        Return col
+    End Function
+
+    ''' <summary>The document's charges, voided ones and those of voided receipts left out.</summary>
+    Private Function GetDocFees(ByVal DocID As Integer, ByVal dc As ServerDataDC) As Double
+        Return _DocCharges(DocID, dc).Sum(Function(t) CDbl(t.Amount.GetValueOrDefault()))
+    End Function
+
+    Private Function _DocCharges(ByVal DocID As Integer, ByVal dc As ServerDataDC) As List(Of Transaction)
+        Return (From t In dc.Transactions Where t.DocumentID = DocID And t.PaymentType = "Charge").ToList _
+            .Where(Function(t) Not t.Void.GetValueOrDefault() And Not t.ReceiptVoid.GetValueOrDefault()).ToList
     End Function
 
     Public Function AddReceiptInputFees(ByVal col As Collection, ByVal DocID As Integer) As Collection
