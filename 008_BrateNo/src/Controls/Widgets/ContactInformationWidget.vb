@@ -68,7 +68,7 @@ Public Class ContactInformationWidget : Inherits AWidget
         ConfigureViewHeight = 250
         DisplayViewHeight = 275
         Caption = "Contact Information"
-        ControlType = WidgetControls.ContactInformationWidget
+        ControlType = WidgetControls.ContactInformation
         ' The widget starts at the display height, and ShowConfiguration later swaps in the
         ' configure height.
         Size = New Size(Size.Width, DisplayViewHeight)
@@ -260,7 +260,7 @@ Public Class ContactInformationWidget : Inherits AWidget
         ' The image is re-saved under the resource folder with its original file name and
         ' overwrites any existing logo with that name.
         Dim source As String = LogoTextBox.Text
-        Dim logoImage As Image = Image.FromFile(source)
+        Dim logoImage As System.Drawing.Image = System.Drawing.Image.FromFile(source)
         Dim logoFolder As String = ResourcePath & "\Images\Logo"
         If Not Directory.Exists(logoFolder) Then
             Directory.CreateDirectory(logoFolder)
@@ -274,12 +274,12 @@ Public Class ContactInformationWidget : Inherits AWidget
         End If
     End Sub
 
-    Private Function _GetLogo() As Image
+    Private Function _GetLogo() As System.Drawing.Image
         ' Only the file name is stored in the option. An empty option yields the folder path,
         ' which File.Exists rejects, so the result is Nothing.
         Dim logoFile As String = ResourcePath & "\Images\Logo\" & AppOptions.GetOption(logoPathKey)
         If File.Exists(logoFile) Then
-            Return Image.FromFile(logoFile)
+            Return System.Drawing.Image.FromFile(logoFile)
         Else
             Return Nothing
         End If

@@ -2,9 +2,9 @@ Namespace BrateNo.Forms.Dashboards
 Public Class LayoutSelectionForm
     Public Property SelectedLayout As BrateNo.Common.Enums.WidgetLayouts
         Set(value As BrateNo.Common.Enums.WidgetLayouts)
-            If value = BrateNo.Common.Enums.WidgetLayouts.SingleStack Then
+            If value = BrateNo.Common.Enums.WidgetLayouts.SingleFull Then
                 SingleStackRadioButton.Checked = True
-            ElseIf value = BrateNo.Common.Enums.WidgetLayouts.DualColumn Then
+            ElseIf value = BrateNo.Common.Enums.WidgetLayouts.DoubleFull Then
                 TwoColumnRadioButton.Checked = True
             ElseIf value = BrateNo.Common.Enums.WidgetLayouts.WideLeft Then
                 WideLeftRadioButton.Checked = True
@@ -20,10 +20,10 @@ Public Class LayoutSelectionForm
         End Set
         Get
             If SingleStackRadioButton.Checked Then
-                Return BrateNo.Common.Enums.WidgetLayouts.SingleStack
+                Return BrateNo.Common.Enums.WidgetLayouts.SingleFull
             End If
             If TwoColumnRadioButton.Checked Then
-                Return BrateNo.Common.Enums.WidgetLayouts.DualColumn
+                Return BrateNo.Common.Enums.WidgetLayouts.DoubleFull
             End If
             If WideLeftRadioButton.Checked Then
                 Return BrateNo.Common.Enums.WidgetLayouts.WideLeft
@@ -34,7 +34,7 @@ Public Class LayoutSelectionForm
             If RadioButtonThreeColumn.Checked Then
                 Return BrateNo.Common.Enums.WidgetLayouts.ThreeColumn
             End If
-            Return BrateNo.Common.Enums.WidgetLayouts.DualColumn
+            Return BrateNo.Common.Enums.WidgetLayouts.DoubleFull
         End Get
     End Property
     Sub New(ByVal layout As BrateNo.Common.Enums.WidgetLayouts)

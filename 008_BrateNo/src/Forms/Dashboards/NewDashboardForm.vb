@@ -7,9 +7,9 @@ Public Class NewDashboardForm
     Public Property SelectedLayout As WidgetLayouts
         Get
             If SingleStackRadioButton.Checked Then
-                Return WidgetLayouts.SingleStack
+                Return WidgetLayouts.SingleFull
             ElseIf TwoColumnRadioButton.Checked Then
-                Return WidgetLayouts.TwoColumn
+                Return WidgetLayouts.DoubleFull
             ElseIf WideLeftRadioButton.Checked Then
                 Return WidgetLayouts.WideLeft
             ElseIf WideRightRadioButton.Checked Then
@@ -19,13 +19,13 @@ Public Class NewDashboardForm
             Else
                 ' With nothing checked, this falls back to TwoColumn, which the designer checks by
                 ' default.
-                Return WidgetLayouts.TwoColumn
+                Return WidgetLayouts.DoubleFull
             End If
         End Get
         Set(value As WidgetLayouts)
-            If value = WidgetLayouts.SingleStack Then
+            If value = WidgetLayouts.SingleFull Then
                 SingleStackRadioButton.Checked = True
-            ElseIf value = WidgetLayouts.TwoColumn Then
+            ElseIf value = WidgetLayouts.DoubleFull Then
                 TwoColumnRadioButton.Checked = True
             ElseIf value = WidgetLayouts.WideLeft Then
                 WideLeftRadioButton.Checked = True
