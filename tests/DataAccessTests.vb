@@ -191,4 +191,30 @@ Public Class DataAccessTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub SvqPurgeListsEachSvqOfTheRangeWithItsFirstGrantorAndGrantee()
+        Dim connectionString = TestDatabase.Create()
+        Using context As New BrateNoDataContext(connectionString)
+            For Each statement In {"INSERT INTO Departments (DeptID, DeptName, DeptCode, Active) VALUES (7, 'Sales Verification', 'SVQ', 1)",
+                                   "INSERT INTO Instruments (InstrumentID, Name) VALUES (70, 'SVQ')",
+                                   "INSERT INTO Documents (DocID, DocNumber, DepartmentID, RecordDateTime, DocumentDate, Pages) VALUES (71, '2024-000071', 7, '2024-03-04 09:30:00', '2024-03-01 00:00:00', 2)",
+                                   "INSERT INTO Documents (DocID, DocNumber, DepartmentID, RecordDateTime, DocumentDate) VALUES (72, '2024-000072', 7, '2024-05-04 09:30:00', '2024-05-01 00:00:00')",
+                                   "INSERT INTO DocInstruments (DocID, InstrumentID, IsPrimary) VALUES (71, 70, 1)",
+                                   "INSERT INTO DocInstruments (DocID, InstrumentID, IsPrimary) VALUES (72, 70, 1)",
+                                   "INSERT INTO Parties (DocID, PartyName, PartyType, SortOrder) VALUES (71, 'SMITH JOHN', 1, 2)",
+                                   "INSERT INTO Parties (DocID, PartyName, PartyType, SortOrder) VALUES (71, 'ADAMS ANN', 1, 1)",
+                                   "INSERT INTO Parties (DocID, PartyName, PartyType, SortOrder) VALUES (71, 'DOE JANE', 2, 1)"}
+                context.Database.ExecuteSqlCommand(statement)
+            Next
+        End Using
+
+        Dim purge = New BrateNo.Processors.MelriBexcessor(connectionString).GetSVQsToPurge(New Date(2024, 3, 1), New Date(2024, 3, 31))
+
+        Dim item = Assert.Single(purge)
+        Assert.Equal(71, item.DocumentID)
+        Assert.Equal("ADAMS ANN", item.FirstGrantor)
+        Assert.Equal("DOE JANE", item.FirstGrantee)
+        Assert.Equal(2, item.Pages)
+    End Sub
+
 End Class

@@ -72,7 +72,7 @@ Public Class DocNavigator
             End If
 
             Select Case sort
-                Case DocNavigationSort.RecordingInfo
+                Case DocNavigationSort.RecordDate
 
                     Select Case direction
                         Case DocNavigationDirection.First

@@ -191,6 +191,9 @@ Public Module TSql
         If first = "IF" Then Return RewriteIfExists(statement)
         ' Constraints cannot be altered in SQLite; the schema declares no enforced foreign keys.
         If first = "ALTER" AndAlso w.Any(Function(t) t.Upper = "CONSTRAINT") Then Return Nothing
+        ' ALTER TABLE ... ALTER COLUMN changes a column's type or length; SQLite keeps any length in
+        ' a column, so there is nothing to change.
+        If first = "ALTER" AndAlso Enumerable.Range(1, Math.Max(w.Count - 2, 0)).Any(Function(k) w(k).Upper = "ALTER" AndAlso w(k + 1).Upper = "COLUMN") Then Return Nothing
         If first = "TRUNCATE" AndAlso w.Count > 2 Then
             statement = New List(Of Token) From {New Token("DELETE FROM ", "w")}
             statement.AddRange(w.Skip(2))
@@ -290,6 +293,11 @@ Public Module TSql
                         RewriteConvert(tokens, i, nextIndex)
                     ElseIf t.Kind = "w" AndAlso name = "COL_LENGTH" AndAlso nextText = "(" Then
                         RewriteColLength(tokens, i, nextIndex)
+                    ElseIf t.Kind = "w" AndAlso name = "SYS" AndAlso nextText = "." Then
+                        If RewriteCatalogView(tokens, i, nextIndex) Then Continue While
+                    ElseIf t.Kind = "w" AndAlso name = "OBJECT_NAME" AndAlso nextText = "(" Then
+                        ' The catalog views below name a column's table by its name, so the name is the id.
+                        t.Text = ""
                     End If
                 Case "p"
                     ' + next to a string literal joins strings, as || does in SQLite.
@@ -411,6 +419,33 @@ Public Module TSql
         tokens.RemoveRange(i, closeIndex - i + 1)
         tokens.Insert(i, New Token(replacement, "w"))
     End Sub
+
+    ' The column's type name without its size, as sys.types names it (nvarchar(70) is nvarchar).
+    Private Const CatalogTypeName As String = "lower(CASE WHEN instr(p.type, '(') > 0 THEN substr(p.type, 1, instr(p.type, '(') - 1) ELSE p.type END)"
+
+    ' sys.columns and sys.types, read from SQLite's own catalog: a column's object_id is its table's
+    ' name, its user_type_id its type name, and max_length its length in bytes as SQL Server gives it.
+    Private Function RewriteCatalogView(tokens As List(Of Token), i As Integer, dotIndex As Integer) As Boolean
+        Dim viewIndex = NextWord(tokens, dotIndex)
+        If viewIndex < 0 Then Return False
+        Dim replacement As String
+        Select Case Unbracket(tokens(viewIndex).Upper)
+            Case "COLUMNS"
+                replacement = "(SELECT m.name COLLATE NOCASE AS object_id, p.name COLLATE NOCASE AS name, p.cid + 1 AS column_id, " & CatalogTypeName & " AS user_type_id, " &
+                              "CASE WHEN instr(p.type, '(') > 0 THEN CAST(substr(p.type, instr(p.type, '(') + 1, instr(p.type, ')') - instr(p.type, '(') - 1) AS INTEGER) * (CASE WHEN lower(p.type) LIKE 'n%' THEN 2 ELSE 1 END) " &
+                              "WHEN lower(p.type) IN ('int', 'real', 'smalldatetime') THEN 4 WHEN lower(p.type) IN ('bit', 'tinyint') THEN 1 WHEN lower(p.type) = 'smallint' THEN 2 " &
+                              "WHEN lower(p.type) LIKE '%char%' OR lower(p.type) LIKE '%text%' THEN -1 ELSE 8 END AS max_length " &
+                              "FROM sqlite_master m JOIN pragma_table_info(m.name) p WHERE m.type = 'table')"
+            Case "TYPES"
+                replacement = "(SELECT DISTINCT " & CatalogTypeName & " AS user_type_id, " & CatalogTypeName & " AS name " &
+                              "FROM sqlite_master m JOIN pragma_table_info(m.name) p WHERE m.type = 'table')"
+            Case Else
+                Return False
+        End Select
+        tokens.RemoveRange(i, viewIndex - i + 1)
+        tokens.Insert(i, New Token(replacement, "w"))
+        Return True
+    End Function
 
     ' WITH c AS (SELECT Key, ... FROM T ...) UPDATE c SET Col = Other: SQLite cannot update through
     ' a CTE, so the update goes to T, matched on the CTE's first column (the key).

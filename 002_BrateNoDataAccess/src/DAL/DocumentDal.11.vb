@@ -41,11 +41,13 @@ Namespace DAL
 
                 ' A document is kept once if any of its instruments is the primary one with this
                 ' id. The first grantor (type 1) and grantee (type 2) are taken by lowest
-                ' SortOrder, or empty when none exists. Missing Pages become 0.
+                ' SortOrder, or empty when none exists. Missing Pages become 0. The documents come
+                ' from SQL with their parties; the first party of each kind is picked from those
+                ' (SQLite has no APPLY join for a first row in the projection).
                 Dim documents = queryResponse.Where(Function(docEntity) _
                                   docEntity.DocumentInstruments.Any(Function(docInstrument) _
                                  (docInstrument.InstrumentId = instrumentID AndAlso
-                                  docInstrument.IsPrimary))).Select(Function(de) New SVQRemovalItem With {
+                                  docInstrument.IsPrimary))).AsEnumerable().Select(Function(de) New SVQRemovalItem With {
                                       .DocumentID = de.DocumentId,
                     .DocDate = de.DocumentDate.Value,
                     .DocNumber = de.DocumentNumber,

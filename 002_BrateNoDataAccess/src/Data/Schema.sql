@@ -266,6 +266,21 @@ CREATE TABLE [ConcealedPistolLicenses] (
     [DocID] int,
     [PistolFreeZone] bit
 );
+CREATE TABLE [ConversionLog] (
+    [LogId] INTEGER PRIMARY KEY,
+    [DocID] int,
+    [DocNumber] nvarchar(50) COLLATE NOCASE,
+    [ConversionSection] nvarchar(50) COLLATE NOCASE,
+    [Type] nvarchar(50) COLLATE NOCASE,
+    [Comment] text COLLATE NOCASE,
+    [ActionTaken] nvarchar(50) COLLATE NOCASE,
+    [Corrected] bit DEFAULT 0,
+    [EventTime] datetime,
+    [OriginalValue] text COLLATE NOCASE,
+    [NewValue] text COLLATE NOCASE,
+    [Exception] text COLLATE NOCASE,
+    [InnerException] text COLLATE NOCASE
+);
 CREATE TABLE [CustomerGroups] (
     [GroupID] int DEFAULT 0,
     [CustomerID] int DEFAULT 0,
@@ -2155,6 +2170,10 @@ INSERT INTO [Keys] ([KeyID], [KeyName]) VALUES ('license_export_password', 'Marr
 INSERT INTO [Keys] ([KeyID], [KeyName]) VALUES ('license_reset_incremental_yearly', 'MarriageResetIncrementalAtYearStart');
 INSERT INTO [Keys] ([KeyID], [KeyName]) VALUES ('marriage_ssn_encryption_updated', 'MarriageSSNEncryptionUpdated');
 INSERT INTO [RoleKeys] ([RoleID], [KeyID]) SELECT 1, [KeyID] FROM [Keys];
+-- A database made from this script holds every table the program's database updates add, so it
+-- starts at the newest version and patch level that DatabaseVersion knows.
+INSERT INTO [Options] ([DeptID], [UserID], [OptionKey], [OptionValue]) VALUES (0, 0, 'db_ver', '480');
+INSERT INTO [Options] ([DeptID], [UserID], [OptionKey], [OptionValue]) VALUES (0, 0, 'db_patch_ver', '9');
 
 -- database: iDocCounty
 CREATE TABLE [Activities] (

@@ -60,7 +60,8 @@ Namespace BrateNo
                 cmd.Parameters.AddWithValue("@OptionKey", key)
                 cmd.Parameters.AddWithValue("@OptionValue", value)
                 cmd.Parameters.AddWithValue("@Workstation", If(workstation, CObj(DBNull.Value)))
-                cmd.Parameters.AddWithValue("@UserID", If(userID.HasValue, CObj(userID.Value), DBNull.Value))
+                ' An office or workstation option belongs to user 0, as the data access layer writes it.
+                cmd.Parameters.AddWithValue("@UserID", If(userID.HasValue, userID.Value, 0))
                 cmd.ExecuteNonQuery()
             End Using
         End Sub

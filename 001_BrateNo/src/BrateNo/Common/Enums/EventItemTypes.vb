@@ -23,5 +23,7 @@ Namespace BrateNo.Common.Enums
         CustomerDocument
         CashReceipt
         Subdivision
+        System
+        Item
     End Enum
 End Namespace

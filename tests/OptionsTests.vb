@@ -1,0 +1,131 @@
+Imports System.IO
+Imports System.Windows.Forms
+Imports BrateNo.Common.Criteria
+Imports BrateNo.Common.Enums
+Imports Xunit
+
+''' <summary>
+''' Options, security, the event log and the database update, on a fresh database selected as the
+''' login selects it: the program's OleDb side (modMain) and its data-access side (the processors)
+''' read what the other writes.
+''' </summary>
+<Collection("modMain")>
+Public Class OptionsTests
+
+    ' MD5 of "clerk", the form in which passwords are stored and compared.
+    Private Const ClerkPasswordHash As String = "34776981fa47aa6cf3f2915d11bae051"
+
+    Private Shared Sub SelectFreshDatabase()
+        Dim file As String = New System.Data.Common.DbConnectionStringBuilder With {.ConnectionString = TestDatabase.Create()}("Data Source").ToString()
+        SqlServer.SqliteFiles.DataFolder = Path.GetDirectoryName(file)
+        Assert.True(modMain.SetDatabase("(local)", "BrateNo"))
+    End Sub
+
+    Private Shared Sub Execute(ParamArray statements As String())
+        For Each statement In statements
+            Using command = modMain.SharedConnection.CreateCommand()
+                command.CommandText = statement
+                command.ExecuteNonQuery()
+            End Using
+        Next
+    End Sub
+
+    ''' <summary>The first column of each row the query returns.</summary>
+    Private Shared Function Column(ByVal sql As String) As List(Of Object)
+        Dim values As New List(Of Object)
+        Using command = modMain.SharedConnection.CreateCommand()
+            command.CommandText = sql
+            Using reader = command.ExecuteReader()
+                While reader.Read()
+                    values.Add(reader.GetValue(0))
+                End While
+            End Using
+        End Using
+        Return values
+    End Function
+
+    <Fact>
+    Public Sub GlobalOptionSavedOnOneSideIsReadOnTheOther()
+        SelectFreshDatabase()
+        Dim utilities As New BrateNo.Processors.UtilitiesProcessor(modMain.SqlConnectionString)
+
+        modMain.AppOptions.SetOption("county_name", "Lake County")
+        utilities.SetOption(New OptionCriteria With {.OptionKey = "county_seat", .OptionValue = "Fargo"})
+
+        Assert.Equal("Lake County", utilities.GetGlobalOption("county_name"))
+        Assert.Equal("Fargo", modMain.AppOptions.GetOption("county_seat"))
+    End Sub
+
+    <Fact>
+    Public Sub UserHoldsTheRightsOfHisRolesOnly()
+        SelectFreshDatabase()
+        Execute("INSERT INTO Users (UserID, UserName, FullName, Password, Active) VALUES (2, 'clerk', 'Front Clerk', '" & ClerkPasswordHash & "', 1)",
+                "INSERT INTO Roles (RoleID, RoleName) VALUES (2, 'Receipting')",
+                "INSERT INTO UserRoles (UserID, RoleID) VALUES (2, 2)",
+                "INSERT INTO RoleKeys (RoleID, KeyID) VALUES (2, 'rec_add')")
+
+        Dim clerk = BrateNo.CurrentUserInfo.Login("clerk", "clerk")
+
+        Assert.True(clerk.HasRights("rec_add"))
+        Assert.False(clerk.HasRights("doc_edit"))
+    End Sub
+
+    <Fact>
+    Public Sub EventLogEntryIsWrittenWithItsTimeAndReadBack()
+        SelectFreshDatabase()
+        modMain.CurrentUser = BrateNo.CurrentUserInfo.Login("admin", "admin")
+
+        ' LogEvents is a module of the program (Friend), so its LogEvent is found by name.
+        Dim logEvents = GetType(BrateNo.frmDBUpdate).Assembly.GetType("BrateNo.LogEvents")
+        logEvents.GetMethod("LogEvent", {GetType(String), GetType(String)}).Invoke(Nothing, {"Options changed", "county_name set"})
+
+        Assert.Equal(1, CInt(Column("SELECT UserID FROM EventLog WHERE Title = 'Options changed'").Single()))
+        Assert.Equal(EventItemTypes.System, CType(Column("SELECT ItemType FROM EventLog WHERE Title = 'Options changed'").Single(), EventItemTypes))
+        Assert.Equal(Date.Today, CDate(Column("SELECT EventDateTime FROM EventLog WHERE Title = 'Options changed'").Single()).Date)
+    End Sub
+
+    <Fact>
+    Public Sub DateWrittenAsCultureTextReadsBackAsADate()
+        SelectFreshDatabase()
+        Dim written As New Date(2024, 3, 4, 9, 30, 0)
+
+        ' As frmReceipt writes a transaction's time: the date joined into the SQL as text; and as
+        ' a form hands a typed date on: culture text in a parameter.
+        Execute("INSERT INTO Transactions (ReceiptID, Amount, CreatedDateStamp) VALUES (1, 5, '" & written & "')")
+        Using command = modMain.SharedConnection.CreateCommand()
+            command.CommandText = "INSERT INTO Transactions (ReceiptID, Amount, CreatedDateStamp) VALUES (2, 5, ?)"
+            command.Parameters.AddWithValue("@CreatedDateStamp", written.AddDays(1).ToString())
+            command.ExecuteNonQuery()
+        End Using
+
+        Assert.Equal({CObj(written), CObj(written.AddDays(1))},
+                     Column("SELECT CreatedDateStamp FROM Transactions WHERE CreatedDateStamp >= '" & written.Date & "' ORDER BY ReceiptID"))
+    End Sub
+
+    <Fact>
+    Public Sub DatabaseUpdateRunsThePendingPatchAndRaisesThePatchLevel()
+        SelectFreshDatabase()
+        Dim versions As New BrateNo.DatabaseVersion
+        Assert.Equal(0, versions.RequiredUpdateCount())
+
+        modMain.AppOptions.SetOption("db_patch_ver", "8")
+        Assert.Equal(1, versions.RequiredUpdateCount())
+
+        ' The update dialog is modal: its OK is pressed once it shows, as the user would.
+        Dim pressOk As New Timer With {.Interval = 50}
+        AddHandler pressOk.Tick, Sub()
+                                     Dim dialog = Application.OpenForms.OfType(Of BrateNo.frmDBUpdate)().FirstOrDefault()
+                                     If dialog Is Nothing OrElse Not dialog.Visible Then Return
+                                     pressOk.Stop()
+                                     CType(dialog.Controls.Find("btnOK", True).Single(), Button).PerformClick()
+                                 End Sub
+        pressOk.Start()
+        Using owner As New Form
+            Assert.True(versions.CheckDBVersion(owner))
+        End Using
+
+        Assert.Equal("9", modMain.AppOptions.GetOption("db_patch_ver"))
+        Assert.Equal(0, versions.RequiredUpdateCount())
+    End Sub
+
+End Class
