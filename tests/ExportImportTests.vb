@@ -7,6 +7,7 @@ Imports Xunit
 ''' Recorded documents leaving the office and coming back: the DALDADEX export plug-in (005) and
 ''' the import of exported XML (007), each on a fresh database.
 ''' </summary>
+<Collection("modMain")>
 Public Class ExportImportTests
 
     ''' <summary>
@@ -60,7 +61,7 @@ Public Class ExportImportTests
 
         Dim exporter As New BrateNo.Utilities.Exporter(connectionString)
         Dim docs As Collection
-        Using form As New frmExport
+        Using form As New BrateNo.DALDADEX.frmExport
             form.Exporter = exporter
             form.radSinceLastExport.Checked = False
             form.radEntireDB.Checked = True
@@ -115,7 +116,7 @@ Public Class ExportImportTests
         Dim exporter As New BrateNo.Utilities.Exporter(connectionString)
         exporter.UpdateLastExport(#3/8/2024#)
 
-        Using form As New frmExport
+        Using form As New BrateNo.DALDADEX.frmExport
             form.Exporter = exporter
             form.LoadLastExport()
             form.radSinceLastExport.Checked = True
@@ -259,6 +260,104 @@ Public Class ExportImportTests
                 Assert.Equal(1L, CLng(command.ExecuteScalar()))
             End Using
         End Using
+    End Sub
+
+    ''' <summary>
+    ''' Makes modMain's database a fresh one (as the program's start does) with two recorded
+    ''' documents in the Recorder department: a warranty deed with a grantor's address, a grantee,
+    ''' a legal and a page image, and a mortgage relating to it. Returns the resource folder.
+    ''' </summary>
+    Private Shared Function _RecordTwoDocuments(folder As String) As String
+        Dim file As String = New System.Data.Common.DbConnectionStringBuilder With {.ConnectionString = TestDatabase.Create()}("Data Source").ToString()
+        SqlServer.SqliteFiles.DataFolder = Path.GetDirectoryName(file)
+        Assert.True(modMain.SetDatabase("(local)", "BrateNo"))
+        modMain.CurrentUser = BrateNo.CurrentUserInfo.Login("admin", "admin")
+        Dim resourcePath = Path.Combine(folder, "res")
+        Dim imageFolder = Path.Combine(resourcePath, "Images", "Recorder", "2024", "Mar", "07")
+        Directory.CreateDirectory(imageFolder)
+        Using page As New System.Drawing.Bitmap(40, 50)
+            page.Save(Path.Combine(imageFolder, "2024-000101-0001.tif"), System.Drawing.Imaging.ImageFormat.Tiff)
+        End Using
+        Using command = modMain.SharedConnection.CreateCommand()
+            command.CommandText =
+                "INSERT INTO Options (OptionKey, OptionValue) VALUES ('resource_path', '" & resourcePath & "');" &
+                "INSERT INTO Departments (DeptID, DeptName, Active) VALUES (101, 'Recorder', 1);" &
+                "INSERT INTO Instruments (InstrumentID, Name, Active, IsDocumentType) VALUES (101, 'Warranty Deed', 1, 1);" &
+                "INSERT INTO Instruments (InstrumentID, Name, Active, IsDocumentType) VALUES (102, 'Mortgage', 1, 1);" &
+                "INSERT INTO ImageTypes (ImageTypeID, Name, Private) VALUES (1, 'Document', 0);" &
+                "INSERT INTO Cities (CityID, CityName) VALUES (1, 'Fargo');" &
+                "INSERT INTO Subdivisions (SubdivisionID, CityID, SubdivisionName) VALUES (5, 1, 'Original Townsite');" &
+                "INSERT INTO Documents (DocID, DocNumber, DepartmentID, RecordDateTime, CreateDateTime, Pages, ValidatedDate) VALUES (101, '2024-000101', 101, '2024-03-07 10:15:00', '2024-03-07 10:15:00', 1, '2024-03-07 11:00:00');" &
+                "INSERT INTO Documents (DocID, DocNumber, DepartmentID, RecordDateTime, CreateDateTime, Pages, ValidatedDate) VALUES (102, '2024-000102', 101, '2024-03-07 10:20:00', '2024-03-07 10:20:00', 2, '2024-03-07 11:00:00');" &
+                "INSERT INTO DocInstruments (DocID, InstrumentID, IsPrimary, Book, Page) VALUES (101, 101, 1, '12', '345');" &
+                "INSERT INTO DocInstruments (DocID, InstrumentID, IsPrimary, Book, Page) VALUES (102, 102, 1, '12', '346');" &
+                "INSERT INTO Parties (PartyID, DocID, PartyName, PartyType, SortOrder) VALUES (1, 101, 'SMITH JOHN', 1, 1);" &
+                "INSERT INTO Parties (PartyID, DocID, PartyName, PartyType, SortOrder) VALUES (2, 101, 'JONES MARY', 2, 2);" &
+                "INSERT INTO PartyAddresses (PartyID, Address1, City, State, Zip) VALUES (1, '12 Main St', 'Fargo', 'ND', '58102');" &
+                "INSERT INTO Legals (DocID, CityID, SubdivisionID, Block, Lot, Sec, Twp, Rge, Custom1, Custom2, Custom3) VALUES (101, 1, 5, '3', '7', '12', '139', '50', '', '', '');" &
+                "INSERT INTO RelatedDocs (DocID, RelatedDocID, RelatedDocNumber, RelatedBook, RelatedPage) VALUES (102, 101, '2024-000101', '12', '345');" &
+                "INSERT INTO Images (DocID, RelativePath, Filename, PageNumber, ImageTypeID) VALUES (101, 'Recorder\2024\Mar\07', '2024-000101-0001.tif', 1, 1);"
+            command.ExecuteNonQuery()
+        End Using
+        Return resourcePath
+    End Function
+
+    Private Shared Function _Rows(connectionString As String, sql As String) As String()
+        Dim rows As New List(Of String)
+        Using connection = SqlServer.SqliteFiles.OpenConnection(connectionString)
+            Using command = connection.CreateCommand()
+                command.CommandText = sql
+                Using reader = command.ExecuteReader()
+                    While reader.Read()
+                        rows.Add(reader.GetValue(0).ToString())
+                    End While
+                End Using
+            End Using
+        End Using
+        Return rows.ToArray()
+    End Function
+
+    ''' <summary>
+    ''' The two jobs meet: 003's Exporter writes two recorded documents as XML (on the program's
+    ''' own connection, handed over as the export window hands it) and as the plain text layout,
+    ''' and 007's Import reads the XML back into a fresh database: department, instruments,
+    ''' parties with their addresses, the legal with its city and subdivision, the relation and
+    ''' the page image.
+    ''' </summary>
+    <Fact>
+    Public Sub ExportedDocumentsImportIntoAFreshDatabase()
+        Dim folder = _NewFolder()
+        _RecordTwoDocuments(folder)
+        Dim exportRoot = Path.Combine(folder, "out")
+        Dim exporter As New BrateNo.Export.Exporter(modMain.DBConStr, modMain.SqlConnectionString, exportRoot) With {.ShouldIncludeExtendedFields = True}
+        For Each docId In {101, 102}
+            exporter.ExportDoc(docId, modMain.SharedConnection, "", Nothing, True)
+        Next
+        exporter.ExportText(New List(Of Integer) From {101, 102}, modMain.SharedConnection, False)
+
+        Dim dayFolder = Path.Combine(exportRoot, "Export", "Recorder", "2024", "Mar", "07")
+        Assert.Equal(2, exporter.WrittenFiles)
+        Assert.True(File.Exists(Path.Combine(dayFolder, "2024-000101-0001.tif")))
+        Dim textLines = File.ReadAllLines(Path.Combine(exportRoot, "Export", "IndexDocs.txt"))
+        Assert.Equal({"""2024-000101""", """2024-000102"""}, textLines.Select(Function(l) l.Split(","c)(0)).OrderBy(Function(n) n).ToArray())
+        Assert.Contains("""Warranty Deed"", 1, ""12"", ""345""", textLines.Single(Function(l) l.StartsWith("""2024-000101""")))
+
+        Dim freshDatabase = TestDatabase.Create()
+        Dim importer As New BrateNo.Import.Importer(freshDatabase, Path.Combine(exportRoot, "Export")) With {.UserID = 1}
+        importer.Import()
+
+        Assert.Equal(2, importer.dtImported.Rows.Count)
+        Assert.Equal({"2024-000101|Recorder|Warranty Deed|12-345", "2024-000102|Recorder|Mortgage|12-346"},
+                     _Rows(freshDatabase, "SELECT d.DocNumber || '|' || dp.DeptName || '|' || i.Name || '|' || di.Book || '-' || di.Page FROM Documents d " &
+                                          "JOIN Departments dp ON dp.DeptID = d.DepartmentID JOIN DocInstruments di ON di.DocID = d.DocID AND di.IsPrimary = 1 " &
+                                          "JOIN Instruments i ON i.InstrumentID = di.InstrumentID ORDER BY d.DocNumber"))
+        Assert.Equal({"SMITH JOHN|12 Main St|Fargo", "JONES MARY||"},
+                     _Rows(freshDatabase, "SELECT p.PartyName || '|' || IFNULL(a.Address1, '') || '|' || IFNULL(a.City, '') FROM Parties p LEFT JOIN PartyAddresses a ON a.PartyID = p.PartyID ORDER BY p.PartyType"))
+        Assert.Equal({"Original Townsite|Fargo|3|7"},
+                     _Rows(freshDatabase, "SELECT s.SubdivisionName || '|' || c.CityName || '|' || l.Block || '|' || l.Lot FROM Legals l JOIN Subdivisions s ON s.SubdivisionID = l.SubdivisionID JOIN Cities c ON c.CityID = l.CityID"))
+        Assert.Equal({"2024-000102>2024-000101"},
+                     _Rows(freshDatabase, "SELECT d.DocNumber || '>' || r.RelatedDocNumber FROM RelatedDocs r JOIN Documents d ON d.DocID = r.DocID"))
+        Assert.Equal({"2024-000101-0001.tif"}, _Rows(freshDatabase, "SELECT Filename FROM Images"))
     End Sub
 
 End Class
