@@ -2169,6 +2169,23 @@ INSERT INTO [Keys] ([KeyID], [KeyName]) VALUES ('license_export_skip_validation'
 INSERT INTO [Keys] ([KeyID], [KeyName]) VALUES ('license_export_password', 'MarriageExportPassword');
 INSERT INTO [Keys] ([KeyID], [KeyName]) VALUES ('license_reset_incremental_yearly', 'MarriageResetIncrementalAtYearStart');
 INSERT INTO [Keys] ([KeyID], [KeyName]) VALUES ('marriage_ssn_encryption_updated', 'MarriageSSNEncryptionUpdated');
+INSERT INTO [Keys] ([KeyID], [KeyName]) VALUES ('dash_edit_default_dashboard', 'EditCountyDashboard');
+INSERT INTO [Keys] ([KeyID], [KeyName]) VALUES ('dash_view_default_dashboard', 'ViewDefaultDashboard');
+INSERT INTO [Keys] ([KeyID], [KeyName]) VALUES ('current_dash_config', 'CurrentDashboardConfigurationKey');
+INSERT INTO [Keys] ([KeyID], [KeyName]) VALUES ('dash_edit_public_dashboard', 'EditPublicDashboard');
+INSERT INTO [Keys] ([KeyID], [KeyName]) VALUES ('dash_view_shared', 'ViewSharedDashboards');
+INSERT INTO [Keys] ([KeyID], [KeyName]) VALUES ('dash_add_dashboard', 'AddDashboard');
+INSERT INTO [Keys] ([KeyID], [KeyName]) VALUES ('dash_view_rss_feed', 'ViewNewsFeedWidget');
+INSERT INTO [Keys] ([KeyID], [KeyName]) VALUES ('dash_config_general', 'ConfigureGeneralInfoWidget');
+INSERT INTO [Keys] ([KeyID], [KeyName]) VALUES ('dash_config_contactInfo', 'ConfigureContactInfoWidget');
+INSERT INTO [Keys] ([KeyID], [KeyName]) VALUES ('dash_config_findit_shortcuts', 'MaintainFindItWidgetShortcuts');
+-- The widgets the program holds (Widgets.InternalKey is the WidgetControls value), in the General catalog.
+INSERT INTO [WidgetCatalog] ([ID], [Name]) VALUES (1, 'General');
+INSERT INTO [Widgets] ([ID], [Name], [ViewSecurityKeyID], [InternalKey]) VALUES (1, 'Contact Information', NULL, 3);
+INSERT INTO [Widgets] ([ID], [Name], [ViewSecurityKeyID], [InternalKey]) VALUES (2, 'Citizen Activities', NULL, 4);
+INSERT INTO [Widgets] ([ID], [Name], [ViewSecurityKeyID], [InternalKey]) VALUES (3, 'Weather', NULL, 5);
+INSERT INTO [Widgets] ([ID], [Name], [ViewSecurityKeyID], [InternalKey]) VALUES (4, 'Documents Recorded', NULL, 6);
+INSERT INTO [WidgetCatalogWidgets] ([CatalogID], [WidgetID]) SELECT 1, [ID] FROM [Widgets];
 INSERT INTO [RoleKeys] ([RoleID], [KeyID]) SELECT 1, [KeyID] FROM [Keys];
 -- A database made from this script holds every table the program's database updates add, so it
 -- starts at the newest version and patch level that DatabaseVersion knows.

@@ -1,0 +1,81 @@
+Imports System.IO
+Imports BrateNo.Common.Entities
+Imports BrateNo.Common.Enums
+Imports Xunit
+
+''' <summary>The start page's dashboards and their widgets, on a fresh database.</summary>
+<Collection("modMain")>
+Public Class DashboardTests
+
+    Private Shared Sub SelectFreshDatabase()
+        Dim file As String = New System.Data.Common.DbConnectionStringBuilder With {.ConnectionString = TestDatabase.Create()}("Data Source").ToString()
+        SqlServer.SqliteFiles.DataFolder = Path.GetDirectoryName(file)
+        Assert.True(modMain.SetDatabase("(local)", "BrateNo"))
+        modMain.CurrentUser = BrateNo.CurrentUserInfo.Login("admin", "admin")
+    End Sub
+
+    ''' <summary>A dashboard saved as the start page's Add New saves it, as NewDashboardForm fills it.</summary>
+    Private Shared Function NewDashboard(ByVal name As String, ByVal layout As WidgetLayouts) As DashboardEntity
+        Dim dashboard As New DashboardEntity With {.Name = name, .UserId = CurrentUser.UserID, .IsShared = False, .DashboardConfig = layout.ToString()}
+        Assert.Empty(New BrateNo.Services.DashboardService(SqlConnectionString).SaveDashboard(dashboard))
+        Return dashboard
+    End Function
+
+    <Fact>
+    Public Sub WidgetAddedToADashboardIsShownInItsStackWhenTheDashboardIsLoadedAgain()
+        SelectFreshDatabase()
+        Dim service As New BrateNo.Services.DashboardService(SqlConnectionString)
+        Dim contact = service.GetWidgetCategories(New BrateNo.Common.Criteria.DashboardCriteria With {.IncludeAllCategory = True, .UserId = CurrentUser.UserID}) _
+                             .First().Widgets.Single(Function(w) w.Name = "Contact Information")
+        Dim saved = NewDashboard("Front Counter", WidgetLayouts.WideLeft)
+
+        Using dashboard As New BrateNo.Controls.Dashboards.MainDashboard
+            dashboard.LoadDashboard(service.GetDashboardById(saved.Id))
+            ' As WidgetSelector's Add: the widget goes last in the first stack and is saved at once.
+            dashboard.AddWidget(contact.InternalKey, New UserDashboardWidgetEntity With {.DisplayIndex = -1, .DisplayStack = 1, .DocumentName = "", .UserId = CurrentUser.UserID, .WidgetId = CInt(contact.Id)}, True)
+        End Using
+
+        Assert.Contains(service.GetUserDashboardList(CurrentUser.UserID, Nothing, Nothing), Function(d) d.Name = "Front Counter")
+        Using dashboard As New BrateNo.Controls.Dashboards.MainDashboard
+            dashboard.LoadDashboard(service.GetDashboardById(saved.Id))
+            Assert.Equal(WidgetLayouts.WideLeft, dashboard.DashboardLayout)
+            Dim widget = Assert.IsType(Of BrateNo.Controls.Widgets.ContactInformationWidget)(dashboard.Widgets.Single())
+            Assert.Equal("Contact Information", widget.WidgetDocument.Caption)
+            Assert.Equal("Document1", widget.WidgetDocument.ControlName)
+        End Using
+        Dim row = service.GetUserDashboardWidgets(CurrentUser.UserID, CInt(saved.Id)).Single()
+        Assert.Equal(1, row.DisplayStack)
+        Assert.Equal(0, row.DisplayIndex)
+    End Sub
+
+    <Fact>
+    Public Sub WidgetsKeepTheirStacksAcrossALayoutChangeAndAnUnknownWidgetShowsAsNotFound()
+        SelectFreshDatabase()
+        Dim service As New BrateNo.Services.DashboardService(SqlConnectionString)
+        Dim saved = NewDashboard("Vault", WidgetLayouts.ThreeColumn)
+        ' A widget of the catalog that this copy of the program does not hold.
+        Using command = modMain.SharedConnection.CreateCommand()
+            command.CommandText = "INSERT INTO Widgets (ID, Name, InternalKey) VALUES (10, 'Find It', 10)"
+            command.ExecuteNonQuery()
+        End Using
+
+        Using dashboard As New BrateNo.Controls.Dashboards.MainDashboard
+            dashboard.LoadDashboard(saved)
+            dashboard.AddWidget(WidgetControls.ContactInformation, New UserDashboardWidgetEntity With {.DisplayIndex = -1, .DisplayStack = 3, .WidgetId = 1}, True)
+            dashboard.AddWidget(WidgetControls.FindIt, New UserDashboardWidgetEntity With {.DisplayIndex = 0, .DisplayStack = 3, .WidgetId = 10}, True)
+            ' Two stacks: the third stack's widgets go into the last one, in their order.
+            dashboard.DashboardLayout = WidgetLayouts.DoubleFull
+            dashboard.SaveWidgets()
+        End Using
+
+        Dim rows = service.GetUserDashboardWidgets(CurrentUser.UserID, CInt(saved.Id))
+        Assert.Equal({2, 2}, rows.Select(Function(r) r.DisplayStack))
+        Assert.Equal({"Document2", "Document1"}, rows.Select(Function(r) r.DocumentName))
+        Using dashboard As New BrateNo.Controls.Dashboards.MainDashboard
+            dashboard.LoadDashboard(saved)
+            Assert.IsType(Of BrateNo.Controls.Widgets.WidgetNotFoundWidget)(dashboard.Widgets.First())
+            Assert.Equal("Widget Not Found", dashboard.Widgets.First().Caption)
+        End Using
+    End Sub
+
+End Class
