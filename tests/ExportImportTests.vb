@@ -272,6 +272,7 @@ Public Class ExportImportTests
         SqlServer.SqliteFiles.DataFolder = Path.GetDirectoryName(file)
         Assert.True(modMain.SetDatabase("(local)", "BrateNo"))
         modMain.CurrentUser = BrateNo.CurrentUserInfo.Login("admin", "admin")
+        modMain.CurrentConnectionInfo = New BrateNo.Common.Core.DatabaseConnectionInfo With {.Name = "BrateNo", .Server = "(local)", .Database = "BrateNo"}
         Dim resourcePath = Path.Combine(folder, "res")
         Dim imageFolder = Path.Combine(resourcePath, "Images", "Recorder", "2024", "Mar", "07")
         Directory.CreateDirectory(imageFolder)
@@ -282,8 +283,8 @@ Public Class ExportImportTests
             command.CommandText =
                 "INSERT INTO Options (OptionKey, OptionValue) VALUES ('resource_path', '" & resourcePath & "');" &
                 "INSERT INTO Departments (DeptID, DeptName, Active) VALUES (101, 'Recorder', 1);" &
-                "INSERT INTO Instruments (InstrumentID, Name, Active, IsDocumentType) VALUES (101, 'Warranty Deed', 1, 1);" &
-                "INSERT INTO Instruments (InstrumentID, Name, Active, IsDocumentType) VALUES (102, 'Mortgage', 1, 1);" &
+                "INSERT INTO Instruments (InstrumentID, Name, Active, IsDocumentType, Restricted) VALUES (101, 'Warranty Deed', 1, 1, 0);" &
+                "INSERT INTO Instruments (InstrumentID, Name, Active, IsDocumentType, Restricted) VALUES (102, 'Mortgage', 1, 1, 0);" &
                 "INSERT INTO ImageTypes (ImageTypeID, Name, Private) VALUES (1, 'Document', 0);" &
                 "INSERT INTO Cities (CityID, CityName) VALUES (1, 'Fargo');" &
                 "INSERT INTO Subdivisions (SubdivisionID, CityID, SubdivisionName) VALUES (5, 1, 'Original Townsite');" &
@@ -358,6 +359,56 @@ Public Class ExportImportTests
         Assert.Equal({"2024-000102>2024-000101"},
                      _Rows(freshDatabase, "SELECT d.DocNumber || '>' || r.RelatedDocNumber FROM RelatedDocs r JOIN Documents d ON d.DocID = r.DocID"))
         Assert.Equal({"2024-000101-0001.tif"}, _Rows(freshDatabase, "SELECT Filename FROM Images"))
+    End Sub
+
+    Private Shared Function _Control(Of T As System.Windows.Forms.Control)(form As System.Windows.Forms.Form, name As String) As T
+        Return CType(form.Controls.Find(name, True).Single(), T)
+    End Function
+
+    ''' <summary>
+    ''' The export window on the grid's two documents, zipped to a folder (XML is behind the
+    ''' licence, which the test database lacks): the page image goes into the zip in the standard
+    ''' layout with its redactions burnt in, the button turns to Report, and the workstation's
+    ''' Default profile keeps the settings and the export time, so the next window opens with them
+    ''' and offers "since last export".
+    ''' </summary>
+    <Fact>
+    Public Sub ExportWindowZipsTheImagesAndKeepsTheProfile()
+        Dim folder = _NewFolder()
+        _RecordTwoDocuments(folder)
+        Dim target = Path.Combine(folder, "dest")
+
+        Using form As New BrateNo.frmExport
+            ' Docs is what the document search hands the window (a Friend field).
+            GetType(BrateNo.frmExport).GetField("Docs", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).SetValue(form, New Collection From {"101", "102"})
+            form.Show()
+            Dim profiles = _Control(Of System.Windows.Forms.ComboBox)(form, "cboProfiles")
+            Assert.Equal({"Default"}, CType(profiles.DataSource, List(Of BrateNo.Common.POCO.Lookups.StandardComboBoxItem)).Select(Function(p) p.DisplayText).ToArray())
+            Assert.False(_Control(Of System.Windows.Forms.CheckBox)(form, "chkExportXML").Enabled)
+            Assert.False(_Control(Of System.Windows.Forms.RadioButton)(form, "radSinceLastExport").Enabled)
+            _Control(Of System.Windows.Forms.RadioButton)(form, "radGridContents").Checked = True
+            _Control(Of System.Windows.Forms.TextBox)(form, "txtPath").Text = target
+            _Control(Of System.Windows.Forms.CheckBox)(form, "chkZip").Checked = True
+            Dim export = _Control(Of System.Windows.Forms.Button)(form, "btnExport")
+            export.PerformClick()
+            Assert.Equal("Report", export.Text)
+        End Using
+
+        Dim zipFile = Directory.GetFiles(Path.Combine(target, "Export"), "BrateNo Export *.zip").Single()
+        Using zip As New ICSharpCode.SharpZipLib.Zip.ZipFile(zipFile)
+            Assert.Equal({"Recorder/2024/Mar/07/2024-000101-0001.tif"}, zip.Cast(Of ICSharpCode.SharpZipLib.Zip.ZipEntry).Where(Function(e) e.IsFile).Select(Function(e) e.Name).ToArray())
+        End Using
+        Using command = modMain.SharedConnection.CreateCommand()
+            command.CommandText = "SELECT LastExport FROM ExportProfiles WHERE Name = 'Default'"
+            Assert.True(IsDate(command.ExecuteScalar()))
+        End Using
+
+        Using again As New BrateNo.frmExport
+            again.Show()
+            Assert.Equal(target, _Control(Of System.Windows.Forms.TextBox)(again, "txtPath").Text)
+            Assert.True(_Control(Of System.Windows.Forms.CheckBox)(again, "chkZip").Checked)
+            Assert.True(_Control(Of System.Windows.Forms.RadioButton)(again, "radSinceLastExport").Enabled)
+        End Using
     End Sub
 
 End Class

@@ -167,10 +167,11 @@ Partial Public Class frmExport
 
     ''' <summary>
     ''' Data is always exported, and image copying is left to the caller (HandleImageCopy is False).
-    ''' Existing directories are overwritten unless Preserve Files is checked.
+    ''' Existing directories are overwritten unless Preserve Files is checked. The exporter gets the
+    ''' services' connection too: the text layouts read options through them.
     ''' </summary>
     Private Function GetExporter(destinationPath As String)
-        Dim exporter As New Exporter
+        Dim exporter As New Exporter(SqlConnectionString)
         exporter.ConnectionString = DBConStr
         exporter.ExportPath = destinationPath
         exporter.ShouldExportData = True
