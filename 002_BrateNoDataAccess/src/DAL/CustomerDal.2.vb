@@ -45,8 +45,14 @@ Namespace DAL
                               Select customer
                 End If
 
-                Return results.OrderBy(Function(customer) customer.SelectionName).ToList().
+                Dim customers = results.OrderBy(Function(customer) customer.SelectionName).ToList().
                     Select(Function(entity) _TranslateCustomerEntityToDTO(entity, criteria.CapitalizeCustomerName)).ToList()
+                ' Each customer carries the groups it belongs to, which the customer editor ticks.
+                Dim memberships = db.CustomerGroupEntities.ToList().ToLookup(Function(g) g.CustomerID)
+                For Each customer In customers
+                    customer.CustomerGroups.AddRange(memberships(customer.CustomerId).Select(Function(g) g.GroupID))
+                Next
+                Return customers
             End Using
         End Function
 
@@ -65,6 +71,7 @@ Namespace DAL
                 .ExternalId = entity.ExternalId,
                 .Fax = entity.Fax,
                 .IsActive = entity.IsActive.GetValueOrDefault(),
+                .CustomerType = If(entity.Debit.GetValueOrDefault(), "Debit", If(entity.Credit.GetValueOrDefault(), "Credit", "Cash")),
                 .Limit = entity.Limit.GetValueOrDefault(),
                 .Name = If(capitalizeName AndAlso entity.Name IsNot Nothing, entity.Name.ToUpper(), entity.Name),
                 .Notes = entity.Notes,

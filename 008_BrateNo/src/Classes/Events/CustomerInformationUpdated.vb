@@ -1,5 +1,6 @@
-Namespace BrateNo.Classes.Events
+Namespace BrateNo.Common.Events
 Public Class CustomerInformationUpdated
+    Inherits Prism.Events.PubSubEvent(Of Integer)
 
     ''' <summary>
     ''' Only the id is carried, not the changed fields; unset means 0.

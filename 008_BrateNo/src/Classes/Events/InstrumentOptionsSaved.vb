@@ -1,5 +1,6 @@
-Namespace BrateNo.Classes.Events
+Namespace BrateNo.Common.Events
 Public Class InstrumentOptionsSaved
+    Inherits Prism.Events.PubSubEvent(Of Integer)
 
     ''' <summary>
     ''' Only the id is carried, not the saved options; unset means 0.

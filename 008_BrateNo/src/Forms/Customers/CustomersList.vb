@@ -40,7 +40,7 @@ Public Class CustomersList
 #Region "Control Events"
     Private Sub ButtonAddCustomer_Click(sender As Object, e As EventArgs) Handles ButtonAddCustomer.Click
         ' New customers start active, with return labels printed.
-        Dim newCustomer As New Customer With {.PrintReturnLabels = True, .IsActive = True}
+        Dim newCustomer As New Common.POCO.Customer With {.PrintReturnLabels = True, .IsActive = True}
         ' One shared info object serves both add and edit. IsNew, Customer and CustomerBalance are
         ' overwritten before each dialog.
         _editCustomerInitializationInfo.IsNew = True
@@ -52,7 +52,7 @@ Public Class CustomersList
 
         If result = DialogResult.OK Then
             ' DirectCast requires the current DataSource to be a List(Of Customer).
-            Dim gridViewDataSource = DirectCast(GridViewCustomers.DataSource, List(Of Customer))
+            Dim gridViewDataSource = DirectCast(GridViewCustomers.DataSource, List(Of Common.POCO.Customer))
             gridViewDataSource.Add(newCustomer)
             ' The list is re-sorted by Name and rebound, so the new customer appears in name order
             ' rather than at the end.
@@ -134,7 +134,7 @@ Public Class CustomersList
     End Sub
 
     Private Sub GridViewCustomers_DoubleClick(sender As Object, e As EventArgs) Handles GridViewCustomers.DoubleClick
-        Dim gv = DirectCast(sender, GridView)
+        Dim gv = DirectCast(sender, DevExpress.XtraGrid.Views.Grid.GridView)
         ' MousePosition is in screen coordinates. It is converted to grid client coordinates for
         ' the hit test.
         Dim pt = GridViewCustomers.GridControl.PointToClient(MousePosition)
@@ -144,7 +144,7 @@ Public Class CustomersList
     Private Sub GridViewCustomers_KeyPress(sender As Object, e As KeyPressEventArgs) _
       Handles GridViewCustomers.KeyPress
         Dim keyIn = e.KeyChar
-        Dim tmp As List(Of Customer) = TryCast(GridControlCustomers.DataSource, List(Of Customer))
+        Dim tmp As List(Of Common.POCO.Customer) = TryCast(GridControlCustomers.DataSource, List(Of Common.POCO.Customer))
 
         If Not tmp Is Nothing Then
             ' This jumps to the first customer in the bound list whose Name starts with the typed
@@ -170,7 +170,7 @@ Public Class CustomersList
     Private Sub RepositoryItemButtonEditControls_ButtonPressed(sender As Object, e As ButtonPressedEventArgs) _
         Handles RepositoryItemButtonEditControls.ButtonPressed
         Dim focusedRowHandle = GridViewCustomers.FocusedRowHandle
-        Dim selectedCustomer = TryCast(GridViewCustomers.GetRow(focusedRowHandle), Customer)
+        Dim selectedCustomer = TryCast(GridViewCustomers.GetRow(focusedRowHandle), Common.POCO.Customer)
 
         ' These tags match the designer's EditorButton tags: "2" is Edit Record and "3" is Delete
         ' Record. Keep them in step if the buttons change.
@@ -280,7 +280,7 @@ Public Class CustomersList
     End Sub
 #End Region 'Background Worker Events
 
-    Private Sub _EditRecord(selectedCustomer As Customer)
+    Private Sub _EditRecord(selectedCustomer As Common.POCO.Customer)
         _editCustomerInitializationInfo.IsNew = False
         _editCustomerInitializationInfo.Customer = selectedCustomer
         ' The balance is taken as of the current time. New customers start at 0.
@@ -294,7 +294,7 @@ Public Class CustomersList
     ''' This scans data rows 0 to DataRowCount - 1 using Equals. It returns Int32.MinValue when row
     ''' is Nothing or no row matches.
     ''' </summary>
-    Private Function _FindRowHandleByRowObject(row As Customer) As Integer
+    Private Function _FindRowHandleByRowObject(row As Common.POCO.Customer) As Integer
         If row Is Nothing Then
             Return Int32.MinValue
         Else
@@ -309,13 +309,13 @@ Public Class CustomersList
     End Function
 
 
-    Private Sub _HandleRowDoubleClick(gridView As GridView, cursorPosition As Point)
+    Private Sub _HandleRowDoubleClick(gridView As DevExpress.XtraGrid.Views.Grid.GridView, cursorPosition As Point)
         Dim rowHandle As GridHitInfo = gridView.CalcHitInfo(cursorPosition)
         ' Only clicks on a row or cell open the editor. The null check skips handles with no
         ' Customer behind them.
         If rowHandle.InRow OrElse rowHandle.InRowCell Then
             Dim rowHandleNumber = rowHandle.RowHandle
-            Dim rowNumber = TryCast(GridViewCustomers.GetRow(rowHandleNumber), Customer)
+            Dim rowNumber = TryCast(GridViewCustomers.GetRow(rowHandleNumber), Common.POCO.Customer)
             If Not rowNumber Is Nothing Then
                 _EditRecord(rowNumber)
                 _UpdateGridRowFromCustomer(rowNumber, rowHandleNumber)
@@ -337,7 +337,7 @@ Public Class CustomersList
     ''' Columns are looked up by field name, so each string here has to match a FieldName set in the
     ''' designer.
     ''' </summary>
-    Private Sub _UpdateGridRowFromCustomer(customer As Customer, rowHandleToUpdate As Integer)
+    Private Sub _UpdateGridRowFromCustomer(customer As Common.POCO.Customer, rowHandleToUpdate As Integer)
         GridViewCustomers.SetRowCellValue(rowHandleToUpdate, GridViewCustomers.Columns("Name"), customer.Name)
         GridViewCustomers.SetRowCellValue(rowHandleToUpdate, GridViewCustomers.Columns("AddressLine1"),
                                           customer.AddressLine1)

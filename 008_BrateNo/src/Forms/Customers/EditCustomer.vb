@@ -14,8 +14,8 @@ Namespace BrateNo.Forms.Customers
 Public Class EditCustomer
     Inherits BratenoFormTemplate
 
-    Private ReadOnly _customer As Customer
-    Private ReadOnly _originalCustomer As Customer
+    Private ReadOnly _customer As Common.POCO.Customer
+    Private ReadOnly _originalCustomer As Common.POCO.Customer
     Private ReadOnly _isNew As Boolean
     Private ReadOnly _customerBalance As Decimal
     Private ReadOnly _isLoading As Boolean
@@ -46,7 +46,7 @@ Public Class EditCustomer
         _customerBalance = initializationInfo.CustomerBalance
 
         'Create the saved state object.
-        _originalCustomer = New Customer
+        _originalCustomer = New Common.POCO.Customer
         ' A new list rather than the same reference, so checking groups in the list view does not
         ' also change the snapshot that _UpdateCustomerGroups compares against.
         _originalCustomer.CustomerGroups = New List(Of Integer)

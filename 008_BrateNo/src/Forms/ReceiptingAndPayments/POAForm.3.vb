@@ -342,7 +342,7 @@ Partial Public Class POAForm
     End Sub
 
     Private Sub _LoadGroups()
-        Me.GroupBindingSource.DataSource = Me.Group.GetGroups(True)
+        Me.GroupBindingSource.DataSource = Group.GetGroups(True)
     End Sub
 
     Private Sub _LoadCustomers()

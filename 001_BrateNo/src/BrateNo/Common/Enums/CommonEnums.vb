@@ -142,6 +142,7 @@ Namespace BrateNo.Common.Enums
         Revenue
         Receivable
         Charge
+        LocalShare
     End Enum
 
     Public Enum AuditUserFilterType

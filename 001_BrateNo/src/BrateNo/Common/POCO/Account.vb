@@ -11,5 +11,6 @@ Public Class Account
     Public Property Active As Boolean?
     Public Property AccountGroupId As Integer?
     Public Property AccountGroupName As String
+    Public Property AccountTypeName As String
 End Class
 End Namespace

@@ -16,7 +16,7 @@ Namespace BrateNo.Common.POCO
         Public Property MaxAvailablePages As Integer?
         Public Property NextAvailablePage As Integer?
         Public Property PadPage As Boolean
-        Public Property PagePaddingCharacter As String
+        Public Property PagePaddingCharacter As String = String.Empty
         Public Property PagePaddingLength As Integer?
         Public Property RowVersion As Byte()
         Public Property AssociatedInstruments As New List(Of InstrumentLite)
