@@ -180,7 +180,8 @@ Partial Public Class DataIntegrationProcessor
             ' Several fields share one column. Grantor and Grantee both map to PartyName,
             ' DeathDate shares BirthDate, and DateImported and DateModified both go to
             ' RecordDateTime, so values from such pairs land in the same place.
-            Case DataIntegrationWizardMelriBexFields.Grantee, DataIntegrationWizardMelriBexFields.Grantor
+            Case DataIntegrationWizardMelriBexFields.Grantee, DataIntegrationWizardMelriBexFields.Grantor,
+                DataIntegrationWizardMelriBexFields.FullNameGrantee, DataIntegrationWizardMelriBexFields.FullNameGrantor
                 fieldName = "PartyName"
             Case DataIntegrationWizardMelriBexFields.Abbreviation, DataIntegrationWizardMelriBexFields.FinancingStatementDebtorName
                 ' FrontFlipFlat stores contact data in Customer-prefixed columns. The same split

@@ -59,7 +59,9 @@ Partial Public Class DataIntegrationProcessor
             Case DataIntegrationWizardMelriBexFields.City
                 Return "Cities"
             Case DataIntegrationWizardMelriBexFields.PartyName,
-                DataIntegrationWizardMelriBexFields.RelatedPartyName
+                DataIntegrationWizardMelriBexFields.RelatedPartyName,
+                DataIntegrationWizardMelriBexFields.FullNameGrantor,
+                DataIntegrationWizardMelriBexFields.FullNameGrantee
                 Return "Parties"
             Case DataIntegrationWizardMelriBexFields.InstrumentName,
                 DataIntegrationWizardMelriBexFields.InstrumentCode,
@@ -360,7 +362,8 @@ Partial Public Class DataIntegrationProcessor
             Case DataIntegrationWizardMelriBexFields.City
                 Return "CityName"
 
-            Case DataIntegrationWizardMelriBexFields.PartyName, DataIntegrationWizardMelriBexFields.RelatedPartyName
+            Case DataIntegrationWizardMelriBexFields.PartyName, DataIntegrationWizardMelriBexFields.RelatedPartyName,
+                DataIntegrationWizardMelriBexFields.FullNameGrantor, DataIntegrationWizardMelriBexFields.FullNameGrantee
                 Return "PartyName"
 
             Case DataIntegrationWizardMelriBexFields.InstrumentName

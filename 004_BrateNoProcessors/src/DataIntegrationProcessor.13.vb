@@ -424,9 +424,9 @@ Partial Public Class DataIntegrationProcessor
                 ' Add flags are raised only for values still non-blank after normalisation, so
                 ' columns cleared above never raise them.
                 If fieldType Is GetType(PartyEntity) AndAlso Not String.IsNullOrWhiteSpace(fieldValue) Then
-                    If field.MappedMelriBexField.Field = DataIntegrationWizardMelriBexFields.Party_Grantee_Name Then
+                    If field.MappedMelriBexField.Field = DataIntegrationWizardMelriBexFields.FullNameGrantee Then
                         result.ShouldAddGrantee = True
-                    ElseIf field.MappedMelriBexField.Field = DataIntegrationWizardMelriBexFields.Party_Grantor_Name Then
+                    ElseIf field.MappedMelriBexField.Field = DataIntegrationWizardMelriBexFields.FullNameGrantor Then
                         result.ShouldAddGrantor = True
                     End If
                 ElseIf fieldType Is GetType(BirthAndDeathEntity) AndAlso Not String.IsNullOrWhiteSpace(fieldValue) Then

@@ -37,17 +37,18 @@ Partial Public Class DataIntegrationProcessor
         ' summary file is produced for that run.
         If results IsNot Nothing AndAlso _wizardData IsNot Nothing Then
 
-            ' The name stays empty for any Step2Choice not listed below; the If/ElseIf chain
+            ' The data file reader's choices (AnalyzeData, Create, the update choices) share the
+            ' names of the matching profile choices. The name stays empty for any Step2Choice not listed below; the If/ElseIf chain
             ' further down checks the same choices, so such a run gets a file holding only the
             ' title.
             Dim outputFileName As String = String.Empty
             Select Case _wizardData.Step2Choice
-                Case DataIntegrationWizardStep2Choice.OnlyAnalyzeFile
+                Case DataIntegrationWizardStep2Choice.OnlyAnalyzeFile, DataIntegrationWizardStep2Choice.AnalyzeData
                     ' The analyze summary never gets a "validate_" part, because its name does
                     ' not depend on args.IsValidating.
                     outputFileName = String.Format("data_analyze_{0}.txt", StartTime.ToString("yyyyMMddhhmmss"))
 
-                Case DataIntegrationWizardStep2Choice.CreateProfiles
+                Case DataIntegrationWizardStep2Choice.CreateProfiles, DataIntegrationWizardStep2Choice.Create
                     ' Validation only inserts "validate_" before "summary", giving names such
                     ' as "data_create_validate_summary_<stamp>.txt" beside
                     ' "data_create_summary_<stamp>.txt" for a real run.
@@ -55,7 +56,8 @@ Partial Public Class DataIntegrationProcessor
 
                 ' Both update choices share one file name prefix and, further down, one
                 ' section of the summary.
-                Case DataIntegrationWizardStep2Choice.UpdateExistingProfiles, DataIntegrationWizardStep2Choice.UpdateOrCreateProfiles
+                Case DataIntegrationWizardStep2Choice.UpdateExistingProfiles, DataIntegrationWizardStep2Choice.UpdateOrCreateProfiles,
+                     DataIntegrationWizardStep2Choice.updateDataOnly, DataIntegrationWizardStep2Choice.UpdateDocumentAndData, DataIntegrationWizardStep2Choice.UpdateDataOnlyIfExists
                     outputFileName = String.Format("data_update_{0}summary_{1}.txt", If(args.IsValidating, "validate_", String.Empty), StartTime.ToString("yyyyMMddhhmmss"))
 
                 Case DataIntegrationWizardStep2Choice.DeleteProfiles
@@ -73,7 +75,7 @@ Partial Public Class DataIntegrationProcessor
             ' Each branch below writes a full summary for one Step2Choice. Many lines are
             ' repeated word for word across the branches, so a wording or counting change
             ' usually has to be made in every branch.
-            If _wizardData.Step2Choice = DataIntegrationWizardStep2Choice.OnlyAnalyzeFile Then
+            If _wizardData.Step2Choice = DataIntegrationWizardStep2Choice.OnlyAnalyzeFile OrElse _wizardData.Step2Choice = DataIntegrationWizardStep2Choice.AnalyzeData Then
                 ' "N0" formats with the current culture, adding group separators and no
                 ' decimals, so 1234567 prints as "1,234,567" under an English culture.
                 outputFileString.AppendLine(String.Format("Number of records in source file: {0}", results.RecordCount.ToString("N0")))
@@ -165,7 +167,7 @@ Partial Public Class DataIntegrationProcessor
                     Next
                 End If
 
-            ElseIf _wizardData.Step2Choice = DataIntegrationWizardStep2Choice.CreateProfiles Then
+            ElseIf _wizardData.Step2Choice = DataIntegrationWizardStep2Choice.CreateProfiles OrElse _wizardData.Step2Choice = DataIntegrationWizardStep2Choice.Create Then
                 outputFileString.AppendLine(String.Format("Number of records in source file: {0}", results.RecordCount.ToString("N0")))
                 outputFileString.AppendLine(String.Format("Number of documents found in source files: {0}", results.Documents.Count.ToString("N0")))
                 ' Validation only changes the wording, giving "Number of documents that would
@@ -269,7 +271,8 @@ Partial Public Class DataIntegrationProcessor
                     Next
                 End If
 
-            ElseIf _wizardData.Step2Choice = DataIntegrationWizardStep2Choice.UpdateExistingProfiles OrElse _wizardData.Step2Choice = DataIntegrationWizardStep2Choice.UpdateOrCreateProfiles Then
+            ElseIf _wizardData.Step2Choice = DataIntegrationWizardStep2Choice.UpdateExistingProfiles OrElse _wizardData.Step2Choice = DataIntegrationWizardStep2Choice.UpdateOrCreateProfiles OrElse
+                _wizardData.Step2Choice = DataIntegrationWizardStep2Choice.updateDataOnly OrElse _wizardData.Step2Choice = DataIntegrationWizardStep2Choice.UpdateDocumentAndData OrElse _wizardData.Step2Choice = DataIntegrationWizardStep2Choice.UpdateDataOnlyIfExists Then
                 outputFileString.AppendLine(String.Format("Number of records in source file: {0}", results.RecordCount.ToString("N0")))
                 outputFileString.AppendLine(String.Format("Number of documents found in source files: {0}", results.Documents.Count.ToString("N0")))
                 ' The "not updated" total is written first, and the indented lines below break

@@ -20,7 +20,7 @@ Namespace DAL
     ''' Each public member opens and disposes its own context on _connectionString. The exceptions
     ''' are the file-number-group members, which can run on a caller's context.
     ''' </summary>
-    Public Class UtilitiesDal
+    Partial Public Class UtilitiesDal
 
 #Region "Fields"
         ReadOnly _connectionString As String
@@ -403,7 +403,7 @@ Namespace DAL
                 ' A SqlParameter whose value is Nothing counts as not supplied and the query
                 ' fails, so missing names are sent as empty strings. The result columns map by
                 ' their aliases DataType and MaxLength.
-                Dim foundField = context.Database.SqlQuery(Of MelriBexField)(queryString.ToString,
+                Dim foundField = context.Database.SqlQuery(Of MelriBexFieldColumns)(queryString.ToString,
                                                                                 New SqlParameter("@tableName", If(field.TableName, String.Empty)),
                                                                                 New SqlParameter("@fieldName", If(field.MelriBexFieldName, String.Empty))).SingleOrDefault
                 If foundField IsNot Nothing Then

@@ -1,0 +1,111 @@
+Imports System.IO
+Imports BrateNo.Common
+Imports BrateNo.Common.Arguments
+Imports BrateNo.Common.Entities
+Imports BrateNo.Common.Enums
+Imports BrateNo.Common.POCO.DataIntegrationWizard
+Imports BrateNo.DataAccess.Data
+Imports BrateNo.Services
+Imports Xunit
+
+''' <summary>
+''' The data integration wizard (parts 004/006) on a fresh database: a small comma-separated data file
+''' written into a temp folder, its columns mapped as the wizard maps them (the field's table and
+''' column read from the database), run through DataIntegrationService.
+''' </summary>
+Public Class DataIntegrationTests
+
+    Private Const Header As String = "DOCNO,GRANTOR,GRANTEE,INSTRUMENT"
+
+    Private Class WizardRun
+        Public ConnectionString As String
+        Public WizardData As DataIntegrationWizardData
+        Public OutputFolder As String
+    End Class
+
+    ''' <summary>A fresh database with a DEED and a MORTGAGE instrument, and wizard data for a data-only run of the file's lines.</summary>
+    Private Shared Function NewRun(step2Choice As DataIntegrationWizardStep2Choice, ParamArray lines() As String) As WizardRun
+        Dim run As New WizardRun With {.ConnectionString = TestDatabase.Create()}
+        Dim folder = Path.Combine(Path.GetTempPath(), "BrateNoTests", Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(folder)
+        run.OutputFolder = Path.Combine(folder, "out")
+        Directory.CreateDirectory(run.OutputFolder)
+        Dim dataFile = Path.Combine(folder, "documents.csv")
+        File.WriteAllLines(dataFile, {Header}.Concat(lines))
+
+        Dim deedId As Integer
+        Using context As New BrateNoDataContext(run.ConnectionString)
+            context.OptionEntities.Add(New OptionEntity With {.OptionKey = "resource_path", .OptionValue = folder})
+            Dim deed As New InstrumentEntity With {.Name = "DEED", .Code = "DEED", .Active = True}
+            context.InstrumentEntities.Add(deed)
+            context.InstrumentEntities.Add(New InstrumentEntity With {.Name = "MORTGAGE", .Code = "MTG", .Active = True})
+            context.SaveChanges()
+            deedId = deed.InstrumentId
+        End Using
+
+        run.WizardData = New DataIntegrationWizardData With {.Step1Choice = DataIntegrationWizardStep1Choice.DataOnly, .Step2Choice = step2Choice}
+        With run.WizardData.SharedSettingsPage1
+            .DepartmentId = 1
+            .DepartmentName = "Recording"
+            .DataFile = dataFile
+            .DataFileDelimiter = ","
+            .DataFileHasHeaders = True
+            .OutputFileFolder = run.OutputFolder
+            .InstrumentId = deedId
+            .InstrumentName = "DEED"
+            .DefaultRecordDate = New Date(2024, 3, 4)
+            .DefaultRecordTime = New Date(2024, 3, 4, 9, 30, 0)
+            .Notes = "Converted"
+        End With
+        run.WizardData.SharedSettingsPage2.InvalidMappedInstrumentOption = DataIntegrationWizardInvalidInstrumentOptions.UseDefaultAndLog
+
+        ' The wizard maps each column to a field whose table, column, type and length come from the database.
+        Dim service As New DataIntegrationService(run.ConnectionString, run.WizardData)
+        Dim columns = {DataIntegrationWizardMelriBexFields.DocumentNumber, DataIntegrationWizardMelriBexFields.FullNameGrantor,
+                       DataIntegrationWizardMelriBexFields.FullNameGrantee, DataIntegrationWizardMelriBexFields.InstrumentName}
+        For index = 0 To columns.Length - 1
+            run.WizardData.MappedFieldSettings.MappedFields.Add(New DataIntegrationWizardMappedField(Header.Split(","c)(index)) With {
+                                                                    .FieldIndex = index,
+                                                                    .MappedMelriBexField = service.GetMelriBexField(columns(index))})
+        Next
+
+        ' The run ends by showing its output folder; the Explorer stand-in is built beside the tests.
+        Dim searchPath = Environment.GetEnvironmentVariable("PATH")
+        If Not searchPath.Contains(AppDomain.CurrentDomain.BaseDirectory) Then
+            Environment.SetEnvironmentVariable("PATH", AppDomain.CurrentDomain.BaseDirectory & Path.PathSeparator & searchPath)
+        End If
+        Return run
+    End Function
+
+    Private Shared Sub Process(run As WizardRun, Optional isValidating As Boolean = False)
+        Call New DataIntegrationService(run.ConnectionString, run.WizardData).ProcessData(
+            New DataIntegrationWizardDataArgs With {.BaseTitle = "Data Only", .SecondaryTitle = run.WizardData.Step2Choice.ToString(), .ConnectionText = "BrateNo", .IsValidating = isValidating})
+    End Sub
+
+    Private Shared Function OutputText(run As WizardRun, fileNamePrefix As String) As String
+        Return File.ReadAllText(Directory.GetFiles(run.OutputFolder, fileNamePrefix & "_*.txt").Single())
+    End Function
+
+    <Fact>
+    Public Sub TheWizardCreatesTheDataFilesDocumentsWithTheirPartiesAndInstruments()
+        Dim run = NewRun(DataIntegrationWizardStep2Choice.Create,
+                         "2024-000101,SMITH JOHN,JONES MARY,MORTGAGE",
+                         "2024-000102,BROWN ANN,GREEN TOM,DEED")
+
+        Process(run)
+
+        Using context As New BrateNoDataContext(run.ConnectionString)
+            Dim document = context.DocumentEntities.Single(Function(d) d.DocumentNumber = "2024-000101")
+            Assert.Equal(1, document.DepartmentId)
+            Assert.Equal(New Date?(New Date(2024, 3, 4, 9, 30, 0)), document.DateRecorded)
+            Assert.Equal({"SMITH JOHN|1", "JONES MARY|2"},
+                         context.PartyEntities.Where(Function(p) p.DocumentId = document.DocumentId).OrderBy(Function(p) p.PartyType).ToList().Select(Function(p) p.PartyName & "|" & p.PartyType).ToArray())
+            Dim mortgageId = context.InstrumentEntities.Single(Function(i) i.Name = "MORTGAGE").InstrumentId
+            Assert.Equal(mortgageId, context.DocumentInstrumentEntities.Single(Function(i) i.DocumentId = document.DocumentId).InstrumentId)
+            Assert.Equal(2, context.DocumentEntities.Count())
+        End Using
+        Assert.Contains("2024-000101 - Book:  Page:  Instrument: MORTGAGE", OutputText(run, "data_create_docscreated"))
+        Assert.Contains("2024-000102", OutputText(run, "data_create_docscreated"))
+    End Sub
+
+End Class
