@@ -43,6 +43,8 @@ Public Module modMain
             login.ShowDialog()
         End Using
         If Not LoggedIn Then Return
+        ' A database older than the program is brought up to its version first (frmDBUpdate).
+        If Not New DatabaseVersion().CheckDBVersion(Nothing) Then Return
 
         MainForm = New frmMain
         Application.Run(MainForm)
@@ -99,6 +101,13 @@ Public Module modMain
     Public Function SQLSafe(ByVal value As String, Optional ByVal quote As Boolean = False) As String
         Dim safe As String = If(value, String.Empty).Replace("'", "''")
         Return If(quote, "'" & safe & "'", safe)
+    End Function
+
+    ''' <summary>
+    ''' An address of the form name@domain.tld, as the customer form checks it.
+    ''' </summary>
+    Public Function IsValidEmail(ByVal address As String) As Boolean
+        Return Text.RegularExpressions.Regex.IsMatch(address & "", "^(['_a-z0-9-]+)(\.['_a-z0-9-]+)*@([a-z0-9-]+)(\.[a-z0-9-]+)*(\.[a-z]{2,5})$", Text.RegularExpressions.RegexOptions.IgnoreCase)
     End Function
 
     Public Function GetMachineName() As String
@@ -339,5 +348,39 @@ Public Module modMain
             layout.Print(receiptId, False)
         End If
     End Sub
+
+    ''' <summary>
+    ''' The receipt layouts a workstation can print: each .dpr file of the Receipts folder under
+    ''' resource_path, named by its file name (also its key), its value the file that receipt_size
+    ''' then holds.
+    ''' </summary>
+    Public Function GetReceiptList() As Collection
+        Dim receipts As New Collection
+        Dim folder As String = System.IO.Path.Combine(AppOptions.GetOption("resource_path"), "Receipts")
+        If System.IO.Directory.Exists(folder) Then
+            For Each file As String In System.IO.Directory.GetFiles(folder, "*.dpr")
+                Dim name As String = System.IO.Path.GetFileNameWithoutExtension(file)
+                receipts.Add(New NameValuePair(name, file), name)
+            Next
+        End If
+        Return receipts
+    End Function
+
+    ''' <summary>
+    ''' The label definitions the office keeps (each .xml file of the labels folder), named by the
+    ''' file's name without its extension, their value the file as a label contract gives it.
+    ''' </summary>
+    Public Function GetLabelList() As Collection
+        Dim labels As New Collection
+        For Each contract As LabelContract In LabelController.GetSelectableFileContracts()
+            labels.Add(New NameValuePair(LabelController.GetFileNameFromPath(contract.FileName, False), contract.AbsoluteFilePath))
+        Next
+        Return labels
+    End Function
+
+    ''' <summary>Puts the value in place of the tag in a number format ("[inc:6]" pads it to six digits).</summary>
+    Public Function ReplaceTag(ByVal format As String, ByVal tag As String, ByVal value As String) As String
+        Return BrateNo.Common.Core.FormatHelpers.FormatAutoNumber(If(format, String.Empty), tag, value & "")
+    End Function
 
 End Module
