@@ -71,6 +71,12 @@ Public Class EmailService
         Return _emailProcessor.Value.AreAnyEmailAddressesInvalid(emailAddresses)
     End Function
 
+    ''' <summary>True when the address is well formed (the email forms keep only such recipients).</summary>
+    <ExcludeFromCodeCoverage(ExcludeFromCodeCoverageReasons.TrivialCode)>
+    Public Function IsEmailAddressValid(emailAddress As String) As Boolean
+        Return Not _emailProcessor.Value.AreAnyEmailAddressesInvalid(New List(Of String) From {emailAddress})
+    End Function
+
     ''' <summary>
     ''' Retrieves all the initialization info the email search results form needs to display itself.
     ''' </summary>

@@ -172,15 +172,15 @@ Public Class DADSExportForm
                 ' the custom sort.
                 tblDADSExportItem.DateRecorded = result.Recorded.ToString("M/d/yyyy")
                 'Grantee variables
-                tblDADSExportItem.GranteeFirstName = utilService.GetFirstNameFromFullNameString(result.Grantee, NameFormats.LastNameFirst)
-                tblDADSExportItem.GranteeLastName = utilService.GetLastNameFromFullNameString(result.Grantee, NameFormats.LastNameFirst)
-                tblDADSExportItem.GranteeMiddleName = utilService.GetMiddleNameFromFullNameString(result.Grantee, NameFormats.LastNameFirst)
-                tblDADSExportItem.GranteeSuffix = utilService.GetSuffixFromFullNameString(result.Grantee, NameFormats.LastNameFirst)
+                tblDADSExportItem.GranteeFirstName = utilService.GetFirstNameFromFullNameString(result.Grantee, NameFormats.LastFirstMiddleSuffix)
+                tblDADSExportItem.GranteeLastName = utilService.GetLastNameFromFullNameString(result.Grantee, NameFormats.LastFirstMiddleSuffix)
+                tblDADSExportItem.GranteeMiddleName = utilService.GetMiddleNameFromFullNameString(result.Grantee, NameFormats.LastFirstMiddleSuffix)
+                tblDADSExportItem.GranteeSuffix = utilService.GetSuffixFromFullNameString(result.Grantee, NameFormats.LastFirstMiddleSuffix)
                 'Grantor variables
-                tblDADSExportItem.GrantorFirstName = utilService.GetFirstNameFromFullNameString(result.Grantor, NameFormats.LastNameFirst)
-                tblDADSExportItem.GrantorLastName = utilService.GetLastNameFromFullNameString(result.Grantor, NameFormats.LastNameFirst)
-                tblDADSExportItem.GrantorMiddleName = utilService.GetMiddleNameFromFullNameString(result.Grantor, NameFormats.LastNameFirst)
-                tblDADSExportItem.GrantorSuffix = utilService.GetSuffixFromFullNameString(result.Grantor, NameFormats.LastNameFirst)
+                tblDADSExportItem.GrantorFirstName = utilService.GetFirstNameFromFullNameString(result.Grantor, NameFormats.LastFirstMiddleSuffix)
+                tblDADSExportItem.GrantorLastName = utilService.GetLastNameFromFullNameString(result.Grantor, NameFormats.LastFirstMiddleSuffix)
+                tblDADSExportItem.GrantorMiddleName = utilService.GetMiddleNameFromFullNameString(result.Grantor, NameFormats.LastFirstMiddleSuffix)
+                tblDADSExportItem.GrantorSuffix = utilService.GetSuffixFromFullNameString(result.Grantor, NameFormats.LastFirstMiddleSuffix)
                 tblDADSExportItem.CountyName = countyName
                 ' These two lookups run once per document, on the worker thread.
                 tblDADSExportItem.VetBirthDate = docService.GetUCCDescription(result.DocID)

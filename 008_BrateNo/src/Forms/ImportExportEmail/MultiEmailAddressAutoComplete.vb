@@ -1,20 +1,20 @@
 Namespace BrateNo.Forms.ImportExportEmail
 ''' <summary>
 ''' A box for several email addresses separated by ";". While the last address is typed, the
-''' first of Values that starts with it is completed in place, the added part selected, so typing
-''' on replaces it and ";" or Tab keeps it.
+''' first address of Values that starts with it is completed in place, the added part selected,
+''' so typing on replaces it and ";" or Tab keeps it.
 ''' </summary>
 Public Class MultiEmailAddressAutoComplete
     Inherits TextBox
 
-    Private _values As String() = {}
+    Private _values As BrateNo.Common.POCO.EmailAddress() = {}
 
-    Public Property Values As String()
+    Public Property Values As BrateNo.Common.POCO.EmailAddress()
         Get
             Return _values
         End Get
-        Set(value As String())
-            _values = If(value, New String() {})
+        Set(value As BrateNo.Common.POCO.EmailAddress())
+            _values = If(value, New BrateNo.Common.POCO.EmailAddress() {})
         End Set
     End Property
 
@@ -28,7 +28,8 @@ Public Class MultiEmailAddressAutoComplete
         Dim start As Integer = Me.Text.LastIndexOf(";"c) + 1
         Dim typed As String = Me.Text.Substring(start).TrimStart()
         If typed = "" Then Exit Sub
-        Dim match = _values.FirstOrDefault(Function(v) v IsNot Nothing AndAlso v.StartsWith(typed, StringComparison.OrdinalIgnoreCase) AndAlso v.Length > typed.Length)
+        Dim match = _values.Where(Function(v) v IsNot Nothing AndAlso v.EmailAddress IsNot Nothing).Select(Function(v) v.EmailAddress).
+            FirstOrDefault(Function(v) v.StartsWith(typed, StringComparison.OrdinalIgnoreCase) AndAlso v.Length > typed.Length)
         If match Is Nothing Then Exit Sub
 
         Dim typedLength As Integer = Me.TextLength
