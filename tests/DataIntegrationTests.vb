@@ -1,6 +1,7 @@
 Imports System.IO
 Imports BrateNo.Common
 Imports BrateNo.Common.Arguments
+Imports BrateNo.Common.Core
 Imports BrateNo.Common.Entities
 Imports BrateNo.Common.Enums
 Imports BrateNo.Common.POCO.DataIntegrationWizard
@@ -23,7 +24,7 @@ Public Class DataIntegrationTests
         Public OutputFolder As String
     End Class
 
-    ''' <summary>A fresh database with a DEED and a MORTGAGE instrument, and wizard data for a data-only run of the file's lines.</summary>
+    ''' <summary>A fresh database with a DEED and a MORTGAGE instrument, and wizard data for a run of a new data file.</summary>
     Private Shared Function NewRun(step2Choice As DataIntegrationWizardStep2Choice, ParamArray lines() As String) As WizardRun
         Dim run As New WizardRun With {.ConnectionString = TestDatabase.Create()}
         Dim folder = Path.Combine(Path.GetTempPath(), "BrateNoTests", Guid.NewGuid().ToString("N"))
@@ -43,7 +44,7 @@ Public Class DataIntegrationTests
             deedId = deed.InstrumentId
         End Using
 
-        run.WizardData = New DataIntegrationWizardData With {.Step1Choice = DataIntegrationWizardStep1Choice.DataOnly, .Step2Choice = step2Choice}
+        run.WizardData = New DataIntegrationWizardData With {.Step1Choice = DataIntegrationWizardStep1Choice.UploadNewDataFile, .Step2Choice = step2Choice}
         With run.WizardData.SharedSettingsPage1
             .DepartmentId = 1
             .DepartmentName = "Recording"
@@ -83,7 +84,8 @@ Public Class DataIntegrationTests
     End Sub
 
     Private Shared Function OutputText(run As WizardRun, fileNamePrefix As String) As String
-        Return File.ReadAllText(Directory.GetFiles(run.OutputFolder, fileNamePrefix & "_*.txt").Single())
+        ' A report is named by its prefix and the run's start time.
+        Return File.ReadAllText(Directory.GetFiles(run.OutputFolder, fileNamePrefix & "_*.txt").Single(Function(f) Text.RegularExpressions.Regex.IsMatch(Path.GetFileName(f), "^" & fileNamePrefix & "_\d+\.txt$")))
     End Function
 
     <Fact>
@@ -106,6 +108,77 @@ Public Class DataIntegrationTests
         End Using
         Assert.Contains("2024-000101 - Book:  Page:  Instrument: MORTGAGE", OutputText(run, "data_create_docscreated"))
         Assert.Contains("2024-000102", OutputText(run, "data_create_docscreated"))
+    End Sub
+
+    <Fact>
+    Public Sub AFurtherLineOfADocumentAddsItsPartiesAndARepeatedLineAddsNothing()
+        Dim run = NewRun(DataIntegrationWizardStep2Choice.Create,
+                         "2024-000101,SMITH JOHN,JONES MARY,DEED",
+                         "2024-000101,SMITH JANE,,DEED",
+                         "2024-000101,SMITH JANE,,DEED")
+
+        Process(run)
+
+        Using context As New BrateNoDataContext(run.ConnectionString)
+            Dim document = context.DocumentEntities.Single()
+            Assert.Equal({"JONES MARY|2|1", "SMITH JANE|1|2", "SMITH JOHN|1|1"},
+                         context.PartyEntities.Where(Function(p) p.DocumentId = document.DocumentId).OrderBy(Function(p) p.PartyName).ToList().Select(Function(p) p.PartyName & "|" & p.PartyType & "|" & p.SortOrder).ToArray())
+        End Using
+        Assert.Contains("2024-000101,SMITH JANE,,DEED", OutputText(run, "data_create_duplicated_lines"))
+    End Sub
+
+    <Fact>
+    Public Sub AValidationRunListsTheDocumentsItWouldCreateAndSavesNothing()
+        Dim run = NewRun(DataIntegrationWizardStep2Choice.Create, "2024-000101,SMITH JOHN,JONES MARY,MORTGAGE")
+
+        Process(run, isValidating:=True)
+
+        Using context As New BrateNoDataContext(run.ConnectionString)
+            Assert.Empty(context.DocumentEntities.ToList())
+            Assert.Empty(context.PartyEntities.ToList())
+        End Using
+        Assert.Contains("2024-000101 - Book:  Page:  Instrument: MORTGAGE", OutputText(run, "data_create_validate_docscreated"))
+    End Sub
+
+    <Fact>
+    Public Sub ALineWithMissingFieldsOrAnUnknownInstrumentIsHandledByTheRules()
+        Dim run = NewRun(DataIntegrationWizardStep2Choice.Create,
+                         "2024-000101,SMITH JOHN",
+                         "2024-000102,BROWN ANN,GREEN TOM,LIEN")
+
+        Process(run)
+
+        Using context As New BrateNoDataContext(run.ConnectionString)
+            ' The short line's document is not created; the unknown instrument takes the wizard's default.
+            Dim document = context.DocumentEntities.Single()
+            Assert.Equal("2024-000102", document.DocumentNumber)
+            Dim deedId = context.InstrumentEntities.Single(Function(i) i.Name = "DEED").InstrumentId
+            Assert.Equal(deedId, context.DocumentInstrumentEntities.Single(Function(i) i.DocumentId = document.DocumentId).InstrumentId)
+        End Using
+        Assert.Contains("LIEN", OutputText(run, "data_create_invalid_instruments"))
+    End Sub
+
+    <Fact>
+    Public Sub AnalyzingImagesListsAFileNameFoundInTwoSourceFolders()
+        Dim run = NewRun(DataIntegrationWizardStep2Choice.AnalyzeImages)
+        run.WizardData.Step1Choice = DataIntegrationWizardStep1Choice.ImportImagesNewDocumentsAndImagesAttachedToExistingDocuments
+        run.WizardData.SharedSettingsPage1.ImageNameFormat = EnumHelpers.GetEnumDescription(ImageFileNameFormat.DocNumberDotPageNumber)
+        Dim imagesFolder = Path.Combine(Path.GetDirectoryName(run.OutputFolder), "images")
+        For Each folder In {"box1", "box2"}
+            Directory.CreateDirectory(Path.Combine(imagesFolder, folder))
+            File.WriteAllText(Path.Combine(imagesFolder, folder, "2024-000101.1.tif"), "not an image")
+        Next
+        File.WriteAllText(Path.Combine(imagesFolder, "box1", "2024-000102.2.tif"), "not an image")
+
+        Call New DataIntegrationService(run.ConnectionString, run.WizardData).AnalyzeImages(imagesFolder, New DataIntegrationWizardDataArgs With {.BaseTitle = "Images Only", .SecondaryTitle = "Analyze", .ConnectionText = "BrateNo"})
+
+        Dim duplicates = OutputText(run, "images_analyze_duplicate_source_files")
+        Assert.Contains("Number of images duplicated in the source location: 1", duplicates)
+        Assert.Contains("2024-000101.1.tif: 2 instances", duplicates)
+        Assert.Contains(Path.Combine(imagesFolder, "box2", "2024-000101.1.tif"), duplicates)
+        Dim summary = OutputText(run, "images_analyze")
+        Assert.Contains("Number of .tif files found in source directory: 3", summary)
+        Assert.Contains("Number of invalid .tif files: 3", summary)
     End Sub
 
 End Class

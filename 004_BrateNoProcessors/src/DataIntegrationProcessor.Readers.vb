@@ -26,6 +26,11 @@ Partial Public Class DataIntegrationProcessor
         Dim document As DataIntegrationWizardDocument = results.Documents.SingleOrDefault(Function(d) d.DocumentNumber = sortOrders.DocumentNumber)
         Dim args As New IterateMappedFieldArgs
 
+        ' A line met before in the file was saved with it; a repeat adds nothing.
+        If results.DuplicateLines.Any(Function(item) item.StringValue.Equals(line)) Then
+            Return False
+        End If
+
         ' A document found in MelriBex keeps the values the data file does not map.
         If document.WasFoundInSystemOrSource AndAlso document.DocumentId > 0 Then
             args.Document = _documentDal.Value.GetDocumentEntity(CInt(document.DocumentId), False, Nothing)
@@ -102,31 +107,25 @@ Partial Public Class DataIntegrationProcessor
             relatedDocument = args.RelatedDoc
         End If
 
-        Dim saveError As String = _documentDal.Value.SaveDataIntegrationWizardDocumentAndChildRecords(documentEntity,
-                                                                                                parties,
-                                                                                                legals,
-                                                                                                relatedDocument,
-                                                                                                If(mappedResults.ShouldAddPT55, args.PT55Entity, Nothing),
-                                                                                                If(mappedResults.ShouldAddBirth OrElse mappedResults.ShouldAddDeath, args.BirthDeathEntity, Nothing))
+        Dim pt55Entity As Pt55Entity = If(mappedResults.ShouldAddPT55, args.PT55Entity, Nothing)
+        Dim birthAndDeathEntity As BirthAndDeathEntity = If(mappedResults.ShouldAddBirth OrElse mappedResults.ShouldAddDeath, args.BirthDeathEntity, Nothing)
+        Dim saveError As String
+        If documentAlreadyProcessed AndAlso document.DocumentId > 0 Then
+            ' A further line of a document saved from an earlier line adds its records to it.
+            saveError = _documentDal.Value.AddDataIntegrationWizardChildRecords(CInt(document.DocumentId), parties, legals, documentEntity.AssessorNumbers, relatedDocument, pt55Entity, birthAndDeathEntity)
+        Else
+            saveError = _documentDal.Value.SaveDataIntegrationWizardDocumentAndChildRecords(documentEntity, parties, legals, relatedDocument, pt55Entity, birthAndDeathEntity)
+        End If
         If Not String.IsNullOrWhiteSpace(saveError) Then
             document.ErrorSaving = True
             Return False
         End If
 
-        document.DocumentId = documentEntity.DocumentId
+        If documentEntity.DocumentId > 0 Then
+            document.DocumentId = documentEntity.DocumentId
+        End If
         results.AddedGrantors += parties.Where(Function(p) p.Party.PartyType = 1).Count
         results.AddedGrantees += parties.Where(Function(p) p.Party.PartyType = 2).Count
-
-        ' The event log names the new document once, on its first line.
-        If Not documentAlreadyProcessed Then
-            _utilitiesDal.Value.AddEventLog(New EventLogArgs With {
-                                      .Title = If(document.WasFoundInSystemOrSource, "Document Updated", "Document Created"),
-                                      .UserId = 1,
-                                      .Details = String.Format("Document {0} was {1} via DIW utility.", document.DocumentNumber, If(document.WasFoundInSystemOrSource, "updated", "created")),
-                                      .ItemType = EventItemTypes.Document,
-                                      .Workstation = _GetMachineName()
-                                  })
-        End If
 
         Return True
     End Function

@@ -1,5 +1,6 @@
 Imports BrateNo.Common.Criteria
 Imports BrateNo.Common.Entities
+Imports BrateNo.Common.POCO
 Imports BrateNo.DataAccess.Data
 
 Namespace DAL
@@ -67,7 +68,62 @@ Partial Public Class DocumentDal
         End Using
     End Function
 
+    ''' <summary>
+    ''' Adds a further data file line's records to a document the wizard saved already: its parties (with
+    ''' their addresses and PT-55 names), legals, assessor numbers, related document, PT-55 and birth/death
+    ''' record, in one transaction. Returns an empty string on success, else the error, as
+    ''' SaveDataIntegrationWizardDocumentAndChildRecords does.
+    ''' </summary>
+    Public Function AddDataIntegrationWizardChildRecords(documentId As Integer, parties As List(Of PartyWithAddressAndPt55Party), legalEntities As List(Of LegalEntity), assessorNumbers As List(Of AssessorNumberEntity), relatedDocumentEntity As RelatedDocumentEntity, pt55Entity As Pt55Entity, birthAndDeathEntity As BirthAndDeathEntity) As String
+        Using context = New BrateNoDataContext(_connectionString)
+            Using transaction = context.Database.BeginTransaction
+                Try
+                    For Each party In parties
+                        party.Party.DocumentId = documentId
+                        context.PartyEntities.Add(party.Party)
+                        context.SaveChanges()
+                        If party.PartyAddress IsNot Nothing Then
+                            party.PartyAddress.PartyId = party.Party.PartyId
+                            context.PartyAddressEntities.Add(party.PartyAddress)
+                        End If
+                        If pt55Entity IsNot Nothing AndAlso party.PT55PartyNameEntity IsNot Nothing Then
+                            party.PT55PartyNameEntity.PartyId = party.Party.PartyId
+                            context.Pt55PartyNameEntities.Add(party.PT55PartyNameEntity)
+                        End If
+                    Next
+                    For Each legal In legalEntities
+                        legal.DocumentId = documentId
+                        context.LegalEntities.Add(legal)
+                    Next
+                    For Each assessorNumber In If(assessorNumbers, New List(Of AssessorNumberEntity))
+                        assessorNumber.DocumentId = documentId
+                        context.AssessorNumberEntities.Add(assessorNumber)
+                    Next
+                    If relatedDocumentEntity IsNot Nothing Then
+                        relatedDocumentEntity.DocumentId = documentId
+                        context.RelatedDocumentEntities.Add(relatedDocumentEntity)
+                    End If
+                    If pt55Entity IsNot Nothing Then
+                        pt55Entity.DocId = documentId
+                        context.Pt55Entities.Add(pt55Entity)
+                    End If
+                    If birthAndDeathEntity IsNot Nothing Then
+                        birthAndDeathEntity.DocumentID = documentId
+                        context.BirthAndDeathEntities.Add(birthAndDeathEntity)
+                    End If
+                    context.SaveChanges()
+                    transaction.Commit()
+                Catch ex As Exception
+                    transaction.Rollback()
+                    Return ex.ToString()
+                End Try
+            End Using
+        End Using
+        Return String.Empty
+    End Function
+
 #End Region
+
 
 End Class
 End Namespace
