@@ -5,8 +5,20 @@ Namespace BrateNo
 
         Friend WithEvents NewReceiptMenuItem As New ToolStripMenuItem With {.Name = "NewReceiptMenuItem", .Text = "New Receipt", .Tag = MenuItems.AddReceipt}
 
+        Friend WithEvents ExportMenuItem As New ToolStripMenuItem With {.Name = "ExportMenuItem", .Text = "Export..."}
+
         Private Sub frmMain_AddFileMenuItems(sender As Object, e As EventArgs) Handles MyBase.Load
             FileMenu.DropDownItems.Insert(0, NewReceiptMenuItem)
+            FileMenu.DropDownItems.Insert(1, ExportMenuItem)
+        End Sub
+
+        ''' <summary>
+        ''' The export window on its own (documents since a profile's last export); it shows its
+        ''' summary report in the main window.
+        ''' </summary>
+        Private Sub ExportMenuItem_Click(sender As Object, e As EventArgs) Handles ExportMenuItem.Click
+            Dim form As New Global.BrateNo.frmExport
+            form.Show(Me)
         End Sub
 
         ''' <summary>
