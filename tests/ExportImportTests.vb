@@ -369,8 +369,8 @@ Public Class ExportImportTests
     ''' The export window on the grid's two documents, zipped to a folder (XML is behind the
     ''' licence, which the test database lacks): the page image goes into the zip in the standard
     ''' layout with its redactions burnt in, the button turns to Report, and the workstation's
-    ''' Default profile keeps the settings and the export time, so the next window opens with them
-    ''' and offers "since last export".
+    ''' Default profile keeps the settings and the export time, so the next window (from the main
+    ''' window's menu) opens with them and exports what changed since.
     ''' </summary>
     <Fact>
     Public Sub ExportWindowZipsTheImagesAndKeepsTheProfile()
@@ -403,12 +403,30 @@ Public Class ExportImportTests
             Assert.True(IsDate(command.ExecuteScalar()))
         End Using
 
-        Using again As New BrateNo.frmExport
-            again.Show()
+        ' The deed changes after the export; the window opened from the main window's File menu
+        ' (no grid) offers the documents since the profile's last export, unzipped this time.
+        Using command = modMain.SharedConnection.CreateCommand()
+            command.CommandText = "UPDATE Documents SET LastModDateTime = datetime('now', 'localtime') WHERE DocID = 101"
+            command.ExecuteNonQuery()
+        End Using
+        Dim target2 = Path.Combine(folder, "dest2")
+        Using main As New BrateNo.frmMain
+            main.Show()
+            Dim fileMenu = CType(main.Controls.OfType(Of System.Windows.Forms.MenuStrip)().Single().Items("FileMenu"), System.Windows.Forms.ToolStripMenuItem)
+            fileMenu.DropDownItems("ExportMenuItem").PerformClick()
+            Dim again = main.OwnedForms.OfType(Of BrateNo.frmExport)().Single()
             Assert.Equal(target, _Control(Of System.Windows.Forms.TextBox)(again, "txtPath").Text)
             Assert.True(_Control(Of System.Windows.Forms.CheckBox)(again, "chkZip").Checked)
-            Assert.True(_Control(Of System.Windows.Forms.RadioButton)(again, "radSinceLastExport").Enabled)
+            Assert.False(_Control(Of System.Windows.Forms.RadioButton)(again, "radGridContents").Enabled)
+            Dim sinceLastExport = _Control(Of System.Windows.Forms.RadioButton)(again, "radSinceLastExport")
+            Assert.True(sinceLastExport.Enabled)
+            sinceLastExport.Checked = True
+            _Control(Of System.Windows.Forms.TextBox)(again, "txtPath").Text = target2
+            _Control(Of System.Windows.Forms.CheckBox)(again, "chkZip").Checked = False
+            _Control(Of System.Windows.Forms.Button)(again, "btnExport").PerformClick()
+            again.Close()
         End Using
+        Assert.Equal({Path.Combine(target2, "Export", "Recorder", "2024", "Mar", "07", "2024-000101-0001.tif")}, Directory.GetFiles(target2, "*", SearchOption.AllDirectories))
     End Sub
 
 End Class
