@@ -429,4 +429,97 @@ Public Class ExportImportTests
         Assert.Equal({Path.Combine(target2, "Export", "Recorder", "2024", "Mar", "07", "2024-000101-0001.tif")}, Directory.GetFiles(target2, "*", SearchOption.AllDirectories))
     End Sub
 
+    ''' <summary>
+    ''' A mail server on this machine for one session: it takes one message and keeps its text.
+    ''' </summary>
+    Private NotInheritable Class LocalSmtpServer
+        Private ReadOnly _listener As New System.Net.Sockets.TcpListener(System.Net.IPAddress.Loopback, 0)
+        Private ReadOnly _session As Threading.Tasks.Task(Of String)
+
+        Public Sub New()
+            _listener.Start()
+            _session = Threading.Tasks.Task.Run(Function() _Serve())
+        End Sub
+
+        Public ReadOnly Property Port As Integer
+            Get
+                Return CType(_listener.LocalEndpoint, System.Net.IPEndPoint).Port
+            End Get
+        End Property
+
+        Public Function ReceivedMessage() As String
+            Return If(_session.Wait(TimeSpan.FromSeconds(30)), _session.Result, Nothing)
+        End Function
+
+        Private Function _Serve() As String
+            Dim message As New Text.StringBuilder
+            Using client = _listener.AcceptTcpClient(), stream = client.GetStream(),
+                  reader As New StreamReader(stream), writer As New StreamWriter(stream) With {.AutoFlush = True, .NewLine = vbCrLf}
+                writer.WriteLine("220 localhost")
+                Do
+                    Dim line = reader.ReadLine()
+                    If line Is Nothing Then Exit Do
+                    Dim verb = line.Split(" "c)(0).ToUpperInvariant()
+                    If verb = "DATA" Then
+                        writer.WriteLine("354 go ahead")
+                        Do
+                            line = reader.ReadLine()
+                            If line = "." Then Exit Do
+                            message.AppendLine(line)
+                        Loop
+                        writer.WriteLine("250 queued")
+                    ElseIf verb = "QUIT" Then
+                        writer.WriteLine("221 bye")
+                        Exit Do
+                    Else
+                        writer.WriteLine("250 ok")
+                    End If
+                Loop
+            End Using
+            _listener.Stop()
+            Return message.ToString()
+        End Function
+    End Class
+
+    ''' <summary>
+    ''' Emailing search results: the window takes the user's mail settings (the server a setting
+    ''' names, here a mail server on this machine), sends the results' page images as TIFF
+    ''' attachments in one message, and keeps the recipient among the user's addresses.
+    ''' </summary>
+    <Fact>
+    Public Sub EmailWindowSendsTheResultsPageImagesAndKeepsTheRecipient()
+        Dim folder = _NewFolder()
+        _RecordTwoDocuments(folder)
+        Dim server As New LocalSmtpServer
+        modMain.AppOptions.SetOptionByUser("email_server", 1, "localhost")
+        modMain.AppOptions.SetOptionByUser("email_port", 1, server.Port.ToString())
+        modMain.AppOptions.SetOptionByUser("email_address", 1, "recorder@county.test")
+        modMain.AppOptions.SetOptionByUser("email_name", 1, "County Recorder")
+
+        Dim info As New BrateNo.Common.Email.InitializationInfo.EmailSearchResultImagesInitializationInfo With {
+            .AllDocumentIds = New List(Of Integer) From {101, 102}, .SelectedDocumentIds = New List(Of Integer) From {101},
+            .AllowAllDocumentsOption = True, .AllowSelectedDocumentsOption = True, .SupportSplitting = True}
+        Dim form As New BrateNo.Forms.ImportExportEmail.EmailSearchResultsImagesForm(info)
+        form.Show()
+        Dim sizes = _Control(Of System.Windows.Forms.ComboBox)(form, "ComboBoxMaxMessageSize")
+        Dim waited = Stopwatch.StartNew()
+        While sizes.Items.Count = 0 AndAlso waited.Elapsed < TimeSpan.FromSeconds(20)
+            System.Windows.Forms.Application.DoEvents()
+        End While
+        _Control(Of System.Windows.Forms.RadioButton)(form, "RadioButtonSendFromAllDocuments").Checked = True
+        _Control(Of System.Windows.Forms.TextBox)(form, "TextBoxTo").Text = "clerk@title.test"
+        _Control(Of System.Windows.Forms.TextBox)(form, "TextBoxSubject").Text = "Deed images"
+        _Control(Of System.Windows.Forms.Button)(form, "ButtonSend").PerformClick()
+        While Not form.IsDisposed AndAlso waited.Elapsed < TimeSpan.FromSeconds(40)
+            System.Windows.Forms.Application.DoEvents()
+        End While
+
+        Dim message = server.ReceivedMessage()
+        Assert.True(form.IsDisposed)
+        Assert.Contains("Subject: Deed images", message)
+        Assert.Contains("clerk@title.test", message)
+        Assert.Contains("2024-000101-0001.tif", message)
+        Assert.Equal({"clerk@title.test"}, New BrateNo.Services.UserService(modMain.SqlConnectionString).GetUserEmailAddressListing(1).Select(Function(a) a.EmailAddress).ToArray())
+    End Sub
+
 End Class
