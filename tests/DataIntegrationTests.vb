@@ -181,4 +181,60 @@ Public Class DataIntegrationTests
         Assert.Contains("Number of invalid .tif files: 3", summary)
     End Sub
 
+    <Fact>
+    Public Sub ACityImportAddsTheCitiesNotYetKnown()
+        Dim run = NewRun(DataIntegrationWizardStep2Choice.ImportCityData)
+        run.WizardData.Step1Choice = DataIntegrationWizardStep1Choice.CitiesImport
+        File.WriteAllLines(run.WizardData.SharedSettingsPage1.DataFile, {"CITY", "Springfield", "Shelbyville", "Springfield"})
+        Using context As New BrateNoDataContext(run.ConnectionString)
+            context.CityEntities.Add(New CityEntity With {.CityName = "SHELBYVILLE"})
+            context.SaveChanges()
+        End Using
+        run.WizardData.MappedFieldSettings.MappedFields.Clear()
+        run.WizardData.MappedFieldSettings.MappedFields.Add(New DataIntegrationWizardMappedField("CITY") With {
+                                                                .FieldIndex = 0,
+                                                                .MappedMelriBexField = New DataIntegrationService(run.ConnectionString, run.WizardData).GetMelriBexField(DataIntegrationWizardMelriBexFields.CityName)})
+
+        Call New DataIntegrationService(run.ConnectionString, run.WizardData).ProcessCityImportFile(New DataIntegrationWizardDataArgs With {.BaseTitle = "Cities", .SecondaryTitle = "Import", .ConnectionText = "BrateNo"})
+
+        Using context As New BrateNoDataContext(run.ConnectionString)
+            Assert.Equal({"SHELBYVILLE", "SPRINGFIELD"}, context.CityEntities.OrderBy(Function(c) c.CityName).Select(Function(c) c.CityName).ToArray())
+        End Using
+        Dim summary = OutputText(run, "city_import_create_summary")
+        Assert.Contains("Number of cities created: 1", summary)
+        Assert.Contains("Number of cities already in system: 1", summary)
+    End Sub
+
+    <Fact>
+    Public Sub ImagesOnlyCreateNewDocumentsFromPageOneOnAndLeavesExistingDocumentsAlone()
+        Dim run = NewRun(DataIntegrationWizardStep2Choice.IMAGES_ONLY_CREATE_NEW)
+        run.WizardData.Step1Choice = DataIntegrationWizardStep1Choice.ImagesOnly
+        run.WizardData.SharedSettingsPage1.ImageNameFormat = EnumHelpers.GetEnumDescription(ImageFileNameFormat.DocNumberDotPageNumber)
+        run.WizardData.SharedSettingsPage1.ImageNameFormatId = 2
+        Dim imagesFolder = Path.Combine(Path.GetDirectoryName(run.OutputFolder), "scans")
+        run.WizardData.SharedSettingsPage1.ImagesFolder = imagesFolder
+        Directory.CreateDirectory(imagesFolder)
+        For Each name In {"300.1.tif", "300.2.tif", "301.2.tif", "200.1.tif"}
+            File.WriteAllText(Path.Combine(imagesFolder, name), name)
+        Next
+        Using context As New BrateNoDataContext(run.ConnectionString)
+            context.DocumentEntities.Add(New DocumentEntity With {.DocumentNumber = "200", .DepartmentId = 1})
+            context.SaveChanges()
+        End Using
+
+        Call New DataIntegrationService(run.ConnectionString, run.WizardData).ProcessImagesOnlyCreateNew("Images Only", "Create New", "BrateNo")
+
+        Using context As New BrateNoDataContext(run.ConnectionString)
+            Dim created = context.DocumentEntities.Single(Function(d) d.DocumentNumber = "300")
+            Assert.Equal({"300.0001.tif", "300.0002.tif"}, context.ImageEntities.Where(Function(i) i.DocumentId = created.DocumentId).OrderBy(Function(i) i.PageNumber).Select(Function(i) i.Filename).ToArray())
+            Assert.False(context.DocumentEntities.Any(Function(d) d.DocumentNumber = "301"))
+            Assert.Equal(1, context.DocumentEntities.Count(Function(d) d.DocumentNumber = "200"))
+        End Using
+        Assert.True(File.Exists(Path.Combine(Path.GetDirectoryName(run.OutputFolder), "images", "Recording", "2024", "Mar", "04", "300.0002.tif")))
+        Dim summary = OutputText(run, "images_create_summary")
+        Assert.Contains("Number of documents created: 1", summary)
+        Assert.Contains("  Number of documents that already exist: 1", summary)
+        Assert.Contains("  Number of documents not created due to missing page 1: 1", summary)
+    End Sub
+
 End Class
