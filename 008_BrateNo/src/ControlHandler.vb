@@ -82,7 +82,7 @@ Public Class ControlHandler
                             cont.Checked = False
                             cont.Enabled = False
                         End If
-                    Case ControlState.CheckedEnabled
+                    Case ControlState.Checked
                         If TypeOf (ctl) Is System.Windows.Forms.CheckBox Then
                             Dim cont As System.Windows.Forms.CheckBox = CType(ctl, System.Windows.Forms.CheckBox)
                             cont.Enabled = True

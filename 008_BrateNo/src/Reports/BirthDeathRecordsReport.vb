@@ -22,7 +22,7 @@ Public Class BirthDeathRecordsReport
         TitleLabel.Text = _criteria.GetTitle
         LineSeparator.Visible = Not _criteria.Shading
 
-        If _criteria.RecordType <> BrateNo.Common.ReportCriteriaForms.BirthDeathRecordsReportCriteria.RecordTypes.BirthAndDeath Then
+        If _criteria.RecordType <> BrateNo.Common.ReportCriteriaForms.BirthDeathRecordsReportCriteria.RecordTypes.Both Then
             TotalRecordsLabel.Location = TotalBirthRecordsLabel.Location
             TotalRecordsTextBox.Location = IsBirthTextBox.Location
 
@@ -37,7 +37,7 @@ Public Class BirthDeathRecordsReport
             GroupFooter1.Height = GroupFooter1.Height - IsBirthTextBox.Height - IsDeathTextBox.Height
 
             ' A death-only report still shows the birth date column.
-            If _criteria.RecordType = BrateNo.Common.ReportCriteriaForms.BirthDeathRecordsReportCriteria.RecordTypes.Birth Then
+            If _criteria.RecordType = BrateNo.Common.ReportCriteriaForms.BirthDeathRecordsReportCriteria.RecordTypes.BirthOnly Then
                 DeathDateLabel.Visible = False
                 DeathDateTextBox.Visible = False
             End If

@@ -26,7 +26,7 @@ Partial Public Class RevenueSummaryFooterSubreport
 
     Private Property ReportArgs As RevenueSummaryFooterSubreportArgs
     Private Property UtilitiesService As Services.UtilitiesService
-    Private Property EvalProvider As EvalProvider
+    Private Property EvalProvider As ExpEval.mcCalc
 
     Private Function _EvaluateFormula(formula As String, subtotalNameLabel As GrapeCity.ActiveReports.SectionReportModel.Label) As Decimal
         For Each group As RevenueSummaryReportGroupTotal In ReportArgs.GroupTotals
@@ -117,7 +117,7 @@ Partial Public Class RevenueSummaryFooterSubreport
         LabelTotalLabel.Visible = True
         LineTotal.Visible = True
 
-        EvalProvider = New EvalProvider
+        EvalProvider = New ExpEval.mcCalc
         _SetSubtotal(ReportArgs.SubtotalLabel1, ReportArgs.Formula1, LabelSubtotal1Label, LabelSubtotal1)
         _SetSubtotal(ReportArgs.SubtotalLabel2, ReportArgs.Formula2, LabelSubtotal2Label, LabelSubtotal2)
         _SetSubtotal(ReportArgs.SubtotalLabel3, ReportArgs.Formula3, LabelSubtotal3Label, LabelSubtotal3)

@@ -150,11 +150,11 @@ Partial Public Class BirthDeathRecordReportCriteriaForm
         Dim reportCriteria As New BrateNo.Common.ReportCriteriaForms.BirthDeathRecordsReportCriteria()
 
         If BirthRadioButton.Checked = True Then
-            reportCriteria.RecordType = BrateNo.Common.ReportCriteriaForms.BirthDeathRecordsReportCriteria.RecordTypes.Birth
+            reportCriteria.RecordType = BrateNo.Common.ReportCriteriaForms.BirthDeathRecordsReportCriteria.RecordTypes.BirthOnly
         ElseIf DeathRadioButton.Checked = True Then
-            reportCriteria.RecordType = BrateNo.Common.ReportCriteriaForms.BirthDeathRecordsReportCriteria.RecordTypes.Death
+            reportCriteria.RecordType = BrateNo.Common.ReportCriteriaForms.BirthDeathRecordsReportCriteria.RecordTypes.DeathOnly
         Else
-            reportCriteria.RecordType = BrateNo.Common.ReportCriteriaForms.BirthDeathRecordsReportCriteria.RecordTypes.BirthAndDeath
+            reportCriteria.RecordType = BrateNo.Common.ReportCriteriaForms.BirthDeathRecordsReportCriteria.RecordTypes.Both
         End If
 
         ' A range with only one end filled is completed with today. A lone From becomes From to
@@ -202,7 +202,7 @@ Partial Public Class BirthDeathRecordReportCriteriaForm
         ElseIf SortDeathDateRadioButton.Checked Then
             reportCriteria.SortType = BrateNo.Common.ReportCriteriaForms.BirthDeathRecordsReportCriteria.SortTypes.DeathDate
         Else
-            reportCriteria.SortType = BrateNo.Common.ReportCriteriaForms.BirthDeathRecordsReportCriteria.SortTypes.DocumentNum
+            reportCriteria.SortType = BrateNo.Common.ReportCriteriaForms.BirthDeathRecordsReportCriteria.SortTypes.DocumentNumber
         End If
 
         rpt = New BirthDeathRecordsReport(reportCriteria)

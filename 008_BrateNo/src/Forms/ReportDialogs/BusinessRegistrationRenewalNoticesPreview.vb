@@ -65,7 +65,7 @@ Public Class BusinessRegistrationRenewalNoticesPreview
                 Dim eventLog = New BrateNo.Common.Arguments.EventLogArgs
                 eventLog.Title = "Renewal Notice Generated"
                 eventLog.UserId = CurrentUser.UserID
-                eventLog.ItemType = BrateNo.Common.Enums.EventItemTypes.DocumentRecord
+                eventLog.ItemType = BrateNo.Common.Enums.EventItemTypes.Document
                 eventLog.Workstation = GetMachineName()
                 ' One EventLogArgs object is reused for every entry; only EntryDateTime and ItemId
                 ' change per registration.

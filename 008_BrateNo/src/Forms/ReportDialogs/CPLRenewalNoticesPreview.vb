@@ -58,7 +58,7 @@ Public Class CPLRenewalNoticesPreview
                 Dim eventArgs As New BrateNo.Common.Arguments.EventLogArgs
                 eventArgs.Title = "Renewal Notice Generated"
                 eventArgs.UserId = CurrentUser.UserID
-                eventArgs.ItemType = EventItemTypes.CPL
+                eventArgs.ItemType = EventItemTypes.Document
                 eventArgs.Workstation = GetMachineName()
                 ' One entry per licence captured from the async result. The same args object is
                 ' reused, with only the time and ItemId changed on each pass.
