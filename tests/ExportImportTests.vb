@@ -522,4 +522,45 @@ Public Class ExportImportTests
         Assert.Equal({"clerk@title.test"}, New BrateNo.Services.UserService(modMain.SqlConnectionString).GetUserEmailAddressListing(1).Select(Function(a) a.EmailAddress).ToArray())
     End Sub
 
+    ''' <summary>
+    ''' The DADS export of search results (discharge records): each document's veteran is split
+    ''' from the chosen party's full name into first, middle, last and suffix, with the county and
+    ''' the notes; the CSV the export writes carries them under the "Vet" captions, and choosing
+    ''' the grantor instead is kept for the next time.
+    ''' </summary>
+    <Fact>
+    Public Sub DadsExportSplitsTheVeteransNameFromTheChosenParty()
+        Dim folder = _NewFolder()
+        _RecordTwoDocuments(folder)
+        modMain.AppOptions.SetOption("county_name", "Cass")
+        Dim results As New List(Of BrateNo.DocumentResult) From {
+            New BrateNo.DocumentResult With {.DocID = 101, .DocNumber = "2024-000101", .Recorded = #3/7/2024 10:15:00 AM#, .Grantor = "SMITH JOHN ALLEN JR", .Grantee = "JONES MARY"}}
+
+        Using form As New BrateNo.Forms.ImportExportEmail.DADSExportForm(results)
+            form.Show()
+            Dim count = _Control(Of System.Windows.Forms.Label)(form, "LabelRecordCount")
+            Dim waited = Stopwatch.StartNew()
+            While Not count.Text.StartsWith("Total Records") AndAlso waited.Elapsed < TimeSpan.FromSeconds(20)
+                System.Windows.Forms.Application.DoEvents()
+            End While
+            Assert.Equal("Total Records: 1", count.Text)
+            _Control(Of System.Windows.Forms.RadioButton)(form, "RadioButtonGrantor").Checked = True
+
+            Dim csv = Path.Combine(folder, "dads.csv")
+            Dim view = CType(_Control(Of DevExpress.XtraGrid.GridControl)(form, "GridControlExport").MainView, DevExpress.XtraGrid.Views.Grid.GridView)
+            view.Columns("GrantorFullName").Visible = False
+            view.ExportToCsv(csv)
+            Dim lines = File.ReadAllLines(csv)
+            Dim header = lines(0).Split(","c).ToList()
+            Dim row = lines(1).Split(","c)
+            Assert.Equal("JOHN", row(header.IndexOf("Vet First Name")))
+            Assert.Equal("ALLEN", row(header.IndexOf("Vet Middle Name")))
+            Assert.Equal("SMITH", row(header.IndexOf("Vet Last Name")))
+            Assert.Equal("JR", row(header.IndexOf("Vet Suffix")))
+            Assert.Contains("Cass", row)
+            Assert.Contains("3/7/2024", row)
+        End Using
+        Assert.Equal(CStr(CInt(BrateNo.Common.Enums.DADSExportVetNameSources.Grantor)), modMain.AppOptions.GetOption("dads_export_vet_name_source"))
+    End Sub
+
 End Class
