@@ -392,79 +392,37 @@ Partial Public Class DataIntegrationProcessor
     End Sub
 
     ''' <summary>
-    ''' Puts the count of documents found (in MelriBex, or in the data file) above the list of
-    ''' them that was written while the images were read.
+    ''' Puts the count of documents found (in MelriBex when creating a batch, in the data file when opening
+    ''' one) above the list of them that was written while the images were read.
     ''' </summary>
     Private Sub _WriteImagesFoundDocumentsResults(args As DataIntegrationWizardDataArgs,
                                                     results As ImageResults)
-        If _wizardData IsNot Nothing AndAlso results IsNot Nothing Then
-            ' CreateBatch reports documents found in MelriBex, and OpenBatch reports
-            ' documents found in the data file. Any other Step1Choice writes nothing here.
-            If _wizardData.Step1Choice = DataIntegrationWizardStep1Choice.CreateBatch AndAlso
-                results.DocumentsFoundInMelriBex.Any() Then
-                Dim fileName As String = $"images_analyze_docsfound_in_melribex_{StartTime.ToString("yyyyMMddhhmmss")}.txt"
-                Dim outputFilePath As String = IO.Path.Combine(_wizardData.SharedSettingsPage1.OutputFileFolder, fileName)
+        If _wizardData Is Nothing OrElse results Is Nothing Then Return
 
-                Dim sb As New StringBuilder
-                Dim reviewData As String = Regex.Replace(GetFormattedReviewText(args.BaseTitle,
-                                                                                args.SecondaryTitle,
-                                                                                args.ConnectionText,
-                                                                                True), "<.*?>", String.Empty)
-                sb.AppendLine(reviewData)
-                sb.AppendLine(String.Format("Number of documents found in MelriBex: {0}",
-                                            results.DocumentsFoundInMelriBex.Count.ToString("N0")))
-                sb.AppendLine()
-
-                ' File.ReadAllText throws if nothing exists at this path, so this run's report
-                ' must already be written before this method is called. The summary header is
-                ' then put in front of the report's existing text rather than replacing it.
-                Dim dataString As String = File.ReadAllText(outputFilePath)
-
-                _WriteAllTextToFile(sb.ToString() & dataString, outputFilePath)
-            ElseIf _wizardData.Step1Choice = DataIntegrationWizardStep1Choice.OpenBatch AndAlso
-                    results.DocumentsFoundInDataFile.Any() Then
-                Dim logFileNamePrefix As String = String.Empty
-
-                If _wizardData.Step2Choice = DataIntegrationWizardStep2Choice.AnalyzeImages Then
-                    logFileNamePrefix = images_analyze_docsfound_in_data_file_file_name_file_name
-                ElseIf Not _wizardData.Step1Choice = DataIntegrationWizardStep1Choice.OpenBatch AndAlso
-                    _wizardData.Step2Choice = DataIntegrationWizardStep2Choice.CreateDocuments Then
-                    If args.IsValidating Then
-                        logFileNamePrefix = images_create_validate_docsfound_in_data_file_file_name
-                    Else
-                        logFileNamePrefix = images_create_docsfound_in_data_file_file_name
-                    End If
-                ElseIf _wizardData.Step1Choice = DataIntegrationWizardStep1Choice.OpenBatch OrElse
-                    _wizardData.Step2Choice = DataIntegrationWizardStep2Choice.AttachImages Then
-                    If args.IsValidating Then
-                        logFileNamePrefix = images_attach_validate_docsfound_in_data_file_file_name
-                    Else
-                        logFileNamePrefix = images_attach_docsfound_in_data_file_file_name
-                    End If
-                End If
-
-                ' The prefix constants carry no stamp or extension; both are added here,
-                ' giving names of the form prefix_stamp.txt.
-                Dim fileName As String = $"{logFileNamePrefix}_{StartTime.ToString("yyyyMMddhhmmss")}.txt"
-                Dim outputFilePath As String = IO.Path.Combine(_wizardData.SharedSettingsPage1.OutputFileFolder, fileName)
-
-                Dim sb As New StringBuilder
-                Dim reviewData As String = Regex.Replace(GetFormattedReviewText(args.BaseTitle,
-                                                                                args.SecondaryTitle,
-                                                                                args.ConnectionText,
-                                                                                True), "<.*?>", String.Empty)
-                sb.AppendLine(reviewData)
-                sb.AppendLine(String.Format("Number of documents found in data file: {0}",
-                                            results.DocumentsFoundInDataFile.Count.ToString("N0")))
-                sb.AppendLine()
-
-                ' Same rule as the MelriBex branch: a report with this prefix and stamp
-                ' must already exist, and its current text ends up below the new header.
-                Dim dataString As String = File.ReadAllText(outputFilePath)
-
-                _WriteAllTextToFile(sb.ToString() & dataString, outputFilePath)
+        Dim fileNamePrefix As String
+        Dim countLine As String
+        If _wizardData.Step1Choice = DataIntegrationWizardStep1Choice.CreateBatch AndAlso results.DocumentsFoundInMelriBex.Any() Then
+            fileNamePrefix = images_analyze_docsfound_in_melribex_file_name
+            countLine = $"Number of documents found in MelriBex: {results.DocumentsFoundInMelriBex.Count.ToString("N0")}"
+        ElseIf _wizardData.Step1Choice = DataIntegrationWizardStep1Choice.OpenBatch AndAlso results.DocumentsFoundInDataFile.Any() Then
+            If _wizardData.Step2Choice = DataIntegrationWizardStep2Choice.AnalyzeImages Then
+                fileNamePrefix = images_analyze_docsfound_in_data_file_file_name_file_name
+            ElseIf _wizardData.Step2Choice = DataIntegrationWizardStep2Choice.CreateDocuments Then
+                fileNamePrefix = If(args.IsValidating, images_create_validate_docsfound_in_data_file_file_name, images_create_docsfound_in_data_file_file_name)
+            Else
+                fileNamePrefix = If(args.IsValidating, images_attach_validate_docsfound_in_data_file_file_name, images_attach_docsfound_in_data_file_file_name)
             End If
+            countLine = $"Number of documents found in data file: {results.DocumentsFoundInDataFile.Count.ToString("N0")}"
+        Else
+            Return
         End If
+
+        Dim outputFilePath As String = IO.Path.Combine(_wizardData.SharedSettingsPage1.OutputFileFolder, $"{fileNamePrefix}_{StartTime.ToString("yyyyMMddhhmmss")}.txt")
+        Dim sb As New StringBuilder
+        sb.AppendLine(Regex.Replace(GetFormattedReviewText(args.BaseTitle, args.SecondaryTitle, args.ConnectionText, True), "<.*?>", String.Empty))
+        sb.AppendLine(countLine)
+        sb.AppendLine()
+        _WriteAllTextToFile(sb.ToString() & If(File.Exists(outputFilePath), File.ReadAllText(outputFilePath), String.Empty), outputFilePath)
     End Sub
 
     ''' <summary>
