@@ -7,6 +7,7 @@ Imports Xunit
 ''' The program's own modules (titles, birth and death, ...) as its forms and controls call them,
 ''' on a fresh database.
 ''' </summary>
+<Collection("modMain")>
 Public Class ModulesTests
 
     Private Shared Sub SelectFreshDatabase()

@@ -80,4 +80,58 @@ Public Class TitlesTests
         Assert.Equal("Kept Bank", transfer.TitleLiens.Single().LienHolder)
     End Sub
 
+    <Fact>
+    Public Sub LiensRecordedByADocumentAreListedUntilTheirTerminationReleasesThem()
+        SelectFreshDatabase()
+        Dim repo As New CSA.Titles.Data.Repository()
+        Dim title As New BrateNo.Title With {.TitleType = TitleTypes.Regular, .Number = "T-400", .VIN = "VIN400", .OwnerName = "Bo Park", .Make1 = "FORD", .Year = 2013}
+        title.TitleLiens.Add(New TitleLien With {.LienHolder = "Credit Union", .Line1 = "Credit Union", .Amount = 9000D, .DocID = 41})
+        title.TitleLiens.Add(New TitleLien With {.LienHolder = "Old Bank", .DocID = 41, .Released = True})
+        title.TitleLiens.Add(New TitleLien With {.LienHolder = "Other Bank", .DocID = 42})
+        repo.Titles.Save(title)
+
+        Dim service As New BrateNo.Services.TitlesService(SqlConnectionString)
+        Dim open = service.GetTitlesWithUnreleasedLiensByDocumentID(41).Single()
+        Assert.Equal({"T-400", "VIN400", "2013/FORD", "Bo Park", "Credit Union", "Credit Union"}, {open.TitleNumber, open.Vin, open.YearMake, open.Owner, open.LienHolderInformation, open.Line1Info})
+        Assert.Equal(9000D, open.Amount)
+
+        service.TerminateAndReleaseLiens(New BrateNo.Common.Arguments.LienTerminationArguments With {
+            .Liens = New List(Of BrateNo.Common.POCO.LienTermination) From {New BrateNo.Common.POCO.LienTermination With {.LienId = open.LienId, .TitleId = open.TitleId}},
+            .TerminationDocumentId = 77, .UserId = 1, .Workstation = "WS1"})
+
+        Assert.Empty(service.GetTitlesWithUnreleasedLiensByDocumentID(41))
+        Assert.Single(service.GetTitlesWithUnreleasedLiensByDocumentID(42))
+        Dim released = repo.Titles.GetByID(title.ID).Liens.Single(Function(l) l.LienHolder = "Credit Union")
+        Assert.True(released.Released)
+        Assert.Equal(77, released.TermDocID)
+        Dim entry = service.GetEventLogs(title.ID).First()
+        Assert.Equal({"Modified", "WS1"}, {entry.ActionType, entry.Workstation})
+    End Sub
+
+    <Fact>
+    Public Sub TaxwiseReadsATitleByNumberWithItsLiensAndWritesItsSalesTaxNumber()
+        SelectFreshDatabase()
+        Dim repo As New CSA.Titles.Data.Repository()
+        Dim title As New BrateNo.Title With {.TitleType = TitleTypes.Regular, .Number = "T-500", .VIN = "1FTFW1ET5DFC10312", .OwnerName = "Cy Dunn", .Year = 2013}
+        title.TitleLiens.Add(New TitleLien With {.LienHolder = "First Lender", .Line1 = "First Lender"})
+        title.TitleLiens.Add(New TitleLien With {.LienHolder = "Second Lender", .Line1 = "Second Lender"})
+        repo.Titles.Save(title)
+        Dim service As New BrateNo.Services.TitlesService(SqlConnectionString)
+
+        Dim found = service.GetTaxwiseTitle(" t-500 ")
+        Assert.Equal({"T-500", "Cy Dunn", "2013", "True"}, {found.Number, found.OwnerName, found.Year, found.Success})
+        Assert.Equal({"First Lender", "Second Lender"}, found.Liens.Select(Function(l) l.Line1))
+        Assert.Null(service.GetTaxwiseTitle("T-999"))
+
+        Assert.True(service.UpdateTaxwiseSalesTaxNumber("T-500", "ST-88"))
+        Assert.False(service.UpdateTaxwiseSalesTaxNumber("T-999", "ST-89"))
+        Assert.Equal("ST-88", repo.Titles.GetByID(title.ID).SalesTaxNumber)
+
+        ' A VIN prefix finds the title once, whatever its number of liens, with the first lien's holder.
+        Dim match = service.GetTaxwiseMatchingTitles(New BrateNo.Common.Criteria.TaxWiseTitleCriteria With {.VIN = "1ftfw"}).Single()
+        Assert.Equal({"T-500", "First Lender"}, {match.Number, match.LienHolder})
+        Assert.Equal(2, match.LienPlates.Count())
+        Assert.Null(service.GetTaxwiseMatchingTitles(New BrateNo.Common.Criteria.TaxWiseTitleCriteria With {.SalesTaxNumber = "ST-00"}))
+    End Sub
+
 End Class

@@ -43,7 +43,10 @@ Public Module SqliteFiles
         End If
         Dim folder = Path.GetDirectoryName(Path.GetFullPath(file))
         If Not Directory.Exists(folder) Then Directory.CreateDirectory(folder)
-        Dim result As New SQLiteConnectionStringBuilder() With {.DataSource = file}
+        ' A SQLite file takes one writer at a time, so a connection does not join an ambient
+        ' TransactionScope (SQL Server's connections would share it): the DAL's several connections
+        ' inside one scope then don't lock each other out, and each commits as it runs.
+        Dim result As New SQLiteConnectionStringBuilder() With {.DataSource = file, .Enlist = False}
         Return result.ConnectionString
     End Function
 

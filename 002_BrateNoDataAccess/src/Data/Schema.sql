@@ -1678,7 +1678,7 @@ CREATE TABLE [TitleLiens] (
     [TermDocID] int,
     [ReceivedDate] datetime,
     [IsMobileHome] bit DEFAULT 0,
-    [LienHolderSelectionName] nvarchar(100) COLLATE NOCASE
+    [LienHolderSelectionName] nvarchar(100) COLLATE NOCASE DEFAULT ''
 );
 CREATE TABLE [TitleMakes] (
     [ID] INTEGER PRIMARY KEY,
@@ -1738,7 +1738,7 @@ CREATE TABLE [Titles] (
     [Branded] nvarchar(30) COLLATE NOCASE,
     [VinInspect] bit,
     [JTWROS] bit,
-    [JTWROSConjunction] varchar(7) COLLATE NOCASE,
+    [JTWROSConjunction] varchar(7) COLLATE NOCASE DEFAULT '',
     [Notes1] nvarchar(35) COLLATE NOCASE,
     [Notes2] nvarchar(35) COLLATE NOCASE,
     [Notes3] nvarchar(35) COLLATE NOCASE,
@@ -1795,7 +1795,7 @@ CREATE TABLE [Titles] (
     [LastModDateTime] datetime,
     [VINValidationResponse] int DEFAULT 0,
     [BrandCodeId] int,
-    [UserDefinedModelName] varchar(40) COLLATE NOCASE
+    [UserDefinedModelName] varchar(40) COLLATE NOCASE DEFAULT ''
 );
 CREATE TABLE [TitlesEventLog] (
     [EntryID] INTEGER PRIMARY KEY,

@@ -67,7 +67,7 @@ Namespace CSA.Titles
             Public Property TermDocID As Integer?
             Public Property ReceivedDate As Date?
             Public Property IsMobileHome As Boolean? = False
-            Public Property LienHolderSelectionName As String
+            Public Property LienHolderSelectionName As String = String.Empty
 
             ''' <summary>Setting it (even to the same value) redraws the lien's row.</summary>
             Public Property Amount As Decimal?
