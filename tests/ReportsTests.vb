@@ -7,6 +7,7 @@ Imports Xunit
 ''' The program's reports as the report dialogs run them: a report over the rows its dialog fetched,
 ''' run into pages for the preview.
 ''' </summary>
+<Collection("modMain")>
 Public Class ReportsTests
 
     Private Shared Function TextOf(ByVal section As Section, ByVal control As String) As String
@@ -53,6 +54,59 @@ Public Class ReportsTests
         Assert.Equal("Lake County", TextOf(header, "lblCountyName"))
         Assert.Equal("Recorded 1/1/2024 - 1/31/2024", TextOf(header, "lblCriteria"))
         Assert.Equal(1, report.Document.Pages.Count)
+    End Sub
+
+    ''' <summary>
+    ''' A receipt with its fee postings on revenue accounts and its payment.
+    ''' </summary>
+    Private Shared Sub AddReceipt(connectionString As String, number As String, receiptDate As Date, paymentType As String, voided As Boolean, ParamArray fees() As Tuple(Of Integer, Decimal))
+        Using context As New BrateNo.DataAccess.Data.BrateNoDataContext(connectionString)
+            Dim receipt As New BrateNo.Common.Entities.ReceiptEntity With {.ReceiptNumber = number, .Type = "Receipt", .CustomerName = "ACME TITLE", .ReceiptDateTime = receiptDate,
+                                                                           .CreateDateTime = receiptDate, .LastModDateTime = receiptDate, .CashDrawerId = 0, .UserId = 1, .Void = voided}
+            context.ReceiptEntities.Add(receipt)
+            context.SaveChanges()
+            For Each fee In fees
+                context.TransactionEntities.Add(New BrateNo.Common.Entities.TransactionEntity With {.ReceiptId = receipt.ReceiptId, .AccountId = fee.Item1, .Amount = fee.Item2, .TransactionType = "Fee", .Void = False})
+            Next
+            context.TransactionEntities.Add(New BrateNo.Common.Entities.TransactionEntity With {.ReceiptId = receipt.ReceiptId, .Amount = fees.Sum(Function(fee) fee.Item2), .TransactionType = "Payment", .PaymentType = paymentType, .Void = False})
+            context.SaveChanges()
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub TheRevenueSummaryTotalsTheFeesOfTheReceiptsInTheRangeByAccountGroup()
+        Dim connectionString = TestDatabase.Create()
+        Dim recording As New BrateNo.Common.Entities.AccountGroupEntity With {.ReportName = "Recording", .Description = "Recording fees", .Sort = 1}
+        Dim state As New BrateNo.Common.Entities.AccountGroupEntity With {.ReportName = "State", .Description = "State fees", .Sort = 2}
+        Dim recordingFee, surcharge, stateTax As BrateNo.Common.Entities.AccountEntity
+        Using context As New BrateNo.DataAccess.Data.BrateNoDataContext(connectionString)
+            context.AccountGroupEntities.Add(recording)
+            context.AccountGroupEntities.Add(state)
+            context.SaveChanges()
+            recordingFee = context.AccountEntities.Add(New BrateNo.Common.Entities.AccountEntity With {.Name = "Recording Fee", .GroupId = recording.Id})
+            surcharge = context.AccountEntities.Add(New BrateNo.Common.Entities.AccountEntity With {.Name = "Surcharge", .GroupId = recording.Id})
+            stateTax = context.AccountEntities.Add(New BrateNo.Common.Entities.AccountEntity With {.Name = "State Tax", .GroupId = state.Id})
+            context.SaveChanges()
+        End Using
+        AddReceipt(connectionString, "R-1001", #3/4/2024 9:00:00 AM#, "Cash", False, Tuple.Create(recordingFee.AccountId, 25D), Tuple.Create(stateTax.AccountId, 10.5D))
+        AddReceipt(connectionString, "R-1002", #3/4/2024 2:30:00 PM#, "Check", False, Tuple.Create(recordingFee.AccountId, 40D), Tuple.Create(surcharge.AccountId, 2D))
+        AddReceipt(connectionString, "R-1003", #3/5/2024 10:00:00 AM#, "Charge", False, Tuple.Create(stateTax.AccountId, 7D))
+        AddReceipt(connectionString, "R-1004", #3/5/2024 11:00:00 AM#, "Cash", True, Tuple.Create(recordingFee.AccountId, 99D))
+        AddReceipt(connectionString, "R-1005", #3/9/2024 11:00:00 AM#, "Cash", False, Tuple.Create(recordingFee.AccountId, 500D))
+        Dim service As New BrateNo.Services.ReportsService(connectionString)
+        Dim criteria As New BrateNo.Common.Reports.Criteria.RevenueSummaryReportCriteria(Of BrateNo.Common.Reports.POCO.RevenueSummaryReportItem) With {
+            .BeginDate = #3/4/2024#, .EndDate = #3/6/2024#}
+
+        Dim rows = service.GetRevenueSummaryReportData(criteria)
+
+        Assert.Equal(67D, rows.Where(Function(row) row.AccountGroupId = recording.Id).Sum(Function(row) row.ReceiptTotal))
+        Assert.Equal(17.5D, rows.Where(Function(row) row.AccountGroupId = state.Id).Sum(Function(row) row.ReceiptTotal))
+        Assert.Equal(77.5D, rows.Where(Function(row) row.ReceiptDay = #3/4/2024#).Sum(Function(row) row.ReceiptTotal))
+        Assert.DoesNotContain(rows, Function(row) row.ReceiptNumber = "R-1004" OrElse row.ReceiptNumber = "R-1005")
+
+        ' Cash basis leaves out what was charged.
+        criteria.CashBasis = True
+        Assert.Equal(77.5D, service.GetRevenueSummaryReportData(criteria).Sum(Function(row) row.ReceiptTotal))
     End Sub
 
 End Class
