@@ -237,4 +237,36 @@ Public Class DataIntegrationTests
         Assert.Contains("  Number of documents not created due to missing page 1: 1", summary)
     End Sub
 
+    <Fact>
+    Public Sub ImagesOnlyAttachNewPagesToTheirExistingDocuments()
+        Dim run = NewRun(DataIntegrationWizardStep2Choice.ImagesOnlyAttachToExistingDocuments)
+        run.WizardData.Step1Choice = DataIntegrationWizardStep1Choice.ImportImagesNewDocumentsAndImagesAttachedToExistingDocuments
+        run.WizardData.SharedSettingsPage1.ImageNameFormat = EnumHelpers.GetEnumDescription(ImageFileNameFormat.DocNumberDotPageNumber)
+        run.WizardData.SharedSettingsPage1.ImageNameFormatId = 2
+        Dim imagesFolder = Path.Combine(Path.GetDirectoryName(run.OutputFolder), "scans")
+        run.WizardData.SharedSettingsPage1.ImagesFolder = imagesFolder
+        Directory.CreateDirectory(imagesFolder)
+        For Each name In {"400.1.tif", "400.2.tif", "401.1.tif"}
+            File.WriteAllText(Path.Combine(imagesFolder, name), name)
+        Next
+        Dim documentId As Integer
+        Using context As New BrateNoDataContext(run.ConnectionString)
+            Dim document As New DocumentEntity With {.DocumentNumber = "400", .DepartmentId = 1, .DateRecorded = New Date(2024, 3, 4)}
+            context.DocumentEntities.Add(document)
+            context.SaveChanges()
+            documentId = document.DocumentId
+        End Using
+
+        Call New DataIntegrationService(run.ConnectionString, run.WizardData).ProcessImagesOnlyAttachToExistingDocuments(New DataIntegrationWizardDataArgs With {.BaseTitle = "Images Only", .SecondaryTitle = "Attach", .ConnectionText = "BrateNo"})
+
+        Using context As New BrateNoDataContext(run.ConnectionString)
+            Assert.Equal({1, 2}, context.ImageEntities.Where(Function(i) i.DocumentId = documentId).OrderBy(Function(i) i.PageNumber).Select(Function(i) i.PageNumber.Value).ToArray())
+            Assert.False(context.DocumentEntities.Any(Function(d) d.DocumentNumber = "401"))
+        End Using
+        Dim summary = OutputText(run, "images_attach_summary")
+        Assert.Contains("Number of documents found in MelriBex: 1", summary)
+        Assert.Contains("Number of images added: 2", summary)
+        Assert.Contains(Path.Combine(imagesFolder, "401.1.tif"), OutputText(run, "images_attach_images_not_added"))
+    End Sub
+
 End Class

@@ -240,7 +240,8 @@ Partial Public Class DataIntegrationProcessor
     ''' <summary>
     ''' Reads the document number and page of an image file. A file of another document starts a new
     ''' current document, listed in the attach run's documents; the page joins the current document's
-    ''' pages. Returns False when the name gives no document number and page.
+    ''' pages, to be added while its document is not known to be missing from MelriBex. Returns False when the
+    ''' name gives no document number and page.
     ''' </summary>
     Private Function _InitializeCurrentDocumentAndPage(imageFile As FileInfo, ByRef currentPage As Page, ByRef currentDocument As DocumentWithPagesListing) As Boolean
         Dim documentNumber As String = String.Empty
@@ -260,7 +261,8 @@ Partial Public Class DataIntegrationProcessor
         currentPage = New Page With {.FileName = imageFile.Name,
                                      .FullFileName = imageFile.FullName,
                                      .ValidFileFormat = validFileFormat,
-                                     .PageNumber = If(validFileFormat, CInt(pageNumber), 0)}
+                                     .PageNumber = If(validFileFormat, CInt(pageNumber), 0),
+                                     .AddToMelriBex = validFileFormat AndAlso (Not currentDocument.DocumentId.HasValue OrElse currentDocument.FoundInMelriBex)}
 
         ' A page number met twice in the source keeps the first file.
         Dim pageNumberValue As Integer = currentPage.PageNumber
