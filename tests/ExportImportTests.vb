@@ -368,7 +368,7 @@ Public Class ExportImportTests
     ''' <summary>
     ''' The export window on the grid's two documents, zipped to a folder (XML is behind the
     ''' licence, which the test database lacks): the page image goes into the zip in the standard
-    ''' layout with its redactions burnt in, the button turns to Report, and the workstation's
+    ''' layout with its redactions burnt in, the button turns to Report (the summary), and the workstation's
     ''' Default profile keeps the settings and the export time, so the next window (from the main
     ''' window's menu) opens with them and exports what changed since.
     ''' </summary>
@@ -392,6 +392,15 @@ Public Class ExportImportTests
             Dim export = _Control(Of System.Windows.Forms.Button)(form, "btnExport")
             export.PerformClick()
             Assert.Equal("Report", export.Text)
+
+            ' Report shows the export summary (documents, pages, images) in a preview and closes the window.
+            export.PerformClick()
+            Assert.True(form.IsDisposed)
+            Dim preview = System.Windows.Forms.Application.OpenForms.OfType(Of BrateNo.frmPreview)().Single()
+            Assert.Equal("Export Summary Report", preview.Text)
+            Dim viewer As Object = preview.Controls.Find("arView", True).Single()
+            Assert.Equal(1, viewer.Document.Pages.Count)
+            preview.Close()
         End Using
 
         Dim zipFile = Directory.GetFiles(Path.Combine(target, "Export"), "BrateNo Export *.zip").Single()
