@@ -85,6 +85,33 @@ Public Class OptionsTests
     End Sub
 
     <Fact>
+    Public Sub WorkstationReceiptLayoutIsSavedAsItsFileAndShownByItsName()
+        SelectFreshDatabase()
+        Dim resources = Path.Combine(SqlServer.SqliteFiles.DataFolder, "resources")
+        Directory.CreateDirectory(Path.Combine(resources, "Receipts"))
+        Dim layoutFile = Path.Combine(resources, "Receipts", "Counter.dpr")
+        File.WriteAllText(layoutFile, "")
+        modMain.AppOptions.SetOption("resource_path", resources)
+
+        ' The workstation settings window is Friend to the program (the Setup menu opens it).
+        Dim settingsForm = GetType(BrateNo.frmDBUpdate).Assembly.GetType("BrateNo.Forms.OptionsHardwareSystemSetup.WorkstationSettingsForm")
+        Using settings = CType(Activator.CreateInstance(settingsForm), Form)
+            settings.Show()
+            ' A receipt type needs a receipt printer.
+            settings.Controls.Find("txtReceiptPrinter", True).Single().Text = "Counter Printer"
+            CType(settings.Controls.Find("cboReceiptSize", True).Single(), ComboBox).SelectedItem = "Counter"
+            CType(settings.Controls.Find("btnOK", True).Single(), Button).PerformClick()
+        End Using
+        Assert.Equal(layoutFile, modMain.AppOptions.GetOptionByWorkstation("receipt_size"))
+
+        Using reopened = CType(Activator.CreateInstance(settingsForm), Form)
+            reopened.Show()
+            Assert.Equal("Counter", reopened.Controls.Find("cboReceiptSize", True).Single().Text)
+            reopened.Close()
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub DateWrittenAsCultureTextReadsBackAsADate()
         SelectFreshDatabase()
         Dim written As New Date(2024, 3, 4, 9, 30, 0)

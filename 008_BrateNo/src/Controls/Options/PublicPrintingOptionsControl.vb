@@ -71,7 +71,7 @@ Public Class PublicPrintingOptionsControl
         ' With no department or a zero value, the instrument list is replaced by an empty one.
         If Not _isLoading AndAlso ComboBoxDepartments.SelectedValue > 0 Then
             Dim instrumentService = New InstrumentService(SqlConnectionstring)
-            Dim instrumentCriteria = New InstrumentCriteria With {.DepartmentFilter = ComboBoxDepartments.SelectedValue, _
+            Dim instrumentCriteria = New InstrumentCriteria With {.DepartmentFilters = New List(Of Integer) From {ComboBoxDepartments.SelectedValue}, _
                                                                   .OnlyNonDocumentItems = True}
             Dim instruments = instrumentService.GetInstrumentsForSelection(instrumentCriteria)
             ComboBoxInstruments.DataSource = instruments
@@ -94,7 +94,9 @@ Public Class PublicPrintingOptionsControl
         ' An empty selection is saved as 0, the same value that load treats as nothing chosen.
         Dim departmentId As Integer = If(ComboBoxDepartments.SelectedValue Is Nothing, 0, ComboBoxDepartments.SelectedValue)
         Dim instrumentId As Integer = If(ComboBoxInstruments.SelectedValue Is Nothing, 0, ComboBoxInstruments.SelectedValue)
-        service.SavePublicPrintingOptions(departmentId, instrumentId)
+        ' The historical index instrument has no box on this page: it keeps its stored value.
+        Dim historicalIndexInstrumentId As Integer = CInt(Val(AppOptions.GetOption("public_printing_hi_instrument")))
+        service.SavePublicPrintingOptions(departmentId, instrumentId, historicalIndexInstrumentId, CurrentUser.UserName)
     End Sub
 
 #End Region
