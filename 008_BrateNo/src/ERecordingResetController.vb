@@ -59,7 +59,7 @@ Public Class ERecordingResetController
         AddHandler _eRecordingThread.DoWork, Sub() Reset(_requestPackage)
     End Sub
 
-    Public Sub Start()
+    Public Sub Start() Implements IProgressable.Start
         ' A second Start while the worker is running is ignored.
         If Not _eRecordingThread.IsBusy Then
             _eRecordingThread.RunWorkerAsync()

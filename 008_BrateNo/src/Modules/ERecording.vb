@@ -35,6 +35,33 @@ Namespace ERecordingModule
                 End Using
             End Sub
 
+            ''' <summary>How many rejection reasons the package's documents were given (ePackageRejections).</summary>
+            Public Shared Function GetRejectionCount(ByVal ePackageId As Integer) As Integer
+                Using cn As New OleDb.OleDbConnection(modMain.DBConStr), cmd As New OleDb.OleDbCommand("SELECT COUNT(*) FROM ePackageRejections WHERE ePackageID = ?", cn)
+                    cmd.Parameters.AddWithValue("@ePackageID", ePackageId)
+                    cn.Open()
+                    Return CInt(cmd.ExecuteScalar())
+                End Using
+            End Function
+
+            ''' <summary>Records the package's status in its history, with the user and workstation.</summary>
+            Public Shared Sub PostHistory(ByVal package As IRequestPackage, ByVal title As String, ByVal details As String)
+                Dim service As New BrateNo.Services.ERecordingService(modMain.SqlConnectionString)
+                service.PostEPackageHistoryEntity(New BrateNo.Common.Entities.EPackageHistoryEntity With {
+                    .ePackageID = package.ePackageId, .StatusID = CInt(package.Status), .DateTime = Now,
+                    .UserID = CInt(modMain.CurrentUser.UserID), .Title = title, .Details = details,
+                    .Workstation = Environment.MachineName})
+            End Sub
+
+            ''' <summary>True while a received package waits in one of the user's queues.</summary>
+            Public Shared Function UserHasUncheckedPackages(ByVal userId As Integer) As Boolean
+                Using dc As New BrateNo.ServerDataDC
+                    Dim queues = (From uwt In dc.UserWorkflowTasks Where uwt.UserID = userId Select uwt.TaskID).ToList()
+                    Return (From p In dc.ePackages
+                            Where p.StatusID = CInt(TypeDefinition.PackageStatus.Received) And queues.Contains(p.WorkflowTaskID)).Any
+                End Using
+            End Function
+
         End Class
 
         Public NotInheritable Class Workflows
@@ -45,6 +72,28 @@ Namespace ERecordingModule
                     Return (From uwt In dc.UserWorkflowTasks
                             Where uwt.TaskID = queueId And uwt.UserID IsNot Nothing
                             Select CInt(uwt.UserID) Distinct).ToList
+                End Using
+            End Function
+
+            ''' <summary>The step classes (WorkflowSteps.Instance) of the queue's active steps, in their sort order.</summary>
+            Public Shared Function GetStepInstances(ByVal queueId As Integer) As List(Of String)
+                Using dc As New BrateNo.ServerDataDC
+                    Return (From wts In dc.WorkflowTaskSteps
+                            Join ws In dc.WorkflowSteps On wts.WorkflowStepID Equals ws.ID
+                            Where wts.WorkflowTaskID = queueId And ws.Active = True
+                            Order By ws.Sort
+                            Select ws.Instance).ToList
+                End Using
+            End Function
+
+            ''' <summary>The eRecording queue that follows the queue by sort order; 0 after the last.</summary>
+            Public Shared Function GetNextQueue(ByVal queueId As Integer) As Integer
+                Using dc As New BrateNo.ServerDataDC
+                    Dim sort = (From t In dc.WorkflowTasks Where t.TaskID = queueId Select t.ReportSort).SingleOrDefault
+                    Return (From t In dc.WorkflowTasks
+                            Where t.Type = 2 And t.ReportSort > sort
+                            Order By t.ReportSort
+                            Select t.TaskID).FirstOrDefault
                 End Using
             End Function
 
@@ -60,6 +109,8 @@ Namespace ERecordingModule.TypeDefinition
     Public Enum PackageStatus
         <System.ComponentModel.Description("Received")>
         Received = 1
+        <System.ComponentModel.Description("Accepted")>
+        Accepted = 2
         <System.ComponentModel.Description("Rejected")>
         Rejected = 4
     End Enum
