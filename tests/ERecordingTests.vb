@@ -193,4 +193,85 @@ Public Class ERecordingTests
         Assert.Empty(service.GetPriorPackageListing("PKG-21"))
     End Sub
 
+    ''' <summary>The eRecording queues Review (sort 1: reject, move on) and Receipt (sort 99: finalize, close the tab).</summary>
+    Private Shared Sub AddWorkflowQueues()
+        Execute("INSERT INTO WorkflowSteps (ID, Name, Instance, Active, Sort) VALUES (2, 'Finalize Acceptance/Rejection', 'ERecordingModule.Workflow.ChangeStatus', 1, 2)",
+                "INSERT INTO WorkflowSteps (ID, Name, Instance, Active, Sort) VALUES (3, 'Reject Package at Current Queue', 'ERecordingModule.Workflow.RejectPackage', 1, 3)",
+                "INSERT INTO WorkflowSteps (ID, Name, Instance, Active, Sort) VALUES (4, 'Move To Next Queue', 'ERecordingModule.Workflow.MovePackage', 1, 4)",
+                "INSERT INTO WorkflowSteps (ID, Name, Instance, Active, Sort) VALUES (5, 'Close viewing tab', 'ERecordingModule.Workflow.CloseTab', 1, 5)",
+                "INSERT INTO WorkflowTasks (TaskID, TaskName, Type, ReportSort, [Group]) VALUES (3, 'Review', 2, 1, 1)",
+                "INSERT INTO WorkflowTasks (TaskID, TaskName, Type, ReportSort, [Group]) VALUES (4, 'Receipt', 2, 99, 1)",
+                "INSERT INTO WorkflowTaskSteps (WorkflowTaskID, WorkflowStepID) VALUES (3, 4)",
+                "INSERT INTO WorkflowTaskSteps (WorkflowTaskID, WorkflowStepID) VALUES (3, 3)",
+                "INSERT INTO WorkflowTaskSteps (WorkflowTaskID, WorkflowStepID) VALUES (4, 5)",
+                "INSERT INTO WorkflowTaskSteps (WorkflowTaskID, WorkflowStepID) VALUES (4, 2)",
+                "INSERT INTO UserWorkflowTasks (UserID, TaskID, DefaultView) VALUES (1, 3, 1)",
+                "INSERT INTO ePackage (ePackageID, StatusID, PackageNumber, WorkflowTaskID, GovToGovePackageFileName) VALUES (20, 1, 'PKG-20', 3, '')")
+        modMain.CurrentUser = BrateNo.CurrentUserInfo.Login("admin", "admin")
+    End Sub
+
+    <Fact>
+    Public Sub PackageWithoutRejectionsMovesOnFromReviewAndIsAcceptedAtTheReceiptQueue()
+        SelectFreshDatabase()
+        AddWorkflowQueues()
+        Assert.True(ERecordingModule.Repository.Packages.UserHasUncheckedPackages(CInt(modMain.CurrentUser.UserID)))
+        Dim package As New Package With {.ePackageId = 20, .PackageNumber = "PKG-20", .CurrentQueueId = 3, .Status = ERecordingModule.TypeDefinition.PackageStatus.Received}
+        Dim told As New List(Of Integer)
+        Dim tabClosed As Boolean = False
+        Dim controller As New ERecordingModule.ERecordingStateController With {
+            .SendStatusCallback = Sub(e) told.Add(e.Value.CurrentQueueId), .CloseTabCallback = Sub() tabClosed = True}
+
+        Assert.Equal(ERecordingModule.TypeDefinition.StepStatus.Complete, controller.Process(package))
+        ERecordingModule.Repository.Packages.SavePackage(package)
+        Assert.Equal(4, package.CurrentQueueId)
+        Assert.True(ERecordingModule.Repository.Packages.IsPackageStatusReceived(20))
+        Assert.False(tabClosed)
+
+        Assert.Equal(ERecordingModule.TypeDefinition.StepStatus.Complete, controller.Process(package))
+        ERecordingModule.Repository.Packages.SavePackage(package)
+        Assert.Equal(2L, CLng(Scalar("SELECT StatusID FROM ePackage WHERE ePackageID = 20")))
+        Assert.Equal("Accepted", CStr(Scalar("SELECT Title FROM ePackageHistory WHERE ePackageID = 20 AND StatusID = 2")))
+        Assert.True(tabClosed)
+        Assert.Equal({4, 4}, told)
+        Assert.False(ERecordingModule.Repository.Packages.UserHasUncheckedPackages(CInt(modMain.CurrentUser.UserID)))
+    End Sub
+
+    <Fact>
+    Public Sub PackageWithARejectionReasonIsRejectedAtReviewByTheUserAndStaysThere()
+        SelectFreshDatabase()
+        AddWorkflowQueues()
+        Execute("INSERT INTO ePackageRejections (ePackageID, DocumentSequence, eRejectionReasonID, eRejectionText) VALUES (20, 1, 2, 'Missing signature')")
+        Dim package As New Package With {.ePackageId = 20, .PackageNumber = "PKG-20", .CurrentQueueId = 3, .Status = ERecordingModule.TypeDefinition.PackageStatus.Received}
+
+        Assert.Equal(ERecordingModule.TypeDefinition.StepStatus.Complete, New ERecordingModule.ERecordingStateController().Process(package))
+        ERecordingModule.Repository.Packages.SavePackage(package)
+
+        Assert.Equal(ERecordingModule.TypeDefinition.PackageStatus.Rejected, package.Status)
+        Assert.Equal(3, package.CurrentQueueId)
+        Assert.Equal(4L, CLng(Scalar("SELECT StatusID FROM ePackage WHERE ePackageID = 20")))
+        Assert.Equal("admin", New BrateNo.Services.ERecordingService(modMain.SqlConnectionString).GetRejectedByUser(20))
+    End Sub
+
+    <Fact>
+    Public Sub ResetPutsThePackageBackInTheFirstQueueAndAStepThatCannotRunFailsTheRun()
+        SelectFreshDatabase()
+        AddWorkflowQueues()
+        Execute("UPDATE WorkflowTaskSteps SET WorkflowStepID = 4 WHERE WorkflowTaskID = 4 AND WorkflowStepID = 2",
+                "INSERT INTO WorkflowSteps (ID, Name, Instance, Active, Sort) VALUES (9, 'Custom', 'ERecordingModule.Workflow.NoSuchStep', 1, 9)")
+        Dim package As New Package With {.ePackageId = 20, .PackageNumber = "PKG-20", .CurrentQueueId = 4, .Status = ERecordingModule.TypeDefinition.PackageStatus.Received}
+        Dim controller As New ERecordingModule.ERecordingStateController
+
+        Assert.Equal(ERecordingModule.TypeDefinition.StepStatus.Failed, controller.Process(package))
+        Assert.Equal({"There is no queue after this one to move the package to."}, controller.Messages)
+
+        Assert.Equal(3, controller.Reset(package))
+        Assert.Equal(3L, CLng(Scalar("SELECT WorkflowTaskID FROM ePackage WHERE ePackageID = 20")))
+        Assert.True(ERecordingModule.Repository.Packages.IsPackageStatusReceived(20))
+
+        Execute("INSERT INTO WorkflowTaskSteps (WorkflowTaskID, WorkflowStepID) VALUES (3, 9)")
+        Dim custom As New ERecordingModule.ERecordingStateController
+        Assert.Equal(ERecordingModule.TypeDefinition.StepStatus.Failed, custom.Process(package))
+        Assert.Equal({"The workflow step ERecordingModule.Workflow.NoSuchStep is not known."}, custom.Messages)
+    End Sub
+
 End Class
