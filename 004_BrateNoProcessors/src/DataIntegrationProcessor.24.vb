@@ -241,7 +241,7 @@ Partial Public Class DataIntegrationProcessor
 
 
                 ' Only AddOnly marks a customer for adding, and never one that already exists.
-                If _wizardData.Step2Choice = DataIntegrationWizardStep2Choice.AddOnly AndAlso Not customerExists Then
+                If _wizardData.Step2Choice = DataIntegrationWizardStep2Choice.ImportCustomers AndAlso Not customerExists Then
                     customerImportResults.WasOrWillBeAdded = True
                 End If
 
@@ -265,7 +265,7 @@ Partial Public Class DataIntegrationProcessor
 
             ' DoNotAddOnly only validates. AddOnly writes to the database unless validating. Every
             ' other case only analyzes.
-            If _wizardData.Step2Choice = DataIntegrationWizardStep2Choice.DoNotAddOnly Then
+            If _wizardData.Step2Choice = DataIntegrationWizardStep2Choice.AnalyzeCustomers Then
                 If lineParts.Length <> expectedPartsCount Then
 
                     customerNameOrId.WasOrWillBeAdded = False
@@ -291,7 +291,7 @@ Partial Public Class DataIntegrationProcessor
 
                 End If
 
-            ElseIf _wizardData.Step2Choice = DataIntegrationWizardStep2Choice.AddOnly AndAlso Not isValidating Then
+            ElseIf _wizardData.Step2Choice = DataIntegrationWizardStep2Choice.ImportCustomers AndAlso Not isValidating Then
 
                 ' Loop through all of the mapped field data types.
                 ' If there is a data type error within the field value, remove the line from being imported
@@ -365,7 +365,7 @@ Partial Public Class DataIntegrationProcessor
 
         ' In AddOnly, the add flag is turned back on only when no line so far has recorded a type
         ' error or a missing name for this customer.
-        If _wizardData.Step2Choice = DataIntegrationWizardStep2Choice.AddOnly AndAlso Not customerNameOrId.WasFoundInSystemOrSource AndAlso Not customerNameOrId.DataTypeValidationError AndAlso Not customerNameOrId.MissingCustomerName Then
+        If _wizardData.Step2Choice = DataIntegrationWizardStep2Choice.ImportCustomers AndAlso Not customerNameOrId.WasFoundInSystemOrSource AndAlso Not customerNameOrId.DataTypeValidationError AndAlso Not customerNameOrId.MissingCustomerName Then
             customerNameOrId.WasOrWillBeAdded = True
             customerNameOrId.DataTypeValidationError = False
         End If

@@ -79,9 +79,9 @@ Partial Public Class DataIntegrationProcessor
 				Dim reportTitle As String = String.Empty
 				' The name depends on the step and on whether this is a validation pass, so
 				' analyze, create-validate and create reports do not overwrite each other.
-				If _wizardData.Step2Choice = DataIntegrationWizardStep2Choice.AnalyzeOrValidateData Then
+				If _wizardData.Step2Choice = DataIntegrationWizardStep2Choice.AnalyzeCustomers Then
 					reportTitle = "customer_import_analyze_duplicated_lines"
-				ElseIf _wizardData.Step2Choice = DataIntegrationWizardStep2Choice.CreateDataFile Then
+				ElseIf _wizardData.Step2Choice = DataIntegrationWizardStep2Choice.ImportCustomers Then
 					If args.IsValidating Then
 						reportTitle = "customer_import_create_validate_duplicated_lines"
 					Else
@@ -119,9 +119,9 @@ Partial Public Class DataIntegrationProcessor
 			' Written only when at least one field would be truncated.
 			If results.TruncatedFields.Any Then
 				Dim reportFileName As String
-				If _wizardData.Step2Choice = DataIntegrationWizardStep2Choice.AnalyzeOrValidateData Then
+				If _wizardData.Step2Choice = DataIntegrationWizardStep2Choice.AnalyzeCustomers Then
 					reportFileName = String.Format("customer_import_analyze_truncated_fields_{0}.txt", Me.StartTime.ToString("yyyyMMddhhmmss"))
-				ElseIf _wizardData.Step2Choice = DataIntegrationWizardStep2Choice.CreateDataFile Then
+				ElseIf _wizardData.Step2Choice = DataIntegrationWizardStep2Choice.ImportCustomers Then
 					If args.IsValidating Then
 						reportFileName = String.Format("customer_import_create_validate_truncated_fields_{0}.txt", Me.StartTime.ToString("yyyyMMddhhmmss"))
 					Else
@@ -163,9 +163,9 @@ Partial Public Class DataIntegrationProcessor
 			' Written only when invalid values were found.
 			If results.InvalidFields.Any Then
 				Dim reportFileName As String
-				If _wizardData.Step2Choice = DataIntegrationWizardStep2Choice.AnalyzeOrValidateData Then
+				If _wizardData.Step2Choice = DataIntegrationWizardStep2Choice.AnalyzeCustomers Then
 					reportFileName = String.Format("customer_import_analyze_invalid_data_{0}.txt", Me.StartTime.ToString("yyyyMMddhhmmss"))
-				ElseIf _wizardData.Step2Choice = DataIntegrationWizardStep2Choice.CreateDataFile Then
+				ElseIf _wizardData.Step2Choice = DataIntegrationWizardStep2Choice.ImportCustomers Then
 					If args.IsValidating Then
 						reportFileName = String.Format("customer_import_create_validate_invalid_data_{0}.txt", Me.StartTime.ToString("yyyyMMddhhmmss"))
 					Else
@@ -330,7 +330,7 @@ Partial Public Class DataIntegrationProcessor
 				Dim instrument As New DataIntegrationWizardImportedInstrument(identifier, instrumentExists)
 				' Only a create run marks an instrument to be added, and only when it does not
 				' already exist. Analyze runs never set the flag.
-				If _wizardData.Step2Choice = DataIntegrationWizardStep2Choice.CreateDataFile AndAlso Not instrumentExists Then instrument.WasOrWillBeAdded = True
+				If _wizardData.Step2Choice = DataIntegrationWizardStep2Choice.CreateInstruments AndAlso Not instrumentExists Then instrument.WasOrWillBeAdded = True
 				instrument.InstrumentId = instrumentIdentifierOrIdText
 				instrument.InstrumentCode = instrumentCodeText
 				instrument.InstrumentName = instrumentNameText
@@ -356,7 +356,7 @@ Partial Public Class DataIntegrationProcessor
 		'fields are valid or invalid, and logs contain appropriate entries now.
 		'time to add the instruments!
 		'line with pertinent fields is valid, now validate fields are correct
-		If _wizardData.Step2Choice = DataIntegrationWizardStep2Choice.AnalyzeOrValidateData Then
+		If _wizardData.Step2Choice = DataIntegrationWizardStep2Choice.AnalyzeInstrumentImport Then
 			'Automatic: report is opened that shows lines that would be imported and not imported.
 
 			'analyze line does it have incorrect number of fields
@@ -380,7 +380,7 @@ Partial Public Class DataIntegrationProcessor
 
 			End If
 
-		ElseIf _wizardData.Step2Choice = DataIntegrationWizardStep2Choice.CreateDataFile AndAlso Not isValidating Then
+		ElseIf _wizardData.Step2Choice = DataIntegrationWizardStep2Choice.CreateInstruments AndAlso Not isValidating Then
 			'Actual: Data goes into DP tables.
 
 			'check for field values to see if they are valid (existing codes and identifiers)

@@ -52,7 +52,7 @@ Partial Public Class DataIntegrationProcessor
             instrument.MissingInstrumentCode = True
         End If
         'completed in step 3, if wizard configured that far.  Doing it here to clean the lists shown to the user in Step 2 also
-        If _wizardData.Step2Choice = DataIntegrationWizardStep2Choice.ImportNewRecords Then
+        If _wizardData.Step2Choice = DataIntegrationWizardStep2Choice.CreateInstruments Then
             ' This can set the instrument back to added only when none of the flags above is set,
             ' so any failure wins. An instrument already found in the system or source is never
             ' marked added here.
@@ -196,7 +196,7 @@ Partial Public Class DataIntegrationProcessor
         _WriteImportInstrumentsNotFoundInstrumentsResults(args, results)
         ' Field count, book type and missing code reports are written only in analyze-only mode.
         ' The last two also need their field mapped and at least one flagged instrument.
-        If _wizardData.Step2Choice = DataIntegrationWizardStep2Choice.ImportNewRecordsAnalyzeNoImport Then
+        If _wizardData.Step2Choice = DataIntegrationWizardStep2Choice.AnalyzeInstrumentImport Then
             If results.LinesWithMissingFields.Any() Then
                 _WriteAnalyzeImportInstrumentsIncorrectFieldCountResults(args, results)
             End If

@@ -22,19 +22,19 @@ Partial Public Class DataIntegrationProcessor
         ' Step2Choice value writes nothing.
         If results.Instruments.Any(
                         Function(item As POCO.DataIntegrationWizard.DataIntegrationWizardImportedInstrument) _
-                            _wizardData.Step2Choice = DataIntegrationWizardStep2Choice.UpdateExistingMatched AndAlso
+                            _wizardData.Step2Choice = DataIntegrationWizardStep2Choice.AnalyzeInstrumentImport AndAlso
                             item.WasFoundInSystemOrSource OrElse
-                        _wizardData.Step2Choice = DataIntegrationWizardStep2Choice.AddNew AndAlso Not item.WasOrWillBeAdded) Then
+                        _wizardData.Step2Choice = DataIntegrationWizardStep2Choice.CreateInstruments AndAlso Not item.WasOrWillBeAdded) Then
 
             Dim outputFileName = String.Empty
 
             ' The Any check above only passes for these two choices, so outputFileName is always
             ' set before Path.Combine.
-            If _wizardData.Step2Choice = DataIntegrationWizardStep2Choice.UpdateExistingMatched Then
+            If _wizardData.Step2Choice = DataIntegrationWizardStep2Choice.AnalyzeInstrumentImport Then
                 ' StartTime is shared by every report from one run, so all files get the same
                 ' suffix and differ only by their prefix.
                 outputFileName = $"{"instrument_import_validate_instruments_found"}_{StartTime.ToString("yyyyMMddhhmmss")}.txt"
-            ElseIf _wizardData.Step2Choice = DataIntegrationWizardStep2Choice.AddNew Then
+            ElseIf _wizardData.Step2Choice = DataIntegrationWizardStep2Choice.CreateInstruments Then
                 ' Validation and real creation runs write different file names, so a validate pass
                 ' does not take the name of a create report.
                 outputFileName =
@@ -48,7 +48,7 @@ Partial Public Class DataIntegrationProcessor
             Dim header = Regex.Replace(GetFormattedReviewText(args.BaseTitle, args.SecondaryTitle, args.ConnectionText, True), "<.*?>", String.Empty)
             sb.AppendLine(header)
 
-            If _wizardData.Step2Choice = DataIntegrationWizardStep2Choice.UpdateExistingMatched Then
+            If _wizardData.Step2Choice = DataIntegrationWizardStep2Choice.AnalyzeInstrumentImport Then
                 ' N0 adds the culture's group separator, e.g. 1234 becomes "1,234" with en-US
                 ' settings.
                 sb.AppendLine(
@@ -59,7 +59,7 @@ Partial Public Class DataIntegrationProcessor
                     Function(s As POCO.DataIntegrationWizard.DataIntegrationWizardImportedInstrument) s.WasFoundInSystemOrSource).ToList()
                     sb.AppendLine($"     {i.InstrumentName} - ID: {i.InstrumentId} Code: {i.InstrumentCode}")
                 Next
-            ElseIf _wizardData.Step2Choice = DataIntegrationWizardStep2Choice.AddNew Then
+            ElseIf _wizardData.Step2Choice = DataIntegrationWizardStep2Choice.CreateInstruments Then
                 sb.AppendLine(
                     $"Number of Instruments {If(args.IsValidating, "that would not be ", "not ")}created: {results.Instruments.Where(Function(item As POCO.DataIntegrationWizard.DataIntegrationWizardImportedInstrument) Not item.WasOrWillBeAdded).Count.ToString("N0")}")
                 sb.AppendLine()

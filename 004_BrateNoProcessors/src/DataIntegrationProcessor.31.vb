@@ -150,7 +150,7 @@ Partial Public Class DataIntegrationProcessor
         _WriteImportSubdivisionsFoundSubdivisionsResults(args, results)
         _WriteImportSubdivisionsNotFoundSubdivisionsResults(args, results)
 
-        If _wizardData.Step2Choice = DataIntegrationWizardStep2Choice.Analyze Then
+        If _wizardData.Step2Choice = DataIntegrationWizardStep2Choice.AnalyzeCityData Then
             ' The field count file is written only when some line has missing fields; lines
             ' with only extra fields do not by themselves produce it.
             If results.LinesWithMissingFields.Any Then
@@ -161,7 +161,7 @@ Partial Public Class DataIntegrationProcessor
             ' with CityDoesNotExist.
             If _wizardData.MappedFieldSettings.MappedFields.Any(
                 Function(item) item.MappedMelriBexField IsNot Nothing AndAlso
-                    item.MappedMelriBexField.Field = DataIntegrationWizardMelriBexFields.CityId) AndAlso
+                    item.MappedMelriBexField.Field = DataIntegrationWizardMelriBexFields.Subdivision_CityId) AndAlso
                     results.Subdivisions.Any(Function(s) s.CityDoesNotExist) Then
 
                 _WriteAnalyzeImportSubdivisionsCityDoesNotExistResults(args, results)
@@ -213,9 +213,9 @@ Partial Public Class DataIntegrationProcessor
 
                 ' The file name depends on the mode, and on whether a Create run is only
                 ' validating, so analyze, validate and create runs do not share a file.
-                If _wizardData.Step2Choice = DataIntegrationWizardStep2Choice.Analyze Then
+                If _wizardData.Step2Choice = DataIntegrationWizardStep2Choice.AnalyzeCityData Then
                     fileName = String.Format("subdivision_import_analyze_invalid_data_{0}.txt", StartTime.ToString("yyyyMMddhhmmss"))
-                ElseIf _wizardData.Step2Choice = DataIntegrationWizardStep2Choice.Create Then
+                ElseIf _wizardData.Step2Choice = DataIntegrationWizardStep2Choice.ImportCityData Then
                     If args.IsValidating Then
                         fileName = String.Format("subdivision_import_create_validate_invalid_data_{0}.txt", StartTime.ToString("yyyyMMddhhmmss"))
                     Else
@@ -263,9 +263,9 @@ Partial Public Class DataIntegrationProcessor
             If results.TruncatedFields.Any Then
                 Dim fileName As String
 
-                If _wizardData.Step2Choice = DataIntegrationWizardStep2Choice.Analyze Then
+                If _wizardData.Step2Choice = DataIntegrationWizardStep2Choice.AnalyzeCityData Then
                     fileName = String.Format("subdivision_import_analyze_truncated_fields_{0}.txt", StartTime.ToString("yyyyMMddhhmmss"))
-                ElseIf _wizardData.Step2Choice = DataIntegrationWizardStep2Choice.Create Then
+                ElseIf _wizardData.Step2Choice = DataIntegrationWizardStep2Choice.ImportCityData Then
                     If args.IsValidating Then
                         fileName = String.Format("subdivision_import_create_validate_truncated_fields_{0}.txt", StartTime.ToString("yyyyMMddhhmmss"))
                     Else
@@ -307,9 +307,9 @@ Partial Public Class DataIntegrationProcessor
             If results.DuplicateLines.Any Then
                 Dim actionStringName As String = String.Empty
 
-                If _wizardData.Step2Choice = DataIntegrationWizardStep2Choice.Analyze Then
+                If _wizardData.Step2Choice = DataIntegrationWizardStep2Choice.AnalyzeCityData Then
                     actionStringName = "subdivision_import_analyze_duplicated_lines"
-                ElseIf _wizardData.Step2Choice = DataIntegrationWizardStep2Choice.Create Then
+                ElseIf _wizardData.Step2Choice = DataIntegrationWizardStep2Choice.ImportCityData Then
                     If args.IsValidating Then
                         actionStringName = "subdivision_import_create_validate_duplicated_lines"
                     Else

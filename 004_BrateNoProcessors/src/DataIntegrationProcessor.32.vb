@@ -35,15 +35,15 @@ Partial Public Class DataIntegrationProcessor
             ' (create mode and added). If no item matches, or Step2Choice is neither mode, no
             ' report file is written.
             If results.Subdivisions.Any(Function(item)
-                                            Return _wizardData.Step2Choice = DataIntegrationWizardStep2Choice.AnalyzeAndUpdateSubdivisionMapping AndAlso Not item.WasFoundInSystemOrSource OrElse
-                                            _wizardData.Step2Choice = DataIntegrationWizardStep2Choice.CreateMissingSubdivision AndAlso item.WasOrWillBeAdded
+                                            Return _wizardData.Step2Choice = DataIntegrationWizardStep2Choice.AnalyzeCityData AndAlso Not item.WasFoundInSystemOrSource OrElse
+                                            _wizardData.Step2Choice = DataIntegrationWizardStep2Choice.ImportCityData AndAlso item.WasOrWillBeAdded
                                         End Function) Then
                 Dim fileName = String.Empty
-                If _wizardData.Step2Choice = DataIntegrationWizardStep2Choice.AnalyzeAndUpdateSubdivisionMapping Then
+                If _wizardData.Step2Choice = DataIntegrationWizardStep2Choice.AnalyzeCityData Then
                     ' StartTime is shared by every report of one run, so their file names carry
                     ' the same timestamp suffix, such as "..._not_found_<stamp>.txt".
                     fileName = String.Format("{0}_{1}.txt", "subdivision_import_analyze_subdivisions_not_found", StartTime.ToString("yyyyMMddhhmmss"))
-                ElseIf _wizardData.Step2Choice = DataIntegrationWizardStep2Choice.CreateMissingSubdivision Then
+                ElseIf _wizardData.Step2Choice = DataIntegrationWizardStep2Choice.ImportCityData Then
                     fileName = String.Format("{0}_{1}.txt", If(args.IsValidating, "subdivision_import_create_validate_subdivisions_created", "subdivision_import_create_subdivisions_created"), StartTime.ToString("yyyyMMddhhmmss"))
                 End If
                 Dim fileAndPath = Path.Combine(_wizardData.SharedSettingsPage1.OutputFileFolder, fileName)
@@ -52,7 +52,7 @@ Partial Public Class DataIntegrationProcessor
                 ' everything from the first "<" to the last ">" on a line.
                 Dim notags = Regex.Replace(GetFormattedReviewText(args.BaseTitle, args.SecondaryTitle, args.ConnectionText, True), "<.*?>", String.Empty)
                 builder.AppendLine(notags)
-                If _wizardData.Step2Choice = DataIntegrationWizardStep2Choice.AnalyzeAndUpdateSubdivisionMapping Then
+                If _wizardData.Step2Choice = DataIntegrationWizardStep2Choice.AnalyzeCityData Then
                     ' "N0" adds group separators and no decimals, so 1234 prints as "1,234" under
                     ' an en-US culture.
                     builder.AppendLine(String.Format("Number of subdivisions not found in MelriBex (Doc # + Department): {0}", results.Subdivisions.Where(Function(item) Not item.WasFoundInSystemOrSource).Count.ToString("N0")))
@@ -60,7 +60,7 @@ Partial Public Class DataIntegrationProcessor
                     For Each subdivision In results.Subdivisions.Where(Function(s) Not s.WasFoundInSystemOrSource).ToList()
                         builder.AppendLine(String.Format("     {0} - ID: {1} CityId: {2}", subdivision.SubdivisionName, subdivision.SubdivisionId, subdivision.CityId))
                     Next
-                ElseIf _wizardData.Step2Choice = DataIntegrationWizardStep2Choice.CreateMissingSubdivision Then
+                ElseIf _wizardData.Step2Choice = DataIntegrationWizardStep2Choice.ImportCityData Then
                     ' A validation run adds "that would be " so the count reads as a prediction,
                     ' not as rows created.
                     builder.AppendLine(String.Format("Number of subdivisions {0}created: {1}", If(args.IsValidating, "that would be ", String.Empty), results.Subdivisions.Where(Function(item) item.WasOrWillBeAdded).Count.ToString("N0")))
@@ -82,26 +82,26 @@ Partial Public Class DataIntegrationProcessor
         ' add the step 2 results
         If _wizardData IsNot Nothing AndAlso results IsNot Nothing Then
             If results.Subdivisions.Any(Function(item)
-                                            Return _wizardData.Step2Choice = DataIntegrationWizardStep2Choice.AnalyzeAndUpdateSubdivisionMapping AndAlso item.WasFoundInSystemOrSource OrElse
-                                            _wizardData.Step2Choice = DataIntegrationWizardStep2Choice.CreateMissingSubdivision AndAlso Not item.WasOrWillBeAdded
+                                            Return _wizardData.Step2Choice = DataIntegrationWizardStep2Choice.AnalyzeCityData AndAlso item.WasFoundInSystemOrSource OrElse
+                                            _wizardData.Step2Choice = DataIntegrationWizardStep2Choice.ImportCityData AndAlso Not item.WasOrWillBeAdded
                                         End Function) Then
                 Dim fileName = String.Empty
-                If _wizardData.Step2Choice = DataIntegrationWizardStep2Choice.AnalyzeAndUpdateSubdivisionMapping Then
+                If _wizardData.Step2Choice = DataIntegrationWizardStep2Choice.AnalyzeCityData Then
                     fileName = String.Format("{0}_{1}.txt", "subdivision_import_validate_subdivisions_found", StartTime.ToString("yyyyMMddhhmmss"))
-                ElseIf _wizardData.Step2Choice = DataIntegrationWizardStep2Choice.CreateMissingSubdivision Then
+                ElseIf _wizardData.Step2Choice = DataIntegrationWizardStep2Choice.ImportCityData Then
                     fileName = String.Format("{0}_{1}.txt", If(args.IsValidating, "subdivision_import_create_validate_subdivisions_not_created", "subdivisions_import_create_subdivisions_not_created"), StartTime.ToString("yyyyMMddhhmmss"))
                 End If
                 Dim fileAndPath = Path.Combine(_wizardData.SharedSettingsPage1.OutputFileFolder, fileName)
                 Dim builder As New StringBuilder
                 Dim notags = Regex.Replace(GetFormattedReviewText(args.BaseTitle, args.SecondaryTitle, args.ConnectionText, True), "<.*?>", String.Empty)
                 builder.AppendLine(notags)
-                If _wizardData.Step2Choice = DataIntegrationWizardStep2Choice.AnalyzeAndUpdateSubdivisionMapping Then
+                If _wizardData.Step2Choice = DataIntegrationWizardStep2Choice.AnalyzeCityData Then
                     builder.AppendLine(String.Format("Number of subdivisions found in MelriBex (ID or CityId & Name depending on mapping): {0}", results.Subdivisions.Where(Function(item) item.WasFoundInSystemOrSource).Count.ToString("N0")))
                     builder.AppendLine()
                     For Each subdivision In results.Subdivisions.Where(Function(s) s.WasFoundInSystemOrSource).ToList()
                         builder.AppendLine(String.Format("     {0} - ID: {1} CityId: {2}", subdivision.SubdivisionName, subdivision.SubdivisionId, subdivision.CityId))
                     Next
-                ElseIf _wizardData.Step2Choice = DataIntegrationWizardStep2Choice.CreateMissingSubdivision Then
+                ElseIf _wizardData.Step2Choice = DataIntegrationWizardStep2Choice.ImportCityData Then
                     ' A validation run says "that would not be " and a real run says "not ".
                     builder.AppendLine(String.Format("Number of Subdivisions {0}created: {1}", If(args.IsValidating, "that would not be ", "not "), results.Subdivisions.Where(Function(item) Not item.WasOrWillBeAdded).Count.ToString("N0")))
                     builder.AppendLine()

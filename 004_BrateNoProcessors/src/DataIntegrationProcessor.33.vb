@@ -31,9 +31,9 @@ Partial Public Class DataIntegrationProcessor
         End If
 
         Dim filename As String = String.Empty
-        If _wizardData.Step2Choice = DataIntegrationWizardStep2Choice.SubdivisionAnalyzeData Then
+        If _wizardData.Step2Choice = DataIntegrationWizardStep2Choice.AnalyzeCityData Then
             filename = $"subdivision_import_analyze_summary{StartTime.ToString("yyyyMMddhhmmss")}.txt"
-        ElseIf _wizardData.Step2Choice = DataIntegrationWizardStep2Choice.SubdivisionDataImport Then
+        ElseIf _wizardData.Step2Choice = DataIntegrationWizardStep2Choice.ImportCityData Then
             filename = $"subdivision_import_create_{If(args.IsValidating, "validate_", String.Empty)}summary_{StartTime.ToString("yyyyMMddhhmmss")}.txt"
         End If
 
@@ -45,7 +45,7 @@ Partial Public Class DataIntegrationProcessor
         Dim plainText = Regex.Replace(reviewText, "<.*?>", String.Empty)
         sb.AppendLine(plainText)
 
-        If _wizardData.Step2Choice = DataIntegrationWizardStep2Choice.SubdivisionAnalyzeData Then
+        If _wizardData.Step2Choice = DataIntegrationWizardStep2Choice.AnalyzeCityData Then
             sb.AppendLine($"Number of records in source file: {results.RecordCount.ToString("N0")}")
 
             sb.AppendLine($"Number of subdivisions found in source files: {results.Subdivisions.Count.ToString("N0")}")
@@ -61,7 +61,7 @@ Partial Public Class DataIntegrationProcessor
             If _wizardData.MappedFieldSettings.MappedFields.Any(Function(item) item.MappedMelriBexField IsNot Nothing AndAlso item.MappedMelriBexField.Field = DataIntegrationWizardMelriBexFields.CityId) Then
                 sb.AppendLine($"Number of subdivisions with CityId that does not exist in MelriBex: {results.Subdivisions.Where(Function(item) item.CityDoesNotExist).Count().ToString("N0")}")
             End If
-        ElseIf _wizardData.Step2Choice = DataIntegrationWizardStep2Choice.SubdivisionDataImport Then
+        ElseIf _wizardData.Step2Choice = DataIntegrationWizardStep2Choice.ImportCityData Then
             sb.AppendLine($"Number of records in source file: {results.RecordCount.ToString("N0")}")
 
             sb.AppendLine($"Number of subdivisions found in source files: {results.Subdivisions.Count.ToString("N0")}")

@@ -26,11 +26,11 @@ Partial Public Class DataIntegrationProcessor
 		If _wizardData Is Nothing OrElse results Is Nothing Then Return
 		If results.TruncatedFields.Any() Then
 			Dim fileName As String = Nothing
-			If _wizardData.Step2Choice = DataIntegrationWizardStep2Choice.AnalyzeImportFileForBadData Then
+			If _wizardData.Step2Choice = DataIntegrationWizardStep2Choice.AnalyzeImportFile Then
 				' Every report in a run is stamped with the same StartTime, so the files from
 				' one run share one timestamp suffix.
 				fileName = $"trs_import_analyze_truncated_fields_{StartTime.ToString("yyyyMMddhhmmss")}.txt"
-			ElseIf _wizardData.Step2Choice = DataIntegrationWizardStep2Choice.AccessDataRAll_TRS Then
+			ElseIf _wizardData.Step2Choice = DataIntegrationWizardStep2Choice.CreateTownship Then
 				If args.IsValidating Then
 					fileName = $"trs_import_create_validate_truncated_fields_{StartTime.ToString("yyyyMMddhhmmss")}.txt"
 				Else
@@ -72,9 +72,9 @@ Partial Public Class DataIntegrationProcessor
 		If _wizardData Is Nothing OrElse results Is Nothing Then Return
 		If results.DuplicateLines.Any() Then
 			Dim fileName As String = String.Empty
-			If _wizardData.Step2Choice = DataIntegrationWizardStep2Choice.AnalyzeImportFileForBadData Then
+			If _wizardData.Step2Choice = DataIntegrationWizardStep2Choice.AnalyzeImportFile Then
 				fileName = "trs_import_analyze_duplicated_lines"
-			ElseIf _wizardData.Step2Choice = DataIntegrationWizardStep2Choice.AccessDataRAll_TRS Then
+			ElseIf _wizardData.Step2Choice = DataIntegrationWizardStep2Choice.CreateTownship Then
 				If args.IsValidating Then
 					fileName = "trs_import_create_validate_duplicated_lines"
 				Else
@@ -149,16 +149,16 @@ Partial Public Class DataIntegrationProcessor
 		' This test uses the same per-mode filter as the listing below, so a file is created
 		' only when its list has at least one entry.
 		If results.TRSRecords.Any(
-				Function(item) (_wizardData.Step2Choice = DataIntegrationWizardStep2Choice.AnalyzeImportFileForBadData AndAlso
+				Function(item) (_wizardData.Step2Choice = DataIntegrationWizardStep2Choice.AnalyzeImportFile AndAlso
 				                item.WasFoundInSystemOrSource = False) OrElse
-				               (_wizardData.Step2Choice = DataIntegrationWizardStep2Choice.AccessDataRAll_TRS AndAlso
+				               (_wizardData.Step2Choice = DataIntegrationWizardStep2Choice.CreateTownship AndAlso
 				                item.WasOrWillBeAdded = True)
 			) Then
 			Dim fileName As String = String.Empty
-			If _wizardData.Step2Choice = DataIntegrationWizardStep2Choice.AnalyzeImportFileForBadData Then
+			If _wizardData.Step2Choice = DataIntegrationWizardStep2Choice.AnalyzeImportFile Then
 				fileName =
 					$"{"trs_import_analyze_trs_records_not_found"}_{StartTime.ToString("yyyyMMddhhmmss")}.txt"
-			ElseIf _wizardData.Step2Choice = DataIntegrationWizardStep2Choice.AccessDataRAll_TRS Then
+			ElseIf _wizardData.Step2Choice = DataIntegrationWizardStep2Choice.CreateTownship Then
 				fileName =
 					$"{If(args.IsValidating, "trs_import_create_validate_trs_records_created", "trs_import_create_trs_records_created")}_{StartTime.ToString("yyyyMMddhhmmss")}.txt"
 			End If
@@ -170,7 +170,7 @@ Partial Public Class DataIntegrationProcessor
 
 			' The mode is checked again here because the header wording and the record filter
 			' both differ by mode.
-			If _wizardData.Step2Choice = DataIntegrationWizardStep2Choice.AnalyzeImportFileForBadData Then
+			If _wizardData.Step2Choice = DataIntegrationWizardStep2Choice.AnalyzeImportFile Then
 				sb.AppendLine(
 					$"Number of trs_records not found in MelriBex (TRS ID or Township, TwpDir, Range, Range Dir based on mapping): {results.TRSRecords.Where(Function(item) item.WasFoundInSystemOrSource = False).Count().ToString("N0")}")
 				sb.AppendLine()
@@ -179,7 +179,7 @@ Partial Public Class DataIntegrationProcessor
 					sb.AppendLine(
 						$"     {cty.Township} - ID: {cty.TRSId} Township Dir: {cty.TownshipDirection} Range: {cty.Range} Range Dir: {cty.RangeDirection} Section: {cty.Section}")
 				Next
-			ElseIf _wizardData.Step2Choice = DataIntegrationWizardStep2Choice.AccessDataRAll_TRS Then
+			ElseIf _wizardData.Step2Choice = DataIntegrationWizardStep2Choice.CreateTownship Then
 				sb.AppendLine(
 					$"Number of trs_records {If(args.IsValidating, "that would be ", String.Empty)}created: {results.TRSRecords.Where(Function(item) item.WasOrWillBeAdded).Count().ToString("N0")}")
 				sb.AppendLine()
@@ -205,16 +205,16 @@ Partial Public Class DataIntegrationProcessor
 		' This is the mirror of the not-found report's test: found in analysis mode, or not
 		' added in create mode.
 		If results.TRSRecords.Any(
-				Function(item) (_wizardData.Step2Choice = DataIntegrationWizardStep2Choice.AnalyzeImportFileForBadData AndAlso
+				Function(item) (_wizardData.Step2Choice = DataIntegrationWizardStep2Choice.AnalyzeImportFile AndAlso
 				                item.WasFoundInSystemOrSource = True) OrElse
-				               (_wizardData.Step2Choice = DataIntegrationWizardStep2Choice.AccessDataRAll_TRS AndAlso
+				               (_wizardData.Step2Choice = DataIntegrationWizardStep2Choice.CreateTownship AndAlso
 				                item.WasOrWillBeAdded = False)
 			) Then
 			Dim fileName As String = String.Empty
-			If _wizardData.Step2Choice = DataIntegrationWizardStep2Choice.AnalyzeImportFileForBadData Then
+			If _wizardData.Step2Choice = DataIntegrationWizardStep2Choice.AnalyzeImportFile Then
 				fileName =
 					$"{"trs_import_validate_cities_found"}_{StartTime.ToString("yyyyMMddhhmmss")}.txt"
-			ElseIf _wizardData.Step2Choice = DataIntegrationWizardStep2Choice.AccessDataRAll_TRS Then
+			ElseIf _wizardData.Step2Choice = DataIntegrationWizardStep2Choice.CreateTownship Then
 				fileName =
 					$"{If(args.IsValidating, "trs_import_create_validate_trs_records_not_created", "trs_import_create_trs_records_not_created")}_{StartTime.ToString("yyyyMMddhhmmss")}.txt"
 			End If
@@ -224,7 +224,7 @@ Partial Public Class DataIntegrationProcessor
 			Dim reviewText As String = Regex.Replace(GetFormattedReviewText(args.BaseTitle, args.SecondaryTitle, args.ConnectionText, True), "<.*?>", String.Empty)
 			sb.AppendLine(reviewText)
 
-			If _wizardData.Step2Choice = DataIntegrationWizardStep2Choice.AnalyzeImportFileForBadData Then
+			If _wizardData.Step2Choice = DataIntegrationWizardStep2Choice.AnalyzeImportFile Then
 				sb.AppendLine(
 					$"Number of trs records found in MelriBex (TRS ID or Township, TwpDir, Range, Range Dir based on mapping): {results.TRSRecords.Where(Function(item) item.WasFoundInSystemOrSource = True).Count().ToString("N0")}")
 				sb.AppendLine()
@@ -233,7 +233,7 @@ Partial Public Class DataIntegrationProcessor
 					sb.AppendLine(
 						$"     {cty.Township} - ID: {cty.TRSId} Township Dir: {cty.TownshipDirection} Range: {cty.Range} Range Dir: {cty.RangeDirection} Section: {cty.Section}")
 				Next
-			ElseIf _wizardData.Step2Choice = DataIntegrationWizardStep2Choice.AccessDataRAll_TRS Then
+			ElseIf _wizardData.Step2Choice = DataIntegrationWizardStep2Choice.CreateTownship Then
 				sb.AppendLine(
 					$"Number of trs records {If(args.IsValidating, "that would not be ", "not ")}created: {results.TRSRecords.Where(Function(item) item.WasOrWillBeAdded = False).Count().ToString("N0")}")
 				sb.AppendLine()

@@ -39,9 +39,9 @@ Partial Public Class DataIntegrationProcessor
         ' Without results or wizard data nothing is written and no error is raised.
         If results Is Nothing OrElse _wizardData Is Nothing Then Return
         Dim path As String = String.Empty
-        If _wizardData.Step2Choice = DataIntegrationWizardStep2Choice.lookup_and_analyze Then
+        If _wizardData.Step2Choice = DataIntegrationWizardStep2Choice.AnalyzeImportFile Then
             path = $"trs_import_analyze_{StartTime.ToString("yyyyMMddhhmmss")}.txt"
-        ElseIf _wizardData.Step2Choice = DataIntegrationWizardStep2Choice.create Then
+        ElseIf _wizardData.Step2Choice = DataIntegrationWizardStep2Choice.CreateTownship Then
             ' The validate_ infix keeps validation-run summaries apart from real create
             ' summaries with the same timestamp.
             path = $"trs_import_create_{If(args.IsValidating, "validate_", String.Empty)}summary_{StartTime.ToString("yyyyMMddhhmmss")}.txt"
@@ -52,7 +52,7 @@ Partial Public Class DataIntegrationProcessor
         ' own, so text between tags stays, e.g. "<b>Title</b> here" becomes "Title here".
         Dim txt As String = Regex.Replace(GetFormattedReviewText(args.BaseTitle, args.SecondaryTitle, args.ConnectionText, True), "<.*?>", String.Empty)
         strBuilder.AppendLine(txt)
-        If _wizardData.Step2Choice = DataIntegrationWizardStep2Choice.lookup_and_analyze Then
+        If _wizardData.Step2Choice = DataIntegrationWizardStep2Choice.AnalyzeImportFile Then
             strBuilder.AppendLine($"Number of records in source file: {results.RecordCount.ToString("N0")}")
             strBuilder.AppendLine($"Number of trs records found in source files: {results.TRSRecords.Count.ToString("N0")}")
             ' The found and not-found counts split TRSRecords, so together they equal the trs
@@ -64,7 +64,7 @@ Partial Public Class DataIntegrationProcessor
             ' combined count.
             strBuilder.AppendLine($"Number of lines with incorrect field counts (does not match 1st row): {(results.LinesWithExtraFields.Count + results.LinesWithMissingFields.Count).ToString("N0")}")
             strBuilder.AppendLine($"Number of trs records where data {If(args.IsValidating, "would be", "was")} truncated: {results.TruncatedFields.Count.ToString("N0")}")
-        ElseIf _wizardData.Step2Choice = DataIntegrationWizardStep2Choice.create Then
+        ElseIf _wizardData.Step2Choice = DataIntegrationWizardStep2Choice.CreateTownship Then
             strBuilder.AppendLine($"Number of records in source file: {results.RecordCount.ToString("N0")}")
             strBuilder.AppendLine($"Number of trs records found in source files: {results.TRSRecords.Count.ToString("N0")}")
             strBuilder.AppendLine($"Number of lines duplicated in the source file: {results.DuplicateLines.Count.ToString("N0")}")

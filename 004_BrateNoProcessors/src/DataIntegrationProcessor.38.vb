@@ -83,7 +83,7 @@ Partial Public Class DataIntegrationProcessor
 
             ' Only ImportReceiptsAndData, when not validating, writes to the database. The
             ' other branches only fill the results for reporting.
-            If _wizardData.Step2Choice = DataIntegrationWizardStep2Choice.CreateReceiptsOnly Then
+            If _wizardData.Step2Choice = DataIntegrationWizardStep2Choice.AnalyzeReceiptData Then
                 Dim fieldCountMismatch As Boolean = False
                 ' A line with the wrong field count is excluded and skips value checks. Those
                 ' checks index lineParts by FieldIndex and assume every column is present.
@@ -103,7 +103,7 @@ Partial Public Class DataIntegrationProcessor
                     _ValidateReceiptImportFieldValues(results, lineParts, documentNumber)
                     _AnalyzeOrValidateReceiptImportData(results, lineParts, documentNumber, documentEntity, receiptEntity, receiptItemEntity)
                 End If
-            ElseIf _wizardData.Step2Choice = DataIntegrationWizardStep2Choice.ImportReceiptsAndData AndAlso Not isValidating Then
+            ElseIf _wizardData.Step2Choice = DataIntegrationWizardStep2Choice.CreateReceiptData AndAlso Not isValidating Then
                 Dim fieldCountMismatch As Boolean = False
                 If lineParts.Length <> expectedFieldCount Then
                     documentReceiptThing.WasOrWillBeAdded = False

@@ -167,7 +167,7 @@ Partial Public Class DataIntegrationProcessor
         _WriteCreateReceiptsMainResults(args, results)
         _WriteCreateReceiptsReceiptsCreatedResults(args, results)
         _WriteCrateReceiptsReceiptsNotCreatedResults(args, results)
-        If _wizardData.Step2Choice = DataIntegrationWizardStep2Choice.Analyze Then
+        If _wizardData.Step2Choice = DataIntegrationWizardStep2Choice.AnalyzeReceiptData Then
             ' The incorrect field count report is written only in Analyze mode, and only when
             ' such lines exist.
             If results.LinesWithMissingFields.Any() Then
@@ -190,9 +190,9 @@ Partial Public Class DataIntegrationProcessor
         ' report.
         If results.Receipts.Any(Function(r) r.InstrumentNotFoundInMelriBex) Then
             Dim choiceText = String.Empty
-            If _wizardData.Step2Choice = DataIntegrationWizardStep2Choice.Analyze Then
+            If _wizardData.Step2Choice = DataIntegrationWizardStep2Choice.AnalyzeReceiptData Then
                 choiceText = "create_receipts_analyze_instrument_does_not_exist.txt"
-            ElseIf _wizardData.Step2Choice = DataIntegrationWizardStep2Choice.CreateReceipts Then
+            ElseIf _wizardData.Step2Choice = DataIntegrationWizardStep2Choice.CreateReceiptData Then
                 If args.IsValidating Then
                     choiceText = "create_receipts_create_validate_instrument_does_not_exist.txt"
                 Else
@@ -231,9 +231,9 @@ Partial Public Class DataIntegrationProcessor
         ' A receipt is listed here only when its CustomerNotProvided flag is set.
         If results.Receipts.Any(Function(r) r.CustomerNotProvided) Then
             Dim choiceText = String.Empty
-            If _wizardData.Step2Choice = DataIntegrationWizardStep2Choice.Analyze Then
+            If _wizardData.Step2Choice = DataIntegrationWizardStep2Choice.AnalyzeReceiptData Then
                 choiceText = "create_receipts_analyze_no_customer_provided.txt"
-            ElseIf _wizardData.Step2Choice = DataIntegrationWizardStep2Choice.CreateReceipts Then
+            ElseIf _wizardData.Step2Choice = DataIntegrationWizardStep2Choice.CreateReceiptData Then
                 If args.IsValidating Then
                     choiceText = "create_receipts_create_validate_no_customer_provided.txt"
                 Else

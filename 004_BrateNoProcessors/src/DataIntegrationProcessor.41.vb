@@ -21,11 +21,11 @@ Partial Public Class DataIntegrationProcessor
             ' documents alone never produce this report.
             If results.Receipts.Any(Function(item) Not item.WasOrWillBeAdded) Then
                 Dim workingFileName = String.Empty
-                If _wizardData.Step2Choice = DataIntegrationWizardStep2Choice.AnalyzeOnly Then
+                If _wizardData.Step2Choice = DataIntegrationWizardStep2Choice.AnalyzeReceiptData Then
                     ' The timestamp comes from StartTime, not the current clock, so every
                     ' report from one run shares the same suffix.
                     workingFileName = $"create_receipts_analyze_receipts_not_created_{StartTime.ToString("yyyyMMddhhmmss")}.txt"
-                ElseIf _wizardData.Step2Choice = DataIntegrationWizardStep2Choice.Import Then
+                ElseIf _wizardData.Step2Choice = DataIntegrationWizardStep2Choice.CreateReceiptData Then
                     workingFileName = $"create_receipts_{If(args.IsValidating, "validate_receipts_not_created", "receipts_not_created")}_{StartTime.ToString("yyyyMMddhhmmss")}.txt"
                 End If
 
@@ -38,12 +38,12 @@ Partial Public Class DataIntegrationProcessor
                 Dim plainTitle = System.Text.RegularExpressions.Regex.Replace(GetFormattedReviewText(args.BaseTitle, args.SecondaryTitle, args.ConnectionText, True), "<.*?>", String.Empty)
                 sb.AppendLine(plainTitle)
 
-                If _wizardData.Step2Choice = DataIntegrationWizardStep2Choice.AnalyzeOnly Then
+                If _wizardData.Step2Choice = DataIntegrationWizardStep2Choice.AnalyzeReceiptData Then
                     ' In analyze mode the total adds the duplicate documents to the receipts
                     ' not added. For example, 3 rejected receipts and 2 duplicate lines report
                     ' 5.
                     sb.AppendLine($"Number of Receipts that would not be created: {(results.Receipts.Where(Function(item) Not item.WasOrWillBeAdded).Count + results.DuplicateDocuments.Count).ToString("N0")}")
-                ElseIf _wizardData.Step2Choice = DataIntegrationWizardStep2Choice.Import Then
+                ElseIf _wizardData.Step2Choice = DataIntegrationWizardStep2Choice.CreateReceiptData Then
                     ' In import mode the header counts receipts that were, or would be,
                     ' created instead, so the first count means something different in each
                     ' mode.
@@ -134,9 +134,9 @@ Partial Public Class DataIntegrationProcessor
             ' No file is written when there are no duplicated lines.
             If results.DuplicateLines.Any Then
                 Dim workingFileName = String.Empty
-                If _wizardData.Step2Choice = DataIntegrationWizardStep2Choice.AnalyzeOnly Then
+                If _wizardData.Step2Choice = DataIntegrationWizardStep2Choice.AnalyzeReceiptData Then
                     workingFileName = "create_receipts_analyze_duplicated_lines"
-                ElseIf _wizardData.Step2Choice = DataIntegrationWizardStep2Choice.Import Then
+                ElseIf _wizardData.Step2Choice = DataIntegrationWizardStep2Choice.CreateReceiptData Then
                     If args.IsValidating Then
                         workingFileName = "create_receipts_create_validate_duplicated_lines"
                     Else

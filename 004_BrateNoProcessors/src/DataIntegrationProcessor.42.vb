@@ -39,11 +39,11 @@ Partial Public Class DataIntegrationProcessor
 
                 '-- Analyze Industry of Data (Step 2)
                 Dim fileName As String = Nothing
-                If _wizardData.Step2Choice = DataIntegrationWizardStep2Choice.AnalyzeIndustryData Then
+                If _wizardData.Step2Choice = DataIntegrationWizardStep2Choice.AnalyzeReceiptData Then
                     ' The name is built from the run's StartTime, so reports from the same run
                     ' share a suffix.
                     fileName = $"create_receipts_analyze_truncated_fields_{StartTime.ToString("yyyyMMddhhmmss")}.txt"
-                ElseIf _wizardData.Step2Choice = DataIntegrationWizardStep2Choice.CreateReceipts Then
+                ElseIf _wizardData.Step2Choice = DataIntegrationWizardStep2Choice.CreateReceiptData Then
                     If args.IsValidating Then
                         fileName = $"create_receipts_create_validate_truncated_fields_{StartTime.ToString("yyyyMMddhhmmss")}.txt"
                     Else
@@ -94,9 +94,9 @@ Partial Public Class DataIntegrationProcessor
 
                 '-- Analyze Industry of Data (Step 2)
                 Dim fileName As String = Nothing
-                If _wizardData.Step2Choice = DataIntegrationWizardStep2Choice.AnalyzeIndustryData Then
+                If _wizardData.Step2Choice = DataIntegrationWizardStep2Choice.AnalyzeReceiptData Then
                     fileName = $"create_receipts_analyze_invalid_data_{StartTime.ToString("yyyyMMddhhmmss")}.txt"
-                ElseIf _wizardData.Step2Choice = DataIntegrationWizardStep2Choice.CreateReceipts Then
+                ElseIf _wizardData.Step2Choice = DataIntegrationWizardStep2Choice.CreateReceiptData Then
                     If args.IsValidating Then
                         fileName = $"create_receipts_create_validate_invalid_data_{StartTime.ToString("yyyyMMddhhmmss")}.txt"
                     Else
