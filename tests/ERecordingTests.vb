@@ -1,3 +1,4 @@
+Imports System.Xml.Linq
 Imports System.IO
 Imports System.Windows.Forms
 Imports Xunit
@@ -272,6 +273,38 @@ Public Class ERecordingTests
         Dim custom As New ERecordingModule.ERecordingStateController
         Assert.Equal(ERecordingModule.TypeDefinition.StepStatus.Failed, custom.Process(package))
         Assert.Equal({"The workflow step ERecordingModule.Workflow.NoSuchStep is not known."}, custom.Messages)
+    End Sub
+
+    <Fact>
+    Public Sub PriaDocumentsSentAsPdfAreEmbeddedAsTiffImages()
+        Dim resources = Path.Combine(Path.GetTempPath(), Path.GetRandomFileName())
+        Dim connectionString = TestDatabase.Create()
+        Using connection = SqlServer.SqliteFiles.OpenConnection(connectionString)
+            Using command = connection.CreateCommand()
+                command.CommandText = "INSERT INTO Options (OptionKey, OptionValue) VALUES ('resource_path', '" & resources & "')"
+                command.ExecuteNonQuery()
+            End Using
+        End Using
+        Dim pdf As New MemoryStream()
+        Using page As New System.Drawing.Bitmap(170, 220)
+            Using g = System.Drawing.Graphics.FromImage(page)
+                g.Clear(System.Drawing.Color.White)
+                g.FillRectangle(System.Drawing.Brushes.Black, 10, 10, 60, 30)
+            End Using
+            Dim pages As New Atalasoft.Imaging.ImageCollection
+            pages.Add(Atalasoft.Imaging.AtalaImage.FromBitmap(page))
+            Call New Atalasoft.Imaging.Codec.Pdf.PdfEncoder().Save(pdf, pages, Nothing)
+        End Using
+        Dim embedded = New XElement("EMBEDDED_FILE", New XElement("DOCUMENT", Convert.ToBase64String(pdf.ToArray())))
+
+        Call New BrateNo.Services.ERecordingService(connectionString).ConvertPDFPriaImagesToTIffPriaImages(embedded)
+
+        Using tiff As New System.Drawing.Bitmap(New MemoryStream(Convert.FromBase64String(embedded.Element("DOCUMENT").Value)))
+            Assert.Equal(System.Drawing.Imaging.ImageFormat.Tiff.Guid, tiff.RawFormat.Guid)
+            Assert.Equal(New System.Drawing.Size(170, 220), tiff.Size)
+            Assert.Equal(System.Drawing.Color.Black.ToArgb(), tiff.GetPixel(30, 20).ToArgb())
+        End Using
+        Assert.Empty(Directory.GetFiles(Path.Combine(resources, "Images", "pdfconvert_working")))
     End Sub
 
 End Class
