@@ -269,4 +269,50 @@ Public Class DataIntegrationTests
         Assert.Contains(Path.Combine(imagesFolder, "401.1.tif"), OutputText(run, "images_attach_images_not_added"))
     End Sub
 
+    ''' <summary>Wizard data for an import of the file's lines, its columns mapped to the fields in order.</summary>
+    Private Shared Function NewImport(step1Choice As DataIntegrationWizardStep1Choice, step2Choice As DataIntegrationWizardStep2Choice, fields As DataIntegrationWizardMelriBexFields(), ParamArray lines() As String) As WizardRun
+        Dim run = NewRun(step2Choice)
+        run.WizardData.Step1Choice = step1Choice
+        File.WriteAllLines(run.WizardData.SharedSettingsPage1.DataFile, lines)
+        run.WizardData.MappedFieldSettings.MappedFields.Clear()
+        For index = 0 To fields.Length - 1
+            run.WizardData.MappedFieldSettings.MappedFields.Add(New DataIntegrationWizardMappedField(lines(0).Split(","c)(index)) With {
+                                                                    .FieldIndex = index,
+                                                                    .MappedMelriBexField = New DataIntegrationService(run.ConnectionString, run.WizardData).GetMelriBexField(fields(index))})
+        Next
+        Return run
+    End Function
+
+    Private Shared Function ImportArgs(run As WizardRun) As DataIntegrationWizardDataArgs
+        Return New DataIntegrationWizardDataArgs With {.BaseTitle = run.WizardData.Step1Choice.ToString(), .SecondaryTitle = run.WizardData.Step2Choice.ToString(), .ConnectionText = "BrateNo"}
+    End Function
+
+    <Fact>
+    Public Sub ACustomerImportAddsTheFilesCustomers()
+        Dim run = NewImport(DataIntegrationWizardStep1Choice.CustomerImport, DataIntegrationWizardStep2Choice.ImportCustomers, {DataIntegrationWizardMelriBexFields.CustomerName},
+                            "NAME", "Acme Title", "Bob Law")
+
+        Call New DataIntegrationService(run.ConnectionString, run.WizardData).ProcessCustomerImportFile(ImportArgs(run))
+
+        Using context As New BrateNoDataContext(run.ConnectionString)
+            Assert.Equal({"ACME TITLE", "BOB LAW"}, context.CustomerEntities.OrderBy(Function(c) c.Name).Select(Function(c) c.Name).ToArray())
+        End Using
+        Assert.Contains("Number of customers created: 2", OutputText(run, "customer_import_create_summary"))
+    End Sub
+
+    <Fact>
+    Public Sub AnInstrumentImportAddsOnlyTheInstrumentsNotYetKnown()
+        Dim run = NewImport(DataIntegrationWizardStep1Choice.InstrumentImport, DataIntegrationWizardStep2Choice.CreateInstruments, {DataIntegrationWizardMelriBexFields.InstrumentName, DataIntegrationWizardMelriBexFields.InstrumentCode},
+                            "NAME,CODE", "LIEN,LN", "DEED,DEED")
+
+        Call New DataIntegrationService(run.ConnectionString, run.WizardData).ProcessInstrumentImportFile(ImportArgs(run))
+
+        Using context As New BrateNoDataContext(run.ConnectionString)
+            Assert.Equal({"DEED", "LIEN", "MORTGAGE"}, context.InstrumentEntities.OrderBy(Function(i) i.Name).Select(Function(i) i.Name).ToArray())
+        End Using
+        Dim summary = OutputText(run, "instrument_import_create_summary")
+        Assert.Contains("Number of instruments created: 1", summary)
+        Assert.Contains("Number of instruments already in system: 1", summary)
+    End Sub
+
 End Class

@@ -191,6 +191,10 @@ Partial Public Class DataIntegrationProcessor
                 Else
                     fieldName = "Name"
                 End If
+            ' The customer's name is stored on the receipt on the receipt screen and on the customer
+            ' record elsewhere, as _GetMelriBexTableNameForField and _GetPropertyFieldName place it.
+            Case DataIntegrationWizardMelriBexFields.CustomerName
+                fieldName = If(_wizardData.Step1Choice = DataIntegrationWizardStep1Choice.ReceiptScreen, "CustomerName", "Name")
             Case DataIntegrationWizardMelriBexFields.InstrumentCode
                 fieldName = "Code"
             Case DataIntegrationWizardMelriBexFields.InstrumentSubCode
