@@ -12,9 +12,6 @@ Imports Xunit
 <Collection("modMain")>
 Public Class OptionsTests
 
-    ' MD5 of "clerk", the form in which passwords are stored and compared.
-    Private Const ClerkPasswordHash As String = "34776981fa47aa6cf3f2915d11bae051"
-
     Private Shared Sub SelectFreshDatabase()
         Dim file As String = New System.Data.Common.DbConnectionStringBuilder With {.ConnectionString = TestDatabase.Create()}("Data Source").ToString()
         SqlServer.SqliteFiles.DataFolder = Path.GetDirectoryName(file)
@@ -56,18 +53,69 @@ Public Class OptionsTests
         Assert.Equal("Fargo", modMain.AppOptions.GetOption("county_seat"))
     End Sub
 
+    Private Shared Function Find(Of T As Control)(ByVal form As Control, ByVal name As String) As T
+        Return CType(form.Controls.Find(name, True).Single(), T)
+    End Function
+
+    ''' <summary>Ticks the items of a checked list that are shown under these names.</summary>
+    Private Shared Sub Tick(ByVal list As CheckedListBox, ParamArray names As String())
+        For i = 0 To list.Items.Count - 1
+            If names.Contains(list.GetItemText(list.Items(i))) Then list.SetItemChecked(i, True)
+        Next
+    End Sub
+
     <Fact>
-    Public Sub UserHoldsTheRightsOfHisRolesOnly()
+    Public Sub UserMadeInTheSecurityDialogsHoldsTheRightsOfHisRoleOnly()
         SelectFreshDatabase()
-        Execute("INSERT INTO Users (UserID, UserName, FullName, Password, Active) VALUES (2, 'clerk', 'Front Clerk', '" & ClerkPasswordHash & "', 1)",
-                "INSERT INTO Roles (RoleID, RoleName) VALUES (2, 'Receipting')",
-                "INSERT INTO UserRoles (UserID, RoleID) VALUES (2, 2)",
-                "INSERT INTO RoleKeys (RoleID, KeyID) VALUES (2, 'rec_add')")
+
+        Using role As New BrateNo.Forms.UsersAndSecurity.RoleSecurityForm
+            role.Show()
+            Find(Of TextBox)(role, "TextBoxName").Text = "Receipting"
+            Tick(Find(Of CheckedListBox)(role, "CheckedListBoxRights"), "AddReceipts", "AccessReceipts")
+            Find(Of Button)(role, "ButtonOK").PerformClick()
+        End Using
+        Using user As New BrateNo.frmUser
+            user.Show()
+            Find(Of TextBox)(user, "TextBoxUserName").Text = "clerk"
+            Find(Of TextBox)(user, "TextBoxFullName").Text = "Front Clerk"
+            Find(Of TextBox)(user, "TextBoxPassword").Text = "clerk"
+            Find(Of TextBox)(user, "TextBoxConfirmPassword").Text = "clerk"
+            Tick(Find(Of CheckedListBox)(user, "CheckedListBoxRoles"), "Receipting")
+            Tick(Find(Of CheckedListBox)(user, "CheckedListBoxDepartments"), "Recording")
+            Find(Of Button)(user, "ButtonOK").PerformClick()
+        End Using
+
+        ' The security window (Setup menu) lists them.
+        Using security As New BrateNo.frmSecurity
+            security.Show()
+            Assert.Contains("clerk", Find(Of ListView)(security, "ListViewUsers").Items.Cast(Of ListViewItem).Select(Function(i) i.Text))
+            Assert.Contains("Receipting", Find(Of ListView)(security, "lvwRoles").Items.Cast(Of ListViewItem).Select(Function(i) i.Text))
+            security.Close()
+        End Using
 
         Dim clerk = BrateNo.CurrentUserInfo.Login("clerk", "clerk")
-
+        Assert.Equal("Front Clerk", clerk.FullName)
+        Assert.Equal("Recording", clerk.CurrentDept)
         Assert.True(clerk.HasRights("rec_add"))
         Assert.False(clerk.HasRights("doc_edit"))
+        Assert.Null(BrateNo.CurrentUserInfo.Login("clerk", "wrong"))
+    End Sub
+
+    <Fact>
+    Public Sub ClonedUserTakesTheRolesButNotTheNameOrPassword()
+        SelectFreshDatabase()
+
+        Using user As New BrateNo.frmUser
+            user.EditUser(1, True)
+            user.Show()
+            Assert.Equal("", Find(Of TextBox)(user, "TextBoxUserName").Text)
+            Find(Of TextBox)(user, "TextBoxUserName").Text = "deputy"
+            Find(Of TextBox)(user, "TextBoxPassword").Text = "deputy"
+            Find(Of TextBox)(user, "TextBoxConfirmPassword").Text = "deputy"
+            Find(Of Button)(user, "ButtonOK").PerformClick()
+        End Using
+
+        Assert.True(BrateNo.CurrentUserInfo.Login("deputy", "deputy").HasRights("doc_edit"))
     End Sub
 
     <Fact>

@@ -4,11 +4,13 @@ Namespace BrateNo
     Partial Public Class frmMain
 
         Friend WithEvents NewReceiptMenuItem As New ToolStripMenuItem With {.Name = "NewReceiptMenuItem", .Text = "New Receipt", .Tag = MenuItems.AddReceipt}
+        Friend WithEvents ManageSecurityMenuItem As New ToolStripMenuItem With {.Name = "ManageSecurityMenuItem", .Text = "Manage Security", .Tag = MenuItems.ManageSecurity}
 
         Friend WithEvents ExportMenuItem As New ToolStripMenuItem With {.Name = "ExportMenuItem", .Text = "Export..."}
 
         Private Sub frmMain_AddFileMenuItems(sender As Object, e As EventArgs) Handles MyBase.Load
             FileMenu.DropDownItems.Insert(0, NewReceiptMenuItem)
+            SetupMenu.DropDownItems.Add(ManageSecurityMenuItem)
             FileMenu.DropDownItems.Insert(1, ExportMenuItem)
         End Sub
 
@@ -29,7 +31,7 @@ Namespace BrateNo
                 ManageERecordingVendorsMenuItem.Click, InstrumentListReportMenuItem.Click,
                 ReceiptAuditLogReportMenuItem.Click, ManageAdjustmentTypesMenuItem.Click, ManageCashDrawersMenuItem.Click,
                 ManagePaymentTypesMenuItem.Click, ManageFeeStructuresMenuItem.Click, ManageDepartmentsMenuItem.Click, ManageExtendedFieldsMenuItem.Click, ManageBookTypesMenuItem.Click,
-                NewReceiptMenuItem.Click
+                NewReceiptMenuItem.Click, ManageSecurityMenuItem.Click
             Dim form As Form = Nothing
             Select Case CType(CType(sender, ToolStripMenuItem).Tag, MenuItems)
                 Case MenuItems.ManageWorkstationsSettings : form = New Global.BrateNo.Forms.OptionsHardwareSystemSetup.WorkstationSettingsForm
@@ -48,6 +50,7 @@ Namespace BrateNo
                     End Using
                 Case MenuItems.ReceiptAuditLogReport : form = New Global.BrateNo.frmReceiptAuditReport
                 Case MenuItems.AddReceipt : form = New Global.BrateNo.frmReceipt
+                Case MenuItems.ManageSecurity : form = New Global.BrateNo.frmSecurity
             End Select
             If form Is Nothing Then Return
             form.MdiParent = Me
