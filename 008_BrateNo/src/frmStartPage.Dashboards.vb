@@ -113,9 +113,6 @@ Namespace BrateNo
             Using dialog As New LayoutSelectionForm(Dashboard.DashboardLayout)
                 If dialog.ShowDialog(Me) = DialogResult.OK Then
                     Dashboard.DashboardLayout = dialog.SelectedLayout
-                    Dashboard.Dashboard.DashboardConfig = dialog.SelectedLayout.ToString()
-                    Dim service As New Services.DashboardService(SqlConnectionString)
-                    service.SaveDashboard(Dashboard.Dashboard)
                     Dashboard.SaveWidgets()
                 End If
             End Using

@@ -1,5 +1,7 @@
+Imports System.Xml.Linq
 Imports BrateNo.Common.Entities
 Imports BrateNo.Common.Enums
+Imports BrateNo.Common.Events
 Imports BrateNo.Controls.Core
 Imports BrateNo.Controls.Widgets
 
@@ -7,7 +9,9 @@ Imports BrateNo.Controls.Widgets
 Namespace BrateNo.Controls.Dashboards
     ''' <summary>
     ''' The dashboard of the start page: the widgets of one dashboard in the columns (stacks) of its
-    ''' layout, read from and kept in the user's dashboard widgets.
+    ''' layout, read from and kept in the user's dashboard widgets. The dashboard's DashboardConfig
+    ''' keeps its layout and each widget's saved settings (its XtraSerializableProperty properties)
+    ''' by tile name.
     ''' </summary>
     Public Class MainDashboard
         Inherits UserControl
@@ -16,6 +20,8 @@ Namespace BrateNo.Controls.Dashboards
         Private ReadOnly _stacks As New List(Of FlowLayoutPanel)
         Private ReadOnly _widgets As New Dictionary(Of AWidget, UserDashboardWidgetEntity)
         Private _layout As WidgetLayouts = WidgetLayouts.DoubleFull
+        Private _savedSettings As New Dictionary(Of String, XElement)
+        Private ReadOnly _settingsSaved As Action(Of Integer) = Sub(payload) If Dashboard IsNot Nothing Then SaveLayout()
 
         ''' <summary>The dashboard shown; Nothing until one is loaded.</summary>
         Public ReadOnly Property Dashboard As DashboardEntity
@@ -46,6 +52,12 @@ Namespace BrateNo.Controls.Dashboards
         Public Sub New()
             Me.Controls.Add(_table)
             _BuildStacks()
+            BrateNo.Common.Core.AlbeTecModule.BrateNoEventAggregator.GetEvent(Of WidgetSerializablePropertiesSaved)().Subscribe(_settingsSaved)
+        End Sub
+
+        Protected Overrides Sub Dispose(disposing As Boolean)
+            If disposing Then BrateNo.Common.Core.AlbeTecModule.BrateNoEventAggregator.GetEvent(Of WidgetSerializablePropertiesSaved)().Unsubscribe(_settingsSaved)
+            MyBase.Dispose(disposing)
         End Sub
 
         ''' <summary>
@@ -56,7 +68,16 @@ Namespace BrateNo.Controls.Dashboards
             _Dashboard = dashboard
             _Clear()
             Dim layout As WidgetLayouts
-            _layout = If([Enum].TryParse(dashboard.DashboardConfig & "", layout), layout, WidgetLayouts.DoubleFull)
+            Dim config As String = dashboard.DashboardConfig & ""
+            _savedSettings.Clear()
+            If config.StartsWith("<") Then
+                Dim root = XElement.Parse(config)
+                config = root.@Layout
+                For Each widget In root.Elements("Widget")
+                    _savedSettings(widget.@Document) = widget
+                Next
+            End If
+            _layout = If([Enum].TryParse(config, layout), layout, WidgetLayouts.DoubleFull)
             _BuildStacks()
             Dim service As New Services.DashboardService(SqlConnectionString)
             For Each loader In service.GetUserDashboardWidgets(CurrentUser.UserID, CInt(dashboard.Id))
@@ -74,7 +95,13 @@ Namespace BrateNo.Controls.Dashboards
         ''' asks to, and the dashboard's widgets are saved.
         ''' </summary>
         Public Sub AddWidget(ByVal internalKey As Integer, ByVal userWidget As UserDashboardWidgetEntity, ByVal isNew As Boolean)
-            Dim widget As AWidget = _CreateWidget(CType(internalKey, WidgetControls))
+            Dim widget As AWidget = _CreateWidget(CType(internalKey, WidgetControls), isNew)
+            If Not isNew AndAlso _savedSettings.ContainsKey(userWidget.DocumentName & "") Then
+                For Each setting In _savedSettings(userWidget.DocumentName).Elements("Property")
+                    Dim prop = widget.GetType().GetProperty(setting.@Name)
+                    If prop IsNot Nothing AndAlso prop.CanWrite Then prop.SetValue(widget, Convert.ChangeType(setting.Value, prop.PropertyType))
+                Next
+            End If
             If String.IsNullOrEmpty(userWidget.DocumentName) Then
                 Dim n As Integer = _widgets.Count + 1
                 While _widgets.Values.Any(Function(w) w.DocumentName = "Document" & n)
@@ -129,11 +156,30 @@ Namespace BrateNo.Controls.Dashboards
             Next
             Dim service As New Services.DashboardService(SqlConnectionString)
             service.SaveUserDashboardWidgets(entries, Dashboard.Id, CurrentUser.UserID)
+            SaveLayout()
         End Sub
 
-        Private Function _CreateWidget(ByVal key As WidgetControls) As AWidget
+        ''' <summary>Keeps the layout and the widgets' settings in the dashboard's DashboardConfig.</summary>
+        Public Sub SaveLayout()
+            Dim root As New XElement("Dashboard", New XAttribute("Layout", _layout.ToString()))
+            For Each pair In _widgets
+                Dim widget As New XElement("Widget", New XAttribute("Document", pair.Value.DocumentName))
+                For Each prop In pair.Key.GetType().GetProperties()
+                    If prop.CanRead AndAlso prop.GetCustomAttributes(GetType(DevExpress.Utils.Serializing.XtraSerializablePropertyAttribute), True).Any() Then
+                        widget.Add(New XElement("Property", New XAttribute("Name", prop.Name), Convert.ToString(prop.GetValue(pair.Key))))
+                    End If
+                Next
+                root.Add(widget)
+            Next
+            Dashboard.DashboardConfig = root.ToString(SaveOptions.DisableFormatting)
+            Dim service As New Services.DashboardService(SqlConnectionString)
+            service.SaveDashboard(Dashboard)
+        End Sub
+
+        Private Function _CreateWidget(ByVal key As WidgetControls, ByVal isNew As Boolean) As AWidget
             Select Case key
                 Case WidgetControls.ContactInformation : Return New ContactInformationWidget(True)
+                Case WidgetControls.DocumentsRecorded : Return New DocumentsRecordedWidget(isNew)
                 Case Else
                     Return New WidgetNotFoundWidget(True) With {.Caption = "Widget Not Found", .ControlType = key}
             End Select

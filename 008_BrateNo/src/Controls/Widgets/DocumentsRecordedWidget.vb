@@ -307,7 +307,7 @@ Public Class DocumentsRecordedWidget
             Me._loadDepartmentFilters()
         ElseIf ComboBoxFilterTypes.SelectedValue = DocumentsRecordedFilterTypes.BookType Then
             Me._loadBookTypeFilters()
-        ElseIf ComboBoxFilterTypes.SelectedValue = DocumentsRecordedFilterTypes.InstrumentGroup Then
+        ElseIf ComboBoxFilterTypes.SelectedValue = DocumentsRecordedFilterTypes.InstrumentGroups Then
             Me._loadInstrumentGroupFilters()
         Else
             ' With no list, SelectedValue is Nothing, so the criteria carry no department, book
@@ -395,33 +395,33 @@ Public Class DocumentsRecordedWidget
             ElseIf ComboBoxDateFilter.SelectedValue = DocumentsRecordedDateFilters.Yesterday Then
                 criteria.BeginDate = Today.AddDays(-1).BeginningOfDay
                 criteria.Enddate = Today.AddDays(-1).EndOfDay
-            ElseIf ComboBoxDateFilter.SelectedValue = DocumentsRecordedDateFilters.CurrentWeek Then
+            ElseIf ComboBoxDateFilter.SelectedValue = DocumentsRecordedDateFilters.ThisWeek Then
                 criteria.BeginDate = Today.BeginningOfWeek
                 criteria.Enddate = Today.EndOfWeek
-            ElseIf ComboBoxDateFilter.SelectedValue = DocumentsRecordedDateFilters.PreviousWeek Then
+            ElseIf ComboBoxDateFilter.SelectedValue = DocumentsRecordedDateFilters.LastWeek Then
                 criteria.BeginDate = Today.BeginningOfWeek.AddDays(-7)
                 criteria.Enddate = Today.EndOfWeek.AddDays(-7)
-            ElseIf ComboBoxDateFilter.SelectedValue = DocumentsRecordedDateFilters.LastXDays Then
+            ElseIf ComboBoxDateFilter.SelectedValue = DocumentsRecordedDateFilters.LastMonthThroughThisDate Then
                 ' Runs from the first of the previous month to the same day number in the previous
                 ' month. Example: on the 15th, this covers the 1st through the 15th of last month,
                 ' ending at end of day.
                 criteria.BeginDate = Today.AddMonths(-1).BeginningOfMonth
                 criteria.Enddate = Today.AddMonths(-1).EndOfDay
-            ElseIf ComboBoxDateFilter.SelectedValue = DocumentsRecordedDateFilters.CurrentMonth Then
+            ElseIf ComboBoxDateFilter.SelectedValue = DocumentsRecordedDateFilters.ThisMonth Then
                 criteria.BeginDate = Today.BeginningOfMonth
                 ' Runs from the start of this month to the end of today. Example: on the 15th,
                 ' this covers the 1st through the 15th.
                 criteria.Enddate = Today.EndOfDay
-            ElseIf ComboBoxDateFilter.SelectedValue = DocumentsRecordedDateFilters.PreviousMonth Then
+            ElseIf ComboBoxDateFilter.SelectedValue = DocumentsRecordedDateFilters.LastMonth Then
                 criteria.BeginDate = Today.AddMonths(-1).BeginningOfMonth
                 criteria.Enddate = Today.AddMonths(-1).EndOfMonth
-            ElseIf ComboBoxDateFilter.SelectedValue = DocumentsRecordedDateFilters.CurrentYear Then
+            ElseIf ComboBoxDateFilter.SelectedValue = DocumentsRecordedDateFilters.ThisYear Then
                 criteria.BeginDate = Today.BeginningOfYear
                 criteria.Enddate = Today.EndOfDay
-            ElseIf ComboBoxDateFilter.SelectedValue = DocumentsRecordedDateFilters.PreviousYear Then
+            ElseIf ComboBoxDateFilter.SelectedValue = DocumentsRecordedDateFilters.LastYear Then
                 criteria.BeginDate = Today.AddYears(-1).BeginningOfYear
                 criteria.Enddate = Today.AddYears(-1).EndOfYear
-            ElseIf ComboBoxDateFilter.SelectedValue = DocumentsRecordedDateFilters.EntireYear Then
+            ElseIf ComboBoxDateFilter.SelectedValue = DocumentsRecordedDateFilters.LastYearThroughThisDate Then
                 ' Runs from the first of January of last year to the same calendar day last year.
                 criteria.BeginDate = Today.AddYears(-1).BeginningOfYear
                 criteria.Enddate = Today.AddYears(-1).EndOfDay
@@ -440,7 +440,7 @@ Public Class DocumentsRecordedWidget
             criteria.DepartmentFilter = If(ComboBoxSelectedFilter.SelectedValue IsNot Nothing, ComboBoxSelectedFilter.SelectedValue, Nothing)
         ElseIf ComboBoxFilterTypes.SelectedValue = DocumentsRecordedFilterTypes.BookType Then
             criteria.BookTypeFilter = If(ComboBoxSelectedFilter.SelectedValue IsNot Nothing, ComboBoxSelectedFilter.SelectedValue, Nothing)
-        ElseIf ComboBoxFilterTypes.SelectedValue = DocumentsRecordedFilterTypes.InstrumentGroup Then
+        ElseIf ComboBoxFilterTypes.SelectedValue = DocumentsRecordedFilterTypes.InstrumentGroups Then
             criteria.InstrumentGroupFilter = If(ComboBoxSelectedFilter.SelectedValue IsNot Nothing, ComboBoxSelectedFilter.SelectedValue, Nothing)
         End If
 
@@ -590,10 +590,10 @@ Public Class DocumentsRecordedWidget
         If ComboBoxFilterTypes.SelectedValue = DocumentsRecordedFilterTypes.Department Then
             ' A placeholder value of 0 becomes Nothing, which sets no restriction of that kind on
             ' the instruments offered.
-            filters.DepartmentFilter = If(ComboBoxSelectedFilter.SelectedValue <> 0, ComboBoxSelectedFilter.SelectedValue, Nothing)
+            filters.DepartmentFilters = If(ComboBoxSelectedFilter.SelectedValue <> 0, New List(Of Integer) From {CInt(ComboBoxSelectedFilter.SelectedValue)}, Nothing)
         ElseIf ComboBoxFilterTypes.SelectedValue = DocumentsRecordedFilterTypes.BookType Then
             filters.BookTypeFilter = If(ComboBoxSelectedFilter.SelectedValue <> 0, ComboBoxSelectedFilter.SelectedValue, Nothing)
-        ElseIf ComboBoxFilterTypes.SelectedValue = DocumentsRecordedFilterTypes.InstrumentGroup Then
+        ElseIf ComboBoxFilterTypes.SelectedValue = DocumentsRecordedFilterTypes.InstrumentGroups Then
             filters.InstrumentGroupFilter = If(ComboBoxSelectedFilter.SelectedValue <> 0, ComboBoxSelectedFilter.SelectedValue, Nothing)
         End If
 

@@ -38,5 +38,15 @@ Namespace BrateNo.Common.Core.Extensions
             Return value.BeginningOfMonth().AddMonths(1).AddDays(-1)
         End Function
 
+        <Extension()>
+        Public Function BeginningOfYear(value As Date) As Date
+            Return New Date(value.Year, 1, 1)
+        End Function
+
+        <Extension()>
+        Public Function EndOfYear(value As Date) As Date
+            Return New Date(value.Year, 12, 31)
+        End Function
+
     End Module
 End Namespace
