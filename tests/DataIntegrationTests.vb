@@ -315,4 +315,26 @@ Public Class DataIntegrationTests
         Assert.Contains("Number of instruments already in system: 1", summary)
     End Sub
 
+    <Fact>
+    Public Sub DataAndImagesCreateTheDocumentsAndAttachTheirPages()
+        Dim run = NewRun(DataIntegrationWizardStep2Choice.Create, "500,SMITH JOHN,JONES MARY,DEED")
+        run.WizardData.Step1Choice = DataIntegrationWizardStep1Choice.ImportImagesNewDocumentsAndImagesAttachedToExistingDocuments
+        run.WizardData.SharedSettingsPage1.ImageNameFormat = EnumHelpers.GetEnumDescription(ImageFileNameFormat.DocNumberDotPageNumber)
+        run.WizardData.SharedSettingsPage1.ImageNameFormatId = 2
+        Dim imagesFolder = Path.Combine(Path.GetDirectoryName(run.OutputFolder), "scans")
+        run.WizardData.SharedSettingsPage1.ImagesFolder = imagesFolder
+        Directory.CreateDirectory(imagesFolder)
+        For Each name In {"500.1.tif", "500.2.tif"}
+            File.WriteAllText(Path.Combine(imagesFolder, name), name)
+        Next
+
+        Call New DataIntegrationService(run.ConnectionString, run.WizardData).ProcessDataAndImages(ImportArgs(run))
+
+        Using context As New BrateNoDataContext(run.ConnectionString)
+            Dim document = context.DocumentEntities.Single(Function(d) d.DocumentNumber = "500")
+            Assert.Equal(2, context.PartyEntities.Count(Function(p) p.DocumentId = document.DocumentId))
+            Assert.Equal({"500.0001.tif", "500.0002.tif"}, context.ImageEntities.Where(Function(i) i.DocumentId = document.DocumentId).OrderBy(Function(i) i.PageNumber).Select(Function(i) i.Filename).ToArray())
+        End Using
+    End Sub
+
 End Class

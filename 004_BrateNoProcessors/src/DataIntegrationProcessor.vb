@@ -293,12 +293,12 @@ Partial Public Class DataIntegrationProcessor
         ' Reset for the same reason as in ProcessData, before either branch runs.
         _documentSorts = New List(Of DocumentSortOrders)
         StartTime = Now
-        ' Only CreateNew, UpdateExisting and Analyze are handled here. Any other Step2Choice
-        ' does nothing. Unlike ProcessData, this method sets no EndTime and writes no results
-        ' itself.
-        If _wizardData.Step2Choice = DataIntegrationWizardStep2Choice.CreateNew OrElse _wizardData.Step2Choice = DataIntegrationWizardStep2Choice.UpdateExisting Then
+        ' Only the data file reader's Create, UpdateDocumentAndData and AnalyzeData are handled
+        ' here. Any other Step2Choice does nothing. Unlike ProcessData, this method sets no EndTime
+        ' and writes no results itself.
+        If _wizardData.Step2Choice = DataIntegrationWizardStep2Choice.Create OrElse _wizardData.Step2Choice = DataIntegrationWizardStep2Choice.UpdateDocumentAndData Then
             _CreateNewOrAttachToExistingFromDataAndAttachImages(args)
-        ElseIf _wizardData.Step2Choice = DataIntegrationWizardStep2Choice.Analyze Then
+        ElseIf _wizardData.Step2Choice = DataIntegrationWizardStep2Choice.AnalyzeData Then
             _AnlyzeImagesAndData(args)
         End If
     End Sub
