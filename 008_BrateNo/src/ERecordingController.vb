@@ -10,11 +10,11 @@ Partial Public Class ERecordingController
 
 
 #Region "Public Events"
-    Public Event ProcessComplete As EventHandler(Of System.ComponentModel.RunWorkerCompletedEventArgs)
-    Public Event ProcessFailed As EventHandler(Of System.ComponentModel.RunWorkerCompletedEventArgs)
-    Public Event ProcessProgressed As EventHandler(Of System.ComponentModel.ProgressChangedEventArgs)
-    Public Event ProcessStarting As EventHandler(Of System.ComponentModel.DoWorkEventArgs)
-    Public Event StepFailed As EventHandler(Of System.ComponentModel.RunWorkerCompletedEventArgs)
+    Public Event ProcessComplete As EventHandler(Of System.ComponentModel.RunWorkerCompletedEventArgs) Implements IProgressable.ProcessComplete
+    Public Event ProcessFailed As EventHandler(Of System.ComponentModel.RunWorkerCompletedEventArgs) Implements IProgressable.ProcessFailed
+    Public Event ProcessProgressed As EventHandler(Of System.ComponentModel.ProgressChangedEventArgs) Implements IProgressable.ProcessProgressed
+    Public Event ProcessStarting As EventHandler(Of System.ComponentModel.DoWorkEventArgs) Implements IProgressable.ProcessStarting
+    Public Event StepFailed As EventHandler(Of System.ComponentModel.RunWorkerCompletedEventArgs) Implements IProgressable.StepFailed
     Public Event CloseForm As EventHandler
 #End Region
 #Region "Private Members"
@@ -49,7 +49,7 @@ Partial Public Class ERecordingController
     End Sub
 #End Region
 
-    Public Sub Start()
+    Public Sub Start() Implements IProgressable.Start
         ' RunWorkerAsync throws InvalidOperationException while the worker is busy, so a second
         ' Start during a run is ignored.
         If _eRecordingThread.IsBusy = False Then

@@ -171,3 +171,14 @@ Namespace ERecordingModule
     End Interface
 
 End Namespace
+
+Namespace ERecordingModule
+
+    ''' <summary>A reason a package's document can be rejected with (eRejectionReasons).</summary>
+    Public Interface IRecordingError
+        ReadOnly Property RejectionReasonId As Integer
+        ReadOnly Property Message As String
+        ReadOnly Property IsActive As Boolean
+    End Interface
+
+End Namespace
