@@ -167,7 +167,7 @@ Public Class frmTurnAroundTimeReport
             End If
             result.criteria = "Date Range: " & dateStart.Value.ToShortDateString() & " - " & dateEnd.Value.ToShortDateString()
             ' Shifted one day forward, as in GetDocList, so the whole end day is included.
-            dateEnd = DateAdd(DateInterval.Day, 1, dateEnd)
+            dateEnd = DateAdd(DateInterval.Day, 1, dateEnd.Value)
         End If
 
         ' fill department string
