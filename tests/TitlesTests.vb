@@ -134,4 +134,25 @@ Public Class TitlesTests
         Assert.Null(service.GetTaxwiseMatchingTitles(New BrateNo.Common.Criteria.TaxWiseTitleCriteria With {.SalesTaxNumber = "ST-00"}))
     End Sub
 
+    <Fact>
+    Public Sub NextTitleNumberFollowsTheOfficeFormatAndIsCheckedAgainstStoredTitles()
+        SelectFreshDatabase()
+        ' As the titles options page keeps them.
+        AppOptions.SetOption(CSA.Titles.Options.Keys.AutoNumberFormat, "T[countynumber]-[inc:5]")
+        AppOptions.SetOption(CSA.Titles.Options.Keys.NextAutoNumber, "42")
+        AppOptions.SetOption("county_number", "07")
+        Dim service As New BrateNo.Services.TitlesService(SqlConnectionString)
+
+        ' As the title form's check before a new title is saved.
+        Dim nextNumber = service.GetNextTitleNumber(True)
+        Assert.Equal("T07-00042", nextNumber)
+        Assert.Equal("42", service.GetNextTitleNumber(False))
+        Assert.False(service.DoesTitleNumberExist(nextNumber, 0))
+
+        Dim title As New BrateNo.Title With {.TitleType = TitleTypes.Regular, .Number = nextNumber, .VIN = "VIN600"}
+        Call New CSA.Titles.Data.Repository().Titles.Save(title)
+        Assert.True(service.DoesTitleNumberExist(nextNumber, 0))
+        Assert.False(service.DoesTitleNumberExist(nextNumber, title.ID))
+    End Sub
+
 End Class
