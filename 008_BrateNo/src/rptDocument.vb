@@ -427,10 +427,10 @@ Public Class rptDocument
 
         ' The volume label and its value show only when ShowVolCert is on, and the caption comes
         ' from VolCertLabel.
-        If ShowVolCert() = True Then
+        If ShowVolCert = True Then
             lblVol.Visible = True
             Label13.Visible = True
-            Label13.Text = VolCertLabel() & ":"
+            Label13.Text = VolCertLabel & ":"
         Else
             lblVol.Visible = False
             Label13.Visible = False
@@ -438,8 +438,8 @@ Public Class rptDocument
 
 
 
-        BookReportLabel.Text = BookLabel()
-        PageReportLabel.Text = PageLabel()
+        BookReportLabel.Text = BookLabel
+        PageReportLabel.Text = PageLabel
 
         ' Each call creates new subreport instances and binds them to the tables filled above.
         subGrantors.Report = New rptSubPartyWithAddress
