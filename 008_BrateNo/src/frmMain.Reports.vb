@@ -9,25 +9,30 @@ Namespace BrateNo
 
         Friend WithEvents PrintStatisticsReportMenuItem As New ToolStripMenuItem With {.Name = "PrintStatisticsReportMenuItem", .Text = "Print Statistics Report", .Tag = MenuItems.PrintStatisticsReport}
 
+        Friend WithEvents SalesReportMenuItem As New ToolStripMenuItem With {.Name = "SalesReportMenuItem", .Text = "Sales Report", .Tag = MenuItems.SalesReport}
+
         Friend WithEvents TurnAroundTimeReportMenuItem As New ToolStripMenuItem With {.Name = "TurnAroundTimeReportMenuItem", .Text = "Turn Around Time Report", .Tag = MenuItems.TurnAroundTimeReport}
 
         Private Sub frmMain_AddReportMenuItems(sender As Object, e As EventArgs) Handles MyBase.Load
-            ReportsMenu.DropDownItems.AddRange(New ToolStripItem() {BirthAndDeathReportMenuItem, BirthCopiesReportMenuItem, PrintStatisticsReportMenuItem, TurnAroundTimeReportMenuItem})
+            ReportsMenu.DropDownItems.AddRange(New ToolStripItem() {BirthAndDeathReportMenuItem, BirthCopiesReportMenuItem, PrintStatisticsReportMenuItem, SalesReportMenuItem, TurnAroundTimeReportMenuItem})
         End Sub
 
         ''' <summary>
-        ''' The report dialogs: the birth and death, birth copies and turn around time dialogs are owned
+        ''' The report dialogs: the birth and death, birth copies, sales and turn around time dialogs are owned
         ''' by the main window, which hosts the previews they open; the print statistics form is a
         ''' window of the main window.
         ''' </summary>
         Private Sub ReportMenuItem_Click(sender As Object, e As EventArgs) Handles BirthAndDeathReportMenuItem.Click, BirthCopiesReportMenuItem.Click,
-                PrintStatisticsReportMenuItem.Click, TurnAroundTimeReportMenuItem.Click
+                PrintStatisticsReportMenuItem.Click, SalesReportMenuItem.Click, TurnAroundTimeReportMenuItem.Click
             Select Case CType(CType(sender, ToolStripMenuItem).Tag, MenuItems)
                 Case MenuItems.BirthAndDeathReport
                     Dim dialog As New Global.BrateNo.Forms.ReportDialogs.BirthDeathRecordReportCriteriaForm
                     dialog.Show(Me)
                 Case MenuItems.BirthCopiesReport
                     Dim dialog As New Global.BrateNo.BirthCopiesReportForm
+                    dialog.Show(Me)
+                Case MenuItems.SalesReport
+                    Dim dialog As New Global.BrateNo.frmSalesReport
                     dialog.Show(Me)
                 Case MenuItems.TurnAroundTimeReport
                     Dim dialog As New Global.BrateNo.frmTurnAroundTimeReport

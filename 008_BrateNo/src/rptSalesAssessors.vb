@@ -39,7 +39,7 @@ Public Class rptSalesAssessors
             .ShowCustomLabel1 = optionService.GetBooleanOption(New BrateNo.Common.Criteria.OptionCriteria() With {.OptionKey = "show_custom1"})
             .ShowCustomLabel2 = optionService.GetBooleanOption(New BrateNo.Common.Criteria.OptionCriteria() With {.OptionKey = "show_custom2"})
             .ShowCustomLabel3 = optionService.GetBooleanOption(New BrateNo.Common.Criteria.OptionCriteria() With {.OptionKey = "show_custom3"})
-            .UseTownshipSectionRange = optionService.GetBooleanOption(New BrateNo.Common.Criteria.OptionCriteria() With {.OptionKey = "use_str"})
+            .UseSectionTownshipRange = optionService.GetBooleanOption(New BrateNo.Common.Criteria.OptionCriteria() With {.OptionKey = "use_str"})
         End With
 
         ' initInfo goes into the constructor, so it must be filled in first.
