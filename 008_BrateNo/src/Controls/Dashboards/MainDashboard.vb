@@ -180,6 +180,7 @@ Namespace BrateNo.Controls.Dashboards
             Select Case key
                 Case WidgetControls.ContactInformation : Return New ContactInformationWidget(True)
                 Case WidgetControls.DocumentsRecorded : Return New DocumentsRecordedWidget(isNew)
+                Case WidgetControls.Weather : Return New WeatherWidget(isNew)
                 Case Else
                     Return New WidgetNotFoundWidget(True) With {.Caption = "Widget Not Found", .ControlType = key}
             End Select

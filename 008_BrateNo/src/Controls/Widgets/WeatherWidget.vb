@@ -48,7 +48,7 @@ Partial Public Class WeatherWidget : Inherits Core.AWidget
     Me.DisplayViewHeight = 480
     Me.AllowResize = True
     Me.Caption = "Weather"
-    ControlType = BrateNo.Common.Enums.WidgetControls.WeatherWidget
+    ControlType = BrateNo.Common.Enums.WidgetControls.Weather
     Me.Size = New Size(Me.Size.Width, DisplayViewHeight)
     ConfigureSecurityKey = "current_dash_config"
     PanelView.Anchor = AnchorStyles.None
@@ -346,7 +346,7 @@ Partial Public Class WeatherWidget : Inherits Core.AWidget
     Dim requestImage As WebRequest = WebRequest.Create(url)
 
     Using dataStream As Stream = requestImage.GetResponse().GetResponseStream()
-      Dim targetImage As Image = Image.FromStream(dataStream)
+      Dim targetImage As System.Drawing.Image = System.Drawing.Image.FromStream(dataStream)
       pictureBoxTarget.Image = targetImage
       pictureBoxTarget.SizeMode = PictureBoxSizeMode.Zoom
       ' Every target is forced to 32x32, subject to that box's MinimumSize and MaximumSize from
