@@ -109,4 +109,87 @@ Public Class ReportsTests
         Assert.Equal(77.5D, service.GetRevenueSummaryReportData(criteria).Sum(Function(row) row.ReceiptTotal))
     End Sub
 
+    ''' <summary>
+    ''' A recorded document of an instrument made for it, with a birth or death record.
+    ''' </summary>
+    Private Shared Function AddVitalRecord(connectionString As String, number As String, recorded As Date, recordType As String, firstName As String, lastName As String,
+                                           birthDate As Date, Optional deathDate As Date? = Nothing) As Integer
+        Using context As New BrateNo.DataAccess.Data.BrateNoDataContext(connectionString)
+            Dim instrument As New BrateNo.Common.Entities.InstrumentEntity With {.Name = recordType.ToUpper() & " RECORD", .Code = recordType.Substring(0, 1) & number}
+            context.InstrumentEntities.Add(instrument)
+            Dim document As New BrateNo.Common.Entities.DocumentEntity With {.DocumentNumber = number, .DepartmentId = 1, .DateRecorded = recorded}
+            context.DocumentEntities.Add(document)
+            context.SaveChanges()
+            context.DocumentInstrumentEntities.Add(New BrateNo.Common.Entities.DocumentInstrumentEntity With {.DocumentId = document.DocumentId, .InstrumentId = instrument.InstrumentId, .IsPrimary = True})
+            context.BirthAndDeathEntities.Add(New BrateNo.Common.Entities.BirthAndDeathEntity With {.DocumentID = document.DocumentId, .RecordType = recordType, .FirstName = firstName, .LastName = lastName,
+                                                                                                   .BirthDate = birthDate, .DeathDate = deathDate, .Mother = "MOTHER " & lastName, .PlaceOfDeath = "LAKE CITY",
+                                                                                                   .SurvivingSpouseName = ""})
+            context.SaveChanges()
+            Return document.DocumentId
+        End Using
+    End Function
+
+    <Fact>
+    Public Sub TheBirthAndDeathRecordsReportListsTheRecordsOfItsTypeAndDatesInTheOrderAsked()
+        Dim connectionString = TestDatabase.Create()
+        AddVitalRecord(connectionString, "2024-B-0002", #2/1/2024#, "Birth", "ANN", "YOUNG", #1/20/2024#)
+        AddVitalRecord(connectionString, "2024-B-0001", #2/3/2024#, "Birth", "BOB", "ADAMS", #1/25/2024#)
+        AddVitalRecord(connectionString, "2024-D-0001", #2/2/2024#, "Death", "CARL", "MILLS", #5/5/1940#, #1/30/2024#)
+        AddVitalRecord(connectionString, "2023-B-0099", #12/1/2023#, "Birth", "DORA", "BAKER", #11/20/2023#)
+        Dim service As New BrateNo.Services.ReportsService(connectionString)
+        Dim criteria As New BrateNo.Common.ReportCriteriaForms.BirthDeathRecordsReportCriteria With {
+            .RecordType = BrateNo.Common.ReportCriteriaForms.BirthDeathRecordsReportCriteria.RecordTypes.BirthOnly,
+            .RecordDateFrom = #1/1/2024#, .RecordDateTo = #2/29/2024#,
+            .SortType = BrateNo.Common.ReportCriteriaForms.BirthDeathRecordsReportCriteria.SortTypes.LastNameAlphabetical}
+
+        Dim births = service.GetBirthDeathRecords(criteria)
+
+        Assert.Equal({"ADAMS", "YOUNG"}, births.Select(Function(record) record.LastName))
+        Assert.All(births, Sub(record) Assert.Equal(1, record.IsBirth))
+        Assert.Equal("MOTHER YOUNG", births.Last().DetailField1)
+        Assert.Equal("ANN YOUNG", births.Last().FullName)
+
+        criteria.RecordType = BrateNo.Common.ReportCriteriaForms.BirthDeathRecordsReportCriteria.RecordTypes.Both
+        criteria.SortType = BrateNo.Common.ReportCriteriaForms.BirthDeathRecordsReportCriteria.SortTypes.DocumentNumber
+        Dim all = service.GetBirthDeathRecords(criteria)
+        Assert.Equal({"2024-B-0001", "2024-B-0002", "2024-D-0001"}, all.Select(Function(record) record.DocumentNumber))
+        Assert.Equal("LAKE CITY", all.Single(Function(record) record.IsDeath = 1).DetailField1)
+
+        criteria.DeathDateFrom = #1/1/2024#
+        Assert.Equal({"2024-D-0001"}, service.GetBirthDeathRecords(criteria).Select(Function(record) record.DocumentNumber))
+    End Sub
+
+    <Fact>
+    Public Sub ABusinessRegistrationPrintsWithItsFirstOwnerAndTheOtherOwnersListedBelow()
+        Dim connectionString = TestDatabase.Create()
+        Dim registrationId As Integer
+        Using context As New BrateNo.DataAccess.Data.BrateNoDataContext(connectionString)
+            Dim instrument As New BrateNo.Common.Entities.InstrumentEntity With {.Name = "ASSUMED NAME", .Code = "AN"}
+            context.InstrumentEntities.Add(instrument)
+            Dim document As New BrateNo.Common.Entities.DocumentEntity With {.DocumentNumber = "2024-000077", .DepartmentId = 1, .DateRecorded = #4/2/2024#}
+            context.DocumentEntities.Add(document)
+            context.SaveChanges()
+            context.DocumentInstrumentEntities.Add(New BrateNo.Common.Entities.DocumentInstrumentEntity With {.DocumentId = document.DocumentId, .InstrumentId = instrument.InstrumentId, .IsPrimary = True})
+            Dim registration As New BrateNo.Common.Entities.BusinessRegistrationEntity With {.DocumentID = document.DocumentId, .BusinessName = "LAKESIDE BAIT", .BusinessType = "Sole Proprietor",
+                                                                                            .BusinessCity = "LAKE CITY", .ExpirationDate = #4/2/2029#}
+            context.BusinessRegistrationEntities.Add(registration)
+            context.SaveChanges()
+            registrationId = registration.BusinessRegistrationID
+            context.BusinessRegistrationOwnerEntities.Add(New BrateNo.Common.Entities.BusinessRegistrationOwnerEntity With {.BusinessRegistrationID = registrationId, .OwnerFirstName = "JANE", .OwnerLastName = "DOE", .OwnerCity = "LAKE CITY", .Sort = 1})
+            context.BusinessRegistrationOwnerEntities.Add(New BrateNo.Common.Entities.BusinessRegistrationOwnerEntity With {.BusinessRegistrationID = registrationId, .OwnerFirstName = "JOHN", .OwnerLastName = "DOE", .Sort = 2})
+            context.SaveChanges()
+        End Using
+
+        Dim item = New BrateNo.Services.ReportsService(connectionString).GetBusinessRegistrationReportItem(registrationId)
+
+        Assert.Equal("2024-000077", item.DocumentNumber)
+        Assert.Equal("ASSUMED NAME", item.InstrumentName)
+        Assert.Equal("LAKESIDE BAIT", item.BusinessName)
+        Assert.Equal(#4/2/2029#.ToShortDateString(), item.ExpirationDate)
+        Assert.Equal("", item.DissolutionDate)
+        Assert.Equal("LAKE CITY", item.FirstOwnerCity)
+        Assert.Contains("JANE", item.FirstOwnerFullName)
+        Assert.Equal({"JOHN"}, item.Owners.Select(Function(owner) owner.OwnerFirstName))
+    End Sub
+
 End Class
