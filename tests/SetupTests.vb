@@ -164,6 +164,28 @@ Public Class SetupTests
     End Sub
 
     <Fact>
+    Public Sub BookTypeSavedByItsEditorIsListed()
+        SelectFreshDatabase()
+        Using command = modMain.SharedConnection.CreateCommand()
+            command.CommandText = "INSERT INTO Instruments (InstrumentID, Name, IsDocumentType, Active) VALUES (5, 'Warranty Deed', 1, 1)"
+            command.ExecuteNonQuery()
+        End Using
+
+        Using editor As New BrateNo.Forms.Documents.EditBookTypeForm(True, New BrateNo.Common.POCO.BookType())
+            editor.Show()
+            Find(Of ListView)(editor, "ListViewInstruments").Items.Cast(Of ListViewItem).Single(Function(i) i.Text = "Warranty Deed").Checked = True
+            SaveThrough(editor, "ButtonOK", "TextBoxTypeName", "Deed Book")
+        End Using
+
+        Using list As New BrateNo.Forms.Documents.BookTypesList
+            list.Show()
+            Dim saved = Listed(list, "GridControlBookTypes").Cast(Of BrateNo.Common.POCO.BookTypeListItem).Single(Function(b) b.TypeName = "Deed Book")
+            ' The dialog sets no padding character: the type keeps the column's default, none.
+            Assert.Equal("", saved.PagePaddingCharacter)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub FeeStructureSavedByItsEditorIsListedWithItsFeeItem()
         SelectFreshDatabase()
         Using command = modMain.SharedConnection.CreateCommand()

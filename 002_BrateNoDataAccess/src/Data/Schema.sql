@@ -150,11 +150,15 @@ CREATE TABLE [BookTypes] (
     [AutoBookEnabled] bit,
     [CurrentVolCertName] nvarchar(10) COLLATE NOCASE,
     [AllowSpanMultipleBooks] bit DEFAULT 0,
-    [RowVersion] varbinary,
+    [RowVersion] varbinary DEFAULT (randomblob(8)),
     [PadPage] bit DEFAULT 0,
     [PagePaddingCharacter] varchar(1) COLLATE NOCASE,
     [PagePaddingLength] int
 );
+-- A rowversion: a new value on each insert and update, which EF reads back and compares.
+CREATE TRIGGER [BookTypesRowVersion] AFTER UPDATE ON [BookTypes] BEGIN
+    UPDATE [BookTypes] SET [RowVersion] = randomblob(8) WHERE [BookTypeID] = NEW.[BookTypeID];
+END;
 CREATE TABLE [BookVault] (
     [BookVaultID] INTEGER PRIMARY KEY,
     [Name] nvarchar(100) COLLATE NOCASE,
