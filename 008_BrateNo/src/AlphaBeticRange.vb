@@ -66,7 +66,7 @@ Public Class AlphabeticRange
 
 #Region "Properties"
 
-    Public Property Range As List(Of String)
+    Public Property Range As List(Of String) Implements IRangeType(Of String).Range
 
     Public Property Start As String
 

@@ -12,9 +12,9 @@ Public Class HideEmptyConverter
     Public Function Convert(ByVal value As Object, ByVal targetType As Type, ByVal parameter As Object, ByVal culture As CultureInfo) As Object Implements IValueConverter.Convert
         ' "0" is compared untrimmed, so " 0" stays visible.
         If value Is Nothing OrElse (value.ToString.Trim = "" Or value.ToString = "0") Then
-            Return Visibility.Collapsed
+            Return Windows.Visibility.Collapsed
         Else
-            Return Visibility.Visible
+            Return Windows.Visibility.Visible
         End If
     End Function
 

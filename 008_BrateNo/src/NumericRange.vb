@@ -20,7 +20,7 @@ Public Class NumericRange
 
 #End Region
 
-    Public Property Range As List(Of Integer)
+    Public Property Range As List(Of Integer) Implements IRangeType(Of Integer).Range
 
     Public Property Start As Integer
 

@@ -32,10 +32,10 @@ Namespace BrateNo
             Dim retMargins As New PageMargins
             Dim source As String
             Select Case type
-                Case MarginTypes.FirstPage
+                Case MarginTypes.eRecordingFirstPage
                     source = Utilities.Repository.Options.GetValueFromOptions("erecording_first_page_margins")
                     retMargins.loadFromString(source)
-                Case MarginTypes.OtherPages
+                Case MarginTypes.eRecordingAdditionalPages
                     source = Utilities.Repository.Options.GetValueFromOptions("erecording_other_page_margins")
                     retMargins.loadFromString(source)
             End Select

@@ -7,9 +7,9 @@ Public Module Extensions
     ''' </summary>
     Public Function ToString(additionalCharacter As AdditionalCharacterType) As String
         Select Case additionalCharacter
-            Case AdditionalCharacterType.Hyphen
+            Case AdditionalCharacterType.Dash
                 Return "-"
-            Case AdditionalCharacterType.Revers
+            Case AdditionalCharacterType.Percent
                 Return "%"
             Case Else
                 Return String.Empty

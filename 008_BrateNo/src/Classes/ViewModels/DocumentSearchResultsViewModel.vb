@@ -1,6 +1,6 @@
 Imports BrateNo.Common
 Imports BrateNo.Common.Core
-Imports AlbeTec.Core.UI
+Imports BrateNo.Common.Core.UI
 Imports System.Windows.Input
 Imports Microsoft.Practices.Prism.Commands
 Imports System.Collections.ObjectModel
