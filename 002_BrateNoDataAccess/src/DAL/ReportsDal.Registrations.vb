@@ -74,57 +74,57 @@ Namespace DAL
             Dim items As New List(Of CPLRenewalReportItem)
             Using dataContext As New BrateNoDataContext(_connectionString)
                 Dim rows = (From license In dataContext.ConcealedPistolLicenseEntities
-                        Where cplIds.Contains(license.ConcealedPistolLicenseId)
-                        Group Join document In dataContext.DocumentEntities On license.DocID Equals document.DocumentId Into foundDocuments = Group
-                        From document In foundDocuments.DefaultIfEmpty()
-                        Group Join docInstrument In dataContext.DocumentInstrumentEntities.Where(Function(item) item.IsPrimary) On license.DocID Equals docInstrument.DocumentId Into foundInstruments = Group
-                        From docInstrument In foundInstruments.DefaultIfEmpty()
-                        Group Join instrument In dataContext.InstrumentEntities On docInstrument.InstrumentId Equals instrument.InstrumentId Into foundInstrumentEntities = Group
-                        From instrument In foundInstrumentEntities.DefaultIfEmpty()
-                        Order By license.ConcealedPistolLicenseId
-                        Select license, document.DocumentNumber, document.DateRecorded, InstrumentName = instrument.Name, InstrumentId = CType(instrument.InstrumentId, Integer?)).ToList()
-            For Each row In rows
-                Dim license As ConcealedPistolLicenseEntity = row.license
-                items.Add(New CPLRenewalReportItem With {
-                    .ConcealedPistolLicenseID = license.ConcealedPistolLicenseId,
-                    .DocumentID = license.DocID.GetValueOrDefault(),
-                    .DocumentNumber = row.DocumentNumber,
-                    .RecordDateTime = If(CType(row.DateRecorded, Date?), Date.MinValue),
-                    .InstrumentName = row.InstrumentName,
-                    .InstrumentTypeID = If(CType(row.InstrumentId, Integer?), 0),
-                    .FirstName = license.FirstName,
-                    .MiddleName = license.MiddleName,
-                    .LastName = license.LastName,
-                    .Suffix = license.Suffix,
-                    .PreviousName = license.PreviousName,
-                    .BirthDate = shortDate(license.BirthDate),
-                    .DayPhone = license.DayPhone,
-                    .SSN = license.SSN,
-                    .DecryptedSSN = If(String.IsNullOrWhiteSpace(license.SSN), String.Empty, DecryptSSN(license.SSN)),
-                    .DriverLicenseNumber = license.DriverLicenseNumber,
-                    .PermitNumber = license.PermitNumber,
-                    .ApplicationDate = shortDate(license.ApplicationDate),
-                    .GunBoardDate = shortDate(license.GunBoardDate),
-                    .IssueDate = shortDate(license.IssueDate),
-                    .ExpirationDate = shortDate(license.ExpirationDate),
-                    .SuspendedDate = shortDate(license.SuspendedDate),
-                    .DeniedDate = shortDate(license.DeniedDate),
-                    .Duplicate = license.Duplicate.GetValueOrDefault(),
-                    .Renewal = license.Renewal.GetValueOrDefault(),
-                    .PistolFreeZone = license.PistolFreeZone.GetValueOrDefault(),
-                    .ResidentAddress = license.ResidentAddress,
-                    .ResidentCity = license.ResidentCity,
-                    .ResidentZip = license.ResidentZip,
-                    .Race = license.Race,
-                    .Sex = license.Sex.GetValueOrDefault(),
-                    .SexString = CType(license.Sex.GetValueOrDefault(), Genders).ToString(),
-                    .Height = license.Height,
-                    .Weight = license.Weight.GetValueOrDefault(),
-                    .EyeColor = license.EyeColor,
-                    .HairColor = license.HairColor,
-                    .Status = license.Status.GetValueOrDefault(),
-                    .StatusString = If(license.Status.HasValue, CType(license.Status.Value, CPLStatuses).ToString(), String.Empty)})
-            Next
+                            Where cplIds.Contains(license.ConcealedPistolLicenseId)
+                            Group Join document In dataContext.DocumentEntities On license.DocID Equals document.DocumentId Into foundDocuments = Group
+                            From document In foundDocuments.DefaultIfEmpty()
+                            Group Join docInstrument In dataContext.DocumentInstrumentEntities.Where(Function(item) item.IsPrimary) On license.DocID Equals docInstrument.DocumentId Into foundInstruments = Group
+                            From docInstrument In foundInstruments.DefaultIfEmpty()
+                            Group Join instrument In dataContext.InstrumentEntities On docInstrument.InstrumentId Equals instrument.InstrumentId Into foundInstrumentEntities = Group
+                            From instrument In foundInstrumentEntities.DefaultIfEmpty()
+                            Order By license.ConcealedPistolLicenseId
+                            Select license, document.DocumentNumber, document.DateRecorded, InstrumentName = instrument.Name, InstrumentId = CType(instrument.InstrumentId, Integer?)).ToList()
+                For Each row In rows
+                    Dim license As ConcealedPistolLicenseEntity = row.license
+                    items.Add(New CPLRenewalReportItem With {
+                        .ConcealedPistolLicenseID = license.ConcealedPistolLicenseId,
+                        .DocumentID = license.DocID.GetValueOrDefault(),
+                        .DocumentNumber = row.DocumentNumber,
+                        .RecordDateTime = If(CType(row.DateRecorded, Date?), Date.MinValue),
+                        .InstrumentName = row.InstrumentName,
+                        .InstrumentTypeID = If(CType(row.InstrumentId, Integer?), 0),
+                        .FirstName = license.FirstName,
+                        .MiddleName = license.MiddleName,
+                        .LastName = license.LastName,
+                        .Suffix = license.Suffix,
+                        .PreviousName = license.PreviousName,
+                        .BirthDate = shortDate(license.BirthDate),
+                        .DayPhone = license.DayPhone,
+                        .SSN = license.SSN,
+                        .DecryptedSSN = If(String.IsNullOrWhiteSpace(license.SSN), String.Empty, DecryptSSN(license.SSN)),
+                        .DriverLicenseNumber = license.DriverLicenseNumber,
+                        .PermitNumber = license.PermitNumber,
+                        .ApplicationDate = shortDate(license.ApplicationDate),
+                        .GunBoardDate = shortDate(license.GunBoardDate),
+                        .IssueDate = shortDate(license.IssueDate),
+                        .ExpirationDate = shortDate(license.ExpirationDate),
+                        .SuspendedDate = shortDate(license.SuspendedDate),
+                        .DeniedDate = shortDate(license.DeniedDate),
+                        .Duplicate = license.Duplicate.GetValueOrDefault(),
+                        .Renewal = license.Renewal.GetValueOrDefault(),
+                        .PistolFreeZone = license.PistolFreeZone.GetValueOrDefault(),
+                        .ResidentAddress = license.ResidentAddress,
+                        .ResidentCity = license.ResidentCity,
+                        .ResidentZip = license.ResidentZip,
+                        .Race = license.Race,
+                        .Sex = license.Sex.GetValueOrDefault(),
+                        .SexString = CType(license.Sex.GetValueOrDefault(), Genders).ToString(),
+                        .Height = license.Height,
+                        .Weight = license.Weight.GetValueOrDefault(),
+                        .EyeColor = license.EyeColor,
+                        .HairColor = license.HairColor,
+                        .Status = license.Status.GetValueOrDefault(),
+                        .StatusString = If(license.Status.HasValue, CType(license.Status.Value, CPLStatuses).ToString(), String.Empty)})
+                Next
             End Using
             Return items
         End Function
