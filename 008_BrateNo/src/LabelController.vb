@@ -47,7 +47,7 @@ Public Module LabelController
             contract.Name = label.@Name
             contract.FileName = label.@FileName
             contract.PrinterType = CType(Val(label.@PrinterType), LabelPrinterType)
-            contract.BatchScanningLabel = (label.@BatchScanning = "True")
+            contract.BatchScanningLabel = String.Equals(label.@BatchScanning, "true", StringComparison.OrdinalIgnoreCase)
             If Not String.IsNullOrEmpty(label.@Condition) Then
                 contract.Condition = New BooleanCondition() With {.Expression = label.@Condition}
             End If

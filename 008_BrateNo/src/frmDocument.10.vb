@@ -180,7 +180,7 @@ Partial Public Class frmDocument
             DeleteSelectedCollateral()
         End If
     End Sub
-    Private Sub txtCollateralYear_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub txtCollateralYear_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtCollateralYear.KeyDown
         If e.KeyCode = Keys.Return Then
             If bEditingCollateral Then UpdateCollateral() Else AddCollateral()
         End If

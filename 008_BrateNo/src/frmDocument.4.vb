@@ -103,7 +103,7 @@ Partial Public Class frmDocument
     ''' Helper windows are hidden, not closed, so their state stays in place for when the form is
     ''' active again.
     ''' </summary>
-    Private Sub frmDocument_Deactivate(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub frmDocument_Deactivate(ByVal sender As Object, ByVal e As EventArgs) Handles Me.Deactivate
 
 
         If _viewerDetached Then HideDetachedViewer()

@@ -315,7 +315,7 @@ Partial Public Class frmDocument
     ''' receipt item in that case.
     ''' </summary>
     Private Function CreateReceipt(ByVal promptToPrintLabels As Boolean) As Boolean
-        Dim newReceipt As New Receipt()
+        Dim newReceipt As New Automation.Receipts.Receipt()
         newReceipt.CreationSource = "Documents"
         newReceipt.DepartmentID = iDeptID
         newReceipt.ReceiptDateTime = Now()
@@ -377,7 +377,7 @@ Partial Public Class frmDocument
         newReceipt.ReturnTo.Zip = customerZip
 
         ''Create/Save the Document
-        Dim documentReceiptItem As ReceiptItem = newReceipt.NewItem(iDeptID, cboInstrument.SelectedValue, Val(txtPages.Text), -1, -1)
+        Dim documentReceiptItem As Automation.Receipts.ReceiptItem = newReceipt.NewItem(iDeptID, cboInstrument.SelectedValue, Val(txtPages.Text), -1, -1)
         ' Val turns a non-numeric page count into 0.
         documentReceiptItem.Document.DepartmentID = iDeptID
 

@@ -61,7 +61,7 @@ Partial Public Class frmDocument
 
     End Function
 
-    Private Sub frmDocument_Layout(sender As Object, e As LayoutEventArgs)
+    Private Sub frmDocument_Layout(sender As Object, e As LayoutEventArgs) Handles Me.Layout
         If FromWorkflow Then Exit Sub
         ' FromWorkflow has already exited, so this reads "new document": focus goes to the start
         ' control without bringing the main tab forward.
@@ -89,7 +89,7 @@ Partial Public Class frmDocument
         frm.ShowDialog()
     End Sub
 
-    Private Sub btnRelated_Click(sender As Object, e As EventArgs)
+    Private Sub btnRelated_Click(sender As Object, e As EventArgs) Handles btnRelatedNew.Click, miRelatedNew.Click
         AddRelated()
     End Sub
 
@@ -464,7 +464,7 @@ Partial Public Class frmDocument
         OpenSelectedRelateFrom()
     End Sub
 
-    Private Sub frmDocument_MouseWheel(sender As Object, e As MouseEventArgs)
+    Private Sub frmDocument_MouseWheel(sender As Object, e As MouseEventArgs) Handles Me.MouseWheel
         ' Zoom changes only while Ctrl is held. A Delta of 0 changes nothing.
         If (ModifierKeys And System.Windows.Forms.Keys.Control) = System.Windows.Forms.Keys.Control Then
             If e.Delta > 0 Then

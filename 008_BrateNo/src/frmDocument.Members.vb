@@ -45,7 +45,7 @@ Partial Public Class frmDocument
         tbbPrint.Enabled = Not bIsNewDoc
         tbbLabels.Enabled = Not bIsNewDoc
         tbbEmail.Enabled = Not bIsNewDoc
-        tbbDeleteDoc.Enabled = Not bIsNewDoc And mLocked And CurrentUser.HasRights("doc_delete")
+        tbbDeleteDoc.Enabled = Not bIsNewDoc And mLocked And CurrentUser.HasRights("doc_edit")
     End Sub
 
     ''' <summary>

@@ -96,6 +96,11 @@ Namespace Atalasoft.Annotate
         Public Property CurrentLayer As LayerAnnotation
             Get
                 If _currentLayer IsNot Nothing AndAlso Not Layers.Contains(_currentLayer) Then _currentLayer = Nothing
+                ' A viewer without layers starts one, so there is always a layer to annotate on.
+                If _currentLayer Is Nothing AndAlso Layers.Count = 0 Then
+                    _currentLayer = New LayerAnnotation
+                    Layers.Add(_currentLayer)
+                End If
                 Return _currentLayer
             End Get
             Set(value As LayerAnnotation)

@@ -1,5 +1,5 @@
 ' Stands in for SQL Server's T-SQL dialect: the built-ins and spellings that the program's own SQL
-' uses, handed to SQLite. Functions SQLite can run as they are (GETDATE, GETUTCDATE, LEN, CHARINDEX) are
+' uses, handed to SQLite. Functions SQLite can run as they are (GETDATE, GETUTCDATE, LEN, CHARINDEX, RIGHT) are
 ' registered on every SQLite connection; what SQLite cannot parse is rewritten, token by token, so
 ' bracketed names are never touched, and string literals only where they hold a date as culture text.
 Imports System.Data.SQLite
@@ -18,6 +18,7 @@ Public Module TSql
         SQLiteFunction.RegisterFunction(GetType(GetUtcDateFunction))
         SQLiteFunction.RegisterFunction(GetType(LenFunction))
         SQLiteFunction.RegisterFunction(GetType(CharIndexFunction))
+        SQLiteFunction.RegisterFunction(GetType(RightFunction))
     End Sub
 
     ''' <summary>Opens a SQLite connection with the T-SQL functions registered.</summary>
@@ -63,6 +64,18 @@ Public Module TSql
         Public Overrides Function Invoke(args() As Object) As Object
             If args(0) Is Nothing OrElse TypeOf args(0) Is DBNull OrElse args(1) Is Nothing OrElse TypeOf args(1) Is DBNull Then Return DBNull.Value
             Return Convert.ToString(args(1)).IndexOf(Convert.ToString(args(0)), StringComparison.OrdinalIgnoreCase) + 1
+        End Function
+    End Class
+
+    ' RIGHT(text, n): the last n characters of the text, all of it when it is shorter.
+    <SQLiteFunction(Name:="RIGHT", Arguments:=2, FuncType:=FunctionType.Scalar)>
+    Private Class RightFunction
+        Inherits SQLiteFunction
+        Public Overrides Function Invoke(args() As Object) As Object
+            If args(0) Is Nothing OrElse TypeOf args(0) Is DBNull OrElse args(1) Is Nothing OrElse TypeOf args(1) Is DBNull Then Return DBNull.Value
+            Dim text = Convert.ToString(args(0))
+            Dim count = Math.Max(0, Convert.ToInt32(args(1)))
+            Return If(count >= text.Length, text, text.Substring(text.Length - count))
         End Function
     End Class
 
