@@ -91,6 +91,31 @@ Public Class SyncTests
     End Sub
 
     <Fact>
+    Public Sub HistoricalIndexListingsChangedSinceTheLastSyncAreQueuedWithTheirChangedImages()
+        Dim connectionString = TestDatabase.Create()
+        Dim changed, unchanged As HistoricalIndexListingEntity
+        Using context As New BrateNoDataContext(connectionString)
+            changed = context.HistoricalIndexListingEntities.Add(New HistoricalIndexListingEntity With {.Name = "Plat Book 3", .LastModifiedDateTime = LastSync.AddDays(1)})
+            unchanged = context.HistoricalIndexListingEntities.Add(New HistoricalIndexListingEntity With {.Name = "Plat Book 2", .LastModifiedDateTime = LastSync.AddDays(-1)})
+            context.SaveChanges()
+            context.HistoricalIndexImageEntities.Add(New HistoricalIndexImageEntity With {.HistoricalIndexListingId = changed.HistoricalIndexListingId, .FileName = "p1.tif", .RelativePath = "Plats", .PageNumber = 1, .LastModifiedDateTime = LastSync.AddDays(1)})
+            context.HistoricalIndexImageEntities.Add(New HistoricalIndexImageEntity With {.HistoricalIndexListingId = changed.HistoricalIndexListingId, .FileName = "p2.tif", .RelativePath = "Plats", .PageNumber = 2, .LastModifiedDateTime = LastSync.AddDays(-3)})
+            context.SaveChanges()
+        End Using
+        Dim service As New RecordSyncQueueService(connectionString)
+        Dim batchId = service.GetNextHistoricalIndexSyncBatch()
+
+        service.PopulateHistoricalIndexSyncQueue(New iDocExportCriteria With {.LastSyncDateTime = LastSync, .BatchId = batchId})
+
+        Dim queue = service.GetListOfSyncHistoricalIndexQueueItems(batchId, True)
+        Assert.Equal(2, queue.Count)
+        Assert.All(queue, Sub(q) Assert.Equal(changed.HistoricalIndexListingId, q.HistoricalIndexListingID))
+        Assert.Single(queue, Function(q) q.TypeID = SyncItemTypes.HistoricalIndexListing AndAlso Not q.HistoricalIndexImageID.HasValue)
+        Assert.Single(queue, Function(q) q.TypeID = SyncItemTypes.HistoricalIndexmage AndAlso q.HistoricalIndexImageID.HasValue)
+        Assert.Equal(batchId + 1, service.GetNextHistoricalIndexSyncBatch())
+    End Sub
+
+    <Fact>
     Public Sub TheiDocExportWritesTheNewAndChangedDocumentsWithTheirImagesAndRecordsTheSyncTime()
         Dim connectionString = TestDatabase.Create()
         Dim root = Path.Combine(Path.GetTempPath(), "BrateNoTests", Guid.NewGuid().ToString("N"))
