@@ -52,12 +52,15 @@ Namespace BrateNo
             Dim dashboards = service.GetUserDashboardList(CurrentUser.UserID, Nothing, Nothing)
             DashboardComboBox.ComboBox.DisplayMember = "Name"
             DashboardComboBox.ComboBox.DataSource = dashboards
-            _loadingDashboards = False
             Dim chosen = If(dashboards.FirstOrDefault(Function(d) d.Id = selectId), dashboards.FirstOrDefault(Function(d) d.Id > 0))
-            If chosen IsNot Nothing Then
+            ' With no dashboard to show nothing is selected, so choosing "Add New..." is a change.
+            If chosen Is Nothing Then
+                DashboardComboBox.ComboBox.SelectedIndex = -1
+            Else
                 DashboardComboBox.ComboBox.SelectedItem = chosen
-                _ShowDashboard(chosen.Id)
             End If
+            _loadingDashboards = False
+            If chosen IsNot Nothing Then _ShowDashboard(chosen.Id)
             _SetDashboardButtons()
         End Sub
 
