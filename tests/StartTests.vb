@@ -217,8 +217,10 @@ Public Class StartTests
                 Where(Function(i) TypeOf i.Tag Is BrateNo.Common.Enums.MenuItems AndAlso CType(i.Tag, BrateNo.Common.Enums.MenuItems) <> BrateNo.Common.Enums.MenuItems.InstrumentListReport).ToList()
             For Each item In items
                 Dim before = main.MdiChildren.Length
+                Dim ownedBefore = main.OwnedForms.Length
                 item.PerformClick()
-                Assert.True(main.MdiChildren.Length = before + 1, item.Text)
+                ' A report dialog is owned by the main window, which hosts the preview it opens.
+                Assert.True(main.MdiChildren.Length = before + 1 OrElse main.OwnedForms.Length = ownedBefore + 1, item.Text)
             Next
         End Using
     End Sub
