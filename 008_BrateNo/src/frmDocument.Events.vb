@@ -101,7 +101,7 @@ Partial Public Class frmDocument
         lvwCollateral.Items.Clear()
         dtImages.Rows.Clear()
         iTotalImages = 0
-        SetAutoDocMode(UseAutoDoc())
+        SetAutoDocMode(_NumbersItself())
         bDirty = False
         SetControlLockState(False)
         UpdateLegalCount()
@@ -110,6 +110,14 @@ Partial Public Class frmDocument
         ShowAssessorCount()
         UpdateTools()
     End Sub
+
+    ''' <summary>
+    ''' True when a new document takes the department's next number: the department numbers its
+    ''' documents, or in direct indexing (BackIndexMode) numbers those too.
+    ''' </summary>
+    Private Function _NumbersItself() As Boolean
+        Return (UseAutoDoc() AndAlso Not BackIndexMode) OrElse (BackIndexMode AndAlso UseAutoDocNumber())
+    End Function
 
 #End Region
 
@@ -171,7 +179,7 @@ Partial Public Class frmDocument
         If txtDocID.Text.Trim = "" Then
             warnList.AddWarning("Enter a document number.", True, -1)
             valid = False
-        ElseIf Not (bIsNewDoc And UseAutoDoc()) AndAlso DocNumberTaken() Then
+        ElseIf Not (bIsNewDoc And _NumbersItself()) AndAlso DocNumberTaken() Then
             warnList.AddWarning("Document number " & txtDocID.Text.Trim & " is already used in this department.", True, -1)
             valid = False
         End If
@@ -199,7 +207,7 @@ Partial Public Class frmDocument
         _isSaving = True
         Try
             Dim instrumentId As Integer = CInt(cboInstrument.SelectedValue)
-            If bIsNewDoc And UseAutoDoc() Then
+            If bIsNewDoc And _NumbersItself() Then
                 DocNumber = GetNextDocNumber(Nothing, Nothing, iDeptID, instrumentId, CInt(Val(txtPages.Text)), Nothing, True, 0)
             Else
                 DocNumber = txtDocID.Text.Trim

@@ -1,0 +1,30 @@
+Imports BrateNo.Common.Enums
+
+Namespace BrateNo
+    Partial Public Class frmMain
+
+        Friend WithEvents DirectIndexingMenuItem As New ToolStripMenuItem With {.Name = "DirectIndexingMenuItem", .Text = "Direct Indexing", .Tag = MenuItems.DirectIndexing}
+
+        Friend WithEvents PrintDocumentLabelsMenuItem As New ToolStripMenuItem With {.Name = "PrintDocumentLabelsMenuItem", .Text = "Print Document Labels", .Tag = MenuItems.PrintDocumentLabels}
+
+        Private Sub frmMain_AddDocumentMenuItems(sender As Object, e As EventArgs) Handles MyBase.Load
+            FileMenu.DropDownItems.Insert(0, DirectIndexingMenuItem)
+            FileMenu.DropDownItems.Insert(1, PrintDocumentLabelsMenuItem)
+        End Sub
+
+        ''' <summary>A new document indexed directly (the document window in direct indexing mode).</summary>
+        Private Sub DirectIndexingMenuItem_Click(sender As Object, e As EventArgs) Handles DirectIndexingMenuItem.Click
+            Dim document As New frmDocument
+            document.BackIndexMode = True
+            document.MdiParent = Me
+            document.Show()
+        End Sub
+
+        Private Sub PrintDocumentLabelsMenuItem_Click(sender As Object, e As EventArgs) Handles PrintDocumentLabelsMenuItem.Click
+            Dim form As New frmPrintLabels
+            form.MdiParent = Me
+            form.Show()
+        End Sub
+
+    End Class
+End Namespace
