@@ -255,7 +255,7 @@ Namespace BrateNo
         End Function
 
         Public Function GetLabelStamps() As List(Of LabelDefinition)
-            Dim resources As String = BrateNo.AppOptions.GetOption("resource_path")
+            Dim resources As String = modMain.AppOptions.GetOption("resource_path")
             Dim stampsPath As String = Path.Combine(resources, "Labels\")
 
             Dim stamps As New List(Of LabelDefinition)
