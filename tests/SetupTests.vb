@@ -164,6 +164,43 @@ Public Class SetupTests
     End Sub
 
     <Fact>
+    Public Sub CustomerEditedThroughItsEditorKeepsItsChangesAndGroupAndShowsItsBalance()
+        SelectFreshDatabase()
+        modMain.CurrentUser = BrateNo.CurrentUserInfo.Login("admin", "admin")
+        For Each statement In {"INSERT INTO Customers (CustomerID, Name, SelectionName, City, Active, Credit, Debit, [Limit]) VALUES (9, 'SMITH JOHN', 'SMITH JOHN', 'Minot', 1, 0, 1, 0)",
+                               "INSERT INTO Groups (GroupID, Name) VALUES (3, 'Title Companies')",
+                               "INSERT INTO Receipts (ReceiptID, ReceiptNumber, CustomerID, Type, Void, ReceiptDateTime) VALUES (50, '50', 9, 'POA', 0, '2020-01-02 00:00:00')",
+                               "INSERT INTO Transactions (ReceiptID, Amount, TransactionType, PaymentType, POAReceiptID, Void) VALUES (50, 40, 'POA', 'Cash', 50, 0)"}
+            Using command = modMain.SharedConnection.CreateCommand()
+                command.CommandText = statement
+                command.ExecuteNonQuery()
+            End Using
+        Next
+
+        ' What the customer list hands the editor for the customer double-clicked.
+        Dim service As New BrateNo.Services.CustomerService(modMain.SqlConnectionString)
+        Dim listInfo = service.GetCustomerListInitializationInfo(modMain.CurrentUser.UserID)
+        Dim info = listInfo.EditCustomerInitializationInfo
+        info.IsNew = False
+        info.Customer = listInfo.Customers.Single(Function(c) c.CustomerId = 9)
+        info.CustomerBalance = service.GetCustomerBalance(9, Now)
+        Assert.Equal("Debit", info.Customer.CustomerType)
+
+        Using editor As New BrateNo.Forms.Customers.EditCustomer(info)
+            editor.Show()
+            Assert.Equal(FormatCurrency(40D), Find(Of TextBox)(editor, "TextBoxBalance").Text)
+            ' A customer with a balance cannot be made inactive.
+            Assert.False(Find(Of CheckBox)(editor, "CheckBoxActive").Enabled)
+            Find(Of ListView)(editor, "ListViewGroups").Items.Cast(Of ListViewItem).Single(Function(i) i.Text = "Title Companies").Checked = True
+            SaveThrough(editor, "ButtonOk", "TextBoxCity", "Fargo")
+        End Using
+
+        Dim saved = service.GetCustomers(New BrateNo.Common.Criteria.CustomerCriteria()).Single(Function(c) c.CustomerId = 9)
+        Assert.Equal("Fargo", saved.City)
+        Assert.Equal({3}, saved.CustomerGroups)
+    End Sub
+
+    <Fact>
     Public Sub BookTypeSavedByItsEditorIsListed()
         SelectFreshDatabase()
         Using command = modMain.SharedConnection.CreateCommand()
