@@ -207,7 +207,7 @@ Public Class AssignToBatchForm
                         newEventLog.UserID = CurrentUser.UserID
                         newEventLog.EventDateTime = Now
                         newEventLog.Details = "Document placed in " & WorkflowTaskComboBox.Text & " queue via batch process."
-                        newEventLog.ItemType = EnumsAndStructs.ItemTypes.Document
+                        newEventLog.ItemType = BrateNo.Common.Enums.EventItemTypes.Document
                         newEventLog.ItemID = doc.DocID
                         newEventLog.Workstation = GetMachineName()
                         newEventLog.WorkflowTaskID = 0
@@ -223,7 +223,7 @@ Public Class AssignToBatchForm
 
                         nextTaskEvent.Title = WorkflowTaskComboBox.Text
                         nextTaskEvent.UserID = 0
-                        nextTaskEvent.ItemType = EnumsAndStructs.ItemTypes.Document
+                        nextTaskEvent.ItemType = BrateNo.Common.Enums.EventItemTypes.Document
                         nextTaskEvent.ItemID = doc.DocID
                         nextTaskEvent.WorkflowTaskID = WorkflowTaskComboBox.SelectedValue
                         nextTaskEvent.EntryDateTime = Now

@@ -58,12 +58,12 @@ Public Class InstrumentBinding
     Public Property InstrumentID As Integer
     Public Property Name As String
     Public Property DepartmentID As Integer
-    Private _feeStructure As FeeStructure
-    Public ReadOnly Property FeeStructure As FeeStructure
+    Private _feeStructure As Automation.Receipts.FeeStructure
+    Public ReadOnly Property FeeStructure As Automation.Receipts.FeeStructure
         Get
             ' Built once, on first read, from the InstrumentID and DepartmentID current at that
             ' moment; later changes to either do not rebuild it.
-            If _feeStructure Is Nothing Then _feeStructure = New FeeStructure(Me.InstrumentID, Me.DepartmentID)
+            If _feeStructure Is Nothing Then _feeStructure = New Automation.Receipts.FeeStructure(Me.InstrumentID, Me.DepartmentID)
             Return _feeStructure
         End Get
     End Property
@@ -73,7 +73,7 @@ Public Class InstrumentBinding
     End Sub
     Public Sub New(ByVal instID As Integer, ByVal DepartmentID As Integer)
         Me.InstrumentID = instID
-        _feeStructure = New FeeStructure(Me.InstrumentID, DepartmentID)
+        _feeStructure = New Automation.Receipts.FeeStructure(Me.InstrumentID, DepartmentID)
     End Sub
 End Class
 

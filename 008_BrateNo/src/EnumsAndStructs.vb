@@ -106,6 +106,8 @@ Namespace BrateNo
         ''' value, and ToString shows it as the number.
         ''' </summary>
         Public Enum WorkflowTaskKeys
+            ''' <summary>No current workflow task.</summary>
+            Unknown = 0
             Created = 1
             Scanned = 2
             Indexed = 3
@@ -114,6 +116,9 @@ Namespace BrateNo
             AutoIndexed = 7
             EaIntegration = 8
             Custom = 99
+            Ea_ExtractForAutoIndexing
+            NotificationMessagesSent
+            Submitted
         End Enum
 
         ''' <summary>

@@ -172,7 +172,7 @@ Module WorkflowModule
                       userId & ", " & _
                       timeCreated & ", '" & _
                       SQLSafe(eventDetails, False) & "', " & _
-                      CInt(EventItemTypes.MainDoc) & ", " & _
+                      CInt(EventItemTypes.Document) & ", " & _
                       docID & ", '" & _
                       workstation & "', " & _
                       currWorkflowTaskID & ", '" & _
@@ -190,7 +190,7 @@ Module WorkflowModule
                 End If
 
                 Dim titleUpdate As String = currTaskName
-                If taskKey = WorkflowTaskKeys.Ea_Integration Then
+                If taskKey = WorkflowTaskKeys.EaIntegration Then
                     ' This is an exact text match. Any other details text, including empty, gets
                     ' the success title.
                     If details = "Document type does not require sending to assessor" Then
@@ -260,7 +260,7 @@ Module WorkflowModule
                           userId & ", " & _
                           timeCreated & ", '" & _
                           "', " & _
-                          CInt(EventItemTypes.MainDoc) & ", " & _
+                          CInt(EventItemTypes.Document) & ", " & _
                           docID & ", '" & _
                           workstation & "', " & _
                           nextWorkflowTaskID & ", '" & _
@@ -275,21 +275,21 @@ Module WorkflowModule
             Select Case taskKey
                 Case 1
                     If FromReceipt Then
-                        LogEvent("Created", "Document " & docNumber & " was created via Receipting.", EventItemTypes.MainDoc, docID, con, trans)
+                        LogEvent("Created", "Document " & docNumber & " was created via Receipting.", EventItemTypes.Document, docID, con, trans)
                     Else
-                        LogEvent("Created", "Document " & docNumber & " was created via Direct Indexing.", EventItemTypes.MainDoc, docID, con, trans)
+                        LogEvent("Created", "Document " & docNumber & " was created via Direct Indexing.", EventItemTypes.Document, docID, con, trans)
                     End If
                 Case 2
                     If details = "" Then
                         details = "Images processed through batch scanning."
                     End If
-                    LogEvent("Modified", details, EventItemTypes.MainDoc, docID)
+                    LogEvent("Modified", details, EventItemTypes.Document, docID)
                 Case 4
-                    LogEvent("Validated", details, EventItemTypes.MainDoc, docID, con, trans)
+                    LogEvent("Validated", details, EventItemTypes.Document, docID, con, trans)
                 Case 5
-                    LogEvent("Returned", details, EventItemTypes.MainDoc, docID, con, trans)
+                    LogEvent("Returned", details, EventItemTypes.Document, docID, con, trans)
                 Case 99
-                    LogEvent(currTaskName, details, EventItemTypes.MainDoc, docID)
+                    LogEvent(currTaskName, details, EventItemTypes.Document, docID)
                 Case Else
             End Select
 
@@ -379,7 +379,7 @@ Module WorkflowModule
                     .Title = "Created"
                     .UserID = CInt(CurrentUser.UserID)
                     .EventDateTime = Now
-                    .ItemType = CInt(EventItemTypes.MainDoc)
+                    .ItemType = CInt(EventItemTypes.Document)
                     .ItemID = docID
                     .Workstation = GetMachineName()
                     .WorkflowTaskID = thisWorkflowTaskID
@@ -397,7 +397,7 @@ Module WorkflowModule
                 dc.EventLogs.InsertOnSubmit(el)
             Else
                 Dim ef = (From e In dc.EventLogs _
-                         Where e.ItemType = CInt(EventItemTypes.MainDoc) AndAlso e.ItemID = docID AndAlso
+                         Where e.ItemType = CInt(EventItemTypes.Document) AndAlso e.ItemID = docID AndAlso
                               e.WorkflowTaskID = thisWorkflowTaskID AndAlso
                               e.EventDateTime Is Nothing).FirstOrDefault
                 ' With no open entry for this task, a completed entry is added instead, so the
@@ -405,7 +405,7 @@ Module WorkflowModule
                 If ef Is Nothing Then
                     ef = New EventLog
                     With ef
-                        .ItemType = CInt(EventItemTypes.MainDoc)
+                        .ItemType = CInt(EventItemTypes.Document)
                         .ItemID = docID
                         .WorkflowTaskID = thisWorkflowTaskID
                         .EntryDateTime = Now
@@ -418,7 +418,7 @@ Module WorkflowModule
                     .Workstation = GetMachineName()
 
                     'Added the checks to adjust titles as the "task" is effectivley being skipped over to satisfy specific criteria a document caused
-                    If taskKey = WorkflowTaskKeys.Ea_Integration Then
+                    If taskKey = WorkflowTaskKeys.EaIntegration Then
                         ' This is an exact text match. Any other details text, including empty,
                         ' gets the success title.
                         If details = "Document type does not require sending to assessor" Then
@@ -463,7 +463,7 @@ Module WorkflowModule
                         ' becomes the document's open entry for the next task.
                         .EventDateTime = timeCreated
                         .Details = ""
-                        .ItemType = CInt(EventItemTypes.MainDoc)
+                        .ItemType = CInt(EventItemTypes.Document)
                         .ItemID = docID
                         .Workstation = ""
                         .WorkflowTaskID = wtr.TaskID
@@ -479,26 +479,26 @@ Module WorkflowModule
             Select Case taskKey
                 Case CInt(WorkflowTaskKeys.Created)
                     If details <> "" Then
-                        LogEvent(dc, "Created", details, EventItemTypes.MainDoc, docID)
+                        LogEvent(dc, "Created", details, EventItemTypes.Document, docID)
                     Else
                         If fromReceipt Then
-                            LogEvent(dc, "Created", "Document " & documentNumber & " was created via Receipting.", EventItemTypes.MainDoc, docID)
+                            LogEvent(dc, "Created", "Document " & documentNumber & " was created via Receipting.", EventItemTypes.Document, docID)
                         Else
-                            LogEvent(dc, "Created", "Document " & documentNumber & " was created via Direct Indexing.", EventItemTypes.MainDoc, docID)
+                            LogEvent(dc, "Created", "Document " & documentNumber & " was created via Direct Indexing.", EventItemTypes.Document, docID)
                         End If
                     End If
                 Case CInt(WorkflowTaskKeys.Scanned)
                     If details <> "" Then
-                        LogEvent(dc, "Modified", details, EventItemTypes.MainDoc, docID)
+                        LogEvent(dc, "Modified", details, EventItemTypes.Document, docID)
                     Else
-                        LogEvent(dc, "Modified", "Images processed through batch scanning.", EventItemTypes.MainDoc, docID)
+                        LogEvent(dc, "Modified", "Images processed through batch scanning.", EventItemTypes.Document, docID)
                     End If
                 Case 4
-                    LogEvent(dc, "Validated", details, EventItemTypes.MainDoc, docID)
+                    LogEvent(dc, "Validated", details, EventItemTypes.Document, docID)
                 Case CInt(WorkflowTaskKeys.Returned)
-                    LogEvent("Returned", details, EventItemTypes.MainDoc, docID)
+                    LogEvent("Returned", details, EventItemTypes.Document, docID)
                 Case 99
-                    LogEvent(sh, details, EventItemTypes.MainDoc, docID)
+                    LogEvent(sh, details, EventItemTypes.Document, docID)
                 Case Else
             End Select
         End If
@@ -551,7 +551,7 @@ Module WorkflowModule
                 .Title = "Scanned"
                 .UserID = CInt(CurrentUser.UserID)
                 .EventDateTime = Now
-                .ItemType = CInt(EventItemTypes.MainDoc)
+                .ItemType = CInt(EventItemTypes.Document)
                 .ItemID = DocID
                 .Workstation = GetMachineName()
                 .WorkflowTaskID = 2
@@ -565,9 +565,9 @@ Module WorkflowModule
             dc.EventLogs.InsertOnSubmit(ef)
         Else
             If Details <> "" Then
-                LogEvent(dc, "Modified", Details, EventItemTypes.MainDoc, DocID)
+                LogEvent(dc, "Modified", Details, EventItemTypes.Document, DocID)
             Else
-                LogEvent(dc, "Modified", "Images processed through batch scanning.", EventItemTypes.MainDoc, DocID)
+                LogEvent(dc, "Modified", "Images processed through batch scanning.", EventItemTypes.Document, DocID)
             End If
         End If
     End Sub
@@ -580,7 +580,7 @@ Module WorkflowModule
                 ' dataContext is ByRef, so a context created here is handed back to the caller.
                 If dataContext Is Nothing Then dataContext = New ServerDataDC
                 ai.ExportImagesForAutoIndex(docId, dataContext)
-            Case WorkflowTaskKeys.Ea_Integration
+            Case WorkflowTaskKeys.EaIntegration
                 Dim ea As New EaIntegration
                 ' Returns as soon as the background sync has started, not when it finishes.
                 ea.DoEaIntegration(docId)
