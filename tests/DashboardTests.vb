@@ -78,4 +78,30 @@ Public Class DashboardTests
         End Using
     End Sub
 
+    Private Shared Function AllControls(ByVal parent As System.Windows.Forms.Control) As IEnumerable(Of System.Windows.Forms.Control)
+        Return parent.Controls.Cast(Of System.Windows.Forms.Control)().SelectMany(Function(c) {c}.Concat(AllControls(c)))
+    End Function
+
+    <Fact>
+    Public Sub StartPageShowsTheUsersDashboardWithItsWidgetsAndOffersANewOne()
+        SelectFreshDatabase()
+        Dim service As New BrateNo.Services.DashboardService(SqlConnectionString)
+        Dim saved = NewDashboard("Counter", WidgetLayouts.SingleFull)
+        service.SaveUserDashboardWidgets(New List(Of UserDashboardWidgetEntity) From {
+            New UserDashboardWidgetEntity With {.DashboardId = saved.Id, .UserId = CurrentUser.UserID, .DocumentName = "Document1", .DisplayStack = 1, .DisplayIndex = 0, .WidgetId = 1}}, saved.Id, CurrentUser.UserID)
+
+        Using page As New BrateNo.frmStartPage
+            page.Show()
+            Dim dashboard = AllControls(page).OfType(Of BrateNo.Controls.Dashboards.MainDashboard)().Single()
+            Assert.Equal("Counter", dashboard.Dashboard.Name)
+            Assert.Equal(WidgetLayouts.SingleFull, dashboard.DashboardLayout)
+            Assert.IsType(Of BrateNo.Controls.Widgets.ContactInformationWidget)(dashboard.Widgets.Single())
+            Dim choices = AllControls(page).OfType(Of System.Windows.Forms.ToolStrip)().SelectMany(Function(t) t.Items.OfType(Of System.Windows.Forms.ToolStripComboBox)()).Single()
+            Assert.Equal({"Counter", "Add New..."}, choices.Items.Cast(Of BrateNo.Common.POCO.UserDashboard)().Select(Function(d) d.Name))
+            Assert.Equal("Counter", CType(choices.SelectedItem, BrateNo.Common.POCO.UserDashboard).Name)
+            ' The pane the workflow windows ask for before they refresh the start page's workflow grid.
+            Assert.Equal("workflow", page.GetNavBar().SelectedPane.Tag)
+        End Using
+    End Sub
+
 End Class

@@ -51,13 +51,14 @@ Namespace BrateNo
             _loadingDashboards = True
             Dim dashboards = service.GetUserDashboardList(CurrentUser.UserID, Nothing, Nothing)
             DashboardComboBox.ComboBox.DisplayMember = "Name"
-            DashboardComboBox.ComboBox.DataSource = dashboards
-            Dim chosen = If(dashboards.FirstOrDefault(Function(d) d.Id = selectId), dashboards.FirstOrDefault(Function(d) d.Id > 0))
+            DashboardComboBox.Items.Clear()
+            DashboardComboBox.Items.AddRange(dashboards.ToArray())
+            Dim chosen = If(dashboards.FirstOrDefault(Function(d) d.Id > 0 AndAlso d.Id = selectId), dashboards.FirstOrDefault(Function(d) d.Id > 0))
             ' With no dashboard to show nothing is selected, so choosing "Add New..." is a change.
             If chosen Is Nothing Then
-                DashboardComboBox.ComboBox.SelectedIndex = -1
+                DashboardComboBox.SelectedIndex = -1
             Else
-                DashboardComboBox.ComboBox.SelectedItem = chosen
+                DashboardComboBox.SelectedItem = chosen
             End If
             _loadingDashboards = False
             If chosen IsNot Nothing Then _ShowDashboard(chosen.Id)
