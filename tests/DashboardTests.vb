@@ -73,9 +73,14 @@ Public Class DashboardTests
         Assert.Equal({"Document2", "Document1"}, rows.Select(Function(r) r.DocumentName))
         Using dashboard As New BrateNo.Controls.Dashboards.MainDashboard
             dashboard.LoadDashboard(saved)
-            Assert.IsType(Of BrateNo.Controls.Widgets.WidgetNotFoundWidget)(dashboard.Widgets.First())
-            Assert.Equal("Widget Not Found", dashboard.Widgets.First().Caption)
+            Dim notFound = Assert.IsType(Of BrateNo.Controls.Widgets.WidgetNotFoundWidget)(dashboard.Widgets.First())
+            Assert.Equal("Widget Not Found", notFound.Caption)
+            ' The tile's menu: only a widget with a configuration right the user holds can be configured.
+            Assert.False(notFound.IsConfigurable)
+            Assert.True(dashboard.Widgets.Last().IsConfigurable)
+            notFound.Parent.ContextMenuStrip.Items.Cast(Of System.Windows.Forms.ToolStripItem)().Single(Function(i) i.Text = "Remove").PerformClick()
         End Using
+        Assert.Equal({"Document1"}, service.GetUserDashboardWidgets(CurrentUser.UserID, CInt(saved.Id)).Select(Function(r) r.DocumentName))
     End Sub
 
     Private Shared Function AllControls(ByVal parent As System.Windows.Forms.Control) As IEnumerable(Of System.Windows.Forms.Control)

@@ -112,6 +112,11 @@ Namespace BrateNo.Controls.Dashboards
             _widgets(widget) = userWidget
 
             Dim tile As New GroupBox With {.Text = widget.Caption, .AutoSize = True, .AutoSizeMode = AutoSizeMode.GrowAndShrink, .Name = userWidget.DocumentName}
+            ' The tile's menu: the widget's configuration view (for users with its right) and removal.
+            Dim configure As New ToolStripMenuItem("Configure...", Nothing, Sub() widget.ShowConfiguration())
+            tile.ContextMenuStrip = New ContextMenuStrip
+            tile.ContextMenuStrip.Items.AddRange(New ToolStripItem() {configure, New ToolStripMenuItem("Remove", Nothing, Sub() RemoveWidget(widget))})
+            AddHandler tile.ContextMenuStrip.Opening, Sub() configure.Enabled = widget.IsConfigurable
             widget.Location = New Point(3, 16)
             tile.Controls.Add(widget)
             widget.WidgetDocument = New DevExpress.XtraBars.Docking2010.Views.Widget.Document With {.Caption = widget.Caption, .ControlName = userWidget.DocumentName, .Control = widget}
