@@ -7,9 +7,15 @@ Namespace BrateNo
 
         Friend WithEvents PrintDocumentLabelsMenuItem As New ToolStripMenuItem With {.Name = "PrintDocumentLabelsMenuItem", .Text = "Print Document Labels", .Tag = MenuItems.PrintDocumentLabels}
 
+        Friend WithEvents ReturnAndValidateDocumentsMenuItem As New ToolStripMenuItem With {.Name = "ReturnAndValidateDocumentsMenuItem", .Text = "Return && Validate Documents", .Tag = MenuItems.ReturnAndValidateDocuments}
+
+        Friend WithEvents AssignBatchToWorkflowMenuItem As New ToolStripMenuItem With {.Name = "AssignBatchToWorkflowMenuItem", .Text = "Assign Batch to Workflow", .Tag = MenuItems.AssignBatchToWorkflow}
+
         Private Sub frmMain_AddDocumentMenuItems(sender As Object, e As EventArgs) Handles MyBase.Load
             FileMenu.DropDownItems.Insert(0, DirectIndexingMenuItem)
             FileMenu.DropDownItems.Insert(1, PrintDocumentLabelsMenuItem)
+            FileMenu.DropDownItems.Insert(2, ReturnAndValidateDocumentsMenuItem)
+            FileMenu.DropDownItems.Insert(3, AssignBatchToWorkflowMenuItem)
         End Sub
 
         ''' <summary>A new document indexed directly (the document window in direct indexing mode).</summary>
@@ -24,6 +30,16 @@ Namespace BrateNo
             Dim form As New frmPrintLabels
             form.MdiParent = Me
             form.Show()
+        End Sub
+
+        Private Sub ReturnAndValidateDocumentsMenuItem_Click(sender As Object, e As EventArgs) Handles ReturnAndValidateDocumentsMenuItem.Click
+            Dim form As New Global.BrateNo.Forms.Documents.frmReturnDocuments
+            form.ShowDialog(Me)
+        End Sub
+
+        Private Sub AssignBatchToWorkflowMenuItem_Click(sender As Object, e As EventArgs) Handles AssignBatchToWorkflowMenuItem.Click
+            Dim form As New AssignToBatchForm
+            form.ShowDialog(Me)
         End Sub
 
     End Class
