@@ -79,6 +79,43 @@ Public Class ReceiptTests
     End Sub
 
     <Fact>
+    Public Sub PaymentsTakenInThePaymentDialogAreSavedWithTheChangeGivenBack()
+        SelectFreshDatabase()
+        Execute("INSERT INTO Instruments (InstrumentID, Name) VALUES (5, 'Warranty Deed')",
+                "INSERT INTO PaymentTypes (PaymentTypeID, Name, Reference, OnAccount, RefRequired, ChargeDefault, NonChargeDefault, Refund, DefaultRefund) VALUES (1, 'Cash', '', 0, 0, 0, 1, 1, 1)",
+                "INSERT INTO PaymentTypes (PaymentTypeID, Name, Reference, OnAccount, RefRequired, ChargeDefault, NonChargeDefault, Refund, DefaultRefund) VALUES (2, 'Check', 'Check No', 0, 1, 0, 0, 0, 0)")
+        modMain.AppOptions.SetOption("next_receipt_number", "1001")
+        Dim form = NewReceipt(0, 25D)
+
+        ' The receipt's Payments button opens this dialog over the receipt.
+        Dim payment As New BrateNo.frmReceiptPayment With {.ReceiptTotal = form.ReceiptTotal()}
+        payment.Show(form)
+        Control(Of ComboBox)(payment, "cboName").Text = "DOE JANE"
+        Dim paymentType = Control(Of ComboBox)(payment, "cboPaymentType")
+        Assert.Equal("Cash", paymentType.Text)
+        paymentType.SelectedIndex = paymentType.FindStringExact("Check")
+        Assert.Equal("Check No:", Control(Of Control)(payment, "lblReference").Text)
+        Control(Of TextBox)(payment, "txtAmount").Text = "10"
+        Control(Of TextBox)(payment, "txtReference").Text = "1234"
+        Control(Of Button)(payment, "btnAdd").PerformClick()
+        paymentType.SelectedIndex = paymentType.FindStringExact("Cash")
+        Control(Of TextBox)(payment, "txtAmount").Text = "20"
+        Control(Of Button)(payment, "btnAdd").PerformClick()
+        ' 30 paid on 25: 5 back, in the default refund type.
+        Assert.Equal("5.00", Control(Of TextBox)(payment, "txtChangeDue").Text)
+        Assert.Equal("Cash", Control(Of ComboBox)(payment, "cboRefundType").Text)
+        Control(Of Button)(payment, "btnOK").PerformClick()
+        Assert.True(payment.IsDisposed)
+
+        Control(Of Button)(form, "btnSave").PerformClick()
+        Dim receiptId As Integer = CInt(Scalar("SELECT ReceiptID FROM Receipts WHERE ReceiptNumber = '1001'"))
+        Assert.Equal("DOE JANE", Scalar("SELECT CustomerName FROM Receipts WHERE ReceiptID = " & receiptId))
+        Assert.Equal("1234", Scalar("SELECT PaymentReference FROM Transactions WHERE PaymentType = 'Check' AND TransactionType = 'Payment' AND Amount = 10 AND ReceiptID = " & receiptId))
+        Assert.Equal(20D, CDec(Scalar("SELECT Amount FROM Transactions WHERE PaymentType = 'Cash' AND TransactionType = 'Payment' AND ReceiptID = " & receiptId)))
+        Assert.Equal(-5D, CDec(Scalar("SELECT Amount FROM Transactions WHERE PaymentType = 'Cash' AND TransactionType = 'Refund' AND ReceiptID = " & receiptId)))
+    End Sub
+
+    <Fact>
     Public Sub UnpaidChargeIsPaidFromTheCustomersPrepaidBalances()
         SelectFreshDatabase()
         ' Two prepaid receipts of customer 9: 10 left on the first, 100 on the second.

@@ -259,9 +259,10 @@ Partial Public Class frmReceipt
 
             For Each dr As DataRow In dtPayments.Rows
                 If dr.RowState = DataRowState.Deleted Then Continue For
-                ' Change comes back from the payment dialog as a negative row.
+                ' Change comes back from the payment dialog as a negative row, kept as a refund in the
+                ' refund type chosen there.
                 cmd.CommandText = "INSERT INTO Transactions ([ReceiptID], [Amount], [TransactionType], [PaymentType], [PaymentReference], [Void], [ReceiptVoid], CreatedDateStamp) VALUES (" & _
-                    iReceiptID & ", " & Val(dr("Amount") & "") & ", '" & If(Val(dr("Amount") & "") < 0, "Change", "Payment") & "', ?, ?, 0, 0, '" & Now & "')"
+                    iReceiptID & ", " & Val(dr("Amount") & "") & ", '" & If(Val(dr("Amount") & "") < 0, "Refund", "Payment") & "', ?, ?, 0, 0, '" & Now & "')"
                 cmd.Parameters.Clear()
                 cmd.Parameters.AddWithValue("@PaymentType", dr("PaymentType") & "")
                 cmd.Parameters.AddWithValue("@PaymentReference", dr("Reference") & "")
@@ -291,6 +292,20 @@ Partial Public Class frmReceipt
         If TypeOf MainForm Is frmMain Then CType(MainForm, frmMain).fStart.InvalidateReceipts()
         Return True
     End Function
+
+    ''' <summary>
+    ''' Takes the payments in the payment dialog; on its OK the receipt holds the customer, the
+    ''' payments and any change it hands back.
+    ''' </summary>
+    Private Sub btnPayments_Click(sender As Object, e As EventArgs) Handles btnPayments.Click
+        Using payment As New frmReceiptPayment With {.ReceiptTotal = ReceiptTotal(), .EditMode = (iReceiptID <> 0)}
+            If payment.ShowDialog(Me) = DialogResult.OK Then
+                txtReceivedFrom.Text = ciCustomer.Name
+                lblCustomer.Text = FormatAddress(ciCustomer)
+                ShowTotals()
+            End If
+        End Using
+    End Sub
 
     Private Sub tbbSave_ItemClick(sender As Object, e As DevExpress.XtraBars.ItemClickEventArgs) Handles tbbSave.ItemClick
         If ProcessReceipt() Then

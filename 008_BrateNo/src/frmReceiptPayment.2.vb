@@ -196,7 +196,7 @@ Partial Public Class frmReceiptPayment
         _settingCustomer = False
     End Sub
 
-    Private Sub comboGroups_SelectedIndexChanged(sender As Object, e As EventArgs)
+    Private Sub comboGroups_SelectedIndexChanged(sender As Object, e As EventArgs) Handles comboGroups.SelectedIndexChanged
         _LoadCustomers()
     End Sub
 

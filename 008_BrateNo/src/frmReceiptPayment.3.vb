@@ -122,7 +122,7 @@ Partial Public Class frmReceiptPayment
     ''' Return fields follow the customer only while "same as customer" is checked. The flag stops
     ''' re-entry when setting a return field fires its own change event.
     ''' </summary>
-    Private Sub _SyncReturnTo(Optional sender As Control = Nothing, Optional foundCustomer As Customer = Nothing)
+    Private Sub _SyncReturnTo(Optional sender As Control = Nothing, Optional foundCustomer As Common.POCO.Customer = Nothing)
         If _settingReturnTo Or Not chkSameAsCustomer.Checked Then
             Return
         End If
@@ -242,7 +242,7 @@ Partial Public Class frmReceiptPayment
         End If
 
         Dim ci As EnumsAndStructs.CustomerInfo
-        Dim selectedCustomer As Customer
+        Dim selectedCustomer As Common.POCO.Customer
         Dim newRow As DataRow
 
         selectedCustomer = cboName.SelectedItem
@@ -305,7 +305,7 @@ Partial Public Class frmReceiptPayment
     End Function
 
     Private Function _ProcessPaymentsToReceipt()
-        Dim selectedCustomer As Customer
+        Dim selectedCustomer As Common.POCO.Customer
         Dim aRow As DataRow
         Dim refund As Automation.Receipts.Refund
         Dim payment As Automation.Receipts.Payment
@@ -339,7 +339,7 @@ Partial Public Class frmReceiptPayment
         MyReceipt.Customer.Zip = TextBoxCustomerZip.Text & ""
         MyReceipt.Customer.Email = TextBoxCustomerEmailAddress.Text & ""
 
-        MyReceipt.ReturnTo.Name = If(ReturnNameComboBox.SelectedItem Is Nothing, ReturnNameComboBox.Text & "", DirectCast(ReturnNameComboBox.SelectedItem, Customer).Name)
+        MyReceipt.ReturnTo.Name = If(ReturnNameComboBox.SelectedItem Is Nothing, ReturnNameComboBox.Text & "", DirectCast(ReturnNameComboBox.SelectedItem, Common.POCO.Customer).Name)
         MyReceipt.ReturnTo.Address1 = txtReturnAdd1.Text & ""
         MyReceipt.ReturnTo.Address2 = txtReturnAdd2.Text & ""
         MyReceipt.ReturnTo.City = txtReturnCity.Text & ""
@@ -421,7 +421,7 @@ Partial Public Class frmReceiptPayment
 
     End Sub
 
-    Private Sub btnAdd_Click(sender As Object, e As EventArgs)
+    Private Sub btnAdd_Click(sender As Object, e As EventArgs) Handles btnAdd.Click
         _AddPayment()
     End Sub
 
@@ -513,7 +513,7 @@ Partial Public Class frmReceiptPayment
         Me.txtAmount.SelectAll()
     End Sub
 
-    Private Sub txtAmount_KeyDown(sender As Object, e As KeyEventArgs)
+    Private Sub txtAmount_KeyDown(sender As Object, e As KeyEventArgs) Handles txtAmount.KeyDown
         If e.KeyCode = Keys.Enter Then
             ' Same Enter behaviour as the reference box.
             If Val(txtAmount.Text) > 0.0 Then
@@ -529,7 +529,7 @@ Partial Public Class frmReceiptPayment
         End If
     End Sub
 
-    Private Sub txtAddress1_ValueChanged(sender As Object, e As EventArgs)
+    Private Sub txtAddress1_ValueChanged(sender As Object, e As EventArgs) Handles TextBoxCustomerAddress1.ValueChanged
         _SyncReturnTo(sender)
     End Sub
 
@@ -537,7 +537,7 @@ Partial Public Class frmReceiptPayment
         _SyncReturnTo(sender)
     End Sub
 
-    Private Sub txtCity_ValueChanged(sender As Object, e As EventArgs)
+    Private Sub txtCity_ValueChanged(sender As Object, e As EventArgs) Handles TextBoxCustomerCity.ValueChanged
         _SyncReturnTo(sender)
     End Sub
 
@@ -545,7 +545,7 @@ Partial Public Class frmReceiptPayment
         _SyncReturnTo(sender)
     End Sub
 
-    Private Sub btnDelete_Click(sender As Object, e As EventArgs)
+    Private Sub btnDelete_Click(sender As Object, e As EventArgs) Handles btnDelete.Click
         ' Only a single selected row is deleted. False suppresses the grid's confirmation prompt.
         If ugPayments.Selected.Rows.Count = 1 Then
             ugPayments.Selected.Rows(0).Delete(False)
@@ -559,18 +559,18 @@ Partial Public Class frmReceiptPayment
         btnDelete.Enabled = enableTo
     End Sub
 
-    Private Sub ugPayments_AfterSelectChange(sender As Object, e As Infragistics.Win.UltraWinGrid.AfterSelectChangeEventArgs)
+    Private Sub ugPayments_AfterSelectChange(sender As Object, e As Infragistics.Win.UltraWinGrid.AfterSelectChangeEventArgs) Handles ugPayments.AfterSelectChange
         _UpdatePaymentButtons()
     End Sub
 
 
-    Private Sub ugPayments_AfterRowsDeleted(sender As Object, e As EventArgs)
+    Private Sub ugPayments_AfterRowsDeleted(sender As Object, e As EventArgs) Handles ugPayments.AfterRowsDeleted
         _CalcProof()
         _UpdatePaymentButtons()
     End Sub
 
 
-    Private Sub txtAmount_Leave(sender As Object, e As EventArgs)
+    Private Sub txtAmount_Leave(sender As Object, e As EventArgs) Handles txtAmount.Leave
         Dim amt As Decimal
         If IsNumeric(txtAmount.Text) Then
             amt = CDec(txtAmount.Text)

@@ -112,7 +112,7 @@ Partial Public Class frmReceiptPayment
     ''' <remarks></remarks>
     Friend ChangeType As String
     'The Data Receipt object (DataReceipt.vb)
-    Friend MyReceipt As Receipt
+    Friend MyReceipt As Automation.Receipts.Receipt
     ''' <summary>
     ''' This table holds the payments to be applied to the receipt.
     ''' </summary>

@@ -1,0 +1,141 @@
+Namespace BrateNo
+Partial Public Class frmReceiptPayment
+
+    Public Sub New()
+        InitializeComponent()
+        _paymentsTable = New DataTable
+        _controlStateSerialization = New ControlStateSerialization
+    End Sub
+
+    ''' <summary>
+    ''' Fills the lists, then the customer, return-to and payments from the receipt being paid:
+    ''' the code-built receipt (MyReceipt) or the receipt form that owns the dialog.
+    ''' </summary>
+    Private Sub frmReceiptPayment_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+        _formLoading = True
+        _InitTables()
+        _LoadStates()
+        GroupBindingSource.DataSource = Group.GetGroups(True)
+        _controlStateSerialization.AddControl(comboGroups)
+        Dim controlState As String = AppOptions.GetOptionByUser("receipt_payment_state", CurrentUser.UserID)
+        If controlState <> "" Then _controlStateSerialization.SetState(controlState)
+        _LoadCustomers()
+
+        If MyReceipt IsNot Nothing Then
+            _LoadPaymentsFromReceipt()
+        ElseIf TypeOf Owner Is frmReceipt Then
+            _LoadPaymentsFromReceipt(DirectCast(Owner, frmReceipt))
+        End If
+
+        _LoadPaymentTypes()
+        _CalcProof()
+        _UpdatePaymentButtons()
+        _formLoading = False
+    End Sub
+
+    ''' <summary>
+    ''' The owner receipt's customer and the payments it holds; its change rows are left out, as
+    ''' change is worked out again here.
+    ''' </summary>
+    Private Overloads Sub _LoadPaymentsFromReceipt(ByVal receiptForm As frmReceipt)
+        Dim rowCount As Integer = 0
+        If Not String.IsNullOrEmpty(receiptForm.ciCustomer.CustomerID) AndAlso Val(receiptForm.ciCustomer.CustomerID) > 0 Then
+            _DetermineAndSetSelectedCustomer(receiptForm.ciCustomer)
+        ElseIf Not String.IsNullOrEmpty(receiptForm.ciCustomer.Name) Then
+            With receiptForm.ciCustomer
+                _LoadNewCustomerIntoFields(.Name, .Address1, .Address2, .City, .State, .Zip, .Email)
+            End With
+        End If
+
+        _paymentsTable.Rows.Clear()
+        For Each row As DataRow In receiptForm.dtPayments.Rows
+            If row.RowState = DataRowState.Deleted OrElse Val(row("Amount") & "") <= 0 Then Continue For
+            rowCount += 1
+            _paymentsTable.Rows.Add(rowCount, DBNull.Value, row("PaymentType"), row("Amount"), row("Reference"))
+        Next
+        ChangeType = receiptForm.sChangeType
+    End Sub
+
+    ''' <summary>
+    ''' Selects the listed customer of the id; one no longer listed is shown as typed in.
+    ''' </summary>
+    Private Sub _DetermineAndSetSelectedCustomer(ByVal customerInfo As EnumsAndStructs.CustomerInfo)
+        Dim customers = TryCast(cboName.DataSource, List(Of Common.POCO.Customer))
+        Dim found As Common.POCO.Customer = Nothing
+        If customers IsNot Nothing Then found = customers.FirstOrDefault(Function(c) c.CustomerId = Val(customerInfo.CustomerID & ""))
+        If found Is Nothing Then
+            With customerInfo
+                _LoadNewCustomerIntoFields(.Name, .Address1, .Address2, .City, .State, .Zip, .Email)
+            End With
+        Else
+            _settingCustomer = True
+            cboName.SelectedItem = found
+            _settingCustomer = False
+            _SetSelectedCustomer()
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' A customer not in the customer list: the name as typed and the address given.
+    ''' </summary>
+    Private Sub _LoadNewCustomerIntoFields(ByVal name As String, ByVal address1 As String, ByVal address2 As String, ByVal city As String, ByVal state As String, ByVal zip As String, ByVal email As String)
+        _settingCustomer = True
+        cboName.SelectedItem = Nothing
+        cboName.Text = name
+        TextBoxCustomerAddress1.Text = address1
+        TextBoxCustomerAddress2.Text = address2
+        TextBoxCustomerCity.Text = city
+        ComboBoxCustomerState.Text = state
+        TextBoxCustomerZip.Text = zip
+        TextBoxCustomerEmailAddress.Text = email
+        _settingCustomer = False
+        CustomerID = 0
+        CustomerName = name
+        _isInCustomerTable = False
+        _isChargeCustomer = False
+        _SyncReturnTo()
+    End Sub
+
+    ''' <summary>
+    ''' Takes the customer picked in the name list (its address, email and whether it may charge
+    ''' on account), or the name typed when none is picked.
+    ''' </summary>
+    Private Sub _SetSelectedCustomer()
+        Dim selected = TryCast(cboName.SelectedItem, Common.POCO.Customer)
+        If selected Is Nothing Then
+            CustomerID = 0
+            CustomerName = cboName.Text
+            _isInCustomerTable = False
+            _isChargeCustomer = False
+        Else
+            CustomerID = selected.CustomerId
+            CustomerName = selected.Name
+            _isInCustomerTable = True
+            _settingCustomer = True
+            _LoadCustomerAddress(selected.CustomerId)
+            _settingCustomer = False
+            _SyncReturnTo(Nothing, selected)
+        End If
+        If Not _isChargeCustomer Then _RemoveOnAccounts()
+        _LoadPaymentTypes()
+    End Sub
+
+    Private Sub cboName_SelectionChangeCommitted(sender As Object, e As EventArgs) Handles cboName.SelectionChangeCommitted
+        If Not _settingCustomer Then _SetSelectedCustomer()
+    End Sub
+
+    Private Sub cboName_TextChanged(sender As Object, e As EventArgs) Handles cboName.TextChanged
+        If _settingCustomer OrElse _formLoading Then Return
+        If cboName.SelectedItem Is Nothing Then
+            CustomerID = 0
+            CustomerName = cboName.Text
+            _SyncReturnTo()
+        End If
+    End Sub
+
+    Private Sub _SaveState()
+        AppOptions.SetOptionByUser("receipt_payment_state", CurrentUser.UserID, _controlStateSerialization.GetState(), Nothing)
+    End Sub
+
+End Class
+End Namespace
