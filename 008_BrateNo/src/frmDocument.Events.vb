@@ -439,6 +439,44 @@ Partial Public Class frmDocument
         If SaveDoc() Then NewDoc()
     End Sub
 
+    Private Sub tbbSaveAndNext_ItemClick(ByVal sender As Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles tbbSaveAndNext.ItemClick
+        If SaveDoc() Then _Navigate(DocNavigationDirection.Next)
+    End Sub
+
+    Private Sub tbbNav_ItemClick(ByVal sender As Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles tbbNavFirst.ItemClick, tbbNavPrev.ItemClick, tbbNavNext.ItemClick, tbbNavLast.ItemClick
+        If sender Is tbbNavFirst Then
+            _Navigate(DocNavigationDirection.First)
+        ElseIf sender Is tbbNavPrev Then
+            _Navigate(DocNavigationDirection.Previous)
+        ElseIf sender Is tbbNavNext Then
+            _Navigate(DocNavigationDirection.Next)
+        Else
+            _Navigate(DocNavigationDirection.Last)
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Shows the department's first, previous, next or last document in the order the navigation
+    ''' box names (record date, document number, book and page); a document being edited is checked
+    ''' in first.
+    ''' </summary>
+    Private Sub _Navigate(ByVal direction As DocNavigationDirection)
+        If bIsNewDoc Then Exit Sub
+        Dim sort As DocNavigationSort
+        Select Case cboNavType.EditValue & ""
+            Case "By Doc #" : sort = DocNavigationSort.DocNumber
+            Case "By Book/Page" : sort = DocNavigationSort.BookPage
+            Case "Search Results" : sort = DocNavigationSort.SearchGrid
+            Case Else : sort = DocNavigationSort.RecordDate
+        End Select
+        Dim docId As Integer = New DocNavigator().GetDocID(CInt(lDocID), direction, sort)
+        If docId <= 0 OrElse docId = lDocID Then Exit Sub
+        If Not mLocked Then CheckInDoc(CInt(lDocID), -1)
+        bEditMode = False
+        _ResetRemovedLists()
+        OpenDoc(docId)
+    End Sub
+
     Private Sub tbbCancel_ItemClick(ByVal sender As Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles tbbCancel.ItemClick
         CancelDoc()
     End Sub
