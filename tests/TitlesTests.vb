@@ -155,4 +155,26 @@ Public Class TitlesTests
         Assert.False(service.DoesTitleNumberExist(nextNumber, title.ID))
     End Sub
 
+    <Fact>
+    Public Sub TitleDetailsListTheTitlesSavesAndReleasesNewestFirst()
+        SelectFreshDatabase()
+        Dim repo As New CSA.Titles.Data.Repository()
+        Dim title As New BrateNo.Title With {.TitleType = TitleTypes.Regular, .Number = "T-700", .VIN = "VIN700", .IssuedBy = 1}
+        title.TitleLiens.Add(New TitleLien With {.LienHolder = "Bank", .DocID = 5})
+        repo.Titles.Save(title)
+        Dim service As New BrateNo.Services.TitlesService(SqlConnectionString)
+        Dim lien = service.GetTitlesWithUnreleasedLiensByDocumentID(5).Single()
+        service.TerminateAndReleaseLiens(New BrateNo.Common.Arguments.LienTerminationArguments With {
+            .Liens = New List(Of BrateNo.Common.POCO.LienTermination) From {New BrateNo.Common.POCO.LienTermination With {.LienId = lien.LienId, .TitleId = lien.TitleId}},
+            .TerminationDocumentId = 9, .UserId = 1, .Workstation = "WS2"})
+
+        ' As the title form's View Details opens it.
+        Using details As New BrateNo.frmDocInfo(EventLogItemType.Title, title.ID, Nothing)
+            details.LoadEvents()
+            Dim grid = details.Controls.OfType(Of System.Windows.Forms.DataGridView)().Single()
+            Dim rows = CType(grid.DataSource, System.Data.DataTable).Rows.Cast(Of System.Data.DataRow)().ToList()
+            Assert.Equal({"Modified|admin|WS2", "Insert|admin|" & Environment.MachineName}, rows.Select(Function(r) r("Event") & "|" & r("User") & "|" & r("Workstation")))
+        End Using
+    End Sub
+
 End Class

@@ -3,7 +3,8 @@ Imports System.Data.OleDb
 Namespace BrateNo
     ''' <summary>
     ''' The details of a receipt, document or title: every entry its event log holds, newest first
-    ''' (a title's from the titles event log, the others' from the event log by item type and id).
+    ''' (a title's from the titles event log, its action as the event; the others' from the event
+    ''' log by item type and id).
     ''' </summary>
     Public Class frmDocInfo
         Inherits System.Windows.Forms.Form
@@ -43,7 +44,7 @@ Namespace BrateNo
 
             If _itemType = EventLogItemType.Title Then
                 For Each entry In New Services.TitlesService(SqlConnectionString).GetEventLogs(_itemId)
-                    events.Rows.Add(If(entry.EventDateTime, CObj(DBNull.Value)), userName(entry.UserId), entry.Title, entry.Details, entry.Workstation)
+                    events.Rows.Add(If(entry.EventDateTime, CObj(DBNull.Value)), userName(entry.UserId), entry.ActionType, entry.Details, entry.Workstation)
                 Next
             Else
                 Using cmd As New OleDbCommand("SELECT EventDateTime, UserID, Title, Details, Workstation FROM EventLog WHERE ItemType = ? AND ItemID = ? ORDER BY EventDateTime DESC, EntryID DESC", SharedConnection)
