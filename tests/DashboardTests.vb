@@ -109,4 +109,50 @@ Public Class DashboardTests
         End Using
     End Sub
 
+    ''' <summary>Lets the window messages run (the widget's count and its label's fade) until the condition holds.</summary>
+    Private Shared Function PumpUntil(ByVal condition As Func(Of Boolean)) As Boolean
+        Dim watch = Diagnostics.Stopwatch.StartNew()
+        While Not condition() AndAlso watch.Elapsed < TimeSpan.FromSeconds(15)
+            System.Windows.Forms.Application.DoEvents()
+            Threading.Thread.Sleep(20)
+        End While
+        Return condition()
+    End Function
+
+    <Fact>
+    Public Sub DocumentsRecordedWidgetCountsTheDocumentsOfItsRangeAndTheDashboardKeepsTheRange()
+        SelectFreshDatabase()
+        For Each doc In {Tuple.Create(1, Today.AddHours(9)), Tuple.Create(2, Today.AddHours(10)), Tuple.Create(3, Today.AddYears(-1))}
+            Using command = modMain.SharedConnection.CreateCommand()
+                command.CommandText = "INSERT INTO Documents (DocID, DocNumber, RecordDateTime) VALUES (?, ?, ?)"
+                command.Parameters.AddWithValue("@DocID", doc.Item1)
+                command.Parameters.AddWithValue("@DocNumber", "D-" & doc.Item1)
+                command.Parameters.AddWithValue("@Recorded", doc.Item2)
+                command.ExecuteNonQuery()
+                command.Parameters.Clear()
+                command.CommandText = "INSERT INTO DocInstruments (DocID, InstrumentID, IsPrimary) VALUES (" & doc.Item1 & ", 1, 1)"
+                command.ExecuteNonQuery()
+            End Using
+        Next
+        Dim saved = NewDashboard("Recording", WidgetLayouts.DoubleFull)
+        Dim find = Function(widget As System.Windows.Forms.Control, name As String) widget.Controls.Find(name, True).Single()
+
+        Using dashboard As New BrateNo.Controls.Dashboards.MainDashboard
+            dashboard.LoadDashboard(saved)
+            dashboard.AddWidget(WidgetControls.DocumentsRecorded, New UserDashboardWidgetEntity With {.DisplayIndex = -1, .DisplayStack = 1, .WidgetId = 4}, True)
+            Dim widget = dashboard.Widgets.Single()
+            ' Today's documents first; then the user picks Last Year.
+            Assert.True(PumpUntil(Function() find(widget, "LabelCount").Text = "2"))
+            CType(find(widget, "ComboBoxDateFilter"), System.Windows.Forms.ComboBox).SelectedValue = CInt(DocumentsRecordedDateFilters.LastYear)
+            Assert.True(PumpUntil(Function() find(widget, "LabelCount").Text = "1"))
+        End Using
+
+        Using dashboard As New BrateNo.Controls.Dashboards.MainDashboard
+            dashboard.LoadDashboard(New BrateNo.Services.DashboardService(SqlConnectionString).GetDashboardById(saved.Id))
+            Dim widget = dashboard.Widgets.Single()
+            Assert.Equal(CInt(DocumentsRecordedDateFilters.LastYear), CType(find(widget, "ComboBoxDateFilter"), System.Windows.Forms.ComboBox).SelectedValue)
+            Assert.True(PumpUntil(Function() find(widget, "LabelCount").Text = "1"))
+        End Using
+    End Sub
+
 End Class
