@@ -177,4 +177,30 @@ Public Class TitlesTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub TitlesOptionsPageRequiresHullVesselAndPropulsionUntilTheOfficeSavesOtherwise()
+        SelectFreshDatabase()
+        modMain.CurrentUser = BrateNo.CurrentUserInfo.Login("admin", "admin")
+        Dim check = Function(page As System.Windows.Forms.Control, name As String) CType(page.Controls.Find(name, True).Single(), System.Windows.Forms.CheckBox)
+
+        Using page As New BrateNo.TitlesOptionControl
+            page.LoadOptions()
+            ' With no saved value hull, vessel and propulsion read as required, the others as not.
+            Assert.Equal({True, True, True, False, False}, {"CheckBoxRequireHull", "CheckBoxRequireVessel", "CheckBoxRequirePropulsion", "CheckBoxRequireFactoryPrice", "CheckBoxRequireOwnerName"}.Select(Function(n) check(page, n).Checked))
+            check(page, "CheckBoxRequireHull").Checked = False
+            check(page, "CheckBoxRequireOwnerName").Checked = True
+            page.Save()
+        End Using
+
+        ' As the title form reads them when it checks a title.
+        Dim util As New BrateNo.Services.UtilitiesService(SqlConnectionString)
+        Assert.False(util.GetBooleanOption(New BrateNo.Common.Criteria.OptionCriteria With {.OptionKey = "titles_require_hull"}))
+        Assert.True(util.GetBooleanOption(New BrateNo.Common.Criteria.OptionCriteria With {.OptionKey = "titles_require_owner_name"}))
+        Using page As New BrateNo.TitlesOptionControl
+            page.LoadOptions()
+            Assert.False(check(page, "CheckBoxRequireHull").Checked)
+            Assert.True(check(page, "CheckBoxRequireOwnerName").Checked)
+        End Using
+    End Sub
+
 End Class

@@ -47,18 +47,18 @@ Partial Public Class TitlesOptionControl
         ' optional selected department
         Dim ds = AppOptions.GetOption(CSA.Titles.Options.Keys.RecordedTitleDepartment)
         If (Not String.IsNullOrWhiteSpace(ds)) Then
-            ' Equals is case-sensitive, so the saved name must match a loaded department exactly;
-            ' the first match is used.
-            Dim depts = From d In _departments Where d.DeptName.Equals(ds)
-            ' FirstOrDefault is Nothing when no department matches, so the saved name must be in
-            ' _departments.
+            ' The option holds the department's id, as Save writes the combo's value; the first
+            ' match is used.
+            Dim depts = From d In _departments Where d.DeptID.ToString().Equals(ds)
+            ' FirstOrDefault is Nothing when no department matches, so the saved department must
+            ' be in _departments.
             TitlesTitleDepartmentCombo.Text = depts.FirstOrDefault.DeptName
         End If
 
         ' lien department
         Dim lienDs = AppOptions.GetOption(CSA.Titles.Options.Keys.RecordedLienDepartment)
         If (Not String.IsNullOrWhiteSpace(lienDs)) Then
-            Dim depts = From d In _departments Where d.DeptName.Equals(lienDs)
+            Dim depts = From d In _departments Where d.DeptID.ToString().Equals(lienDs)
             ' Assigning Text selects the combo item whose display text equals the saved department
             ' name.
             TitlesLienDepartmentCombo.Text = depts.FirstOrDefault.DeptName
@@ -94,9 +94,10 @@ Partial Public Class TitlesOptionControl
         ' cash drawer
         Dim drawerName = AppOptions.GetOption(CSA.Titles.Options.Keys.RecordedCashDrawer)
         If (Not String.IsNullOrWhiteSpace(drawerName)) Then
-            Dim drawers = From d In CashDrawers Where d.Name = drawerName
-            ' The saved drawer name must match an entry in CashDrawers, because
-            ' FirstOrDefault.Name is read without a check.
+            ' The option holds the drawer's id, as Save writes the combo's value.
+            Dim drawers = From d In CashDrawers Where d.CashDrawerID.ToString() = drawerName
+            ' The saved drawer must be an entry of CashDrawers, because FirstOrDefault.Name is
+            ' read without a check.
             TitlesCashDrawerCombo.Text = drawers.FirstOrDefault.Name
         End If
 
