@@ -116,6 +116,43 @@ Public Class ReceiptTests
     End Sub
 
     <Fact>
+    Public Sub AdjustmentSavedThroughItsFormIsKeptAndVoidedWithItsTransactions()
+        SelectFreshDatabase()
+        Execute("INSERT INTO Accounts (AccountID, Name, AccountNumber, Active, SortOrder, AccountType) VALUES (4, 'Returned Checks', '100-400', 1, 1, 3)",
+                "INSERT INTO ReceiptAdjustmentTypes (ReceiptAdjustmentTypeID, Name, Description, IsNegative, AffectsCash, RevenueAccountID) VALUES (2, 'NSF', 'Returned check', 1, 0, 4)",
+                "INSERT INTO CashDrawers (CashDrawerID, Name, Workstation, Active) VALUES (1, 'Front Counter', 'REC-01', 1)")
+        modMain.AppOptions.SetOption("next_receipt_number", "1001")
+
+        Dim form As New BrateNo.Forms.ReceiptingAndPayments.AdjustmentReceiptForm(New BrateNo.Common.POCO.AdjustmentReceipt With {.CashDrawerId = 1}, True)
+        form.Show()
+        Dim types = Control(Of ComboBox)(form, "ComboBoxAdjustmentTypes")
+        Dim waited = Stopwatch.StartNew()
+        While types.Items.Count = 0 AndAlso waited.Elapsed.TotalSeconds < 20
+            Application.DoEvents()
+        End While
+        types.SelectedValue = 2
+        ' No option fills the date and time of a new adjustment: the clerk types them.
+        Control(Of BrateNo.CustomDatePicker)(form, "DatePickerAdjustmentDate").Date = Today
+        Control(Of Control)(form, "TextBoxTime").Text = "10:30 AM"
+        Control(Of Control)(form, "TextBoxAmount").Text = "-15.00"
+        Control(Of Control)(form, "TextBoxNotes").Text = "Check 1234 returned"
+        Control(Of Button)(form, "ButtonSaveAndClose").PerformClick()
+        Assert.True(form.IsDisposed)
+
+        Dim receiptId As Integer = CInt(Scalar("SELECT ReceiptID FROM Receipts WHERE Type = 'Adjustment'"))
+        Assert.Equal("Check 1234 returned", Scalar("SELECT Memo FROM Receipts WHERE ReceiptID = " & receiptId))
+        Assert.Equal(-15D, CDec(Scalar("SELECT SUM(Amount) FROM Transactions WHERE AccountID = 4 AND ReceiptID = " & receiptId)))
+
+        ' The void the adjustment window makes: the receipt and each of its transactions.
+        Dim service As New BrateNo.Services.ReceiptService(modMain.SqlConnectionString)
+        service.VoidAdjustmentAndRelatedTransactions(New BrateNo.Common.Arguments.VoidAdjustmentArgs With {
+            .ReceiptId = receiptId, .UserId = modMain.CurrentUser.UserID, .VoidReason = "Entered twice", .Workstation = "REC-01",
+            .TransactionIds = service.GetReceiptTransactionsInfo(receiptId).Select(Function(t) t.TransactionId).ToList()})
+        Assert.True(CBool(Scalar("SELECT Void FROM Receipts WHERE ReceiptID = " & receiptId)))
+        Assert.Equal(0L, CLng(Scalar("SELECT COUNT(*) FROM Transactions WHERE (Void IS NULL OR Void = 0) AND ReceiptID = " & receiptId)))
+    End Sub
+
+    <Fact>
     Public Sub UnpaidChargeIsPaidFromTheCustomersPrepaidBalances()
         SelectFreshDatabase()
         ' Two prepaid receipts of customer 9: 10 left on the first, 100 on the second.

@@ -110,6 +110,15 @@ Public Module modMain
         Return Text.RegularExpressions.Regex.IsMatch(address & "", "^(['_a-z0-9-]+)(\.['_a-z0-9-]+)*@([a-z0-9-]+)(\.[a-z0-9-]+)*(\.[a-z]{2,5})$", Text.RegularExpressions.RegexOptions.IgnoreCase)
     End Function
 
+    ''' <summary>
+    ''' The support view of a receipt's transactions, in the main window.
+    ''' </summary>
+    Public Sub ShowSupportReceiptDetails(ByVal receiptId As Long, ByVal receiptType As Global.BrateNo.Common.Enums.ReceiptTypes)
+        Dim details As New Global.BrateNo.Forms.Support.ReceiptTransactionsForm(receiptId, receiptType)
+        If TypeOf MainForm Is frmMain Then details.MdiParent = MainForm
+        details.Show()
+    End Sub
+
     Public Function GetMachineName() As String
         Return Environment.MachineName
     End Function
