@@ -182,4 +182,25 @@ Public Class ModulesTests
         Assert.Equal("Anna", found.Single().FirstName)
     End Sub
 
+    <Fact>
+    Public Sub ProtectedVinAddedInItsDialogFlagsTheVinUntilItExpires()
+        SelectFreshDatabase()
+        modMain.CurrentUser = BrateNo.CurrentUserInfo.Login("admin", "admin")
+        Dim repo As New CSA.Titles.Data.Repository()
+
+        ' As the protected VIN list's Add opens it: a VIN with a good check digit and an expiration date.
+        Using dialog As New BrateNo.ProtectedVinEditForm With {.MyRepo = repo}
+            dialog.Show()
+            Find(Of TextBox)(dialog, "VinTextBox").Text = "1M8GDM9AXKP042788"
+            Find(Of BrateNo.CustomDatePicker)(dialog, "ExpirationDatePicker").Date = Today.AddMonths(6)
+            Find(Of TextBox)(dialog, "ReasonTextBox").Text = "Stolen vehicle report"
+            Find(Of Button)(dialog, "btnOK").PerformClick()
+        End Using
+
+        Dim flag = repo.ProtectedVinProvider.GetAll(False).Single()
+        Assert.Equal({"1M8GDM9AXKP042788", "Stolen vehicle report"}, {flag.VIN, flag.Reason})
+        Assert.Equal(Today.AddMonths(6), flag.ExpirationDate.Value.Date)
+        Assert.Equal("Stolen vehicle report", repo.ProtectedVinProvider.GetReason("1M8GDM9AXKP042788"))
+    End Sub
+
 End Class
