@@ -5,12 +5,16 @@ Namespace BrateNo
 
         Friend WithEvents NewReceiptMenuItem As New ToolStripMenuItem With {.Name = "NewReceiptMenuItem", .Text = "New Receipt", .Tag = MenuItems.AddReceipt}
         Friend WithEvents ManageSecurityMenuItem As New ToolStripMenuItem With {.Name = "ManageSecurityMenuItem", .Text = "Manage Security", .Tag = MenuItems.ManageSecurity}
+        Friend WithEvents ManageCustomersMenuItem As New ToolStripMenuItem With {.Name = "ManageCustomersMenuItem", .Text = "Manage Customers", .Tag = MenuItems.ManageCustomers}
+        Friend WithEvents ManageRevenueAccountsMenuItem As New ToolStripMenuItem With {.Name = "ManageRevenueAccountsMenuItem", .Text = "Manage Revenue Accounts", .Tag = MenuItems.ManageRevenueAccounts}
 
         Friend WithEvents ExportMenuItem As New ToolStripMenuItem With {.Name = "ExportMenuItem", .Text = "Export..."}
 
         Private Sub frmMain_AddFileMenuItems(sender As Object, e As EventArgs) Handles MyBase.Load
             FileMenu.DropDownItems.Insert(0, NewReceiptMenuItem)
             SetupMenu.DropDownItems.Add(ManageSecurityMenuItem)
+            SetupMenu.DropDownItems.Add(ManageCustomersMenuItem)
+            SetupMenu.DropDownItems.Add(ManageRevenueAccountsMenuItem)
             FileMenu.DropDownItems.Insert(1, ExportMenuItem)
         End Sub
 
@@ -31,13 +35,15 @@ Namespace BrateNo
                 ManageERecordingVendorsMenuItem.Click, InstrumentListReportMenuItem.Click,
                 ReceiptAuditLogReportMenuItem.Click, ManageAdjustmentTypesMenuItem.Click, ManageCashDrawersMenuItem.Click,
                 ManagePaymentTypesMenuItem.Click, ManageFeeStructuresMenuItem.Click, ManageDepartmentsMenuItem.Click, ManageExtendedFieldsMenuItem.Click, ManageBookTypesMenuItem.Click,
-                NewReceiptMenuItem.Click, ManageSecurityMenuItem.Click
+                NewReceiptMenuItem.Click, ManageSecurityMenuItem.Click, ManageCustomersMenuItem.Click, ManageRevenueAccountsMenuItem.Click
             Dim form As Form = Nothing
             Select Case CType(CType(sender, ToolStripMenuItem).Tag, MenuItems)
                 Case MenuItems.ManageWorkstationsSettings : form = New Global.BrateNo.Forms.OptionsHardwareSystemSetup.WorkstationSettingsForm
                 Case MenuItems.LockedRecordAdmin : form = New Global.BrateNo.CheckOutAdminForm
                 Case MenuItems.ManageERecordingVendors : form = New Global.BrateNo.eRecordingManageVendorsForm
                 Case MenuItems.ManageAdjustmentTypes : form = New Global.BrateNo.Forms.ReceiptingAndPayments.AdjustmentTypesList
+                Case MenuItems.ManageCustomers : form = New Global.BrateNo.Forms.Customers.CustomersList
+                Case MenuItems.ManageRevenueAccounts : form = New Global.BrateNo.Forms.Customers.AccountsList
                 Case MenuItems.ManageCashDrawers : form = New Global.BrateNo.Forms.ReceiptingAndPayments.CashDrawerList
                 Case MenuItems.ManagePaymentTypes : form = New Global.BrateNo.Forms.ReceiptingAndPayments.PaymentTypesList
                 Case MenuItems.ManageFeeStructures : form = New Global.BrateNo.Forms.ReceiptingAndPayments.FeeStructuresList
