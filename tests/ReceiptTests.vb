@@ -153,6 +153,36 @@ Public Class ReceiptTests
     End Sub
 
     <Fact>
+    Public Sub ReceiptBuiltInCodeSavesItsNumberedDocumentWithTheFeesItsStructureWorksOut()
+        SelectFreshDatabase()
+        Execute("INSERT INTO Instruments (InstrumentID, Name) VALUES (5, 'Business Registration')",
+                "UPDATE Departments SET UseAutoNumber = 1, NextAvailNumber = 41, DocNumberFormat = 'BR-[inc]' WHERE DeptID = 1",
+                "INSERT INTO FeeStructures (FeeStructureID, Name, Active) VALUES (3, 'Registration', 1)",
+                "INSERT INTO FeeItems (FeeItemID, FeeStructureID, AccountID, Name, Formula, Active) VALUES (7, 3, 6, 'Filing', '10 + 2.5', 1)",
+                "INSERT INTO FeeItems (FeeItemID, FeeStructureID, AccountID, Name, Formula, Active) VALUES (8, 3, 6, 'Old fee', '99', 0)",
+                "INSERT INTO DeptInstruments (DeptID, FeeStructureID, InstrumentID) VALUES (1, 3, 5)")
+        modMain.AppOptions.SetOption("next_receipt_number", "2001")
+
+        ' As the document window receipts a business registration.
+        Dim receipt As New BrateNo.Automation.Receipts.Receipt With {.CreationSource = "Documents", .DepartmentID = 1, .ReceiptDateTime = Now}
+        receipt.Customer.Name = "ACME LLC"
+        receipt.ReturnTo.Name = "ACME LLC"
+        receipt.ReturnTo.City = "Fargo"
+        Dim item = receipt.NewItem(1, 5, 2, -1, -1)
+        Assert.Equal(12.5D, item.Amount)
+        Assert.Equal(BrateNo.Automation.Receipts.ReceiptStatus.ReceiptCreatedStatusEnum.Created, receipt.Save(BrateNo.Automation.Receipts.ReceiptSources.BusinessRegistrations))
+
+        Assert.Equal("2001", receipt.ReceiptNumber)
+        Assert.Equal("2002", modMain.AppOptions.GetOption("next_receipt_number"))
+        Assert.Equal("BR-41", Scalar("SELECT DocNumber FROM Documents WHERE DocID = " & item.Document.DocID))
+        Assert.Equal("Fargo", Scalar("SELECT ReturnCity FROM Documents WHERE ReceiptID = " & receipt.ReceiptID))
+        Assert.Equal(5L, CLng(Scalar("SELECT InstrumentID FROM DocInstruments WHERE DocID = " & item.Document.DocID)))
+        Assert.Equal(12.5D, CDec(Scalar("SELECT ChargeTotal FROM ReceiptItems WHERE ReceiptID = " & receipt.ReceiptID)))
+        Assert.Equal(-12.5D, CDec(Scalar("SELECT SUM(Amount) FROM Transactions WHERE PaymentType = 'Charge' AND FeeItemID = 7 AND ReceiptID = " & receipt.ReceiptID)))
+        Assert.Equal(1L, CLng(Scalar("SELECT COUNT(*) FROM Transactions WHERE ReceiptID = " & receipt.ReceiptID)))
+    End Sub
+
+    <Fact>
     Public Sub UnpaidChargeIsPaidFromTheCustomersPrepaidBalances()
         SelectFreshDatabase()
         ' Two prepaid receipts of customer 9: 10 left on the first, 100 on the second.

@@ -1,5 +1,5 @@
 ' Stands in for SQL Server's T-SQL dialect: the built-ins and spellings that the program's own SQL
-' uses, handed to SQLite. Functions SQLite can run as they are (GETDATE, GETUTCDATE, LEN, CHARINDEX, RIGHT) are
+' uses, handed to SQLite. Functions SQLite can run as they are (GETDATE, GETUTCDATE, LEN, CHARINDEX, RIGHT, DATALENGTH) are
 ' registered on every SQLite connection; what SQLite cannot parse is rewritten, token by token, so
 ' bracketed names are never touched, and string literals only where they hold a date as culture text.
 Imports System.Data.SQLite
@@ -19,6 +19,7 @@ Public Module TSql
         SQLiteFunction.RegisterFunction(GetType(LenFunction))
         SQLiteFunction.RegisterFunction(GetType(CharIndexFunction))
         SQLiteFunction.RegisterFunction(GetType(RightFunction))
+        SQLiteFunction.RegisterFunction(GetType(DataLengthFunction))
     End Sub
 
     ''' <summary>Opens a SQLite connection with the T-SQL functions registered.</summary>
@@ -64,6 +65,18 @@ Public Module TSql
         Public Overrides Function Invoke(args() As Object) As Object
             If args(0) Is Nothing OrElse TypeOf args(0) Is DBNull OrElse args(1) Is Nothing OrElse TypeOf args(1) Is DBNull Then Return DBNull.Value
             Return Convert.ToString(args(1)).IndexOf(Convert.ToString(args(0)), StringComparison.OrdinalIgnoreCase) + 1
+        End Function
+    End Class
+
+    ' DATALENGTH(x): the bytes a value takes, text as SQL Server's nvarchar holds it (two a
+    ' character); LINQ to SQL halves it when it asks whether a string is empty (String.IndexOf).
+    <SQLiteFunction(Name:="DATALENGTH", Arguments:=1, FuncType:=FunctionType.Scalar)>
+    Private Class DataLengthFunction
+        Inherits SQLiteFunction
+        Public Overrides Function Invoke(args() As Object) As Object
+            If args(0) Is Nothing OrElse TypeOf args(0) Is DBNull Then Return DBNull.Value
+            If TypeOf args(0) Is Byte() Then Return DirectCast(args(0), Byte()).Length
+            Return Convert.ToString(args(0), Globalization.CultureInfo.InvariantCulture).Length * 2
         End Function
     End Class
 
