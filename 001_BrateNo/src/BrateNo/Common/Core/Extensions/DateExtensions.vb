@@ -18,6 +18,12 @@ Namespace BrateNo.Common.Core.Extensions
             Return value.Date.AddDays(1).AddTicks(-1)
         End Function
 
+        ''' <summary>The beginning of the day before.</summary>
+        <Extension()>
+        Public Function YesterdayBeginning(value As Date) As Date
+            Return value.Date.AddDays(-1)
+        End Function
+
         <Extension()>
         Public Function BeginningOfWeek(value As Date) As Date
             Return value.Date.AddDays(-CInt(value.DayOfWeek))
