@@ -1,5 +1,6 @@
-' Stands in for DevExpress.XtraReports and DevExpress.XtraPrinting (the vendor's banded report): the detail
-' band's labels are printed once a data row, from their data bindings.
+' Stands in for DevExpress.XtraReports and DevExpress.XtraPrinting (the vendor's banded report): the report
+' header's labels, then the detail band's labels once a data row from their data bindings, then the
+' report footer's; printed, or exported as a PDF of page images.
 Imports System.Drawing.Printing
 Imports DevExpress.Utils
 
@@ -92,6 +93,7 @@ Namespace DevExpress.XtraReports.UI
         Public Property Padding As XtraPrinting.PaddingInfo
         Public Property TextAlignment As XtraPrinting.TextAlignment
         Public Property StylePriority As New StylePriority
+        Public Property Visible As Boolean = True
         Public ReadOnly Property DataBindings As New XRBindingCollection
 
         ''' <summary>The text the control prints for one data row.</summary>
@@ -127,6 +129,18 @@ Namespace DevExpress.XtraReports.UI
         Inherits Band
     End Class
 
+    Public Class ReportHeaderBand
+        Inherits Band
+    End Class
+
+    Public Class ReportFooterBand
+        Inherits Band
+    End Class
+
+    Public Class PrintingSystemBase
+        Public Property ShowMarginsWarning As Boolean = True
+    End Class
+
     ''' <summary>A report: prints its detail band once for each row of DataSource (sizes in hundredths of an inch).</summary>
     Public Class XtraReport
         Inherits Component
@@ -139,6 +153,8 @@ Namespace DevExpress.XtraReports.UI
         Public Property PageHeight As Integer = 1100
         Public Property PaperKind As PaperKind = PaperKind.Letter
         Public Property Version As String = ""
+        Public Property Name As String = ""
+        Public ReadOnly Property PrintingSystem As New PrintingSystemBase
         Public Event BeforePrint As PrintEventHandler
 
         ''' <summary>Prints the report on the given (or default) printer.</summary>
@@ -153,29 +169,93 @@ Namespace DevExpress.XtraReports.UI
             Dim document As New PrintDocument
             Dim rows As List(Of Object) = Nothing
             Dim index = 0
+            Dim headerDone = False, footerDone = False
             AddHandler document.BeginPrint, Sub(s, e)
                                                 RaiseEvent BeforePrint(Me, e)
                                                 rows = New List(Of Object)
                                                 If TypeOf DataSource Is IEnumerable Then rows.AddRange(ListBindingHelper.GetList(DataSource).Cast(Of Object)())
-                                                index = 0
+                                                index = 0 : headerDone = False : footerDone = False
                                             End Sub
             AddHandler document.PrintPage, Sub(s, e)
-                                               Dim detail = Bands.OfType(Of DetailBand)().FirstOrDefault()
                                                Dim y As Single = e.MarginBounds.Top
+                                               Dim drawBand = Sub(band As Band, row As Object)
+                                                                  For Each c In band.Controls.Where(Function(x) x.Visible)
+                                                                      Dim r As New RectangleF(e.MarginBounds.Left + c.LocationFloat.X, y + c.LocationFloat.Y, c.SizeF.Width, c.SizeF.Height)
+                                                                      Using format As New StringFormat With {.Alignment = If(c.TextAlignment.ToString().EndsWith("Right"), StringAlignment.Far, If(c.TextAlignment.ToString().EndsWith("Center"), StringAlignment.Center, StringAlignment.Near))}
+                                                                          e.Graphics.DrawString(c.GetText(row), If(c.Font, Control.DefaultFont), Brushes.Black, r, format)
+                                                                      End Using
+                                                                  Next
+                                                                  y += Math.Max(1, band.HeightF)
+                                                              End Sub
+                                               Dim header = Bands.OfType(Of ReportHeaderBand)().FirstOrDefault()
+                                               If header IsNot Nothing AndAlso Not headerDone Then drawBand(header, Nothing)
+                                               headerDone = True
+                                               Dim detail = Bands.OfType(Of DetailBand)().FirstOrDefault()
                                                While detail IsNot Nothing AndAlso index < rows.Count AndAlso y + detail.HeightF <= e.MarginBounds.Bottom
-                                                   For Each c In detail.Controls
-                                                       Dim r As New RectangleF(e.MarginBounds.Left + c.LocationFloat.X, y + c.LocationFloat.Y, c.SizeF.Width, c.SizeF.Height)
-                                                       Using format As New StringFormat With {.Alignment = If(c.TextAlignment.ToString().EndsWith("Right"), StringAlignment.Far, If(c.TextAlignment.ToString().EndsWith("Center"), StringAlignment.Center, StringAlignment.Near))}
-                                                           e.Graphics.DrawString(c.GetText(rows(index)), If(c.Font, Control.DefaultFont), Brushes.Black, r, format)
-                                                       End Using
-                                                   Next
-                                                   y += Math.Max(1, detail.HeightF)
+                                                   drawBand(detail, rows(index))
                                                    index += 1
                                                End While
-                                               e.HasMorePages = detail IsNot Nothing AndAlso index < rows.Count
+                                               Dim footer = Bands.OfType(Of ReportFooterBand)().FirstOrDefault()
+                                               Dim detailsDone = detail Is Nothing OrElse index >= rows.Count
+                                               If detailsDone AndAlso footer IsNot Nothing AndAlso Not footerDone AndAlso y + footer.HeightF <= e.MarginBounds.Bottom Then
+                                                   drawBand(footer, Nothing)
+                                                   footerDone = True
+                                               End If
+                                               e.HasMorePages = Not detailsDone OrElse (footer IsNot Nothing AndAlso Not footerDone)
                                            End Sub
             Return document
         End Function
+
+        ''' <summary>Writes the report as a PDF with one page image a page.</summary>
+        Public Sub ExportToPdf(stream As IO.Stream)
+            Dim pages As New List(Of Byte())
+            Dim sizes As New List(Of SizeF)
+            Using document = CreatePrintDocument()
+                Dim controller As New PreviewPrintController
+                document.PrintController = controller
+                document.Print()
+                For Each page In controller.GetPreviewPageInfo()
+                    Using bmp As New Bitmap(page.Image), ms As New IO.MemoryStream
+                        bmp.Save(ms, Imaging.ImageFormat.Jpeg)
+                        pages.Add(ms.ToArray())
+                    End Using
+                    ' PhysicalSize is in hundredths of an inch; a PDF page in points.
+                    sizes.Add(New SizeF(page.PhysicalSize.Width * 0.72F, page.PhysicalSize.Height * 0.72F))
+                    page.Image.Dispose()
+                Next
+            End Using
+            Dim ascii = Function(t As String) Text.Encoding.ASCII.GetBytes(t)
+            Dim objects As New List(Of Byte())
+            objects.Add(ascii("<< /Type /Catalog /Pages 2 0 R >>"))
+            objects.Add(ascii("<< /Type /Pages /Kids [" & String.Join(" ", Enumerable.Range(0, pages.Count).Select(Function(i) (3 + i * 3) & " 0 R")) & "] /Count " & pages.Count & " >>"))
+            For i = 0 To pages.Count - 1
+                Dim id = 3 + i * 3
+                Dim jpeg = pages(i)
+                Dim w = sizes(i).Width, h = sizes(i).Height
+                Using img = Image.FromStream(New IO.MemoryStream(jpeg))
+                    objects.Add(ascii(String.Format(Globalization.CultureInfo.InvariantCulture, "<< /Type /Page /Parent 2 0 R /MediaBox [0 0 {0:0.##} {1:0.##}] /Resources << /XObject << /Im{2} {2} 0 R >> >> /Contents {3} 0 R >>", w, h, id + 2, id + 1)))
+                    Dim content = ascii(String.Format(Globalization.CultureInfo.InvariantCulture, "q {0:0.##} 0 0 {1:0.##} 0 0 cm /Im{2} Do Q", w, h, id + 2))
+                    objects.Add(ascii("<< /Length " & content.Length & " >>" & vbLf & "stream" & vbLf).Concat(content).Concat(ascii(vbLf & "endstream")).ToArray())
+                    objects.Add(ascii("<< /Type /XObject /Subtype /Image /Width " & img.Width & " /Height " & img.Height & " /ColorSpace /DeviceRGB /BitsPerComponent 8 /Filter /DCTDecode /Length " & jpeg.Length & " >>" & vbLf & "stream" & vbLf).Concat(jpeg).Concat(ascii(vbLf & "endstream")).ToArray())
+                End Using
+            Next
+            Dim start = stream.Position
+            Dim offsets As New List(Of Long)
+            Dim write = Sub(b As Byte()) stream.Write(b, 0, b.Length)
+            write(ascii("%PDF-1.4" & vbLf))
+            For i = 0 To objects.Count - 1
+                offsets.Add(stream.Position - start)
+                write(ascii((i + 1) & " 0 obj" & vbLf))
+                write(objects(i))
+                write(ascii(vbLf & "endobj" & vbLf))
+            Next
+            Dim xref = stream.Position - start
+            write(ascii("xref" & vbLf & "0 " & (objects.Count + 1) & vbLf & "0000000000 65535 f " & vbLf))
+            For Each offset In offsets
+                write(ascii(offset.ToString("0000000000") & " 00000 n " & vbLf))
+            Next
+            write(ascii("trailer" & vbLf & "<< /Size " & (objects.Count + 1) & " /Root 1 0 R >>" & vbLf & "startxref" & vbLf & xref & vbLf & "%%EOF" & vbLf))
+        End Sub
 
         Public Sub BeginInit() Implements ISupportInitialize.BeginInit
         End Sub

@@ -46,13 +46,13 @@ Partial Public Class POAForm
             ' them into the generic branch.
             If ex.Message.StartsWith("This property cannot be set to an empty string.") Then
                 MessageBox.Show("Unable to send email." & Environment.NewLine & Environment.NewLine & "Error details: Email settings have not been properly entered.", "Email receipt", MessageBoxButtons.OK, MessageBoxIcon.Error)
-                LogEvents.LogEvent("Error emailing receipt", ex.Message, BrateNo.Common.Enums.EventItemTypes.Error, CInt(receiptNumber)) 'Error emailing receipt
+                LogEvents.LogEvent("Error emailing receipt", ex.Message, BrateNo.Common.Enums.EventItemTypes.ErrorEvent, CInt(receiptNumber)) 'Error emailing receipt
             ElseIf ex.Message.StartsWith("Email receipt format has not been selected.") Then
                 MessageBox.Show("Unable to send email." & Environment.NewLine & Environment.NewLine & ex.Message, "Email receipt", MessageBoxButtons.OK, MessageBoxIcon.Error)
-                LogEvents.LogEvent("Error emailing receipt", ex.Message, BrateNo.Common.Enums.EventItemTypes.Error, CInt(receiptNumber)) 'Error emailing receipt
+                LogEvents.LogEvent("Error emailing receipt", ex.Message, BrateNo.Common.Enums.EventItemTypes.ErrorEvent, CInt(receiptNumber)) 'Error emailing receipt
             Else
                 MessageBox.Show("Unable to send email." & Environment.NewLine & Environment.NewLine & "Error Details: " & ex.Message, "Email receipt", MessageBoxButtons.OK, MessageBoxIcon.Error)
-                LogEvents.LogEvent("Error emailing receipt", ex.Message, BrateNo.Common.Enums.EventItemTypes.Error, CInt(receiptNumber)) 'Error emailing receipt
+                LogEvents.LogEvent("Error emailing receipt", ex.Message, BrateNo.Common.Enums.EventItemTypes.ErrorEvent, CInt(receiptNumber)) 'Error emailing receipt
             End If
         End Try
     End Sub
