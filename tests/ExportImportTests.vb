@@ -572,4 +572,48 @@ Public Class ExportImportTests
         Assert.Equal(CStr(CInt(BrateNo.Common.Enums.DADSExportVetNameSources.Grantor)), modMain.AppOptions.GetOption("dads_export_vet_name_source"))
     End Sub
 
+    ''' <summary>
+    ''' Save Profile under a new name: the window's settings go into a new profile of this
+    ''' workstation, which is listed and chosen; going back to Default loads its own settings.
+    ''' </summary>
+    <Fact>
+    Public Sub ExportSettingsSavedAsANewProfileAreListedAndLoadedAgain()
+        Dim folder = _NewFolder()
+        _RecordTwoDocuments(folder)
+        Dim target = Path.Combine(folder, "nightly")
+
+        Using form As New BrateNo.frmExport
+            form.Show()
+            Dim profiles = _Control(Of System.Windows.Forms.ComboBox)(form, "cboProfiles")
+            Dim pathBox = _Control(Of System.Windows.Forms.TextBox)(form, "txtPath")
+            pathBox.Text = target
+            _Control(Of System.Windows.Forms.CheckBox)(form, "chkZip").Checked = True
+
+            ' The name dialog is modal: a timer fills it in and presses its OK.
+            Dim answer As New System.Windows.Forms.Timer With {.Interval = 100}
+            AddHandler answer.Tick, Sub()
+                                        Dim dialog = System.Windows.Forms.Application.OpenForms.OfType(Of BrateNo.Forms.ImportExportEmail.SaveExportProfileAsForm)().FirstOrDefault()
+                                        If dialog Is Nothing Then Return
+                                        answer.Stop()
+                                        _Control(Of System.Windows.Forms.TextBox)(dialog, "TextBoxProfileName").Text = "Nightly"
+                                        _Control(Of System.Windows.Forms.Button)(dialog, "ButtonCopy").PerformClick()
+                                    End Sub
+            answer.Start()
+            _Control(Of System.Windows.Forms.Button)(form, "btnSaveProfile").PerformClick()
+            answer.Dispose()
+
+            Assert.Equal({"Default", "Nightly"}, CType(profiles.DataSource, List(Of BrateNo.Common.POCO.Lookups.StandardComboBoxItem)).Select(Function(p) p.DisplayText).OrderBy(Function(n) n).ToArray())
+            Assert.Equal("Nightly", profiles.Text)
+            Assert.Equal(target, pathBox.Text)
+
+            profiles.SelectedIndex = profiles.FindStringExact("Default")
+            Assert.Equal("", pathBox.Text)
+            Assert.False(_Control(Of System.Windows.Forms.CheckBox)(form, "chkZip").Checked)
+
+            profiles.SelectedIndex = profiles.FindStringExact("Nightly")
+            Assert.Equal(target, pathBox.Text)
+            Assert.True(_Control(Of System.Windows.Forms.CheckBox)(form, "chkZip").Checked)
+        End Using
+    End Sub
+
 End Class
