@@ -616,4 +616,98 @@ Public Class ExportImportTests
         End Using
     End Sub
 
+    ''' <summary>
+    ''' An FTP server on this machine for one upload: it takes one stored file (passive mode) and
+    ''' keeps its name, folder and bytes.
+    ''' </summary>
+    Private NotInheritable Class LocalFtpServer
+        Private ReadOnly _listener As New System.Net.Sockets.TcpListener(System.Net.IPAddress.Loopback, 21)
+        Private ReadOnly _session As Threading.Tasks.Task(Of KeyValuePair(Of String, Byte()))
+
+        Public Sub New()
+            _listener.Start()
+            _session = Threading.Tasks.Task.Run(Function() _Serve())
+        End Sub
+
+        ''' <summary>The stored file's path and bytes; Nothing when none came.</summary>
+        Public Function ReceivedFile() As KeyValuePair(Of String, Byte())
+            Return If(_session.Wait(TimeSpan.FromSeconds(30)), _session.Result, Nothing)
+        End Function
+
+        Private Function _Serve() As KeyValuePair(Of String, Byte())
+            Dim stored As New KeyValuePair(Of String, Byte())
+            Dim folder = "/"
+            Dim data As System.Net.Sockets.TcpListener = Nothing
+            Using client = _listener.AcceptTcpClient(), stream = client.GetStream(),
+                  reader As New StreamReader(stream), writer As New StreamWriter(stream) With {.AutoFlush = True, .NewLine = vbCrLf}
+                writer.WriteLine("220 localhost")
+                Do
+                    Dim line = reader.ReadLine()
+                    If line Is Nothing Then Exit Do
+                    Dim verb = line.Split(" "c)(0).ToUpperInvariant()
+                    Dim argument = If(line.Length > verb.Length, line.Substring(verb.Length + 1), "")
+                    Select Case verb
+                        Case "USER" : writer.WriteLine("331 password please")
+                        Case "PASS" : writer.WriteLine("230 logged in")
+                        Case "PWD" : writer.WriteLine("257 """ & folder & """")
+                        Case "CWD" : folder = argument : writer.WriteLine("250 ok")
+                        Case "PASV"
+                            data = New System.Net.Sockets.TcpListener(System.Net.IPAddress.Loopback, 0)
+                            data.Start()
+                            Dim port = CType(data.LocalEndpoint, System.Net.IPEndPoint).Port
+                            writer.WriteLine(String.Format("227 Entering Passive Mode (127,0,0,1,{0},{1})", port \ 256, port Mod 256))
+                        Case "STOR"
+                            writer.WriteLine("150 receiving")
+                            Using upload = data.AcceptTcpClient(), received As New MemoryStream
+                                upload.GetStream().CopyTo(received)
+                                stored = New KeyValuePair(Of String, Byte())(folder.TrimEnd("/"c) & "/" & argument.TrimStart("/"c), received.ToArray())
+                            End Using
+                            data.Stop()
+                            writer.WriteLine("226 stored")
+                        Case "QUIT" : writer.WriteLine("221 bye") : Exit Do
+                        Case "EPSV", "EPRT" : writer.WriteLine("500 not here")
+                        Case Else : writer.WriteLine("200 ok")
+                    End Select
+                    If stored.Value IsNot Nothing AndAlso verb = "STOR" Then Exit Do
+                Loop
+            End Using
+            _listener.Stop()
+            Return stored
+        End Function
+    End Class
+
+    ''' <summary>
+    ''' The external export: the zip of the export goes to the FTP server the profile's address
+    ''' names (here on this machine), signed in with the window's user name and password, and no
+    ''' copy stays behind.
+    ''' </summary>
+    <Fact>
+    Public Sub ExternalExportSendsTheZipToTheFtpServer()
+        Dim folder = _NewFolder()
+        _RecordTwoDocuments(folder)
+        modMain.AppOptions.SetOption("use_passive_ftp", "yes")
+        Dim server As New LocalFtpServer
+
+        Using form As New BrateNo.frmExport
+            GetType(BrateNo.frmExport).GetField("Docs", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).SetValue(form, New Collection From {"101"})
+            form.Show()
+            _Control(Of System.Windows.Forms.RadioButton)(form, "radGridContents").Checked = True
+            _Control(Of System.Windows.Forms.RadioButton)(form, "radExternalExport").Checked = True
+            Assert.True(_Control(Of System.Windows.Forms.CheckBox)(form, "chkZip").Checked)
+            _Control(Of System.Windows.Forms.TextBox)(form, "txtPath").Text = "localhost/exports"
+            _Control(Of System.Windows.Forms.TextBox)(form, "txtUsername").Text = "county"
+            _Control(Of System.Windows.Forms.TextBox)(form, "txtPassword").Text = "secret"
+            Dim export = _Control(Of System.Windows.Forms.Button)(form, "btnExport")
+            export.PerformClick()
+            Assert.Equal("Report", export.Text)
+        End Using
+
+        Dim upload = server.ReceivedFile()
+        Assert.Matches("^/exports/BrateNo Export .*\.zip$", upload.Key)
+        Using zip As New ICSharpCode.SharpZipLib.Zip.ZipFile(New MemoryStream(upload.Value))
+            Assert.Equal({"Recorder/2024/Mar/07/2024-000101-0001.tif"}, zip.Cast(Of ICSharpCode.SharpZipLib.Zip.ZipEntry).Where(Function(e) e.IsFile).Select(Function(e) e.Name).ToArray())
+        End Using
+        Assert.False(Directory.Exists(Path.Combine(Path.GetTempPath(), "BratenoExport")))
+    End Sub
+
 End Class
