@@ -491,12 +491,10 @@ Public Class ExportImportTests
     End Class
 
     ''' <summary>
-    ''' Emailing search results: the window takes the user's mail settings (the server a setting
-    ''' names, here a mail server on this machine), sends the results' page images as TIFF
-    ''' attachments in one message, and keeps the recipient among the user's addresses.
+    ''' Sends the search results' images (both documents) from the email window to a mail server
+    ''' on this machine (the user's email_server setting) and returns the message it took.
     ''' </summary>
-    <Fact>
-    Public Sub EmailWindowSendsTheResultsPageImagesAndKeepsTheRecipient()
+    Private Shared Function _EmailSearchResults(singlePdf As Boolean) As String
         Dim folder = _NewFolder()
         _RecordTwoDocuments(folder)
         Dim server As New LocalSmtpServer
@@ -516,19 +514,37 @@ Public Class ExportImportTests
             System.Windows.Forms.Application.DoEvents()
         End While
         _Control(Of System.Windows.Forms.RadioButton)(form, "RadioButtonSendFromAllDocuments").Checked = True
+        _Control(Of System.Windows.Forms.CheckBox)(form, "CheckboxSendAsSinglePdf").Checked = singlePdf
         _Control(Of System.Windows.Forms.TextBox)(form, "TextBoxTo").Text = "clerk@title.test"
         _Control(Of System.Windows.Forms.TextBox)(form, "TextBoxSubject").Text = "Deed images"
         _Control(Of System.Windows.Forms.Button)(form, "ButtonSend").PerformClick()
         While Not form.IsDisposed AndAlso waited.Elapsed < TimeSpan.FromSeconds(40)
             System.Windows.Forms.Application.DoEvents()
         End While
-
-        Dim message = server.ReceivedMessage()
         Assert.True(form.IsDisposed)
+        Return server.ReceivedMessage()
+    End Function
+
+    ''' <summary>
+    ''' Emailing search results: the window takes the user's mail settings, sends the results'
+    ''' page images as TIFF attachments in one message, and keeps the recipient among the user's
+    ''' addresses.
+    ''' </summary>
+    <Fact>
+    Public Sub EmailWindowSendsTheResultsPageImagesAndKeepsTheRecipient()
+        Dim message = _EmailSearchResults(False)
         Assert.Contains("Subject: Deed images", message)
         Assert.Contains("clerk@title.test", message)
         Assert.Contains("2024-000101-0001.tif", message)
         Assert.Equal({"clerk@title.test"}, New BrateNo.Services.UserService(modMain.SqlConnectionString).GetUserEmailAddressListing(1).Select(Function(a) a.EmailAddress).ToArray())
+    End Sub
+
+    ''' <summary>"Send as single PDF": each document's pages go as one PDF named after the document.</summary>
+    <Fact>
+    Public Sub EmailWindowSendsEachDocumentsPagesAsOnePdf()
+        Dim message = _EmailSearchResults(True)
+        Assert.Contains("2024-000101_Images.pdf", message)
+        Assert.DoesNotContain("2024-000101-0001.tif", message)
     End Sub
 
     ''' <summary>
