@@ -637,13 +637,19 @@ Public Class ExportImportTests
     ''' keeps its name, folder and bytes.
     ''' </summary>
     Private NotInheritable Class LocalFtpServer
-        Private ReadOnly _listener As New System.Net.Sockets.TcpListener(System.Net.IPAddress.Loopback, 21)
+        Private ReadOnly _listener As New System.Net.Sockets.TcpListener(System.Net.IPAddress.Loopback, 0)
         Private ReadOnly _session As Threading.Tasks.Task(Of KeyValuePair(Of String, Byte()))
 
         Public Sub New()
             _listener.Start()
             _session = Threading.Tasks.Task.Run(Function() _Serve())
         End Sub
+
+        Public ReadOnly Property Port As Integer
+            Get
+                Return CType(_listener.LocalEndpoint, System.Net.IPEndPoint).Port
+            End Get
+        End Property
 
         ''' <summary>The stored file's path and bytes; Nothing when none came.</summary>
         Public Function ReceivedFile() As KeyValuePair(Of String, Byte())
@@ -710,7 +716,7 @@ Public Class ExportImportTests
             _Control(Of System.Windows.Forms.RadioButton)(form, "radGridContents").Checked = True
             _Control(Of System.Windows.Forms.RadioButton)(form, "radExternalExport").Checked = True
             Assert.True(_Control(Of System.Windows.Forms.CheckBox)(form, "chkZip").Checked)
-            _Control(Of System.Windows.Forms.TextBox)(form, "txtPath").Text = "localhost/exports"
+            _Control(Of System.Windows.Forms.TextBox)(form, "txtPath").Text = "localhost:" & server.Port & "/exports"
             _Control(Of System.Windows.Forms.TextBox)(form, "txtUsername").Text = "county"
             _Control(Of System.Windows.Forms.TextBox)(form, "txtPassword").Text = "secret"
             Dim export = _Control(Of System.Windows.Forms.Button)(form, "btnExport")

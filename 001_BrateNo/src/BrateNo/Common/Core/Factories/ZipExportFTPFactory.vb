@@ -5,7 +5,7 @@ Imports BrateNo.Common.Enums
 Namespace BrateNo.Common.Core.Factories
 ''' <summary>
 ''' Sends an export (a zip held in a MemoryStream) to an FTP server, the plain-FTP sibling of
-''' FileExportSFTPFactory. Address is the host and folder ("host/folder" or "ftp://host/folder");
+''' FileExportSFTPFactory. Address is the host and folder ("host/folder", "host:port/folder" or "ftp://host/folder");
 ''' the file keeps the name given to the constructor, else a timestamped "BrateNo Export" name.
 ''' </summary>
 Public Class ZipExportFTPFactory : Inherits AExternalFactory
@@ -54,7 +54,8 @@ Public Class ZipExportFTPFactory : Inherits AExternalFactory
             Dim fileName = If(String.IsNullOrWhiteSpace(_remoteFileName), "BrateNo Export " & Format(Now(), "MM-dd-yyyy hhmmss") & ".zip", _remoteFileName)
             Dim address = _ftpCredentials.Address.Trim()
             If Not address.StartsWith("ftp://", StringComparison.OrdinalIgnoreCase) Then address = "ftp://" & address
-            Dim target As New UriBuilder(address.TrimEnd("/"c) & "/" & fileName) With {.Port = port}
+            Dim target As New UriBuilder(address.TrimEnd("/"c) & "/" & fileName)
+            If port <> DEFAULT_FTP_PORT OrElse target.Uri.IsDefaultPort Then target.Port = port
 
             Dim request = DirectCast(WebRequest.Create(target.Uri), FtpWebRequest)
             request.Method = WebRequestMethods.Ftp.UploadFile
