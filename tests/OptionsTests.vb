@@ -160,6 +160,36 @@ Public Class OptionsTests
     End Sub
 
     <Fact>
+    Public Sub InstrumentTypeSavedThroughItsOptionsFormIsKeptWithItsDepartmentAndFee()
+        SelectFreshDatabase()
+        Execute("INSERT INTO FeeStructures (FeeStructureID, Name, Active) VALUES (7, 'Deed Fees', 1)")
+        modMain.CurrentUser = BrateNo.CurrentUserInfo.Login("admin", "admin")
+        modMain.CurrentConnectionInfo = New BrateNo.Common.Core.DatabaseConnectionInfo With {.Name = "BrateNo", .Server = "(local)", .Database = "BrateNo"}
+
+        Using main As New BrateNo.frmMain
+            modMain.MainForm = main
+            main.Show()
+            ' The options form refreshes the main window's active window after a save.
+            Dim security As New BrateNo.frmSecurity With {.MdiParent = main}
+            security.Show()
+            Using instrument As New BrateNo.Forms.Instruments.InstrumentTypeOptionsForm
+                instrument.Show()
+                Find(Of TextBox)(instrument, "txtInstName").Text = "Warranty Deed"
+                Find(Of TextBox)(instrument, "txtInstCode").Text = "WD"
+                Dim recording = CType(Find(Of DataGridView)(instrument, "gridDepts").DataSource, DataTable).Select("DeptID = '1'").Single()
+                recording("Selected") = True
+                recording("FeeStructureID") = 7
+                Find(Of Button)(instrument, "btnOK").PerformClick()
+            End Using
+            security.Close()
+        End Using
+
+        Assert.Equal({CObj("WD")}, Column("SELECT Code FROM Instruments WHERE Name = 'Warranty Deed'"))
+        Assert.Equal(7, CInt(Column("SELECT DeptInstruments.FeeStructureID FROM DeptInstruments INNER JOIN Instruments ON Instruments.InstrumentID = DeptInstruments.InstrumentID " &
+                                    "WHERE Instruments.Name = 'Warranty Deed' AND DeptInstruments.DeptID = 1").Single()))
+    End Sub
+
+    <Fact>
     Public Sub DateWrittenAsCultureTextReadsBackAsADate()
         SelectFreshDatabase()
         Dim written As New Date(2024, 3, 4, 9, 30, 0)

@@ -144,7 +144,7 @@ Public Class InstrumentTypeOptionsForm
 
         Dim service As New InstrumentService(SqlConnectionString)
 
-        Dim initInfo As InstrumentOptionsInitializationInfo = service.GetInstrumentOptionsInitializationInfo(InstrumentTypeId)
+        Dim initInfo As InstrumentOptionsInitializationInfo = service.GetInstrumentOptionsInitializationInfo(InstrumentTypeId, CurrentConnectionInfo.Server, CurrentConnectionInfo.Database)
 
         Dim option0 As New BrateNo.Common.POCO.Lookups.StandardComboBoxItem()
         option0.DisplayText = "Select format..."
@@ -1159,7 +1159,7 @@ Public Class InstrumentTypeOptionsForm
             ' so the saved type becomes available there.
             If applicableForm.GetType.ToString = "BrateNo.frmDocument" Then
                 thisform = applicableForm
-                thisform.LoadInstruments()
+                thisform.LoadInstrumentList()
             End If
         Next
         _RefreshReceipt()
