@@ -183,6 +183,41 @@ Public Class ReceiptTests
     End Sub
 
     <Fact>
+    Public Sub PrepaymentTakenInThePOAWindowIsSavedAsTheCustomersOpenBalance()
+        SelectFreshDatabase()
+        Execute("INSERT INTO Customers (CustomerID, Name, SelectionName, Active, Credit, Debit) VALUES (9, 'TITLE CO', 'TITLE CO', 1, 0, 1)",
+                "INSERT INTO PaymentTypes (PaymentTypeID, Name, Reference, OnAccount, RefRequired, ChargeDefault, NonChargeDefault, Refund, DefaultRefund) VALUES (1, 'Cash', '', 0, 0, 1, 1, 1, 1)",
+                "INSERT INTO CashDrawers (CashDrawerID, Name, Workstation, Active) VALUES (1, 'Front Counter', 'REC-01', 1)")
+        modMain.AppOptions.SetOption("next_receipt_number", "3001")
+
+        modMain.CurrentConnectionInfo = New BrateNo.Common.Core.DatabaseConnectionInfo With {.Name = "BrateNo", .Server = "(local)", .Database = "BrateNo"}
+        Using main As New BrateNo.frmMain
+            modMain.MainForm = main
+            main.Show()
+            Dim form As New BrateNo.Forms.ReceiptingAndPayments.POAForm
+            form.MdiParent = main
+            form.Show()
+            form.ChangeCashDrawer(1)
+            Dim customers = Control(Of ComboBox)(form, "cboCustomer")
+            customers.SelectedIndex = customers.FindStringExact("TITLE CO")
+            Control(Of Button)(form, "btnSelect").PerformClick()
+            Dim paymentTypes = Control(Of ComboBox)(form, "cboPaymentType")
+            paymentTypes.SelectedIndex = paymentTypes.FindStringExact("Cash")
+            Control(Of TextBox)(form, "txtAmount").Text = "100"
+            Control(Of Button)(form, "btnAdd").PerformClick()
+            Control(Of Button)(form, "btnSave").PerformClick()
+            Assert.True(form.IsDisposed)
+            modMain.MainForm = Nothing
+        End Using
+
+        Dim receiptId As Integer = CInt(Scalar("SELECT ReceiptID FROM Receipts WHERE Type = 'POA' AND CustomerID = 9"))
+        Assert.Equal("3001", Scalar("SELECT ReceiptNumber FROM Receipts WHERE ReceiptID = " & receiptId))
+        Assert.Equal(100D, CDec(Scalar("SELECT SUM(Amount) FROM Transactions WHERE TransactionType = 'POA' AND POAReceiptID = " & receiptId)))
+        Dim open = modMain.GetOpenPOAs(9, Now)
+        Assert.Equal(100D, CDec(open.Rows.Cast(Of System.Data.DataRow).Single()("Balance")))
+    End Sub
+
+    <Fact>
     Public Sub UnpaidChargeIsPaidFromTheCustomersPrepaidBalances()
         SelectFreshDatabase()
         ' Two prepaid receipts of customer 9: 10 left on the first, 100 on the second.

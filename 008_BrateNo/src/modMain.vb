@@ -359,6 +359,93 @@ Public Module modMain
     End Sub
 
     ''' <summary>
+    ''' Prints a POA (or refund on account) in the workstation's poa_type format, the letter report
+    ''' or a receipt layout file, on its receipt printer.
+    ''' </summary>
+    Public Sub PrintPOA(ByVal receiptId As Integer)
+        Dim poaType As String = AppOptions.GetOptionByWorkstation("poa_type")
+        Dim printer As New PrinterDefinition
+        printer.SetValue(AppOptions.GetOptionByWorkstation("receipt_printer"))
+        If poaType = "Letter" Then
+            Dim report As New rptReceiptLetter
+            report.GetReportData(receiptId)
+            report.Run()
+            report.Document.Name = "MelriBex POA"
+            report.Document.Printer.PrinterName = printer.PrinterName
+            report.Document.Print(False, True)
+        ElseIf poaType.EndsWith(".dpr") Then
+            Dim layout As New CustomLayouts.ReceiptLayout
+            layout.Open(poaType)
+            layout.Print(receiptId, False)
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' The customer's prepayments with money left at the date: one row per POA receipt
+    ''' (ReceiptID) with its Balance, the POA less all that was drawn or refunded from it.
+    ''' </summary>
+    Public Function GetOpenPOAs(ByVal customerId As Integer, ByVal asOf As Date) As DataTable
+        Dim table As New DataTable("OpenPOAs")
+        Using connection As New OleDbConnection(DBConStr), command As New OleDbCommand(
+                "SELECT Transactions.POAReceiptID AS ReceiptID, " &
+                "SUM(CASE WHEN Transactions.TransactionType = 'POA' THEN Transactions.Amount ELSE -Transactions.Amount END) AS Balance " &
+                "FROM Transactions INNER JOIN Receipts ON Receipts.ReceiptID = Transactions.ReceiptID " &
+                "WHERE Receipts.CustomerID = ? AND Receipts.ReceiptDateTime <= ? AND (Transactions.Void IS NULL OR Transactions.Void = 0) " &
+                "AND Transactions.POAReceiptID <> 0 GROUP BY Transactions.POAReceiptID " &
+                "HAVING SUM(CASE WHEN Transactions.TransactionType = 'POA' THEN Transactions.Amount ELSE -Transactions.Amount END) > 0 " &
+                "ORDER BY Transactions.POAReceiptID", connection)
+            command.Parameters.AddWithValue("@CustomerID", customerId)
+            command.Parameters.AddWithValue("@AsOf", asOf)
+            Using adapter As New OleDbDataAdapter(command)
+                adapter.Fill(table)
+            End Using
+        End Using
+        Return table
+    End Function
+
+    ''' <summary>
+    ''' Prints one line of text (a check endorsement or a received stamp) on the workstation's
+    ''' endorsement printer.
+    ''' </summary>
+    Public Sub SendValidationText(ByVal text As String)
+        Dim printer As New PrinterDefinition
+        printer.SetValue(AppOptions.GetOptionByWorkstation("endorse_printer"))
+        Using document As New System.Drawing.Printing.PrintDocument
+            If Not String.IsNullOrEmpty(printer.PrinterName) Then document.PrinterSettings.PrinterName = printer.PrinterName
+            AddHandler document.PrintPage, Sub(sender, e) e.Graphics.DrawString(text, Control.DefaultFont, Drawing.Brushes.Black, e.MarginBounds.Location)
+            document.Print()
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' True when the workstation has no network, so nothing can be sent from it; with showMessage
+    ''' the user is told.
+    ''' </summary>
+    Public Function IsRunningLocal(ByVal showMessage As Boolean) As Boolean
+        Dim runningLocal As Boolean = Not My.Computer.Network.IsAvailable
+        If runningLocal AndAlso showMessage Then MessageBox.Show("This workstation has no network connection.", "Running Local", MessageBoxButtons.OK, MessageBoxIcon.Information)
+        Return runningLocal
+    End Function
+
+    ''' <summary>
+    ''' Keeps a list's column widths for the user under the list's name.
+    ''' </summary>
+    Public Sub SaveListViewSettings(ByVal list As ListView, ByVal name As String)
+        Dim widths = String.Join(",", list.Columns.Cast(Of ColumnHeader).Select(Function(c) c.Width.ToString()))
+        AppOptions.SetOptionByUser("listview_" & name, CurrentUser.UserID, widths, Nothing)
+    End Sub
+
+    ''' <summary>
+    ''' Gives a list the column widths the user last left it with.
+    ''' </summary>
+    Public Sub LoadListViewSettings(ByVal list As ListView, ByVal name As String)
+        Dim widths = (AppOptions.GetOptionByUser("listview_" & name, CurrentUser.UserID) & "").Split(","c)
+        For i = 0 To Math.Min(widths.Length, list.Columns.Count) - 1
+            If IsNumeric(widths(i)) Then list.Columns(i).Width = CInt(widths(i))
+        Next
+    End Sub
+
+    ''' <summary>
     ''' The receipt layouts a workstation can print: each .dpr file of the Receipts folder under
     ''' resource_path, named by its file name (also its key), its value the file that receipt_size
     ''' then holds.

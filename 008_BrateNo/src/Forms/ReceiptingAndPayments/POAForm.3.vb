@@ -172,7 +172,7 @@ Partial Public Class POAForm
                 End If
 
                 ' Check whether the POA funds were already applied to a receipt
-                Dim receiptService As New Services.ReceiptService(Ancillary.SqlConnectionString)
+                Dim receiptService As New Services.ReceiptService(SqlConnectionString)
                 ' Once the POA's funds are on a receipt, charges and payments stay locked and only
                 ' the receipt fields open.
                 _transactionsReceipted = receiptService.DoesPoaHaveReceipt(ReceiptId)

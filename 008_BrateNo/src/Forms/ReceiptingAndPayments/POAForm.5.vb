@@ -344,11 +344,11 @@ Partial Public Class POAForm
             Next
 
 
-            ' Increment Receipt Number
+            ' Increment Receipt Number (in the same transaction as the POA)
             If AppOptions.GetOption("use_poa_sequence") = "yes" Then
-                AppOptions.SetOption("next_poa_number", CStr(receiptNumber + 1), Nothing, Nothing)
+                AppOptions.SetOption("next_poa_number", CStr(receiptNumber + 1), cn, Transaction)
             Else
-                AppOptions.SetOption("next_receipt_number", CStr(receiptNumber + 1), Nothing, Nothing)
+                AppOptions.SetOption("next_receipt_number", CStr(receiptNumber + 1), cn, Transaction)
             End If
 
 

@@ -223,12 +223,12 @@ Partial Public Class POAForm
         ' it is important to increment next poa number to avoid duplicate entry in the database
 
         If AppOptions.GetOption("use_poa_sequence") = "yes" Then
-            AppOptions.SetOption("next_poa_number", (receiptNumber + 1).ToString, Nothing, Nothing)
+            AppOptions.SetOption("next_poa_number", (receiptNumber + 1).ToString, con, transaction)
         Else
-            AppOptions.SetOption("next_receipt_number", (receiptNumber + 1).ToString, Nothing, Nothing)
+            AppOptions.SetOption("next_receipt_number", (receiptNumber + 1).ToString, con, transaction)
         End If
 
-        ' The option update above is not passed this transaction.
+        ' The next number is kept in the same transaction as the refund.
         transaction.Commit()
         cmd.Dispose()
         con.Close()

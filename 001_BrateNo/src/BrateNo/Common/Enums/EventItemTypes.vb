@@ -25,5 +25,6 @@ Namespace BrateNo.Common.Enums
         Subdivision
         System
         Item
+        Other
     End Enum
 End Namespace

@@ -1,0 +1,106 @@
+Imports BrateNo.Common.POCO
+
+Namespace BrateNo.Forms.ReceiptingAndPayments
+Partial Public Class POAForm
+
+    Private Sub _SaveState()
+        AppOptions.SetOptionByUser("customer_poa_state", CurrentUser.UserID, _controlStateSerialization.GetState(), Nothing)
+    End Sub
+
+    ''' <summary>
+    ''' The cash drawers a POA can be taken into (with the drawer of this POA), this one's chosen.
+    ''' </summary>
+    Private Sub _LoadCashDrawers()
+        Dim receiptService As New Services.ReceiptService(SqlConnectionString)
+        Dim criteria As New Common.Criteria.CashDrawerCriteria
+        If ReceiptId > 0 Then criteria.IncludeCashDrawerFromReceiptIds.Add(ReceiptId)
+        cboCashDrawers.DisplayMember = "DisplayText"
+        cboCashDrawers.ValueMember = "Value"
+        cboCashDrawers.DataSource = receiptService.GetCashDrawersForSelection(criteria)
+        If CashDrawerId > 0 Then cboCashDrawers.SelectedValue = CashDrawerId
+    End Sub
+
+    ''' <summary>
+    ''' Releases this POA's checkout: when locking, whoever holds it; otherwise this user's on this
+    ''' workstation.
+    ''' </summary>
+    Private Sub _CheckIn(ByVal isLocking As Boolean)
+        If ReceiptId <= 0 Then Return
+        Dim checkOutService As New Services.CheckoutService(SqlConnectionString)
+        If isLocking Then
+            checkOutService.CheckInByItemIdAndType(ReceiptId, EventLogItemType.POA)
+        Else
+            checkOutService.CheckIn(ReceiptId, EventLogItemType.POA, CurrentUser.UserID, GetMachineName(), ApplicationId)
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Checks the POA out to this user unless someone holds it; returns who held it before.
+    ''' </summary>
+    Private Function _CheckOut() As CheckoutResponse
+        If ReceiptId <= 0 Then Return New CheckoutResponse
+        Dim checkOutService As New Services.CheckoutService(SqlConnectionString)
+        Dim response As CheckoutResponse = checkOutService.IsCheckedOut(ReceiptId, EventLogItemType.POA, CurrentUser.UserID, GetMachineName(), ApplicationId)
+        If Not response.IsCheckedOut Then
+            checkOutService.CheckOut(ReceiptId, EventLogItemType.POA, CurrentUser.UserID, GetMachineName(), ApplicationId)
+        End If
+        Return response
+    End Function
+
+    ''' <summary>
+    ''' Offers each check payment for endorsement, with the office's endorsement text.
+    ''' </summary>
+    Private Sub _EndorseChecks()
+        Dim poaNumber As String = txtPOANum.Text.Trim()
+        For Each dr As DataRow In _paymentsDataTable.Rows
+            If dr("PaymentType") <> "Check" Then Continue For
+            Try
+                If MessageBox.Show("Would you like to endorse check #" & dr("Reference") & "?", "Endorse Check", MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button1) = DialogResult.Yes Then
+                    Dim validationString As String = AppOptions.GetOption("endorsement_text")
+                    If validationString = "" Then
+                        validationString = "POA# " & poaNumber & " For Dep Only County Recorder"
+                    Else
+                        validationString = validationString.Replace("[recnum]", poaNumber).Replace("[recdate]", PoaDatePicker.Date)
+                        validationString = validationString.Replace("[county]", AppOptions.GetOption("county_name")).Replace("[county_seat]", AppOptions.GetOption("county_seat"))
+                        validationString = validationString.Replace("[clerk]", AppOptions.GetOption("clerk_name")).Replace("[office]", AppOptions.GetOption("office_name"))
+                        validationString = validationString.Replace(Environment.NewLine, vbCrLf)
+                    End If
+                    SendValidationText(validationString)
+                End If
+            Catch exception As Exception
+                Beep()
+            End Try
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' Voids the POA with its transactions for the reason given. A POA whose money has gone onto a
+    ''' receipt cannot be voided.
+    ''' </summary>
+    Private Sub _StartVoid()
+        If Not _canVoid Then Return
+        Dim receiptService As New Services.ReceiptService(SqlConnectionString)
+        If receiptService.DoesPoaHaveReceipt(ReceiptId) Then
+            MessageBox.Show("Funds from this POA have been applied to a receipt.  It cannot be voided.", "Void POA", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+            Return
+        End If
+        _voidMemo = InputBox("Reason for voiding this POA:", "Void POA").Trim()
+        If _voidMemo = "" Then Return
+
+        Using cn As New OleDb.OleDbConnection(DBConStr), cmd As New OleDb.OleDbCommand
+            cn.Open()
+            cmd.Connection = cn
+            cmd.CommandText = SQLCompat("UPDATE Receipts SET Void = <TRUE /> WHERE ReceiptID = ?")
+            cmd.Parameters.AddWithValue("?", ReceiptId)
+            cmd.ExecuteNonQuery()
+            cmd.CommandText = SQLCompat("UPDATE Transactions SET Void = <TRUE />, ReceiptVoid = <TRUE /> WHERE ReceiptID = ?")
+            cmd.ExecuteNonQuery()
+        End Using
+        LogEvents.LogEvent("Voided", "POA " & txtPOANum.Text & " was voided: " & _voidMemo, BrateNo.Common.Enums.EventItemTypes.POA, ReceiptId)
+
+        OpenPOA(ReceiptId)
+        If TypeOf MainForm Is frmMain Then CType(MainForm, frmMain).fStart.InvalidateReceipts()
+    End Sub
+
+End Class
+End Namespace
