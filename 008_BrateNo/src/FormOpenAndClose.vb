@@ -148,7 +148,7 @@ Module FormOpenAndClose
             End If
         Next
 
-        Dim service As New ReceiptService(SqlConnectionString())
+        Dim service As New ReceiptService(SqlConnectionString)
         Dim adjustment = service.GetAdjustmentReceipt(receiptId)
         Dim adjustmentForm As New AdjustmentReceiptForm(adjustment, False)
         adjustmentForm.MdiParent = MainForm
