@@ -160,7 +160,7 @@ Public Class OptionsTests
     End Sub
 
     <Fact>
-    Public Sub InstrumentTypeSavedThroughItsOptionsFormIsKeptWithItsDepartmentAndFee()
+    Public Sub InstrumentTypeAddedFromTheListIsKeptWithItsDepartmentAndFeeAndListed()
         SelectFreshDatabase()
         Execute("INSERT INTO FeeStructures (FeeStructureID, Name, Active) VALUES (7, 'Deed Fees', 1)")
         modMain.CurrentUser = BrateNo.CurrentUserInfo.Login("admin", "admin")
@@ -169,19 +169,28 @@ Public Class OptionsTests
         Using main As New BrateNo.frmMain
             modMain.MainForm = main
             main.Show()
-            ' The options form refreshes the main window's active window after a save.
-            Dim security As New BrateNo.frmSecurity With {.MdiParent = main}
-            security.Show()
-            Using instrument As New BrateNo.Forms.Instruments.InstrumentTypeOptionsForm
-                instrument.Show()
-                Find(Of TextBox)(instrument, "txtInstName").Text = "Warranty Deed"
-                Find(Of TextBox)(instrument, "txtInstCode").Text = "WD"
-                Dim recording = CType(Find(Of DataGridView)(instrument, "gridDepts").DataSource, DataTable).Select("DeptID = '1'").Single()
-                recording("Selected") = True
-                recording("FeeStructureID") = 7
-                Find(Of Button)(instrument, "btnOK").PerformClick()
-            End Using
-            security.Close()
+            main.MainMenuStrip.Items.OfType(Of ToolStripMenuItem)().SelectMany(Function(m) m.DropDownItems.OfType(Of ToolStripMenuItem)()).
+                Single(Function(i) Equals(i.Tag, BrateNo.Common.Enums.MenuItems.ManageInstrumentTypes)).PerformClick()
+            Dim list = main.MdiChildren.OfType(Of BrateNo.frmInstruments)().Single()
+
+            ' Add opens the options form as a dialog: it is filled in and saved once it shows.
+            Dim fillIn As New Timer With {.Interval = 50}
+            AddHandler fillIn.Tick, Sub()
+                                        Dim instrument = Application.OpenForms.OfType(Of BrateNo.Forms.Instruments.InstrumentTypeOptionsForm)().FirstOrDefault()
+                                        If instrument Is Nothing OrElse Not instrument.Visible Then Return
+                                        fillIn.Stop()
+                                        Find(Of TextBox)(instrument, "txtInstName").Text = "Warranty Deed"
+                                        Find(Of TextBox)(instrument, "txtInstCode").Text = "WD"
+                                        Dim recording = CType(Find(Of DataGridView)(instrument, "gridDepts").DataSource, DataTable).Select("DeptID = '1'").Single()
+                                        recording("Selected") = True
+                                        recording("FeeStructureID") = 7
+                                        Find(Of Button)(instrument, "btnOK").PerformClick()
+                                    End Sub
+            fillIn.Start()
+            Find(Of Button)(list, "ButtonAdd").PerformClick()
+
+            Assert.Equal({"Warranty Deed"}, Find(Of ListView)(list, "ListViewInstruments").Items.Cast(Of ListViewItem).Select(Function(i) i.Text).ToArray())
+            list.Close()
         End Using
 
         Assert.Equal({CObj("WD")}, Column("SELECT Code FROM Instruments WHERE Name = 'Warranty Deed'"))

@@ -5,6 +5,7 @@ Namespace BrateNo
 
         Friend WithEvents NewReceiptMenuItem As New ToolStripMenuItem With {.Name = "NewReceiptMenuItem", .Text = "New Receipt", .Tag = MenuItems.AddReceipt}
         Friend WithEvents ManageSecurityMenuItem As New ToolStripMenuItem With {.Name = "ManageSecurityMenuItem", .Text = "Manage Security", .Tag = MenuItems.ManageSecurity}
+        Friend WithEvents ManageInstrumentTypesMenuItem As New ToolStripMenuItem With {.Name = "ManageInstrumentTypesMenuItem", .Text = "Manage Instrument Types", .Tag = MenuItems.ManageInstrumentTypes}
         Friend WithEvents ManageCustomersMenuItem As New ToolStripMenuItem With {.Name = "ManageCustomersMenuItem", .Text = "Manage Customers", .Tag = MenuItems.ManageCustomers}
         Friend WithEvents ManageRevenueAccountsMenuItem As New ToolStripMenuItem With {.Name = "ManageRevenueAccountsMenuItem", .Text = "Manage Revenue Accounts", .Tag = MenuItems.ManageRevenueAccounts}
 
@@ -13,6 +14,7 @@ Namespace BrateNo
         Private Sub frmMain_AddFileMenuItems(sender As Object, e As EventArgs) Handles MyBase.Load
             FileMenu.DropDownItems.Insert(0, NewReceiptMenuItem)
             SetupMenu.DropDownItems.Add(ManageSecurityMenuItem)
+            SetupMenu.DropDownItems.Add(ManageInstrumentTypesMenuItem)
             SetupMenu.DropDownItems.Add(ManageCustomersMenuItem)
             SetupMenu.DropDownItems.Add(ManageRevenueAccountsMenuItem)
             FileMenu.DropDownItems.Insert(1, ExportMenuItem)
@@ -35,7 +37,7 @@ Namespace BrateNo
                 ManageERecordingVendorsMenuItem.Click, InstrumentListReportMenuItem.Click,
                 ReceiptAuditLogReportMenuItem.Click, ManageAdjustmentTypesMenuItem.Click, ManageCashDrawersMenuItem.Click,
                 ManagePaymentTypesMenuItem.Click, ManageFeeStructuresMenuItem.Click, ManageDepartmentsMenuItem.Click, ManageExtendedFieldsMenuItem.Click, ManageBookTypesMenuItem.Click,
-                NewReceiptMenuItem.Click, ManageSecurityMenuItem.Click, ManageCustomersMenuItem.Click, ManageRevenueAccountsMenuItem.Click
+                NewReceiptMenuItem.Click, ManageSecurityMenuItem.Click, ManageInstrumentTypesMenuItem.Click, ManageCustomersMenuItem.Click, ManageRevenueAccountsMenuItem.Click
             Dim form As Form = Nothing
             Select Case CType(CType(sender, ToolStripMenuItem).Tag, MenuItems)
                 Case MenuItems.ManageWorkstationsSettings : form = New Global.BrateNo.Forms.OptionsHardwareSystemSetup.WorkstationSettingsForm
@@ -57,6 +59,7 @@ Namespace BrateNo
                 Case MenuItems.ReceiptAuditLogReport : form = New Global.BrateNo.frmReceiptAuditReport
                 Case MenuItems.AddReceipt : form = New Global.BrateNo.frmReceipt
                 Case MenuItems.ManageSecurity : form = New Global.BrateNo.frmSecurity
+                Case MenuItems.ManageInstrumentTypes : form = New Global.BrateNo.frmInstruments
             End Select
             If form Is Nothing Then Return
             form.MdiParent = Me
