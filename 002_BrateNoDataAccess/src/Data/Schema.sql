@@ -441,7 +441,8 @@ CREATE TABLE [Documents] (
     [MortgageAmount] money,
     [Source] text COLLATE NOCASE,
     [ReturnMethod] text COLLATE NOCASE,
-    [WasCreatedFromHelperImage] bit DEFAULT 0
+    [WasCreatedFromHelperImage] bit DEFAULT 0,
+    [AutoIndexed] bit
 );
 CREATE TABLE [ePackage] (
     [ePackageID] INTEGER PRIMARY KEY,
@@ -1682,7 +1683,8 @@ CREATE TABLE [TitleLiens] (
     [TermDocID] int,
     [ReceivedDate] datetime,
     [IsMobileHome] bit DEFAULT 0,
-    [LienHolderSelectionName] nvarchar(100) COLLATE NOCASE DEFAULT ''
+    [LienHolderSelectionName] nvarchar(100) COLLATE NOCASE DEFAULT '',
+    [CreatedBy] int
 );
 CREATE TABLE [TitleMakes] (
     [ID] INTEGER PRIMARY KEY,
