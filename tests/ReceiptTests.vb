@@ -116,6 +116,27 @@ Public Class ReceiptTests
     End Sub
 
     <Fact>
+    Public Sub PaymentDialogOffersOnAccountToChargeCustomersOnly()
+        SelectFreshDatabase()
+        Execute("INSERT INTO Customers (CustomerID, Name, SelectionName, Active, Credit, Debit) VALUES (9, 'TITLE CO', 'TITLE CO', 1, 0, 1)",
+                "INSERT INTO Customers (CustomerID, Name, SelectionName, Active, Credit, Debit) VALUES (10, 'DOE JANE', 'DOE JANE', 1, 0, 0)",
+                "INSERT INTO PaymentTypes (PaymentTypeID, Name, Reference, OnAccount, RefRequired, ChargeDefault, NonChargeDefault, Refund, DefaultRefund) VALUES (1, 'Cash', '', 0, 0, 0, 1, 1, 1)",
+                "INSERT INTO PaymentTypes (PaymentTypeID, Name, Reference, OnAccount, RefRequired, ChargeDefault, NonChargeDefault, Refund, DefaultRefund) VALUES (3, 'On Account', '', 1, 0, 1, 0, 0, 0)")
+
+        For Each customer In {New With {.Id = 9, .Charges = True}, New With {.Id = 10, .Charges = False}}
+            Dim form = NewReceipt(customer.Id, 25D)
+            Dim payment As New BrateNo.frmReceiptPayment With {.ReceiptTotal = form.ReceiptTotal()}
+            payment.Show(form)
+            Dim paymentType = Control(Of ComboBox)(payment, "cboPaymentType")
+            Assert.Equal(customer.Charges, paymentType.FindStringExact("On Account") >= 0)
+            ' A charge customer starts on its account, any other in cash.
+            Assert.Equal(If(customer.Charges, "On Account", "Cash"), paymentType.Text)
+            payment.Close()
+            form.Close()
+        Next
+    End Sub
+
+    <Fact>
     Public Sub AdjustmentSavedThroughItsFormIsKeptAndVoidedWithItsTransactions()
         SelectFreshDatabase()
         Execute("INSERT INTO Accounts (AccountID, Name, AccountNumber, Active, SortOrder, AccountType) VALUES (4, 'Returned Checks', '100-400', 1, 1, 3)",
@@ -215,6 +236,28 @@ Public Class ReceiptTests
         Assert.Equal(100D, CDec(Scalar("SELECT SUM(Amount) FROM Transactions WHERE TransactionType = 'POA' AND POAReceiptID = " & receiptId)))
         Dim open = modMain.GetOpenPOAs(9, Now)
         Assert.Equal(100D, CDec(open.Rows.Cast(Of System.Data.DataRow).Single()("Balance")))
+    End Sub
+
+    <Fact>
+    Public Sub FeeFormulasTakeTheirInputValuesAndAnUnreadableFormulaChargesNothing()
+        SelectFreshDatabase()
+        Execute("INSERT INTO Instruments (InstrumentID, Name) VALUES (5, 'Mortgage')",
+                "INSERT INTO FeeStructures (FeeStructureID, Name, Active) VALUES (3, 'Mortgages', 1)",
+                "INSERT INTO FeeInputs (FeeInputID, Name, Code, Type) VALUES (1, 'Pages', 'PG', 'i')",
+                "INSERT INTO FeeInputs (FeeInputID, Name, Code, Type) VALUES (2, 'Extra pages', 'XPG', 'i')",
+                "INSERT INTO FeeItems (FeeItemID, FeeStructureID, AccountID, Name, Formula, Active) VALUES (7, 3, 6, 'Recording', '10 + 2 * PG + XPG', 1)",
+                "INSERT INTO FeeItems (FeeItemID, FeeStructureID, AccountID, Name, Formula, Active) VALUES (8, 3, 6, 'Broken', '4 *', 1)",
+                "INSERT INTO DeptInstruments (DeptID, FeeStructureID, InstrumentID) VALUES (1, 3, 5)")
+
+        Dim item = New BrateNo.Automation.Receipts.Receipt().NewItem(1, 5, 4, -1, -1)
+        Assert.Equal({"PG", "XPG"}, item.FeeStructure.Inputs.Select(Function(i) i.Code).OrderBy(Function(c) c))
+        item.FeeStructure.Inputs.Single(Function(i) i.Code = "PG").Value = "4"
+        item.FeeStructure.Inputs.Single(Function(i) i.Code = "XPG").Value = "1"
+        item.Calculate()
+        ' XPG is replaced whole, not as an X before PG.
+        Assert.Equal(19D, item.FeeStructure.Items.Single(Function(f) f.Name = "Recording").Total)
+        Assert.Equal(0D, item.FeeStructure.Items.Single(Function(f) f.Name = "Broken").Total)
+        Assert.Equal(19D, item.Amount)
     End Sub
 
     <Fact>
