@@ -10,6 +10,9 @@ Namespace BrateNo
         Friend WithEvents ManageRevenueAccountsMenuItem As New ToolStripMenuItem With {.Name = "ManageRevenueAccountsMenuItem", .Text = "Manage Revenue Accounts", .Tag = MenuItems.ManageRevenueAccounts}
 
         Friend WithEvents ExportMenuItem As New ToolStripMenuItem With {.Name = "ExportMenuItem", .Text = "Export..."}
+        Friend WithEvents NewPOAMenuItem As New ToolStripMenuItem With {.Name = "NewPOAMenuItem", .Text = "New POA"}
+        Friend WithEvents NewRefundMenuItem As New ToolStripMenuItem With {.Name = "NewRefundMenuItem", .Text = "New Refund on Account"}
+        Friend WithEvents NewAdjustmentMenuItem As New ToolStripMenuItem With {.Name = "NewAdjustmentMenuItem", .Text = "New Adjustment"}
 
         Private Sub frmMain_AddFileMenuItems(sender As Object, e As EventArgs) Handles MyBase.Load
             FileMenu.DropDownItems.Insert(0, NewReceiptMenuItem)
@@ -18,6 +21,9 @@ Namespace BrateNo
             SetupMenu.DropDownItems.Add(ManageCustomersMenuItem)
             SetupMenu.DropDownItems.Add(ManageRevenueAccountsMenuItem)
             FileMenu.DropDownItems.Insert(1, ExportMenuItem)
+            FileMenu.DropDownItems.Insert(1, NewPOAMenuItem)
+            FileMenu.DropDownItems.Insert(2, NewRefundMenuItem)
+            FileMenu.DropDownItems.Insert(3, NewAdjustmentMenuItem)
         End Sub
 
         ''' <summary>
@@ -27,6 +33,26 @@ Namespace BrateNo
         Private Sub ExportMenuItem_Click(sender As Object, e As EventArgs) Handles ExportMenuItem.Click
             Dim form As New Global.BrateNo.frmExport
             form.Show(Me)
+        End Sub
+
+        ''' <summary>
+        ''' A new pay on account (or refund on account) in the main window, for users who may add one.
+        ''' </summary>
+        Private Sub NewPOAMenuItem_Click(sender As Object, e As EventArgs) Handles NewPOAMenuItem.Click, NewRefundMenuItem.Click
+            If Not CurrentUser.HasRights("poa_add") Then
+                InsRightsMessage()
+                Return
+            End If
+            Dim form As New Global.BrateNo.Forms.ReceiptingAndPayments.POAForm
+            If sender Is NewRefundMenuItem Then form.NewRefund()
+            form.MdiParent = Me
+            form.Show()
+        End Sub
+
+        Private Sub NewAdjustmentMenuItem_Click(sender As Object, e As EventArgs) Handles NewAdjustmentMenuItem.Click
+            Dim form As New Global.BrateNo.Forms.ReceiptingAndPayments.AdjustmentReceiptForm(New Global.BrateNo.Common.POCO.AdjustmentReceipt With {.CashDrawerId = CurrentUser.CashDrawerID}, True)
+            form.MdiParent = Me
+            form.Show()
         End Sub
 
         ''' <summary>
