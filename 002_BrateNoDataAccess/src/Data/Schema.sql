@@ -1321,6 +1321,17 @@ CREATE TABLE [PT55PartyNames] (
     [FirstName] varchar(70) COLLATE NOCASE,
     PRIMARY KEY ([PartyID])
 );
+CREATE TABLE [QCSteps] (
+    [ID] INTEGER PRIMARY KEY,
+    [WorkflowStepActionItemID] int DEFAULT 0
+);
+CREATE TABLE [QCTasks] (
+    [ID] INTEGER PRIMARY KEY,
+    [Completed] bit DEFAULT 0,
+    [InvoiceID] int DEFAULT 0,
+    [QCStepID] int DEFAULT 0,
+    [WorkflowTaskID] int DEFAULT 0
+);
 CREATE TABLE [ReceiptAdjustmentTypes] (
     [ReceiptAdjustmentTypeID] INTEGER PRIMARY KEY,
     [Name] nvarchar(50) COLLATE NOCASE,
@@ -2034,6 +2045,10 @@ CREATE TABLE [WorkflowSteps] (
     [Active] bit,
     [Sort] int,
     [IsUserDefined] bit DEFAULT 0
+);
+CREATE TABLE [WorkflowStepActionItems] (
+    [ID] INTEGER PRIMARY KEY,
+    [WorkflowStepID] int DEFAULT 0
 );
 CREATE TABLE [WorkflowTaskActionItems] (
     [ID] INTEGER PRIMARY KEY,
