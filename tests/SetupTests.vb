@@ -201,6 +201,40 @@ Public Class SetupTests
     End Sub
 
     <Fact>
+    Public Sub SubdivisionsMergedIntoOneTakeTheirLegalsAliasesAndUnitsWithThem()
+        SelectFreshDatabase()
+        For Each statement In {"INSERT INTO Cities (CityID, CityName) VALUES (2, 'Fargo')",
+                               "INSERT INTO Subdivisions (SubdivisionID, CityID, SubdivisionName) VALUES (10, 2, 'Oak Park')",
+                               "INSERT INTO Subdivisions (SubdivisionID, CityID, SubdivisionName) VALUES (11, 2, 'Oak Park Addn')",
+                               "INSERT INTO Subdivisions (SubdivisionID, CityID, SubdivisionName) VALUES (12, 3, 'Elm Acres')",
+                               "INSERT INTO Legals (LegalID, DocID, SubdivisionID) VALUES (1, 40, 11)",
+                               "INSERT INTO SubdivisionAliases (SubdivisionID, AliasText) VALUES (11, 'OPA')",
+                               "INSERT INTO SubdivisionUnits (SubdivisionID) VALUES (11)"}
+            Using command = modMain.SharedConnection.CreateCommand()
+                command.CommandText = statement
+                command.ExecuteNonQuery()
+            End Using
+        Next
+
+        ' As the cities and subdivisions window's Merge button opens it for the city selected.
+        Using merge As New BrateNo.Forms.CitySubdivision.frmMergeSubdivisions With {.bCitySubs = True, .iCitySubs = 2}
+            merge.Show()
+            Dim ticks = Find(Of CheckedListBox)(merge, "lstMerge")
+            Assert.Equal({"Oak Park", "Oak Park Addn"}, ticks.Items.Cast(Of System.Data.DataRowView).Select(Function(r) CStr(r("SubdivisionName"))))
+            ticks.SetItemChecked(1, True)
+            Find(Of ComboBox)(merge, "cboKeep").SelectedValue = 10L
+            Find(Of Button)(merge, "btnMerge").PerformClick()
+            Assert.Equal(DialogResult.OK, merge.DialogResult)
+        End Using
+
+        Using command = modMain.SharedConnection.CreateCommand()
+            command.CommandText = "SELECT (SELECT COUNT(*) FROM Subdivisions WHERE SubdivisionID = 11) || ',' || (SELECT SubdivisionID FROM Legals WHERE LegalID = 1) || ',' || " &
+                                  "(SELECT SubdivisionID FROM SubdivisionAliases) || ',' || (SELECT SubdivisionID FROM SubdivisionUnits)"
+            Assert.Equal("0,10,10,10", CStr(command.ExecuteScalar()))
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub BookTypeSavedByItsEditorIsListed()
         SelectFreshDatabase()
         Using command = modMain.SharedConnection.CreateCommand()

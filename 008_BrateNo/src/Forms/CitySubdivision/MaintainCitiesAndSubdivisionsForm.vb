@@ -852,7 +852,7 @@ Partial Public Class MaintainCitiesAndSubdivisionsForm
 													.UserID = CurrentUser.UserID,
 													.EventDateTime = Now(),
 													.Details = String.Format("City name changed from {0} to {1}.", oldValue, newValue),
-													.ItemType = EventLogType.Document,
+													.ItemType = EventLogItemType.Document,
 													.ItemID = d,
 													.Workstation = GetMachineName(),
 													.EntryDateTime = DateTime.Now}
@@ -893,7 +893,7 @@ Partial Public Class MaintainCitiesAndSubdivisionsForm
 													.UserID = CurrentUser.UserID,
 													.EventDateTime = Now(),
 													.Details = String.Format("Subdivision name changed from {0} to {1}.", oldValue, newValue),
-													.ItemType = EventLogType.Document,
+													.ItemType = EventLogItemType.Document,
 													.ItemID = d,
 													.Workstation = GetMachineName(),
 													.EntryDateTime = DateTime.Now}
