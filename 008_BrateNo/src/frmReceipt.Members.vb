@@ -288,6 +288,7 @@ Partial Public Class frmReceipt
         End If
 
         If chkPrintReceipt.Checked Then PrintReceipt(iReceiptID)
+        If SendEmailCheckBox.Checked Then EmailReceipt()
 
         If TypeOf MainForm Is frmMain Then CType(MainForm, frmMain).fStart.InvalidateReceipts()
         Return True
@@ -305,6 +306,44 @@ Partial Public Class frmReceipt
                 ShowTotals()
             End If
         End Using
+    End Sub
+
+    ''' <summary>
+    ''' Voids the saved receipt with all its transactions, for the reason the user gives.
+    ''' </summary>
+    Private Sub tbbVoidReceipt_ItemClick(sender As Object, e As DevExpress.XtraBars.ItemClickEventArgs) Handles tbbVoidReceipt.ItemClick
+        If iReceiptID = 0 Then Return
+        Dim voidReason As String = InputBox("Reason for voiding this receipt:", "Void Receipt").Trim()
+        If voidReason = "" Then Return
+        Dim service As New Services.ReceiptService(SqlConnectionString)
+        service.VoidAdjustmentAndRelatedTransactions(New Global.BrateNo.Common.Arguments.VoidAdjustmentArgs With {
+            .ReceiptId = iReceiptID, .UserId = CurrentUser.UserID, .VoidReason = voidReason, .Workstation = GetMachineName(),
+            .TransactionIds = service.GetReceiptTransactionsInfo(iReceiptID).Select(Function(t) t.TransactionId).ToList()})
+        OpenReceipt(iReceiptID)
+        ShowTotals()
+        If TypeOf MainForm Is frmMain Then CType(MainForm, frmMain).fStart.InvalidateReceipts()
+    End Sub
+
+    Private Sub EmailReceiptBarButton_ItemClick(sender As Object, e As DevExpress.XtraBars.ItemClickEventArgs) Handles EmailReceiptBarButton.ItemClick
+        If iReceiptID <> 0 Then EmailReceipt()
+    End Sub
+
+    ''' <summary>
+    ''' Sends the saved receipt to the customer's email in the workstation's email_receipt_size
+    ''' format; a failure is told, not thrown.
+    ''' </summary>
+    Private Sub EmailReceipt()
+        Try
+            Dim helper As New Global.BrateNo.Classes.ReceiptHelper(iReceiptID, AppOptions.GetOptionByWorkstation("email_receipt_size"), txtReceiptNumber.Text, ciCustomer.Email & "", ciCustomer.Name & "")
+            helper.EmailReceipt()
+        Catch ex As Exception
+            MessageBox.Show("Unable to send email." & Environment.NewLine & Environment.NewLine & "Error details: " & ex.Message, "Email receipt", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            LogEvents.LogEvent("Error emailing receipt", ex.Message, Global.BrateNo.Common.Enums.EventItemTypes.ErrorEvent, iReceiptID)
+        End Try
+    End Sub
+
+    Private Sub BarButtonItemViewTransactions_ItemClick(sender As Object, e As DevExpress.XtraBars.ItemClickEventArgs) Handles BarButtonItemViewTransactions.ItemClick
+        If iReceiptID <> 0 Then ShowSupportReceiptDetails(iReceiptID, Global.BrateNo.Common.Enums.ReceiptTypes.Receipt)
     End Sub
 
     Private Sub tbbSave_ItemClick(sender As Object, e As DevExpress.XtraBars.ItemClickEventArgs) Handles tbbSave.ItemClick
