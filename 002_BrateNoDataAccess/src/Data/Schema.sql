@@ -2115,7 +2115,7 @@ CREATE TABLE [ZipCodes] (
 -- The first rows a new county starts from: one department, and an administrator who signs in
 -- as admin with the password admin (stored as its MD5 hash, as the sign-in compares it) and holds
 -- every security key through the Administrators role.
-INSERT INTO [Departments] ([DeptID], [DeptName], [UseAutoNumber], [DocNumberPrefix], [DocNumberLength], [NextAvailNumber], [DocNumberFormat], [Active]) VALUES (1, 'Recording', 1, '', 6, 1, '[year]-[inc:6]', 1);
+INSERT INTO [Departments] ([DeptID], [DeptName], [UseAutoNumber], [DocNumberPrefix], [DocNumberLength], [NextAvailNumber], [DocNumberFormat], [Active], [UseAutoNumberDirectIndex]) VALUES (1, 'Recording', 1, '', 6, 1, '[year]-[inc:6]', 1, 0);
 INSERT INTO [Users] ([UserID], [UserName], [FullName], [Password], [Active], [Internal], [RequireReceiptLogin], [WorkflowEnabled], [LockDeptFilter], [SystemUser], [TrackPrinting], [PublicPrinting]) VALUES (1, 'admin', 'Administrator', '21232f297a57a5a743894a0e4a801fc3', 1, 0, 0, 1, 0, 0, 0, 0);
 INSERT INTO [UserDept] ([UserDeptID], [UserID], [DeptID], [Default]) VALUES (1, 1, 1, 1);
 INSERT INTO [Roles] ([RoleID], [RoleName], [Description]) VALUES (1, 'Administrators', 'Every right in the program');
@@ -2200,6 +2200,10 @@ INSERT INTO [Keys] ([KeyID], [KeyName]) VALUES ('dash_view_rss_feed', 'ViewNewsF
 INSERT INTO [Keys] ([KeyID], [KeyName]) VALUES ('dash_config_general', 'ConfigureGeneralInfoWidget');
 INSERT INTO [Keys] ([KeyID], [KeyName]) VALUES ('dash_config_contactInfo', 'ConfigureContactInfoWidget');
 INSERT INTO [Keys] ([KeyID], [KeyName]) VALUES ('dash_config_findit_shortcuts', 'MaintainFindItWidgetShortcuts');
+-- The pay on account rights the POA window checks.
+INSERT INTO [Keys] ([KeyID], [KeyName]) VALUES ('poa_add', 'AddPOA');
+INSERT INTO [Keys] ([KeyID], [KeyName]) VALUES ('poa_edit_own', 'EditOwnPOA');
+INSERT INTO [Keys] ([KeyID], [KeyName]) VALUES ('poa_edit_otheruser', 'EditOthersPOA');
 -- The widgets the program holds (Widgets.InternalKey is the WidgetControls value), in the General catalog.
 INSERT INTO [WidgetCatalog] ([ID], [Name]) VALUES (1, 'General');
 INSERT INTO [Widgets] ([ID], [Name], [ViewSecurityKeyID], [InternalKey]) VALUES (1, 'Contact Information', NULL, 3);
