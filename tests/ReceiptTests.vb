@@ -261,6 +261,31 @@ Public Class ReceiptTests
     End Sub
 
     <Fact>
+    Public Sub OpenPrepaymentsAreThoseWithMoneyLeftAfterDrawsAndRefunds()
+        SelectFreshDatabase()
+        ' 60: 100 less a 30 draw and a 10 refund on account; 61: used up; 62: voided; 63: another customer's.
+        Execute("INSERT INTO Receipts (ReceiptID, ReceiptNumber, CustomerID, Type, Void, ReceiptDateTime) VALUES (60, '60', 9, 'POA', 0, '2020-01-02 00:00:00')",
+                "INSERT INTO Transactions (ReceiptID, Amount, TransactionType, PaymentType, POAReceiptID, Void) VALUES (60, 100, 'POA', 'Cash', 60, 0)",
+                "INSERT INTO Transactions (ReceiptID, Amount, TransactionType, PaymentType, POAReceiptID, Void) VALUES (70, 30, 'Document', 'On Account', 60, 0)",
+                "INSERT INTO Transactions (ReceiptID, Amount, TransactionType, PaymentType, POAReceiptID, Void) VALUES (71, 10, 'ROA', 'Cash', 60, 0)",
+                "INSERT INTO Receipts (ReceiptID, ReceiptNumber, CustomerID, Type, Void, ReceiptDateTime) VALUES (61, '61', 9, 'POA', 0, '2020-01-02 00:00:00')",
+                "INSERT INTO Transactions (ReceiptID, Amount, TransactionType, PaymentType, POAReceiptID, Void) VALUES (61, 20, 'POA', 'Cash', 61, 0)",
+                "INSERT INTO Transactions (ReceiptID, Amount, TransactionType, PaymentType, POAReceiptID, Void) VALUES (72, 20, 'Document', 'On Account', 61, 0)",
+                "INSERT INTO Receipts (ReceiptID, ReceiptNumber, CustomerID, Type, Void, ReceiptDateTime) VALUES (62, '62', 9, 'POA', 1, '2020-01-02 00:00:00')",
+                "INSERT INTO Transactions (ReceiptID, Amount, TransactionType, PaymentType, POAReceiptID, Void) VALUES (62, 40, 'POA', 'Cash', 62, 1)",
+                "INSERT INTO Receipts (ReceiptID, ReceiptNumber, CustomerID, Type, Void, ReceiptDateTime) VALUES (63, '63', 8, 'POA', 0, '2020-01-02 00:00:00')",
+                "INSERT INTO Transactions (ReceiptID, Amount, TransactionType, PaymentType, POAReceiptID, Void) VALUES (63, 50, 'POA', 'Cash', 63, 0)")
+        ' The draws' receipts are the customer's too.
+        Execute("INSERT INTO Receipts (ReceiptID, ReceiptNumber, CustomerID, Type, Void, ReceiptDateTime) VALUES (70, '70', 9, 'Receipt', 0, '2020-01-03 00:00:00')",
+                "INSERT INTO Receipts (ReceiptID, ReceiptNumber, CustomerID, Type, Void, ReceiptDateTime) VALUES (71, '71', 9, 'ROA', 0, '2020-01-03 00:00:00')",
+                "INSERT INTO Receipts (ReceiptID, ReceiptNumber, CustomerID, Type, Void, ReceiptDateTime) VALUES (72, '72', 9, 'Receipt', 0, '2020-01-03 00:00:00')")
+
+        Dim open = modMain.GetOpenPOAs(9, Now).Rows.Cast(Of System.Data.DataRow).ToList()
+        Assert.Equal({60L}, open.Select(Function(r) CLng(r("ReceiptID"))))
+        Assert.Equal(60D, CDec(open.Single()("Balance")))
+    End Sub
+
+    <Fact>
     Public Sub UnpaidChargeIsPaidFromTheCustomersPrepaidBalances()
         SelectFreshDatabase()
         ' Two prepaid receipts of customer 9: 10 left on the first, 100 on the second.
