@@ -34,12 +34,12 @@ Namespace BrateNo
 
         Private Sub ReturnAndValidateDocumentsMenuItem_Click(sender As Object, e As EventArgs) Handles ReturnAndValidateDocumentsMenuItem.Click
             Dim form As New Global.BrateNo.Forms.Documents.frmReturnDocuments
-            form.ShowDialog(Me)
+            form.Show(Me)
         End Sub
 
         Private Sub AssignBatchToWorkflowMenuItem_Click(sender As Object, e As EventArgs) Handles AssignBatchToWorkflowMenuItem.Click
             Dim form As New AssignToBatchForm
-            form.ShowDialog(Me)
+            form.Show(Me)
         End Sub
 
     End Class
