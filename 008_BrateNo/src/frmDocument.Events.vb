@@ -226,6 +226,8 @@ Partial Public Class frmDocument
                     _SaveCollateral(con, txn)
                     _SaveClasses(con, txn)
                     SaveCustomFieldValues(con, txn)
+                    ' A new document starts its instrument's workflow as created (direct indexing).
+                    If bIsNewDoc Then WorkflowTaskComplete(CInt(lDocID), EnumsAndStructs.WorkflowTaskKeys.Created, con, txn)
                     txn.Commit()
                 Catch
                     txn.Rollback()
