@@ -235,6 +235,29 @@ Public Class SetupTests
     End Sub
 
     <Fact>
+    Public Sub CustomerAddedThroughTheDetailsWindowIsSavedWithWhatWasTypedAndItsGroup()
+        SelectFreshDatabase()
+        modMain.CurrentUser = BrateNo.CurrentUserInfo.Login("admin", "admin")
+        Using command = modMain.SharedConnection.CreateCommand()
+            command.CommandText = "INSERT INTO Groups (GroupID, Name) VALUES (3, 'Title Companies')"
+            command.ExecuteNonQuery()
+        End Using
+
+        ' As the payment dialog's Add Customer to Lookup opens it with the customer typed there.
+        Using details As New BrateNo.Forms.Customers.CustomerDetailsForm With {.AddCustomer = True, .CustomerName = "ACME TITLE", .CustomerCity = "Fargo", .CustomerZip = "58102"}
+            details.Show()
+            Find(Of ComboBox)(details, "cboAccountTypes").Text = "Debit"
+            Find(Of ListView)(details, "lvwGroups").Items.Cast(Of ListViewItem).Single(Function(i) i.Text = "Title Companies").Checked = True
+            Find(Of Button)(details, "btnOK").PerformClick()
+            Assert.True(details.CustomerId > 0)
+        End Using
+
+        Dim saved = New BrateNo.Services.CustomerService(modMain.SqlConnectionString).GetCustomers(New BrateNo.Common.Criteria.CustomerCriteria()).Single()
+        Assert.Equal({"ACME TITLE", "Fargo", "58102", "Debit"}, {saved.Name, saved.City, saved.Zip, saved.CustomerType})
+        Assert.Equal({3}, saved.CustomerGroups)
+    End Sub
+
+    <Fact>
     Public Sub BookTypeSavedByItsEditorIsListed()
         SelectFreshDatabase()
         Using command = modMain.SharedConnection.CreateCommand()

@@ -133,6 +133,21 @@ Partial Public Class frmReceiptPayment
         End If
     End Sub
 
+    ''' <summary>
+    ''' Adds the customer typed in to the customer lookup (the customer details window, filled
+    ''' with what was typed) and picks the customer added.
+    ''' </summary>
+    Private Sub btnAddCustomer_Click(sender As Object, e As EventArgs) Handles btnAddCustomer.Click
+        Using details As New Forms.Customers.CustomerDetailsForm With {.AddCustomer = True, .CustomerName = cboName.Text, .CustomerAddress1 = TextBoxCustomerAddress1.Text,
+                .CustomerAddress2 = TextBoxCustomerAddress2.Text, .CustomerCity = TextBoxCustomerCity.Text, .CustomerState = ComboBoxCustomerState.Text,
+                .CustomerZip = TextBoxCustomerZip.Text, .CustomerEmail = TextBoxCustomerEmailAddress.Text}
+            If details.ShowDialog(Me) = DialogResult.OK Then
+                _LoadCustomers()
+                _DetermineAndSetSelectedCustomer(New EnumsAndStructs.CustomerInfo With {.CustomerID = details.CustomerId.ToString(), .Name = details.CustomerName})
+            End If
+        End Using
+    End Sub
+
     Private Sub _SaveState()
         AppOptions.SetOptionByUser("receipt_payment_state", CurrentUser.UserID, _controlStateSerialization.GetState(), Nothing)
     End Sub
