@@ -103,7 +103,7 @@ Public Class AssignToBatchForm
                 If NumberToTextBox.Text.Trim = "" Then
                     documents = (From docs In dcDocProData.Documents
                                  Where docs.DocNumberPadded = NumberFromTextBox.Text.PadLeft(20, "0"c) And
-                                 docs.DepartmentID = (Me.DepartmentComboBox.SelectedValue)
+                                 docs.DepartmentID = CInt(Me.DepartmentComboBox.SelectedValue)
                                  Select docs).ToList
 
                     ' A pending task is an entry with a nonzero WorkflowTaskID and no
@@ -115,7 +115,7 @@ Public Class AssignToBatchForm
                        Where el.WorkflowTaskID <> 0 And
                                el.EventDateTime Is Nothing And
                                docs.DocNumberPadded = NumberFromTextBox.Text.PadLeft(20, "0"c) And
-                               docs.DepartmentID = (Me.DepartmentComboBox.SelectedValue)
+                               docs.DepartmentID = CInt(Me.DepartmentComboBox.SelectedValue)
                                Select el).ToList
                 Else
                     ' The range is inclusive at both ends. If From is greater than To, no
@@ -123,7 +123,7 @@ Public Class AssignToBatchForm
                     documents = (From docs In dcDocProData.Documents
                                  Where docs.DocNumberPadded >= NumberFromTextBox.Text.PadLeft(20, "0"c) And
                                  docs.DocNumberPadded <= NumberToTextBox.Text.PadLeft(20, "0"c) And
-                                 docs.DepartmentID = (Me.DepartmentComboBox.SelectedValue)
+                                 docs.DepartmentID = CInt(Me.DepartmentComboBox.SelectedValue)
                                  Select docs).ToList
 
                     removedDocList = (From el In dcDocProData.EventLogs
@@ -133,7 +133,7 @@ Public Class AssignToBatchForm
                                el.EventDateTime Is Nothing And
                                docs.DocNumberPadded >= NumberFromTextBox.Text.PadLeft(20, "0"c) And
                                docs.DocNumberPadded <= NumberToTextBox.Text.PadLeft(20, "0"c) And
-                               docs.DepartmentID = (Me.DepartmentComboBox.SelectedValue)
+                               docs.DepartmentID = CInt(Me.DepartmentComboBox.SelectedValue)
                                Select el).ToList
                 End If
 

@@ -277,11 +277,11 @@ Partial Public Class frmDocument
             mReturnTo.Name, mReturnTo.Address1, mReturnTo.Address2, mReturnTo.City, mReturnTo.State, mReturnTo.Zip,
             _DateOrNull(ReturnedDatePicker.Text), CInt(Val(txtPages.Text)), txtNotes.Text, TextBoxInternalNotes.Text,
             CDec(Val(txtConsideration.Text)), CDec(Val(MortgageAmountTextBox.Text)), txtFileNumber.Text,
-            _DateOrNull(ValidatedDatePicker.Text), _DateOrNull(ExpiratationDatePicker.Text), Now, CurrentUser.UserID}
+            _DateOrNull(ValidatedDatePicker.Text), _DateOrNull(ExpiratationDatePicker.Text), Now, CurrentUser.UserID, DocNumber.PadLeft(20, "0"c)}
         Const columns As String = "DocNumber = ?, DepartmentID = ?, DocumentDate = ?, RecordDateTime = ?, ReceivedFrom = ?, ReturnTo = ?, " _
             & "ReturnAdd1 = ?, ReturnAdd2 = ?, ReturnCity = ?, ReturnState = ?, ReturnZip = ?, DateReturned = ?, Pages = ?, Notes = ?, " _
             & "InternalNotes = ?, Consideration = ?, MortgageAmount = ?, FileNumber = ?, ValidatedDate = ?, ExpirationDate = ?, " _
-            & "LastModDateTime = ?, LastModID = ?"
+            & "LastModDateTime = ?, LastModID = ?, DocNumberPadded = ?"
 
         If bIsNewDoc Then
             _Execute(con, txn, "INSERT INTO Documents (CreateDateTime, CreatorID, eRecorded) VALUES (?, ?, " & SQL_FALSE & ")", Now, CurrentUser.UserID)
