@@ -261,6 +261,47 @@ Public Class ReceiptTests
     End Sub
 
     <Fact>
+    Public Sub RefundOnAccountIsTakenFromTheCustomersPrepaymentsInTurn()
+        SelectFreshDatabase()
+        Execute("INSERT INTO Customers (CustomerID, Name, SelectionName, Active, Credit, Debit) VALUES (9, 'TITLE CO', 'TITLE CO', 1, 0, 1)",
+                "INSERT INTO PaymentTypes (PaymentTypeID, Name, Reference, OnAccount, RefRequired, ChargeDefault, NonChargeDefault, Refund, DefaultRefund) VALUES (1, 'Cash', '', 0, 0, 1, 1, 1, 1)",
+                "INSERT INTO CashDrawers (CashDrawerID, Name, Workstation, Active) VALUES (1, 'Front Counter', 'REC-01', 1)",
+                "INSERT INTO Receipts (ReceiptID, ReceiptNumber, CustomerID, Type, Void, ReceiptDateTime) VALUES (60, '60', 9, 'POA', 0, '2020-01-02 00:00:00')",
+                "INSERT INTO Transactions (ReceiptID, Amount, TransactionType, PaymentType, POAReceiptID, Void) VALUES (60, 20, 'POA', 'Cash', 60, 0)",
+                "INSERT INTO Receipts (ReceiptID, ReceiptNumber, CustomerID, Type, Void, ReceiptDateTime) VALUES (61, '61', 9, 'POA', 0, '2020-01-02 00:00:00')",
+                "INSERT INTO Transactions (ReceiptID, Amount, TransactionType, PaymentType, POAReceiptID, Void) VALUES (61, 100, 'POA', 'Cash', 61, 0)")
+        modMain.AppOptions.SetOption("next_receipt_number", "3001")
+
+        modMain.CurrentConnectionInfo = New BrateNo.Common.Core.DatabaseConnectionInfo With {.Name = "BrateNo", .Server = "(local)", .Database = "BrateNo"}
+        Using main As New BrateNo.frmMain
+            modMain.MainForm = main
+            main.Show()
+            Dim form As New BrateNo.Forms.ReceiptingAndPayments.POAForm
+            form.NewRefund()
+            form.MdiParent = main
+            form.Show()
+            form.ChangeCashDrawer(1)
+            Dim customers = Control(Of ComboBox)(form, "cboCustomer")
+            customers.SelectedIndex = customers.FindStringExact("TITLE CO")
+            Control(Of Button)(form, "btnSelect").PerformClick()
+            Dim paymentTypes = Control(Of ComboBox)(form, "cboPaymentType")
+            paymentTypes.SelectedIndex = paymentTypes.FindStringExact("Cash")
+            Control(Of TextBox)(form, "txtAmount").Text = "50"
+            Control(Of Button)(form, "btnAdd").PerformClick()
+            Control(Of TextBox)(form, "txtNotes").Text = "Closing the account"
+            Control(Of Button)(form, "btnSave").PerformClick()
+            Assert.True(form.IsDisposed)
+            modMain.MainForm = Nothing
+        End Using
+
+        Dim refundId As Integer = CInt(Scalar("SELECT ReceiptID FROM Receipts WHERE Type = 'ROA'"))
+        ' 20 from the first prepayment, the other 30 from the next.
+        Assert.Equal(20D, CDec(Scalar("SELECT SUM(Amount) FROM Transactions WHERE TransactionType = 'ROA' AND POAReceiptID = 60 AND ReceiptID = " & refundId)))
+        Assert.Equal(30D, CDec(Scalar("SELECT SUM(Amount) FROM Transactions WHERE TransactionType = 'ROA' AND POAReceiptID = 61 AND ReceiptID = " & refundId)))
+        Assert.Equal(70D, CDec(modMain.GetOpenPOAs(9, Now).Rows.Cast(Of System.Data.DataRow).Single()("Balance")))
+    End Sub
+
+    <Fact>
     Public Sub OpenPrepaymentsAreThoseWithMoneyLeftAfterDrawsAndRefunds()
         SelectFreshDatabase()
         ' 60: 100 less a 30 draw and a 10 refund on account; 61: used up; 62: voided; 63: another customer's.
