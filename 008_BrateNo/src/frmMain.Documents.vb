@@ -11,11 +11,14 @@ Namespace BrateNo
 
         Friend WithEvents AssignBatchToWorkflowMenuItem As New ToolStripMenuItem With {.Name = "AssignBatchToWorkflowMenuItem", .Text = "Assign Batch to Workflow", .Tag = MenuItems.AssignBatchToWorkflow}
 
+        Friend WithEvents ReceivedDateTimeStampMenuItem As New ToolStripMenuItem With {.Name = "ReceivedDateTimeStampMenuItem", .Text = "Received Date/Time Stamp", .Tag = MenuItems.ReceivedDateTimeStamp}
+
         Private Sub frmMain_AddDocumentMenuItems(sender As Object, e As EventArgs) Handles MyBase.Load
             FileMenu.DropDownItems.Insert(0, DirectIndexingMenuItem)
             FileMenu.DropDownItems.Insert(1, PrintDocumentLabelsMenuItem)
             FileMenu.DropDownItems.Insert(2, ReturnAndValidateDocumentsMenuItem)
             FileMenu.DropDownItems.Insert(3, AssignBatchToWorkflowMenuItem)
+            FileMenu.DropDownItems.Insert(4, ReceivedDateTimeStampMenuItem)
         End Sub
 
         ''' <summary>A new document indexed directly (the document window in direct indexing mode).</summary>
@@ -40,6 +43,12 @@ Namespace BrateNo
         Private Sub AssignBatchToWorkflowMenuItem_Click(sender As Object, e As EventArgs) Handles AssignBatchToWorkflowMenuItem.Click
             Dim form As New AssignToBatchForm
             form.Show(Me)
+        End Sub
+
+        Private Sub ReceivedDateTimeStampMenuItem_Click(sender As Object, e As EventArgs) Handles ReceivedDateTimeStampMenuItem.Click
+            Dim form As New Global.BrateNo.AdditionalForms.Forms.ReceivedDateStampForm
+            form.MdiParent = Me
+            form.Show()
         End Sub
 
     End Class
