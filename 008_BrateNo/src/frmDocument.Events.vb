@@ -144,17 +144,16 @@ Partial Public Class frmDocument
             Exit Sub
         End If
 
+        ' A checkout lasts the office's checkout time (wf_checkouttime, in hours; 2 when unset).
+        Dim checkOutTime As String = AppOptions.GetOption("wf_checkouttime")
         documentService.CheckoutDocument(New BrateNo.Common.Entities.DocumentCheckoutEntity With {
-            .DocumentID = CInt(lDocID), .UserID = CurrentUser.UserID, .ExpiresOn = Now.AddHours(CheckoutHours),
+            .DocumentID = CInt(lDocID), .UserID = CurrentUser.UserID, .ExpiresOn = Now.AddHours(If(IsNumeric(checkOutTime), Val(checkOutTime), 2)),
             .CheckedIn = False, .ApplicationId = ApplicationId, .Workstation = GetMachineName()})
 
         bEditMode = True
         SetControlLockState(False)
         UpdateTools()
     End Sub
-
-    ''' <summary>How long a checkout holds a document for its user.</summary>
-    Private Const CheckoutHours As Integer = 8
 
     Private Sub frmDocument_FormClosing(ByVal sender As Object, ByVal e As FormClosingEventArgs) Handles Me.FormClosing
         If Not bIsNewDoc AndAlso Not mLocked Then CheckInDoc(CInt(lDocID), -1)
