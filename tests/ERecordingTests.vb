@@ -17,22 +17,6 @@ Public Class ERecordingTests
         Assert.True(modMain.SetDatabase("(local)", "BrateNo"))
     End Sub
 
-    Private Shared Sub Execute(ParamArray statements As String())
-        For Each statement In statements
-            Using command = modMain.SharedConnection.CreateCommand()
-                command.CommandText = statement
-                command.ExecuteNonQuery()
-            End Using
-        Next
-    End Sub
-
-    Private Shared Function Scalar(ByVal sql As String) As Object
-        Using command = modMain.SharedConnection.CreateCommand()
-            command.CommandText = sql
-            Return command.ExecuteScalar()
-        End Using
-    End Function
-
     ''' <summary>A package as the workflow carries it.</summary>
     Private Class Package
         Implements ERecordingModule.IRequestPackage
@@ -45,7 +29,7 @@ Public Class ERecordingTests
     <Fact>
     Public Sub RejectedPackageIsNoLongerPendingAndItsQueueUsersAreTheOnesToNotify()
         SelectFreshDatabase()
-        Execute("INSERT INTO WorkflowTasks (TaskID, TaskName, Type, ReportSort, [Group]) VALUES (3, 'Review', 2, 1, 1)",
+        TestDatabase.Execute("INSERT INTO WorkflowTasks (TaskID, TaskName, Type, ReportSort, [Group]) VALUES (3, 'Review', 2, 1, 1)",
                 "INSERT INTO WorkflowTasks (TaskID, TaskName, Type, ReportSort, [Group]) VALUES (4, 'Receipt', 2, 99, 1)",
                 "INSERT INTO UserWorkflowTasks (UserID, TaskID, DefaultView) VALUES (11, 3, 1)",
                 "INSERT INTO UserWorkflowTasks (UserID, TaskID, DefaultView) VALUES (12, 3, 0)",
@@ -59,8 +43,8 @@ Public Class ERecordingTests
             .ePackageId = 20, .PackageNumber = "PKG-20", .CurrentQueueId = 4, .Status = ERecordingModule.TypeDefinition.PackageStatus.Rejected})
 
         Assert.False(ERecordingModule.Repository.Packages.IsPackageStatusReceived(20))
-        Assert.Equal(4L, CLng(Scalar("SELECT StatusID FROM ePackage WHERE ePackageID = 20")))
-        Assert.Equal(4L, CLng(Scalar("SELECT WorkflowTaskID FROM ePackage WHERE ePackageID = 20")))
+        Assert.Equal(4L, CLng(TestDatabase.Scalar("SELECT StatusID FROM ePackage WHERE ePackageID = 20")))
+        Assert.Equal(4L, CLng(TestDatabase.Scalar("SELECT WorkflowTaskID FROM ePackage WHERE ePackageID = 20")))
         Assert.Equal({13}, ERecordingModule.Repository.Workflows.GetUsersAllowedAccessToQueue(4))
     End Sub
 
@@ -78,7 +62,7 @@ Public Class ERecordingTests
         Dim resources = Path.Combine(Path.GetTempPath(), Path.GetRandomFileName())
         Directory.CreateDirectory(Path.Combine(resources, "Labels"))
         modMain.AppOptions.SetOption("resource_path", resources)
-        Execute("INSERT INTO Users (UserID, UserName, Active, SystemUser) VALUES (11, 'clerk', 1, 0)",
+        TestDatabase.Execute("INSERT INTO Users (UserID, UserName, Active, SystemUser) VALUES (11, 'clerk', 1, 0)",
                 "INSERT INTO UserRoles (UserID, RoleID) VALUES (11, 5)",
                 "INSERT INTO RoleKeys (RoleID, KeyID) VALUES (5, 'er_access')",
                 "INSERT INTO ActionItems (ID, Title, Active, Sort, Type) VALUES (1, 'Check legal description', 1, 1, 1)",
@@ -100,16 +84,16 @@ Public Class ERecordingTests
             form.Close()
         End Using
 
-        Dim queueId = CInt(Scalar("SELECT TaskID FROM WorkflowTasks WHERE TaskName = 'Review' AND Type = 2"))
-        Assert.Equal(1L, CLng(Scalar("SELECT COUNT(*) FROM WorkflowTaskActionItems WHERE TaskID = " & queueId & " AND ActionItemID = 1")))
-        Assert.Equal(1L, CLng(Scalar("SELECT COUNT(*) FROM WorkflowTaskSteps WHERE WorkflowTaskID = " & queueId & " AND WorkflowStepID = 4")))
+        Dim queueId = CInt(TestDatabase.Scalar("SELECT TaskID FROM WorkflowTasks WHERE TaskName = 'Review' AND Type = 2"))
+        Assert.Equal(1L, CLng(TestDatabase.Scalar("SELECT COUNT(*) FROM WorkflowTaskActionItems WHERE TaskID = " & queueId & " AND ActionItemID = 1")))
+        Assert.Equal(1L, CLng(TestDatabase.Scalar("SELECT COUNT(*) FROM WorkflowTaskSteps WHERE WorkflowTaskID = " & queueId & " AND WorkflowStepID = 4")))
         Assert.Equal({11}, ERecordingModule.Repository.Workflows.GetUsersAllowedAccessToQueue(queueId))
     End Sub
 
     <Fact>
     Public Sub VendorsAreListedAndAKnownVendorAlreadySetUpIsNotOfferedAgain()
         SelectFreshDatabase()
-        Execute("INSERT INTO eVendors (eVendorID, VendorName, VendorCode, PaymentType, Username) VALUES (1, 'Simpifile', 'SIMP', 'Charge', 'simp')")
+        TestDatabase.Execute("INSERT INTO eVendors (eVendorID, VendorName, VendorCode, PaymentType, Username) VALUES (1, 'Simpifile', 'SIMP', 'Charge', 'simp')")
 
         Using list As New BrateNo.eRecordingManageVendorsForm
             list.LoadVendors()
@@ -196,7 +180,7 @@ Public Class ERecordingTests
 
     ''' <summary>The eRecording queues Review (sort 1: reject, move on) and Receipt (sort 99: finalize, close the tab).</summary>
     Private Shared Sub AddWorkflowQueues()
-        Execute("INSERT INTO WorkflowSteps (ID, Name, Instance, Active, Sort) VALUES (2, 'Finalize Acceptance/Rejection', 'ERecordingModule.Workflow.ChangeStatus', 1, 2)",
+        TestDatabase.Execute("INSERT INTO WorkflowSteps (ID, Name, Instance, Active, Sort) VALUES (2, 'Finalize Acceptance/Rejection', 'ERecordingModule.Workflow.ChangeStatus', 1, 2)",
                 "INSERT INTO WorkflowSteps (ID, Name, Instance, Active, Sort) VALUES (3, 'Reject Package at Current Queue', 'ERecordingModule.Workflow.RejectPackage', 1, 3)",
                 "INSERT INTO WorkflowSteps (ID, Name, Instance, Active, Sort) VALUES (4, 'Move To Next Queue', 'ERecordingModule.Workflow.MovePackage', 1, 4)",
                 "INSERT INTO WorkflowSteps (ID, Name, Instance, Active, Sort) VALUES (5, 'Close viewing tab', 'ERecordingModule.Workflow.CloseTab', 1, 5)",
@@ -230,8 +214,8 @@ Public Class ERecordingTests
 
         Assert.Equal(ERecordingModule.TypeDefinition.StepStatus.Complete, controller.Process(package))
         ERecordingModule.Repository.Packages.SavePackage(package)
-        Assert.Equal(2L, CLng(Scalar("SELECT StatusID FROM ePackage WHERE ePackageID = 20")))
-        Assert.Equal("Accepted", CStr(Scalar("SELECT Title FROM ePackageHistory WHERE ePackageID = 20 AND StatusID = 2")))
+        Assert.Equal(2L, CLng(TestDatabase.Scalar("SELECT StatusID FROM ePackage WHERE ePackageID = 20")))
+        Assert.Equal("Accepted", CStr(TestDatabase.Scalar("SELECT Title FROM ePackageHistory WHERE ePackageID = 20 AND StatusID = 2")))
         Assert.True(tabClosed)
         Assert.Equal({4, 4}, told)
         Assert.False(ERecordingModule.Repository.Packages.UserHasUncheckedPackages(CInt(modMain.CurrentUser.UserID)))
@@ -241,7 +225,7 @@ Public Class ERecordingTests
     Public Sub PackageWithARejectionReasonIsRejectedAtReviewByTheUserAndStaysThere()
         SelectFreshDatabase()
         AddWorkflowQueues()
-        Execute("INSERT INTO ePackageRejections (ePackageID, DocumentSequence, eRejectionReasonID, eRejectionText) VALUES (20, 1, 2, 'Missing signature')")
+        TestDatabase.Execute("INSERT INTO ePackageRejections (ePackageID, DocumentSequence, eRejectionReasonID, eRejectionText) VALUES (20, 1, 2, 'Missing signature')")
         Dim package As New Package With {.ePackageId = 20, .PackageNumber = "PKG-20", .CurrentQueueId = 3, .Status = ERecordingModule.TypeDefinition.PackageStatus.Received}
 
         Assert.Equal(ERecordingModule.TypeDefinition.StepStatus.Complete, New ERecordingModule.ERecordingStateController().Process(package))
@@ -249,7 +233,7 @@ Public Class ERecordingTests
 
         Assert.Equal(ERecordingModule.TypeDefinition.PackageStatus.Rejected, package.Status)
         Assert.Equal(3, package.CurrentQueueId)
-        Assert.Equal(4L, CLng(Scalar("SELECT StatusID FROM ePackage WHERE ePackageID = 20")))
+        Assert.Equal(4L, CLng(TestDatabase.Scalar("SELECT StatusID FROM ePackage WHERE ePackageID = 20")))
         Assert.Equal("admin", New BrateNo.Services.ERecordingService(modMain.SqlConnectionString).GetRejectedByUser(20))
     End Sub
 
@@ -257,7 +241,7 @@ Public Class ERecordingTests
     Public Sub ResetPutsThePackageBackInTheFirstQueueAndAStepThatCannotRunFailsTheRun()
         SelectFreshDatabase()
         AddWorkflowQueues()
-        Execute("UPDATE WorkflowTaskSteps SET WorkflowStepID = 4 WHERE WorkflowTaskID = 4 AND WorkflowStepID = 2",
+        TestDatabase.Execute("UPDATE WorkflowTaskSteps SET WorkflowStepID = 4 WHERE WorkflowTaskID = 4 AND WorkflowStepID = 2",
                 "INSERT INTO WorkflowSteps (ID, Name, Instance, Active, Sort) VALUES (9, 'Custom', 'ERecordingModule.Workflow.NoSuchStep', 1, 9)")
         Dim package As New Package With {.ePackageId = 20, .PackageNumber = "PKG-20", .CurrentQueueId = 4, .Status = ERecordingModule.TypeDefinition.PackageStatus.Received}
         Dim controller As New ERecordingModule.ERecordingStateController
@@ -266,10 +250,10 @@ Public Class ERecordingTests
         Assert.Equal({"There is no queue after this one to move the package to."}, controller.Messages)
 
         Assert.Equal(3, controller.Reset(package))
-        Assert.Equal(3L, CLng(Scalar("SELECT WorkflowTaskID FROM ePackage WHERE ePackageID = 20")))
+        Assert.Equal(3L, CLng(TestDatabase.Scalar("SELECT WorkflowTaskID FROM ePackage WHERE ePackageID = 20")))
         Assert.True(ERecordingModule.Repository.Packages.IsPackageStatusReceived(20))
 
-        Execute("INSERT INTO WorkflowTaskSteps (WorkflowTaskID, WorkflowStepID) VALUES (3, 9)")
+        TestDatabase.Execute("INSERT INTO WorkflowTaskSteps (WorkflowTaskID, WorkflowStepID) VALUES (3, 9)")
         Dim custom As New ERecordingModule.ERecordingStateController
         Assert.Equal(ERecordingModule.TypeDefinition.StepStatus.Failed, custom.Process(package))
         Assert.Equal({"The workflow step ERecordingModule.Workflow.NoSuchStep is not known."}, custom.Messages)

@@ -16,15 +16,6 @@ Public Class ModulesTests
         Assert.True(modMain.SetDatabase("(local)", "BrateNo"))
     End Sub
 
-    Private Shared Sub Execute(ParamArray statements As String())
-        For Each statement In statements
-            Using command = modMain.SharedConnection.CreateCommand()
-                command.CommandText = statement
-                command.ExecuteNonQuery()
-            End Using
-        Next
-    End Sub
-
     Private Shared Function Find(Of T As Control)(ByVal form As Control, ByVal name As String) As T
         Return CType(form.Controls.Find(name, True).Single(), T)
     End Function
@@ -57,7 +48,7 @@ Public Class ModulesTests
     <Fact>
     Public Sub BirthRecordSearchMatchesKindNamesAndDocumentDates()
         SelectFreshDatabase()
-        Execute("INSERT INTO Documents (DocID, DocNumber, RecordDateTime) VALUES (1, '2026-000001', '2026-03-02 10:00:00')",
+        TestDatabase.Execute("INSERT INTO Documents (DocID, DocNumber, RecordDateTime) VALUES (1, '2026-000001', '2026-03-02 10:00:00')",
                 "INSERT INTO Documents (DocID, DocNumber, RecordDateTime) VALUES (2, '2026-000002', '2026-05-02 10:00:00')",
                 "INSERT INTO BirthAndDeath (DocID, RecordType, FirstName, LastName, Gender, Mother, BirthDate) VALUES (1, 'Birth', 'Anna', 'Larson', 'female', 'Marie Larson', '2026-02-27')",
                 "INSERT INTO BirthAndDeath (DocID, RecordType, FirstName, LastName, Gender, DeathDate) VALUES (2, 'Death', 'Carl', 'Larsen', 'male', '2026-04-30')")
@@ -101,7 +92,7 @@ Public Class ModulesTests
     <Fact>
     Public Sub DocumentIsRestrictedByTheTypeOfItsInstruments()
         SelectFreshDatabase()
-        Execute("INSERT INTO Instruments (InstrumentID, Name, Restricted) VALUES (1, 'Warranty Deed', 0)",
+        TestDatabase.Execute("INSERT INTO Instruments (InstrumentID, Name, Restricted) VALUES (1, 'Warranty Deed', 0)",
                 "INSERT INTO Instruments (InstrumentID, Name, Restricted) VALUES (2, 'Military Discharge', 1)",
                 "INSERT INTO Documents (DocID, DocNumber) VALUES (10, '2026-000010')",
                 "INSERT INTO Documents (DocID, DocNumber) VALUES (11, '2026-000011')",
@@ -145,7 +136,7 @@ Public Class ModulesTests
     <Fact>
     Public Sub DealersTitleReportListsTheTitlesIssuedInTheRangeByNumber()
         SelectFreshDatabase()
-        Execute("INSERT INTO Titles (Number, IssueDate, Make1, VIN, OwnerName) VALUES ('T-102', '2026-03-31 16:30:00', 'FORD', '1FAFP40634F172825', 'SMITH JOHN')",
+        TestDatabase.Execute("INSERT INTO Titles (Number, IssueDate, Make1, VIN, OwnerName) VALUES ('T-102', '2026-03-31 16:30:00', 'FORD', '1FAFP40634F172825', 'SMITH JOHN')",
                 "INSERT INTO Titles (Number, IssueDate, Make1, VIN, OwnerName) VALUES ('T-101', '2026-03-01 09:00:00', 'CHEV', '1GCEK19T3XE123456', 'DOE JANE')",
                 "INSERT INTO Titles (Number, IssueDate, Make1, VIN, OwnerName) VALUES ('T-103', '2026-04-01 08:00:00', 'DODGE', '1B7HF16Y0WS123456', 'ROE RICHARD')")
 
@@ -161,7 +152,7 @@ Public Class ModulesTests
     <Fact>
     Public Sub BirthDeathSearchBarFindsTheBirthsByTheNameTyped()
         SelectFreshDatabase()
-        Execute("INSERT INTO Documents (DocID, DocNumber) VALUES (1, '2026-000001')",
+        TestDatabase.Execute("INSERT INTO Documents (DocID, DocNumber) VALUES (1, '2026-000001')",
                 "INSERT INTO BirthAndDeath (DocID, RecordType, FirstName, LastName) VALUES (1, 'Birth', 'Anna', 'Larson')",
                 "INSERT INTO BirthAndDeath (DocID, RecordType, FirstName, LastName) VALUES (1, 'Death', 'Carl', 'Larson')")
 

@@ -18,15 +18,6 @@ Public Class OptionsTests
         Assert.True(modMain.SetDatabase("(local)", "BrateNo"))
     End Sub
 
-    Private Shared Sub Execute(ParamArray statements As String())
-        For Each statement In statements
-            Using command = modMain.SharedConnection.CreateCommand()
-                command.CommandText = statement
-                command.ExecuteNonQuery()
-            End Using
-        Next
-    End Sub
-
     ''' <summary>The first column of each row the query returns.</summary>
     Private Shared Function Column(ByVal sql As String) As List(Of Object)
         Dim values As New List(Of Object)
@@ -162,7 +153,7 @@ Public Class OptionsTests
     <Fact>
     Public Sub InstrumentTypeAddedFromTheListIsKeptWithItsDepartmentAndFeeAndListed()
         SelectFreshDatabase()
-        Execute("INSERT INTO FeeStructures (FeeStructureID, Name, Active) VALUES (7, 'Deed Fees', 1)")
+        TestDatabase.Execute("INSERT INTO FeeStructures (FeeStructureID, Name, Active) VALUES (7, 'Deed Fees', 1)")
         modMain.CurrentUser = BrateNo.CurrentUserInfo.Login("admin", "admin")
         modMain.CurrentConnectionInfo = New BrateNo.Common.Core.DatabaseConnectionInfo With {.Name = "BrateNo", .Server = "(local)", .Database = "BrateNo"}
 
@@ -205,7 +196,7 @@ Public Class OptionsTests
 
         ' As frmReceipt writes a transaction's time: the date joined into the SQL as text; and as
         ' a form hands a typed date on: culture text in a parameter.
-        Execute("INSERT INTO Transactions (ReceiptID, Amount, CreatedDateStamp) VALUES (1, 5, '" & written & "')")
+        TestDatabase.Execute("INSERT INTO Transactions (ReceiptID, Amount, CreatedDateStamp) VALUES (1, 5, '" & written & "')")
         Using command = modMain.SharedConnection.CreateCommand()
             command.CommandText = "INSERT INTO Transactions (ReceiptID, Amount, CreatedDateStamp) VALUES (2, 5, ?)"
             command.Parameters.AddWithValue("@CreatedDateStamp", written.AddDays(1).ToString())

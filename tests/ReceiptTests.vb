@@ -17,22 +17,6 @@ Public Class ReceiptTests
         modMain.MainForm = Nothing
     End Sub
 
-    Private Shared Sub Execute(ParamArray statements As String())
-        For Each statement In statements
-            Using command = modMain.SharedConnection.CreateCommand()
-                command.CommandText = statement
-                command.ExecuteNonQuery()
-            End Using
-        Next
-    End Sub
-
-    Private Shared Function Scalar(ByVal sql As String) As Object
-        Using command = modMain.SharedConnection.CreateCommand()
-            command.CommandText = sql
-            Return command.ExecuteScalar()
-        End Using
-    End Function
-
     Private Shared Function Control(Of T As Control)(form As Form, name As String) As T
         Return CType(form.Controls.Find(name, True).Single(), T)
     End Function
@@ -54,18 +38,18 @@ Public Class ReceiptTests
     <Fact>
     Public Sub SavedReceiptKeepsItsFeeAndPaymentAndOpensWithTheirTotals()
         SelectFreshDatabase()
-        Execute("INSERT INTO Instruments (InstrumentID, Name) VALUES (5, 'Warranty Deed')")
+        TestDatabase.Execute("INSERT INTO Instruments (InstrumentID, Name) VALUES (5, 'Warranty Deed')")
         modMain.AppOptions.SetOption("next_receipt_number", "1001")
 
         Dim form = NewReceipt(0, 25D, New Object() {"Cash", 25D, ""})
         Control(Of Button)(form, "btnSave").PerformClick()
         Assert.True(form.IsDisposed)
 
-        Dim receiptId As Integer = CInt(Scalar("SELECT ReceiptID FROM Receipts WHERE ReceiptNumber = '1001'"))
+        Dim receiptId As Integer = CInt(TestDatabase.Scalar("SELECT ReceiptID FROM Receipts WHERE ReceiptNumber = '1001'"))
         Assert.Equal("1002", modMain.AppOptions.GetOption("next_receipt_number"))
-        Assert.Equal(-25D, CDec(Scalar("SELECT SUM(Amount) FROM Transactions WHERE PaymentType = 'Charge' AND ReceiptID = " & receiptId)))
-        Assert.Equal(25D, CDec(Scalar("SELECT SUM(Amount) FROM Transactions WHERE TransactionType = 'Payment' AND PaymentType = 'Cash' AND ReceiptID = " & receiptId)))
-        Assert.Equal(25D, CDec(Scalar("SELECT ChargeTotal FROM ReceiptItems WHERE ReceiptID = " & receiptId)))
+        Assert.Equal(-25D, CDec(TestDatabase.Scalar("SELECT SUM(Amount) FROM Transactions WHERE PaymentType = 'Charge' AND ReceiptID = " & receiptId)))
+        Assert.Equal(25D, CDec(TestDatabase.Scalar("SELECT SUM(Amount) FROM Transactions WHERE TransactionType = 'Payment' AND PaymentType = 'Cash' AND ReceiptID = " & receiptId)))
+        Assert.Equal(25D, CDec(TestDatabase.Scalar("SELECT ChargeTotal FROM ReceiptItems WHERE ReceiptID = " & receiptId)))
 
         Dim opened As New BrateNo.frmReceipt
         opened.OpenReceipt(receiptId)
@@ -81,7 +65,7 @@ Public Class ReceiptTests
     <Fact>
     Public Sub PaymentsTakenInThePaymentDialogAreSavedWithTheChangeGivenBack()
         SelectFreshDatabase()
-        Execute("INSERT INTO Instruments (InstrumentID, Name) VALUES (5, 'Warranty Deed')",
+        TestDatabase.Execute("INSERT INTO Instruments (InstrumentID, Name) VALUES (5, 'Warranty Deed')",
                 "INSERT INTO PaymentTypes (PaymentTypeID, Name, Reference, OnAccount, RefRequired, ChargeDefault, NonChargeDefault, Refund, DefaultRefund) VALUES (1, 'Cash', '', 0, 0, 0, 1, 1, 1)",
                 "INSERT INTO PaymentTypes (PaymentTypeID, Name, Reference, OnAccount, RefRequired, ChargeDefault, NonChargeDefault, Refund, DefaultRefund) VALUES (2, 'Check', 'Check No', 0, 1, 0, 0, 0, 0)")
         modMain.AppOptions.SetOption("next_receipt_number", "1001")
@@ -108,17 +92,17 @@ Public Class ReceiptTests
         Assert.True(payment.IsDisposed)
 
         Control(Of Button)(form, "btnSave").PerformClick()
-        Dim receiptId As Integer = CInt(Scalar("SELECT ReceiptID FROM Receipts WHERE ReceiptNumber = '1001'"))
-        Assert.Equal("DOE JANE", Scalar("SELECT CustomerName FROM Receipts WHERE ReceiptID = " & receiptId))
-        Assert.Equal("1234", Scalar("SELECT PaymentReference FROM Transactions WHERE PaymentType = 'Check' AND TransactionType = 'Payment' AND Amount = 10 AND ReceiptID = " & receiptId))
-        Assert.Equal(20D, CDec(Scalar("SELECT Amount FROM Transactions WHERE PaymentType = 'Cash' AND TransactionType = 'Payment' AND ReceiptID = " & receiptId)))
-        Assert.Equal(-5D, CDec(Scalar("SELECT Amount FROM Transactions WHERE PaymentType = 'Cash' AND TransactionType = 'Refund' AND ReceiptID = " & receiptId)))
+        Dim receiptId As Integer = CInt(TestDatabase.Scalar("SELECT ReceiptID FROM Receipts WHERE ReceiptNumber = '1001'"))
+        Assert.Equal("DOE JANE", TestDatabase.Scalar("SELECT CustomerName FROM Receipts WHERE ReceiptID = " & receiptId))
+        Assert.Equal("1234", TestDatabase.Scalar("SELECT PaymentReference FROM Transactions WHERE PaymentType = 'Check' AND TransactionType = 'Payment' AND Amount = 10 AND ReceiptID = " & receiptId))
+        Assert.Equal(20D, CDec(TestDatabase.Scalar("SELECT Amount FROM Transactions WHERE PaymentType = 'Cash' AND TransactionType = 'Payment' AND ReceiptID = " & receiptId)))
+        Assert.Equal(-5D, CDec(TestDatabase.Scalar("SELECT Amount FROM Transactions WHERE PaymentType = 'Cash' AND TransactionType = 'Refund' AND ReceiptID = " & receiptId)))
     End Sub
 
     <Fact>
     Public Sub PaymentDialogOffersOnAccountToChargeCustomersOnly()
         SelectFreshDatabase()
-        Execute("INSERT INTO Customers (CustomerID, Name, SelectionName, Active, Credit, Debit) VALUES (9, 'TITLE CO', 'TITLE CO', 1, 0, 1)",
+        TestDatabase.Execute("INSERT INTO Customers (CustomerID, Name, SelectionName, Active, Credit, Debit) VALUES (9, 'TITLE CO', 'TITLE CO', 1, 0, 1)",
                 "INSERT INTO Customers (CustomerID, Name, SelectionName, Active, Credit, Debit) VALUES (10, 'DOE JANE', 'DOE JANE', 1, 0, 0)",
                 "INSERT INTO PaymentTypes (PaymentTypeID, Name, Reference, OnAccount, RefRequired, ChargeDefault, NonChargeDefault, Refund, DefaultRefund) VALUES (1, 'Cash', '', 0, 0, 0, 1, 1, 1)",
                 "INSERT INTO PaymentTypes (PaymentTypeID, Name, Reference, OnAccount, RefRequired, ChargeDefault, NonChargeDefault, Refund, DefaultRefund) VALUES (3, 'On Account', '', 1, 0, 1, 0, 0, 0)")
@@ -139,7 +123,7 @@ Public Class ReceiptTests
     <Fact>
     Public Sub AdjustmentSavedThroughItsFormIsKeptAndVoidedWithItsTransactions()
         SelectFreshDatabase()
-        Execute("INSERT INTO Accounts (AccountID, Name, AccountNumber, Active, SortOrder, AccountType) VALUES (4, 'Returned Checks', '100-400', 1, 1, 3)",
+        TestDatabase.Execute("INSERT INTO Accounts (AccountID, Name, AccountNumber, Active, SortOrder, AccountType) VALUES (4, 'Returned Checks', '100-400', 1, 1, 3)",
                 "INSERT INTO ReceiptAdjustmentTypes (ReceiptAdjustmentTypeID, Name, Description, IsNegative, AffectsCash, RevenueAccountID) VALUES (2, 'NSF', 'Returned check', 1, 0, 4)",
                 "INSERT INTO CashDrawers (CashDrawerID, Name, Workstation, Active) VALUES (1, 'Front Counter', 'REC-01', 1)")
         modMain.AppOptions.SetOption("next_receipt_number", "1001")
@@ -160,23 +144,23 @@ Public Class ReceiptTests
         Control(Of Button)(form, "ButtonSaveAndClose").PerformClick()
         Assert.True(form.IsDisposed)
 
-        Dim receiptId As Integer = CInt(Scalar("SELECT ReceiptID FROM Receipts WHERE Type = 'Adjustment'"))
-        Assert.Equal("Check 1234 returned", Scalar("SELECT Memo FROM Receipts WHERE ReceiptID = " & receiptId))
-        Assert.Equal(-15D, CDec(Scalar("SELECT SUM(Amount) FROM Transactions WHERE AccountID = 4 AND ReceiptID = " & receiptId)))
+        Dim receiptId As Integer = CInt(TestDatabase.Scalar("SELECT ReceiptID FROM Receipts WHERE Type = 'Adjustment'"))
+        Assert.Equal("Check 1234 returned", TestDatabase.Scalar("SELECT Memo FROM Receipts WHERE ReceiptID = " & receiptId))
+        Assert.Equal(-15D, CDec(TestDatabase.Scalar("SELECT SUM(Amount) FROM Transactions WHERE AccountID = 4 AND ReceiptID = " & receiptId)))
 
         ' The void the adjustment window makes: the receipt and each of its transactions.
         Dim service As New BrateNo.Services.ReceiptService(modMain.SqlConnectionString)
         service.VoidAdjustmentAndRelatedTransactions(New BrateNo.Common.Arguments.VoidAdjustmentArgs With {
             .ReceiptId = receiptId, .UserId = modMain.CurrentUser.UserID, .VoidReason = "Entered twice", .Workstation = "REC-01",
             .TransactionIds = service.GetReceiptTransactionsInfo(receiptId).Select(Function(t) t.TransactionId).ToList()})
-        Assert.True(CBool(Scalar("SELECT Void FROM Receipts WHERE ReceiptID = " & receiptId)))
-        Assert.Equal(0L, CLng(Scalar("SELECT COUNT(*) FROM Transactions WHERE (Void IS NULL OR Void = 0) AND ReceiptID = " & receiptId)))
+        Assert.True(CBool(TestDatabase.Scalar("SELECT Void FROM Receipts WHERE ReceiptID = " & receiptId)))
+        Assert.Equal(0L, CLng(TestDatabase.Scalar("SELECT COUNT(*) FROM Transactions WHERE (Void IS NULL OR Void = 0) AND ReceiptID = " & receiptId)))
     End Sub
 
     <Fact>
     Public Sub ReceiptBuiltInCodeSavesItsNumberedDocumentWithTheFeesItsStructureWorksOut()
         SelectFreshDatabase()
-        Execute("INSERT INTO Instruments (InstrumentID, Name) VALUES (5, 'Business Registration')",
+        TestDatabase.Execute("INSERT INTO Instruments (InstrumentID, Name) VALUES (5, 'Business Registration')",
                 "UPDATE Departments SET UseAutoNumber = 1, NextAvailNumber = 41, DocNumberFormat = 'BR-[inc]' WHERE DeptID = 1",
                 "INSERT INTO FeeStructures (FeeStructureID, Name, Active) VALUES (3, 'Registration', 1)",
                 "INSERT INTO FeeItems (FeeItemID, FeeStructureID, AccountID, Name, Formula, Active) VALUES (7, 3, 6, 'Filing', '10 + 2.5', 1)",
@@ -195,18 +179,18 @@ Public Class ReceiptTests
 
         Assert.Equal("2001", receipt.ReceiptNumber)
         Assert.Equal("2002", modMain.AppOptions.GetOption("next_receipt_number"))
-        Assert.Equal("BR-41", Scalar("SELECT DocNumber FROM Documents WHERE DocID = " & item.Document.DocID))
-        Assert.Equal("Fargo", Scalar("SELECT ReturnCity FROM Documents WHERE ReceiptID = " & receipt.ReceiptID))
-        Assert.Equal(5L, CLng(Scalar("SELECT InstrumentID FROM DocInstruments WHERE DocID = " & item.Document.DocID)))
-        Assert.Equal(12.5D, CDec(Scalar("SELECT ChargeTotal FROM ReceiptItems WHERE ReceiptID = " & receipt.ReceiptID)))
-        Assert.Equal(-12.5D, CDec(Scalar("SELECT SUM(Amount) FROM Transactions WHERE PaymentType = 'Charge' AND FeeItemID = 7 AND ReceiptID = " & receipt.ReceiptID)))
-        Assert.Equal(1L, CLng(Scalar("SELECT COUNT(*) FROM Transactions WHERE ReceiptID = " & receipt.ReceiptID)))
+        Assert.Equal("BR-41", TestDatabase.Scalar("SELECT DocNumber FROM Documents WHERE DocID = " & item.Document.DocID))
+        Assert.Equal("Fargo", TestDatabase.Scalar("SELECT ReturnCity FROM Documents WHERE ReceiptID = " & receipt.ReceiptID))
+        Assert.Equal(5L, CLng(TestDatabase.Scalar("SELECT InstrumentID FROM DocInstruments WHERE DocID = " & item.Document.DocID)))
+        Assert.Equal(12.5D, CDec(TestDatabase.Scalar("SELECT ChargeTotal FROM ReceiptItems WHERE ReceiptID = " & receipt.ReceiptID)))
+        Assert.Equal(-12.5D, CDec(TestDatabase.Scalar("SELECT SUM(Amount) FROM Transactions WHERE PaymentType = 'Charge' AND FeeItemID = 7 AND ReceiptID = " & receipt.ReceiptID)))
+        Assert.Equal(1L, CLng(TestDatabase.Scalar("SELECT COUNT(*) FROM Transactions WHERE ReceiptID = " & receipt.ReceiptID)))
     End Sub
 
     <Fact>
     Public Sub PrepaymentTakenInThePOAWindowIsSavedAsTheCustomersOpenBalance()
         SelectFreshDatabase()
-        Execute("INSERT INTO Customers (CustomerID, Name, SelectionName, Active, Credit, Debit) VALUES (9, 'TITLE CO', 'TITLE CO', 1, 0, 1)",
+        TestDatabase.Execute("INSERT INTO Customers (CustomerID, Name, SelectionName, Active, Credit, Debit) VALUES (9, 'TITLE CO', 'TITLE CO', 1, 0, 1)",
                 "INSERT INTO PaymentTypes (PaymentTypeID, Name, Reference, OnAccount, RefRequired, ChargeDefault, NonChargeDefault, Refund, DefaultRefund) VALUES (1, 'Cash', '', 0, 0, 1, 1, 1, 1)",
                 "INSERT INTO CashDrawers (CashDrawerID, Name, Workstation, Active) VALUES (1, 'Front Counter', 'REC-01', 1)")
         modMain.AppOptions.SetOption("next_receipt_number", "3001")
@@ -231,9 +215,9 @@ Public Class ReceiptTests
             modMain.MainForm = Nothing
         End Using
 
-        Dim receiptId As Integer = CInt(Scalar("SELECT ReceiptID FROM Receipts WHERE Type = 'POA' AND CustomerID = 9"))
-        Assert.Equal("3001", Scalar("SELECT ReceiptNumber FROM Receipts WHERE ReceiptID = " & receiptId))
-        Assert.Equal(100D, CDec(Scalar("SELECT SUM(Amount) FROM Transactions WHERE TransactionType = 'POA' AND POAReceiptID = " & receiptId)))
+        Dim receiptId As Integer = CInt(TestDatabase.Scalar("SELECT ReceiptID FROM Receipts WHERE Type = 'POA' AND CustomerID = 9"))
+        Assert.Equal("3001", TestDatabase.Scalar("SELECT ReceiptNumber FROM Receipts WHERE ReceiptID = " & receiptId))
+        Assert.Equal(100D, CDec(TestDatabase.Scalar("SELECT SUM(Amount) FROM Transactions WHERE TransactionType = 'POA' AND POAReceiptID = " & receiptId)))
         Dim open = modMain.GetOpenPOAs(9, Now)
         Assert.Equal(100D, CDec(open.Rows.Cast(Of System.Data.DataRow).Single()("Balance")))
     End Sub
@@ -241,7 +225,7 @@ Public Class ReceiptTests
     <Fact>
     Public Sub FeeFormulasTakeTheirInputValuesAndAnUnreadableFormulaChargesNothing()
         SelectFreshDatabase()
-        Execute("INSERT INTO Instruments (InstrumentID, Name) VALUES (5, 'Mortgage')",
+        TestDatabase.Execute("INSERT INTO Instruments (InstrumentID, Name) VALUES (5, 'Mortgage')",
                 "INSERT INTO FeeStructures (FeeStructureID, Name, Active) VALUES (3, 'Mortgages', 1)",
                 "INSERT INTO FeeInputs (FeeInputID, Name, Code, Type) VALUES (1, 'Pages', 'PG', 'i')",
                 "INSERT INTO FeeInputs (FeeInputID, Name, Code, Type) VALUES (2, 'Extra pages', 'XPG', 'i')",
@@ -263,7 +247,7 @@ Public Class ReceiptTests
     <Fact>
     Public Sub RefundOnAccountIsTakenFromTheCustomersPrepaymentsInTurn()
         SelectFreshDatabase()
-        Execute("INSERT INTO Customers (CustomerID, Name, SelectionName, Active, Credit, Debit) VALUES (9, 'TITLE CO', 'TITLE CO', 1, 0, 1)",
+        TestDatabase.Execute("INSERT INTO Customers (CustomerID, Name, SelectionName, Active, Credit, Debit) VALUES (9, 'TITLE CO', 'TITLE CO', 1, 0, 1)",
                 "INSERT INTO PaymentTypes (PaymentTypeID, Name, Reference, OnAccount, RefRequired, ChargeDefault, NonChargeDefault, Refund, DefaultRefund) VALUES (1, 'Cash', '', 0, 0, 1, 1, 1, 1)",
                 "INSERT INTO CashDrawers (CashDrawerID, Name, Workstation, Active) VALUES (1, 'Front Counter', 'REC-01', 1)",
                 "INSERT INTO Receipts (ReceiptID, ReceiptNumber, CustomerID, Type, Void, ReceiptDateTime) VALUES (60, '60', 9, 'POA', 0, '2020-01-02 00:00:00')",
@@ -294,10 +278,10 @@ Public Class ReceiptTests
             modMain.MainForm = Nothing
         End Using
 
-        Dim refundId As Integer = CInt(Scalar("SELECT ReceiptID FROM Receipts WHERE Type = 'ROA'"))
+        Dim refundId As Integer = CInt(TestDatabase.Scalar("SELECT ReceiptID FROM Receipts WHERE Type = 'ROA'"))
         ' 20 from the first prepayment, the other 30 from the next.
-        Assert.Equal(20D, CDec(Scalar("SELECT SUM(Amount) FROM Transactions WHERE TransactionType = 'ROA' AND POAReceiptID = 60 AND ReceiptID = " & refundId)))
-        Assert.Equal(30D, CDec(Scalar("SELECT SUM(Amount) FROM Transactions WHERE TransactionType = 'ROA' AND POAReceiptID = 61 AND ReceiptID = " & refundId)))
+        Assert.Equal(20D, CDec(TestDatabase.Scalar("SELECT SUM(Amount) FROM Transactions WHERE TransactionType = 'ROA' AND POAReceiptID = 60 AND ReceiptID = " & refundId)))
+        Assert.Equal(30D, CDec(TestDatabase.Scalar("SELECT SUM(Amount) FROM Transactions WHERE TransactionType = 'ROA' AND POAReceiptID = 61 AND ReceiptID = " & refundId)))
         Assert.Equal(70D, CDec(modMain.GetOpenPOAs(9, Now).Rows.Cast(Of System.Data.DataRow).Single()("Balance")))
     End Sub
 
@@ -305,7 +289,7 @@ Public Class ReceiptTests
     Public Sub OpenPrepaymentsAreThoseWithMoneyLeftAfterDrawsAndRefunds()
         SelectFreshDatabase()
         ' 60: 100 less a 30 draw and a 10 refund on account; 61: used up; 62: voided; 63: another customer's.
-        Execute("INSERT INTO Receipts (ReceiptID, ReceiptNumber, CustomerID, Type, Void, ReceiptDateTime) VALUES (60, '60', 9, 'POA', 0, '2020-01-02 00:00:00')",
+        TestDatabase.Execute("INSERT INTO Receipts (ReceiptID, ReceiptNumber, CustomerID, Type, Void, ReceiptDateTime) VALUES (60, '60', 9, 'POA', 0, '2020-01-02 00:00:00')",
                 "INSERT INTO Transactions (ReceiptID, Amount, TransactionType, PaymentType, POAReceiptID, Void) VALUES (60, 100, 'POA', 'Cash', 60, 0)",
                 "INSERT INTO Transactions (ReceiptID, Amount, TransactionType, PaymentType, POAReceiptID, Void) VALUES (70, 30, 'Document', 'On Account', 60, 0)",
                 "INSERT INTO Transactions (ReceiptID, Amount, TransactionType, PaymentType, POAReceiptID, Void) VALUES (71, 10, 'ROA', 'Cash', 60, 0)",
@@ -317,7 +301,7 @@ Public Class ReceiptTests
                 "INSERT INTO Receipts (ReceiptID, ReceiptNumber, CustomerID, Type, Void, ReceiptDateTime) VALUES (63, '63', 8, 'POA', 0, '2020-01-02 00:00:00')",
                 "INSERT INTO Transactions (ReceiptID, Amount, TransactionType, PaymentType, POAReceiptID, Void) VALUES (63, 50, 'POA', 'Cash', 63, 0)")
         ' The draws' receipts are the customer's too.
-        Execute("INSERT INTO Receipts (ReceiptID, ReceiptNumber, CustomerID, Type, Void, ReceiptDateTime) VALUES (70, '70', 9, 'Receipt', 0, '2020-01-03 00:00:00')",
+        TestDatabase.Execute("INSERT INTO Receipts (ReceiptID, ReceiptNumber, CustomerID, Type, Void, ReceiptDateTime) VALUES (70, '70', 9, 'Receipt', 0, '2020-01-03 00:00:00')",
                 "INSERT INTO Receipts (ReceiptID, ReceiptNumber, CustomerID, Type, Void, ReceiptDateTime) VALUES (71, '71', 9, 'ROA', 0, '2020-01-03 00:00:00')",
                 "INSERT INTO Receipts (ReceiptID, ReceiptNumber, CustomerID, Type, Void, ReceiptDateTime) VALUES (72, '72', 9, 'Receipt', 0, '2020-01-03 00:00:00')")
 
@@ -330,7 +314,7 @@ Public Class ReceiptTests
     Public Sub UnpaidChargeIsPaidFromTheCustomersPrepaidBalances()
         SelectFreshDatabase()
         ' Two prepaid receipts of customer 9: 10 left on the first, 100 on the second.
-        Execute("INSERT INTO Receipts (ReceiptID, ReceiptNumber, CustomerID, Type, Void) VALUES (50, '50', 9, 'POA', 0)",
+        TestDatabase.Execute("INSERT INTO Receipts (ReceiptID, ReceiptNumber, CustomerID, Type, Void) VALUES (50, '50', 9, 'POA', 0)",
                 "INSERT INTO Transactions (ReceiptID, Amount, TransactionType, PaymentType, POAReceiptID, Void) VALUES (50, 10, 'POA', 'Cash', 50, 0)",
                 "INSERT INTO Receipts (ReceiptID, ReceiptNumber, CustomerID, Type, Void) VALUES (51, '51', 9, 'POA', 0)",
                 "INSERT INTO Transactions (ReceiptID, Amount, TransactionType, PaymentType, POAReceiptID, Void) VALUES (51, 100, 'POA', 'Cash', 51, 0)")
@@ -338,10 +322,10 @@ Public Class ReceiptTests
         Dim form = NewReceipt(9, 25D)
         Control(Of Button)(form, "btnSave").PerformClick()
 
-        Dim receiptId As Integer = CInt(Scalar("SELECT MAX(ReceiptID) FROM Receipts"))
-        Assert.Equal(10D, CDec(Scalar("SELECT SUM(Amount) FROM Transactions WHERE PaymentType = 'On Account' AND POAReceiptID = 50 AND ReceiptID = " & receiptId)))
-        Assert.Equal(15D, CDec(Scalar("SELECT SUM(Amount) FROM Transactions WHERE PaymentType = 'On Account' AND POAReceiptID = 51 AND ReceiptID = " & receiptId)))
-        Assert.Equal(3L, CLng(Scalar("SELECT MIN(AccountID) FROM Transactions WHERE PaymentType = 'On Account' AND ReceiptID = " & receiptId)))
+        Dim receiptId As Integer = CInt(TestDatabase.Scalar("SELECT MAX(ReceiptID) FROM Receipts"))
+        Assert.Equal(10D, CDec(TestDatabase.Scalar("SELECT SUM(Amount) FROM Transactions WHERE PaymentType = 'On Account' AND POAReceiptID = 50 AND ReceiptID = " & receiptId)))
+        Assert.Equal(15D, CDec(TestDatabase.Scalar("SELECT SUM(Amount) FROM Transactions WHERE PaymentType = 'On Account' AND POAReceiptID = 51 AND ReceiptID = " & receiptId)))
+        Assert.Equal(3L, CLng(TestDatabase.Scalar("SELECT MIN(AccountID) FROM Transactions WHERE PaymentType = 'On Account' AND ReceiptID = " & receiptId)))
     End Sub
 
 End Class

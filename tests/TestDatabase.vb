@@ -16,4 +16,22 @@ Public NotInheritable Class TestDatabase
         Return connectionString
     End Function
 
+    ''' <summary>Runs statements on the program's shared connection (modMain.SharedConnection).</summary>
+    Public Shared Sub Execute(ParamArray statements As String())
+        For Each statement In statements
+            Using command = modMain.SharedConnection.CreateCommand()
+                command.CommandText = statement
+                command.ExecuteNonQuery()
+            End Using
+        Next
+    End Sub
+
+    ''' <summary>The first value a query returns on the program's shared connection.</summary>
+    Public Shared Function Scalar(ByVal sql As String) As Object
+        Using command = modMain.SharedConnection.CreateCommand()
+            command.CommandText = sql
+            Return command.ExecuteScalar()
+        End Using
+    End Function
+
 End Class
