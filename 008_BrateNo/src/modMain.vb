@@ -337,47 +337,38 @@ Public Module modMain
     End Function
 
     ''' <summary>
-    ''' Prints the receipt on the workstation's receipt printer in the workstation's receipt_size:
-    ''' "Letter" as the letter report, a layout file as that custom layout.
+    ''' Prints the receipt in the workstation's receipt_size.
     ''' </summary>
     Public Sub PrintReceipt(ByVal receiptId As Integer)
-        Dim receiptSize As String = AppOptions.GetOptionByWorkstation("receipt_size")
+        _PrintReceiptAs(receiptId, AppOptions.GetOptionByWorkstation("receipt_size"), "MelriBex Receipt")
+    End Sub
+
+    ''' <summary>
+    ''' Prints a receipt on the workstation's receipt printer: "Letter" as the letter report, a
+    ''' layout file (.dpr) as that custom layout.
+    ''' </summary>
+    Private Sub _PrintReceiptAs(ByVal receiptId As Integer, ByVal format As String, ByVal documentName As String)
         Dim printer As New PrinterDefinition
         printer.SetValue(AppOptions.GetOptionByWorkstation("receipt_printer"))
-        If receiptSize = "Letter" Then
+        If format = "Letter" Then
             Dim report As New rptReceiptLetter
             report.GetReportData(receiptId)
             report.Run()
-            report.Document.Name = "MelriBex Receipt"
+            report.Document.Name = documentName
             report.Document.Printer.PrinterName = printer.PrinterName
             report.Document.Print(False, True)
-        ElseIf receiptSize.EndsWith(".dpr") Then
+        ElseIf format.EndsWith(".dpr") Then
             Dim layout As New CustomLayouts.ReceiptLayout
-            layout.Open(receiptSize)
+            layout.Open(format)
             layout.Print(receiptId, False)
         End If
     End Sub
 
     ''' <summary>
-    ''' Prints a POA (or refund on account) in the workstation's poa_type format, the letter report
-    ''' or a receipt layout file, on its receipt printer.
+    ''' Prints a POA (or refund on account) in the workstation's poa_type format.
     ''' </summary>
     Public Sub PrintPOA(ByVal receiptId As Integer)
-        Dim poaType As String = AppOptions.GetOptionByWorkstation("poa_type")
-        Dim printer As New PrinterDefinition
-        printer.SetValue(AppOptions.GetOptionByWorkstation("receipt_printer"))
-        If poaType = "Letter" Then
-            Dim report As New rptReceiptLetter
-            report.GetReportData(receiptId)
-            report.Run()
-            report.Document.Name = "MelriBex POA"
-            report.Document.Printer.PrinterName = printer.PrinterName
-            report.Document.Print(False, True)
-        ElseIf poaType.EndsWith(".dpr") Then
-            Dim layout As New CustomLayouts.ReceiptLayout
-            layout.Open(poaType)
-            layout.Print(receiptId, False)
-        End If
+        _PrintReceiptAs(receiptId, AppOptions.GetOptionByWorkstation("poa_type"), "MelriBex POA")
     End Sub
 
     ''' <summary>
