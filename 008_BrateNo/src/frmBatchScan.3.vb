@@ -740,9 +740,9 @@ Partial Public Class frmBatchScan
             viewer.Annotations.InteractMode = AnnotateInteractMode.None
         End If
 
-        ' Labels are matched on DocLetter. If no label matches, the loaded annotations are kept
-        ' but their embedded images are not replaced.
-        Dim batchLabel = _batchLabels.Where(Function(b) b.DocLetter = scan.DocLetter).FirstOrDefault()
+        ' Labels are matched on the page's document and page number. If no label matches, the
+        ' loaded annotations are kept but their embedded images are not replaced.
+        Dim batchLabel = _batchLabels.Where(Function(b) b.DocID = scan.DocID AndAlso b.PageNumber = scan.Page).FirstOrDefault()
         If batchLabel Is Nothing Then
             Exit Sub
         End If

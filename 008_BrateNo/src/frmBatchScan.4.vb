@@ -46,7 +46,7 @@ Partial Public Class frmBatchScan
 
         ' Image.FromFile keeps the file locked until the bitmap is disposed, so it is disposed as
         ' soon as the AtalaImage has been built from it.
-        Dim bmp As Image = Image.FromFile(sImage)
+        Dim bmp As System.Drawing.Image = System.Drawing.Image.FromFile(sImage)
         Dim atImage As AtalaImage = AtalaImage.FromBitmap(DirectCast(bmp, Bitmap))
         bmp.Dispose()
         imgMain.Image = atImage
@@ -73,7 +73,7 @@ Partial Public Class frmBatchScan
         End If
 
         SetRedactionViewMode(True, imgMain)
-        LoadBatchLabelImages(scan, BatchLabel.ImageType.Original, imgMain)
+        LoadBatchLabelImages(scan, BatchLabel.ImageType.Main, imgMain)
     End Sub
 
     Private Sub LoadBatchLabelImages(ByVal scan As ScanData, ByVal type As BatchLabel.ImageType)
@@ -82,9 +82,8 @@ Partial Public Class frmBatchScan
 
     Private Sub LoadBatchLabelImages(ByVal scan As ScanData, ByVal type As BatchLabel.ImageType, ByRef viewer As AnnotateViewer)
 
-        ' The label is matched by object reference, not by GUID, so only the same ScanData
-        ' instance finds it.
-        Dim label = _batchLabels.Where(Function(x) x.Scan Is scan).FirstOrDefault
+        ' The label is matched on the page's document and page number.
+        Dim label = _batchLabels.Where(Function(x) x.DocID = scan.DocID AndAlso x.PageNumber = scan.Page).FirstOrDefault
         If label Is Nothing Then Exit Sub
 
         If viewer.Annotations.Layers.Count = 0 Then

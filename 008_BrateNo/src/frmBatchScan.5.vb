@@ -1,0 +1,285 @@
+Imports System.IO
+Imports Atalasoft.Annotate
+Imports Atalasoft.Annotate.UI
+Imports Atalasoft.Imaging
+
+Namespace BrateNo
+''' <summary>
+''' The batch scan's scanning and processing: pages come from the scanner (or a folder), each named
+''' by its Code 39 barcode (department code, a dash, the document number) or, with no barcode, as
+''' the next page of the document the scan continues; processing writes each found document's pages
+''' as its images and logs them as scanned.
+''' </summary>
+Partial Public Class frmBatchScan
+
+    Public ReadOnly Property BatchLables As List(Of BatchLabel)
+        Get
+            Return _batchLabels
+        End Get
+    End Property
+
+    Private Sub frmBatchScan_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+        sResourcePath = AppOptions.GetOption("resource_path")
+        sTempPath = Path.Combine(Path.GetTempPath(), "BatchScan") & Path.DirectorySeparatorChar
+        Directory.CreateDirectory(sTempPath)
+        tbtScanner.Text = twainBatch.Devices.Default.Identity.ProductName
+
+        AddHandler thumbView.DoubleClick, AddressOf thumbView_DoubleClick
+        AddHandler thumbView.KeyDown, AddressOf thumbView_KeyDown
+        AddHandler thumbView.MouseUp, AddressOf thumbView_MouseUp
+        AddHandler thumbView.SelectedIndexChanged, AddressOf thumbView_SelectedIndexChanged
+        AddHandler tvwScans.AfterSelect, AddressOf tvwScans_AfterSelect
+        AddHandler tvwScans.KeyDown, AddressOf tvwScans_KeyDown
+        AddHandler lvwExceptions.Click, AddressOf lvwExceptions_Click
+        AddHandler miDeskew.Click, AddressOf miDeskew_Click
+        AddHandler miRotate180.Click, AddressOf miRotate180_Click
+        AddHandler mIRotateLeft.Click, AddressOf mIRotateLeft_Click
+        AddHandler miRotateRight.Click, AddressOf miRotateRight_Click
+        AddHandler tbbSlideshow.Click, AddressOf tbbSlideshow_Click
+        AddHandler tbbRemoveUnusable.Click, AddressOf tbbRemoveUnusable_Click
+        AddHandler tbbProcessBatch.Click, AddressOf tbbProcessBatch_Click
+        AddHandler tbbScan.Click, AddressOf tbbScan_Click
+        AddHandler tbbPickScanner.Click, AddressOf tbbPickScanner_Click
+        AddHandler tbbRotateRight.Click, AddressOf tbbRotateRight_Click
+        AddHandler tbbRotateLeft.Click, AddressOf tbbRotateLeft_Click
+        AddHandler tbbRotate180.Click, AddressOf tbbRotate180_Click
+        AddHandler DeskewImageToolStripMenuItem.Click, AddressOf DeskewImageToolStripMenuItem_Click
+
+        NewBatch()
+    End Sub
+
+    Private Sub frmBatchScan_FormClosed(sender As Object, e As FormClosedEventArgs) Handles Me.FormClosed
+        CleanupTempImages()
+    End Sub
+
+#Region "Scanning"
+    ''' <summary>Scans from the scanner; each page acquired joins the batch.</summary>
+    Public Sub DoBatchScan()
+        twainBatch.Acquire()
+    End Sub
+
+    ''' <summary>Takes the pages from the image files of a folder instead of the scanner, in name order.</summary>
+    Public Sub TestImageFeed()
+        Using dialog As New FolderBrowserDialog
+            If dialog.ShowDialog(Me) <> DialogResult.OK Then Exit Sub
+            For Each sFile As String In Directory.GetFiles(dialog.SelectedPath).OrderBy(Function(f) f)
+                testPageNumber += 1
+                Using bmp As New Bitmap(sFile)
+                    AddScannedPage(bmp)
+                End Using
+            Next
+        End Using
+        ScanFinished()
+    End Sub
+
+    Private Sub twainBatch_ImageAcquired(sender As Object, e As Atalasoft.Twain.AcquireEventArgs) Handles twainBatch.ImageAcquired
+        AddScannedPage(e.Image)
+        e.Image.Dispose()
+    End Sub
+
+    Private Sub twainBatch_AcquireFinished(sender As Object, e As EventArgs) Handles twainBatch.AcquireFinished
+        ScanFinished()
+    End Sub
+
+    Private Sub ScanFinished()
+        ShowExceptions()
+        ShowThumbs()
+    End Sub
+
+    ''' <summary>
+    ''' Writes the page to the temp folder and names it: by its barcode (the page after the pages of
+    ''' that document already in the batch), else as the next page of the document the scan
+    ''' continues (_lastPages), else as a page whose barcode was not found.
+    ''' </summary>
+    Private Sub AddScannedPage(ByVal page As Bitmap)
+        Dim scan As New ScanData
+        scan.TempFilename = scan.GUID & ".tif"
+        page.Save(sTempPath & scan.TempFilename, Imaging.ImageFormat.Tiff)
+
+        Dim sBarcode As String = ReadBarcode(page)
+        If sBarcode <> "" AndAlso sBarcode.Contains("-") Then
+            scan.DeptCode = sBarcode.Substring(0, sBarcode.IndexOf("-"))
+            scan.DocNumber = sBarcode.Substring(sBarcode.IndexOf("-") + 1)
+            Dim lastPage As Integer = 0
+            For Each s As ScanData In colScannedDocs
+                If s.DocNumber = scan.DocNumber AndAlso s.DeptCode = scan.DeptCode Then lastPage = Math.Max(lastPage, s.Page)
+            Next
+            scan.Page = lastPage + 1
+            _GetDocInfo(scan, scan.DocNumber, scan.DeptCode)
+        ElseIf _lastPages.Count > 0 Then
+            Dim lpinfo As LastPageInfo = _lastPages(0)
+            lpinfo.Page += 1
+            _lastPages(0) = lpinfo
+            scan.DocNumber = lpinfo.DocNumber
+            scan.DeptCode = lpinfo.DeptCode
+            scan.Page = lpinfo.Page
+            _GetDocInfo(scan, scan.DocNumber, scan.DeptCode)
+        Else
+            scan.Page = colScannedDocs.Cast(Of ScanData).Where(Function(s) s.DocNumber = "").Count + 1
+            scan.Exceptions.Add(New ScanException(ScanException.ExceptionType.BarcodeNotFound))
+        End If
+        If scan.DocPages > 0 AndAlso scan.Page > scan.DocPages Then
+            scan.Exceptions.Add(New ScanException(ScanException.ExceptionType.PageExceedsTotal))
+        End If
+
+        colScannedDocs.Add(scan)
+        AddPageNode(scan)
+    End Sub
+
+    Private Function ReadBarcode(ByVal page As Bitmap) As String
+        Dim reader As New Atalasoft.Barcoding.BarReader(AtalaImage.FromBitmap(page))
+        Dim bars As Atalasoft.Barcoding.Barcode() = reader.ReadBars(New Atalasoft.Barcoding.ReadOpts With {
+            .Symbology = Atalasoft.Barcoding.Symbologies.Code39, .Direction = Atalasoft.Barcoding.Directions.East})
+        If bars Is Nothing OrElse bars.Length = 0 Then Return ""
+        Return bars(0).DataString
+    End Function
+
+    ''' <summary>The page's node under its document's node ("Page N"; a warning when it has exceptions), replacing a placeholder of that page.</summary>
+    Private Sub AddPageNode(ByVal scan As ScanData)
+        Dim tnBatch As TreeNode = tvwScans.Nodes("Batch")
+        Dim tnDoc As TreeNode = Nothing
+        For Each n As TreeNode In tnBatch.Nodes
+            If n.Text = scan.DocNumber Then tnDoc = n
+        Next
+        If tnDoc Is Nothing Then
+            tnDoc = tnBatch.Nodes.Add(scan.DocNumber, scan.DocNumber, "document", "document")
+        End If
+        Dim sKey As String = If(scan.Exceptions.Count > 0, "warning", "page")
+        Dim tnPage As New TreeNode("Page " & scan.Page) With {.Name = scan.GUID, .Tag = scan.GUID, .ImageKey = sKey, .SelectedImageKey = sKey}
+        If scan.Page - 1 < tnDoc.Nodes.Count AndAlso tnDoc.Nodes(scan.Page - 1).ImageKey = "stop" Then
+            tnDoc.Nodes.RemoveAt(scan.Page - 1)
+        End If
+        tnDoc.Nodes.Insert(Math.Min(scan.Page - 1, tnDoc.Nodes.Count), tnPage)
+        tnBatch.Expand()
+        tnDoc.Expand()
+    End Sub
+
+    Function GetNodeByGUID(ByVal GUID As String) As TreeNode
+        Dim found As TreeNode() = tvwScans.Nodes.Find(GUID, True)
+        If found.Length = 0 Then Return Nothing
+        Return found(0)
+    End Function
+
+    Function GetPageNode(ByVal scan As ScanData) As TreeNode
+        Return GetNodeByGUID(scan.GUID)
+    End Function
+
+    Function GetCaption(ByVal scan As ScanData) As String
+        Return scan.DocNumber & " Page " & scan.Page
+    End Function
+
+    Sub AddExceptionToList(ByVal scanEx As ScanException)
+        Dim item As New ListViewItem(ExceptionMessage(scanEx.Type))
+        item.SubItems.Add(scanEx.DocNumber)
+        item.SubItems.Add(scanEx.Page.ToString)
+        item.SubItems.Add(scanEx.Action.ToString)
+        item.Tag = scanEx
+        If scanEx.Critical Then item.ForeColor = Color.Red
+        lvwExceptions.Items.Add(item)
+    End Sub
+
+    Private Function ExceptionMessage(ByVal type As ScanException.ExceptionType) As String
+        Select Case type
+            Case ScanException.ExceptionType.BarcodeNotFound : Return "Barcode not found."
+            Case ScanException.ExceptionType.DocumentNotFound : Return "Document not found."
+            Case ScanException.ExceptionType.UnexpectedLetter : Return "Unexpected document letter."
+            Case ScanException.ExceptionType.UnexpectedPage : Return "Unexpected page."
+            Case ScanException.ExceptionType.DuplicatePage : Return "Page already scanned."
+            Case ScanException.ExceptionType.DuplicateDocument : Return "Document already scanned."
+            Case ScanException.ExceptionType.PageExceedsTotal : Return "Page exceeds the document's total pages."
+            Case Else : Return "Page missing."
+        End Select
+    End Function
+
+    ''' <summary>The users a batch can be processed under, for workstations that require a login to process.</summary>
+    Sub LoadUsers()
+        tscUsers.Items.Clear()
+        Using dbConnection As New OleDb.OleDbConnection(DBConStr)
+            dbConnection.Open()
+            Using dbCommand As New OleDb.OleDbCommand("SELECT UserName FROM Users WHERE Active = " & SQL_TRUE & " ORDER BY UserName", dbConnection)
+                Using dbReader As OleDb.OleDbDataReader = dbCommand.ExecuteReader()
+                    While dbReader.Read
+                        tscUsers.Items.Add(dbReader("UserName") & "")
+                    End While
+                End Using
+            End Using
+        End Using
+    End Sub
+#End Region
+
+#Region "Viewing"
+    Private Sub SetRedactionViewMode(ByVal show As Boolean, ByVal viewer As AnnotateViewer)
+        If viewer.Annotations.CurrentLayer Is Nothing Then Exit Sub
+        For Each ann As AnnotationUI In viewer.Annotations.CurrentLayer.Items
+            If TypeOf ann Is RectangleAnnotation Then
+                DirectCast(ann, RectangleAnnotation).Fill = If(show, _transparentRedactionBrush, _solidRedactionBrush)
+            End If
+        Next
+    End Sub
+
+    ''' <summary>Shows again the pages whose temp files were rewritten (rotated, deskewed, annotated in the slideshow).</summary>
+    Sub UpdateImages(ByVal TempImages As Collection)
+        Dim shown As ScanData = Nothing
+        For Each sFile As String In TempImages
+            For Each scan As ScanData In colScannedDocs
+                If sTempPath & scan.TempFilename = sFile Then shown = scan
+            Next
+        Next
+        If headPage.Visible AndAlso shown IsNot Nothing Then
+            ShowPage(shown)
+        ElseIf tvwScans.SelectedNode IsNot Nothing AndAlso tvwScans.SelectedNode.ImageKey = "document" Then
+            ShowThumbs(tvwScans.SelectedNode.Text)
+        Else
+            ShowThumbs()
+        End If
+    End Sub
+
+    Private Sub SlideShowClosing(sender As Object, e As FormClosingEventArgs)
+        RemoveHandler DirectCast(sender, frmSlideshow).AnnotationAdded, AddressOf MarkAnnotationAdded
+        _slideshowForm = Nothing
+    End Sub
+#End Region
+
+#Region "Processing"
+    ''' <summary>
+    ''' Writes the pages of each document found in the database as its images (a page scanned again
+    ''' replaces the one stored), raises its page count to the pages stored and logs it as scanned;
+    ''' then the temp files go.
+    ''' </summary>
+    Sub ProcessBatch()
+        Dim docs = colScannedDocs.Cast(Of ScanData).Where(Function(s) s.DocID > 0).GroupBy(Function(s) s.DocID).ToList()
+        pnlStatus.Visible = True
+        ProcessProgress.Maximum = Math.Max(docs.Count, 1)
+        ProcessProgress.Value = 0
+        For Each doc In docs
+            lblProgress.Text = "Processing document " & doc.First.DocNumber
+            Application.DoEvents()
+            Using db As New ServerDataDC(SqlConnectionString)
+                Dim row As Document = db.Documents.First(Function(d) d.DocID = doc.Key)
+                Dim autoDoc As New Automation.Documents.Document With {.DocID = row.DocID, .DocNumber = row.DocNumber,
+                    .DepartmentID = If(row.DepartmentID, 0), .RecordDateTime = row.RecordDateTime}
+                For Each scan As ScanData In doc.OrderBy(Function(s) s.Page)
+                    Dim iPage As Integer = scan.Page
+                    Dim stored = db.Images.Where(Function(i) i.DocID = doc.Key AndAlso i.PageNumber = iPage).ToList()
+                    db.Images.DeleteAllOnSubmit(stored)
+                    Dim docImage As New Automation.Documents.DocumentImage With {.DocumentId = row.DocID, .PageNumber = iPage}
+                    Using bmp As New Bitmap(sTempPath & scan.TempFilename)
+                        docImage.Image = New Bitmap(bmp)
+                    End Using
+                    docImage.Save(autoDoc, db)
+                Next
+                row.Pages = Math.Max(If(row.Pages, 0), doc.Max(Function(s) s.Page))
+                row.LastModDateTime = Now
+                row.LastModID = CurrentUser.UserID
+                db.SubmitChanges()
+                WorkflowTaskComplete(row.DocID, WorkflowTaskKeys.Scanned, dataContext:=db)
+            End Using
+            ProcessProgress.Value += 1
+        Next
+        CleanupTempImages()
+        pnlStatus.Visible = False
+    End Sub
+#End Region
+
+End Class
+End Namespace
