@@ -11,6 +11,8 @@ Namespace BrateNo
 
         Friend WithEvents AssignBatchToWorkflowMenuItem As New ToolStripMenuItem With {.Name = "AssignBatchToWorkflowMenuItem", .Text = "Assign Batch to Workflow", .Tag = MenuItems.AssignBatchToWorkflow}
 
+        Friend WithEvents BatchScanMenuItem As New ToolStripMenuItem With {.Name = "BatchScanMenuItem", .Text = "Batch Scan", .Tag = MenuItems.BatchScan}
+
         Friend WithEvents ReceivedDateTimeStampMenuItem As New ToolStripMenuItem With {.Name = "ReceivedDateTimeStampMenuItem", .Text = "Received Date/Time Stamp", .Tag = MenuItems.ReceivedDateTimeStamp}
 
         Private Sub frmMain_AddDocumentMenuItems(sender As Object, e As EventArgs) Handles MyBase.Load
@@ -19,6 +21,7 @@ Namespace BrateNo
             FileMenu.DropDownItems.Insert(2, ReturnAndValidateDocumentsMenuItem)
             FileMenu.DropDownItems.Insert(3, AssignBatchToWorkflowMenuItem)
             FileMenu.DropDownItems.Insert(4, ReceivedDateTimeStampMenuItem)
+            FileMenu.DropDownItems.Insert(5, BatchScanMenuItem)
         End Sub
 
         ''' <summary>A new document indexed directly (the document window in direct indexing mode).</summary>
@@ -43,6 +46,12 @@ Namespace BrateNo
         Private Sub AssignBatchToWorkflowMenuItem_Click(sender As Object, e As EventArgs) Handles AssignBatchToWorkflowMenuItem.Click
             Dim form As New AssignToBatchForm
             form.Show(Me)
+        End Sub
+
+        Private Sub BatchScanMenuItem_Click(sender As Object, e As EventArgs) Handles BatchScanMenuItem.Click
+            Dim form As New frmBatchScan
+            form.MdiParent = Me
+            form.Show()
         End Sub
 
         Private Sub ReceivedDateTimeStampMenuItem_Click(sender As Object, e As EventArgs) Handles ReceivedDateTimeStampMenuItem.Click
