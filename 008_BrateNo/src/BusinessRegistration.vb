@@ -87,12 +87,11 @@ Public Class BusinessRegistration
             ' skipped while DocID is Nothing.
             If _instrumentTypeId = Nothing AndAlso DocID IsNot Nothing Then
                 Using ctx As New ServerDataDC
-                    ' Only a non-primary instrument linked to the document is used. If several
-                    ' match, whichever row the database returns first is taken.
+                    ' The document's primary instrument is used, as the document window saves it.
                     _instrumentTypeId =
                         (From di In ctx.DocInstruments
                         Join i In ctx.Instruments On i.InstrumentID Equals di.InstrumentID
-                        Where di.DocID = Me.DocID And di.IsPrimary = False
+                        Where di.DocID = Me.DocID And di.IsPrimary
                         Select i.InstrumentID).FirstOrDefault
                 End Using
             End If
@@ -124,7 +123,7 @@ Public Class BusinessRegistration
                     ' Nothing.
                     _instrumentName = (From di In ctx.DocInstruments
                         Join i In ctx.Instruments On i.InstrumentID Equals di.InstrumentID
-                        Where di.DocID = Me.DocID And di.IsPrimary = False
+                        Where di.DocID = Me.DocID And di.IsPrimary
                         Select i.Name).FirstOrDefault & ""
                 End Using
             End If

@@ -5,7 +5,7 @@ Namespace BrateNo.Controls.GridSearchControls
         ''' The registrations matching every criterion the bar gives (blank text, empty dates and the
         ''' blank instrument are none), ordered by business name. A document number alone is that
         ''' number; with a To number it is the range. The owner names match any owner of the
-        ''' registration.
+        ''' registration. They come as the BusinessRegistrationBindings the bar hands on to its grid.
         ''' </summary>
         Private Function _SearchLicenses(criteria As Data.Criteria.BusinessRegistrationSearchCriteria) As List(Of BusinessRegistration)
             Using db As New ServerDataDC
@@ -54,7 +54,7 @@ Namespace BrateNo.Controls.GridSearchControls
                     registrations = registrations.Where(Function(r) r.DissolutionDate >= criteria.DissolutionDateFrom.Value)
                 End If
 
-                Return registrations.OrderBy(Function(r) r.BusinessName).ToList()
+                Return New BusinessRegistrationBindings(registrations.OrderBy(Function(r) r.BusinessName).ToList())
             End Using
         End Function
 
