@@ -58,9 +58,12 @@ Partial Public Class frmBatchScan
         twainBatch.Acquire()
     End Sub
 
-    ''' <summary>Takes the pages from the image files of a folder instead of the scanner, in name order.</summary>
+    ''' <summary>
+    ''' Takes the pages from the image files of a folder (the office's resource folder unless
+    ''' another is picked) instead of the scanner, in name order.
+    ''' </summary>
     Public Sub TestImageFeed()
-        Using dialog As New FolderBrowserDialog
+        Using dialog As New FolderBrowserDialog With {.SelectedPath = sResourcePath}
             If dialog.ShowDialog(Me) <> DialogResult.OK Then Exit Sub
             For Each sFile As String In Directory.GetFiles(dialog.SelectedPath).OrderBy(Function(f) f)
                 testPageNumber += 1
@@ -87,9 +90,9 @@ Partial Public Class frmBatchScan
     End Sub
 
     ''' <summary>
-    ''' Writes the page to the temp folder and names it: by its barcode (the page after the pages of
-    ''' that document already in the batch), else as the next page of the document the scan
-    ''' continues (_lastPages), else as a page whose barcode was not found.
+    ''' Writes the page to the temp folder and names it: by its barcode, else as a page of the
+    ''' document the scan continues (_lastPages), each the page after that document's last page in
+    ''' the batch; else as a page whose barcode was not found.
     ''' </summary>
     Private Sub AddScannedPage(ByVal page As Bitmap)
         Dim scan As New ScanData
@@ -100,19 +103,15 @@ Partial Public Class frmBatchScan
         If sBarcode <> "" AndAlso sBarcode.Contains("-") Then
             scan.DeptCode = sBarcode.Substring(0, sBarcode.IndexOf("-"))
             scan.DocNumber = sBarcode.Substring(sBarcode.IndexOf("-") + 1)
-            Dim lastPage As Integer = 0
-            For Each s As ScanData In colScannedDocs
-                If s.DocNumber = scan.DocNumber AndAlso s.DeptCode = scan.DeptCode Then lastPage = Math.Max(lastPage, s.Page)
-            Next
-            scan.Page = lastPage + 1
+            scan.Page = LastPageInBatch(scan) + 1
             _GetDocInfo(scan, scan.DocNumber, scan.DeptCode)
         ElseIf _lastPages.Count > 0 Then
             Dim lpinfo As LastPageInfo = _lastPages(0)
-            lpinfo.Page += 1
-            _lastPages(0) = lpinfo
             scan.DocNumber = lpinfo.DocNumber
             scan.DeptCode = lpinfo.DeptCode
-            scan.Page = lpinfo.Page
+            scan.Page = Math.Max(lpinfo.Page, LastPageInBatch(scan)) + 1
+            lpinfo.Page = scan.Page
+            _lastPages(0) = lpinfo
             _GetDocInfo(scan, scan.DocNumber, scan.DeptCode)
         Else
             scan.Page = colScannedDocs.Cast(Of ScanData).Where(Function(s) s.DocNumber = "").Count + 1
@@ -125,6 +124,14 @@ Partial Public Class frmBatchScan
         colScannedDocs.Add(scan)
         AddPageNode(scan)
     End Sub
+
+    Private Function LastPageInBatch(ByVal scan As ScanData) As Integer
+        Dim lastPage As Integer = 0
+        For Each s As ScanData In colScannedDocs
+            If s.DocNumber = scan.DocNumber AndAlso s.DeptCode = scan.DeptCode Then lastPage = Math.Max(lastPage, s.Page)
+        Next
+        Return lastPage
+    End Function
 
     Private Function ReadBarcode(ByVal page As Bitmap) As String
         Dim reader As New Atalasoft.Barcoding.BarReader(AtalaImage.FromBitmap(page))
@@ -268,10 +275,17 @@ Partial Public Class frmBatchScan
                     End Using
                     docImage.Save(autoDoc, db)
                 Next
-                row.Pages = Math.Max(If(row.Pages, 0), doc.Max(Function(s) s.Page))
-                row.LastModDateTime = Now
-                row.LastModID = CurrentUser.UserID
                 db.SubmitChanges()
+                Using dbConnection As New OleDb.OleDbConnection(DBConStr)
+                    dbConnection.Open()
+                    Using dbCommand As New OleDb.OleDbCommand("UPDATE Documents SET Pages = ?, LastModDateTime = ?, LastModID = ? WHERE DocID = ?", dbConnection)
+                        dbCommand.Parameters.AddWithValue("Pages", Math.Max(If(row.Pages, 0), doc.Max(Function(s) s.Page)))
+                        dbCommand.Parameters.AddWithValue("LastModDateTime", Now)
+                        dbCommand.Parameters.AddWithValue("LastModID", CurrentUser.UserID)
+                        dbCommand.Parameters.AddWithValue("DocID", row.DocID)
+                        dbCommand.ExecuteNonQuery()
+                    End Using
+                End Using
                 WorkflowTaskComplete(row.DocID, WorkflowTaskKeys.Scanned, dataContext:=db)
             End Using
             ProcessProgress.Value += 1

@@ -1,0 +1,148 @@
+Imports System.Drawing
+Imports System.IO
+Imports System.Windows.Forms
+Imports Xunit
+
+''' <summary>
+''' Batch scanning (frmBatchScan, opened from the main window's File menu): pages named by their
+''' barcode or scanned to continue a document, processed into the document's images; the scanned
+''' pages viewed in the slideshow (frmSlideshow). Needs a display (xvfb).
+''' </summary>
+<Collection("modMain")>
+Public Class BatchScanTests
+
+    Private ReadOnly _resourceFolder As String = Path.Combine(Path.GetTempPath(), "BrateNoTests", Guid.NewGuid().ToString("N"))
+
+    ''' <summary>Document 2026-000040 (a warranty deed) of the Recording department (code REC), indexed with one page.</summary>
+    Private Sub SelectFreshDatabase()
+        Dim file As String = New System.Data.Common.DbConnectionStringBuilder With {.ConnectionString = TestDatabase.Create()}("Data Source").ToString()
+        SqlServer.SqliteFiles.DataFolder = Path.GetDirectoryName(file)
+        Assert.True(modMain.SetDatabase("(local)", "BrateNo"))
+        modMain.CurrentUser = BrateNo.CurrentUserInfo.Login("admin", "admin")
+        modMain.CurrentConnectionInfo = New BrateNo.Common.Core.DatabaseConnectionInfo With {.Name = "BrateNo", .Server = "(local)", .Database = "BrateNo"}
+        Directory.CreateDirectory(_resourceFolder)
+        modMain.AppOptions.SetOption("resource_path", _resourceFolder)
+        TestDatabase.Execute("UPDATE Departments SET DeptCode = 'REC' WHERE DeptID = 1",
+                             "INSERT INTO Documents (DocID, DocNumber, DepartmentID, RecordDateTime, Pages) VALUES (40, '2026-000040', 1, '2026-03-02', 1)",
+                             "INSERT INTO Instruments (InstrumentID, Name) VALUES (5, 'Warranty Deed')",
+                             "INSERT INTO DocInstruments (DocID, InstrumentID, IsPrimary) VALUES (40, 5, 1)")
+    End Sub
+
+    Private Shared Function Member(Of T)(owner As Object, name As String) As T
+        Return CType(owner.GetType().GetProperty(name, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public Or Reflection.BindingFlags.Instance).GetValue(owner), T)
+    End Function
+
+    ''' <summary>A page whose Code 39 barcode reads REC-2026-000040 (narrow bars 2 pixels, wide 6).</summary>
+    Private Sub WriteBarcodePage()
+        Dim patterns As New Dictionary(Of Char, String) From {
+            {"*"c, "010010100"}, {"R"c, "100000110"}, {"E"c, "100011000"}, {"C"c, "101001000"}, {"-"c, "010000101"},
+            {"0"c, "000110100"}, {"2"c, "001100001"}, {"4"c, "000110001"}, {"6"c, "001110000"}}
+        Using page As New Bitmap(850, 1100)
+            Using g = Graphics.FromImage(page)
+                g.Clear(Color.White)
+                Dim x As Integer = 100
+                For Each c As Char In "*REC-2026-000040*"
+                    For i As Integer = 0 To 8
+                        Dim width As Integer = If(patterns(c)(i) = "1"c, 6, 2)
+                        If i Mod 2 = 0 Then g.FillRectangle(Brushes.Black, x, 100, width, 60)
+                        x += width
+                    Next
+                    x += 2
+                Next
+            End Using
+            page.Save(Path.Combine(_resourceFolder, "page1.png"), Imaging.ImageFormat.Png)
+        End Using
+    End Sub
+
+    ''' <summary>Answers the next dialog titled so with its OK button, as the user would.</summary>
+    Private Shared Sub AnswerOK(title As String)
+        Dim answer As New Timer With {.Interval = 50}
+        AddHandler answer.Tick, Sub()
+                                    For Each open As Form In Application.OpenForms
+                                        If open.Text <> title Then Continue For
+                                        Dim ok = open.Controls.OfType(Of Button)().FirstOrDefault(Function(b) b.Text.Replace("&", "") = "OK")
+                                        If ok Is Nothing Then Continue For
+                                        answer.Stop()
+                                        ok.PerformClick()
+                                        Return
+                                    Next
+                                End Sub
+        answer.Start()
+    End Sub
+
+    ''' <summary>
+    ''' The batch window from the File menu: page 1 from the folder (named by its barcode), page 2 from
+    ''' the scanner (a blank page) continuing the document selected.
+    ''' </summary>
+    Private Function ScanTwoPages(main As BrateNo.frmMain) As BrateNo.frmBatchScan
+        WriteBarcodePage()
+        Member(Of ToolStripMenuItem)(main, "BatchScanMenuItem").PerformClick()
+        Dim form = main.MdiChildren.OfType(Of BrateNo.frmBatchScan)().Single()
+        Member(Of ToolStripButton)(form, "tbbScanFromFolder").Checked = True
+        AnswerOK("Browse For Folder")
+        Member(Of ToolStripButton)(form, "tbbScan").PerformClick()
+
+        Member(Of ToolStripButton)(form, "tbbScanFromFolder").Checked = False
+        Dim tree = Member(Of TreeView)(form, "tvwScans")
+        tree.SelectedNode = tree.Nodes("Batch").Nodes("2026-000040")
+        Member(Of ToolStripButton)(form, "tbbScan").PerformClick()
+        Return form
+    End Function
+
+    <Fact>
+    Public Sub ScannedBatchIsSavedAsTheDocumentsImages()
+        SelectFreshDatabase()
+        Using main As New BrateNo.frmMain
+            modMain.MainForm = main
+            main.Show()
+            Dim form = ScanTwoPages(main)
+            Dim tree = Member(Of TreeView)(form, "tvwScans")
+            Assert.Equal({"Page 1", "Page 2"}, tree.Nodes("Batch").Nodes("2026-000040").Nodes.Cast(Of TreeNode).Select(Function(n) n.Text))
+            ' Page 2 is past the pages indexed: told, but processed.
+            Assert.Equal({"Page exceeds the document's total pages."}, Member(Of ListView)(form, "lvwExceptions").Items.Cast(Of ListViewItem).Select(Function(i) i.Text))
+
+            AnswerOK("Batch Scanning")
+            Member(Of ToolStripButton)(form, "tbbProcessBatch").PerformClick()
+            Assert.Equal("New Batch", Member(Of ToolStripButton)(form, "tbbProcessBatch").Text)
+            modMain.MainForm = Nothing
+        End Using
+
+        Dim folder = Path.Combine(_resourceFolder, "Images", "Recording", "2026", "Mar", "02")
+        For Each page In {1, 2}
+            Dim fileName = "2026-000040-000" & page & ".tif"
+            Assert.Equal("Recording\2026\Mar\02", TestDatabase.Scalar("SELECT RelativePath FROM Images WHERE DocID = 40 AND PageNumber = " & page & " AND Filename = '" & fileName & "'"))
+            Assert.True(File.Exists(Path.Combine(folder, fileName)))
+        Next
+        Assert.Equal(2L, CLng(TestDatabase.Scalar("SELECT Pages FROM Documents WHERE DocID = 40")))
+        Assert.Equal(1L, CLng(TestDatabase.Scalar("SELECT COUNT(*) FROM EventLog WHERE ItemID = 40 AND Details = 'Images processed through batch scanning.'")))
+    End Sub
+
+    <Fact>
+    Public Sub PagesViewedInTheSlideshowKeepTheirRotation()
+        SelectFreshDatabase()
+        Using main As New BrateNo.frmMain
+            modMain.MainForm = main
+            main.Show()
+            Dim form = ScanTwoPages(main)
+            Member(Of ToolStripButton)(form, "tbbSlideshow").PerformClick()
+            Dim show = Application.OpenForms.OfType(Of BrateNo.frmSlideshow)().Single()
+            Application.DoEvents()
+            Assert.Equal("2026-000040 Page 1 (1/2)", Member(Of Control)(show, "txtPage").Text)
+            show.LoadNextPage()
+            Assert.Equal("2026-000040 Page 2 (2/2)", Member(Of Control)(show, "txtPage").Text)
+            show.Rotate(90)
+            show.Close()
+
+            AnswerOK("Batch Scanning")
+            Member(Of ToolStripButton)(form, "tbbProcessBatch").PerformClick()
+            modMain.MainForm = Nothing
+        End Using
+
+        ' The scanner's letter page, turned right, is stored landscape.
+        Dim stored = Path.Combine(_resourceFolder, "Images", "Recording", "2026", "Mar", "02", "2026-000040-0002.tif")
+        Using page As New Bitmap(stored)
+            Assert.True(page.Width > page.Height)
+        End Using
+    End Sub
+
+End Class
