@@ -441,7 +441,7 @@ Public Class ExportImportTests
     ''' <summary>
     ''' A mail server on this machine for one session: it takes one message and keeps its text.
     ''' </summary>
-    Private NotInheritable Class LocalSmtpServer
+    Friend NotInheritable Class LocalSmtpServer
         Private ReadOnly _listener As New System.Net.Sockets.TcpListener(System.Net.IPAddress.Loopback, 0)
         Private ReadOnly _session As Threading.Tasks.Task(Of String)
 

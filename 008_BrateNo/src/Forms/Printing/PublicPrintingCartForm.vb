@@ -133,8 +133,8 @@ Public Class PublicPrintingCartForm
     Private Sub HyperLinkRepositoryItem_Click(sender As Object, e As EventArgs) Handles HyperLinkRepositoryItem.Click
         Dim row As Integer = PrintQueueGridView.FocusedRowHandle
         Dim printQueueItem As BrateNo.Common.Entities.PrintQueueItemEntity = TryCast(PrintQueueGridView.GetRow(row), BrateNo.Common.Entities.PrintQueueItemEntity)
-        ' The focused row must have a DocumentID, because .Value is read without a check.
-        FormOpenAndClose.OpenDocument(printQueueItem.DocumentID.Value)
+        ' A document item's ItemID is the document's id.
+        FormOpenAndClose.OpenDocument(printQueueItem.ItemID)
     End Sub
 #End Region
 
@@ -190,6 +190,19 @@ Public Class PublicPrintingCartForm
         _printQueue = printQSvc.GetOpenPrintQueueEntity(CInt(CurrentUser.UserID), GetMachineName())
         PrintQueueGridControl.DataSource = _printQueue.PrintQueueItems
         _SetValues()
+    End Sub
+
+    ''' <summary>
+    ''' Shows the queue's total, the empty-queue note when it holds no items (Clear and Submit then
+    ''' have nothing to act on), and fits the form to its rows.
+    ''' </summary>
+    Private Sub _SetValues()
+        Dim hasItems As Boolean = _printQueue.PrintQueueItems.Any
+        TotalPriceLabel.Text = FormatCurrency(_printQueue.PrintQueueItems.Sum(Function(item) item.Amount.GetValueOrDefault(0D)))
+        EmptyQueueLabel.Visible = Not hasItems
+        SubmitQueueButton.Enabled = hasItems
+        ClearButton.Enabled = hasItems
+        _ResizeForm()
     End Sub
 
     Private Sub _CloseForm()

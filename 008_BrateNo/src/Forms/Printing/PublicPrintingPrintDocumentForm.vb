@@ -141,7 +141,8 @@ Public Class PublicPrintingPrintDocumentForm
                     .Pages = If(RadioButtonAllPages.Checked, "All", TextBoxPageRange.Text),
                     .NumberOfPages = document.PagesToPrintCount,
                     .DateStamp = Now(), .RequiresCertification = CheckBoxCertified.Checked,
-                    .Description = String.Format("Doc# {0}", document.DocumentNumber & " " & document.Instrument), .DocumentID = document.DocumentId}
+                    .Description = String.Format("Doc# {0}", document.DocumentNumber & " " & document.Instrument), .ItemID = document.DocumentId,
+                    .ItemTypeId = BrateNo.Common.Enums.PublicPrintingItemTypes.Document}
                 printQueue.PrintQueueItems.Add(newItem)
                 documentsAdded = True
             Else

@@ -389,6 +389,7 @@ Namespace BrateNo.Common.Enums
         Open = 1
         Submitted
         Completed
+        OpenPublic
     End Enum
 
     Public Enum PublicPrintingItemTypes

@@ -1,0 +1,41 @@
+Imports BrateNo.Common.POCO
+Imports BrateNo.Services
+
+Namespace BrateNo
+Partial Public Class frmDocument
+
+    ''' <summary>
+    ''' Print (Ctrl+P): the document report (its index, legals, related documents and page
+    ''' images) is shown in the preview to print.
+    ''' </summary>
+    Private Sub tbbPrint_ItemClick(ByVal sender As Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles tbbPrint.ItemClick
+        If lDocID = 0 Then Exit Sub
+        Me.Cursor = Cursors.WaitCursor
+        Dim report As New rptDocument
+        report.PrepareReport(CInt(lDocID))
+        report.Run()
+        Dim preview As New frmPreview
+        preview.arView.Document = report.Document
+        preview.Text = "Document " & DocNumber
+        preview.MdiParent = Me.MdiParent
+        preview.Show()
+        Me.Cursor = Cursors.Default
+    End Sub
+
+    ''' <summary>
+    ''' Email: the document's page images go out through the email window, from the user's mail
+    ''' settings (email_server, email_port and the rest).
+    ''' </summary>
+    Private Sub tbbEmail_ItemClick(ByVal sender As Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles tbbEmail.ItemClick
+        If lDocID = 0 Then Exit Sub
+        Dim documentIds As New List(Of Integer) From {CInt(lDocID)}
+        Dim info As New BrateNo.Common.Email.InitializationInfo.EmailSearchResultImagesInitializationInfo With {
+            .AllDocumentIds = documentIds, .SelectedDocumentIds = documentIds,
+            .AllowAllDocumentsOption = True, .AllowSelectedDocumentsOption = False, .SupportSplitting = True}
+        Using emailForm As New Forms.ImportExportEmail.EmailSearchResultsImagesForm(info)
+            emailForm.ShowDialog(Me)
+        End Using
+    End Sub
+
+End Class
+End Namespace
