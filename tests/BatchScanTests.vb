@@ -118,7 +118,7 @@ Public Class BatchScanTests
     End Sub
 
     <Fact>
-    Public Sub PagesViewedInTheSlideshowKeepTheirRotation()
+    Public Sub PagesViewedInTheSlideshowKeepTheirRotationAndRedaction()
         SelectFreshDatabase()
         Using main As New BrateNo.frmMain
             modMain.MainForm = main
@@ -131,6 +131,13 @@ Public Class BatchScanTests
             show.LoadNextPage()
             Assert.Equal("2026-000040 Page 2 (2/2)", Member(Of Control)(show, "txtPage").Text)
             show.Rotate(90)
+            ' A redaction drawn on the page (the Redact tool, then a drag on the image).
+            show.SetImageMode(BrateNo.ImageMode.AnnRedact)
+            Dim viewer = Member(Of Control)(show, "imgMain")
+            For Each mouse In {"OnMouseDown", "OnMouseMove", "OnMouseUp"}
+                Dim offset = If(mouse = "OnMouseDown", -20, 20)
+                GetType(Control).GetMethod(mouse, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(viewer, {New MouseEventArgs(MouseButtons.Left, 1, viewer.ClientSize.Width \ 2 + offset, viewer.ClientSize.Height \ 2 + offset, 0)})
+            Next
             show.Close()
 
             AnswerOK("Batch Scanning")
@@ -138,10 +145,11 @@ Public Class BatchScanTests
             modMain.MainForm = Nothing
         End Using
 
-        ' The scanner's letter page, turned right, is stored landscape.
+        ' The scanner's blank letter page, turned right, is stored landscape with the redaction burnt in.
         Dim stored = Path.Combine(_resourceFolder, "Images", "Recording", "2026", "Mar", "02", "2026-000040-0002.tif")
         Using page As New Bitmap(stored)
             Assert.True(page.Width > page.Height)
+            Assert.Equal(Color.Black.ToArgb(), page.GetPixel(page.Width \ 2, page.Height \ 2).ToArgb())
         End Using
     End Sub
 

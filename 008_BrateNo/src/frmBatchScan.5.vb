@@ -250,8 +250,8 @@ Partial Public Class frmBatchScan
 #Region "Processing"
     ''' <summary>
     ''' Writes the pages of each document found in the database as its images (a page scanned again
-    ''' replaces the one stored), raises its page count to the pages stored and logs it as scanned;
-    ''' then the temp files go.
+    ''' replaces the one stored; a page annotated in the slideshow with its annotations burnt in),
+    ''' raises its page count to the pages stored and logs it as scanned; then the temp files go.
     ''' </summary>
     Sub ProcessBatch()
         Dim docs = colScannedDocs.Cast(Of ScanData).Where(Function(s) s.DocID > 0).GroupBy(Function(s) s.DocID).ToList()
@@ -270,9 +270,13 @@ Partial Public Class frmBatchScan
                     Dim stored = db.Images.Where(Function(i) i.DocID = doc.Key AndAlso i.PageNumber = iPage).ToList()
                     db.Images.DeleteAllOnSubmit(stored)
                     Dim docImage As New Automation.Documents.DocumentImage With {.DocumentId = row.DocID, .PageNumber = iPage}
-                    Using bmp As New Bitmap(sTempPath & scan.TempFilename)
-                        docImage.Image = New Bitmap(bmp)
-                    End Using
+                    If DocsWithAnnotations.Any(Function(a) a.DocId = scan.DocID AndAlso a.PageNumber = scan.Page) Then
+                        docImage.Image = BurnAnnotations(scan)
+                    Else
+                        Using bmp As New Bitmap(sTempPath & scan.TempFilename)
+                            docImage.Image = New Bitmap(bmp)
+                        End Using
+                    End If
                     docImage.Save(autoDoc, db)
                 Next
                 db.SubmitChanges()
@@ -293,6 +297,19 @@ Partial Public Class frmBatchScan
         CleanupTempImages()
         pnlStatus.Visible = False
     End Sub
+
+    ''' <summary>The page with the annotations made in the slideshow (redactions in solid black) drawn into it.</summary>
+    Private Function BurnAnnotations(ByVal scan As ScanData) As Bitmap
+        Dim sFile As String = sTempPath & scan.TempFilename
+        LoadImageWithAnnotations(sFile, imgMain)
+        LoadImageForBurn(sFile, imgMain, scan)
+        SetRedactionViewMode(False, imgMain)
+        imgMain.Burn()
+        Dim burnt As New Bitmap(imgMain.Image.ToBitmap())
+        imgMain.Image = Nothing
+        imgMain.Annotations.Layers.Clear()
+        Return burnt
+    End Function
 #End Region
 
 End Class

@@ -624,8 +624,8 @@ Public Class frmSlideshow
             SaveWithAnnotations()
             _creatingAnnotation = False
             imgMain.Cursor = Cursors.Default
-            ' The page number is 1-based, like _currentPage.
-            RaiseEvent AnnotationAdded(Images(_currentPage - 1).DocId, _currentPage)
+            ' The document's own page number of the frame shown, not the frame's place in the show.
+            RaiseEvent AnnotationAdded(Images(_currentPage - 1).DocId, Images(_currentPage - 1).DocumentPage)
         ElseIf _dilating Then
             Exit Sub
 
