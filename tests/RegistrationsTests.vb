@@ -54,15 +54,21 @@ Public Class RegistrationsTests
                 "INSERT INTO BusinessRegistrationOwners (BusinessRegistrationID, OwnerFirstName, OwnerLastName, Sort) VALUES (12, 'Eva', 'Larson', 2)",
                 "INSERT INTO BusinessRegistrationOwners (BusinessRegistrationID, OwnerFirstName, OwnerLastName, Sort) VALUES (13, 'Nils', 'Larson', 1)")
 
-        ' Any owner named Lars... whose registration expires from June on: the mill expired before.
+        ' On the start page's Business Registrations page: any owner named Lars... whose registration
+        ' expires from June on (the mill expired before), shown in the page's grid.
+        modMain.CurrentUser = BrateNo.CurrentUserInfo.Login("admin", "admin")
         Dim found As BusinessRegistrationBindings = Nothing
-        Using searchBar As New BrateNo.Controls.GridSearchControls.BusinessRegistrationSearchControl
-            AddHandler searchBar.FoundBusinessRegistrations, Sub(registrations, criteria) If registrations.Count > 0 Then found = registrations
-            Find(Of TextBox)(searchBar, "LastNameTextBox").Text = "Lars"
-            Find(Of ComboBox)(searchBar, "LastNameSearchTypeComboBox").Text = "Starts With"
-            Find(Of BrateNo.CustomDatePicker)(searchBar, "ExpireDateFromDatePicker").Date = #6/1/2026#
-            searchBar.StartSearch()
-            WaitFor(Function() found IsNot Nothing)
+        Using startPage As New BrateNo.frmStartPage
+            startPage.Show()
+            Dim registrationsPage = Find(Of TabPage)(startPage, "BusinessRegistrationsPage")
+            Find(Of TabControl)(startPage, "NavigationTabs").SelectedTab = registrationsPage
+            Dim grid = registrationsPage.Controls.OfType(Of DevExpress.XtraGrid.GridControl)().Single()
+            Find(Of TextBox)(registrationsPage, "LastNameTextBox").Text = "Lars"
+            Find(Of ComboBox)(registrationsPage, "LastNameSearchTypeComboBox").Text = "Starts With"
+            Find(Of BrateNo.CustomDatePicker)(registrationsPage, "ExpireDateFromDatePicker").Date = #6/1/2026#
+            Find(Of Button)(registrationsPage, "SearchButton").PerformClick()
+            WaitFor(Function() TypeOf grid.DataSource Is BusinessRegistrationBindings AndAlso CType(grid.DataSource, BusinessRegistrationBindings).Count > 0)
+            found = CType(grid.DataSource, BusinessRegistrationBindings)
         End Using
         Assert.Equal({"Larson Bakery", "Larson Hardware"}, found.Select(Function(r) r.BusinessName))
         Assert.Equal({"Eva"}, found(1).BindingOwners.Select(Function(o) o.OwnerFirstName))
