@@ -48,6 +48,16 @@ Partial Public Class frmBatchScan
         NewBatch()
     End Sub
 
+    ''' <summary>Pages scanned and not yet processed are lost on closing, so the user is asked first.</summary>
+    Private Sub frmBatchScan_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
+        If _hasUnprocessed AndAlso colScannedDocs.Count > 0 Then
+            If MessageBox.Show("The batch has scanned pages that have not been processed. Close and discard them?", "Batch Scan",
+                               MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.No Then
+                e.Cancel = True
+            End If
+        End If
+    End Sub
+
     Private Sub frmBatchScan_FormClosed(sender As Object, e As FormClosedEventArgs) Handles Me.FormClosed
         CleanupTempImages()
     End Sub
