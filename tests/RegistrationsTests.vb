@@ -84,6 +84,9 @@ Public Class RegistrationsTests
         Assert.Equal("Larson Bakery", noticeData.Single().BusinessName)
         Dim withoutFormat = Assert.IsType(Of BrateNo.Reports.InstTypesWithNoBusRegRenewalReportDefinition)(notices.ReportsToRun(1))
         Assert.Equal({"Larson Hardware"}, CType(withoutFormat.DataSource, List(Of BusinessRegistration)).Select(Function(r) r.BusinessName))
+        ' As the notices preview renders them: each report runs to its pages.
+        notices.ReportsToRun.ForEach(Sub(report) report.Run())
+        Assert.All(notices.ReportsToRun, Sub(report) Assert.NotEmpty(report.Document.Pages))
     End Sub
 
     <Fact>
