@@ -76,7 +76,6 @@ Partial Public Class frmBatchScan
         Using dialog As New FolderBrowserDialog With {.SelectedPath = sResourcePath}
             If dialog.ShowDialog(Me) <> DialogResult.OK Then Exit Sub
             For Each sFile As String In Directory.GetFiles(dialog.SelectedPath).OrderBy(Function(f) f)
-                testPageNumber += 1
                 Using bmp As New Bitmap(sFile)
                     AddScannedPage(bmp)
                 End Using
