@@ -27,8 +27,11 @@ Public Class RegistrationsTests
         End While
     End Sub
 
-    ''' <summary>Two recorded documents of two instrument types; only the first type names a renewal format of the given report type.</summary>
-    Private Shared Sub AddDocumentsAndRenewalFormat(ByVal reportType As BrateNo.ReportDesigner.ReportTypeEnum)
+    ''' <summary>
+    ''' Three recorded documents of two instrument types; only the first type names a renewal format,
+    ''' a definition of the designer's report type linked as the instrument type options save it.
+    ''' </summary>
+    Private Shared Sub AddDocumentsAndRenewalFormat(ByVal reportType As BrateNo.ReportDesigner.ReportTypeEnum, ByVal optionsReportType As BrateNo.Common.Enums.ReportTypes)
         Dim layout As String = New BrateNo.Classes.ReportDesigner.ReportDefinition().LayoutData
         TestDatabase.Execute("INSERT INTO Instruments (InstrumentID, Name, Active) VALUES (501, 'RENEWABLE', 1)",
                 "INSERT INTO Instruments (InstrumentID, Name, Active) VALUES (502, 'NO FORMAT', 1)",
@@ -38,14 +41,14 @@ Public Class RegistrationsTests
                 "INSERT INTO DocInstruments (DocID, InstrumentID, IsPrimary) VALUES (1, 501, 1)",
                 "INSERT INTO DocInstruments (DocID, InstrumentID, IsPrimary) VALUES (2, 502, 1)",
                 "INSERT INTO DocInstruments (DocID, InstrumentID, IsPrimary) VALUES (3, 501, 1)",
-                "INSERT INTO ReportDefinitions (ReportDefinitionID, Name, ReportType, LayoutData) VALUES (7, 'Renewal Notice', " & CInt(reportType) & ", '" & layout.Replace("'", "''") & "')",
-                "INSERT INTO InstrumentForms (InstrumentID, ReportDefinitionID) VALUES (501, 7)")
+                "INSERT INTO ReportDefinitions (ReportDefinitionID, Name, ReportType, LayoutData) VALUES (7, 'Renewal Notice', " & CInt(reportType) & ", '" & layout.Replace("'", "''") & "')")
+        Call New BrateNo.Services.InstrumentService(SqlConnectionString).UpdateInstrumentTypeReportDefinition(501, optionsReportType, 7)
     End Sub
 
     <Fact>
     Public Sub BusinessRegistrationSearchBarFindsTheRegistrationsByOwnerAndExpiryAndNoticesGoToThoseWithARenewalFormat()
         SelectFreshDatabase()
-        AddDocumentsAndRenewalFormat(BrateNo.ReportDesigner.ReportTypeEnum.BusinessRegistrationRenewal)
+        AddDocumentsAndRenewalFormat(BrateNo.ReportDesigner.ReportTypeEnum.BusinessRegistrationRenewal, BrateNo.Common.Enums.ReportTypes.BusinessRegistrationRenewal)
         TestDatabase.Execute("INSERT INTO BusinessRegistrations (BusinessRegistrationID, DocID, BusinessName, ExpirationDate) VALUES (11, 1, 'Larson Bakery', '2026-06-30 00:00:00')",
                 "INSERT INTO BusinessRegistrations (BusinessRegistrationID, DocID, BusinessName, ExpirationDate) VALUES (12, 2, 'Larson Hardware', '2026-07-31 00:00:00')",
                 "INSERT INTO BusinessRegistrations (BusinessRegistrationID, DocID, BusinessName, ExpirationDate) VALUES (13, 3, 'Larson Mill', '2025-12-31 00:00:00')",
@@ -92,7 +95,7 @@ Public Class RegistrationsTests
     <Fact>
     Public Sub ConcealedLicenseSearchBarFindsTheLicencesByNameAndStatusAndNoticesGoToThoseWithARenewalFormat()
         SelectFreshDatabase()
-        AddDocumentsAndRenewalFormat(BrateNo.ReportDesigner.ReportTypeEnum.ConcealedPistolLicenseRenewal)
+        AddDocumentsAndRenewalFormat(BrateNo.ReportDesigner.ReportTypeEnum.ConcealedPistolLicenseRenewal, BrateNo.Common.Enums.ReportTypes.CPLRenewal)
         TestDatabase.Execute("INSERT INTO ConcealedPistolLicenses (ConcealedPistolLicenseId, DocID, FirstName, LastName, PermitNumber, Status, ExpirationDate) VALUES (21, 1, 'Anna', 'Larson', 'P-1', 1, '2026-06-30 00:00:00')",
                 "INSERT INTO ConcealedPistolLicenses (ConcealedPistolLicenseId, DocID, FirstName, LastName, PermitNumber, Status, ExpirationDate) VALUES (22, 2, 'Eva', 'Larson', 'P-2', 1, '2026-07-31 00:00:00')",
                 "INSERT INTO ConcealedPistolLicenses (ConcealedPistolLicenseId, DocID, FirstName, LastName, PermitNumber, Status, ExpirationDate) VALUES (23, 3, 'Nils', 'Larson', 'P-3', 4, '2026-06-30 00:00:00')")

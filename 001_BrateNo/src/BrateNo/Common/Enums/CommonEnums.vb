@@ -270,13 +270,15 @@ Namespace BrateNo.Common.Enums
         BusinessRegistrationForm
         CustomForm
 
-        CPLRenewal
-        BusinessRegistration
-        BusinessRegistrationRenewalForm
-        CustomDocument
-        CPL_Renewal
-        BusRegRenewal
-        BusRegForm
+        ' Other names the callers give the same report types (the instrument type options save and read
+        ' its formats under them; the report designer saves the definitions under the names above).
+        CPLRenewal = ConcealedPistolLicenseRenewal
+        BusinessRegistration = BusinessRegistrationForm
+        BusinessRegistrationRenewalForm = BusinessRegistrationRenewal
+        CustomDocument = 12
+        CPL_Renewal = ConcealedPistolLicenseRenewal
+        BusRegRenewal = BusinessRegistrationRenewal
+        BusRegForm = BusinessRegistrationForm
     End Enum
 
     Public Enum ReportFormats
