@@ -214,14 +214,26 @@ Public Class StartTests
             modMain.MainForm = main
             main.Show()
             Dim items = main.MainMenuStrip.Items.OfType(Of ToolStripMenuItem)().SelectMany(Function(m) m.DropDownItems.OfType(Of ToolStripMenuItem)()).
-                Where(Function(i) TypeOf i.Tag Is BrateNo.Common.Enums.MenuItems AndAlso CType(i.Tag, BrateNo.Common.Enums.MenuItems) <> BrateNo.Common.Enums.MenuItems.InstrumentListReport).ToList()
+                Where(Function(i) TypeOf i.Tag Is BrateNo.Common.Enums.MenuItems).ToList()
+            ' A modal dialog the main window owns is closed once shown, as the user would.
+            Dim modalShown As Boolean
+            Dim closeModal As New Timer With {.Interval = 50}
+            AddHandler closeModal.Tick, Sub()
+                                            Dim dialog = Application.OpenForms.OfType(Of Form)().FirstOrDefault(Function(f) f.Modal AndAlso f.Visible AndAlso f.Owner Is main)
+                                            If dialog Is Nothing Then Return
+                                            modalShown = True
+                                            dialog.Close()
+                                        End Sub
+            closeModal.Start()
             For Each item In items
                 Dim before = main.MdiChildren.Length
                 Dim ownedBefore = main.OwnedForms.Length
+                modalShown = False
                 item.PerformClick()
                 ' A report dialog is owned by the main window, which hosts the preview it opens.
-                Assert.True(main.MdiChildren.Length = before + 1 OrElse main.OwnedForms.Length = ownedBefore + 1, item.Text)
+                Assert.True(main.MdiChildren.Length = before + 1 OrElse main.OwnedForms.Length = ownedBefore + 1 OrElse modalShown, item.Text)
             Next
+            closeModal.Stop()
         End Using
     End Sub
 
