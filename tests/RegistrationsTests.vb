@@ -19,6 +19,24 @@ Public Class RegistrationsTests
         Return CType(owner.Controls.Find(name, True).Single(), T)
     End Function
 
+    ''' <summary>Answers the next message boxes with the buttons named, in turn, as the user would.</summary>
+    Private Shared Sub AnswerMessageBox(ParamArray buttonTexts As String())
+        Dim answers As New Queue(Of String)(buttonTexts)
+        Dim answer As New Timer With {.Interval = 50}
+        AddHandler answer.Tick, Sub()
+                                    For Each open As Form In Application.OpenForms
+                                        If Not open.GetType().Name.Contains("MessageBox") Then Continue For
+                                        Dim button = open.Controls.OfType(Of Button)().FirstOrDefault(Function(b) b.Text.Replace("&", "") = answers.Peek())
+                                        If button Is Nothing Then Continue For
+                                        answers.Dequeue()
+                                        If answers.Count = 0 Then answer.Stop()
+                                        button.PerformClick()
+                                        Return
+                                    Next
+                                End Sub
+        answer.Start()
+    End Sub
+
     Private Shared Sub WaitFor(ByVal done As Func(Of Boolean))
         Dim waited = Stopwatch.StartNew()
         While Not done() AndAlso waited.Elapsed.TotalSeconds < 20
@@ -58,38 +76,37 @@ Public Class RegistrationsTests
                 "INSERT INTO BusinessRegistrationOwners (BusinessRegistrationID, OwnerFirstName, OwnerLastName, Sort) VALUES (13, 'Nils', 'Larson', 1)")
 
         ' On the start page's Business Registrations page: any owner named Lars... whose registration
-        ' expires from June on (the mill expired before), shown in the page's grid.
+        ' expires from June on (the mill expired before), shown in the page's grid; then the bar's
+        ' Generate Renewal Notices, its notices shown in the main window and logged as sent.
         modMain.CurrentUser = BrateNo.CurrentUserInfo.Login("admin", "admin")
-        Dim found As BusinessRegistrationBindings = Nothing
-        Using startPage As New BrateNo.frmStartPage
-            startPage.Show()
-            Dim registrationsPage = Find(Of TabPage)(startPage, "BusinessRegistrationsPage")
-            Find(Of TabControl)(startPage, "NavigationTabs").SelectedTab = registrationsPage
+        modMain.CurrentConnectionInfo = New BrateNo.Common.Core.DatabaseConnectionInfo With {.Name = "BrateNo", .Server = "(local)", .Database = "BrateNo"}
+        Using main As New BrateNo.frmMain
+            modMain.MainForm = main
+            main.Show()
+            Dim registrationsPage = Find(Of TabPage)(main.fStart, "BusinessRegistrationsPage")
+            Find(Of TabControl)(main.fStart, "NavigationTabs").SelectedTab = registrationsPage
             Dim grid = registrationsPage.Controls.OfType(Of DevExpress.XtraGrid.GridControl)().Single()
             Find(Of TextBox)(registrationsPage, "LastNameTextBox").Text = "Lars"
             Find(Of ComboBox)(registrationsPage, "LastNameSearchTypeComboBox").Text = "Starts With"
             Find(Of BrateNo.CustomDatePicker)(registrationsPage, "ExpireDateFromDatePicker").Date = #6/1/2026#
             Find(Of Button)(registrationsPage, "SearchButton").PerformClick()
             WaitFor(Function() TypeOf grid.DataSource Is BusinessRegistrationBindings AndAlso CType(grid.DataSource, BusinessRegistrationBindings).Count > 0)
-            found = CType(grid.DataSource, BusinessRegistrationBindings)
+            Dim found = CType(grid.DataSource, BusinessRegistrationBindings)
+            Assert.Equal({"Larson Bakery", "Larson Hardware"}, found.Select(Function(r) r.BusinessName))
+            Assert.Equal({"Eva"}, found(1).BindingOwners.Select(Function(o) o.OwnerFirstName))
+
+            AnswerMessageBox("Yes")
+            Dim actions = Find(Of DevExpress.XtraEditors.DropDownButton)(registrationsPage, "DropDownButtonGridActions")
+            CType(actions.DropDownControl, DevExpress.Utils.Menu.DXPopupMenu).Items(0).PerformClick()
+            WaitFor(Function() CInt(TestDatabase.Scalar("SELECT COUNT(*) FROM EventLog WHERE Title = 'Renewal Notice Generated'")) > 0)
+
+            ' The bakery's type names a renewal format; the hardware store's is listed apart.
+            Dim preview = main.MdiChildren.OfType(Of BrateNo.Forms.ReportDialogs.BusinessRegistrationRenewalNoticesPreview)().Single()
+            Assert.Equal("Business Registration Renewals", preview.Text)
+            Assert.Equal(2, Find(Of GrapeCity.ActiveReports.Viewer.Win.Viewer)(preview, "arView").Document.Pages.Count)
+            Assert.Equal(1L, TestDatabase.Scalar("SELECT ItemID FROM EventLog WHERE Title = 'Renewal Notice Generated'"))
+            modMain.MainForm = Nothing
         End Using
-        Assert.Equal({"Larson Bakery", "Larson Hardware"}, found.Select(Function(r) r.BusinessName))
-        Assert.Equal({"Eva"}, found(1).BindingOwners.Select(Function(o) o.OwnerFirstName))
-
-        Dim completed As System.ComponentModel.RunWorkerCompletedEventArgs = Nothing
-        Dim builder As New BrateNo.Classes.Options.SqlBuilder.BusinessRegistrationRenewalReportBuilder(found.ToList())
-        AddHandler builder.ProcessComplete, Sub(sender, e) completed = e
-        builder.Start()
-
-        Dim notices = Assert.IsType(Of BrateNo.Classes.ReportDesigner.Reports.RunBusinessRegistrationRenewalNoticesAsyncArgs)(completed.Result)
-        Assert.Equal({11}, notices.BusinessRegistrationsIncludedInReport.Select(Function(r) r.BusinessRegistrationID))
-        Dim noticeData = CType(notices.ReportsToRun(0).DataSource, List(Of BrateNo.Common.Reports.POCO.BusinessRegistrationReportItem))
-        Assert.Equal("Larson Bakery", noticeData.Single().BusinessName)
-        Dim withoutFormat = Assert.IsType(Of BrateNo.Reports.InstTypesWithNoBusRegRenewalReportDefinition)(notices.ReportsToRun(1))
-        Assert.Equal({"Larson Hardware"}, CType(withoutFormat.DataSource, List(Of BusinessRegistration)).Select(Function(r) r.BusinessName))
-        ' As the notices preview renders them: each report runs to its pages.
-        notices.ReportsToRun.ForEach(Sub(report) report.Run())
-        Assert.All(notices.ReportsToRun, Sub(report) Assert.NotEmpty(report.Document.Pages))
     End Sub
 
     <Fact>

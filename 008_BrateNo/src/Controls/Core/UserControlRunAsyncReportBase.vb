@@ -43,9 +43,8 @@ Namespace BrateNo.Controls.Core
 			                      previewFormTabText)
 
 			' Setting MdiParent and showing the form must run on this control's UI thread, and
-			' EndInvoke waits until that is done. This control's handle must already exist.
-			EndInvoke(BeginInvoke(New SetMDIParent(AddressOf _SetParentInThread),
-			                      New Object() {formPreview, owner}))
+			' Invoke waits until that is done. This control's handle must already exist.
+			Invoke(New SetMDIParent(AddressOf _SetParentInThread), New Object() {formPreview, owner})
 
 		End Sub
 
@@ -74,8 +73,7 @@ Namespace BrateNo.Controls.Core
 			                      "Preview",
 			                      previewFormTabText)
 
-			EndInvoke(BeginInvoke(New SetMDIParent(AddressOf _SetParentInThread),
-			                      New Object() {formPreview, owner}))
+			Invoke(New SetMDIParent(AddressOf _SetParentInThread), New Object() {formPreview, owner})
 
 		End Sub
 
