@@ -9,7 +9,6 @@ Partial Public Class frmDocument
     ''' images) is shown in the preview to print.
     ''' </summary>
     Private Sub tbbPrint_ItemClick(ByVal sender As Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles tbbPrint.ItemClick
-        If lDocID = 0 Then Exit Sub
         Me.Cursor = Cursors.WaitCursor
         Dim report As New rptDocument
         report.PrepareReport(CInt(lDocID))
@@ -27,7 +26,6 @@ Partial Public Class frmDocument
     ''' settings (email_server, email_port and the rest).
     ''' </summary>
     Private Sub tbbEmail_ItemClick(ByVal sender As Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles tbbEmail.ItemClick
-        If lDocID = 0 Then Exit Sub
         Dim documentIds As New List(Of Integer) From {CInt(lDocID)}
         Dim info As New BrateNo.Common.Email.InitializationInfo.EmailSearchResultImagesInitializationInfo With {
             .AllDocumentIds = documentIds, .SelectedDocumentIds = documentIds,
