@@ -233,6 +233,7 @@ Partial Public Class frmDocument
                     Throw
                 End Try
             End Using
+            _SaveImages()
         Finally
             _isSaving = False
         End Try
