@@ -233,7 +233,7 @@ Partial Public Class frmDocument
                     Throw
                 End Try
             End Using
-            _SaveImages()
+            _SaveImageChanges()
         Finally
             _isSaving = False
         End Try

@@ -46,6 +46,8 @@ Partial Public Class frmDocument
         tbbLabels.Enabled = Not bIsNewDoc
         tbbEmail.Enabled = Not bIsNewDoc
         tbbDeleteDoc.Enabled = Not bIsNewDoc And mLocked And CurrentUser.HasRights("doc_edit")
+        tbbScan.Enabled = IsUnlocked
+        tbbScanMenu.Enabled = IsUnlocked
     End Sub
 
     ''' <summary>
@@ -526,6 +528,7 @@ Partial Public Class frmDocument
         lDocID = docId
         bIsNewDoc = False
         If dtImages Is Nothing Then InitTables()
+        colImagesToDelete = New Collection
 
         cmd.Connection = SharedConnection
         cmd.CommandText = "SELECT * FROM Documents WHERE DocID = ?"

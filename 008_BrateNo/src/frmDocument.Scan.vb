@@ -69,20 +69,21 @@ Partial Public Class frmDocument
 
     ''' <summary>
     ''' Stores the pages scanned since the document was opened as its images (Images rows and files
-    ''' named by page) and deletes their temp files. A stored page moved up by an insert takes its new
-    ''' page number, in its file name too; they are renamed from the last down, so no name is taken twice.
+    ''' named by page) and deletes their temp files. A stored page moved by an insert or a deletion takes
+    ''' its new page number, in its file name too; pages moved down are renamed from the first up, those
+    ''' moved up from the last down, so no name is taken twice.
     ''' </summary>
     Private Sub _SaveImages()
-        If Not dtImages.Rows.Cast(Of DataRow).Any(Function(r) CBool(r!New)) Then Exit Sub
+        If Not dtImages.Rows.Cast(Of DataRow).Any(Function(r) CBool(r!New)) AndAlso colImagesToDelete.Count = 0 Then Exit Sub
         Dim sImagesPath As String = AppOptions.GetOption("resource_path") & "\Images\"
         Using db As New ServerDataDC(SqlConnectionString)
             Dim row As Document = db.Documents.First(Function(d) d.DocID = lDocID)
             Dim autoDoc As New Automation.Documents.Document With {.DocID = row.DocID, .DocNumber = row.DocNumber,
                 .DepartmentID = If(row.DepartmentID, 0), .RecordDateTime = row.RecordDateTime}
-            For Each dr As DataRow In dtImages.Rows.Cast(Of DataRow).Reverse()
-                If CBool(dr!New) Then Continue For
-                Dim stored As Image = db.Images.First(Function(i) i.ImageID = CInt(dr!ImageID))
-                If stored.PageNumber = CInt(dr!Page) Then Continue For
+            Dim kept = dtImages.Rows.Cast(Of DataRow).Where(Function(r) Not CBool(r!New))
+            Dim storedOf As Func(Of DataRow, Image) = Function(r) db.Images.First(Function(i) i.ImageID = CInt(r!ImageID))
+            For Each dr As DataRow In kept.Where(Function(r) storedOf(r).PageNumber > CInt(r!Page)).Concat(kept.Reverse().Where(Function(r) storedOf(r).PageNumber < CInt(r!Page)))
+                Dim stored As Image = storedOf(dr)
                 Dim sFilename As String = row.DocNumber & "-" & CInt(dr!Page).ToString("0000") & ".tif"
                 File.Move(sImagesPath & stored.RelativePath & "\" & stored.Filename, sImagesPath & stored.RelativePath & "\" & sFilename)
                 stored.Filename = sFilename

@@ -1,0 +1,129 @@
+Imports System.IO
+
+Namespace BrateNo
+''' <summary>
+''' The document's pages: paging the viewer (next, previous, the page typed) and the thumbnails,
+''' and the page menus of the thumbnails and the viewer: Replace, Delete and Set type act on the
+''' page shown. Like scanned pages, the changes wait in dtImages (and colImagesToDelete) until the
+''' document is saved.
+''' </summary>
+Partial Public Class frmDocument
+
+    ''' <summary>The viewer's page menu acts as the thumbnails' does.</summary>
+    Private Sub frmDocument_LoadImagePages(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Load
+        AddHandler ImageControl.miImagePopReplace.Click, AddressOf Replace_Click
+        AddHandler ImageControl.miImagePopDeleteImage.Click, AddressOf DeleteImage_Click
+        AddHandler ImageControl.miImagePopSetType.DropDownItemClicked, AddressOf SetType_DropDownItemClicked
+    End Sub
+
+#Region "Paging"
+
+    ''' <summary>Shows page <paramref name="page"/>; a page the document doesn't have leaves the page shown.</summary>
+    Private Sub ShowImage(ByVal page As Integer)
+        LoadImage(page, True, True, True)
+        UpdateCurrentImage()
+    End Sub
+
+    Private Sub ImageControl_LoadNextPage() Handles ImageControl.LoadNextPage
+        ShowImage(iCurrentImage + 1)
+    End Sub
+
+    Private Sub ImageControl_LoadPreviousPage() Handles ImageControl.LoadPreviousPage
+        ShowImage(iCurrentImage - 1)
+    End Sub
+
+    Private Sub ImageControl_LoadPage(ByVal page As Integer) Handles ImageControl.LoadPage
+        ShowImage(page)
+    End Sub
+
+    Private Sub tvThumbs_SelectedIndexChanged(ByVal sender As Object, ByVal e As EventArgs) Handles tvThumbs.SelectedIndexChanged
+        If tvThumbs.SelectedIndices.Count > 0 Then ShowImage(tvThumbs.SelectedIndices(0) + 1)
+    End Sub
+
+    ''' <summary>Show/Hide Thumbnails: the thumbnail pane beside the viewer, one thumbnail a page.</summary>
+    Private Sub tbbThumbnails_ItemClick(ByVal sender As Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles tbbThumbnails.ItemClick
+        splitImaging.Panel2Collapsed = Not tbbThumbnails.Down
+        If tbbThumbnails.Down Then LoadThumbs()
+    End Sub
+
+#End Region
+
+#Region "Page menus"
+
+    ''' <summary>Replace...: the pages scanned take the place of the page shown.</summary>
+    Private Sub Replace_Click(ByVal sender As Object, ByVal e As EventArgs) Handles tbbThumbReplace.Click
+        If mLocked Or iCurrentImage < 1 Then Exit Sub
+        Dim page As Integer = iCurrentImage
+        _RemovePage(page)
+        ScanPages(page)
+    End Sub
+
+    ''' <summary>Delete Page: the page shown leaves the document and the next one is shown in its place.</summary>
+    Private Sub DeleteImage_Click(ByVal sender As Object, ByVal e As EventArgs) Handles tbbThumbDelete.Click
+        If mLocked Or iCurrentImage < 1 Then Exit Sub
+        _RemovePage(iCurrentImage)
+        ImageControl.imgMain.Images.Clear()
+        ShowImage(Math.Min(iCurrentImage, iTotalImages))
+        If iTotalImages = 0 Then iCurrentImage = 0
+        If bThumbsLoaded Then LoadThumbs()
+    End Sub
+
+    ''' <summary>
+    ''' Takes a page out of dtImages: a stored page is queued in colImagesToDelete (by ImageID), a
+    ''' page not saved yet loses its temp file. The pages after it move down one.
+    ''' </summary>
+    Private Sub _RemovePage(ByVal page As Integer)
+        Dim dr As DataRow = dtImages.Rows(page - 1)
+        If CBool(dr!New) Then
+            File.Delete(Path.Combine(dr!Path & "", dr!Filename & ""))
+        Else
+            colImagesToDelete.Add(CInt(dr!ImageID))
+        End If
+        dtImages.Rows.Remove(dr)
+        For Each r As DataRow In dtImages.Rows
+            If Val(r!Page) > page Then r!Page = Val(r!Page) - 1
+        Next
+        iTotalImages = dtImages.Rows.Count
+        bDirty = True
+    End Sub
+
+    ''' <summary>Image Type / Set type: the page shown takes the type picked (the item's Tag is its ImageTypeID).</summary>
+    Private Sub SetType_DropDownItemClicked(ByVal sender As Object, ByVal e As ToolStripItemClickedEventArgs) Handles tbbThumbSetType.DropDownItemClicked
+        If mLocked Or iCurrentImage < 1 Then Exit Sub
+        dtImages.Rows(iCurrentImage - 1)!ImageTypeID = e.ClickedItem.Tag
+        bDirty = True
+    End Sub
+
+#End Region
+
+#Region "Save"
+
+    ''' <summary>
+    ''' Stores the page changes with the document: the pages deleted or replaced lose their Images
+    ''' row and file first (a page taking their number takes their file name), then the new pages
+    ''' and page numbers are stored (_SaveImages), then each page's image type.
+    ''' </summary>
+    Private Sub _SaveImageChanges()
+        Dim sImagesPath As String = AppOptions.GetOption("resource_path") & "\Images\"
+        Using db As New ServerDataDC(SqlConnectionString)
+            For Each imageId As Integer In colImagesToDelete
+                Dim stored As Image = db.Images.First(Function(i) i.ImageID = imageId)
+                File.Delete(sImagesPath & stored.RelativePath & "\" & stored.Filename)
+                db.Images.DeleteOnSubmit(stored)
+            Next
+            db.SubmitChanges()
+        End Using
+        _SaveImages()
+        Using db As New ServerDataDC(SqlConnectionString)
+            For Each stored As Image In db.Images.Where(Function(i) i.DocID = CInt(lDocID))
+                Dim dr As DataRow = dtImages.Rows.Cast(Of DataRow).FirstOrDefault(Function(r) Val(r!Page) = stored.PageNumber)
+                If dr IsNot Nothing Then stored.ImageTypeID = CInt(dr!ImageTypeID)
+            Next
+            db.SubmitChanges()
+        End Using
+    End Sub
+
+#End Region
+
+End Class
+End Namespace
