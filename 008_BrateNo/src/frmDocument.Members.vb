@@ -624,6 +624,7 @@ Partial Public Class frmDocument
         LoadCustomFields()
         LoadCustomFieldValues()
         _LoadImages()
+        If bThumbsLoaded Then LoadThumbs()
 
         ShowAssessorCount()
         _documentOpened = Now
