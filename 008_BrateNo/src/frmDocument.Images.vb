@@ -46,6 +46,11 @@ Partial Public Class frmDocument
         If tbbThumbnails.Down Then LoadThumbs()
     End Sub
 
+    ''' <summary>View > Save Default Zoom: this workstation opens documents at the zoom shown.</summary>
+    Private Sub tbbSetDefaultZoom_ItemClick(ByVal sender As Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles tbbSetDefaultZoom.ItemClick
+        AppOptions.SetOptionByWorkstation("default_zoom", ImageControl.tscZoom.Text)
+    End Sub
+
 #End Region
 
 #Region "Page menus"
