@@ -4,8 +4,8 @@ Namespace BrateNo
 ''' <summary>
 ''' The document's pages: paging the viewer (next, previous, the page typed) and the thumbnails,
 ''' and the page menus of the thumbnails and the viewer: Replace, Delete and Set type act on the
-''' page shown. Like scanned pages, the changes wait in dtImages (and colImagesToDelete) until the
-''' document is saved.
+''' page shown; the changes wait in dtImages (and colImagesToDelete) until the document is saved,
+''' as scanned pages do. The viewer can be detached into a window of its own.
 ''' </summary>
 Partial Public Class frmDocument
 
@@ -97,6 +97,36 @@ Partial Public Class frmDocument
         If mLocked Or iCurrentImage < 1 Then Exit Sub
         dtImages.Rows(iCurrentImage - 1)!ImageTypeID = e.ClickedItem.Tag
         bDirty = True
+    End Sub
+
+#End Region
+
+#Region "Detached viewer"
+
+    ''' <summary>Detach: the viewer moves to a window of its own (frmDetachedImage) until the user closes that window.</summary>
+    Private Sub tbbDetachViewer_ItemClick(ByVal sender As Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles tbbDetachViewer.ItemClick
+        If _viewerDetached Then Exit Sub
+        _viewerForm = New frmDetachedImage
+        AddHandler _viewerForm.UserClosingForm, AddressOf _AttachViewer
+        _viewerForm.Controls.Add(ImageControl)
+        _viewerDetached = True
+        _viewerForm.Show()
+    End Sub
+
+    ''' <summary>The viewer window closed by the user gives the viewer back to the document.</summary>
+    Private Sub _AttachViewer()
+        splitImaging.Panel1.Controls.Add(ImageControl)
+        ImageControl.BringToFront()
+        _viewerDetached = False
+    End Sub
+
+    ''' <summary>The viewer window hidden while another window was active shows again with its document.</summary>
+    Private Sub frmDocument_ActivatedViewer(ByVal sender As Object, ByVal e As EventArgs) Handles Me.Activated
+        If _viewerDetached Then _viewerForm.Show()
+    End Sub
+
+    Private Sub frmDocument_FormClosedViewer(ByVal sender As Object, ByVal e As FormClosedEventArgs) Handles Me.FormClosed
+        If _viewerDetached Then _viewerForm.CloseWithoutNotify()
     End Sub
 
 #End Region
