@@ -7,7 +7,7 @@ Imports System.Text.RegularExpressions
 Namespace Global.System.Data.Odbc
 
     Public NotInheritable Class OdbcCommand
-        Inherits DbCommand
+        Inherits SqlServer.HandOnCommand
 
         Private _connection As OdbcConnection
         Private ReadOnly _parameters As New SQLiteParameterCollectionHolder
@@ -23,12 +23,6 @@ Namespace Global.System.Data.Odbc
             CommandText = cmdText
             _connection = connection
         End Sub
-
-        Public Overrides Property CommandText As String = String.Empty
-        Public Overrides Property CommandTimeout As Integer = 30
-        Public Overrides Property CommandType As CommandType = CommandType.Text
-        Public Overrides Property DesignTimeVisible As Boolean
-        Public Overrides Property UpdatedRowSource As UpdateRowSource = UpdateRowSource.Both
 
         Public Shadows Property Connection As OdbcConnection
             Get
@@ -68,34 +62,17 @@ Namespace Global.System.Data.Odbc
 
         ' The query on the connection's tables: each file named after FROM or JOIN is loaded and its
         ' name bracketed, since a name like titles.txt would read as schema.table.
-        Private Function _ToSqlite() As SQLiteCommand
-            If _connection Is Nothing OrElse _connection.Inner Is Nothing Then
-                Throw New InvalidOperationException("The command needs an open connection.")
-            End If
-            Dim text = Regex.Replace(CommandText, "\b(FROM|JOIN)\s+(\[[^\]]+\]|[^\s,;()]+)", Function(m)
-                                                                                              Dim name = m.Groups(2).Value.Trim("["c, "]"c)
-                                                                                              _connection.LoadFile(name)
-                                                                                              Return m.Groups(1).Value & " [" & name & "]"
-                                                                                          End Function, RegexOptions.IgnoreCase)
-            Dim command As SQLiteCommand = _connection.Inner.CreateCommand()
-            command.CommandText = text
-            command.CommandTimeout = CommandTimeout
+        Protected Overrides Function ToSqlite() As SQLiteCommand
+            Dim command = NewSqliteCommand(_connection, String.Empty, Nothing)
+            command.CommandText = Regex.Replace(CommandText, "\b(FROM|JOIN)\s+(\[[^\]]+\]|[^\s,;()]+)", Function(m)
+                                                                                                          Dim name = m.Groups(2).Value.Trim("["c, "]"c)
+                                                                                                          _connection.LoadFile(name)
+                                                                                                          Return m.Groups(1).Value & " [" & name & "]"
+                                                                                                      End Function, RegexOptions.IgnoreCase)
             For Each p As SQLiteParameter In _parameters.Parameters
                 command.Parameters.Add(New SQLiteParameter With {.Value = If(p.Value, DBNull.Value)})
             Next
             Return command
-        End Function
-
-        Public Overrides Function ExecuteNonQuery() As Integer
-            Using command = _ToSqlite()
-                Return command.ExecuteNonQuery()
-            End Using
-        End Function
-
-        Public Overrides Function ExecuteScalar() As Object
-            Using command = _ToSqlite()
-                Return command.ExecuteScalar()
-            End Using
         End Function
 
         Public Shadows Function ExecuteReader() As OdbcDataReader
@@ -103,7 +80,7 @@ Namespace Global.System.Data.Odbc
         End Function
 
         Public Shadows Function ExecuteReader(ByVal behavior As CommandBehavior) As OdbcDataReader
-            Dim command = _ToSqlite()
+            Dim command = ToSqlite()
             Dim closeConnection As OdbcConnection = If((behavior And CommandBehavior.CloseConnection) <> 0, _connection, Nothing)
             Return New OdbcDataReader(command, command.ExecuteReader(behavior And Not CommandBehavior.CloseConnection), closeConnection)
         End Function
@@ -111,12 +88,6 @@ Namespace Global.System.Data.Odbc
         Protected Overrides Function ExecuteDbDataReader(ByVal behavior As CommandBehavior) As DbDataReader
             Return ExecuteReader(behavior)
         End Function
-
-        Public Overrides Sub Prepare()
-        End Sub
-
-        Public Overrides Sub Cancel()
-        End Sub
     End Class
 
     ' Holds the command's parameters in a SQLite parameter collection, which has no public constructor.

@@ -14,32 +14,22 @@ Imports System.Text.RegularExpressions
 Namespace Global.System.Data.Odbc
 
     Public NotInheritable Class OdbcConnection
-        Inherits DbConnection
+        Inherits SqlServer.HandOnConnection
 
-        Private _connectionString As String = String.Empty
         Private ReadOnly _loaded As New HashSet(Of String)(StringComparer.OrdinalIgnoreCase)
-        Friend Inner As SQLiteConnection
 
         Public Sub New()
+            MyBase.New(String.Empty)
         End Sub
 
         Public Sub New(ByVal connectionString As String)
-            _connectionString = connectionString
+            MyBase.New(connectionString)
         End Sub
-
-        Public Overrides Property ConnectionString As String
-            Get
-                Return _connectionString
-            End Get
-            Set(value As String)
-                _connectionString = value
-            End Set
-        End Property
 
         ''' <summary>The folder that holds the text files (dbq, or DefaultDir).</summary>
         Public Overrides ReadOnly Property Database As String
             Get
-                Dim csb As New DbConnectionStringBuilder(True) With {.ConnectionString = _connectionString}
+                Dim csb As New DbConnectionStringBuilder(True) With {.ConnectionString = ConnectionString}
                 Dim value As Object = Nothing
                 If csb.TryGetValue("dbq", value) OrElse csb.TryGetValue("DefaultDir", value) Then Return value.ToString()
                 Return String.Empty
@@ -58,26 +48,13 @@ Namespace Global.System.Data.Odbc
             End Get
         End Property
 
-        Public Overrides ReadOnly Property State As ConnectionState
-            Get
-                Return If(Inner Is Nothing, ConnectionState.Closed, Inner.State)
-            End Get
-        End Property
-
-        Public Overrides Sub Open()
-            If State = ConnectionState.Open Then Throw New InvalidOperationException("The connection is already open.")
+        Protected Overrides Function OpenSqlite() As SQLiteConnection
             If Not Directory.Exists(Database) Then Throw New OdbcException("The text folder " & Database & " does not exist.")
-            Inner = New SQLiteConnection("Data Source=:memory:")
-            Inner.Open()
+            Dim tables As New SQLiteConnection("Data Source=:memory:")
+            tables.Open()
             _loaded.Clear()
-        End Sub
-
-        Public Overrides Sub Close()
-            If Inner IsNot Nothing Then
-                Inner.Dispose()
-                Inner = Nothing
-            End If
-        End Sub
+            Return tables
+        End Function
 
         Public Overrides Sub ChangeDatabase(ByVal databaseName As String)
             Throw New NotSupportedException("A text folder has one database.")
@@ -94,11 +71,6 @@ Namespace Global.System.Data.Odbc
         Protected Overrides Function CreateDbCommand() As DbCommand
             Return CreateCommand()
         End Function
-
-        Protected Overrides Sub Dispose(ByVal disposing As Boolean)
-            If disposing Then Close()
-            MyBase.Dispose(disposing)
-        End Sub
 
         ''' <summary>Reads the text file into its table, once per connection.</summary>
         Friend Sub LoadFile(ByVal fileName As String)

@@ -9,7 +9,7 @@ Imports System.Data.SQLite
 Namespace Global.System.Data.OleDb
 
     Public NotInheritable Class OleDbCommand
-        Inherits DbCommand
+        Inherits SqlServer.HandOnCommand
         Implements ICloneable
 
         Private _connection As DbConnection
@@ -32,12 +32,6 @@ Namespace Global.System.Data.OleDb
             Me.New(cmdText, connection)
             _transaction = transaction
         End Sub
-
-        Public Overrides Property CommandText As String = String.Empty
-        Public Overrides Property CommandTimeout As Integer = 30
-        Public Overrides Property CommandType As CommandType = CommandType.Text
-        Public Overrides Property DesignTimeVisible As Boolean
-        Public Overrides Property UpdatedRowSource As UpdateRowSource = UpdateRowSource.Both
 
         ' Any stand-in connection, also one made by another project's linked copy (see SqlServer.IHandOnConnection).
         Public Shadows Property Connection As DbConnection
@@ -97,19 +91,12 @@ Namespace Global.System.Data.OleDb
         End Function
 
         ''' <summary>The SQLite command that runs this one: the text rewritten, the parameters unnamed and in order.</summary>
-        Private Function _ToSqlite() As SQLiteCommand
-            Dim handOn = TryCast(_connection, SqlServer.IHandOnConnection)
-            If handOn Is Nothing OrElse handOn.SqliteConnection Is Nothing Then
-                Throw New InvalidOperationException("The command needs an open connection.")
-            End If
-            Dim command As SQLiteCommand = handOn.SqliteConnection.CreateCommand()
-            command.CommandText = SqlServer.TSql.Rewrite(CommandText)
-            command.CommandTimeout = CommandTimeout
-            If _transaction IsNot Nothing Then command.Transaction = _transaction.Inner
+        Protected Overrides Function ToSqlite() As SQLiteCommand
+            Dim command = NewSqliteCommand(_connection, SqlServer.TSql.Rewrite(CommandText), If(_transaction Is Nothing, Nothing, _transaction.Inner))
             ' Text with ? marks takes its parameters in order; other text (LINQ to SQL's @p0) by name.
             Dim byName As Boolean = Not CommandText.Contains("?")
             For Each p As OleDbParameter In _parameters
-                Dim value As Object = SqlServer.TSql.StoreValue(If(p.Value, DBNull.Value))
+                Dim value As Object = StoredValue(p)
                 Dim parameter As New SQLiteParameter()
                 If byName Then parameter.ParameterName = p.ParameterName
                 ' Parameters named in the text (LINQ to SQL's @p0, @p1) are bound by name.
@@ -121,24 +108,12 @@ Namespace Global.System.Data.OleDb
             Return command
         End Function
 
-        Public Overrides Function ExecuteNonQuery() As Integer
-            Using command = _ToSqlite()
-                Return command.ExecuteNonQuery()
-            End Using
-        End Function
-
-        Public Overrides Function ExecuteScalar() As Object
-            Using command = _ToSqlite()
-                Return command.ExecuteScalar()
-            End Using
-        End Function
-
         Public Shadows Function ExecuteReader() As OleDbDataReader
             Return ExecuteReader(CommandBehavior.Default)
         End Function
 
         Public Shadows Function ExecuteReader(ByVal behavior As CommandBehavior) As OleDbDataReader
-            Dim command = _ToSqlite()
+            Dim command = ToSqlite()
             Dim closeConnection As DbConnection = If((behavior And CommandBehavior.CloseConnection) <> 0, _connection, Nothing)
             Return New OleDbDataReader(command, command.ExecuteReader(behavior And Not CommandBehavior.CloseConnection), closeConnection)
         End Function
@@ -146,12 +121,6 @@ Namespace Global.System.Data.OleDb
         Protected Overrides Function ExecuteDbDataReader(ByVal behavior As CommandBehavior) As DbDataReader
             Return ExecuteReader(behavior)
         End Function
-
-        Public Overrides Sub Prepare()
-        End Sub
-
-        Public Overrides Sub Cancel()
-        End Sub
 
         Public Function Clone() As Object Implements ICloneable.Clone
             Dim copy As New OleDbCommand(CommandText) With {.Connection = _connection, .Transaction = _transaction, .CommandTimeout = CommandTimeout, .CommandType = CommandType}

@@ -1,12 +1,11 @@
 ' Stands in for System.Data.OleDb.OleDbParameter and OleDbParameterCollection. As with OLE DB, the
 ' names don't matter: the parameters fill the command's ? marks in the order they were added.
-Imports System.Collections
 Imports System.Data.Common
 
 Namespace Global.System.Data.OleDb
 
     Public NotInheritable Class OleDbParameter
-        Inherits DbParameter
+        Inherits SqlServer.HandOnParameter
 
         Private _oleDbType As OleDbType = OleDbType.VarWChar
         Private _dbType As DbType = DbType.String
@@ -82,26 +81,10 @@ Namespace Global.System.Data.OleDb
             _dbType = DbType.String
             _typeSet = False
         End Sub
-
-        Public Overrides Property Direction As ParameterDirection = ParameterDirection.Input
-        Public Overrides Property IsNullable As Boolean
-        Public Overrides Property ParameterName As String = String.Empty
-        Public Overrides Property Size As Integer
-        Public Overrides Property SourceColumn As String = String.Empty
-        Public Overrides Property SourceColumnNullMapping As Boolean
-        Public Overrides Property SourceVersion As DataRowVersion = DataRowVersion.Current
-        Public Overrides Property Value As Object
     End Class
 
     Public NotInheritable Class OleDbParameterCollection
-        Inherits DbParameterCollection
-
-        Private ReadOnly _items As New List(Of OleDbParameter)
-
-        Public Overloads Function Add(ByVal parameter As OleDbParameter) As OleDbParameter
-            _items.Add(parameter)
-            Return parameter
-        End Function
+        Inherits SqlServer.HandOnParameterCollection(Of OleDbParameter)
 
         Public Overloads Function Add(ByVal name As String, ByVal dataType As OleDbType) As OleDbParameter
             Return Add(New OleDbParameter(name, dataType))
@@ -111,110 +94,27 @@ Namespace Global.System.Data.OleDb
             Return Add(New OleDbParameter(name, dataType, size))
         End Function
 
-        Public Overrides Function Add(ByVal value As Object) As Integer
-            _items.Add(CType(value, OleDbParameter))
-            Return _items.Count - 1
-        End Function
-
         Public Function AddWithValue(ByVal name As String, ByVal value As Object) As OleDbParameter
             Return Add(New OleDbParameter(name, value))
         End Function
 
-        Public Overrides Sub AddRange(ByVal values As Array)
-            For Each value In values
-                Add(value)
-            Next
-        End Sub
-
         Default Public Shadows Property Item(ByVal index As Integer) As OleDbParameter
             Get
-                Return _items(index)
+                Return Items(index)
             End Get
             Set(value As OleDbParameter)
-                _items(index) = value
+                Items(index) = value
             End Set
         End Property
 
         Default Public Shadows Property Item(ByVal name As String) As OleDbParameter
             Get
-                Return _items(IndexOf(name))
+                Return Items(IndexOf(name))
             End Get
             Set(value As OleDbParameter)
-                _items(IndexOf(name)) = value
+                Items(IndexOf(name)) = value
             End Set
         End Property
-
-        Public Overrides ReadOnly Property Count As Integer
-            Get
-                Return _items.Count
-            End Get
-        End Property
-
-        Public Overrides ReadOnly Property SyncRoot As Object
-            Get
-                Return CType(_items, ICollection).SyncRoot
-            End Get
-        End Property
-
-        Public Overrides Sub Clear()
-            _items.Clear()
-        End Sub
-
-        Public Overrides Function Contains(ByVal value As Object) As Boolean
-            Return _items.Contains(TryCast(value, OleDbParameter))
-        End Function
-
-        Public Overrides Function Contains(ByVal value As String) As Boolean
-            Return IndexOf(value) >= 0
-        End Function
-
-        Public Overrides Sub CopyTo(ByVal array As Array, ByVal index As Integer)
-            CType(_items, ICollection).CopyTo(array, index)
-        End Sub
-
-        Public Overrides Function GetEnumerator() As IEnumerator
-            Return _items.GetEnumerator()
-        End Function
-
-        Protected Overrides Function GetParameter(ByVal index As Integer) As DbParameter
-            Return _items(index)
-        End Function
-
-        Protected Overrides Function GetParameter(ByVal parameterName As String) As DbParameter
-            Return _items(IndexOf(parameterName))
-        End Function
-
-        Public Overrides Function IndexOf(ByVal value As Object) As Integer
-            Return _items.IndexOf(TryCast(value, OleDbParameter))
-        End Function
-
-        Public Overrides Function IndexOf(ByVal parameterName As String) As Integer
-            Return _items.FindIndex(Function(p) String.Equals(p.ParameterName, parameterName, StringComparison.OrdinalIgnoreCase))
-        End Function
-
-        Public Overrides Sub Insert(ByVal index As Integer, ByVal value As Object)
-            _items.Insert(index, CType(value, OleDbParameter))
-        End Sub
-
-        Public Overrides Sub Remove(ByVal value As Object)
-            _items.Remove(CType(value, OleDbParameter))
-        End Sub
-
-        Public Overrides Sub RemoveAt(ByVal index As Integer)
-            _items.RemoveAt(index)
-        End Sub
-
-        Public Overrides Sub RemoveAt(ByVal parameterName As String)
-            _items.RemoveAt(IndexOf(parameterName))
-        End Sub
-
-        Protected Overrides Sub SetParameter(ByVal index As Integer, ByVal value As DbParameter)
-            _items(index) = CType(value, OleDbParameter)
-        End Sub
-
-        Protected Overrides Sub SetParameter(ByVal parameterName As String, ByVal value As DbParameter)
-            _items(IndexOf(parameterName)) = CType(value, OleDbParameter)
-        End Sub
     End Class
 
 End Namespace

@@ -7,7 +7,7 @@ Imports System.Data.SQLite
 Namespace Global.System.Data.SqlClient
 
     Public NotInheritable Class SqlCommand
-        Inherits DbCommand
+        Inherits SqlServer.HandOnCommand
 
         Private _connection As SqlConnection
         Private _transaction As DbTransaction
@@ -20,12 +20,6 @@ Namespace Global.System.Data.SqlClient
             CommandText = cmdText
             _connection = connection
         End Sub
-
-        Public Overrides Property CommandText As String = String.Empty
-        Public Overrides Property CommandTimeout As Integer = 30
-        Public Overrides Property CommandType As CommandType = CommandType.Text
-        Public Overrides Property DesignTimeVisible As Boolean
-        Public Overrides Property UpdatedRowSource As UpdateRowSource = UpdateRowSource.Both
 
         Public Shadows Property Connection As SqlConnection
             Get
@@ -71,41 +65,17 @@ Namespace Global.System.Data.SqlClient
         End Function
 
         ''' <summary>The SQLite command that runs this one: the text rewritten, the parameters by name.</summary>
-        Private Function _ToSqlite() As SQLiteCommand
-            If _connection Is Nothing OrElse _connection.Inner Is Nothing Then
-                Throw New InvalidOperationException("The command needs an open connection.")
-            End If
-            Dim command As SQLiteCommand = _connection.Inner.CreateCommand()
-            command.CommandText = SqlServer.TSql.Rewrite(CommandText)
-            command.CommandTimeout = CommandTimeout
-            command.Transaction = TryCast(_transaction, SQLiteTransaction)
+        Protected Overrides Function ToSqlite() As SQLiteCommand
+            Dim command = NewSqliteCommand(_connection, SqlServer.TSql.Rewrite(CommandText), TryCast(_transaction, SQLiteTransaction))
             For Each p As SqlParameter In _parameters
-                command.Parameters.Add(New SQLiteParameter(p.ParameterName, SqlServer.TSql.StoreValue(If(p.Value, DBNull.Value))))
+                command.Parameters.Add(New SQLiteParameter(p.ParameterName, StoredValue(p)))
             Next
             Return command
         End Function
 
-        Public Overrides Function ExecuteNonQuery() As Integer
-            Using command = _ToSqlite()
-                Return command.ExecuteNonQuery()
-            End Using
-        End Function
-
-        Public Overrides Function ExecuteScalar() As Object
-            Using command = _ToSqlite()
-                Return command.ExecuteScalar()
-            End Using
-        End Function
-
         Protected Overrides Function ExecuteDbDataReader(ByVal behavior As CommandBehavior) As DbDataReader
-            Return _ToSqlite().ExecuteReader(behavior)
+            Return ToSqlite().ExecuteReader(behavior)
         End Function
-
-        Public Overrides Sub Prepare()
-        End Sub
-
-        Public Overrides Sub Cancel()
-        End Sub
     End Class
 
 End Namespace

@@ -10,87 +10,21 @@ Imports System.Data.SQLite
 Namespace Global.System.Data.SqlClient
 
     Public NotInheritable Class SqlConnection
-        Inherits DbConnection
-        Implements SqlServer.IHandOnConnection
-
-        Private _connectionString As String = String.Empty
-        Friend Inner As SQLiteConnection
-
-        Private ReadOnly Property SqliteConnection As SQLiteConnection Implements SqlServer.IHandOnConnection.SqliteConnection
-            Get
-                Return Inner
-            End Get
-        End Property
+        Inherits SqlServer.HandOnConnection
 
         Public Sub New()
+            MyBase.New(String.Empty)
         End Sub
 
         Public Sub New(ByVal connectionString As String)
-            _connectionString = connectionString
+            MyBase.New(connectionString)
         End Sub
 
-        Public Overrides Property ConnectionString As String
-            Get
-                Return _connectionString
-            End Get
-            Set(value As String)
-                _connectionString = value
-            End Set
-        End Property
-
-        Private Function _Part(ByVal key As String) As String
-            Dim csb As New DbConnectionStringBuilder With {.ConnectionString = _connectionString}
-            Dim value As Object = Nothing
-            Return If(csb.TryGetValue(key, value), value.ToString(), String.Empty)
-        End Function
-
-        Public Overrides ReadOnly Property Database As String
-            Get
-                Return _Part("Initial Catalog")
-            End Get
-        End Property
-
-        Public Overrides ReadOnly Property DataSource As String
-            Get
-                Return _Part("Data Source")
-            End Get
-        End Property
-
-        Public Overrides ReadOnly Property ServerVersion As String
-            Get
-                Return If(Inner Is Nothing, String.Empty, Inner.ServerVersion)
-            End Get
-        End Property
-
-        Public Overrides ReadOnly Property State As ConnectionState
-            Get
-                Return If(Inner Is Nothing, ConnectionState.Closed, Inner.State)
-            End Get
-        End Property
-
-        Public Overrides Sub Open()
-            If State = ConnectionState.Open Then Throw New InvalidOperationException("The connection is already open.")
-            Dim file As New SQLiteConnectionStringBuilder(SqlServer.SqliteFiles.ToSqliteConnectionString(_connectionString))
+        Protected Overrides Function OpenSqlite() As SQLiteConnection
+            Dim file As New SQLiteConnectionStringBuilder(SqlServer.SqliteFiles.ToSqliteConnectionString(ConnectionString))
             file.FailIfMissing = True
-            Inner = SqlServer.TSql.OpenConnection(file.ConnectionString)
-        End Sub
-
-        Public Overrides Sub Close()
-            If Inner IsNot Nothing Then
-                Inner.Dispose()
-                Inner = Nothing
-            End If
-        End Sub
-
-        Public Overrides Sub ChangeDatabase(ByVal databaseName As String)
-            Dim csb As New DbConnectionStringBuilder With {.ConnectionString = _connectionString}
-            csb("Initial Catalog") = databaseName
-            _connectionString = csb.ConnectionString
-            If Inner IsNot Nothing Then
-                Close()
-                Open()
-            End If
-        End Sub
+            Return SqlServer.TSql.OpenConnection(file.ConnectionString)
+        End Function
 
         Protected Overrides Function BeginDbTransaction(ByVal isolationLevel As IsolationLevel) As DbTransaction
             Return Inner.BeginTransaction(isolationLevel)
@@ -103,11 +37,6 @@ Namespace Global.System.Data.SqlClient
         Protected Overrides Function CreateDbCommand() As DbCommand
             Return CreateCommand()
         End Function
-
-        Protected Overrides Sub Dispose(ByVal disposing As Boolean)
-            If disposing Then Close()
-            MyBase.Dispose(disposing)
-        End Sub
     End Class
 
 End Namespace
