@@ -7,9 +7,8 @@ Imports System.Text.RegularExpressions
 Namespace Global.System.Data.Odbc
 
     Public NotInheritable Class OdbcCommand
-        Inherits SqlServer.HandOnCommand
+        Inherits SqlServer.HandOnCommand(Of OdbcConnection)
 
-        Private _connection As OdbcConnection
         Private ReadOnly _parameters As New SQLiteParameterCollectionHolder
 
         Public Sub New()
@@ -21,26 +20,8 @@ Namespace Global.System.Data.Odbc
 
         Public Sub New(ByVal cmdText As String, ByVal connection As OdbcConnection)
             CommandText = cmdText
-            _connection = connection
+            Me.Connection = connection
         End Sub
-
-        Public Shadows Property Connection As OdbcConnection
-            Get
-                Return _connection
-            End Get
-            Set(value As OdbcConnection)
-                _connection = value
-            End Set
-        End Property
-
-        Protected Overrides Property DbConnection As DbConnection
-            Get
-                Return _connection
-            End Get
-            Set(value As DbConnection)
-                _connection = CType(value, OdbcConnection)
-            End Set
-        End Property
 
         Protected Overrides Property DbTransaction As DbTransaction
             Get
@@ -63,10 +44,10 @@ Namespace Global.System.Data.Odbc
         ' The query on the connection's tables: each file named after FROM or JOIN is loaded and its
         ' name bracketed, since a name like titles.txt would read as schema.table.
         Protected Overrides Function ToSqlite() As SQLiteCommand
-            Dim command = NewSqliteCommand(_connection, String.Empty, Nothing)
+            Dim command = NewSqliteCommand(Connection, String.Empty, Nothing)
             command.CommandText = Regex.Replace(CommandText, "\b(FROM|JOIN)\s+(\[[^\]]+\]|[^\s,;()]+)", Function(m)
                                                                                                           Dim name = m.Groups(2).Value.Trim("["c, "]"c)
-                                                                                                          _connection.LoadFile(name)
+                                                                                                          Connection.LoadFile(name)
                                                                                                           Return m.Groups(1).Value & " [" & name & "]"
                                                                                                       End Function, RegexOptions.IgnoreCase)
             For Each p As SQLiteParameter In _parameters.Parameters
@@ -81,7 +62,7 @@ Namespace Global.System.Data.Odbc
 
         Public Shadows Function ExecuteReader(ByVal behavior As CommandBehavior) As OdbcDataReader
             Dim command = ToSqlite()
-            Dim closeConnection As OdbcConnection = If((behavior And CommandBehavior.CloseConnection) <> 0, _connection, Nothing)
+            Dim closeConnection As OdbcConnection = If((behavior And CommandBehavior.CloseConnection) <> 0, Connection, Nothing)
             Return New OdbcDataReader(command, command.ExecuteReader(behavior And Not CommandBehavior.CloseConnection), closeConnection)
         End Function
 

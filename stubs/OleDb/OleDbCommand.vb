@@ -9,10 +9,9 @@ Imports System.Data.SQLite
 Namespace Global.System.Data.OleDb
 
     Public NotInheritable Class OleDbCommand
-        Inherits SqlServer.HandOnCommand
+        Inherits SqlServer.HandOnCommand(Of DbConnection) ' Any stand-in connection, also one made by another project's linked copy (see SqlServer.IHandOnConnection).
         Implements ICloneable
 
-        Private _connection As DbConnection
         Private _transaction As OleDbTransaction
         Private ReadOnly _parameters As New OleDbParameterCollection
 
@@ -25,32 +24,13 @@ Namespace Global.System.Data.OleDb
 
         Public Sub New(ByVal cmdText As String, ByVal connection As OleDbConnection)
             CommandText = cmdText
-            _connection = connection
+            Me.Connection = connection
         End Sub
 
         Public Sub New(ByVal cmdText As String, ByVal connection As OleDbConnection, ByVal transaction As OleDbTransaction)
             Me.New(cmdText, connection)
             _transaction = transaction
         End Sub
-
-        ' Any stand-in connection, also one made by another project's linked copy (see SqlServer.IHandOnConnection).
-        Public Shadows Property Connection As DbConnection
-            Get
-                Return _connection
-            End Get
-            Set(value As DbConnection)
-                _connection = value
-            End Set
-        End Property
-
-        Protected Overrides Property DbConnection As DbConnection
-            Get
-                Return _connection
-            End Get
-            Set(value As DbConnection)
-                _connection = value
-            End Set
-        End Property
 
         Public Shadows Property Transaction As OleDbTransaction
             Get
@@ -92,7 +72,7 @@ Namespace Global.System.Data.OleDb
 
         ''' <summary>The SQLite command that runs this one: the text rewritten, the parameters unnamed and in order.</summary>
         Protected Overrides Function ToSqlite() As SQLiteCommand
-            Dim command = NewSqliteCommand(_connection, SqlServer.TSql.Rewrite(CommandText), If(_transaction Is Nothing, Nothing, _transaction.Inner))
+            Dim command = NewSqliteCommand(Connection, SqlServer.TSql.Rewrite(CommandText), If(_transaction Is Nothing, Nothing, _transaction.Inner))
             ' Text with ? marks takes its parameters in order; other text (LINQ to SQL's @p0) by name.
             Dim byName As Boolean = Not CommandText.Contains("?")
             For Each p As OleDbParameter In _parameters
@@ -114,7 +94,7 @@ Namespace Global.System.Data.OleDb
 
         Public Shadows Function ExecuteReader(ByVal behavior As CommandBehavior) As OleDbDataReader
             Dim command = ToSqlite()
-            Dim closeConnection As DbConnection = If((behavior And CommandBehavior.CloseConnection) <> 0, _connection, Nothing)
+            Dim closeConnection As DbConnection = If((behavior And CommandBehavior.CloseConnection) <> 0, Connection, Nothing)
             Return New OleDbDataReader(command, command.ExecuteReader(behavior And Not CommandBehavior.CloseConnection), closeConnection)
         End Function
 
@@ -123,7 +103,7 @@ Namespace Global.System.Data.OleDb
         End Function
 
         Public Function Clone() As Object Implements ICloneable.Clone
-            Dim copy As New OleDbCommand(CommandText) With {.Connection = _connection, .Transaction = _transaction, .CommandTimeout = CommandTimeout, .CommandType = CommandType}
+            Dim copy As New OleDbCommand(CommandText) With {.Connection = Connection, .Transaction = _transaction, .CommandTimeout = CommandTimeout, .CommandType = CommandType}
             For Each p As OleDbParameter In _parameters
                 Dim parameter = copy.Parameters.Add(New OleDbParameter(p.ParameterName, p.Value) With {.Direction = p.Direction, .Size = p.Size, .SourceColumn = p.SourceColumn, .SourceVersion = p.SourceVersion})
                 If p.TypeSet Then parameter.DbType = p.DbType

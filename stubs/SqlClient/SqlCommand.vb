@@ -7,9 +7,8 @@ Imports System.Data.SQLite
 Namespace Global.System.Data.SqlClient
 
     Public NotInheritable Class SqlCommand
-        Inherits SqlServer.HandOnCommand
+        Inherits SqlServer.HandOnCommand(Of SqlConnection)
 
-        Private _connection As SqlConnection
         Private _transaction As DbTransaction
         Private ReadOnly _parameters As New SqlParameterCollection
 
@@ -18,26 +17,8 @@ Namespace Global.System.Data.SqlClient
 
         Public Sub New(ByVal cmdText As String, ByVal connection As SqlConnection)
             CommandText = cmdText
-            _connection = connection
+            Me.Connection = connection
         End Sub
-
-        Public Shadows Property Connection As SqlConnection
-            Get
-                Return _connection
-            End Get
-            Set(value As SqlConnection)
-                _connection = value
-            End Set
-        End Property
-
-        Protected Overrides Property DbConnection As DbConnection
-            Get
-                Return _connection
-            End Get
-            Set(value As DbConnection)
-                _connection = CType(value, SqlConnection)
-            End Set
-        End Property
 
         Protected Overrides Property DbTransaction As DbTransaction
             Get
@@ -66,7 +47,7 @@ Namespace Global.System.Data.SqlClient
 
         ''' <summary>The SQLite command that runs this one: the text rewritten, the parameters by name.</summary>
         Protected Overrides Function ToSqlite() As SQLiteCommand
-            Dim command = NewSqliteCommand(_connection, SqlServer.TSql.Rewrite(CommandText), TryCast(_transaction, SQLiteTransaction))
+            Dim command = NewSqliteCommand(Connection, SqlServer.TSql.Rewrite(CommandText), TryCast(_transaction, SQLiteTransaction))
             For Each p As SqlParameter In _parameters
                 command.Parameters.Add(New SQLiteParameter(p.ParameterName, StoredValue(p)))
             Next

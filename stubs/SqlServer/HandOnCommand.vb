@@ -1,12 +1,33 @@
 ' Part of the stand-ins for System.Data.OleDb, System.Data.SqlClient and System.Data.Odbc: what their
 ' commands and parameters share. A command runs as a SQLite command on the SQLite connection behind
-' its stand-in connection (see HandOnConnection.vb); each stand-in binds its parameters its own way.
+' its stand-in connection (see HandOnConnection.vb), of the stand-in's connection type; each stand-in
+' binds its parameters its own way.
 Imports System.Collections
 Imports System.Data.Common
 Imports System.Data.SQLite
 
-Public MustInherit Class HandOnCommand
+Public MustInherit Class HandOnCommand(Of TConnection As DbConnection)
     Inherits DbCommand
+
+    Private _connection As TConnection
+
+    Public Shadows Property Connection As TConnection
+        Get
+            Return _connection
+        End Get
+        Set(value As TConnection)
+            _connection = value
+        End Set
+    End Property
+
+    Protected Overrides Property DbConnection As DbConnection
+        Get
+            Return _connection
+        End Get
+        Set(value As DbConnection)
+            _connection = CType(value, TConnection)
+        End Set
+    End Property
 
     Public Overrides Property CommandText As String = String.Empty
     Public Overrides Property CommandTimeout As Integer = 30
