@@ -20,7 +20,7 @@ Public Class RegistrationsTests
     End Function
 
     ''' <summary>Answers the next message boxes with the buttons named, in turn, as the user would.</summary>
-    Private Shared Sub AnswerMessageBox(ParamArray buttonTexts As String())
+    Friend Shared Sub AnswerMessageBox(ParamArray buttonTexts As String())
         Dim answers As New Queue(Of String)(buttonTexts)
         Dim answer As New Timer With {.Interval = 50}
         AddHandler answer.Tick, Sub()
@@ -37,7 +37,7 @@ Public Class RegistrationsTests
         answer.Start()
     End Sub
 
-    Private Shared Sub WaitFor(ByVal done As Func(Of Boolean))
+    Friend Shared Sub WaitFor(ByVal done As Func(Of Boolean))
         Dim waited = Stopwatch.StartNew()
         While Not done() AndAlso waited.Elapsed.TotalSeconds < 20
             Application.DoEvents()

@@ -9,6 +9,7 @@ Namespace BrateNo
         Friend WithEvents ManageCustomersMenuItem As New ToolStripMenuItem With {.Name = "ManageCustomersMenuItem", .Text = "Manage Customers", .Tag = MenuItems.ManageCustomers}
         Friend WithEvents ManageRevenueAccountsMenuItem As New ToolStripMenuItem With {.Name = "ManageRevenueAccountsMenuItem", .Text = "Manage Revenue Accounts", .Tag = MenuItems.ManageRevenueAccounts}
         Friend WithEvents ManageCitiesAndSubdivisionsMenuItem As New ToolStripMenuItem With {.Name = "ManageCitiesAndSubdivisionsMenuItem", .Text = "Manage Cities & Subdivisions", .Tag = MenuItems.ManageCitiesAndSubdivisions}
+        Friend WithEvents ManageTRSMenuItem As New ToolStripMenuItem With {.Name = "ManageTRSMenuItem", .Text = "Manage TRS", .Tag = MenuItems.ManageTRS}
 
         Friend WithEvents ExportMenuItem As New ToolStripMenuItem With {.Name = "ExportMenuItem", .Text = "Export..."}
         Friend WithEvents NewPOAMenuItem As New ToolStripMenuItem With {.Name = "NewPOAMenuItem", .Text = "New POA"}
@@ -22,6 +23,7 @@ Namespace BrateNo
             SetupMenu.DropDownItems.Add(ManageCustomersMenuItem)
             SetupMenu.DropDownItems.Add(ManageRevenueAccountsMenuItem)
             SetupMenu.DropDownItems.Add(ManageCitiesAndSubdivisionsMenuItem)
+            SetupMenu.DropDownItems.Add(ManageTRSMenuItem)
             FileMenu.DropDownItems.Insert(1, ExportMenuItem)
             FileMenu.DropDownItems.Insert(1, NewPOAMenuItem)
             FileMenu.DropDownItems.Insert(2, NewRefundMenuItem)
@@ -65,7 +67,8 @@ Namespace BrateNo
                 ManageERecordingVendorsMenuItem.Click, InstrumentListReportMenuItem.Click,
                 ReceiptAuditLogReportMenuItem.Click, ManageAdjustmentTypesMenuItem.Click, ManageCashDrawersMenuItem.Click,
                 ManagePaymentTypesMenuItem.Click, ManageFeeStructuresMenuItem.Click, ManageDepartmentsMenuItem.Click, ManageExtendedFieldsMenuItem.Click, ManageBookTypesMenuItem.Click,
-                NewReceiptMenuItem.Click, ManageSecurityMenuItem.Click, ManageInstrumentTypesMenuItem.Click, ManageCustomersMenuItem.Click, ManageRevenueAccountsMenuItem.Click, ManageCitiesAndSubdivisionsMenuItem.Click
+                NewReceiptMenuItem.Click, ManageSecurityMenuItem.Click, ManageInstrumentTypesMenuItem.Click, ManageCustomersMenuItem.Click, ManageRevenueAccountsMenuItem.Click, ManageCitiesAndSubdivisionsMenuItem.Click,
+                ManageTRSMenuItem.Click
             Dim form As Form = Nothing
             Select Case CType(CType(sender, ToolStripMenuItem).Tag, MenuItems)
                 Case MenuItems.ManageWorkstationsSettings : form = New Global.BrateNo.Forms.OptionsHardwareSystemSetup.WorkstationSettingsForm
@@ -75,6 +78,7 @@ Namespace BrateNo
                 Case MenuItems.ManageCustomers : form = New Global.BrateNo.Forms.Customers.CustomersList
                 Case MenuItems.ManageRevenueAccounts : form = New Global.BrateNo.Forms.Customers.AccountsList
                 Case MenuItems.ManageCitiesAndSubdivisions : form = New Global.BrateNo.Forms.CitySubdivision.MaintainCitiesAndSubdivisionsForm
+                Case MenuItems.ManageTRS : form = New Global.BrateNo.ImportTRSForm
                 Case MenuItems.ManageCashDrawers : form = New Global.BrateNo.Forms.ReceiptingAndPayments.CashDrawerList
                 Case MenuItems.ManagePaymentTypes : form = New Global.BrateNo.Forms.ReceiptingAndPayments.PaymentTypesList
                 Case MenuItems.ManageFeeStructures : form = New Global.BrateNo.Forms.ReceiptingAndPayments.FeeStructuresList

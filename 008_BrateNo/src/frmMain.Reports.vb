@@ -13,17 +13,19 @@ Namespace BrateNo
 
         Friend WithEvents TurnAroundTimeReportMenuItem As New ToolStripMenuItem With {.Name = "TurnAroundTimeReportMenuItem", .Text = "Turn Around Time Report", .Tag = MenuItems.TurnAroundTimeReport}
 
+        Friend WithEvents TimeCheckReportMenuItem As New ToolStripMenuItem With {.Name = "TimeCheckReportMenuItem", .Text = "Time Check Report", .Tag = MenuItems.TimeCheckReport}
+
         Private Sub frmMain_AddReportMenuItems(sender As Object, e As EventArgs) Handles MyBase.Load
-            ReportsMenu.DropDownItems.AddRange(New ToolStripItem() {BirthAndDeathReportMenuItem, BirthCopiesReportMenuItem, PrintStatisticsReportMenuItem, SalesReportMenuItem, TurnAroundTimeReportMenuItem})
+            ReportsMenu.DropDownItems.AddRange(New ToolStripItem() {BirthAndDeathReportMenuItem, BirthCopiesReportMenuItem, PrintStatisticsReportMenuItem, SalesReportMenuItem, TurnAroundTimeReportMenuItem, TimeCheckReportMenuItem})
         End Sub
 
         ''' <summary>
-        ''' The report dialogs: the birth and death, birth copies, sales and turn around time dialogs are owned
+        ''' The report dialogs: the birth and death, birth copies, sales, turn around time and time check dialogs are owned
         ''' by the main window, which hosts the previews they open; the print statistics form is a
         ''' window of the main window.
         ''' </summary>
         Private Sub ReportMenuItem_Click(sender As Object, e As EventArgs) Handles BirthAndDeathReportMenuItem.Click, BirthCopiesReportMenuItem.Click,
-                PrintStatisticsReportMenuItem.Click, SalesReportMenuItem.Click, TurnAroundTimeReportMenuItem.Click
+                PrintStatisticsReportMenuItem.Click, SalesReportMenuItem.Click, TurnAroundTimeReportMenuItem.Click, TimeCheckReportMenuItem.Click
             Select Case CType(CType(sender, ToolStripMenuItem).Tag, MenuItems)
                 Case MenuItems.BirthAndDeathReport
                     Dim dialog As New Global.BrateNo.Forms.ReportDialogs.BirthDeathRecordReportCriteriaForm
@@ -36,6 +38,9 @@ Namespace BrateNo
                     dialog.Show(Me)
                 Case MenuItems.TurnAroundTimeReport
                     Dim dialog As New Global.BrateNo.frmTurnAroundTimeReport
+                    dialog.Show(Me)
+                Case MenuItems.TimeCheckReport
+                    Dim dialog As New Global.BrateNo.frmTimeCheckReport
                     dialog.Show(Me)
                 Case MenuItems.PrintStatisticsReport
                     Dim form As New Global.BrateNo.Forms.ReportDialogs.UserPrintsReportForm With {.MdiParent = Me}

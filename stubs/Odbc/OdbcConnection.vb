@@ -4,7 +4,9 @@
 ' (Format=Delimited(x), CSVDelimited or TabDelimited; ColNameHeader; ColN=Name Type) or, without a
 ' section for it, as comma-separated text with a header row; its rows go into an in-memory SQLite
 ' table of the same name, where the query runs. Empty fields read as NULL, as the driver gives
-' them. Linked as source into the projects that use it.
+' them. With the dBase driver ("Driver={Microsoft dBase Driver (*.dbf)};DefaultDir=<folder>") each
+' .dbf file of the folder is a table, read from its header's field list and fixed-width records
+' (deleted records left out). Linked as source into the projects that use it.
 Imports System.ComponentModel
 Imports System.Data.Common
 Imports System.Data.SQLite
@@ -75,6 +77,10 @@ Namespace Global.System.Data.Odbc
         ''' <summary>Reads the text file into its table, once per connection.</summary>
         Friend Sub LoadFile(ByVal fileName As String)
             If _loaded.Contains(fileName) Then Return
+            If ConnectionString.IndexOf("dBase", StringComparison.OrdinalIgnoreCase) >= 0 Then
+                _LoadDbf(fileName)
+                Return
+            End If
             Dim path = IO.Path.Combine(Database, fileName.Replace("#"c, "."c))
             If Not File.Exists(path) Then Throw New OdbcException("The text file " & path & " does not exist.")
 
@@ -113,14 +119,49 @@ Namespace Global.System.Data.Odbc
                 names = Enumerable.Range(1, lines(0).Split({delimiter}, StringSplitOptions.None).Length).Select(Function(i) "F" & i).ToList()
             End If
 
+            _CreateTable(fileName, names, lines.Select(Function(line) line.Split({delimiter}, StringSplitOptions.None)))
+        End Sub
+
+        ''' <summary>Reads a dBase table (fileName.dbf) into its table, once per connection.</summary>
+        Private Sub _LoadDbf(ByVal fileName As String)
+            Dim path = Directory.GetFiles(Database).FirstOrDefault(Function(f) IO.Path.GetFileName(f).Equals(fileName & ".dbf", StringComparison.OrdinalIgnoreCase))
+            If path Is Nothing Then Throw New OdbcException("The dBase table " & fileName & " does not exist in " & Database & ".")
+            Dim data = File.ReadAllBytes(path)
+            Dim count = BitConverter.ToInt32(data, 4)
+            Dim headerLength = BitConverter.ToInt16(data, 8)
+            Dim recordLength = BitConverter.ToInt16(data, 10)
+            Dim names As New List(Of String)
+            Dim widths As New List(Of Integer)
+            Dim at = 32
+            While at < headerLength - 1 AndAlso data(at) <> &HD
+                names.Add(Text.Encoding.ASCII.GetString(data, at, 11).Split(ChrW(0))(0))
+                widths.Add(data(at + 16))
+                at += 32
+            End While
+            Dim rows As New List(Of String())
+            For record = 0 To count - 1
+                Dim start = headerLength + record * recordLength
+                If data(start) = AscW("*"c) Then Continue For
+                Dim fields(names.Count - 1) As String
+                Dim offset = start + 1
+                For i = 0 To names.Count - 1
+                    fields(i) = Text.Encoding.Default.GetString(data, offset, widths(i))
+                    offset += widths(i)
+                Next
+                rows.Add(fields)
+            Next
+            _CreateTable(fileName, names, rows)
+        End Sub
+
+        ' Makes the file's table and fills it with its rows (fields trimmed, an empty field NULL).
+        Private Sub _CreateTable(ByVal fileName As String, ByVal names As List(Of String), ByVal rows As IEnumerable(Of String()))
             Using command = Inner.CreateCommand()
                 command.CommandText = "CREATE TABLE [" & fileName & "] (" & String.Join(", ", names.Select(Function(n) "[" & n & "] TEXT")) & ")"
                 command.ExecuteNonQuery()
                 command.CommandText = "INSERT INTO [" & fileName & "] VALUES (" & String.Join(", ", names.Select(Function(n) "?")) & ")"
                 Using transaction = Inner.BeginTransaction()
                     command.Transaction = transaction
-                    For Each line In lines
-                        Dim fields = line.Split({delimiter}, StringSplitOptions.None)
+                    For Each fields In rows
                         command.Parameters.Clear()
                         For i = 0 To names.Count - 1
                             Dim value As String = If(i < fields.Length, fields(i).Trim(), String.Empty)

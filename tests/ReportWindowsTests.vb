@@ -1,0 +1,129 @@
+Imports System.IO
+Imports System.Windows.Forms
+Imports BrateNo.Common.Enums
+Imports Xunit
+
+''' <summary>
+''' The windows and reports the main window's menus and start page open (issue 24): each opened as
+''' the user opens it, on data of its own, its figures read off the preview's pages.
+''' </summary>
+<Collection("modMain")>
+Public Class ReportWindowsTests
+
+    ''' <summary>The main window on a fresh database, the administrator logged in.</summary>
+    Private Shared Function OpenMain() As BrateNo.frmMain
+        DocumentFormTests.StartTheProgramOnce()
+        Dim file As String = New System.Data.Common.DbConnectionStringBuilder With {.ConnectionString = TestDatabase.Create()}("Data Source").ToString()
+        SqlServer.SqliteFiles.DataFolder = Path.GetDirectoryName(file)
+        Assert.True(modMain.SetDatabase("(local)", "BrateNo"))
+        modMain.CurrentUser = BrateNo.CurrentUserInfo.Login("admin", "admin")
+        modMain.CurrentConnectionInfo = New BrateNo.Common.Core.DatabaseConnectionInfo With {.Name = "BrateNo", .Server = "(local)", .Database = "BrateNo"}
+        Dim main As New BrateNo.frmMain
+        modMain.MainForm = main
+        main.Show()
+        Return main
+    End Function
+
+    ''' <summary>Clicks the menu entry of the value and returns the window it opened.</summary>
+    Private Shared Function OpenFromMenu(Of T As Form)(ByVal main As BrateNo.frmMain, ByVal entry As MenuItems) As T
+        main.MainMenuStrip.Items.OfType(Of ToolStripMenuItem)().SelectMany(Function(m) m.DropDownItems.OfType(Of ToolStripMenuItem)()).
+            Single(Function(i) entry.Equals(i.Tag)).PerformClick()
+        Return main.OwnedForms.Concat(main.MdiChildren).OfType(Of T)().Single()
+    End Function
+
+    Private Shared Function Find(Of T As Control)(ByVal owner As Control, ByVal name As String) As T
+        Return CType(owner.Controls.Find(name, True).Single(), T)
+    End Function
+
+    ''' <summary>The texts the preview window of that title shows on its pages, in order.</summary>
+    Private Shared Function PreviewTexts(ByVal main As BrateNo.frmMain, ByVal title As String) As List(Of String)
+        Dim preview = main.MdiChildren.OfType(Of BrateNo.frmPreview)().Single(Function(p) p.Text = title)
+        Dim texts As New List(Of String)
+        For Each page In Find(Of GrapeCity.ActiveReports.Viewer.Win.Viewer)(preview, "arView").Document.Pages
+            Dim items = CType(page.GetType().GetField("Items", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(page), IEnumerable)
+            For Each item In items
+                Dim text = item.GetType().GetField("Text")
+                If text IsNot Nothing Then texts.Add(CStr(text.GetValue(item)))
+            Next
+        Next
+        Return texts
+    End Function
+
+    <Fact>
+    Public Sub TimeCheckReportListsTheDocumentsRecordedOnTheDayWithTheirInstrument()
+        Using main = OpenMain()
+            TestDatabase.Execute("INSERT INTO Instruments (InstrumentID, Name) VALUES (5, 'WARRANTY DEED')",
+                                 "INSERT INTO Documents (DocID, DocNumber, RecordDateTime) VALUES (1, '2024-000101', '2024-03-05 09:15:00'), (2, '2024-000102', '2024-03-06 10:00:00')",
+                                 "INSERT INTO DocInstruments (DocID, InstrumentID) VALUES (1, 5), (2, 5)")
+            Dim dialog = OpenFromMenu(Of BrateNo.frmTimeCheckReport)(main, MenuItems.TimeCheckReport)
+            Find(Of BrateNo.CustomDatePicker)(dialog, "RecordDateStart").Text = "3/5/2024"
+            Find(Of Button)(dialog, "btnPreview").PerformClick()
+
+            Dim texts = PreviewTexts(main, "Time Check Report")
+            Assert.Contains("2024-000101", texts)
+            Assert.Contains("WARRANTY DEED", texts)
+            Assert.DoesNotContain("2024-000102", texts)
+            modMain.MainForm = Nothing
+        End Using
+    End Sub
+
+    ''' <summary>A dBase table of the fields named (all character fields of the widths given) with its rows.</summary>
+    Private Shared Sub WriteDbf(ByVal path As String, ByVal fields As (Name As String, Width As Integer)(), ParamArray rows As String()())
+        Dim recordLength = 1 + fields.Sum(Function(f) f.Width)
+        Using writer As New BinaryWriter(File.Create(path))
+            writer.Write(CByte(3)) : writer.Write(New Byte() {124, 1, 1})
+            writer.Write(rows.Length) : writer.Write(CShort(32 + 32 * fields.Length + 1)) : writer.Write(CShort(recordLength))
+            writer.Write(New Byte(19) {})
+            For Each field In fields
+                writer.Write(Text.Encoding.ASCII.GetBytes(field.Name.PadRight(11, ChrW(0))))
+                writer.Write(CByte(AscW("C"c))) : writer.Write(New Byte(3) {}) : writer.Write(CByte(field.Width)) : writer.Write(New Byte(14) {})
+            Next
+            writer.Write(CByte(&HD))
+            For Each row In rows
+                writer.Write(CByte(32))
+                For i = 0 To fields.Length - 1
+                    writer.Write(Text.Encoding.ASCII.GetBytes(row(i).PadRight(fields(i).Width)))
+                Next
+            Next
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ManageTRSImportsEachSectionOfTheLandTablesAsATRSRow()
+        Dim folder = Path.Combine(Path.GetTempPath(), "BrateNoTests", Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(folder)
+        WriteDbf(Path.Combine(folder, "twnshp.dbf"), {("LNDKEY", 6), ("TOWN", 3), ("TWNFRT", 1), ("TWNDIR", 1), ("RANGE", 3), ("RNGFRT", 1), ("RNGDIR", 1)},
+                 {"MT001", "006", "0", "N", "010", "0", "W"}, {"MT002", "007", "", "N", "011", "", "W"})
+        WriteDbf(Path.Combine(folder, "first.dbf"), {("LNDKEY", 6), ("SECTN", 3)}, {"MT001", "01"}, {"MT001", "12"}, {"MT002", "36"})
+        Using main = OpenMain()
+            Dim form = OpenFromMenu(Of BrateNo.ImportTRSForm)(main, MenuItems.ManageTRS)
+            Find(Of TextBox)(form, "ImportPathTextBox").Text = folder
+            RegistrationsTests.AnswerMessageBox("OK")
+            Find(Of Button)(form, "ImportButton").PerformClick()
+
+            Assert.Equal({"6N10W1", "6N10W12", "7N11W36"}, {CStr(TestDatabase.Scalar("SELECT group_concat(Township || TwpDir || TwpFrac || Range || RgeDir || RgeFrac || Section, ',') FROM (SELECT * FROM TRS ORDER BY TRSID)"))}.Single().Split(","c))
+            modMain.MainForm = Nothing
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub BirthAndDeathSearchPageListsTheRecordsFoundAndOpensTheDocumentOfOne()
+        Using main = OpenMain()
+            TestDatabase.Execute("INSERT INTO Documents (DocID, DocNumber, DepartmentID, RecordDateTime) VALUES (1, '2024-B-0001', 1, '2024-02-01 09:00:00'), (2, '2024-D-0001', 1, '2024-02-02 09:00:00')",
+                                 "INSERT INTO BirthAndDeath (DocID, RecordType, FirstName, LastName, BirthDate) VALUES (1, 'Birth', 'ANN', 'YOUNG', '2024-01-20 00:00:00'), (2, 'Death', 'CARL', 'MILLS', '1940-05-05 00:00:00')")
+            Dim page = Find(Of TabPage)(main.fStart, "BirthDeathPage")
+            Find(Of TabControl)(main.fStart, "NavigationTabs").SelectedTab = page
+            Dim grid = page.Controls.OfType(Of DevExpress.XtraGrid.GridControl)().Single()
+            Find(Of TextBox)(page, "LastNameTextBox").Text = "young"
+            Find(Of Button)(page, "SearchButton").PerformClick()
+            RegistrationsTests.WaitFor(Function() TypeOf grid.DataSource Is IList AndAlso CType(grid.DataSource, IList).Count > 0)
+            Assert.Equal({"2024-B-0001"}, CType(grid.DataSource, List(Of Tyler.BirthAndDeath.Domain.BirthAndDeath)).Select(Function(r) r.DocNumber))
+
+            Dim rows = grid.Controls.OfType(Of DataGridView)().Single()
+            GetType(Control).GetMethod("OnDoubleClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(rows, {EventArgs.Empty})
+            Assert.Equal(1, main.MdiChildren.OfType(Of BrateNo.frmDocument)().Single().lDocID)
+            modMain.MainForm = Nothing
+        End Using
+    End Sub
+
+End Class
