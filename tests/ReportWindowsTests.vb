@@ -126,4 +126,46 @@ Public Class ReportWindowsTests
         End Using
     End Sub
 
+    ''' <summary>
+    ''' A charge customer's receipt of a recorded deed (charged 25, paid 10 in cash and 15 on his
+    ''' account) and a payment on account of 100.
+    ''' </summary>
+    Private Shared Sub AddCustomerAccount()
+        TestDatabase.Execute("INSERT INTO Customers (CustomerID, Name, Credit, Debit, Active, [Limit]) VALUES (7, 'ACME TITLE', 1, 0, 1, 500)",
+                             "INSERT INTO Instruments (InstrumentID, Name) VALUES (5, 'WARRANTY DEED')",
+                             "INSERT INTO Documents (DocID, DocNumber, RecordDateTime) VALUES (1, '2024-000101', '2024-03-04 09:00:00')",
+                             "INSERT INTO DocInstruments (DocID, InstrumentID, IsPrimary) VALUES (1, 5, 1)",
+                             "INSERT INTO Parties (DocID, PartyType, SortOrder, PartyName) VALUES (1, 1, 1, 'SMITH JOHN'), (1, 2, 1, 'JONES MARY')",
+                             "INSERT INTO Receipts (ReceiptID, ReceiptNumber, Type, ReceiptDateTime, CustomerID, Void) VALUES (1, 'R-1001', 'Receipt', '2024-03-04 09:00:00', 7, 0), (2, 'P-2001', 'POA', '2024-03-05 10:00:00', 7, 0)",
+                             "INSERT INTO ReceiptItems (ReceiptItemID, ReceiptID, DocID, Description, ChargeTotal) VALUES (1, 1, 1, 'WARRANTY DEED', 25)",
+                             "INSERT INTO Transactions (ReceiptID, ReceiptItemID, Amount, TransactionType, PaymentType, Void) VALUES (1, 1, -25, 'Fee', '', 0), (1, 1, 10, 'Payment', 'Cash', 0), (1, 1, 15, 'Payment', 'Charge', 0)",
+                             "INSERT INTO Transactions (ReceiptID, POAReceiptID, Amount, TransactionType, PaymentType, Void) VALUES (2, 2, 100, 'POA', 'Check', 0)")
+    End Sub
+
+    <Fact>
+    Public Sub CustomerStatementListsTheCustomersReceiptsAndPaymentsOnAccountAndTheBalancesTheirAccounts()
+        Using main = OpenMain()
+            AddCustomerAccount()
+            Dim dialog = OpenFromMenu(Of BrateNo.Forms.ReportDialogs.CustomerStatementReportForm)(main, MenuItems.CustomerStatementsReport)
+            Find(Of ComboBox)(dialog, "cboCustomer").SelectedValue = 7
+            Find(Of BrateNo.CustomDatePicker)(dialog, "StartDate").Text = "3/1/2024"
+            Find(Of BrateNo.CustomDatePicker)(dialog, "EndDate").Text = "3/31/2024"
+            Find(Of Button)(dialog, "btnPreview").PerformClick()
+
+            Dim statement = PreviewTexts(main, "Customer Statement")
+            Assert.Contains("R-1001", statement)
+            Assert.Contains("2024-000101", statement)
+            Assert.Contains("P-2001", statement)
+            Assert.Contains("$100.00", statement)
+
+            Dim balances = OpenFromMenu(Of BrateNo.Forms.ReportDialogs.AccountBalancesReportForm)(main, MenuItems.AccountBalancesReport)
+            Find(Of BrateNo.CustomDatePicker)(balances, "EffectiveDate").Text = "3/31/2024"
+            Find(Of Button)(balances, "btnPreview").PerformClick()
+            Dim accounts = PreviewTexts(main, "Account Balances")
+            Assert.Contains("All Customers", accounts)
+            Assert.Contains("$500.00", accounts)
+            modMain.MainForm = Nothing
+        End Using
+    End Sub
+
 End Class

@@ -15,17 +15,24 @@ Namespace BrateNo
 
         Friend WithEvents TimeCheckReportMenuItem As New ToolStripMenuItem With {.Name = "TimeCheckReportMenuItem", .Text = "Time Check Report", .Tag = MenuItems.TimeCheckReport}
 
+        Friend WithEvents CustomerStatementsReportMenuItem As New ToolStripMenuItem With {.Name = "CustomerStatementsReportMenuItem", .Text = "Customer Statements", .Tag = MenuItems.CustomerStatementsReport}
+
+        Friend WithEvents AccountBalancesReportMenuItem As New ToolStripMenuItem With {.Name = "AccountBalancesReportMenuItem", .Text = "Account Balances", .Tag = MenuItems.AccountBalancesReport}
+
         Private Sub frmMain_AddReportMenuItems(sender As Object, e As EventArgs) Handles MyBase.Load
-            ReportsMenu.DropDownItems.AddRange(New ToolStripItem() {BirthAndDeathReportMenuItem, BirthCopiesReportMenuItem, PrintStatisticsReportMenuItem, SalesReportMenuItem, TurnAroundTimeReportMenuItem, TimeCheckReportMenuItem})
+            ReportsMenu.DropDownItems.AddRange(New ToolStripItem() {BirthAndDeathReportMenuItem, BirthCopiesReportMenuItem, PrintStatisticsReportMenuItem, SalesReportMenuItem, TurnAroundTimeReportMenuItem, TimeCheckReportMenuItem,
+                                                                         CustomerStatementsReportMenuItem, AccountBalancesReportMenuItem})
         End Sub
 
         ''' <summary>
-        ''' The report dialogs: the birth and death, birth copies, sales, turn around time and time check dialogs are owned
+        ''' The report dialogs: the birth and death, birth copies, sales, turn around time, time check and customer
+        ''' account dialogs are owned
         ''' by the main window, which hosts the previews they open; the print statistics form is a
         ''' window of the main window.
         ''' </summary>
         Private Sub ReportMenuItem_Click(sender As Object, e As EventArgs) Handles BirthAndDeathReportMenuItem.Click, BirthCopiesReportMenuItem.Click,
-                PrintStatisticsReportMenuItem.Click, SalesReportMenuItem.Click, TurnAroundTimeReportMenuItem.Click, TimeCheckReportMenuItem.Click
+                PrintStatisticsReportMenuItem.Click, SalesReportMenuItem.Click, TurnAroundTimeReportMenuItem.Click, TimeCheckReportMenuItem.Click,
+                CustomerStatementsReportMenuItem.Click, AccountBalancesReportMenuItem.Click
             Select Case CType(CType(sender, ToolStripMenuItem).Tag, MenuItems)
                 Case MenuItems.BirthAndDeathReport
                     Dim dialog As New Global.BrateNo.Forms.ReportDialogs.BirthDeathRecordReportCriteriaForm
@@ -41,6 +48,12 @@ Namespace BrateNo
                     dialog.Show(Me)
                 Case MenuItems.TimeCheckReport
                     Dim dialog As New Global.BrateNo.frmTimeCheckReport
+                    dialog.Show(Me)
+                Case MenuItems.CustomerStatementsReport
+                    Dim dialog As New Global.BrateNo.Forms.ReportDialogs.CustomerStatementReportForm
+                    dialog.Show(Me)
+                Case MenuItems.AccountBalancesReport
+                    Dim dialog As New Global.BrateNo.Forms.ReportDialogs.AccountBalancesReportForm
                     dialog.Show(Me)
                 Case MenuItems.PrintStatisticsReport
                     Dim form As New Global.BrateNo.Forms.ReportDialogs.UserPrintsReportForm With {.MdiParent = Me}

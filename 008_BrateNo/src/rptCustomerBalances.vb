@@ -13,7 +13,23 @@ Public Class rptCustomerBalances
 
     End Sub
 
+    ''' <summary>
+    ''' The report's rows: every charge or debit customer when bAllCustomers is set, else the one
+    ''' customer, each with its credit limit and its balance at the end of the effective date.
+    ''' </summary>
     Public Sub LoadData(ByVal CustomerID As Integer, ByVal EffectiveDate As Date)
+        Dim customers As New DataTable
+        sEffDate = EffectiveDate
+        Using cn As New OleDb.OleDbConnection(DBConStr), da As New OleDb.OleDbDataAdapter("SELECT CustomerID, Name, Phone, [Limit] FROM Customers WHERE (Credit = 1 OR Debit = 1)" &
+                                                                                          If(bAllCustomers, "", " AND CustomerID = ?") & " ORDER BY Name", cn)
+            If Not bAllCustomers Then da.SelectCommand.Parameters.AddWithValue("@CustomerID", CustomerID)
+            da.Fill(customers)
+        End Using
+        customers.Columns.Add("Balance", GetType(Decimal))
+        For Each row As DataRow In customers.Rows
+            row("Balance") = GetCustomerBalance(CInt(row("CustomerID")), EffectiveDate.Date.AddDays(1).AddSeconds(-1))
+        Next
+        Me.DataSource = customers
     End Sub
 
     Private Sub Detail1_Format(ByVal sender As Object, ByVal e As System.EventArgs) Handles Detail1.Format
