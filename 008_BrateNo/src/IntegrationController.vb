@@ -160,6 +160,17 @@ Public Class IntegrationController
         Public Sub New(currentDocument As Document, ByVal assessorServiceType As BrateNo.Common.Enums.AssessorServiceTypes)
             CreateFieldsNotification(currentDocument, assessorServiceType)
         End Sub
+
+        ''' <summary>
+        ''' The fields the assessor's service is told of: the document's fields, its dates as the
+        ''' service reads them (yyyy-MM-dd, and the time where there is one).
+        ''' </summary>
+        Private Sub CreateFieldsNotification(currentDocument As Document, ByVal assessorServiceType As BrateNo.Common.Enums.AssessorServiceTypes)
+            CreateFieldsDocuments(currentDocument)
+            For Each dateField In Fields.Where(Function(f) f.FieldType = "date")
+                dateField.Value = DateFormatter(dateField.Value)
+            Next
+        End Sub
         Private Sub CreateFieldsDocuments(currentDocument As Document)
 
             Using dataContext As New ServerDataDC
@@ -271,8 +282,8 @@ Public Class IntegrationController
                 End If
 
                 Dim partyCount As Integer = 0
-                For Each p In (From p In parties
-                                     Where p.PartyType = 1)
+                For Each p In (From party In parties
+                                     Where party.PartyType = 1)
                     Fields.Add(New Field With {
                     .Name = "Grantor",
                     .Instance = $"{partyCount.ToString()}",
@@ -282,8 +293,8 @@ Public Class IntegrationController
                     partyCount += 1
                 Next
                 partyCount = 0
-                For Each p In (From p In parties
-                                     Where p.PartyType = 2)
+                For Each p In (From party In parties
+                                     Where party.PartyType = 2)
                     Fields.Add(New Field With {
                     .Name = "Grantee",
                     .Instance = partyCount.ToString(),

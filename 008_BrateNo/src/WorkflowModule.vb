@@ -66,6 +66,18 @@ Module WorkflowModule
         ''' Removes the entry that DoEaIntegration registered. The field holds only this instance's
         ''' latest run.
         ''' </summary>
+        Private Sub IntegrationSoapExporter_DoWork(sender As Object, e As DoWorkEventArgs) Handles IntegrationSoapExporter.DoWork
+            ' Sends the document (its ID in the Integer array DoEaIntegration passes) to the
+            ' assessor's document service that the ea_service_url option names, as its document set;
+            ' the service's answer is the result. Once sent, the document's assessor task is done.
+            Dim docId As Integer = CType(e.Argument, Integer())(0)
+            Dim controller As New IntegrationController(docId, AssessorServiceTypes.Eagle)
+            Using proxy As New RenvaNor.EaIntegrationProxy
+                e.Result = proxy.putDocuments(controller.ToSoap(), AppOptions.GetOption("ea_service_username"))
+            End Using
+            WorkflowTaskComplete(docId, WorkflowTaskKeys.EaIntegration)
+        End Sub
+
         Private Sub EaSoapExporter_RunWorkerCompleted(sender As System.Object, e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles IntegrationSoapExporter.RunWorkerCompleted
             ProcessesRunning.Remove(_backgroundIntegrationProcess)
         End Sub

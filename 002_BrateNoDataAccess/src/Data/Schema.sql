@@ -944,7 +944,8 @@ CREATE TABLE [Legals] (
     [Page] int,
     [Sort] int,
     [AbstractNumber] int,
-    [SurveyName] nvarchar(256) COLLATE NOCASE
+    [SurveyName] nvarchar(256) COLLATE NOCASE,
+    [cnc] nvarchar(50) COLLATE NOCASE
 );
 CREATE TABLE [LicenseKeys] (
     [KeyID] INTEGER PRIMARY KEY,

@@ -48,7 +48,7 @@ Namespace BrateNo.RenvaNor
         '''<remarks/>
         <System.Web.Services.WebMethodAttribute(MessageName:="getDocumentAttachment5"),  _
          System.Web.Services.Protocols.SoapRpcMethodAttribute("", RequestNamespace:="urn:Document", ResponseNamespace:="urn:Document")>  _
-        Public Function getDocumentAttachment(ByVal in1 As String, ByVal in2 As String, ByVal in3 As String, ByVal in4 As Integer) As <System.Xml.Serialization.SoapElementAttribute("result")> String
+        Public Overloads Function getDocumentAttachment(ByVal in1 As String, ByVal in2 As String, ByVal in3 As String, ByVal in4 As Integer) As <System.Xml.Serialization.SoapElementAttribute("result")> String
             ' VB overloads share one method name, but each wire operation needs its own message.
             ' This four-argument overload goes out as getDocumentAttachment5, the MessageName on
             ' its WebMethodAttribute. The string here must stay equal to that MessageName, because
