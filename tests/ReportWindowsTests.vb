@@ -168,4 +168,59 @@ Public Class ReportWindowsTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub DocumentStatisticsReportListsTheDocumentsWhosePagesAndImagesDiffer()
+        Using main = OpenMain()
+            TestDatabase.Execute("INSERT INTO Instruments (InstrumentID, Name, Restricted) VALUES (5, 'WARRANTY DEED', 0)",
+                                 "INSERT INTO Documents (DocID, DocNumber, RecordDateTime, Pages) VALUES (1, '2024-000101', '2024-03-05 09:15:00', 3), (2, '2024-000102', '2024-03-06 10:00:00', 1)",
+                                 "INSERT INTO DocInstruments (DocID, InstrumentID) VALUES (1, 5), (2, 5)",
+                                 "INSERT INTO Images (DocID, PageNumber, ImageTypeID) VALUES (1, 1, 1), (1, 2, 1), (2, 1, 1)")
+            Dim dialog = OpenFromMenu(Of BrateNo.Forms.ReportDialogs.DocumentStatisticsReportForm)(main, MenuItems.DocumentStatisticsReport)
+            Find(Of BrateNo.CustomDatePicker)(dialog, "DateFrom").Text = "3/1/2024"
+            Find(Of BrateNo.CustomDatePicker)(dialog, "DateTo").Text = "3/31/2024"
+            Find(Of Button)(dialog, "btnPreview").PerformClick()
+
+            Dim texts = PreviewTexts(main, "Document Statistics Report")
+            Assert.Contains("2024-000101", texts)
+            Assert.DoesNotContain("2024-000102", texts)
+            modMain.MainForm = Nothing
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ERecordingFeesReportTotalsEachDaysERecordedReceiptsByVendor()
+        Using main = OpenMain()
+            TestDatabase.Execute("INSERT INTO eVendors (eVendorID, VendorName) VALUES (1, 'SIMPLIFILE')",
+                                 "INSERT INTO ePackage (ePackageID, eVendorID, PackageNumber) VALUES (1, 1, 'PK-1'), (2, 1, 'PK-2')",
+                                 "INSERT INTO ePackageDocumentTaxes (ePackageID, DeedTax, MortgageTax, PublicTrustTax) VALUES (1, 5, 0, 0), (2, 7.5, 0, 0)",
+                                 "INSERT INTO Receipts (ReceiptID, ReceiptNumber, Type, ReceiptDateTime, ePackageID, Void) VALUES (1, 'R-1', 'Receipt', '2024-03-04 09:00:00', 1, 0), (2, 'R-2', 'Receipt', '2024-03-04 11:00:00', 2, 0)",
+                                 "INSERT INTO ReceiptItems (ReceiptID, ChargeTotal) VALUES (1, 25), (2, 40)")
+            Dim dialog = OpenFromMenu(Of BrateNo.Forms.ReportDialogs.ERecordingFeesReportForm)(main, MenuItems.ERecordingFeesReport)
+            Find(Of BrateNo.CustomDatePicker)(dialog, "StartDate").Text = "3/4/2024"
+            Find(Of BrateNo.CustomDatePicker)(dialog, "EndDate").Text = "3/4/2024"
+            Find(Of CheckBox)(dialog, "chkShowMortgageTax").Checked = True
+            Find(Of Button)(dialog, "btnPreview").PerformClick()
+
+            Dim texts = PreviewTexts(main, "eRecording Fees Report")
+            Assert.Equal(1, texts.Where(Function(t) t = "SIMPLIFILE").Count())
+            Assert.Contains("$65.00", texts)
+            Assert.Contains("$12.50", texts)
+            modMain.MainForm = Nothing
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub PartyLookupListReportListsThePartiesByName()
+        Using main = OpenMain()
+            TestDatabase.Execute("INSERT INTO PartyLookup (PartyName, PartyCode) VALUES ('ZENITH BANK', 'ZB'), ('ACME TITLE', 'AT')")
+            main.MainMenuStrip.Items.OfType(Of ToolStripMenuItem)().SelectMany(Function(m) m.DropDownItems.OfType(Of ToolStripMenuItem)()).
+                Single(Function(i) MenuItems.PartyLookupListReport.Equals(i.Tag)).PerformClick()
+
+            Dim texts = PreviewTexts(main, "Party Lookup List")
+            Assert.True(texts.IndexOf("ACME TITLE") < texts.IndexOf("ZENITH BANK"))
+            Assert.Contains("ZB", texts)
+            modMain.MainForm = Nothing
+        End Using
+    End Sub
+
 End Class

@@ -19,20 +19,28 @@ Namespace BrateNo
 
         Friend WithEvents AccountBalancesReportMenuItem As New ToolStripMenuItem With {.Name = "AccountBalancesReportMenuItem", .Text = "Account Balances", .Tag = MenuItems.AccountBalancesReport}
 
+        Friend WithEvents DocumentStatisticsReportMenuItem As New ToolStripMenuItem With {.Name = "DocumentStatisticsReportMenuItem", .Text = "Document Statistics Report", .Tag = MenuItems.DocumentStatisticsReport}
+
+        Friend WithEvents ERecordingFeesReportMenuItem As New ToolStripMenuItem With {.Name = "ERecordingFeesReportMenuItem", .Text = "eRecording Fees Report", .Tag = MenuItems.ERecordingFeesReport}
+
+        Friend WithEvents PartyLookupListReportMenuItem As New ToolStripMenuItem With {.Name = "PartyLookupListReportMenuItem", .Text = "Party Lookup List Report", .Tag = MenuItems.PartyLookupListReport}
+
         Private Sub frmMain_AddReportMenuItems(sender As Object, e As EventArgs) Handles MyBase.Load
             ReportsMenu.DropDownItems.AddRange(New ToolStripItem() {BirthAndDeathReportMenuItem, BirthCopiesReportMenuItem, PrintStatisticsReportMenuItem, SalesReportMenuItem, TurnAroundTimeReportMenuItem, TimeCheckReportMenuItem,
-                                                                         CustomerStatementsReportMenuItem, AccountBalancesReportMenuItem})
+                                                                         CustomerStatementsReportMenuItem, AccountBalancesReportMenuItem,
+                                                                         DocumentStatisticsReportMenuItem, ERecordingFeesReportMenuItem, PartyLookupListReportMenuItem})
         End Sub
 
         ''' <summary>
-        ''' The report dialogs: the birth and death, birth copies, sales, turn around time, time check and customer
-        ''' account dialogs are owned
-        ''' by the main window, which hosts the previews they open; the print statistics form is a
-        ''' window of the main window.
+        ''' The report dialogs: the birth and death, birth copies, sales, turn around time, time check, customer
+        ''' account, document statistics and eRecording fees dialogs are owned
+        ''' by the main window, which hosts the previews they open; the print statistics form and the
+        ''' party lookup list's preview are windows of the main window.
         ''' </summary>
         Private Sub ReportMenuItem_Click(sender As Object, e As EventArgs) Handles BirthAndDeathReportMenuItem.Click, BirthCopiesReportMenuItem.Click,
                 PrintStatisticsReportMenuItem.Click, SalesReportMenuItem.Click, TurnAroundTimeReportMenuItem.Click, TimeCheckReportMenuItem.Click,
-                CustomerStatementsReportMenuItem.Click, AccountBalancesReportMenuItem.Click
+                CustomerStatementsReportMenuItem.Click, AccountBalancesReportMenuItem.Click, DocumentStatisticsReportMenuItem.Click,
+                ERecordingFeesReportMenuItem.Click, PartyLookupListReportMenuItem.Click
             Select Case CType(CType(sender, ToolStripMenuItem).Tag, MenuItems)
                 Case MenuItems.BirthAndDeathReport
                     Dim dialog As New Global.BrateNo.Forms.ReportDialogs.BirthDeathRecordReportCriteriaForm
@@ -55,6 +63,20 @@ Namespace BrateNo
                 Case MenuItems.AccountBalancesReport
                     Dim dialog As New Global.BrateNo.Forms.ReportDialogs.AccountBalancesReportForm
                     dialog.Show(Me)
+                Case MenuItems.DocumentStatisticsReport
+                    Dim dialog As New Global.BrateNo.Forms.ReportDialogs.DocumentStatisticsReportForm
+                    dialog.Show(Me)
+                Case MenuItems.ERecordingFeesReport
+                    Dim dialog As New Global.BrateNo.Forms.ReportDialogs.ERecordingFeesReportForm
+                    dialog.Show(Me)
+                Case MenuItems.PartyLookupListReport
+                    ' The list takes no criteria: it previews at once.
+                    Dim report As New Global.BrateNo.rptPartyLookupList
+                    report.PrepareReport()
+                    report.Run()
+                    Dim preview As New frmPreview With {.Text = "Party Lookup List", .MdiParent = Me}
+                    preview.arView.Document = report.Document
+                    preview.Show()
                 Case MenuItems.PrintStatisticsReport
                     Dim form As New Global.BrateNo.Forms.ReportDialogs.UserPrintsReportForm With {.MdiParent = Me}
                     form.Show()
