@@ -223,4 +223,59 @@ Public Class ReportWindowsTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub RevenueSummaryTotalsEachDaysReceiptsByAccountGroupAndEachReceiptByReceipt()
+        Using main = OpenMain()
+            TestDatabase.Execute("INSERT INTO AccountGroups (ID, ReportName, Sort) VALUES (1, 'Recording', 1), (2, 'State', 2)",
+                                 "INSERT INTO Accounts (AccountID, Name, GroupId) VALUES (1, 'Recording Fee', 1), (2, 'State Tax', 2)")
+            ReportsTests.AddReceipt(modMain.SqlConnectionString, "R-1001", #3/4/2024 9:00:00 AM#, "Cash", False, Tuple.Create(1, 25D), Tuple.Create(2, 10.5D))
+            ReportsTests.AddReceipt(modMain.SqlConnectionString, "R-1002", #3/4/2024 2:30:00 PM#, "Check", False, Tuple.Create(1, 40D))
+            ReportsTests.AddReceipt(modMain.SqlConnectionString, "R-1003", #3/5/2024 10:00:00 AM#, "Cash", False, Tuple.Create(2, 7D))
+            Dim dialog = OpenFromMenu(Of BrateNo.Forms.ReportDialogs.ReceiptReportsForm)(main, MenuItems.ReceiptReports)
+            Find(Of BrateNo.CustomDatePicker)(dialog, "BeginDate").Text = "3/4/2024"
+            Find(Of BrateNo.CustomDatePicker)(dialog, "EndDate").Text = "3/5/2024"
+            Find(Of Button)(dialog, "btnPreview").PerformClick()
+            RegistrationsTests.WaitFor(Function() PreviewTexts(main, "Revenue Summary").Count > 0)
+
+            ' 3/4: 65 recording and 10.50 state, 75.50 in all; 3/5: 7 state.
+            Dim byDay = PreviewTexts(main, "Revenue Summary")
+            Assert.Contains("Recording", byDay)
+            Assert.Contains("$65.00", byDay)
+            Assert.Contains("$10.50", byDay)
+            Assert.Contains("$75.50", byDay)
+            Assert.Contains((82.5D).ToString("C"), byDay)
+            main.MdiChildren.OfType(Of BrateNo.frmPreview)().Single().Close()
+
+            dialog = OpenFromMenu(Of BrateNo.Forms.ReportDialogs.ReceiptReportsForm)(main, MenuItems.ReceiptReports)
+            Find(Of BrateNo.CustomDatePicker)(dialog, "BeginDate").Text = "3/4/2024"
+            Find(Of BrateNo.CustomDatePicker)(dialog, "EndDate").Text = "3/5/2024"
+            Find(Of RadioButton)(dialog, "rbByReceipt").Checked = True
+            Find(Of Button)(dialog, "btnPreview").PerformClick()
+            RegistrationsTests.WaitFor(Function() PreviewTexts(main, "Revenue Summary").Count > 0)
+            Dim byReceipt = PreviewTexts(main, "Revenue Summary")
+            Assert.Equal({"R-1001", "R-1002", "R-1003"}, byReceipt.Where(Function(t) t.StartsWith("R-")))
+            Assert.Contains("$35.50", byReceipt)
+            modMain.MainForm = Nothing
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ReceiptAdjustmentsListTheAdjustmentsOfTheRangeAndTotalThoseNotAffectingCash()
+        Using main = OpenMain()
+            TestDatabase.Execute("INSERT INTO ReceiptAdjustmentTypes (Name, AffectsCash) VALUES ('Write Off', 0)",
+                                 "INSERT INTO Receipts (ReceiptID, ReceiptNumber, Type, ReceiptDateTime, Void, UserID) VALUES (1, 'A-3001', 'Adjustment', '2024-03-04 09:00:00', 0, 1)",
+                                 "INSERT INTO Transactions (ReceiptID, Amount, TransactionType, PaymentType, AffectsCash, Void) VALUES (1, -12.25, 'Write Off', 'Cash', 0, 0)")
+            Dim dialog = OpenFromMenu(Of BrateNo.Forms.ReportDialogs.ReceiptReportsForm)(main, MenuItems.ReceiptReports)
+            Find(Of BrateNo.CustomDatePicker)(dialog, "BeginDate").Text = "3/4/2024"
+            Find(Of BrateNo.CustomDatePicker)(dialog, "EndDate").Text = "3/4/2024"
+            Find(Of RadioButton)(dialog, "rbAdjustments").Checked = True
+            Find(Of Button)(dialog, "btnPreview").PerformClick()
+
+            Dim texts = PreviewTexts(main, "Receipt Adjustments")
+            Assert.Contains("A-3001", texts)
+            Assert.Contains("Write Off:", texts)
+            modMain.MainForm = Nothing
+        End Using
+    End Sub
+
 End Class

@@ -59,7 +59,7 @@ Public Class ReportsTests
     ''' <summary>
     ''' A receipt with its fee postings on revenue accounts and its payment.
     ''' </summary>
-    Private Shared Sub AddReceipt(connectionString As String, number As String, receiptDate As Date, paymentType As String, voided As Boolean, ParamArray fees() As Tuple(Of Integer, Decimal))
+    Friend Shared Sub AddReceipt(connectionString As String, number As String, receiptDate As Date, paymentType As String, voided As Boolean, ParamArray fees() As Tuple(Of Integer, Decimal))
         Using context As New BrateNo.DataAccess.Data.BrateNoDataContext(connectionString)
             Dim receipt As New BrateNo.Common.Entities.ReceiptEntity With {.ReceiptNumber = number, .Type = "Receipt", .CustomerName = "ACME TITLE", .ReceiptDateTime = receiptDate,
                                                                            .CreateDateTime = receiptDate, .LastModDateTime = receiptDate, .CashDrawerId = 0, .UserId = 1, .Void = voided}

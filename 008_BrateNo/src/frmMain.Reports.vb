@@ -23,24 +23,28 @@ Namespace BrateNo
 
         Friend WithEvents ERecordingFeesReportMenuItem As New ToolStripMenuItem With {.Name = "ERecordingFeesReportMenuItem", .Text = "eRecording Fees Report", .Tag = MenuItems.ERecordingFeesReport}
 
+        Friend WithEvents ReceiptReportsMenuItem As New ToolStripMenuItem With {.Name = "ReceiptReportsMenuItem", .Text = "Receipt Reports", .Tag = MenuItems.ReceiptReports}
+
         Friend WithEvents PartyLookupListReportMenuItem As New ToolStripMenuItem With {.Name = "PartyLookupListReportMenuItem", .Text = "Party Lookup List Report", .Tag = MenuItems.PartyLookupListReport}
 
         Private Sub frmMain_AddReportMenuItems(sender As Object, e As EventArgs) Handles MyBase.Load
             ReportsMenu.DropDownItems.AddRange(New ToolStripItem() {BirthAndDeathReportMenuItem, BirthCopiesReportMenuItem, PrintStatisticsReportMenuItem, SalesReportMenuItem, TurnAroundTimeReportMenuItem, TimeCheckReportMenuItem,
                                                                          CustomerStatementsReportMenuItem, AccountBalancesReportMenuItem,
-                                                                         DocumentStatisticsReportMenuItem, ERecordingFeesReportMenuItem, PartyLookupListReportMenuItem})
+                                                                         DocumentStatisticsReportMenuItem, ERecordingFeesReportMenuItem, PartyLookupListReportMenuItem,
+                                                                         ReceiptReportsMenuItem})
         End Sub
 
         ''' <summary>
         ''' The report dialogs: the birth and death, birth copies, sales, turn around time, time check, customer
-        ''' account, document statistics and eRecording fees dialogs are owned
+        ''' account, document statistics, eRecording fees and receipt
+        ''' reports dialogs are owned
         ''' by the main window, which hosts the previews they open; the print statistics form and the
         ''' party lookup list's preview are windows of the main window.
         ''' </summary>
         Private Sub ReportMenuItem_Click(sender As Object, e As EventArgs) Handles BirthAndDeathReportMenuItem.Click, BirthCopiesReportMenuItem.Click,
                 PrintStatisticsReportMenuItem.Click, SalesReportMenuItem.Click, TurnAroundTimeReportMenuItem.Click, TimeCheckReportMenuItem.Click,
                 CustomerStatementsReportMenuItem.Click, AccountBalancesReportMenuItem.Click, DocumentStatisticsReportMenuItem.Click,
-                ERecordingFeesReportMenuItem.Click, PartyLookupListReportMenuItem.Click
+                ERecordingFeesReportMenuItem.Click, PartyLookupListReportMenuItem.Click, ReceiptReportsMenuItem.Click
             Select Case CType(CType(sender, ToolStripMenuItem).Tag, MenuItems)
                 Case MenuItems.BirthAndDeathReport
                     Dim dialog As New Global.BrateNo.Forms.ReportDialogs.BirthDeathRecordReportCriteriaForm
@@ -68,6 +72,9 @@ Namespace BrateNo
                     dialog.Show(Me)
                 Case MenuItems.ERecordingFeesReport
                     Dim dialog As New Global.BrateNo.Forms.ReportDialogs.ERecordingFeesReportForm
+                    dialog.Show(Me)
+                Case MenuItems.ReceiptReports
+                    Dim dialog As New Global.BrateNo.Forms.ReportDialogs.ReceiptReportsForm
                     dialog.Show(Me)
                 Case MenuItems.PartyLookupListReport
                     ' The list takes no criteria: it previews at once.

@@ -1,6 +1,6 @@
 ' Stand-in for the ActiveReports section report (GrapeCity.ActiveReports.SectionReport): the base
-' class of the program's reports. Run walks the report as the engine does: ReportStart, the data
-' source's records (DataTable, DataView, DataSet with DataMember, data reader, list of rows or
+' class of the program's reports. Run walks the report as the engine does: ReportStart,
+' DataInitialize, the data source's records (DataTable, DataView, DataSet with DataMember, data reader, list of rows or
 ' objects) or, with no data source, FetchData until EOF; group breaks where a group header's
 ' DataField changes; each section's Format, BeforePrint and AfterPrint; summaries; sub reports;
 ' and lays the sections out on pages in Document.Pages.
@@ -123,6 +123,8 @@ Namespace GrapeCity.ActiveReports
 
         Private Sub Walk()
             RaiseEvent ReportStart(Me, EventArgs.Empty)
+            ' DataInitialize comes before the data source is opened: a report may set it there.
+            RaiseEvent DataInitialize(Me, EventArgs.Empty)
             Dim names As List(Of String) = Nothing
             Dim records = DataRows.Read(_dataSource, DataMember, names)
             If names IsNot Nothing Then
@@ -130,7 +132,6 @@ Namespace GrapeCity.ActiveReports
                     Fields.Add(n)
                 Next
             End If
-            RaiseEvent DataInitialize(Me, EventArgs.Empty)
 
             Dim headers = Sections.OfType(Of GroupHeader)().ToList()
             Dim footers = Sections.OfType(Of GroupFooter)().Reverse().ToList()
