@@ -44,7 +44,7 @@ Public Class OptionsTests
         Assert.Equal("Fargo", modMain.AppOptions.GetOption("county_seat"))
     End Sub
 
-    Private Shared Function Find(Of T As Control)(ByVal form As Control, ByVal name As String) As T
+    Friend Shared Function Find(Of T As Control)(ByVal form As Control, ByVal name As String) As T
         Return CType(form.Controls.Find(name, True).Single(), T)
     End Function
 

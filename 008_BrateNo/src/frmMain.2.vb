@@ -10,6 +10,7 @@ Namespace BrateNo
         Friend WithEvents ManageRevenueAccountsMenuItem As New ToolStripMenuItem With {.Name = "ManageRevenueAccountsMenuItem", .Text = "Manage Revenue Accounts", .Tag = MenuItems.ManageRevenueAccounts}
         Friend WithEvents ManageCitiesAndSubdivisionsMenuItem As New ToolStripMenuItem With {.Name = "ManageCitiesAndSubdivisionsMenuItem", .Text = "Manage Cities & Subdivisions", .Tag = MenuItems.ManageCitiesAndSubdivisions}
         Friend WithEvents ManageTRSMenuItem As New ToolStripMenuItem With {.Name = "ManageTRSMenuItem", .Text = "Manage TRS", .Tag = MenuItems.ManageTRS}
+        Friend WithEvents GlobalOptionsMenuItem As New ToolStripMenuItem With {.Name = "GlobalOptionsMenuItem", .Text = "Global Options", .Tag = MenuItems.GlobalOptions}
 
         Friend WithEvents ExportMenuItem As New ToolStripMenuItem With {.Name = "ExportMenuItem", .Text = "Export..."}
         Friend WithEvents NewPOAMenuItem As New ToolStripMenuItem With {.Name = "NewPOAMenuItem", .Text = "New POA"}
@@ -24,6 +25,7 @@ Namespace BrateNo
             SetupMenu.DropDownItems.Add(ManageRevenueAccountsMenuItem)
             SetupMenu.DropDownItems.Add(ManageCitiesAndSubdivisionsMenuItem)
             SetupMenu.DropDownItems.Add(ManageTRSMenuItem)
+            SetupMenu.DropDownItems.Insert(0, GlobalOptionsMenuItem)
             FileMenu.DropDownItems.Insert(1, ExportMenuItem)
             FileMenu.DropDownItems.Insert(1, NewPOAMenuItem)
             FileMenu.DropDownItems.Insert(2, NewRefundMenuItem)
@@ -68,7 +70,8 @@ Namespace BrateNo
                 ReceiptAuditLogReportMenuItem.Click, ManageAdjustmentTypesMenuItem.Click, ManageCashDrawersMenuItem.Click,
                 ManagePaymentTypesMenuItem.Click, ManageFeeStructuresMenuItem.Click, ManageDepartmentsMenuItem.Click, ManageExtendedFieldsMenuItem.Click, ManageBookTypesMenuItem.Click,
                 NewReceiptMenuItem.Click, ManageSecurityMenuItem.Click, ManageInstrumentTypesMenuItem.Click, ManageCustomersMenuItem.Click, ManageRevenueAccountsMenuItem.Click, ManageCitiesAndSubdivisionsMenuItem.Click,
-                ManageTRSMenuItem.Click
+                ManageTRSMenuItem.Click,
+                GlobalOptionsMenuItem.Click
             Dim form As Form = Nothing
             Select Case CType(CType(sender, ToolStripMenuItem).Tag, MenuItems)
                 Case MenuItems.ManageWorkstationsSettings : form = New Global.BrateNo.Forms.OptionsHardwareSystemSetup.WorkstationSettingsForm
@@ -87,6 +90,10 @@ Namespace BrateNo
                 Case MenuItems.ManageBookTypes : form = New Global.BrateNo.Forms.Documents.BookTypesList
                 Case MenuItems.InstrumentListReport
                     Using dialog As New Global.BrateNo.frmInstrumentList
+                        dialog.ShowDialog(Me)
+                    End Using
+                Case MenuItems.GlobalOptions
+                    Using dialog As New Global.BrateNo.frmOptions
                         dialog.ShowDialog(Me)
                     End Using
                 Case MenuItems.ReceiptAuditLogReport : form = New Global.BrateNo.frmReceiptAuditReport

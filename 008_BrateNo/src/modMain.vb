@@ -31,6 +31,8 @@ Public Module modMain
     Public VolCertLabel As String = "Vol/Cert"
     Public ShowVolCert As Boolean = False
     Public LabelResourcePath As String = String.Empty
+    ''' <summary>Set by the options window when it closes.</summary>
+    Public ShowingDialog As Boolean
 
     ''' <summary>
     ''' Shows the login; when a user logged in, runs the main window until it closes.

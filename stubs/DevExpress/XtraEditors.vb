@@ -415,8 +415,21 @@ Namespace DevExpress.XtraEditors
             End Get
         End Property
 
+        ''' <summary>Bound to a data source, an item is ticked as its CheckMember property says.</summary>
+        Protected Overrides Sub OnDataSourceChanged(e As EventArgs)
+            MyBase.OnDataSourceChanged(e)
+            If DataSource Is Nothing OrElse String.IsNullOrEmpty(CheckMember) Then Return
+            For i = 0 To MyBase.Items.Count - 1
+                SetItemChecked(i, CBool(MyBase.Items(i).GetType().GetProperty(CheckMember).GetValue(MyBase.Items(i))))
+            Next
+        End Sub
+
         Protected Overrides Sub OnItemCheck(ice As System.Windows.Forms.ItemCheckEventArgs)
             MyBase.OnItemCheck(ice)
+            ' A bound item takes its new check back into its CheckMember property.
+            If DataSource IsNot Nothing AndAlso Not String.IsNullOrEmpty(CheckMember) Then
+                MyBase.Items(ice.Index).GetType().GetProperty(CheckMember).SetValue(MyBase.Items(ice.Index), ice.NewValue = CheckState.Checked)
+            End If
             Dim index = ice.Index
             Dim state = ice.NewValue
             If IsHandleCreated Then

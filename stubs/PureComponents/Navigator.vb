@@ -95,6 +95,7 @@ Namespace PureComponents.ActionSet.Navigators
 
     Public Class SimpleNavigator
         Inherits Panel
+        Implements ISupportInitialize
 
         Private _selected As Items.NavigatorItem
         Private _itemSize As NavigatorItemSize = NavigatorItemSize.Medium
@@ -124,6 +125,12 @@ Namespace PureComponents.ActionSet.Navigators
         End Property
 
         Public Event ItemSelected As EventHandler(Of GroupEventArgs)
+
+        Public Sub BeginInit() Implements ISupportInitialize.BeginInit
+        End Sub
+
+        Public Sub EndInit() Implements ISupportInitialize.EndInit
+        End Sub
 
         Public Property SelectedItem As Items.NavigatorItem
             Get

@@ -1,0 +1,198 @@
+Imports System.IO
+Imports System.Windows.Forms
+Imports Xunit
+
+''' <summary>
+''' The options window (frmOptions, Setup > Global Options): what it saves is read back when it opens
+''' again and by the windows that read those options; the checks it makes before it saves. Needs a
+''' display (xvfb).
+''' </summary>
+<Collection("modMain")>
+Public Class GlobalOptionsTests
+
+    Private Shared Function Member(Of T)(form As Object, name As String) As T
+        Return CType(form.GetType().GetProperty(name, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public Or Reflection.BindingFlags.Instance).GetValue(form), T)
+    End Function
+
+    ''' <summary>Does what the user does in the next window of this type that shows, once; disposing the timer returned gives up waiting.</summary>
+    Private Shared Function WhenShown(Of T As Form)(act As Action(Of T)) As Timer
+        Dim wait As New Timer With {.Interval = 50}
+        AddHandler wait.Tick, Sub()
+                                  Dim shown = Application.OpenForms.OfType(Of T)().FirstOrDefault(Function(f) f.Visible)
+                                  If shown Is Nothing Then Return
+                                  wait.Stop()
+                                  act(shown)
+                              End Sub
+        wait.Start()
+        Return wait
+    End Function
+
+    <Fact>
+    Public Sub OptionsSavedInTheWindowAreShownAgainAndTakeEffect()
+        DocumentFormTests.SelectFreshDatabase()
+        modMain.CurrentConnectionInfo = New BrateNo.Common.Core.DatabaseConnectionInfo With {.Name = "BrateNo", .Server = "(local)", .Database = "BrateNo"}
+        Dim resources = Path.Combine(SqlServer.SqliteFiles.DataFolder, "resources")
+        Directory.CreateDirectory(resources)
+
+        Dim shownAgain As String() = Nothing
+        Using main As New BrateNo.frmMain
+            modMain.MainForm = main
+            main.Show()
+            Dim globalOptions = main.MainMenuStrip.Items.OfType(Of ToolStripMenuItem)().SelectMany(Function(m) m.DropDownItems.OfType(Of ToolStripMenuItem)()).
+                Single(Function(i) i.Text = "Global Options")
+
+            WhenShown(Of BrateNo.frmOptions)(
+                Sub(options)
+                    OptionsTests.Find(Of TextBox)(options, "txtTwpDigits").Text = "3"
+                    OptionsTests.Find(Of TextBox)(options, "txtRgeDigits").Text = "3"
+                    OptionsTests.Find(Of Control)(options, "txtResourcePath").Text = resources
+                    WhenShown(Of BrateNo.frmHoliday)(
+                        Sub(holiday)
+                            OptionsTests.Find(Of TextBox)(holiday, "NameTextBox").Text = "Martin Luther King Day"
+                            OptionsTests.Find(Of RadioButton)(holiday, "WeekdayRadioButton").Checked = True
+                            OptionsTests.Find(Of ComboBox)(holiday, "WeekComboBox").SelectedItem = "Third"
+                            OptionsTests.Find(Of ComboBox)(holiday, "DayOfWeekComboBox").SelectedItem = "Monday"
+                            OptionsTests.Find(Of ComboBox)(holiday, "MonthComboBox").SelectedItem = "January"
+                            OptionsTests.Find(Of Button)(holiday, "OKButton").PerformClick()
+                        End Sub)
+                    ' The user picks the Holidays page in the navigator and adds one there.
+                    Member(Of Control)(options, "Navigator").Controls.OfType(Of Button)().Single(Function(b) b.Text = "Holidays").PerformClick()
+                    OptionsTests.Find(Of Button)(options, "btnAddHoliday").PerformClick()
+                    OptionsTests.Find(Of Button)(options, "btnOK").PerformClick()
+                End Sub)
+            globalOptions.PerformClick()
+
+            WhenShown(Of BrateNo.frmOptions)(
+                Sub(options)
+                    Dim holiday = OptionsTests.Find(Of ListView)(options, "lvwHolidays").Items.Cast(Of ListViewItem).Single()
+                    shownAgain = {OptionsTests.Find(Of TextBox)(options, "txtTwpDigits").Text, OptionsTests.Find(Of TextBox)(options, "txtRgeDigits").Text,
+                                  OptionsTests.Find(Of Control)(options, "txtResourcePath").Text, holiday.Text, holiday.SubItems(1).Text}
+                    options.Close()
+                End Sub)
+            globalOptions.PerformClick()
+        End Using
+        Assert.Equal({"3", "3", resources, "Martin Luther King Day", "Third Monday of January"}, shownAgain)
+        Assert.Equal(resources, modMain.AppOptions.GetOption("resource_path"))
+
+        ' The document window takes a three-digit township and range into its legals; the user goes on
+        ' past its note that the TRS is not in the lookup table.
+        Dim warnings As String() = Nothing
+        Using answer = WhenShown(Of BrateNo.frmWarnList)(Sub(warnList)
+                                                             warnings = OptionsTests.Find(Of ListView)(warnList, "lvWarnings").Items.Cast(Of ListViewItem).Select(Function(i) i.Text).ToArray()
+                                                             Dim goOn = OptionsTests.Find(Of Button)(warnList, "btnContinue")
+                                                             If goOn.Enabled Then goOn.PerformClick() Else warnList.Close()
+                                                         End Sub),
+              document As New BrateNo.frmDocument
+            document.Show()
+            Member(Of DevExpress.XtraTab.XtraTabControl)(document, "tabSections").SelectedTabPage = Member(Of DevExpress.XtraTab.XtraTabPage)(document, "tabLegal")
+            Member(Of DevExpress.XtraEditors.SimpleButton)(document, "btnLegalNew").PerformClick()
+            Member(Of TextBox)(document, "txtTwp").Text = "123"
+            Member(Of TextBox)(document, "txtRge").Text = "456"
+            Member(Of TextBox)(document, "txtSec").Text = "7"
+            Member(Of DevExpress.XtraEditors.SimpleButton)(document, "btnLegalAdd").PerformClick()
+            Dim legal = DirectCast(Member(Of ListView)(document, "lvwLegals").Items.Cast(Of ListViewItem).Single().Tag, BrateNo.EnumsAndStructs.LegalInfo)
+            Assert.Equal({"123", "456"}, {legal.Twp, legal.Rge})
+        End Using
+        Assert.Equal({"TRS combination (Twp: 123, Rge: 456, Sec: 7) does not exist."}, warnings)
+    End Sub
+
+    ''' <summary>A fresh database with a resource folder the window accepts.</summary>
+    Private Shared Sub SelectOptionsDatabase()
+        DocumentFormTests.SelectFreshDatabase()
+        modMain.CurrentConnectionInfo = New BrateNo.Common.Core.DatabaseConnectionInfo With {.Name = "BrateNo", .Server = "(local)", .Database = "BrateNo"}
+        modMain.AppOptions.SetOption("resource_path", SqlServer.SqliteFiles.DataFolder)
+    End Sub
+
+    <Fact>
+    Public Sub EachOptionPageShowsItsStoredOptionsWhenFirstPickedAndIsSavedWithTheWindow()
+        Dim stored As New Dictionary(Of String, String) From {
+            {"AutoIndexPath", "/scans/autoindex"}, {"birthdeath_security_paper_number_format", "B-[inc:6]"},
+            {"business_registration_deptid", "1"}, {"concealed_license_deptid", "1"}, {"mortgage_disclaimer", "Not a title search."},
+            {"TitlesAutoNumberFormat", "T-[inc:5]"}, {"eRecording_DeedTaxFormula", "[consideration] * 0.002"}, {"public_printing_department", "1"}}
+        SelectOptionsDatabase()
+        For Each pair In stored
+            modMain.AppOptions.SetOption(pair.Key, pair.Value)
+        Next
+        TestDatabase.Execute("INSERT INTO RecorderTermHistory (Name, TermStart) VALUES ('Ann Berg', '2001-01-02 00:00:00')")
+        Using options As New BrateNo.frmOptions
+            options.Show()
+            ' Each page picked in the navigator (the licence check is left behind) and the box that
+            ' shows one of its options.
+            Dim pages = {({"navAutoIndex", "AutoIndexingOptionControl1", "txtAutoIndexImagePath"}), ({"navBirthDeath", "BirthAndDeathOptionControl1", "BirthNumberFormatTextBox"}),
+                         ({"navBusinessRegistrations", "BusinessRegistrationsOptionControl1", "DepartmentComboBox"}), ({"navConcealedLicenses", "ConcealedLicensesOptionControl1", "DepartmentComboBox"}),
+                         ({"navMortgageRegistration", "MortgageRegistrationsOptionControl1", "txtMortgageDisclaimer"}), ({"navTitles", "TitlesOptionControl1", "TitlesAutoNumberFormatText"}),
+                         ({"naveRecording", "ERecordingOptionControl1", "txtDeedTaxFormula"}), ({"NavigatorGroupPublicPrinting", "PublicPrintingOptionsControl", "ComboBoxDepartments"}),
+                         ({"navPastRecorders", "PastRecordersOptionControl1", "PastRecordersListView"})}
+            Dim shown As New List(Of String)
+            For Each page In pages
+                Member(Of Object)(options, "Navigator").SelectedItem = Member(Of Object)(options, page(0))
+                Dim box = OptionsTests.Find(Of Control)(Member(Of Control)(options, page(1)), page(2))
+                ' The public printing page reads its options in the background.
+                Dim waited = Stopwatch.StartNew()
+                While box.Text = "" AndAlso waited.ElapsedMilliseconds < 5000
+                    Application.DoEvents()
+                End While
+                shown.Add(If(TypeOf box Is ListView, CType(box, ListView).Items(0).Text, box.Text))
+            Next
+            Assert.Equal({"/scans/autoindex", "B-[inc:6]", "Recording", "Recording", "Not a title search.", "T-[inc:5]", "[consideration] * 0.002", "Recording", "Ann Berg"}, shown)
+
+            OptionsTests.Find(Of TextBox)(Member(Of Control)(options, "MortgageRegistrationsOptionControl1"), "txtMortgageDisclaimer").Text = "Not a title opinion."
+            OptionsTests.Find(Of Button)(options, "btnOK").PerformClick()
+        End Using
+        Assert.Equal("Not a title opinion.", modMain.AppOptions.GetOption("mortgage_disclaimer"))
+        Assert.Equal("1", modMain.AppOptions.GetOption("public_printing_department"))
+    End Sub
+
+    ''' <summary>Presses OK and answers the list of warnings the window shows, if any; their texts.</summary>
+    Private Shared Function PressOK(options As BrateNo.frmOptions, goOn As Boolean) As String()
+        Dim warnings As String() = {}
+        Using answer = WhenShown(Of BrateNo.frmWarnList)(Sub(warnList)
+                                                             warnings = OptionsTests.Find(Of ListView)(warnList, "lvWarnings").Items.Cast(Of ListViewItem).Select(Function(i) i.Text).ToArray()
+                                                             Dim continueButton = OptionsTests.Find(Of Button)(warnList, "btnContinue")
+                                                             If goOn AndAlso continueButton.Enabled Then continueButton.PerformClick() Else warnList.Close()
+                                                         End Sub)
+            OptionsTests.Find(Of Button)(options, "btnOK").PerformClick()
+        End Using
+        Return warnings
+    End Function
+
+    <Fact>
+    Public Sub WindowChecksItsValuesBeforeItSaves()
+        SelectOptionsDatabase()
+        Using options As New BrateNo.frmOptions
+            options.Show()
+            Dim resourcePath = OptionsTests.Find(Of Control)(options, "txtResourcePath")
+            Dim gisUrl = OptionsTests.Find(Of TextBox)(options, "txtWebfusionURL")
+            Dim twpDigits = OptionsTests.Find(Of TextBox)(options, "txtTwpDigits")
+
+            ' A resource folder that does not exist is refused with the window's message; the user
+            ' may go back, and nothing is saved.
+            resourcePath.Text = "/no/such/folder"
+            twpDigits.Text = "3"
+            Assert.Equal({"Resource Path (/no/such/folder) does not exist."}, PressOK(options, False))
+            Assert.True(options.Visible)
+            Assert.Equal("", modMain.AppOptions.GetOption("max_twp_digits"))
+
+            ' A default record time chosen but left empty, watermarks by default with no text and a
+            ' GIS address that is no URL must be mended: the user cannot go on.
+            resourcePath.Text = SqlServer.SqliteFiles.DataFolder
+            OptionsTests.Find(Of RadioButton)(options, "radDIDefaultRecTime").Checked = True
+            OptionsTests.Find(Of CheckBox)(options, "IncludeDefaultWatermarkCheckBox").Checked = True
+            gisUrl.Text = "gis server/map"
+            Assert.Equal({"No default record time entered.", "Watermark text must have a value if including watermarks by default.", "The GIS URL is not properly formed."}, PressOK(options, True))
+            Assert.True(options.Visible)
+
+            ' Mended, the window saves; a GIS address without its scheme is taken as http, and a
+            ' digit count that is no number is kept as 0.
+            OptionsTests.Find(Of RadioButton)(options, "radDINoDefault").Checked = True
+            OptionsTests.Find(Of TextBox)(options, "WatermarkTextTextBox").Text = "COPY"
+            gisUrl.Text = "gis.example.org/map"
+            twpDigits.Text = "three"
+            Assert.Empty(PressOK(options, True))
+            Assert.False(options.Visible)
+        End Using
+        Assert.Equal("http://gis.example.org/map", modMain.AppOptions.GetOption("webfusion_url"))
+        Assert.Equal("0", modMain.AppOptions.GetOption("max_twp_digits"))
+    End Sub
+
+End Class
