@@ -1,5 +1,3 @@
-Imports BrateNo.Common.Criteria
-
 Namespace BrateNo
 Partial Public Class frmOptions
     Inherits BratenoFormTemplate
@@ -72,8 +70,7 @@ Partial Public Class frmOptions
         Else
             EaServiceUrlTextBox.Text = AppOptions.GetOption("ea_service_url")
             IntegrationServiceUserTextBox.Text = AppOptions.GetOption("ea_service_username")
-            ' The password is kept encrypted; the utilities service reads it back.
-            IntegrationServicePasswordSiteTextBox.Text = New Services.UtilitiesService(SqlConnectionString).GetOption(New OptionCriteria("ea_service_password"))
+            IntegrationServicePasswordSiteTextBox.Text = AppOptions.GetOption("ea_service_password")
         End If
         RadioButtonIncludeImagesYes.Checked = _sendImagesToAssessorService
         RadioButtonIncludeImagesNo.Checked = Not _sendImagesToAssessorService
@@ -320,9 +317,9 @@ Partial Public Class frmOptions
         Else
             AppOptions.SetOption("ea_service_url", EaServiceUrlTextBox.Text.Trim)
             AppOptions.SetOption("ea_service_username", IntegrationServiceUserTextBox.Text)
-            ' Kept encrypted, as the utilities service reads it.
-            Dim utilities As New Services.UtilitiesService(SqlConnectionString)
-            utilities.SetOption(New OptionCriteria("ea_service_password") With {.OptionValue = IntegrationServicePasswordSiteTextBox.Text})
+            ' Kept as typed: the assessor service's proxy reads it so, and the utilities service takes
+            ' a value it cannot decrypt as it stands.
+            AppOptions.SetOption("ea_service_password", IntegrationServicePasswordSiteTextBox.Text)
         End If
         ' Read back as a Boolean by the window and as true/yes by the returns screen.
         AppOptions.SetOption("ea_service_include_images", RadioButtonIncludeImagesYes.Checked.ToString())
