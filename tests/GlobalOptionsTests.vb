@@ -74,6 +74,13 @@ Public Class GlobalOptionsTests
         Assert.Equal({"3", "3", resources, "Martin Luther King Day", "Third Monday of January"}, shownAgain)
         Assert.Equal(resources, modMain.AppOptions.GetOption("resource_path"))
 
+        ' The turnaround report leaves the holiday out of the working days: from Friday 16 January
+        ' 2026 to the Tuesday after the third Monday, one.
+        Using report As New BrateNo.frmTurnAroundTimeReport
+            Dim workingDays = GetType(BrateNo.frmTurnAroundTimeReport).GetMethod("GetWorkingDays", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+            Assert.Equal(1, CInt(workingDays.Invoke(report, New Object() {#1/16/2026#, #1/20/2026#})))
+        End Using
+
         ' The document window takes a three-digit township and range into its legals; the user goes on
         ' past its note that the TRS is not in the lookup table.
         Dim warnings As String() = Nothing
