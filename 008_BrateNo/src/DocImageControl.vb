@@ -13,6 +13,8 @@ Public Class DocImageControl
     Public Event LoadPage(ByVal page As Integer)
     Public Event LoadNextPage()
     Public Event LoadPreviousPage()
+    ''' <summary>The page shown was turned (Rotate Left/Right); the holding form keeps the turned page.</summary>
+    Public Event ImageRotated(ByVal rotation As Atalasoft.Annotate.DocumentRotation)
 
     Private _showTransparentRedactions As Boolean
     Private _solidRedactionBrush As New Atalasoft.Annotate.AnnotationBrush(Color.Black)
@@ -142,6 +144,9 @@ Public Class DocImageControl
                 If active IsNot Nothing AndAlso Not TypeOf active Is Atalasoft.Annotate.UI.EmbeddedImageAnnotation Then
                     active.Remove()
                 End If
+            Case Else
+                ' The other keys go to the holding form as the viewer's own.
+                OnKeyDown(e)
         End Select
     End Sub
 
@@ -281,6 +286,7 @@ Public Class DocImageControl
         Me.Cursor = Cursors.WaitCursor
         imgMain.RotateDocument(rotation)
         Me.Cursor = Cursors.Default
+        RaiseEvent ImageRotated(rotation)
     End Sub
 
     Private Sub _Deskew()

@@ -537,6 +537,7 @@ Partial Public Class frmDocument
             tabDeath.PageVisible = If(Not IsDBNull(tempRead("ShowDeathTab")) AndAlso tempRead("ShowDeathTab"), True, False)
             tabConcealedLicense.PageVisible = If(Not IsDBNull(tempRead("ShowCplTab")) AndAlso tempRead("ShowCplTab"), True, False)
             tabBusinessRegistration.PageVisible = If(Not IsDBNull(tempRead("ShowBusinessRegistrationTab")) AndAlso tempRead("ShowBusinessRegistrationTab"), True, False)
+            _ShowBirthDeath()
 
 
             ' An empty Party1 or Party2 falls back to Grantor or Grantee.

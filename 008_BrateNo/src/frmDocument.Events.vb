@@ -65,6 +65,7 @@ Partial Public Class frmDocument
     ''' department's auto number shown when it numbers documents itself, and the fields unlocked.
     ''' </summary>
     Public Sub NewDoc()
+        Dim lastNumber As String = txtDocID.Text
         lDocID = 0
         DocNumber = ""
         bIsNewDoc = True
@@ -102,6 +103,8 @@ Partial Public Class frmDocument
         dtImages.Rows.Clear()
         iTotalImages = 0
         SetAutoDocMode(_NumbersItself())
+        _CarryDirectIndexingFields(lastNumber)
+        _ShowBirthDeath()
         bDirty = False
         SetControlLockState(False)
         UpdateLegalCount()
@@ -216,7 +219,9 @@ Partial Public Class frmDocument
                 con.Open()
                 Dim txn As OleDbTransaction = con.BeginTransaction
                 Try
+                    _BirthDeathToDocument()
                     _SaveHeader(con, txn, instrumentId)
+                    _SaveBirthDeath(con, txn)
                     _SaveParties(con, txn, pleGrantors, 1)
                     _SaveParties(con, txn, pleGrantees, 2)
                     _SaveLegals(con, txn)
@@ -413,7 +418,9 @@ Partial Public Class frmDocument
             Dim txn As OleDbTransaction = con.BeginTransaction
             Try
                 _Execute(con, txn, "DELETE FROM PartyAddresses WHERE PartyID IN (SELECT PartyID FROM Parties WHERE DocID = ?)", CInt(lDocID))
-                For Each table As String In {"Parties", "Legals", "RelatedDocs", "AssessorNumbers", "Collateral", "DocClasses", "CustomFieldValues", "Images", "DocInstruments", "DocumentCheckout", "Documents"}
+                ' A birth record's printed copies stay on record, voided.
+                _Execute(con, txn, "UPDATE SecurityPaperPrints SET Void = 1, VoidReason = 'Document Deleted From System' WHERE TypeID = 1 AND ItemID IN (SELECT BirthDeathID FROM BirthAndDeath WHERE DocID = ?)", CInt(lDocID))
+                For Each table As String In {"BirthAndDeath", "Parties", "Legals", "RelatedDocs", "AssessorNumbers", "Collateral", "DocClasses", "CustomFieldValues", "Images", "DocInstruments", "DocumentCheckout", "Documents"}
                     _Execute(con, txn, "DELETE FROM " & table & " WHERE DocID = ?", CInt(lDocID))
                 Next
                 _Execute(con, txn, "UPDATE RelatedDocs SET RelatedDocID = 0 WHERE RelatedDocID = ?", CInt(lDocID))

@@ -9,6 +9,9 @@ Namespace BrateNo
 ''' </summary>
 Partial Public Class frmDocument
 
+    ''' <summary>True once a page has been moved up or down since the pages were last stored.</summary>
+    Private _pagesMoved As Boolean
+
     ''' <summary>The viewer's page menu acts as the thumbnails' does.</summary>
     Private Sub frmDocument_LoadImagePages(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Load
         AddHandler ImageControl.miImagePopReplace.Click, AddressOf Replace_Click
@@ -92,11 +95,82 @@ Partial Public Class frmDocument
         bDirty = True
     End Sub
 
+    ''' <summary>The thumbnails' menu offers its page actions while the document is unlocked, those on a page when one is shown.</summary>
+    Private Sub cmThumbs_Opening(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles cmThumbs.Opening
+        tbbThumbInsertBefore.Enabled = IsUnlocked
+        tbbThumbInsertAfter.Enabled = IsUnlocked
+        tbbThumbReplace.Enabled = IsUnlocked And iCurrentImage > 0
+        tbbThumbSetType.Enabled = IsUnlocked And iCurrentImage > 0
+        tbbThumbDelete.Enabled = IsUnlocked And iCurrentImage > 0
+    End Sub
+
+    Private Sub btnMoveImageUp_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnMoveImageUp.Click
+        _MovePage(-1)
+    End Sub
+
+    Private Sub btnMoveImageDown_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnMoveImageDown.Click
+        _MovePage(1)
+    End Sub
+
+    ''' <summary>
+    ''' The page shown changes places with the page before (-1) or after (1) it and stays shown; the
+    ''' new order is stored with the document (_SaveImages names each page's file by its number).
+    ''' </summary>
+    Private Sub _MovePage(ByVal offset As Integer)
+        Dim other As Integer = iCurrentImage + offset
+        If mLocked Or iCurrentImage < 1 Or other < 1 Or other > iTotalImages Then Exit Sub
+        Dim shown As DataRow = dtImages.Rows(iCurrentImage - 1)
+        Dim swapped As DataRow = dtImages.Rows(other - 1)
+        Dim values() As Object = shown.ItemArray
+        shown.ItemArray = swapped.ItemArray
+        swapped.ItemArray = values
+        shown!Page = iCurrentImage
+        swapped!Page = other
+        _pagesMoved = True
+        bDirty = True
+        ShowImage(other)
+        If bThumbsLoaded Then LoadThumbs()
+    End Sub
+
     ''' <summary>Image Type / Set type: the page shown takes the type picked (the item's Tag is its ImageTypeID).</summary>
     Private Sub SetType_DropDownItemClicked(ByVal sender As Object, ByVal e As ToolStripItemClickedEventArgs) Handles tbbThumbSetType.DropDownItemClicked
         If mLocked Or iCurrentImage < 1 Then Exit Sub
         dtImages.Rows(iCurrentImage - 1)!ImageTypeID = e.ClickedItem.Tag
         bDirty = True
+    End Sub
+
+#End Region
+
+#Region "Viewer"
+
+    ''' <summary>
+    ''' A page of an unlocked document turned in the viewer is kept turned, with its notes: it waits
+    ''' in a temp file (the stored file named in OldPath/OldFilename) until the document is saved.
+    ''' </summary>
+    Private Sub ImageControl_ImageRotated(ByVal rotation As Atalasoft.Annotate.DocumentRotation) Handles ImageControl.ImageRotated
+        If mLocked Or iCurrentImage < 1 Then Exit Sub
+        Dim dr As DataRow = dtImages.Rows(iCurrentImage - 1)
+        If Not CBool(dr!New) AndAlso dr!OldFilename & "" = "" Then
+            dr!OldFilename = dr!Filename
+            dr!OldPath = dr!Path
+            dr!Filename = Guid.NewGuid.ToString & ".tif"
+            dr!Path = Path.GetTempPath()
+        End If
+        Dim encoder As New Atalasoft.Imaging.Codec.TiffEncoder(Atalasoft.Imaging.Codec.TiffCompression.Deflate)
+        encoder.Xmp = ImageControl.imgMain.Annotations.Save(New Atalasoft.Annotate.Formatters.XmpFormatter(System.Xml.Formatting.None, 0, True, True))
+        ImageControl.imgMain.Image.Save(Path.Combine(dr!Path & "", dr!Filename & ""), encoder, Nothing)
+        bDirty = True
+        If bThumbsLoaded Then LoadThumbs()
+    End Sub
+
+    ''' <summary>Plus and minus pressed in the viewer zoom the page in and out.</summary>
+    Private Sub ImageControl_KeyDown(ByVal sender As Object, ByVal e As KeyEventArgs) Handles ImageControl.KeyDown
+        Select Case e.KeyCode
+            Case Keys.Add, Keys.Oemplus
+                ZoomIn()
+            Case Keys.Subtract, Keys.OemMinus
+                ZoomOut()
+        End Select
     End Sub
 
 #End Region
@@ -134,12 +208,17 @@ Partial Public Class frmDocument
 #Region "Save"
 
     ''' <summary>
-    ''' Stores the page changes with the document: the pages deleted or replaced lose their Images
-    ''' row and file first (a page taking their number takes their file name), then the new pages
+    ''' Stores the page changes with the document: a page turned replaces its stored file, the pages
+    ''' deleted or replaced lose their Images row and file (a page taking their number takes their file name), then the new pages
     ''' and page numbers are stored (_SaveImages), then each page's image type.
     ''' </summary>
     Private Sub _SaveImageChanges()
         Dim sImagesPath As String = AppOptions.GetOption("resource_path") & "\Images\"
+        For Each dr As DataRow In dtImages.Rows
+            If CBool(dr!New) OrElse dr!OldFilename & "" = "" Then Continue For
+            File.Copy(Path.Combine(dr!Path & "", dr!Filename & ""), Path.Combine(dr!OldPath & "", dr!OldFilename & ""), True)
+            File.Delete(Path.Combine(dr!Path & "", dr!Filename & ""))
+        Next
         Using db As New ServerDataDC(SqlConnectionString)
             For Each imageId As Integer In colImagesToDelete
                 Dim stored As Image = db.Images.First(Function(i) i.ImageID = imageId)

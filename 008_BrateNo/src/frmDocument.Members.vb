@@ -48,6 +48,7 @@ Partial Public Class frmDocument
         tbbDeleteDoc.Enabled = Not bIsNewDoc And mLocked And CurrentUser.HasRights("doc_edit")
         tbbScan.Enabled = IsUnlocked
         tbbScanMenu.Enabled = IsUnlocked
+        _UpdateDocumentMenu()
     End Sub
 
     ''' <summary>
@@ -138,6 +139,7 @@ Partial Public Class frmDocument
         Dim sFilename As String = Path.Combine(dr!Path & "", dr!Filename & "")
         If Not File.Exists(sFilename) Then Exit Sub
         ImageControl.imgMain.Open(sFilename, 0, loadAnnotations)
+        _ShowAnnotationLayers()
         If Not keepZoom Then ImageControl.ZoomImage()
         If showPage Then iCurrentImage = page
     End Sub
@@ -162,12 +164,12 @@ Partial Public Class frmDocument
     End Sub
 
     ''' <summary>
-    ''' Deletes the image files written for pages scanned or inserted since the document was
-    ''' opened (dtImages rows marked New) that were never saved.
+    ''' Deletes the image files written for pages scanned, inserted or turned since the document was
+    ''' opened (dtImages rows marked New, or holding their stored file in OldFilename) that were never saved.
     ''' </summary>
     Private Sub DeleteTempImages()
         For Each dr As DataRow In dtImages.Rows
-            If dr!New IsNot DBNull.Value AndAlso CBool(dr!New) Then
+            If (dr!New IsNot DBNull.Value AndAlso CBool(dr!New)) OrElse dr!OldFilename & "" <> "" Then
                 Dim sFilename As String = Path.Combine(dr!Path & "", dr!Filename & "")
                 Try
                     If File.Exists(sFilename) Then File.Delete(sFilename)
@@ -627,6 +629,7 @@ Partial Public Class frmDocument
         If bThumbsLoaded Then LoadThumbs()
 
         ShowAssessorCount()
+        _ShowBirthDeath()
         _documentOpened = Now
         bDirty = False
         SetControlLockState(True)

@@ -69,12 +69,13 @@ Partial Public Class frmDocument
 
     ''' <summary>
     ''' Stores the pages scanned since the document was opened as its images (Images rows and files
-    ''' named by page) and deletes their temp files. A stored page moved by an insert or a deletion takes
-    ''' its new page number, in its file name too; pages moved down are renamed from the first up, those
-    ''' moved up from the last down, so no name is taken twice.
+    ''' named by page) and deletes their temp files. A stored page moved by an insert, a deletion or a
+    ''' move up/down takes its new page number, in its file name too; the files renamed are first set
+    ''' aside under a passing name, so no name is taken twice.
     ''' </summary>
     Private Sub _SaveImages()
-        If Not dtImages.Rows.Cast(Of DataRow).Any(Function(r) CBool(r!New)) AndAlso colImagesToDelete.Count = 0 Then Exit Sub
+        If Not dtImages.Rows.Cast(Of DataRow).Any(Function(r) CBool(r!New)) AndAlso colImagesToDelete.Count = 0 AndAlso Not _pagesMoved Then Exit Sub
+        _pagesMoved = False
         Dim sImagesPath As String = AppOptions.GetOption("resource_path") & "\Images\"
         Using db As New ServerDataDC(SqlConnectionString)
             Dim row As Document = db.Documents.First(Function(d) d.DocID = lDocID)
@@ -82,10 +83,15 @@ Partial Public Class frmDocument
                 .DepartmentID = If(row.DepartmentID, 0), .RecordDateTime = row.RecordDateTime}
             Dim kept = dtImages.Rows.Cast(Of DataRow).Where(Function(r) Not CBool(r!New))
             Dim storedOf As Func(Of DataRow, Image) = Function(r) db.Images.First(Function(i) i.ImageID = CInt(r!ImageID))
-            For Each dr As DataRow In kept.Where(Function(r) storedOf(r).PageNumber > CInt(r!Page)).Concat(kept.Reverse().Where(Function(r) storedOf(r).PageNumber < CInt(r!Page)))
+            Dim moved = kept.Where(Function(r) storedOf(r).PageNumber <> CInt(r!Page)).ToList()
+            For Each dr As DataRow In moved
+                Dim stored As Image = storedOf(dr)
+                File.Move(sImagesPath & stored.RelativePath & "\" & stored.Filename, sImagesPath & stored.RelativePath & "\" & stored.Filename & ".moving")
+            Next
+            For Each dr As DataRow In moved
                 Dim stored As Image = storedOf(dr)
                 Dim sFilename As String = row.DocNumber & "-" & CInt(dr!Page).ToString("0000") & ".tif"
-                File.Move(sImagesPath & stored.RelativePath & "\" & stored.Filename, sImagesPath & stored.RelativePath & "\" & sFilename)
+                File.Move(sImagesPath & stored.RelativePath & "\" & stored.Filename & ".moving", sImagesPath & stored.RelativePath & "\" & sFilename)
                 stored.Filename = sFilename
                 stored.PageNumber = CInt(dr!Page)
             Next

@@ -15,6 +15,10 @@ Namespace BrateNo
 
         Friend WithEvents ReceivedDateTimeStampMenuItem As New ToolStripMenuItem With {.Name = "ReceivedDateTimeStampMenuItem", .Text = "Received Date/Time Stamp", .Tag = MenuItems.ReceivedDateTimeStamp}
 
+        Friend WithEvents AddNewBirthCertificateMenuItem As New ToolStripMenuItem With {.Name = "AddNewBirthCertificateMenuItem", .Text = "Add New Birth Certificate", .Tag = MenuItems.AddNewBirthCertificate}
+
+        Friend WithEvents AddNewDeathCertificateMenuItem As New ToolStripMenuItem With {.Name = "AddNewDeathCertificateMenuItem", .Text = "Add New Death Certificate", .Tag = MenuItems.AddNewDeathCertificate}
+
         Private Sub frmMain_AddDocumentMenuItems(sender As Object, e As EventArgs) Handles MyBase.Load
             FileMenu.DropDownItems.Insert(0, DirectIndexingMenuItem)
             FileMenu.DropDownItems.Insert(1, PrintDocumentLabelsMenuItem)
@@ -22,6 +26,8 @@ Namespace BrateNo
             FileMenu.DropDownItems.Insert(3, AssignBatchToWorkflowMenuItem)
             FileMenu.DropDownItems.Insert(4, ReceivedDateTimeStampMenuItem)
             FileMenu.DropDownItems.Insert(5, BatchScanMenuItem)
+            FileMenu.DropDownItems.Insert(6, AddNewBirthCertificateMenuItem)
+            FileMenu.DropDownItems.Insert(7, AddNewDeathCertificateMenuItem)
         End Sub
 
         ''' <summary>A new document indexed directly (the document window in direct indexing mode).</summary>
@@ -30,6 +36,14 @@ Namespace BrateNo
             document.BackIndexMode = True
             document.MdiParent = Me
             document.Show()
+        End Sub
+
+        ''' <summary>A new document of the office's birth (or death) instrument, its record on the Birth (Death) tab.</summary>
+        Private Sub AddNewBirthDeathCertificateMenuItem_Click(sender As Object, e As EventArgs) Handles AddNewBirthCertificateMenuItem.Click, AddNewDeathCertificateMenuItem.Click
+            Dim document As New frmDocument
+            document.MdiParent = Me
+            document.Show()
+            document.NewBirthDeathDoc(If(sender Is AddNewBirthCertificateMenuItem, Tyler.BirthAndDeath.Enums.Types.Birth, Tyler.BirthAndDeath.Enums.Types.Death))
         End Sub
 
         Private Sub PrintDocumentLabelsMenuItem_Click(sender As Object, e As EventArgs) Handles PrintDocumentLabelsMenuItem.Click

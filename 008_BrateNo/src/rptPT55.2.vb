@@ -11,6 +11,11 @@ Partial Public Class rptPT55
     Public Property AttachedLegals As Boolean
     Private mRow As Integer
 
+    Public Sub New()
+        MyBase.New()
+        InitializeComponent()
+    End Sub
+
     Friend WithEvents Line16 As GrapeCity.ActiveReports.SectionReportModel.Line
     Friend WithEvents Line17 As GrapeCity.ActiveReports.SectionReportModel.Line
     Friend WithEvents Line18 As GrapeCity.ActiveReports.SectionReportModel.Line
@@ -178,7 +183,7 @@ Partial Public Class rptPT55
     ''' <summary>
     ''' Takes the next PT55Docs row for each detail pass, in table order.
     ''' </summary>
-    Private Sub Detail1_Format(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub Detail1_Format(ByVal sender As Object, ByVal e As System.EventArgs) Handles Detail1.Format
         Dim drows() As DataRow
         Dim row As DataRow
         ' mRow keeps its value between Format calls and moves past one row per detail pass. This
@@ -197,7 +202,7 @@ Partial Public Class rptPT55
     ''' <summary>
     ''' Runs once, before any section is formatted, so values set here hold for the whole report.
     ''' </summary>
-    Private Sub rptPT55_ReportStart(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub rptPT55_ReportStart(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.ReportStart
         lblCountyName.Text = AppOptions.GetOption("county_name")
         ' The label is only ever turned on here. When AttachedLegals is false, the label keeps
         ' whatever visibility it already had.
@@ -215,7 +220,7 @@ Partial Public Class rptPT55
     ''' Runs for each page footer, so the attachment caption is rebuilt from that page's own page
     ''' number and total.
     ''' </summary>
-    Private Sub PageFooter1_BeforePrint(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub PageFooter1_BeforePrint(ByVal sender As Object, ByVal e As System.EventArgs) Handles PageFooter1.BeforePrint
         ' Both numbers drop one so the first page is left out of the attachment count. For
         ' example, page 3 of 5 prints "2 of 4". Val reads only the leading number in the text and
         ' gives 0 when there is none.

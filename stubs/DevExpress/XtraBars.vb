@@ -165,6 +165,12 @@ Namespace DevExpress.XtraBars
             End Set
         End Property
 
+        Friend ReadOnly Property StripItems As List(Of ToolStripItem)
+            Get
+                Return _stripItems
+            End Get
+        End Property
+
         ''' <summary>True when a menu strip item carries this item's shortcut.</summary>
         Friend Property HasMenuShortcut As Boolean
 
@@ -248,7 +254,21 @@ Namespace DevExpress.XtraBars
 
         Public Property ButtonStyle As BarButtonStyle
         Public Property DropDownControl As Object
+        Private _down As Boolean
+
+        ''' <summary>A check button's state; its menu items and buttons show it.</summary>
         Public Property Down As Boolean
+            Get
+                Return _down
+            End Get
+            Set(value As Boolean)
+                _down = value
+                For Each s In StripItems
+                    If TypeOf s Is ToolStripButton Then DirectCast(s, ToolStripButton).Checked = value
+                    If TypeOf s Is ToolStripMenuItem Then DirectCast(s, ToolStripMenuItem).Checked = value
+                Next
+            End Set
+        End Property
 
         Protected Overrides Sub OnClicked()
             If ButtonStyle = BarButtonStyle.Check OrElse ButtonStyle = BarButtonStyle.CheckDropDown Then Down = Not Down

@@ -2205,6 +2205,8 @@ INSERT INTO [Keys] ([KeyID], [KeyName]) VALUES ('dash_config_findit_shortcuts', 
 INSERT INTO [Keys] ([KeyID], [KeyName]) VALUES ('poa_add', 'AddPOA');
 INSERT INTO [Keys] ([KeyID], [KeyName]) VALUES ('poa_edit_own', 'EditOwnPOA');
 INSERT INTO [Keys] ([KeyID], [KeyName]) VALUES ('poa_edit_otheruser', 'EditOthersPOA');
+-- The right to add, edit and void a birth record's copies in the document window.
+INSERT INTO [Keys] ([KeyID], [KeyName]) VALUES ('birthdeath_override_copies', 'OverrideBirthCopies');
 -- The widgets the program holds (Widgets.InternalKey is the WidgetControls value), in the General catalog.
 INSERT INTO [WidgetCatalog] ([ID], [Name]) VALUES (1, 'General');
 INSERT INTO [Widgets] ([ID], [Name], [ViewSecurityKeyID], [InternalKey]) VALUES (1, 'Contact Information', NULL, 3);

@@ -83,6 +83,9 @@ Namespace Tyler.BirthAndDeath
             Public Property CityBirth As String
             Public Property CountyBirth As String
             Public Property PlaceOfDeath As String
+            Public Property Cemetery As String
+            Public Property Plot As String
+            Public Property Informant As String
         End Class
     End Namespace
 

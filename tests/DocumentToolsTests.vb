@@ -1,0 +1,205 @@
+Imports System.IO
+Imports System.Windows.Forms
+Imports DevExpress.XtraBars
+Imports DevExpress.XtraEditors
+Imports Xunit
+Imports D = BrateNo.Tests.DocumentFormTests
+
+''' <summary>
+''' The document window's menus, pages and vital records: a birth certificate with its copies, the
+''' PT-55 report, the page order, change department and copy fields, each through frmDocument as the
+''' program opens it. Needs a display (xvfb).
+''' </summary>
+<Collection("modMain")>
+Public Class DocumentToolsTests
+
+    ''' <summary>Answers the next dialog of type T once it shows, as the user would.</summary>
+    Private Shared Sub AnswerDialog(Of T As Form)(ByVal answer As Action(Of T))
+        Dim timer As New Timer With {.Interval = 50}
+        AddHandler timer.Tick, Sub()
+                                   Dim dialog = Application.OpenForms.OfType(Of T)().FirstOrDefault(Function(f) f.Visible)
+                                   If dialog Is Nothing Then Return
+                                   timer.Stop()
+                                   answer(dialog)
+                               End Sub
+        timer.Start()
+    End Sub
+
+    Private Shared Function Child(Of C As Control)(ByVal form As Form, ByVal name As String) As C
+        Return form.Controls.Find(name, True).OfType(Of C)().Single()
+    End Function
+
+    <Fact>
+    Public Sub BirthCertificateFromTheFileMenuIsSavedWithItsCopiesOneVoided()
+        D.SelectFreshDatabase()
+        D.Execute("INSERT INTO Instruments (InstrumentID, Name, Code, Active, ShowMainTab, ShowFeeTab, ShowRelatingTab, ShowLegalsTab, ShowExtendedTab, ShowAssessorTab, ShowCollateralTab) " &
+                  "VALUES (7, 'Birth Certificate', 'BC', 1, 0, 0, 0, 0, 0, 0, 0)",
+                  "INSERT INTO DeptInstruments (DeptID, InstrumentID) VALUES (1, 7)")
+        modMain.AppOptions.SetOption("birthdeath_birthdepartment", "1")
+        modMain.AppOptions.SetOption("birthdeath_birthinstrument", "7")
+        modMain.AppOptions.SetOption("birthdeath_security_paper_number_format", "B-[inc:4]")
+        modMain.AppOptions.SetOption("birthdeath_next_birth_number", "41")
+        modMain.CurrentConnectionInfo = New BrateNo.Common.Core.DatabaseConnectionInfo With {.Name = "BrateNo", .Server = "(local)", .Database = "BrateNo"}
+
+        Dim docId As Long
+        Using main As New BrateNo.frmMain
+            modMain.MainForm = main
+            main.Show()
+            main.MainMenuStrip.Items.OfType(Of ToolStripMenuItem)().SelectMany(Function(m) m.DropDownItems.OfType(Of ToolStripMenuItem)()).
+                Single(Function(i) Equals(i.Tag, BrateNo.Common.Enums.MenuItems.AddNewBirthCertificate)).PerformClick()
+            Dim form = main.MdiChildren.OfType(Of BrateNo.frmDocument)().Single()
+            Dim tabBirth = D.Field(Of DevExpress.XtraTab.XtraTabPage)(form, "tabBirth")
+            D.Field(Of DevExpress.XtraTab.XtraTabControl)(form, "tabSections").SelectedTabPage = tabBirth
+            D.Field(Of TextBox)(form, "BirthFirstNameTextBox").Text = "ANNA"
+            D.Field(Of TextBox)(form, "BirthLastNameTextBox").Text = "LEE"
+            For Each issued In {"JANE LEE", "JOHN LEE"}
+                AnswerDialog(Of BrateNo.BirthPrintForm)(Sub(f)
+                                                            Child(Of TextBox)(f, "IssuedToTextBox").Text = issued
+                                                            Child(Of TextBox)(f, "RelationshipTextBox").Text = "Parent"
+                                                            Child(Of Button)(f, "OkButton").PerformClick()
+                                                        End Sub)
+                D.Field(Of SimpleButton)(form, "BirthCopyAddButton").PerformClick()
+            Next
+            Dim copies = D.Field(Of ListView)(form, "BirthCopiesListView")
+            copies.Items(1).Selected = False
+            copies.Items(0).Selected = True
+            AnswerDialog(Of BrateNo.BirthPrintVoidForm)(Sub(f)
+                                                            Child(Of TextBox)(f, "ReasonTextBox").Text = "Misprint"
+                                                            Child(Of Button)(f, "OkButton").PerformClick()
+                                                        End Sub)
+            D.Field(Of SimpleButton)(form, "BirthCopyVoidButton").PerformClick()
+            D.Field(Of BarButtonItem)(form, "tbbSave").PerformClick()
+            docId = form.lDocID
+            form.Close()
+        End Using
+
+        Dim recordId = D.Scalar("SELECT BirthDeathID FROM BirthAndDeath WHERE RecordType = 'Birth' AND FirstName = 'ANNA' AND LastName = 'LEE' AND DocID = " & docId)
+        Assert.NotNull(recordId)
+        Assert.Equal("1|Misprint|JANE LEE", D.Scalar("SELECT Void || '|' || VoidReason || '|' || IssuedTo FROM SecurityPaperPrints WHERE TypeID = 1 AND SerialNumber = 'B-0041' AND ItemID = " & recordId))
+        Assert.Equal("0|JOHN LEE", D.Scalar("SELECT Void || '|' || IssuedTo FROM SecurityPaperPrints WHERE TypeID = 1 AND SerialNumber = 'B-0042' AND ItemID = " & recordId))
+        Assert.Equal("43", modMain.AppOptions.GetOption("birthdeath_next_birth_number"))
+
+        Using form As New BrateNo.frmDocument
+            form.OpenDoc(docId)
+            form.Show()
+            D.Field(Of DevExpress.XtraTab.XtraTabControl)(form, "tabSections").SelectedTabPage = D.Field(Of DevExpress.XtraTab.XtraTabPage)(form, "tabBirth")
+            Assert.Equal("ANNA", D.Field(Of TextBox)(form, "BirthFirstNameTextBox").Text)
+            Dim copies = D.Field(Of ListView)(form, "BirthCopiesListView").Items.Cast(Of ListViewItem)()
+            Assert.Equal({"B-0041 JANE LEE Misprint", "B-0042 JOHN LEE "}, copies.Select(Function(i) i.SubItems(1).Text & " " & i.SubItems(2).Text & " " & i.SubItems(4).Text))
+        End Using
+    End Sub
+
+    ''' <summary>The text drawn on a preview page.</summary>
+    Private Shared Function PageText(ByVal page As Object) As String
+        Dim items As IEnumerable = page.GetType().GetField("Items", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(page)
+        Return String.Join("|", items.Cast(Of Object)().Select(Function(i) i.GetType().GetField("Text")).Zip(items.Cast(Of Object)(), Function(f, i) If(f Is Nothing, "", f.GetValue(i) & "")))
+    End Function
+
+    <Fact>
+    Public Sub PT55ReportPreviewsTheDocumentsTransferAndItsCertification()
+        D.SelectFreshDatabase()
+        Dim docId As Long = D.SaveNewDeed()
+        D.Execute("INSERT INTO PT55 (DocID, SeqNumber, ParcelNo, Memo) VALUES (" & docId & ", '17', '01-002', 'Sale')")
+        ' The office's PT-55 legal layout (the options window's PT-55 page).
+        modMain.AppOptions.SetOption("PT55LegalFormat", "[lot] [block]")
+        Using form As New BrateNo.frmDocument
+            form.OpenDoc(docId)
+            form.Show()
+            D.Field(Of BarButtonItem)(form, "tbbPT55Report").PerformClick()
+        End Using
+        Dim preview = Application.OpenForms.OfType(Of BrateNo.frmPreview)().Single()
+        Try
+            Assert.Equal("PT-55 " & Now.Year & "-000001", preview.Text)
+            Dim viewer As Object = preview.Controls.Find("arView", True).Single()
+            Dim pages = CType(viewer.Document.Pages, IEnumerable).Cast(Of Object)().Select(AddressOf PageText).ToList()
+            Assert.Equal(2, pages.Count)
+            Assert.Contains("|SMITH JOHN|", pages(0))
+            Assert.Contains("|01-002|", pages(0))
+            Assert.Contains("17 to 17 are the transfers", pages(1))
+        Finally
+            preview.Close()
+        End Try
+    End Sub
+
+    ''' <summary>The first of three pages moved down changes places with the second; saving renames their files to the new order.</summary>
+    <Fact>
+    Public Sub PageMovedDownIsStoredInItsNewPlace()
+        D.SelectFreshDatabase()
+        Dim docId As Long = D.SaveNewDeed()
+        Dim number As String = Now.Year & "-000001"
+        Dim resourcePath = Path.Combine(Path.GetTempPath(), "BrateNoTests", Guid.NewGuid().ToString("N"))
+        Dim deeds = Path.Combine(resourcePath, "Images", "Deeds")
+        Directory.CreateDirectory(deeds)
+        For Each page In {1, 2, 3}
+            Using image As New System.Drawing.Bitmap(30 + page * 10, 50)
+                image.Save(Path.Combine(deeds, number & "-000" & page & ".tif"), System.Drawing.Imaging.ImageFormat.Tiff)
+            End Using
+            D.Execute("INSERT INTO Images (ImageID, DocID, RelativePath, Filename, PageNumber, ImageTypeID) VALUES (" & 10 + page & ", " & docId & ", 'Deeds', '" & number & "-000" & page & ".tif', " & page & ", 1)")
+        Next
+        D.Execute("INSERT INTO Options (OptionKey, OptionValue) VALUES ('resource_path', '" & resourcePath & "')")
+
+        Dim width = Function(form As BrateNo.frmDocument) DirectCast(GetType(BrateNo.DocImageControl).GetProperty("imgMain", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(D.Field(Of BrateNo.DocImageControl)(form, "ImageControl")), Atalasoft.Annotate.UI.AnnotateViewer).Image.Width
+        Using form As New BrateNo.frmDocument
+            form.OpenDoc(docId)
+            form.Show()
+            D.Field(Of BarButtonItem)(form, "tbbThumbnails").PerformClick()
+            D.Field(Of BarButtonItem)(form, "tbbUnlock").PerformClick()
+            D.Field(Of SimpleButton)(form, "btnMoveImageDown").PerformClick()
+            Assert.Equal(40, width(form))
+            D.Field(Of BarButtonItem)(form, "tbbSave").PerformClick()
+        End Using
+        Assert.Equal(number & "-0002.tif", D.Scalar("SELECT Filename FROM Images WHERE ImageID = 11 AND PageNumber = 2"))
+        Assert.Equal(number & "-0001.tif", D.Scalar("SELECT Filename FROM Images WHERE ImageID = 12 AND PageNumber = 1"))
+        Using form As New BrateNo.frmDocument
+            form.OpenDoc(docId)
+            form.Show()
+            Assert.Equal(50, width(form))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub DocumentMovedToAnotherDepartmentIsStoredThereWithItsInstrument()
+        D.SelectFreshDatabase()
+        D.Execute("INSERT INTO Departments (DeptID, DeptName, UseAutoNumber, Active) VALUES (2, 'Vital Records', 0, 1)",
+                  "INSERT INTO UserDept (UserID, DeptID, [Default]) VALUES (1, 2, 0)",
+                  "INSERT INTO DeptInstruments (DeptID, InstrumentID) VALUES (2, 5)")
+        Dim docId As Long = D.SaveNewDeed()
+        Using form As New BrateNo.frmDocument
+            form.OpenDoc(docId)
+            form.Show()
+            D.Field(Of BarButtonItem)(form, "tbbUnlock").PerformClick()
+            AnswerDialog(Of BrateNo.frmChangeDepartment)(Sub(f)
+                                                            Child(Of ComboBox)(f, "cboDepartments").SelectedValue = 2
+                                                            Child(Of Button)(f, "btnOK").PerformClick()
+                                                        End Sub)
+            D.Field(Of BarButtonItem)(form, "tbbChangeDepartment").PerformClick()
+            D.Field(Of BarButtonItem)(form, "tbbSave").PerformClick()
+        End Using
+        Assert.Equal(2L, CLng(D.Scalar("SELECT DepartmentID FROM Documents WHERE DocID = " & docId)))
+        Assert.Equal(5L, CLng(D.Scalar("SELECT InstrumentID FROM DocInstruments WHERE IsPrimary = 1 AND DocID = " & docId)))
+    End Sub
+
+    ''' <summary>A new document copies another's grantor and legal; copying again adds neither twice.</summary>
+    <Fact>
+    Public Sub FieldsCopiedFromAnotherDocumentAreSavedWithTheNewOneOnce()
+        D.SelectFreshDatabase()
+        D.SaveNewDeed()
+        Dim docId As Long
+        Using form As New BrateNo.frmDocument
+            form.Show()
+            D.Field(Of ComboBox)(form, "cboInstrument").SelectedValue = 5
+            For Each attempt In {1, 2}
+                AnswerDialog(Of BrateNo.frmCopyFields)(Sub(f)
+                                                           Child(Of TextBox)(f, "txtDocNumber").Text = Now.Year & "-000001"
+                                                           Child(Of Button)(f, "btnOK").PerformClick()
+                                                       End Sub)
+                D.Field(Of BarButtonItem)(form, "tbbCopyFields").PerformClick()
+            Next
+            D.Field(Of BarButtonItem)(form, "tbbSave").PerformClick()
+            docId = form.lDocID
+        End Using
+        Assert.Equal("SMITH JOHN", D.Scalar("SELECT GROUP_CONCAT(PartyName) FROM Parties WHERE DocID = " & docId))
+        Assert.Equal("12", D.Scalar("SELECT GROUP_CONCAT(Legal) FROM Legals WHERE DocID = " & docId))
+    End Sub
+
+End Class
