@@ -278,4 +278,40 @@ Public Class ReportWindowsTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub IndexReportListsEachDocumentUnderItsGranteesAndItsLegals()
+        Using main = OpenMain()
+            TestDatabase.Execute("INSERT INTO Instruments (InstrumentID, Name) VALUES (5, 'WARRANTY DEED')",
+                                 "INSERT INTO Documents (DocID, DocNumber, DepartmentID, RecordDateTime) VALUES (1, '2024-000101', 1, '2024-03-05 09:15:00'), (2, '2024-000102', 1, '2024-04-06 10:00:00')",
+                                 "INSERT INTO DocInstruments (DocID, InstrumentID, IsPrimary, Book, Page) VALUES (1, 5, 1, '12', '345'), (2, 5, 1, '12', '346')",
+                                 "INSERT INTO Parties (DocID, PartyType, SortOrder, PartyName) VALUES (1, 1, 1, 'SMITH JOHN'), (1, 2, 1, 'JONES MARY'), (1, 2, 2, 'ADAMS ANN'), (2, 2, 1, 'LATER LARRY')",
+                                 "INSERT INTO Subdivisions (SubdivisionID, SubdivisionName) VALUES (3, 'OAK HILLS')",
+                                 "INSERT INTO Legals (DocID, SubdivisionID, Lot, Block, Sort) VALUES (1, 3, '4', '2', 1)")
+            Dim dialog = OpenFromMenu(Of BrateNo.Forms.ReportDialogs.IndexReportForm)(main, MenuItems.IndexReport)
+            Find(Of BrateNo.CustomDatePicker)(dialog, "StartDate").Text = "3/1/2024"
+            Find(Of BrateNo.CustomDatePicker)(dialog, "EndDate").Text = "3/31/2024"
+            Find(Of Button)(dialog, "btnPreview").PerformClick()
+
+            ' The deed under each of its grantees by name, the other grantee listed beneath, with its grantor and legal.
+            Dim grantees = PreviewTexts(main, "Index Report")
+            Assert.Equal({"ADAMS ANN", "JONES MARY", "JONES MARY", "ADAMS ANN"}, grantees.Where(Function(t) t = "ADAMS ANN" OrElse t = "JONES MARY"))
+            Assert.Equal(2, grantees.Where(Function(t) t = "2024-000101").Count())
+            Assert.Contains("SMITH JOHN", grantees)
+            Assert.Contains("OAK HILLS", grantees)
+            Assert.DoesNotContain("LATER LARRY", grantees)
+            main.MdiChildren.OfType(Of BrateNo.frmPreview)().Single().Close()
+
+            dialog = OpenFromMenu(Of BrateNo.Forms.ReportDialogs.IndexReportForm)(main, MenuItems.IndexReport)
+            Find(Of BrateNo.CustomDatePicker)(dialog, "StartDate").Text = "3/1/2024"
+            Find(Of BrateNo.CustomDatePicker)(dialog, "EndDate").Text = "3/31/2024"
+            Find(Of RadioButton)(dialog, "rbTractIndex").Checked = True
+            Find(Of Button)(dialog, "btnPreview").PerformClick()
+            Dim tracts = PreviewTexts(main, "Index Report")
+            Assert.Equal(1, tracts.Where(Function(t) t = "2024-000101").Count())
+            Assert.Contains("OAK HILLS", tracts)
+            Assert.Contains("JONES MARY", tracts)
+            modMain.MainForm = Nothing
+        End Using
+    End Sub
+
 End Class

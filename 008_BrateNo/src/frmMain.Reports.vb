@@ -25,26 +25,29 @@ Namespace BrateNo
 
         Friend WithEvents ReceiptReportsMenuItem As New ToolStripMenuItem With {.Name = "ReceiptReportsMenuItem", .Text = "Receipt Reports", .Tag = MenuItems.ReceiptReports}
 
+        Friend WithEvents IndexReportMenuItem As New ToolStripMenuItem With {.Name = "IndexReportMenuItem", .Text = "Index Report", .Tag = MenuItems.IndexReport}
+
         Friend WithEvents PartyLookupListReportMenuItem As New ToolStripMenuItem With {.Name = "PartyLookupListReportMenuItem", .Text = "Party Lookup List Report", .Tag = MenuItems.PartyLookupListReport}
 
         Private Sub frmMain_AddReportMenuItems(sender As Object, e As EventArgs) Handles MyBase.Load
             ReportsMenu.DropDownItems.AddRange(New ToolStripItem() {BirthAndDeathReportMenuItem, BirthCopiesReportMenuItem, PrintStatisticsReportMenuItem, SalesReportMenuItem, TurnAroundTimeReportMenuItem, TimeCheckReportMenuItem,
                                                                          CustomerStatementsReportMenuItem, AccountBalancesReportMenuItem,
                                                                          DocumentStatisticsReportMenuItem, ERecordingFeesReportMenuItem, PartyLookupListReportMenuItem,
-                                                                         ReceiptReportsMenuItem})
+                                                                         ReceiptReportsMenuItem, IndexReportMenuItem})
         End Sub
 
         ''' <summary>
         ''' The report dialogs: the birth and death, birth copies, sales, turn around time, time check, customer
-        ''' account, document statistics, eRecording fees and receipt
-        ''' reports dialogs are owned
+        ''' account, document statistics, eRecording fees, receipt
+        ''' reports and index report dialogs are owned
         ''' by the main window, which hosts the previews they open; the print statistics form and the
         ''' party lookup list's preview are windows of the main window.
         ''' </summary>
         Private Sub ReportMenuItem_Click(sender As Object, e As EventArgs) Handles BirthAndDeathReportMenuItem.Click, BirthCopiesReportMenuItem.Click,
                 PrintStatisticsReportMenuItem.Click, SalesReportMenuItem.Click, TurnAroundTimeReportMenuItem.Click, TimeCheckReportMenuItem.Click,
                 CustomerStatementsReportMenuItem.Click, AccountBalancesReportMenuItem.Click, DocumentStatisticsReportMenuItem.Click,
-                ERecordingFeesReportMenuItem.Click, PartyLookupListReportMenuItem.Click, ReceiptReportsMenuItem.Click
+                ERecordingFeesReportMenuItem.Click, PartyLookupListReportMenuItem.Click, ReceiptReportsMenuItem.Click,
+                IndexReportMenuItem.Click
             Select Case CType(CType(sender, ToolStripMenuItem).Tag, MenuItems)
                 Case MenuItems.BirthAndDeathReport
                     Dim dialog As New Global.BrateNo.Forms.ReportDialogs.BirthDeathRecordReportCriteriaForm
@@ -75,6 +78,9 @@ Namespace BrateNo
                     dialog.Show(Me)
                 Case MenuItems.ReceiptReports
                     Dim dialog As New Global.BrateNo.Forms.ReportDialogs.ReceiptReportsForm
+                    dialog.Show(Me)
+                Case MenuItems.IndexReport
+                    Dim dialog As New Global.BrateNo.Forms.ReportDialogs.IndexReportForm
                     dialog.Show(Me)
                 Case MenuItems.PartyLookupListReport
                     ' The list takes no criteria: it previews at once.

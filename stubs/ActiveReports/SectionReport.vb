@@ -113,6 +113,13 @@ Namespace GrapeCity.ActiveReports
             Return stack.Band
         End Function
 
+        ''' <summary>The number of the page being filled.</summary>
+        Public ReadOnly Property PageNumber As Integer
+            Get
+                Return CurrentPage
+            End Get
+        End Property
+
         ''' <summary>The page being filled, counted from 1 (a sub report counts its parent's).</summary>
         Friend ReadOnly Property CurrentPage As Integer
             Get
