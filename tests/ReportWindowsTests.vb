@@ -314,4 +314,55 @@ Public Class ReportWindowsTests
         End Using
     End Sub
 
+    ''' <summary>Runs the step when the next modal dialog of the type shows, as the user would fill it.</summary>
+    Private Shared Sub WhenShown(Of T As Form)(ByVal fill As Action(Of T))
+        Dim wait As New Timer With {.Interval = 50}
+        AddHandler wait.Tick, Sub()
+                                  Dim dialog = Application.OpenForms.OfType(Of T)().FirstOrDefault(Function(f) f.Visible)
+                                  If dialog Is Nothing Then Return
+                                  wait.Stop()
+                                  fill(dialog)
+                              End Sub
+        wait.Start()
+    End Sub
+
+    <Fact>
+    Public Sub DashboardAddedThroughAddNewShowsTheWidgetAddedWithItsDataAfterARestart()
+        Using main = OpenMain()
+            TestDatabase.Execute("INSERT INTO Documents (DocID, DocNumber, RecordDateTime) VALUES (1, 'D-1', datetime('now', 'localtime')), (2, 'D-2', datetime('now', 'localtime'))",
+                                 "INSERT INTO DocInstruments (DocID, InstrumentID, IsPrimary) VALUES (1, 1, 1), (2, 1, 1)")
+            Dim page = Find(Of TabPage)(main.fStart, "DashboardsPage")
+            Find(Of TabControl)(main.fStart, "NavigationTabs").SelectedTab = page
+            Dim strip = page.Controls.OfType(Of ToolStrip)().Single()
+            Dim choices = strip.Items.OfType(Of ToolStripComboBox)().Single()
+            WhenShown(Of BrateNo.Forms.Dashboards.NewDashboardForm)(Sub(dialog)
+                                                                        Find(Of TextBox)(dialog, "NameTextBox").Text = "Recording"
+                                                                        Find(Of Button)(dialog, "OkButton").PerformClick()
+                                                                    End Sub)
+            choices.SelectedItem = choices.Items.Cast(Of BrateNo.Common.POCO.UserDashboard)().Single(Function(d) d.Name = "Add New...")
+            WhenShown(Of BrateNo.Forms.Dashboards.WidgetSelector)(Sub(selector)
+                                                                      Dim widgets = Find(Of ListBox)(selector, "ListBoxWidgets")
+                                                                      widgets.SelectedItems.Add(widgets.Items.Cast(Of BrateNo.Common.Entities.WidgetEntity)().Single(Function(w) w.Name = "Documents Recorded"))
+                                                                      Find(Of Button)(selector, "ButtonAddWidget").PerformClick()
+                                                                      Find(Of Button)(selector, "ButtonClose").PerformClick()
+                                                                  End Sub)
+            strip.Items.OfType(Of ToolStripButton)().Single(Function(b) b.Text = "Add Widget").PerformClick()
+            Dim dashboard = page.Controls.OfType(Of BrateNo.Controls.Dashboards.MainDashboard)().Single()
+            Assert.Equal("Recording", dashboard.Dashboard.Name)
+            RegistrationsTests.WaitFor(Function() dashboard.Widgets.Count = 1 AndAlso dashboard.Widgets(0).Controls.Find("LabelCount", True).Single().Text = "2")
+            Assert.Equal("2", dashboard.Widgets.Single().Controls.Find("LabelCount", True).Single().Text)
+        End Using
+
+        ' The program started again: the dashboard and its widget are back, counting.
+        Using main As New BrateNo.frmMain
+            modMain.MainForm = main
+            main.Show()
+            Dim dashboard = Find(Of TabPage)(main.fStart, "DashboardsPage").Controls.OfType(Of BrateNo.Controls.Dashboards.MainDashboard)().Single()
+            Assert.Equal("Recording", dashboard.Dashboard.Name)
+            RegistrationsTests.WaitFor(Function() dashboard.Widgets.Count = 1 AndAlso dashboard.Widgets(0).Controls.Find("LabelCount", True).Single().Text = "2")
+            Assert.Equal("2", dashboard.Widgets.Single().Controls.Find("LabelCount", True).Single().Text)
+            modMain.MainForm = Nothing
+        End Using
+    End Sub
+
 End Class
