@@ -365,4 +365,24 @@ Public Class ReportWindowsTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub DocumentReportShowsEachDocumentOfTheNumbersInFull()
+        Using main = OpenMain()
+            TestDatabase.Execute("INSERT INTO Instruments (InstrumentID, Name) VALUES (5, 'WARRANTY DEED')",
+                                 "INSERT INTO Documents (DocID, DocNumber, DepartmentID, RecordDateTime) VALUES (1, '2024-000101', 1, '2024-03-05 09:15:00'), (2, '2024-000102', 1, '2024-03-06 10:00:00'), (3, '2024-000103', 1, '2024-03-07 10:00:00')",
+                                 "INSERT INTO DocInstruments (DocID, InstrumentID, IsPrimary) VALUES (1, 5, 1), (2, 5, 1), (3, 5, 1)",
+                                 "INSERT INTO Parties (DocID, PartyType, SortOrder, PartyName) VALUES (1, 1, 1, 'SMITH JOHN'), (2, 1, 1, 'BROWN ANN'), (3, 1, 1, 'GREEN TOM')")
+            Dim dialog = OpenFromMenu(Of BrateNo.Forms.ReportDialogs.IndexReportForm)(main, MenuItems.DocumentReport)
+            Find(Of BrateNo.CustomDatePicker)(dialog, "StartDate").Text = ""
+            Find(Of TextBox)(dialog, "DocumentNumberStart").Text = "2024-000101"
+            Find(Of TextBox)(dialog, "DocumentNumberEnd").Text = "2024-000102"
+            Find(Of Button)(dialog, "btnPreview").PerformClick()
+
+            Dim texts = PreviewTexts(main, "Document Report")
+            Assert.True(texts.IndexOf("SMITH JOHN") < texts.IndexOf("BROWN ANN"))
+            Assert.DoesNotContain("GREEN TOM", texts)
+            modMain.MainForm = Nothing
+        End Using
+    End Sub
+
 End Class

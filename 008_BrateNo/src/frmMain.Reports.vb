@@ -27,19 +27,21 @@ Namespace BrateNo
 
         Friend WithEvents IndexReportMenuItem As New ToolStripMenuItem With {.Name = "IndexReportMenuItem", .Text = "Index Report", .Tag = MenuItems.IndexReport}
 
+        Friend WithEvents DocumentReportMenuItem As New ToolStripMenuItem With {.Name = "DocumentReportMenuItem", .Text = "Document Report", .Tag = MenuItems.DocumentReport}
+
         Friend WithEvents PartyLookupListReportMenuItem As New ToolStripMenuItem With {.Name = "PartyLookupListReportMenuItem", .Text = "Party Lookup List Report", .Tag = MenuItems.PartyLookupListReport}
 
         Private Sub frmMain_AddReportMenuItems(sender As Object, e As EventArgs) Handles MyBase.Load
             ReportsMenu.DropDownItems.AddRange(New ToolStripItem() {BirthAndDeathReportMenuItem, BirthCopiesReportMenuItem, PrintStatisticsReportMenuItem, SalesReportMenuItem, TurnAroundTimeReportMenuItem, TimeCheckReportMenuItem,
                                                                          CustomerStatementsReportMenuItem, AccountBalancesReportMenuItem,
                                                                          DocumentStatisticsReportMenuItem, ERecordingFeesReportMenuItem, PartyLookupListReportMenuItem,
-                                                                         ReceiptReportsMenuItem, IndexReportMenuItem})
+                                                                         ReceiptReportsMenuItem, IndexReportMenuItem, DocumentReportMenuItem})
         End Sub
 
         ''' <summary>
         ''' The report dialogs: the birth and death, birth copies, sales, turn around time, time check, customer
         ''' account, document statistics, eRecording fees, receipt
-        ''' reports and index report dialogs are owned
+        ''' reports and document range dialogs are owned
         ''' by the main window, which hosts the previews they open; the print statistics form and the
         ''' party lookup list's preview are windows of the main window.
         ''' </summary>
@@ -47,7 +49,7 @@ Namespace BrateNo
                 PrintStatisticsReportMenuItem.Click, SalesReportMenuItem.Click, TurnAroundTimeReportMenuItem.Click, TimeCheckReportMenuItem.Click,
                 CustomerStatementsReportMenuItem.Click, AccountBalancesReportMenuItem.Click, DocumentStatisticsReportMenuItem.Click,
                 ERecordingFeesReportMenuItem.Click, PartyLookupListReportMenuItem.Click, ReceiptReportsMenuItem.Click,
-                IndexReportMenuItem.Click
+                IndexReportMenuItem.Click, DocumentReportMenuItem.Click
             Select Case CType(CType(sender, ToolStripMenuItem).Tag, MenuItems)
                 Case MenuItems.BirthAndDeathReport
                     Dim dialog As New Global.BrateNo.Forms.ReportDialogs.BirthDeathRecordReportCriteriaForm
@@ -79,8 +81,9 @@ Namespace BrateNo
                 Case MenuItems.ReceiptReports
                     Dim dialog As New Global.BrateNo.Forms.ReportDialogs.ReceiptReportsForm
                     dialog.Show(Me)
-                Case MenuItems.IndexReport
-                    Dim dialog As New Global.BrateNo.Forms.ReportDialogs.IndexReportForm
+                Case MenuItems.IndexReport, MenuItems.DocumentReport
+                    ' The index and document reports take the same range of documents.
+                    Dim dialog As New Global.BrateNo.Forms.ReportDialogs.IndexReportForm(CType(CType(sender, ToolStripMenuItem).Tag, MenuItems) = MenuItems.DocumentReport)
                     dialog.Show(Me)
                 Case MenuItems.PartyLookupListReport
                     ' The list takes no criteria: it previews at once.

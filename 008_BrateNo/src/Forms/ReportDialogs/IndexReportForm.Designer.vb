@@ -35,6 +35,7 @@ Partial Class IndexReportForm
         Me.rbGranteeIndexLegalSize = New System.Windows.Forms.RadioButton
         Me.rbTractIndex = New System.Windows.Forms.RadioButton
         Me.chkShowLegals = New System.Windows.Forms.CheckBox
+        Me.rbDocumentReport = New System.Windows.Forms.RadioButton
         Me.btnPreview = New System.Windows.Forms.Button
         Me.btnCancel = New System.Windows.Forms.Button
         Me.gbDates.SuspendLayout()
@@ -100,9 +101,10 @@ Partial Class IndexReportForm
         Me.gbReport.Controls.Add(Me.rbGranteeIndexLegalSize)
         Me.gbReport.Controls.Add(Me.rbTractIndex)
         Me.gbReport.Controls.Add(Me.chkShowLegals)
+        Me.gbReport.Controls.Add(Me.rbDocumentReport)
         Me.gbReport.Location = New System.Drawing.Point(12, 134)
         Me.gbReport.Name = "gbReport"
-        Me.gbReport.Size = New System.Drawing.Size(340, 100)
+        Me.gbReport.Size = New System.Drawing.Size(340, 126)
         Me.gbReport.TabIndex = 2
         Me.gbReport.TabStop = False
         Me.gbReport.Text = "Report"
@@ -142,9 +144,17 @@ Partial Class IndexReportForm
         Me.chkShowLegals.Size = New System.Drawing.Size(100, 20)
         Me.chkShowLegals.TabIndex = 3
         '
+        'rbDocumentReport
+        '
+        Me.rbDocumentReport.Text = "Document Report (each document in full)"
+        Me.rbDocumentReport.Location = New System.Drawing.Point(15, 97)
+        Me.rbDocumentReport.Name = "rbDocumentReport"
+        Me.rbDocumentReport.Size = New System.Drawing.Size(300, 20)
+        Me.rbDocumentReport.TabIndex = 4
+        '
         'btnPreview
         '
-        Me.btnPreview.Location = New System.Drawing.Point(196, 246)
+        Me.btnPreview.Location = New System.Drawing.Point(196, 272)
         Me.btnPreview.Name = "btnPreview"
         Me.btnPreview.Size = New System.Drawing.Size(75, 23)
         Me.btnPreview.TabIndex = 3
@@ -153,7 +163,7 @@ Partial Class IndexReportForm
         '
         'btnCancel
         '
-        Me.btnCancel.Location = New System.Drawing.Point(277, 246)
+        Me.btnCancel.Location = New System.Drawing.Point(277, 272)
         Me.btnCancel.Name = "btnCancel"
         Me.btnCancel.Size = New System.Drawing.Size(75, 23)
         Me.btnCancel.TabIndex = 4
@@ -165,7 +175,7 @@ Partial Class IndexReportForm
         Me.AcceptButton = Me.btnPreview
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
-        Me.ClientSize = New System.Drawing.Size(364, 282)
+        Me.ClientSize = New System.Drawing.Size(364, 308)
         Me.Controls.Add(Me.btnCancel)
         Me.Controls.Add(Me.btnPreview)
         Me.Controls.Add(Me.gbReport)
@@ -195,6 +205,7 @@ Partial Class IndexReportForm
     Friend WithEvents rbGranteeIndexLegalSize As System.Windows.Forms.RadioButton
     Friend WithEvents rbTractIndex As System.Windows.Forms.RadioButton
     Friend WithEvents chkShowLegals As System.Windows.Forms.CheckBox
+    Friend WithEvents rbDocumentReport As System.Windows.Forms.RadioButton
     Friend WithEvents btnPreview As System.Windows.Forms.Button
     Friend WithEvents btnCancel As System.Windows.Forms.Button
 End Class

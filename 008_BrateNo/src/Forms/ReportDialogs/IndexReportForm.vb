@@ -1,19 +1,33 @@
+Imports BrateNo.Common.Criteria
 Imports BrateNo.Common.Reports.Criteria
 
 Namespace BrateNo.Forms.ReportDialogs
 ''' <summary>
-''' The index reports' criteria (ReportsService.GetIndexReportData): the record dates and document
-''' numbers. The grantee index lists each document under each of its grantees (by initial), the
-''' tract index each document under each of its legals; the report shows in a preview of the main
-''' window that owns this dialog.
+''' The criteria of the reports over a range of documents: the record dates and document numbers.
+''' The index reports (ReportsService.GetIndexReportData) take both: the grantee index lists each
+''' document under each of its grantees (by initial), the tract index each document under each of
+''' its legals. The document report (GetDocumentIdsForDocumentReport) takes the dates, or without
+''' them the numbers, and shows each document in full (rptDocument). The report shows in a preview
+''' of the main window that owns this dialog.
 ''' </summary>
 Public Class IndexReportForm
+
+    ''' <summary>Opens on the document report (the Document Report entry) rather than the index.</summary>
+    Public Sub New(ByVal documentReport As Boolean)
+        InitializeComponent()
+        rbDocumentReport.Checked = documentReport
+        If documentReport Then Text = "Document Report"
+    End Sub
 
     Private Sub btnCancel_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnCancel.Click
         Me.Close()
     End Sub
 
     Private Sub btnPreview_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnPreview.Click
+        If rbDocumentReport.Checked Then
+            _DocumentReport()
+            Exit Sub
+        End If
         If Not StartDate.HasDate OrElse Not EndDate.HasDate Then
             MessageBox.Show("Please enter both dates.", "Index Report", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             Exit Sub
@@ -71,6 +85,33 @@ Public Class IndexReportForm
         report.Run()
         Dim preview As New frmPreview(Me) With {.Text = "Index Report", .MdiParent = Me.Owner}
         preview.arView.Document = report.Document
+        preview.Show()
+        Me.Cursor = Cursors.Default
+        Me.Close()
+    End Sub
+
+    ''' <summary>Each document of the dates (or, with no dates, of the numbers) in full, one after another.</summary>
+    Private Sub _DocumentReport()
+        Dim criteria As New GetDocumentsByDateOrNumberRangeCriteria
+        If StartDate.HasDate AndAlso EndDate.HasDate Then
+            criteria.BeginDate = StartDate.DateOnly
+            criteria.EndDate = EndDate.DateOnly.Value.AddDays(1).AddSeconds(-1)
+        ElseIf DocumentNumberStart.Text.Trim() <> "" AndAlso DocumentNumberEnd.Text.Trim() <> "" Then
+            criteria.BeginDocumentNumber = DocumentNumberStart.Text.Trim()
+            criteria.EndDocumentNumber = DocumentNumberEnd.Text.Trim()
+        Else
+            MessageBox.Show("Please enter both dates or both document numbers.", "Document Report", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            Exit Sub
+        End If
+        Me.Cursor = Cursors.WaitCursor
+        Dim preview As New frmPreview(Me) With {.Text = "Document Report", .MdiParent = Me.Owner}
+        For Each documentId In New Services.ReportsService(SqlConnectionString).GetDocumentIdsForDocumentReport(criteria)
+            Dim report As New rptDocument
+            report.PrepareReport(documentId)
+            report.Run()
+            preview.arView.Document.Pages.AddRange(report.Document.Pages)
+        Next
+        preview.arView.Document = preview.arView.Document
         preview.Show()
         Me.Cursor = Cursors.Default
         Me.Close()
