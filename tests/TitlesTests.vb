@@ -203,4 +203,122 @@ Public Class TitlesTests
         End Using
     End Sub
 
+
+    ''' <summary>
+    ''' An office that records titles (instrument 5, fee 10) and liens (instrument 6, fee 5), takes
+    ''' cash, numbers titles T-0001 on, and has a title layout; the user logged in, the main window shown.
+    ''' </summary>
+    Private Shared Function StartTitlesOffice() As BrateNo.frmMain
+        SelectFreshDatabase()
+        modMain.CurrentUser = BrateNo.CurrentUserInfo.Login("admin", "admin")
+        modMain.CurrentConnectionInfo = New BrateNo.Common.Core.DatabaseConnectionInfo With {.Name = "BrateNo", .Server = "(local)", .Database = "BrateNo"}
+        Dim layout As String = New BrateNo.Classes.ReportDesigner.ReportDefinition().LayoutData
+        TestDatabase.Execute("INSERT INTO Instruments (InstrumentID, Name) VALUES (5, 'Title')", "INSERT INTO Instruments (InstrumentID, Name) VALUES (6, 'Lien')",
+                "INSERT INTO Instruments (InstrumentID, Name) VALUES (7, 'Termination')",
+                "INSERT INTO FeeStructures (FeeStructureID, Name, Active) VALUES (3, 'Titles', 1)", "INSERT INTO FeeStructures (FeeStructureID, Name, Active) VALUES (4, 'Liens', 1)",
+                "INSERT INTO FeeItems (FeeItemID, FeeStructureID, AccountID, Name, Formula, Active) VALUES (7, 3, 6, 'Title fee', '10', 1)",
+                "INSERT INTO FeeItems (FeeItemID, FeeStructureID, AccountID, Name, Formula, Active) VALUES (8, 4, 6, 'Lien fee', '5', 1)",
+                "INSERT INTO DeptInstruments (DeptID, FeeStructureID, InstrumentID) VALUES (1, 3, 5)", "INSERT INTO DeptInstruments (DeptID, FeeStructureID, InstrumentID) VALUES (1, 4, 6)",
+                "INSERT INTO DeptInstruments (DeptID, FeeStructureID, InstrumentID) VALUES (1, 4, 7)",
+                "INSERT INTO PaymentTypes (PaymentTypeID, Name, Reference, OnAccount, RefRequired, ChargeDefault, NonChargeDefault, Refund, DefaultRefund) VALUES (1, 'Cash', '', 0, 0, 1, 1, 1, 1)",
+                "INSERT INTO ReportDefinitions (ReportDefinitionID, Name, ReportType, LayoutData) VALUES (2, 'Title', " & CInt(BrateNo.ReportDesigner.ReportTypeEnum.Title) & ", '" & layout.Replace("'", "''") & "')")
+        For Each pair In {({CSA.Titles.Options.Keys.RecordedTitleDocType, "5"}), ({CSA.Titles.Options.Keys.RecordedLienDocType, "6"}), ({CSA.Titles.Options.Keys.TerminationDocType, "7"}),
+                          ({CSA.Titles.Options.Keys.AutoNumberFormat, "T-[inc:4]"}), ({CSA.Titles.Options.Keys.NextAutoNumber, "1"}), ({"next_receipt_number", "501"}),
+                          ({CSA.Titles.Options.Keys.RequireOdometerFlag, "no"}), ({CSA.Titles.Options.Keys.RequireUsedPriorState, "no"})}
+            modMain.AppOptions.SetOption(pair(0), pair(1))
+        Next
+        Dim main As New BrateNo.frmMain
+        modMain.MainForm = main
+        main.Show()
+        Return main
+    End Function
+
+    Private Shared Function Member(Of T)(owner As Object, name As String) As T
+        Return CType(owner.GetType().GetProperty(name, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public Or Reflection.BindingFlags.Instance).GetValue(owner), T)
+    End Function
+
+    ''' <summary>Types the text into the form's box, as the user would, and leaves it (its binding takes the value).</summary>
+    Private Shared Sub TypeInto(form As System.Windows.Forms.Form, name As String, text As String)
+        Dim box = form.Controls.Find(name, True).Single()
+        box.Text = text
+        For Each binding As System.Windows.Forms.Binding In box.DataBindings
+            binding.WriteValue()
+        Next
+    End Sub
+
+    ''' <summary>Answers the next window of the type once it shows, as the user would.</summary>
+    Private Shared Sub WhenShown(Of T As System.Windows.Forms.Form)(answer As Action(Of T))
+        Dim watch As New System.Windows.Forms.Timer With {.Interval = 50}
+        AddHandler watch.Tick, Sub()
+                                   Dim shown = System.Windows.Forms.Application.OpenForms.OfType(Of T)().FirstOrDefault(Function(f) f.Visible)
+                                   If shown Is Nothing Then Return
+                                   watch.Stop()
+                                   answer(shown)
+                               End Sub
+        watch.Start()
+    End Sub
+
+    ''' <summary>The payment window takes the receipt's total in cash.</summary>
+    Private Shared Sub PayInCash()
+        WhenShown(Of BrateNo.frmReceiptPayment)(Sub(payment)
+                                                     Dim total = payment.ReceiptTotal
+                                                     payment.Controls.Find("txtAmount", True).Single().Text = total.ToString()
+                                                     CType(payment.Controls.Find("btnAdd", True).Single(), System.Windows.Forms.Button).PerformClick()
+                                                     CType(payment.Controls.Find("btnOK", True).Single(), System.Windows.Forms.Button).PerformClick()
+                                                 End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub TitleAddedFromTheTitlesMenuIsReceiptedWithItsLienPreviewedAndReopensAsSaved()
+        Using main = StartTitlesOffice()
+            main.MainMenuStrip.Items.OfType(Of System.Windows.Forms.ToolStripMenuItem)().SelectMany(Function(m) m.DropDownItems.OfType(Of System.Windows.Forms.ToolStripMenuItem)()).
+                Single(Function(i) Equals(i.Tag, BrateNo.Common.Enums.MenuItems.AddRegularTitle)).PerformClick()
+            Dim form = main.MdiChildren.OfType(Of BrateNo.Forms.Titles.TitleForm)().Single()
+            TypeInto(form, "OwnerTextBox", "ANN LEE")
+            TypeInto(form, "VINText", "1FTFW1ET5DFC10312")
+            TypeInto(form, "YearText", "2013")
+            TypeInto(form, "PagesText", "2")
+            Member(Of System.Windows.Forms.TabControl)(form, "TabControl1").SelectedIndex = 1
+            Member(Of System.Windows.Forms.Button)(form, "AddLienButton").PerformClick()
+            Dim lien = CType(Member(Of System.Windows.Forms.BindingSource)(form, "LiensBinding").Current, TitleLien)
+            lien.LienHolder = "FIRST BANK"
+            lien.Pages = 1
+
+            PayInCash()
+            WhenShown(Of BrateNo.TitlePrintForm)(Sub(print)
+                                                     Dim titleRow = print.Controls.OfType(Of System.Windows.Forms.Panel)().First()
+                                                     titleRow.Controls.OfType(Of System.Windows.Forms.RadioButton)().Single(Function(r) r.Text = "Preview").Checked = True
+                                                     For Each offButton In print.Controls.OfType(Of System.Windows.Forms.Panel)().Skip(1).Select(Function(p) p.Controls.OfType(Of System.Windows.Forms.RadioButton)().Single(Function(r) r.Text = "Off"))
+                                                         offButton.Checked = True
+                                                     Next
+                                                     print.AcceptButton.PerformClick()
+                                                 End Sub)
+            Member(Of DevExpress.XtraBars.BarButtonItem)(form, "SaveTool").PerformClick()
+
+            Dim titleId = CInt(TestDatabase.Scalar("SELECT ID FROM Titles WHERE Number = 'T-0001'"))
+            Dim receiptId = CInt(TestDatabase.Scalar("SELECT ReceiptID FROM Titles WHERE ID = " & titleId))
+            Assert.Equal("501", TestDatabase.Scalar("SELECT ReceiptNumber FROM Receipts WHERE ReceiptID = " & receiptId))
+            Assert.Equal("ANN LEE", TestDatabase.Scalar("SELECT CustomerName FROM Receipts WHERE ReceiptID = " & receiptId))
+            Assert.Equal(-15D, CDec(TestDatabase.Scalar("SELECT SUM(Amount) FROM Transactions WHERE PaymentType = 'Charge' AND ReceiptID = " & receiptId)))
+            Assert.Equal(15D, CDec(TestDatabase.Scalar("SELECT SUM(Amount) FROM Transactions WHERE PaymentType = 'Cash' AND ReceiptID = " & receiptId)))
+            ' The title's document and the lien's, each of its instrument, both on the receipt.
+            Assert.Equal(5L, CLng(TestDatabase.Scalar("SELECT InstrumentID FROM DocInstruments WHERE DocID = (SELECT DocID FROM Titles WHERE ID = " & titleId & ")")))
+            Assert.Equal(6L, CLng(TestDatabase.Scalar("SELECT InstrumentID FROM DocInstruments WHERE DocID = (SELECT DocID FROM TitleLiens WHERE TitleID = " & titleId & ")")))
+            Assert.Equal(2L, CLng(TestDatabase.Scalar("SELECT COUNT(*) FROM Documents WHERE ReceiptID = " & receiptId)))
+
+            Dim preview = main.MdiChildren.OfType(Of BrateNo.frmPreview)().Single()
+            Assert.Equal("Title T-0001", preview.Text)
+            preview.Close()
+            form.Close()
+
+            GetType(BrateNo.Forms.Titles.TitleForm).Assembly.GetType("BrateNo.FormOpenAndClose").GetMethod("OpenTitle").Invoke(Nothing, {titleId})
+            Dim opened = main.MdiChildren.OfType(Of BrateNo.Forms.Titles.TitleForm)().Single()
+            Assert.Equal("ANN LEE", opened.Controls.Find("OwnerTextBox", True).Single().Text)
+            Assert.Equal("1FTFW1ET5DFC10312", opened.Controls.Find("VINText", True).Single().Text)
+            Assert.Equal({"FIRST BANK"}, CType(Member(Of System.Windows.Forms.BindingSource)(opened, "LiensBinding").DataSource, IEnumerable(Of TitleLien)).Select(Function(l) l.LienHolder))
+            opened.Close()
+            modMain.MainForm = Nothing
+        End Using
+    End Sub
+
 End Class

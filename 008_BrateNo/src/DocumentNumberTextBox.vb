@@ -1,7 +1,8 @@
 Namespace BrateNo
 ''' <summary>
 ''' The box a document or title number is typed in. The number also names the document's image
-''' files, so HasInvalid tells whether it holds a character a file name cannot (\ / : ? " * &lt; &gt; |).
+''' files, so HasInvalid tells whether a number typed in it (the box not read-only) holds a character a
+''' file name cannot (\ / : ? " * &lt; &gt; |); the program's own "&lt; - auto - &gt;" is no typed number.
 ''' </summary>
 Public Class DocumentNumberTextBox
     Inherits TextBox
@@ -10,7 +11,7 @@ Public Class DocumentNumberTextBox
 
     Public ReadOnly Property HasInvalid As Boolean
         Get
-            Return Me.Text.IndexOfAny(InvalidCharacters) >= 0
+            Return Not Me.ReadOnly AndAlso Me.Text.IndexOfAny(InvalidCharacters) >= 0
         End Get
     End Property
 End Class

@@ -65,7 +65,7 @@ Module FormOpenAndClose
             IsFromWorkflow = True
 
             'Dont allow the document to be opened if its already checked out. 
-            Dim isCheckedOut As IsCheckOutResponse = DocumentsModule.IsDocCheckedOut(documentId, True, True)
+            Dim isCheckedOut As Common.POCO.CheckoutResponse = DocumentsModule.IsDocCheckedOut(documentId, True, True)
 
             If isCheckedOut.IsCheckedOut = True Then
                 Exit Sub
@@ -200,9 +200,11 @@ Module FormOpenAndClose
         ex.Show()
     End Sub
 
+#If TORRENS Then ' No Torrens window is in the files (README).
     Public Sub OpenTorrens(certificateId As Integer)
         StartPageForm.OpenTorrens(certificateId)
     End Sub
+#End If
 
 End Module
 End Namespace

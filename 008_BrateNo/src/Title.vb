@@ -219,6 +219,8 @@ Public Class Title
     ''' </summary>
     Public Sub New()
         MyBase.New()
+        ' Not VIN-inspected until said so: the form's inspection box (null shown as "0") starts unticked.
+        _VinInspect = False
     End Sub
 
 	''' <summary>

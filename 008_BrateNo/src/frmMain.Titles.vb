@@ -4,6 +4,9 @@ Namespace BrateNo
     Partial Public Class frmMain
 
         Friend WithEvents TitlesMenu As New ToolStripMenuItem With {.Name = "TitlesMenu", .Text = "&Titles"}
+        Friend WithEvents AddRegularTitleMenuItem As New ToolStripMenuItem With {.Name = "AddRegularTitleMenuItem", .Text = "Add Regular Title", .Tag = MenuItems.AddRegularTitle}
+        Friend WithEvents AddWatercraftTitleMenuItem As New ToolStripMenuItem With {.Name = "AddWatercraftTitleMenuItem", .Text = "Add Watercraft Title", .Tag = MenuItems.AddWatercraftTitle}
+        Friend WithEvents AddOlderTitleMenuItem As New ToolStripMenuItem With {.Name = "AddOlderTitleMenuItem", .Text = "Add an Older Title..."}
         Friend WithEvents ManageTitlesBodyTypesMenuItem As New ToolStripMenuItem With {.Name = "ManageTitlesBodyTypesMenuItem", .Text = "Body Types", .Tag = MenuItems.ManageTitlesBodyTypes}
         Friend WithEvents ManageTitlesBrandsMenuItem As New ToolStripMenuItem With {.Name = "ManageTitlesBrandsMenuItem", .Text = "Brands", .Tag = MenuItems.ManageTitlesBrands}
         Friend WithEvents ManageTitlesColorsMenuItem As New ToolStripMenuItem With {.Name = "ManageTitlesColorsMenuItem", .Text = "Colors", .Tag = MenuItems.ManageTitlesColors}
@@ -14,9 +17,34 @@ Namespace BrateNo
         Friend WithEvents DealersTitleReportMenuItem As New ToolStripMenuItem With {.Name = "DealersTitleReportMenuItem", .Text = "Dealer's Title Report"}
 
         Private Sub frmMain_AddTitlesMenu(sender As Object, e As EventArgs) Handles MyBase.Load
-            TitlesMenu.DropDownItems.AddRange(New ToolStripItem() {ManageTitlesBodyTypesMenuItem, ManageTitlesBrandsMenuItem, ManageTitlesColorsMenuItem, ManageTitlesMakesMenuItem,
+            TitlesMenu.DropDownItems.AddRange(New ToolStripItem() {AddRegularTitleMenuItem, AddWatercraftTitleMenuItem, AddOlderTitleMenuItem, New ToolStripSeparator, ManageTitlesBodyTypesMenuItem, ManageTitlesBrandsMenuItem, ManageTitlesColorsMenuItem, ManageTitlesMakesMenuItem,
                 ManageTitlesModelsMenuItem, ManageTitlesOdometerFlagsMenuItem, New ToolStripSeparator, ManageTitlesProtectedVINsMenuItem, New ToolStripSeparator, DealersTitleReportMenuItem})
             MainMenu.Items.Insert(MainMenu.Items.IndexOf(WindowMenu), TitlesMenu)
+        End Sub
+
+        ''' <summary>
+        ''' A new title of the kind in the title window, for users who may add titles; an older title
+        ''' keeps the kind and number asked for (its number stays editable).
+        ''' </summary>
+        Private Sub AddTitleMenuItem_Click(sender As Object, e As EventArgs) Handles AddRegularTitleMenuItem.Click, AddWatercraftTitleMenuItem.Click, AddOlderTitleMenuItem.Click
+            If Not CurrentUser.HasRights("tl_add") Then
+                InsRightsMessage()
+                Return
+            End If
+            Dim form As New Global.BrateNo.Forms.Titles.TitleForm
+            If sender Is AddOlderTitleMenuItem Then
+                Using dialog As New Global.BrateNo.SelectTitleOptionsForm
+                    If dialog.ShowDialog(Me) <> DialogResult.OK Then
+                        form.Dispose()
+                        Return
+                    End If
+                    form.NewTitle(dialog.TitleType, dialog.TitleNumber, CSA.Titles.Domain.DomainObjectStates.Detached)
+                End Using
+            Else
+                form.NewTitle(If(sender Is AddWatercraftTitleMenuItem, CSA.Titles.Domain.TitleTypes.Watercraft, CSA.Titles.Domain.TitleTypes.Regular))
+            End If
+            form.MdiParent = Me
+            form.Show()
         End Sub
 
         ''' <summary>

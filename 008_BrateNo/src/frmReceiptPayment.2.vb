@@ -39,7 +39,7 @@ Partial Public Class frmReceiptPayment
     Private Overloads Sub _LoadPaymentsFromReceipt()
         Dim rowCount As Integer = 0
         ' Owner must be a frmReceipt or Nothing; any other owner makes DirectCast throw.
-        Dim ciCustomer As EnumsAndStructs.CustomerInfo = DirectCast(Owner, frmReceipt)?.ciCustomer
+        Dim ciCustomer As EnumsAndStructs.CustomerInfo = (DirectCast(Owner, frmReceipt)?.ciCustomer).GetValueOrDefault()
         'Whether the receipt is freeholder or not the returnTo and customer is same.
         If MyReceipt.ReturnTo.Name = MyReceipt.Customer.Name And MyReceipt.OverrideSameAsCustomer = False Then
             chkSameAsCustomer.Checked = True

@@ -71,6 +71,21 @@ Namespace BrateNo
             Return False
         End Function
 
+        ''' <summary>
+        ''' A package moved between eRecording queues (workflow tasks): the task shown is read again
+        ''' when it is the queue the package left or entered.
+        ''' </summary>
+        Public Sub UpdateERecordingGridAndCounts(ByVal notification As BrateNoNotificationModule.ERecordingNotification)
+            If InvokeRequired Then
+                Invoke(New Action(Of BrateNoNotificationModule.ERecordingNotification)(AddressOf UpdateERecordingGridAndCounts), notification)
+                Return
+            End If
+            Dim package = notification.Package
+            Dim shown = If(tvwWorkflowTasks.SelectedNode Is Nothing, Nothing, TryCast(tvwWorkflowTasks.SelectedNode.Tag, DocumentWorkflowState))
+            If package Is Nothing OrElse shown Is Nothing Then Return
+            If shown.TaskId = package.CurrentQueueId OrElse shown.TaskId = package.PreviousQueueId Then LoadWorkflow(shown.TaskId.Value)
+        End Sub
+
         ''' <summary>Marks the receipts as changed; they reload when the start page shows next.</summary>
         Public Sub InvalidateReceipts()
             _receiptsValid = False

@@ -126,9 +126,12 @@ Namespace Microsoft.VisualBasic.PowerPacks
                 item.Location = New Point(AutoScrollPosition.X, AutoScrollPosition.Y + i * ItemTemplate.Height)
                 _items.Add(item)
                 Controls.Add(item)
-                RaiseEvent DrawItem(Me, New DataRepeaterItemEventArgs(item))
             Next
             _currentIndex = If(count = 0, -1, Math.Max(0, Math.Min(If(_manager Is Nothing, 0, _manager.Position), count - 1)))
+            ' Items are drawn once all are there, so CurrentItem can be read while one is drawn.
+            For Each item In _items
+                RaiseEvent DrawItem(Me, New DataRepeaterItemEventArgs(item))
+            Next
             ResumeLayout()
         End Sub
 
@@ -156,7 +159,7 @@ Namespace Microsoft.VisualBasic.PowerPacks
         Private Shared Function CopyOf(template As Control, row As Object) As Control
             Dim copy = DirectCast(Activator.CreateInstance(template.GetType()), Control)
             For Each p As PropertyDescriptor In TypeDescriptor.GetProperties(template)
-                If p.IsReadOnly OrElse Not p.IsBrowsable OrElse p.Name = "Parent" OrElse p.Name = "DataBindings" Then Continue For
+                If p.IsReadOnly OrElse Not (p.IsBrowsable OrElse p.Name = "Name") OrElse p.Name = "Parent" OrElse p.Name = "DataBindings" Then Continue For
                 Try
                     If p.ShouldSerializeValue(template) OrElse p.Name = "Name" Then p.SetValue(copy, p.GetValue(template))
                 Catch ex As Exception

@@ -182,9 +182,10 @@ Public Module TSql
             If t.Text = ";" AndAlso depth = 0 Then
                 result.Add(current)
                 current = New List(Of Token)
-            ElseIf depth = 0 AndAlso t.Kind = "w" AndAlso t.Upper = "SELECT" AndAlso EndsInsertValues(current) Then
+            ElseIf depth = 0 AndAlso t.Kind = "w" AndAlso t.Upper = "SELECT" AndAlso (EndsInsertValues(current) OrElse IsUpdate(current)) Then
                 ' T-SQL needs no ";" between statements: LINQ to SQL sends an insert's VALUES (...)
-                ' and then the SELECT that reads the new identity.
+                ' and then the SELECT that reads the new identity, or an update and then the SELECT
+                ' that reads the columns the database makes.
                 result.Add(current)
                 current = New List(Of Token) From {t}
             Else
@@ -193,6 +194,11 @@ Public Module TSql
         Next
         result.Add(current)
         Return result
+    End Function
+
+    Private Function IsUpdate(statement As List(Of Token)) As Boolean
+        Dim w = Words(statement)
+        Return w.Count > 0 AndAlso w(0).Upper = "UPDATE"
     End Function
 
     Private Function EndsInsertValues(statement As List(Of Token)) As Boolean
@@ -313,6 +319,8 @@ Public Module TSql
                         t.Text = "changes"
                     ElseIf t.Kind = "w" AndAlso name = "SCOPE_IDENTITY" AndAlso nextText = "(" Then
                         t.Text = "last_insert_rowid"
+                    ElseIf t.Kind = "w" AndAlso name = "@@ROWCOUNT" Then
+                        t.Text = "changes()"
                     ElseIf t.Kind = "w" AndAlso name = "@@IDENTITY" Then
                         t.Text = "last_insert_rowid()"
                     ElseIf t.Kind = "w" AndAlso name = "@@VERSION" Then

@@ -2207,6 +2207,9 @@ INSERT INTO [Keys] ([KeyID], [KeyName]) VALUES ('poa_edit_own', 'EditOwnPOA');
 INSERT INTO [Keys] ([KeyID], [KeyName]) VALUES ('poa_edit_otheruser', 'EditOthersPOA');
 -- The right to add, edit and void a birth record's copies in the document window.
 INSERT INTO [Keys] ([KeyID], [KeyName]) VALUES ('birthdeath_override_copies', 'OverrideBirthCopies');
+INSERT INTO [Keys] ([KeyID], [KeyName]) VALUES ('tl_add', 'AddNewTitle');
+INSERT INTO [Keys] ([KeyID], [KeyName]) VALUES ('tl_edit', 'EditTitles');
+INSERT INTO [Keys] ([KeyID], [KeyName]) VALUES ('titles_verify_protected_vin', 'VerifyProtectedVINS');
 -- The widgets the program holds (Widgets.InternalKey is the WidgetControls value), in the General catalog.
 INSERT INTO [WidgetCatalog] ([ID], [Name]) VALUES (1, 'General');
 INSERT INTO [Widgets] ([ID], [Name], [ViewSecurityKeyID], [InternalKey]) VALUES (1, 'Contact Information', NULL, 3);

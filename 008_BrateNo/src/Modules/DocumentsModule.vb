@@ -25,6 +25,20 @@ Public Module DocumentsModule
         Return False
     End Function
 
+    ''' <summary>
+    ''' Whether the document is checked out, as the document window checks it out: an unexpired
+    ''' checkout not checked in; with ignoreSelfCheckout this user's own on this workstation does not
+    ''' count. Unless quiet, the user is told who holds it.
+    ''' </summary>
+    Public Function IsDocCheckedOut(ByVal docID As Integer, ByVal ignoreSelfCheckout As Boolean, ByVal quiet As Boolean) As Common.POCO.CheckoutResponse
+        Dim held = New Services.DocumentService(SqlConnectionString).IsDocumentCheckedOut(New Common.Criteria.DocumentCheckoutCriteria With {
+            .DocumentId = docID, .IgnoreSelfCheckout = ignoreSelfCheckout, .UserId = CurrentUser.UserID, .ApplicationId = ApplicationId, .MachineName = GetMachineName()})
+        If held.IsCheckedOut AndAlso Not quiet Then
+            MessageBox.Show("This document is checked out by " & held.UserFullName & " on " & held.Workstation & ".", "Document Checked Out", MessageBoxButtons.OK, MessageBoxIcon.Information)
+        End If
+        Return held
+    End Function
+
     Private Function Scalar(ByVal sql As String, ByVal docID As Integer) As Object
         Using cn As New OleDbConnection(DBConStr), cmd As New OleDbCommand(sql, cn)
             cn.Open()

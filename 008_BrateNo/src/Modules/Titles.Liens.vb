@@ -103,9 +103,12 @@ Namespace CSA.Titles
                 End Get
             End Property
 
-            Public Function HasTermDoc() As Boolean
-                Return TermDocID.HasValue AndAlso TermDocID.Value <> 0
-            End Function
+            ''' <summary>A property: the lien row's termination link shows by it.</summary>
+            Public ReadOnly Property HasTermDoc As Boolean
+                Get
+                    Return TermDocID.HasValue AndAlso TermDocID.Value <> 0
+                End Get
+            End Property
 
             ''' <summary>A lien that was on the title this one was made from (transfer, in lieu of, duplicate).</summary>
             Public Function CreatedOnOldTitle() As Boolean
@@ -180,6 +183,7 @@ Namespace CSA.Titles
                 Dim props = Columns
                 title.LastModDateTime = Now
                 If title.EnteredDateTime Is Nothing Then title.EnteredDateTime = Now
+                If title.ID = 0 AndAlso title.Number = "< - auto - >" Then title.Number = TakeNextNumber()
                 Using cn = DataManager.OpenConnection()
                     Dim sql = If(title.ID = 0,
                         "INSERT INTO Titles (" & String.Join(", ", props.Select(Function(p) p.Name)) & ") VALUES (" & String.Join(", ", props.Select(Function(p) "?")) & ")",
@@ -216,6 +220,19 @@ Namespace CSA.Titles
                 title.LoadedVin = title.VIN
                 title.TitleLiens.IsLoaded = True
             End Sub
+
+            ''' <summary>The office's next title number (TitlesNextAutoNumber in its format, the bare number without one); the sequence moves on.</summary>
+            Private Shared Function TakeNextNumber() As String
+                Dim service As New BrateNo.Services.TitlesService(SqlConnectionString)
+                Dim sequence As Integer = CInt(Val(service.GetNextTitleNumber(False)))
+                If sequence < 1 Then
+                    sequence = 1
+                    AppOptions.SetOption(Options.Keys.NextAutoNumber, "1")
+                End If
+                Dim number As String = service.GetNextTitleNumber(True)
+                AppOptions.SetOption(Options.Keys.NextAutoNumber, CStr(sequence + 1))
+                Return If(String.IsNullOrEmpty(number), CStr(sequence), number)
+            End Function
 
             Public Sub DeleteLien(ByVal lien As Domain.TitleLien)
                 Using cn = DataManager.OpenConnection(), cmd As New OleDbCommand("DELETE FROM TitleLiens WHERE ID = ?", cn)
@@ -360,9 +377,10 @@ Namespace BrateNo
         ''' <summary>The VIN as read or last saved; a changed VIN is checked against the protected VINs again.</summary>
         Friend Property LoadedVin As String
 
+        ''' <summary>The VIN changed since read or saved is one flagged as protected today.</summary>
         Public ReadOnly Property RecheckVinProtected As Boolean
             Get
-                Return Not String.IsNullOrEmpty(VIN) AndAlso VIN <> LoadedVin
+                Return Not String.IsNullOrEmpty(VIN) AndAlso VIN <> LoadedVin AndAlso New CSA.Titles.Data.ProtectedVinProvider().GetReason(VIN) <> ""
             End Get
         End Property
 
@@ -381,7 +399,22 @@ Namespace BrateNo
 
         ''' <summary>Add-ins still read the full return-to and seller names under these names.</summary>
         Public Property LongReturn As String
+            Get
+                Return ReturnToName
+            End Get
+            Set(value As String)
+                ReturnToName = value
+            End Set
+        End Property
+
         Public Property LongSeller As String
+            Get
+                Return SellerName
+            End Get
+            Set(value As String)
+                SellerName = value
+            End Set
+        End Property
 
         Public ReadOnly Property Status As String
             Get

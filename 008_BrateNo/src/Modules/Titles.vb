@@ -198,6 +198,11 @@ Namespace CSA.Titles
             End Property
         End Class
 
+        ''' <summary>A value of a watercraft list; its code (one digit, as the title keeps it) is its place in the list.</summary>
+        Public Class WatercraftLookup
+            Inherits TitleLookup
+        End Class
+
         Public Class ProtectedVin
             Public Property ProtectedVinID As Integer
             Public Property VIN As String
@@ -220,7 +225,20 @@ Namespace CSA.Titles
             Public ReadOnly Property Models As New LookupRepository(Of Domain.TitleModel)("TitleModels", Domain.LookupType.TitleModels, "Code", "Name", "Active")
             Public ReadOnly Property ProtectedVinProvider As New ProtectedVinProvider
             Public ReadOnly Property TitlesReports As New TitlesReports
+            Public ReadOnly Property Watercraft As New WatercraftLookups
             Public ReadOnly Property OdometerFlags As New LookupRepository(Of Domain.TitleOdometerFlag)("TitleOdometerFlags", Domain.LookupType.TitleOdometerFlags, "Code", "Name", "Active")
+        End Class
+
+        ''' <summary>The title form's watercraft lists: vessel type, hull material, propulsion and engine fuel.</summary>
+        Public Class WatercraftLookups
+            Public ReadOnly Property Vessels As List(Of Domain.WatercraftLookup) = Make("Open", "Cabin", "Houseboat", "Personal Watercraft", "Pontoon", "Sail", "Canoe/Kayak", "Inflatable", "Other")
+            Public ReadOnly Property Hulls As List(Of Domain.WatercraftLookup) = Make("Wood", "Fiberglass", "Aluminum", "Steel", "Plastic", "Rubber/Vinyl", "Other")
+            Public ReadOnly Property Propulsions As List(Of Domain.WatercraftLookup) = Make("Outboard", "Inboard", "Inboard/Outboard", "Jet", "Sail", "Manual", "Other")
+            Public ReadOnly Property Engines As List(Of Domain.WatercraftLookup) = Make("Gasoline", "Diesel", "Electric", "Other")
+
+            Private Shared Function Make(ByVal ParamArray names As String()) As List(Of Domain.WatercraftLookup)
+                Return names.Select(Function(n, i) New Domain.WatercraftLookup With {.Code = CStr(i + 1), .Name = n, .Active = True}).ToList()
+            End Function
         End Class
 
         ''' <summary>The data of the titles reports.</summary>

@@ -133,9 +133,8 @@ Public Class PublicPrintingCartForm
     Private Sub HyperLinkRepositoryItem_Click(sender As Object, e As EventArgs) Handles HyperLinkRepositoryItem.Click
         Dim row As Integer = PrintQueueGridView.FocusedRowHandle
         Dim printQueueItem As BrateNo.Common.Entities.PrintQueueItemEntity = TryCast(PrintQueueGridView.GetRow(row), BrateNo.Common.Entities.PrintQueueItemEntity)
-        ' A document item's ItemID is the document's id. FormOpenAndClose stays out of the build;
-        ' the program's other document opener opens it the same way (from a grid, no owner).
-        BrateNo.Classes.DocumentsHelper.OpenDocument(printQueueItem.ItemID, Nothing)
+        ' A document item's ItemID is the document's id.
+        FormOpenAndClose.OpenDocument(printQueueItem.ItemID)
     End Sub
 #End Region
 

@@ -45,5 +45,97 @@ Partial Public Class TitleForm
         _repo.Titles.Save(_title)
     End Sub
 
+
+    ''' <summary>
+    ''' Adds a lien. On a stored title (the form then offers Create New Lien) the lien added is one
+    ''' recorded before: the user's last lien is copied with its document, made again only when its
+    ''' Create New is ticked. Otherwise a new lien, whose document the title's receipt makes.
+    ''' </summary>
+    Private Sub AddLienButton_Click(sender As Object, e As EventArgs) Handles AddLienButton.Click
+        If CreateNewLienButton.Visible Then
+            _CopyPreviousLiens()
+        Else
+            _AddNewLien()
+        End If
+    End Sub
+
+    ''' <summary>A new lien on the stored title; its document is made and receipted when the title is saved.</summary>
+    Private Sub CreateNewLienButton_Click(sender As Object, e As EventArgs) Handles CreateNewLienButton.Click
+        _AddNewLien()
+    End Sub
+
+    Private Sub _AddNewLien()
+        If _title Is Nothing Then Exit Sub
+        Dim lien As New TitleLien With {.Released = False, .CreatedBy = CurrentUser.UserID, .Sequence = _title.TitleLiens.Count}
+        _title.TitleLiens.Add(lien)
+        LiensBinding.Position = _title.TitleLiens.IndexOf(lien)
+        LienRepeater.Refresh()
+    End Sub
+
+    ''' <summary>The title through the office's title layout, in the preview window.</summary>
+    Private Sub _PreviewTitle()
+        Dim report = _TitleReport(BrateNo.ReportDesigner.ReportTypeEnum.Title, "Title")
+        If report IsNot Nothing Then report.Preview()
+    End Sub
+
+    ''' <summary>The title through the office's title layout on the printer named (the default when empty).</summary>
+    Private Sub _PrintTitle(ByVal printer As String, ByVal copies As Integer)
+        Dim report = _TitleReport(BrateNo.ReportDesigner.ReportTypeEnum.Title, "Title")
+        If report IsNot Nothing Then report.Print(printer, copies)
+    End Sub
+
+    ''' <summary>The title's application through the office's application layout: previewed, or printed once.</summary>
+    Private Sub _PrintApplication(ByVal preview As Boolean, ByVal printer As String)
+        Dim report = _TitleReport(BrateNo.ReportDesigner.ReportTypeEnum.TitleApplication, "Title Application")
+        If report Is Nothing Then Exit Sub
+        If preview Then
+            report.Preview()
+        Else
+            report.Print(printer, 1)
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' The office's layout of the type (its first report definition) over this title and its liens;
+    ''' Nothing, once the user is told, when the office has none.
+    ''' </summary>
+    Private Function _TitleReport(ByVal type As BrateNo.ReportDesigner.ReportTypeEnum, ByVal name As String) As Classes.ReportDesigner.ReportDefinition
+        Dim definitionId As Integer
+        Using db As New ServerDataDC
+            definitionId = (From d In db.ReportDefinitions Where d.ReportType = CInt(type) Order By d.ReportDefinitionID Select d.ReportDefinitionID).FirstOrDefault()
+        End Using
+        If definitionId = 0 Then
+            MessageBox.Show("The " & name.ToLower() & " could not be printed.  There is no " & name.ToLower() & " report definition.", "Missing Report Definition", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Return Nothing
+        End If
+        If _title.ID <> 0 AndAlso Not _title.TitleLiens.IsLoaded Then _title.TitleLiens.Load()
+        Dim report As New Classes.ReportDesigner.ReportDefinition
+        report.Open(definitionId, type)
+        report.Name = name & " " & _title.Number
+        report.DataKey = _title.ID
+        report.DataSource = New List(Of Object) From {_title}
+        Return report
+    End Function
+
+    ''' <summary>
+    ''' Fills the vessel, hull, propulsion and engine lists: by name when the alpha button shows "A",
+    ''' else by code with the code shown; keepSelection keeps the values chosen.
+    ''' </summary>
+    Private Sub _LoadWatercraftLookups(ByVal keepSelection As Boolean)
+        Dim alpha As Boolean = (WatercraftAlphaButtonEdit.EditValue & "") = "A"
+        Dim lists = _repo.Watercraft
+        For Each pair In {Tuple.Create(VesselCombo, lists.Vessels), Tuple.Create(HullCombo, lists.Hulls), Tuple.Create(PropulsionCombo, lists.Propulsions), Tuple.Create(EngineCombo, lists.Engines)}
+            Dim combo As ComboBox = pair.Item1
+            Dim kept As Object = If(keepSelection, combo.SelectedValue, Nothing)
+            Dim values = If(alpha, pair.Item2.OrderBy(Function(v) v.Name), pair.Item2.OrderBy(Function(v) v.Code)).ToList()
+            values.Insert(0, New WatercraftLookup With {.Code = Nothing, .Name = ""})
+            combo.DataSource = Nothing
+            combo.DisplayMember = If(alpha, "Name", "CodeNameCombo")
+            combo.ValueMember = "Code"
+            combo.DataSource = values
+            combo.SelectedIndex = -1
+            If kept IsNot Nothing Then combo.SelectedValue = kept
+        Next
+    End Sub
 End Class
 End Namespace
