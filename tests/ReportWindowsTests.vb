@@ -385,4 +385,32 @@ Public Class ReportWindowsTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub FeeAndReceptionReportListsTheDocumentsOfTheRangeWithTheirPartiesLegalsAndFees()
+        Using main = OpenMain()
+            TestDatabase.Execute("INSERT INTO Instruments (InstrumentID, Name, Restricted) VALUES (5, 'WARRANTY DEED', 0)",
+                                 "INSERT INTO Documents (DocID, DocNumber, DepartmentID, RecordDateTime, Pages) VALUES (1, '2024-000101', 1, '2024-03-05 09:15:00', 2), (2, '2024-000102', 1, '2024-04-06 10:00:00', 1)",
+                                 "INSERT INTO DocInstruments (DocID, InstrumentID, IsPrimary, Book, Page) VALUES (1, 5, 1, '12', '345'), (2, 5, 1, '12', '346')",
+                                 "INSERT INTO Parties (DocID, PartyType, SortOrder, PartyName) VALUES (1, 1, 1, 'SMITH JOHN'), (1, 2, 1, 'JONES MARY'), (2, 1, 1, 'LATER LARRY')",
+                                 "INSERT INTO Subdivisions (SubdivisionID, SubdivisionName) VALUES (3, 'OAK HILLS')",
+                                 "INSERT INTO Legals (DocID, SubdivisionID, Lot, Block, Sort) VALUES (1, 3, '4', '2', 1)",
+                                 "INSERT INTO Receipts (ReceiptID, ReceiptNumber, Type, ReceiptDateTime, Void) VALUES (1, 'R-1', 'Receipt', '2024-03-05 09:00:00', 0)",
+                                 "INSERT INTO Transactions (ReceiptID, DocumentID, Amount, TransactionType, Void) VALUES (1, 1, -21, 'Fee', 0), (1, 1, -4.5, 'Fee', 0)")
+            Dim dialog = OpenFromMenu(Of BrateNo.Forms.ReportDialogs.FeeAndReceptionReportForm)(main, MenuItems.FeeAndReceptionReport)
+            Find(Of BrateNo.CustomDatePicker)(dialog, "BeginDate").Text = "3/1/2024"
+            Find(Of BrateNo.CustomDatePicker)(dialog, "EndDate").Text = "3/31/2024"
+            Find(Of Button)(dialog, "btnPreview").PerformClick()
+            RegistrationsTests.WaitFor(Function() PreviewTexts(main, "Fee & Reception Report").Count > 0)
+
+            Dim texts = PreviewTexts(main, "Fee & Reception Report")
+            Assert.Contains("2024-000101", texts)
+            Assert.Contains("SMITH JOHN", texts)
+            Assert.Contains("JONES MARY", texts)
+            Assert.Contains("OAK HILLS", texts)
+            Assert.Contains("$25.50", texts)
+            Assert.DoesNotContain("2024-000102", texts)
+            modMain.MainForm = Nothing
+        End Using
+    End Sub
+
 End Class

@@ -84,6 +84,27 @@ Public Class ReportsService
     End Sub
 
     ''' <summary>
+    ''' A document of the fee and reception report as the report shows it: its lists (assessor
+    ''' numbers, classes) joined into one line and its amounts as currency.
+    ''' </summary>
+    Private Shared Function _ToFeeAndReceptionReportItem(document As FeeAndReceptionReportIntermediateItem) As FeeAndReceptionReportItem
+        Dim item As New FeeAndReceptionReportItem With {
+            .AssessorNumbers = If(document.AssessorNumbers Is Nothing, "", String.Join(", ", document.AssessorNumbers)),
+            .Book = document.Book, .BookOrder = document.BookOrder,
+            .Classes = If(document.Classes Is Nothing, "", String.Join(", ", document.Classes)),
+            .Consideration = If(document.Consideration.HasValue, FormatCurrency(document.Consideration.Value), ""),
+            .MortgageAmount = If(document.MortgageAmount.HasValue, FormatCurrency(document.MortgageAmount.Value), ""),
+            .DateReturned = document.DateReturned, .DocumentDate = document.DocumentDate, .DocumentId = document.DocumentId, .DocumentNumber = document.DocumentNumber,
+            .Fees = document.Fees.GetValueOrDefault(), .FileNumber = document.FileNumber, .Grantor = document.Grantor, .Grantee = document.Grantee,
+            .Instrument = document.Instrument, .Notes = document.Notes, .Page = document.Page, .PageOrder = document.PageOrder, .Pages = document.Pages,
+            .ReceivedFrom = document.ReceivedFrom, .RecordDateTime = document.RecordDateTime, .ReturnTo = document.ReturnTo,
+            .ReturnToAddress1 = document.ReturnAddressLine1, .ReturnToAddress2 = document.ReturnAddressLine2, .ReturnCity = document.ReturnCity,
+            .ReturnState = document.ReturnState, .ReturnZip = document.ReturnZip, .UCCDescription = document.UCCDescription, .VolCert = document.VolCert, .VolOrder = document.VolOrder}
+        item.ConsiderationMortgage = If(item.Consideration <> "", item.Consideration, item.MortgageAmount)
+        Return item
+    End Function
+
+    ''' <summary>
     ''' Fills the party lists of reportData for the given document ids. ShowAddresses takes
     ''' priority: whenever it is set, the primary grantor and grantee lists are filled whatever
     ''' ShowAllParties says. ShowAllParties alone fills the plain Grantors and Grantees lists. With
@@ -400,7 +421,7 @@ Public Class ReportsService
         Dim data As New FeeAndReceptionReportData()
 
         'Get the documents
-        data.Documents = _reportsProcessor.Value.GetFeeAndReceptionReportDocuments(criteria)
+        data.Documents = _reportsProcessor.Value.GetFeeAndReceptionReportDocuments(criteria).Select(AddressOf _ToFeeAndReceptionReportItem).ToList()
 
         'Document Ids
         Dim documentIds = data.Documents.Select(Function(document) document.DocumentId).ToList()

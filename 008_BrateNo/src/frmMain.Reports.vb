@@ -29,19 +29,23 @@ Namespace BrateNo
 
         Friend WithEvents DocumentReportMenuItem As New ToolStripMenuItem With {.Name = "DocumentReportMenuItem", .Text = "Document Report", .Tag = MenuItems.DocumentReport}
 
+        Friend WithEvents FeeAndReceptionReportMenuItem As New ToolStripMenuItem With {.Name = "FeeAndReceptionReportMenuItem", .Text = "Fee & Reception Report", .Tag = MenuItems.FeeAndReceptionReport}
+
         Friend WithEvents PartyLookupListReportMenuItem As New ToolStripMenuItem With {.Name = "PartyLookupListReportMenuItem", .Text = "Party Lookup List Report", .Tag = MenuItems.PartyLookupListReport}
 
         Private Sub frmMain_AddReportMenuItems(sender As Object, e As EventArgs) Handles MyBase.Load
             ReportsMenu.DropDownItems.AddRange(New ToolStripItem() {BirthAndDeathReportMenuItem, BirthCopiesReportMenuItem, PrintStatisticsReportMenuItem, SalesReportMenuItem, TurnAroundTimeReportMenuItem, TimeCheckReportMenuItem,
                                                                          CustomerStatementsReportMenuItem, AccountBalancesReportMenuItem,
                                                                          DocumentStatisticsReportMenuItem, ERecordingFeesReportMenuItem, PartyLookupListReportMenuItem,
-                                                                         ReceiptReportsMenuItem, IndexReportMenuItem, DocumentReportMenuItem})
+                                                                         ReceiptReportsMenuItem, IndexReportMenuItem, DocumentReportMenuItem,
+                                                                         FeeAndReceptionReportMenuItem})
         End Sub
 
         ''' <summary>
         ''' The report dialogs: the birth and death, birth copies, sales, turn around time, time check, customer
         ''' account, document statistics, eRecording fees, receipt
-        ''' reports and document range dialogs are owned
+        ''' reports, document range and fee and
+        ''' reception dialogs are owned
         ''' by the main window, which hosts the previews they open; the print statistics form and the
         ''' party lookup list's preview are windows of the main window.
         ''' </summary>
@@ -49,7 +53,7 @@ Namespace BrateNo
                 PrintStatisticsReportMenuItem.Click, SalesReportMenuItem.Click, TurnAroundTimeReportMenuItem.Click, TimeCheckReportMenuItem.Click,
                 CustomerStatementsReportMenuItem.Click, AccountBalancesReportMenuItem.Click, DocumentStatisticsReportMenuItem.Click,
                 ERecordingFeesReportMenuItem.Click, PartyLookupListReportMenuItem.Click, ReceiptReportsMenuItem.Click,
-                IndexReportMenuItem.Click, DocumentReportMenuItem.Click
+                IndexReportMenuItem.Click, DocumentReportMenuItem.Click, FeeAndReceptionReportMenuItem.Click
             Select Case CType(CType(sender, ToolStripMenuItem).Tag, MenuItems)
                 Case MenuItems.BirthAndDeathReport
                     Dim dialog As New Global.BrateNo.Forms.ReportDialogs.BirthDeathRecordReportCriteriaForm
@@ -84,6 +88,9 @@ Namespace BrateNo
                 Case MenuItems.IndexReport, MenuItems.DocumentReport
                     ' The index and document reports take the same range of documents.
                     Dim dialog As New Global.BrateNo.Forms.ReportDialogs.IndexReportForm(CType(CType(sender, ToolStripMenuItem).Tag, MenuItems) = MenuItems.DocumentReport)
+                    dialog.Show(Me)
+                Case MenuItems.FeeAndReceptionReport
+                    Dim dialog As New Global.BrateNo.Forms.ReportDialogs.FeeAndReceptionReportForm
                     dialog.Show(Me)
                 Case MenuItems.PartyLookupListReport
                     ' The list takes no criteria: it previews at once.

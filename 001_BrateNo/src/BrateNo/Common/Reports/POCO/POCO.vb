@@ -82,6 +82,52 @@ Namespace BrateNo.Common.Reports.POCO
         Public Property GrantorInformation As String Implements IProtectedGrantor.GrantorInformation
         Public Property GranteeInformation As String Implements IProtectedGrantee.GranteeInformation
 
+        ''' <summary>
+        ''' The names the report's fields read (the older copy of this class held them apart): the
+        ''' grantor and grantee are the parties' names above, the assessor numbers, classes and
+        ''' extended field values the protected fields, so masking them masks what the report shows.
+        ''' </summary>
+        Public Property Grantor As String
+            Get
+                Return PartyName
+            End Get
+            Set(value As String)
+                PartyName = value
+            End Set
+        End Property
+        Public Property Grantee As String
+            Get
+                Return GranteePartyName
+            End Get
+            Set(value As String)
+                GranteePartyName = value
+            End Set
+        End Property
+        Public Property AssessorNumbers As String
+            Get
+                Return AssessorNumber1
+            End Get
+            Set(value As String)
+                AssessorNumber1 = value
+            End Set
+        End Property
+        Public Property Classes As String
+            Get
+                Return ClassName
+            End Get
+            Set(value As String)
+                ClassName = value
+            End Set
+        End Property
+        Public Property ExtendedInfo As String
+            Get
+                Return FieldValue
+            End Get
+            Set(value As String)
+                FieldValue = value
+            End Set
+        End Property
+
     End Class
 
     ''' <summary>
