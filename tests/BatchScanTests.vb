@@ -32,16 +32,16 @@ Public Class BatchScanTests
         Return CType(owner.GetType().GetProperty(name, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public Or Reflection.BindingFlags.Instance).GetValue(owner), T)
     End Function
 
-    ''' <summary>A page whose Code 39 barcode reads REC-2026-000040 (narrow bars 2 pixels, wide 6).</summary>
-    Private Sub WriteBarcodePage()
+    ''' <summary>A page whose Code 39 barcode reads <paramref name="barcode"/> (narrow bars 2 pixels, wide 6); none when empty.</summary>
+    Private Sub WriteBarcodePage(Optional barcode As String = "REC-2026-000040", Optional file As String = "page1.png")
         Dim patterns As New Dictionary(Of Char, String) From {
             {"*"c, "010010100"}, {"R"c, "100000110"}, {"E"c, "100011000"}, {"C"c, "101001000"}, {"-"c, "010000101"},
-            {"0"c, "000110100"}, {"2"c, "001100001"}, {"4"c, "000110001"}, {"6"c, "001110000"}}
+            {"0"c, "000110100"}, {"1"c, "100100001"}, {"2"c, "001100001"}, {"4"c, "000110001"}, {"6"c, "001110000"}}
         Using page As New Bitmap(850, 1100)
             Using g = Graphics.FromImage(page)
                 g.Clear(Color.White)
                 Dim x As Integer = 100
-                For Each c As Char In "*REC-2026-000040*"
+                For Each c As Char In If(barcode = "", "", "*" & barcode & "*")
                     For i As Integer = 0 To 8
                         Dim width As Integer = If(patterns(c)(i) = "1"c, 6, 2)
                         If i Mod 2 = 0 Then g.FillRectangle(Brushes.Black, x, 100, width, 60)
@@ -50,7 +50,7 @@ Public Class BatchScanTests
                     x += 2
                 Next
             End Using
-            page.Save(Path.Combine(_resourceFolder, "page1.png"), Imaging.ImageFormat.Png)
+            page.Save(Path.Combine(_resourceFolder, file), Imaging.ImageFormat.Png)
         End Using
     End Sub
 
@@ -115,6 +115,45 @@ Public Class BatchScanTests
         Next
         Assert.Equal(2L, CLng(TestDatabase.Scalar("SELECT Pages FROM Documents WHERE DocID = 40")))
         Assert.Equal(1L, CLng(TestDatabase.Scalar("SELECT COUNT(*) FROM EventLog WHERE ItemID = 40 AND Details = 'Images processed through batch scanning.'")))
+    End Sub
+
+    ''' <summary>
+    ''' The scanner (its stand-in fed from a folder) gives a page for 2026-000040, which has a stored
+    ''' page 1, one for 2026-000041, and one without a barcode, with the batch selected.
+    ''' </summary>
+    <Fact>
+    Public Sub ScannedPagesFollowTheStoredPagesAndAPageWithoutBarcodeStaysListed()
+        SelectFreshDatabase()
+        TestDatabase.Execute("INSERT INTO Documents (DocID, DocNumber, DepartmentID, RecordDateTime, Pages) VALUES (41, '2026-000041', 1, '2026-03-02', 1)",
+                             "INSERT INTO Images (ImageID, DocID, RelativePath, Filename, PageNumber) VALUES (7, 40, 'Recording\2026\Mar\02', '2026-000040-0001.tif', 1)")
+        WriteBarcodePage("REC-2026-000040", "a.png")
+        WriteBarcodePage("REC-2026-000041", "b.png")
+        WriteBarcodePage("", "c.png")
+        Environment.SetEnvironmentVariable("BRATENO_SCANNER_FOLDER", _resourceFolder)
+        Try
+            Using main As New BrateNo.frmMain
+                modMain.MainForm = main
+                main.Show()
+                Member(Of ToolStripMenuItem)(main, "BatchScanMenuItem").PerformClick()
+                Dim form = main.MdiChildren.OfType(Of BrateNo.frmBatchScan)().Single()
+                Member(Of ToolStripButton)(form, "tbbScan").PerformClick()
+                Dim tree = Member(Of TreeView)(form, "tvwScans").Nodes("Batch")
+                Assert.Equal({"Page 2"}, tree.Nodes("2026-000040").Nodes.Cast(Of TreeNode).Select(Function(n) n.Text))
+                Assert.Equal({"Page 1"}, tree.Nodes("2026-000041").Nodes.Cast(Of TreeNode).Select(Function(n) n.Text))
+
+                AnswerOK("Batch Scanning")
+                Member(Of ToolStripButton)(form, "tbbProcessBatch").PerformClick()
+                Assert.Equal({"Page exceeds the document's total pages.", "Barcode not found."}, Member(Of ListView)(form, "lvwExceptions").Items.Cast(Of ListViewItem).Select(Function(i) i.Text))
+                modMain.MainForm = Nothing
+            End Using
+        Finally
+            Environment.SetEnvironmentVariable("BRATENO_SCANNER_FOLDER", Nothing)
+        End Try
+
+        Assert.Equal("2026-000040-0001.tif", TestDatabase.Scalar("SELECT Filename FROM Images WHERE ImageID = 7 AND PageNumber = 1"))
+        Assert.Equal("2026-000040-0002.tif", TestDatabase.Scalar("SELECT Filename FROM Images WHERE DocID = 40 AND PageNumber = 2"))
+        Assert.Equal(2L, CLng(TestDatabase.Scalar("SELECT COUNT(*) FROM Images WHERE DocID = 40")))
+        Assert.Equal("2026-000041-0001.tif", TestDatabase.Scalar("SELECT Filename FROM Images WHERE DocID = 41 AND PageNumber = 1"))
     End Sub
 
     <Fact>

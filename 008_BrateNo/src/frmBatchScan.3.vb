@@ -166,8 +166,7 @@ Partial Public Class frmBatchScan
                 ProcessesRunning.Remove(backProcess)
                 Exit Sub
             End If
-            ' Remove any "Unusable" notes
-            RemoveUnusable()
+            ' Pages with no barcode or document stay in the batch, listed, and are not processed
             ' Assume no issues
             bCancel = False
             ' If we're no longer cancelling (Exceptions have been verified)
@@ -177,8 +176,6 @@ Partial Public Class frmBatchScan
                 ' Show error and cancel the processing.
                 MessageBox.Show("You must log in before processing a batch.", "Batch Scanning", _
                                 MessageBoxButtons.OK, MessageBoxIcon.Error)
-                ' The login check runs after RemoveUnusable, so unusable notes are already gone
-                ' when a login is missing.
                 ProcessesRunning.Remove(backProcess)
                 Exit Sub
             End If

@@ -100,8 +100,8 @@ Partial Public Class frmBatchScan
 
     ''' <summary>
     ''' Writes the page to the temp folder and names it: by its barcode, else as a page of the
-    ''' document the scan continues (_lastPages), each the page after that document's last page in
-    ''' the batch; else as a page whose barcode was not found.
+    ''' document the scan continues (_lastPages), each the page after that document's last page
+    ''' (stored or in the batch); else as a page whose barcode was not found.
     ''' </summary>
     Private Sub AddScannedPage(ByVal page As Bitmap)
         Dim scan As New ScanData
@@ -112,16 +112,16 @@ Partial Public Class frmBatchScan
         If sBarcode <> "" AndAlso sBarcode.Contains("-") Then
             scan.DeptCode = sBarcode.Substring(0, sBarcode.IndexOf("-"))
             scan.DocNumber = sBarcode.Substring(sBarcode.IndexOf("-") + 1)
-            scan.Page = LastPageInBatch(scan) + 1
             _GetDocInfo(scan, scan.DocNumber, scan.DeptCode)
+            scan.Page = LastPageOf(scan) + 1
         ElseIf _lastPages.Count > 0 Then
             Dim lpinfo As LastPageInfo = _lastPages(0)
             scan.DocNumber = lpinfo.DocNumber
             scan.DeptCode = lpinfo.DeptCode
-            scan.Page = Math.Max(lpinfo.Page, LastPageInBatch(scan)) + 1
+            _GetDocInfo(scan, scan.DocNumber, scan.DeptCode)
+            scan.Page = Math.Max(lpinfo.Page, LastPageOf(scan)) + 1
             lpinfo.Page = scan.Page
             _lastPages(0) = lpinfo
-            _GetDocInfo(scan, scan.DocNumber, scan.DeptCode)
         Else
             scan.Page = colScannedDocs.Cast(Of ScanData).Where(Function(s) s.DocNumber = "").Count + 1
             scan.Exceptions.Add(New ScanException(ScanException.ExceptionType.BarcodeNotFound))
@@ -134,8 +134,14 @@ Partial Public Class frmBatchScan
         AddPageNode(scan)
     End Sub
 
-    Private Function LastPageInBatch(ByVal scan As ScanData) As Integer
+    ''' <summary>The document's last page: its last stored page (a document found in the database) or its last page in the batch.</summary>
+    Private Function LastPageOf(ByVal scan As ScanData) As Integer
         Dim lastPage As Integer = 0
+        If scan.DocID > 0 Then
+            Using db As New ServerDataDC(SqlConnectionString)
+                lastPage = If(db.Images.Where(Function(i) i.DocID = scan.DocID).Max(Function(i) i.PageNumber), 0)
+            End Using
+        End If
         For Each s As ScanData In colScannedDocs
             If s.DocNumber = scan.DocNumber AndAlso s.DeptCode = scan.DeptCode Then lastPage = Math.Max(lastPage, s.Page)
         Next
@@ -258,9 +264,9 @@ Partial Public Class frmBatchScan
 
 #Region "Processing"
     ''' <summary>
-    ''' Writes the pages of each document found in the database as its images (a page scanned again
-    ''' replaces the one stored; a page annotated in the slideshow with its annotations burnt in),
-    ''' raises its page count to the pages stored and logs it as scanned; then the temp files go.
+    ''' Writes the pages of each document found in the database as its images, after those stored
+    ''' (a page annotated in the slideshow with its annotations burnt in), raises its page count to
+    ''' the pages stored and logs it as scanned; then the temp files go.
     ''' </summary>
     Sub ProcessBatch()
         Dim docs = colScannedDocs.Cast(Of ScanData).Where(Function(s) s.DocID > 0).GroupBy(Function(s) s.DocID).ToList()
@@ -275,10 +281,7 @@ Partial Public Class frmBatchScan
                 Dim autoDoc As New Automation.Documents.Document With {.DocID = row.DocID, .DocNumber = row.DocNumber,
                     .DepartmentID = If(row.DepartmentID, 0), .RecordDateTime = row.RecordDateTime}
                 For Each scan As ScanData In doc.OrderBy(Function(s) s.Page)
-                    Dim iPage As Integer = scan.Page
-                    Dim stored = db.Images.Where(Function(i) i.DocID = doc.Key AndAlso i.PageNumber = iPage).ToList()
-                    db.Images.DeleteAllOnSubmit(stored)
-                    Dim docImage As New Automation.Documents.DocumentImage With {.DocumentId = row.DocID, .PageNumber = iPage}
+                    Dim docImage As New Automation.Documents.DocumentImage With {.DocumentId = row.DocID, .PageNumber = scan.Page}
                     If DocsWithAnnotations.Any(Function(a) a.DocId = scan.DocID AndAlso a.PageNumber = scan.Page) Then
                         docImage.Image = BurnAnnotations(scan)
                     Else

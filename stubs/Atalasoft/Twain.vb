@@ -1,5 +1,8 @@
 ' Stand-in for Atalasoft's TWAIN acquisition (Atalasoft.Twain). A scanner is a device that can't be had here:
-' this is a plain stand-in with one source, whose acquisition yields one blank white letter page (200 dpi) per request.
+' this is a plain stand-in with one source, a feeder loaded from the folder that the appSettings key
+' "ScannerFolder" (else the environment variable BRATENO_SCANNER_FOLDER) names: each acquisition yields the
+' folder's page images in name order. With no folder named, it yields one blank white letter page (200 dpi).
+Imports System.Configuration
 
 Namespace Atalasoft.Twain
 
@@ -44,20 +47,35 @@ Namespace Atalasoft.Twain
     Public Class Device
         Friend Sub New(owner As Acquisition)
             _owner = owner
-            Identity = New Identity With {.ProductName = "Blank page source", .Manufacturer = "Stand-in", .ProductFamily = "Scanner"}
+            Identity = New Identity With {.ProductName = "Stand-in scanner", .Manufacturer = "Stand-in", .ProductFamily = "Scanner"}
         End Sub
 
         Private ReadOnly _owner As Acquisition
         Public ReadOnly Property Identity As Identity
 
-        ''' <summary>Yields one blank page, then reports the acquisition finished.</summary>
+        Private Shared ReadOnly _pageExtensions As String() = {".tif", ".tiff", ".png", ".bmp", ".jpg", ".jpeg", ".gif"}
+
+        ''' <summary>Yields the pages of the folder named (else one blank page), then reports the acquisition finished.</summary>
         Public Sub Acquire()
-            Dim page As New Bitmap(1700, 2200)
-            page.SetResolution(200, 200)
-            Using g = Graphics.FromImage(page)
-                g.Clear(Color.White)
-            End Using
-            _owner.OnImageAcquired(New AcquireEventArgs(page))
+            Dim folder As String = ConfigurationManager.AppSettings("ScannerFolder")
+            If String.IsNullOrEmpty(folder) Then folder = Environment.GetEnvironmentVariable("BRATENO_SCANNER_FOLDER")
+            If String.IsNullOrEmpty(folder) Then
+                Dim page As New Bitmap(1700, 2200)
+                page.SetResolution(200, 200)
+                Using g = Graphics.FromImage(page)
+                    g.Clear(Color.White)
+                End Using
+                _owner.OnImageAcquired(New AcquireEventArgs(page))
+            Else
+                For Each file As String In Directory.GetFiles(folder).Where(Function(f) _pageExtensions.Contains(Path.GetExtension(f).ToLowerInvariant())).OrderBy(Function(f) f, StringComparer.Ordinal)
+                    ' A copy, so the file is not held open while the page is used.
+                    Using stored As New Bitmap(file)
+                        Dim page As New Bitmap(stored)
+                        page.SetResolution(stored.HorizontalResolution, stored.VerticalResolution)
+                        _owner.OnImageAcquired(New AcquireEventArgs(page))
+                    End Using
+                Next
+            End If
             _owner.OnAcquireFinished()
         End Sub
     End Class
