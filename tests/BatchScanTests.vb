@@ -156,6 +156,28 @@ Public Class BatchScanTests
         Assert.Equal("2026-000041-0001.tif", TestDatabase.Scalar("SELECT Filename FROM Images WHERE DocID = 41 AND PageNumber = 1"))
     End Sub
 
+    ''' <summary>In the page view (a thumbnail double-clicked), Page Down shows the next page, Escape the thumbnails again.</summary>
+    <Fact>
+    Public Sub PageViewKeysTurnThePagesAndGoBackToTheThumbnails()
+        SelectFreshDatabase()
+        Using main As New BrateNo.frmMain
+            modMain.MainForm = main
+            main.Show()
+            Dim form = ScanTwoPages(main)
+            Dim thumbs = Member(Of ListView)(form, "thumbView")
+            Dim raise = Sub(target As Control, name As String, args As EventArgs) GetType(Control).GetMethod(name, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(target, {args})
+            thumbs.Items(0).Selected = True
+            raise(thumbs, "OnDoubleClick", EventArgs.Empty)
+            ' The folder's barcoded page is 850 pixels wide, the scanner's blank page 1700.
+            Assert.Equal(850, Member(Of Object)(form, "imgMain").Image.Width)
+            raise(form, "OnKeyDown", New KeyEventArgs(Keys.PageDown))
+            Assert.Equal(1700, Member(Of Object)(form, "imgMain").Image.Width)
+            raise(form, "OnKeyDown", New KeyEventArgs(Keys.Escape))
+            Assert.True(Member(Of Control)(form, "headThumbs").Visible)
+            modMain.MainForm = Nothing
+        End Using
+    End Sub
+
     <Fact>
     Public Sub PagesViewedInTheSlideshowKeepTheirRotationAndRedaction()
         SelectFreshDatabase()

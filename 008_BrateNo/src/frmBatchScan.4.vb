@@ -43,6 +43,7 @@ Partial Public Class frmBatchScan
         Dim sImage As String = sTempPath & scan.TempFilename
         ' If the temp file is gone, the viewer keeps showing the previous page.
         If Not IO.File.Exists(sImage) Then Exit Sub
+        _shownPage = scan
 
         ' Image.FromFile keeps the file locked until the bitmap is disposed, so it is disposed as
         ' soon as the AtalaImage has been built from it.

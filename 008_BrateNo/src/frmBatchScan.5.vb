@@ -230,6 +230,32 @@ Partial Public Class frmBatchScan
 #End Region
 
 #Region "Viewing"
+    ''' <summary>The page the page view shows.</summary>
+    Private _shownPage As ScanData
+
+    ''' <summary>
+    ''' The page view's keys, as the program's other page viewers take them: Page Down and Page Up show
+    ''' the next and previous of the pages the thumbnails list; Escape goes back to the thumbnails.
+    ''' </summary>
+    Private Sub frmBatchScan_KeyDown(sender As Object, e As KeyEventArgs) Handles Me.KeyDown
+        If Not headPage.Visible Then Exit Sub
+        Select Case e.KeyCode
+            Case Keys.Escape
+                headThumbs.Visible = True
+                headPage.Visible = False
+                e.Handled = True
+            Case Keys.PageDown, Keys.PageUp
+                ' A page shown from the exception list may not be among the thumbnails listed.
+                Dim shown = GetThumbnailByGUID(_shownPage.GUID)
+                If shown Is Nothing Then Exit Sub
+                Dim index As Integer = shown.Index + If(e.KeyCode = Keys.PageDown, 1, -1)
+                If index >= 0 AndAlso index < thumbView.Items.Count Then
+                    ShowPage(colScannedDocs.Cast(Of ScanData).First(Function(s) s.GUID = thumbView.Items(index).Tag))
+                End If
+                e.Handled = True
+        End Select
+    End Sub
+
     Private Sub SetRedactionViewMode(ByVal show As Boolean, ByVal viewer As AnnotateViewer)
         If viewer.Annotations.CurrentLayer Is Nothing Then Exit Sub
         For Each ann As AnnotationUI In viewer.Annotations.CurrentLayer.Items
