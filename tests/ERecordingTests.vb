@@ -66,7 +66,6 @@ Public Class ERecordingTests
                 "INSERT INTO UserRoles (UserID, RoleID) VALUES (11, 5)",
                 "INSERT INTO RoleKeys (RoleID, KeyID) VALUES (5, 'er_access')",
                 "INSERT INTO ActionItems (ID, Title, Active, Sort, Type) VALUES (1, 'Check legal description', 1, 1, 1)",
-                "INSERT INTO WorkflowSteps (ID, Name, Active, Sort) VALUES (4, 'Move To Next Queue', 1, 4)",
                 "INSERT INTO WorkflowTasks (TaskID, TaskName, Type, ReportSort, [Group]) VALUES (3, 'Receipt', 2, 99, 1)")
 
         Using form As New BrateNo.eRecordingManagementForm
@@ -178,13 +177,12 @@ Public Class ERecordingTests
         Assert.Empty(service.GetPriorPackageListing("PKG-21"))
     End Sub
 
-    ''' <summary>The eRecording queues Review (sort 1: reject, move on) and Receipt (sort 99: finalize, close the tab).</summary>
+    ''' <summary>
+    ''' The eRecording queues Review (sort 1: reject, move on) and Receipt (sort 99: finalize, close the tab), of the
+    ''' workflow steps a new database holds (2 finalize, 3 reject, 4 move on, 5 close the tab).
+    ''' </summary>
     Private Shared Sub AddWorkflowQueues()
-        TestDatabase.Execute("INSERT INTO WorkflowSteps (ID, Name, Instance, Active, Sort) VALUES (2, 'Finalize Acceptance/Rejection', 'ERecordingModule.Workflow.ChangeStatus', 1, 2)",
-                "INSERT INTO WorkflowSteps (ID, Name, Instance, Active, Sort) VALUES (3, 'Reject Package at Current Queue', 'ERecordingModule.Workflow.RejectPackage', 1, 3)",
-                "INSERT INTO WorkflowSteps (ID, Name, Instance, Active, Sort) VALUES (4, 'Move To Next Queue', 'ERecordingModule.Workflow.MovePackage', 1, 4)",
-                "INSERT INTO WorkflowSteps (ID, Name, Instance, Active, Sort) VALUES (5, 'Close viewing tab', 'ERecordingModule.Workflow.CloseTab', 1, 5)",
-                "INSERT INTO WorkflowTasks (TaskID, TaskName, Type, ReportSort, [Group]) VALUES (3, 'Review', 2, 1, 1)",
+        TestDatabase.Execute("INSERT INTO WorkflowTasks (TaskID, TaskName, Type, ReportSort, [Group]) VALUES (3, 'Review', 2, 1, 1)",
                 "INSERT INTO WorkflowTasks (TaskID, TaskName, Type, ReportSort, [Group]) VALUES (4, 'Receipt', 2, 99, 1)",
                 "INSERT INTO WorkflowTaskSteps (WorkflowTaskID, WorkflowStepID) VALUES (3, 4)",
                 "INSERT INTO WorkflowTaskSteps (WorkflowTaskID, WorkflowStepID) VALUES (3, 3)",
@@ -289,6 +287,85 @@ Public Class ERecordingTests
             Assert.Equal(System.Drawing.Color.Black.ToArgb(), tiff.GetPixel(30, 20).ToArgb())
         End Using
         Assert.Empty(Directory.GetFiles(Path.Combine(resources, "Images", "pdfconvert_working")))
+    End Sub
+
+    ''' <summary>
+    ''' A user given a queue and a stamp in the management window and saved keeps them, the queue
+    ''' chosen as the default view, and loses the queue left unchecked; the start page then offers the
+    ''' queue with the documents waiting in it.
+    ''' </summary>
+    <Fact>
+    Public Sub UserSavedInTheManagementWindowWorksTheQueuesAndStampsCheckedThere()
+        SelectFreshDatabase()
+        modMain.CurrentUser = BrateNo.CurrentUserInfo.Login("admin", "admin")
+        Dim resources = Path.Combine(Path.GetTempPath(), Path.GetRandomFileName())
+        Directory.CreateDirectory(Path.Combine(resources, "Labels"))
+        File.WriteAllText(Path.Combine(resources, "Labels", "Received.xml"), "<stamp />")
+        modMain.AppOptions.SetOption("resource_path", resources)
+        TestDatabase.Execute("INSERT INTO WorkflowTasks (TaskID, TaskName, Type, ReportSort, [Group]) VALUES (3, 'Review', 2, 1, 1)",
+                "INSERT INTO WorkflowTasks (TaskID, TaskName, Type, ReportSort, [Group]) VALUES (4, 'Receipt', 2, 99, 1)",
+                "INSERT INTO UserWorkflowTasks (UserID, TaskID, DefaultView) VALUES (1, 4, 1)",
+                "INSERT INTO Documents (DocID, DocNumber) VALUES (10, 'D10')",
+                "INSERT INTO EventLog (EntryID, ItemType, ItemID, WorkflowTaskID, EventDateTime) VALUES (1, 2, 10, 3, NULL)")
+
+        Using form As New BrateNo.eRecordingManagementForm
+            form.Show()
+            Dim tree = Find(Of TreeView)(form, "ItemTreeView")
+            Dim admin = tree.Nodes("UserNode").Nodes.Cast(Of TreeNode).Single(Function(n) n.Text = "admin")
+            GetType(TreeView).GetMethod("OnNodeMouseClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(tree, {New TreeNodeMouseClickEventArgs(admin, MouseButtons.Left, 1, 0, 0)})
+            Dim queues = Find(Of ListView)(form, "UserTasksListView")
+            Check(queues, "Review")
+            queues.Items.Cast(Of ListViewItem).Single(Function(item) item.Text = "Receipt").Checked = False
+            Find(Of ComboBox)(form, "UserDefaultViewComboBox").SelectedValue = 3
+            Check(Find(Of ListView)(form, "UserStampsListView"), "Received.xml")
+            Find(Of Button)(form, "UserSaveButton").PerformClick()
+
+            Assert.Equal("User Saved.", Find(Of Label)(form, "StatusLabel").Text)
+            form.Close()
+        End Using
+
+        Assert.Equal("3:1", TestDatabase.Scalar("SELECT GROUP_CONCAT(TaskID || ':' || DefaultView) FROM UserWorkflowTasks WHERE UserID = 1"))
+        Assert.Equal("Received.xml", TestDatabase.Scalar("SELECT GROUP_CONCAT(Filename) FROM UserStamps WHERE UserID = 1"))
+        Using start As New BrateNo.frmStartPage
+            start.Show()
+            Dim tasks = Find(Of TreeView)(start, "tvwWorkflowTasks")
+            tasks.SelectedNode = tasks.Nodes.Cast(Of TreeNode).Single(Function(n) n.Text = "Review")
+            Dim grid = CType(Find(Of DevExpress.XtraGrid.GridControl)(start, "WorkflowGrid").MainView, DevExpress.XtraGrid.Views.Grid.GridView)
+            Assert.Equal({"D10"}, Enumerable.Range(0, grid.RowCount).Select(Function(i) grid.GetDataRow(i)("DocNumber").ToString()))
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' A package run through its receipt queue by the eRecording controller is receipted: its
+    ''' document with its instrument's fees, for the vendor's customer, in the eRecording cash drawer,
+    ''' paid by the vendor's payment type; then accepted.
+    ''' </summary>
+    <Fact>
+    Public Sub PackageProcessedAtTheReceiptQueueIsReceiptedForItsVendorWithItsDocumentsFees()
+        SelectFreshDatabase()
+        AddWorkflowQueues()
+        TestDatabase.Execute("INSERT INTO WorkflowTaskSteps (WorkflowTaskID, WorkflowStepID) VALUES (4, 1)",
+                "UPDATE ePackage SET WorkflowTaskID = 4, eVendorID = 1 WHERE ePackageID = 20",
+                "INSERT INTO eVendors (eVendorID, VendorName, VendorCode, CustomerID, PaymentType) VALUES (1, 'Simplifile', 'SIMP', 7, 'ACH')",
+                "INSERT INTO Customers (CustomerID, Name, Address1, City, State, Zip) VALUES (7, 'North Title', '1 Main St', 'Lake City', 'MN', '55041')",
+                "INSERT INTO Instruments (InstrumentID, Name, Code, Active) VALUES (5, 'Warranty Deed', 'WD', 1)",
+                "INSERT INTO FeeStructures (FeeStructureID, Name, Active) VALUES (3, 'Deeds', 1)",
+                "INSERT INTO FeeItems (FeeItemID, FeeStructureID, AccountID, Name, Formula, Active) VALUES (7, 3, 6, 'Recording', '40 + 6', 1)",
+                "INSERT INTO DeptInstruments (DeptID, InstrumentID, FeeStructureID) VALUES (1, 5, 3)",
+                "INSERT INTO Documents (DocID, DocNumber, DepartmentID, Pages) VALUES (30, 'D30', 1, 2)",
+                "INSERT INTO DocInstruments (DocID, InstrumentID, IsPrimary) VALUES (30, 5, 1)",
+                "INSERT INTO ePackageDocuments (ePackageID, DocID, DocumentSequence) VALUES (20, 30, 1)")
+        modMain.AppOptions.SetOption("erecording_cash_drawer", "2")
+        modMain.AppOptions.SetOption("erecording_department", "1")
+        Dim package As New Package With {.ePackageId = 20, .PackageNumber = "PKG-20", .CurrentQueueId = 4, .Status = ERecordingModule.TypeDefinition.PackageStatus.Received}
+        Dim controller As New BrateNo.ERecordingController(package, New List(Of BrateNo.eRecording.UI.DocumentBinding))
+
+        Assert.True(controller.Process(package, New List(Of BrateNo.eRecording.UI.DocumentBinding)), String.Join(" ", controller.Errors))
+
+        Assert.Equal("2|7|North Title|1", TestDatabase.Scalar("SELECT CashDrawerID || '|' || CustomerID || '|' || CustomerName || '|' || eRecorded FROM Receipts"))
+        Assert.Equal("30|46", TestDatabase.Scalar("SELECT DocID || '|' || CAST(ChargeTotal AS INTEGER) FROM ReceiptItems"))
+        Assert.Equal("ACH|46", TestDatabase.Scalar("SELECT PaymentType || '|' || CAST(Amount AS INTEGER) FROM Transactions WHERE TransactionType = 'Payment'"))
+        Assert.Equal(2L, CLng(TestDatabase.Scalar("SELECT StatusID FROM ePackage WHERE ePackageID = 20")))
     End Sub
 
 End Class

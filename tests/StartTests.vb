@@ -215,11 +215,12 @@ Public Class StartTests
             main.Show()
             Dim items = main.MainMenuStrip.Items.OfType(Of ToolStripMenuItem)().SelectMany(Function(m) m.DropDownItems.OfType(Of ToolStripMenuItem)()).
                 Where(Function(i) TypeOf i.Tag Is BrateNo.Common.Enums.MenuItems).ToList()
-            ' A modal dialog the main window owns is closed once shown, as the user would.
+            ' A modal dialog the main window owns, or a message box a window shows as it opens, is
+            ' closed once shown, as the user would.
             Dim modalShown As Boolean
             Dim closeModal As New Timer With {.Interval = 50}
             AddHandler closeModal.Tick, Sub()
-                                            Dim dialog = Application.OpenForms.OfType(Of Form)().FirstOrDefault(Function(f) f.Modal AndAlso f.Visible AndAlso f.Owner Is main)
+                                            Dim dialog = Application.OpenForms.OfType(Of Form)().FirstOrDefault(Function(f) f.Modal AndAlso f.Visible AndAlso (f.Owner Is main OrElse f.GetType().Name.Contains("MessageBox")))
                                             If dialog Is Nothing Then Return
                                             modalShown = True
                                             dialog.Close()

@@ -14,16 +14,16 @@ Namespace BrateNo
             If hasAccess Then
                 _shouldShowStatus = True
 
-                Dim toastSetting = Options.GetValueFromOptions(userId, ToastForReminder)
+                Dim toastSetting = Utilities.Repository.Options.GetValueFromOptions(userId, ToastForReminder)
                 ' The compare is exact and case-sensitive, so only "yes" turns the toast on. "Yes"
                 ' does not.
                 If String.Compare(toastSetting, "yes") = 0 Then _shouldShowToast = True
 
-                Dim soundSetting = Options.GetValueFromOptions(userId, SoundForReminder)
+                Dim soundSetting = Utilities.Repository.Options.GetValueFromOptions(userId, SoundForReminder)
                 If String.Compare(soundSetting, "yes") = 0 Then _shouldPlaySound = True
                 MyBase.FileLocation = "file://" & Application.StartupPath & "\media\Sound\Reminder.mp3"
 
-                Dim elapseTime = Options.GetValueFromOptions(Of Integer)(userId, Utilities.OptionKeys.AKeys(Of Utilities.OptionKeys.AlertKeys).Instance.ElapseTimeForReminder)
+                Dim elapseTime = Utilities.Repository.Options.GetValueFromOptions(Of Integer)(userId, Utilities.OptionKeys.AKeys(Of Utilities.OptionKeys.AlertKeys).Instance.ElapseTimeForReminder)
 
                 ' The value is read as seconds, so 90 gives 1 min 30 s. Zero or less starts no
                 ' reminders.

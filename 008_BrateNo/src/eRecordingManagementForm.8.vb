@@ -204,6 +204,57 @@ Partial Public Class eRecordingManagementForm
         _checkingTask = False
     End Sub
 
+    Private Sub UserSaveButton_Click(sender As Object, e As EventArgs) Handles UserSaveButton.Click
+
+        ' The Tag holds the user being edited, as OpenUser left it.
+        Dim user = CType(UserSaveButton.Tag, User)
+
+        Using dc As New ServerDataDC
+            ' The user's queues: the checked ones are kept or added, with the one the default view
+            ' shows as the default; those left unchecked are removed.
+            Dim queues As List(Of UserWorkflowTask) = (From uwt In dc.UserWorkflowTasks
+                                                       Join wt In dc.WorkflowTasks On uwt.TaskID Equals wt.TaskID
+                                                       Where uwt.UserID = user.UserID And wt.Type = 2 Select uwt).ToList
+            For Each li As ListViewItem In UserTasksListView.Items
+                If li.Checked Then
+                    Dim taskId As Integer = CType(li.Tag, WorkflowTask).TaskID
+                    Dim queue = queues.FirstOrDefault(Function(q) q.TaskID = taskId)
+                    If queue Is Nothing Then
+                        queue = New UserWorkflowTask With {.UserID = user.UserID, .TaskID = taskId}
+                        dc.UserWorkflowTasks.InsertOnSubmit(queue)
+                    Else
+                        queues.Remove(queue)
+                    End If
+                    queue.DefaultView = taskId.Equals(UserDefaultViewComboBox.SelectedValue)
+                End If
+            Next
+            For Each queue In queues
+                dc.UserWorkflowTasks.DeleteOnSubmit(queue)
+            Next
+
+            ' The user's stamps, by file name, the same way.
+            Dim stamps As List(Of UserStamp) = (From us In dc.UserStamps Where us.UserID = user.UserID).ToList
+            For Each li As ListViewItem In UserStampsListView.Items
+                If li.Checked Then
+                    Dim stamp = stamps.FirstOrDefault(Function(s) s.Filename = li.Text)
+                    If stamp Is Nothing Then
+                        dc.UserStamps.InsertOnSubmit(New UserStamp With {.UserID = user.UserID, .Filename = li.Text})
+                    Else
+                        stamps.Remove(stamp)
+                    End If
+                End If
+            Next
+            For Each stamp In stamps
+                dc.UserStamps.DeleteOnSubmit(stamp)
+            Next
+
+            dc.SubmitChanges()
+        End Using
+
+        OpenUser(FormState.Edit, user)
+        StatusLabel.Text = "User Saved."
+    End Sub
+
     Private Sub UserDefaultViewComboBox_SelectedValueChanged(sender As Object, e As EventArgs) Handles UserDefaultViewComboBox.SelectedValueChanged
 
         ' Only positive values are remembered, so a cleared or unmatched selection keeps the

@@ -11,6 +11,7 @@ Namespace BrateNo
         Friend WithEvents ManageCitiesAndSubdivisionsMenuItem As New ToolStripMenuItem With {.Name = "ManageCitiesAndSubdivisionsMenuItem", .Text = "Manage Cities & Subdivisions", .Tag = MenuItems.ManageCitiesAndSubdivisions}
         Friend WithEvents ManageTRSMenuItem As New ToolStripMenuItem With {.Name = "ManageTRSMenuItem", .Text = "Manage TRS", .Tag = MenuItems.ManageTRS}
         Friend WithEvents GlobalOptionsMenuItem As New ToolStripMenuItem With {.Name = "GlobalOptionsMenuItem", .Text = "Global Options", .Tag = MenuItems.GlobalOptions}
+        Friend WithEvents ManageERecordingWorkflowMenuItem As New ToolStripMenuItem With {.Name = "ManageERecordingWorkflowMenuItem", .Text = "Manage eRecording Workflow", .Tag = MenuItems.ManageERecordingWorkflow}
 
         Friend WithEvents ExportMenuItem As New ToolStripMenuItem With {.Name = "ExportMenuItem", .Text = "Export..."}
         Friend WithEvents NewPOAMenuItem As New ToolStripMenuItem With {.Name = "NewPOAMenuItem", .Text = "New POA"}
@@ -26,6 +27,7 @@ Namespace BrateNo
             SetupMenu.DropDownItems.Add(ManageCitiesAndSubdivisionsMenuItem)
             SetupMenu.DropDownItems.Add(ManageTRSMenuItem)
             SetupMenu.DropDownItems.Insert(0, GlobalOptionsMenuItem)
+            SetupMenu.DropDownItems.Insert(SetupMenu.DropDownItems.IndexOf(ManageERecordingVendorsMenuItem) + 1, ManageERecordingWorkflowMenuItem)
             FileMenu.DropDownItems.Insert(1, ExportMenuItem)
             FileMenu.DropDownItems.Insert(1, NewPOAMenuItem)
             FileMenu.DropDownItems.Insert(2, NewRefundMenuItem)
@@ -71,12 +73,14 @@ Namespace BrateNo
                 ManagePaymentTypesMenuItem.Click, ManageFeeStructuresMenuItem.Click, ManageDepartmentsMenuItem.Click, ManageExtendedFieldsMenuItem.Click, ManageBookTypesMenuItem.Click,
                 NewReceiptMenuItem.Click, ManageSecurityMenuItem.Click, ManageInstrumentTypesMenuItem.Click, ManageCustomersMenuItem.Click, ManageRevenueAccountsMenuItem.Click, ManageCitiesAndSubdivisionsMenuItem.Click,
                 ManageTRSMenuItem.Click,
-                GlobalOptionsMenuItem.Click
+                GlobalOptionsMenuItem.Click,
+                ManageERecordingWorkflowMenuItem.Click
             Dim form As Form = Nothing
             Select Case CType(CType(sender, ToolStripMenuItem).Tag, MenuItems)
                 Case MenuItems.ManageWorkstationsSettings : form = New Global.BrateNo.Forms.OptionsHardwareSystemSetup.WorkstationSettingsForm
                 Case MenuItems.LockedRecordAdmin : form = New Global.BrateNo.CheckOutAdminForm
                 Case MenuItems.ManageERecordingVendors : form = New Global.BrateNo.eRecordingManageVendorsForm
+                Case MenuItems.ManageERecordingWorkflow : form = New Global.BrateNo.eRecordingManagementForm
                 Case MenuItems.ManageAdjustmentTypes : form = New Global.BrateNo.Forms.ReceiptingAndPayments.AdjustmentTypesList
                 Case MenuItems.ManageCustomers : form = New Global.BrateNo.Forms.Customers.CustomersList
                 Case MenuItems.ManageRevenueAccounts : form = New Global.BrateNo.Forms.Customers.AccountsList

@@ -6,6 +6,8 @@ Namespace BrateNo
     Public Class frmMain
 
         Public fStart As frmStartPage
+        ''' <summary>Where the eRecording controllers send their package notifications.</summary>
+        Public ReadOnly Property NotificationConnector As New BrateNoNotificationModule.NotificationConnector
 
         Private Sub frmMain_Load(sender As Object, e As EventArgs) Handles MyBase.Load
             Me.Text = String.Format("BrateNo - {0} ({1}) - {2}", CurrentConnectionInfo.Name, CurrentUser.CurrentDept, CurrentUser.FullName)

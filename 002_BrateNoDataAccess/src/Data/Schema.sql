@@ -2210,6 +2210,14 @@ INSERT INTO [Keys] ([KeyID], [KeyName]) VALUES ('birthdeath_override_copies', 'O
 INSERT INTO [Keys] ([KeyID], [KeyName]) VALUES ('tl_add', 'AddNewTitle');
 INSERT INTO [Keys] ([KeyID], [KeyName]) VALUES ('tl_edit', 'EditTitles');
 INSERT INTO [Keys] ([KeyID], [KeyName]) VALUES ('titles_verify_protected_vin', 'VerifyProtectedVINS');
+-- The eRecording workflow: who may work its queues (the management window lists users holding it), and the steps
+-- a queue can run, as the eRecording queue database update installs them.
+INSERT INTO [Keys] ([KeyID], [KeyName]) VALUES ('er_access', 'eRecordingAccess');
+INSERT INTO [WorkflowSteps] ([Name], [Instance], [Description], [Active], [Sort]) VALUES ('Create eRecording Receipt', 'ERecordingModule.Workflow.CreateReceipt', 'Creates a receipt using the current package information.', 1, 1);
+INSERT INTO [WorkflowSteps] ([Name], [Instance], [Description], [Active], [Sort]) VALUES ('Finalize Acceptance/Rejection', 'ERecordingModule.Workflow.ChangeStatus', 'Checks the package for any rejection reasons and will set the status of the package to Rejected if there are any rejection reasons, and Accepted if there are no rejection reasons.', 1, 2);
+INSERT INTO [WorkflowSteps] ([Name], [Instance], [Description], [Active], [Sort]) VALUES ('Reject Package at Current Queue', 'ERecordingModule.Workflow.RejectPackage', 'When placed in a Queues path the package will be set to Rejected status if there are any rejection reasons.', 1, 3);
+INSERT INTO [WorkflowSteps] ([Name], [Instance], [Description], [Active], [Sort]) VALUES ('Move To Next Queue', 'ERecordingModule.Workflow.MovePackage', 'Attempts to move the package to the next Queue if the status is still Received.', 1, 4);
+INSERT INTO [WorkflowSteps] ([Name], [Instance], [Description], [Active], [Sort]) VALUES ('Close viewing tab', 'ERecordingModule.Workflow.CloseTab', 'Closes the current tab that the package information is displayed in.', 1, 5);
 -- The widgets the program holds (Widgets.InternalKey is the WidgetControls value), in the General catalog.
 INSERT INTO [WidgetCatalog] ([ID], [Name]) VALUES (1, 'General');
 INSERT INTO [Widgets] ([ID], [Name], [ViewSecurityKeyID], [InternalKey]) VALUES (1, 'Contact Information', NULL, 3);

@@ -190,7 +190,7 @@ Namespace BrateNoNotificationModule
 
     ''' <summary>Sends notifications; with one copy of the program running they are received here.</summary>
     Public NotInheritable Class NotificationConnector
-        Public Shared Sub Notify(ByVal notification As INotification, ByVal serverAddress As String)
+        Public Shared Sub Notify(ByVal notification As INotification, Optional ByVal serverAddress As String = Nothing)
             NotificationEventManager.Receive(notification)
         End Sub
     End Class

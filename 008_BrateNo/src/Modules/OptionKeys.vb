@@ -20,6 +20,13 @@ Namespace Utilities.OptionKeys
         Public ReadOnly Property BusinessNameValidationMessageBoxYCoordinate As String = "businessNameValidation_msgbox_location_y"
     End Class
 
+    ''' <summary>A user's alerts: how often the eRecording reminder comes (seconds; none at 0).</summary>
+    Public Class AlertKeys
+        Inherits AKeys(Of AlertKeys)
+
+        Public ReadOnly Property ElapseTimeForReminder As String = "alert_reminder_elapse_time"
+    End Class
+
 End Namespace
 
 ' The option keys of the eRecording options, the name formats and the resource folders.
@@ -33,6 +40,12 @@ Namespace Utilities.Keys
 
     Public Module Formatting
         Public Const eRecordingNameFormat As String = BrateNo.Common.Keys.ERecordingOptionKeys.eRecordingPartyNameCasing
+    End Module
+
+    ''' <summary>A user's alerts: whether the eRecording reminder shows a toast and plays its sound ("yes").</summary>
+    Public Module Alerts
+        Public Const ToastForReminder As String = "alert_toast_for_reminder"
+        Public Const SoundForReminder As String = "alert_sound_for_reminder"
     End Module
 
     ''' <summary>eRecording options, each kept under "eRecording_" and its name.</summary>
