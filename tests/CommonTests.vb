@@ -72,7 +72,7 @@ Public Class CommonTests
         Assert.Equal("NE4SW4", traditional.GetMatchingPatternString(northeastOfSouthwest))
         Assert.Equal("ALL", traditional.GetMatchingPatternString(traditional.GetPattern("N2 & S2")))
         Assert.True(traditional.GetPattern("SW4").Contains(northeastOfSouthwest))
-        Assert.Throws(Of FormatException)(Function() traditional.GetPattern("Lot 5"))
+        Assert.True(traditional.GetPattern("Lot 5").IsEmpty)
     End Sub
 
     <Fact>

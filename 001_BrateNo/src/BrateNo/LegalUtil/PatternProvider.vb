@@ -6,7 +6,7 @@ Namespace BrateNo.LegalUtil
     ''' Reads aliquot legal text ("NE4SW4, N2SE4", "ALL") into a Pattern and writes a Pattern back
     ''' as text. Descriptions are separated by commas, semicolons, "&amp;" or "AND" and joined; in a
     ''' description the last part is the largest (LegalTraditional) or the first is (Numeric).
-    ''' Text that is not such a legal throws FormatException.
+    ''' A description that is not such a legal ("LOT 5 BLOCK 2") covers nothing.
     ''' </summary>
     Public Class PatternProvider
 
@@ -69,19 +69,20 @@ Namespace BrateNo.LegalUtil
 
         ''' <summary>
         ''' Cells of one description. The section starts as one 8x8 rectangle; each part, largest
-        ''' first, keeps a quarter or half of every rectangle so far.
+        ''' first, keeps a quarter or half of every rectangle so far. Text that is no aliquot legal,
+        ''' or one finer than a sixty-fourth, covers no cells.
         ''' </summary>
         Private Function _ReadDescription(description As String) As ULong
             If description = "ALL" Then Return ULong.MaxValue
             Dim parts As New List(Of String)
             If _mode = ResolutionModes.Numeric Then
-                If Not Regex.IsMatch(description, "^[1-4]{1,3}$") Then Throw New FormatException($"'{description}' is not a numeric aliquot legal.")
+                If Not Regex.IsMatch(description, "^[1-4]{1,3}$") Then Return 0UL
                 parts.AddRange(description.Select(Function(c) _quarterNames(AscW(c) - AscW("1"c))))
             Else
                 Dim rest = description
                 While rest.Length > 0
                     Dim m = _traditionalPart.Match(rest)
-                    If Not m.Success Then Throw New FormatException($"'{description}' is not an aliquot legal.")
+                    If Not m.Success Then Return 0UL
                     parts.Insert(0, m.Groups(1).Value)
                     rest = rest.Substring(m.Length)
                 End While
@@ -90,6 +91,7 @@ Namespace BrateNo.LegalUtil
             Dim rectangles As New List(Of Integer()) From {New Integer() {0, 0, 8, 8}}
             For Each part In parts
                 rectangles = rectangles.Select(Function(r) _Keep(r, part)).ToList()
+                If rectangles.Contains(Nothing) Then Return 0UL
             Next
 
             Dim cells As ULong = 0UL
@@ -103,16 +105,19 @@ Namespace BrateNo.LegalUtil
             Return cells
         End Function
 
-        ''' <summary>The part of a rectangle {row, column, height, width} that a compass name keeps.</summary>
+        ''' <summary>
+        ''' The part of a rectangle {row, column, height, width} that a compass name keeps; Nothing
+        ''' when the rectangle is a single cell that cannot be split.
+        ''' </summary>
         Private Shared Function _Keep(r As Integer(), part As String) As Integer()
             Dim row = r(0), column = r(1), height = r(2), width = r(3)
             If part.Contains("N") OrElse part.Contains("S") Then
-                If height < 2 Then Throw New FormatException("The legal is finer than a sixty-fourth.")
+                If height < 2 Then Return Nothing
                 height \= 2
                 If part.Contains("S") Then row += height
             End If
             If part.Contains("E") OrElse part.Contains("W") Then
-                If width < 2 Then Throw New FormatException("The legal is finer than a sixty-fourth.")
+                If width < 2 Then Return Nothing
                 width \= 2
                 If part.Contains("E") Then column += width
             End If
