@@ -6,7 +6,8 @@ Namespace BrateNo
 ''' The picture of a section on the legal tab: its quarters split into sixteenths (or, with
 ''' UseSixtyFourthsSections, sixty-fourths), north-west first, in a checkerboard of Color1 and
 ''' Color2. The parts the legal in Value covers are filled with ActiveColor1/ActiveColor2, and a
-''' gutter of GutterWidth pixels parts the quarters.
+''' gutter of GutterWidth pixels parts the quarters. A part clicked is added to Value, or taken
+''' from it when Value covers it, and ValueChanged is raised.
 ''' </summary>
 Public Class ctlLegalGrid
     Inherits Control
@@ -18,6 +19,9 @@ Public Class ctlLegalGrid
     Private _activeColor2 As Color = Color.SteelBlue
     Private _gutterWidth As Long = 6
     Private _useSixtyFourths As Boolean
+
+    ''' <summary>Raised when the user clicks a part of the section (not when Value is set).</summary>
+    Public Event ValueChanged As EventHandler
 
     Public Sub New()
         SetStyle(ControlStyles.ResizeRedraw Or ControlStyles.OptimizedDoubleBuffer Or ControlStyles.AllPaintingInWmPaint, True)
@@ -132,19 +136,47 @@ Public Class ctlLegalGrid
         End Using
     End Sub
 
+    Protected Overrides Sub OnMouseClick(e As MouseEventArgs)
+        MyBase.OnMouseClick(e)
+        Dim cellsPerSide As Integer = If(_useSixtyFourths, 8, 4)
+        Dim gutter As Integer = CInt(_gutterWidth)
+        Dim column As Integer = _CellAt(e.X, (Me.ClientSize.Width - gutter) / 2.0!, gutter, cellsPerSide \ 2)
+        Dim row As Integer = _CellAt(e.Y, (Me.ClientSize.Height - gutter) / 2.0!, gutter, cellsPerSide \ 2)
+        If row < 0 OrElse column < 0 Then Return
+        Dim cell As LegalUtil.Pattern = _Cell(row, column, cellsPerSide)
+        Dim parts As New LegalUtil.Pattern
+        If _value IsNot Nothing Then parts.Add(_value)
+        If parts.Contains(cell) Then parts.Subtract(cell) Else parts.Add(cell)
+        Me.Value = parts
+        RaiseEvent ValueChanged(Me, EventArgs.Empty)
+    End Sub
+
+    ''' <summary>The row or column of the grid at a pixel, or -1 in the gutter.</summary>
+    Private Shared Function _CellAt(pixel As Integer, quarterSize As Single, gutter As Integer, perQuarter As Integer) As Integer
+        Dim quarter As Integer = If(pixel < quarterSize, 0, If(pixel >= quarterSize + gutter, 1, -1))
+        If quarter < 0 Then Return -1
+        Dim inQuarter As Integer = CInt(Math.Floor((pixel - quarter * (quarterSize + gutter)) / (quarterSize / perQuarter)))
+        If inQuarter >= perQuarter Then Return -1
+        Return quarter * perQuarter + inQuarter
+    End Function
+
     ''' <summary>
     ''' Whether Value covers the cell at a row and column of the grid drawn (4x4 sixteenths or 8x8
     ''' sixty-fourths, north-west first). Quarters and their parts are numbered 1 2 / 3 4.
     ''' </summary>
     Private Function _CellCovered(row As Integer, column As Integer, cellsPerSide As Integer) As Boolean
         If _value Is Nothing OrElse _value.IsEmpty Then Return False
+        Return _value.Contains(_Cell(row, column, cellsPerSide))
+    End Function
+
+    Private Shared Function _Cell(row As Integer, column As Integer, cellsPerSide As Integer) As LegalUtil.Pattern
         Dim cell As New LegalUtil.Pattern
         If cellsPerSide = 4 Then
             cell.SetSixteenth(_Part(row \ 2, column \ 2), _Part(row Mod 2, column Mod 2))
         Else
             cell.SetSixtyFourth(_Part(row \ 4, column \ 4), _Part((row \ 2) Mod 2, (column \ 2) Mod 2), _Part(row Mod 2, column Mod 2))
         End If
-        Return _value.Contains(cell)
+        Return cell
     End Function
 
     Private Shared Function _Part(southHalf As Integer, eastHalf As Integer) As Integer

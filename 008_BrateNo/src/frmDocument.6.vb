@@ -391,6 +391,8 @@ Partial Public Class frmDocument
             & " AND DocInstruments.IsPrimary = " & SQL_TRUE _
             & " ORDER BY Documents.RecordDateTime, DocOrder, RelatedDocOrder, BookOrder, PageOrder"	'2/27/2008 - forced Related From to show in sort index [ vs. order of indexing]
 
+        sReleasedBy = ""
+        Me.txtReleasedBy.Text = ""
         cmd.Connection = SharedConnection
         cmd.CommandText = sSQL
         rs = cmd.ExecuteReader
@@ -483,11 +485,7 @@ Partial Public Class frmDocument
         rs.Close()
         cmd.Dispose()
 
-        If bMetesMode Then
-            lvwLegals.ListViewItemSorter = New ListViewItemComparerInt(10) 'sort list view by subdivision when in metes mode
-        Else
-            lvwLegals.ListViewItemSorter = New ListViewItemComparerInt(12) 'sort list view by legal when not in metes mode
-        End If
+        lvwLegals.ListViewItemSorter = New ListViewItemComparerInt(chSort.Index) 'sort list view by the legals' sort order
         lvwLegals.Sort()
         UpdateLegalCount()
     End Sub

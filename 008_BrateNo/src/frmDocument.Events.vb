@@ -24,6 +24,7 @@ Partial Public Class frmDocument
         iOriginalDeptID = iDeptID
         bIsNewDoc = True
         LoadInstrumentList()
+        _LoadCities()
     End Sub
 
     Private Sub _ResetRemovedLists()
@@ -85,6 +86,9 @@ Partial Public Class frmDocument
         txtNotes.Text = ""
         TextBoxInternalNotes.Text = ""
         txtConsideration.Text = ""
+        MortgageAmountTextBox.Text = ""
+        txtDescription.Text = ""
+        ExpiratationDatePicker.Text = ""
         txtFileNumber.Text = ""
         txtReceivedFrom.Text = ""
         RecordDatePicker.Text = Now.ToShortDateString
@@ -263,6 +267,12 @@ Partial Public Class frmDocument
         Return DBNull.Value
     End Function
 
+    ''' <summary>An amount as typed or shown ("150,000.00"); none when the box holds no amount.</summary>
+    Private Function _AmountOrNull(ByVal text As String) As Object
+        If IsNumeric(text) Then Return CDec(text)
+        Return DBNull.Value
+    End Function
+
     Private Sub _Execute(ByVal con As OleDbConnection, ByVal txn As OleDbTransaction, ByVal sql As String, ByVal ParamArray values() As Object)
         Using cmd As OleDbCommand = _NewCommand(con, txn, sql, values)
             cmd.ExecuteNonQuery()
@@ -281,11 +291,11 @@ Partial Public Class frmDocument
         Dim values() As Object = {DocNumber, iDeptID, _DateOrNull(DocumentDatePicker.Text), recorded, txtReceivedFrom.Text,
             mReturnTo.Name, mReturnTo.Address1, mReturnTo.Address2, mReturnTo.City, mReturnTo.State, mReturnTo.Zip,
             _DateOrNull(ReturnedDatePicker.Text), CInt(Val(txtPages.Text)), txtNotes.Text, TextBoxInternalNotes.Text,
-            CDec(Val(txtConsideration.Text)), CDec(Val(MortgageAmountTextBox.Text)), txtFileNumber.Text,
+            _AmountOrNull(txtConsideration.Text), _AmountOrNull(MortgageAmountTextBox.Text), txtFileNumber.Text, txtDescription.Text,
             _DateOrNull(ValidatedDatePicker.Text), _DateOrNull(ExpiratationDatePicker.Text), Now, CurrentUser.UserID, DocNumber.PadLeft(20, "0"c)}
         Const columns As String = "DocNumber = ?, DepartmentID = ?, DocumentDate = ?, RecordDateTime = ?, ReceivedFrom = ?, ReturnTo = ?, " _
             & "ReturnAdd1 = ?, ReturnAdd2 = ?, ReturnCity = ?, ReturnState = ?, ReturnZip = ?, DateReturned = ?, Pages = ?, Notes = ?, " _
-            & "InternalNotes = ?, Consideration = ?, MortgageAmount = ?, FileNumber = ?, ValidatedDate = ?, ExpirationDate = ?, " _
+            & "InternalNotes = ?, Consideration = ?, MortgageAmount = ?, FileNumber = ?, UCCDesc = ?, ValidatedDate = ?, ExpirationDate = ?, " _
             & "LastModDateTime = ?, LastModID = ?, DocNumberPadded = ?"
 
         If bIsNewDoc Then
@@ -590,14 +600,19 @@ Partial Public Class frmDocument
         UpdateRelatedEditStatus()
     End Sub
 
-    ''' <summary>The assessor number typed is added to the list, once.</summary>
+    ''' <summary>The assessor number typed is added to the list, once (or replaces the one being edited).</summary>
     Private Sub btnAddAssessor_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnAddAssessor.Click
         Dim number As String = (txtAssessorFrom.Text & "").Trim
         If number = "" Then Exit Sub
         For Each item As ListViewItem In lvwAssessors.Items
             If item.Text = number Then Exit Sub
         Next
-        lvwAssessors.Items.Add(New ListViewItem(number) With {.Tag = 0})
+        If bEditingAssessorNumber Then
+            lvwAssessors.SelectedItems(0).Text = number
+            btnEditAssessor_Click(btnEditAssessor, EventArgs.Empty)
+        Else
+            lvwAssessors.Items.Add(New ListViewItem(number) With {.Tag = 0})
+        End If
         txtAssessorFrom.Text = ""
         bDirty = True
         ShowAssessorCount()

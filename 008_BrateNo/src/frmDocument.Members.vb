@@ -311,7 +311,7 @@ Partial Public Class frmDocument
 
     ''' <summary>
     ''' Adds the legal as the last row of lvwLegals, in the order of its columns, and returns
-    ''' the row.
+    ''' the row; in insert mode it goes at the place chosen and the legals are numbered again.
     ''' </summary>
     Private Function AddLegalToList(ByVal li As LegalInfo) As ListViewItem
         Dim lvwItem As New ListViewItem(li.City & "")
@@ -319,7 +319,14 @@ Partial Public Class frmDocument
             lvwItem.SubItems.Add("")
         Next
         UpdateLegal(li, lvwItem, False)
-        lvwLegals.Items.Add(lvwItem)
+        If legalInsertMode Then
+            lvwLegals.ListViewItemSorter = Nothing
+            lvwLegals.Items.Insert(_legalInsertIndex, lvwItem)
+            _legalInsertIndex += 1
+            _SetLegalSort()
+        Else
+            lvwLegals.Items.Add(lvwItem)
+        End If
         Return lvwItem
     End Function
 
@@ -543,7 +550,15 @@ Partial Public Class frmDocument
             iOriginalDeptID = iDeptID
             iReceiptID = Val(rs("ReceiptID") & "")
             txtPages.Text = rs("Pages") & ""
-            RecordDatePicker.Text = rs("RecordDateTime") & ""
+            RecordDatePicker.Text = If(IsDate(rs("RecordDateTime")), CDate(rs("RecordDateTime")).ToShortDateString, "")
+            txtRecordTime.Text = If(IsDate(rs("RecordDateTime")), CDate(rs("RecordDateTime")).ToLongTimeString, "")
+            DocumentDatePicker.Text = If(IsDate(rs("DocumentDate")), CDate(rs("DocumentDate")).ToShortDateString, "")
+            ExpiratationDatePicker.Text = If(IsDate(rs("ExpirationDate")), CDate(rs("ExpirationDate")).ToShortDateString, "")
+            txtConsideration.Text = If(IsNumeric(rs("Consideration")), Format(CDec(rs("Consideration")), "#,##0.00"), "")
+            MortgageAmountTextBox.Text = If(IsNumeric(rs("MortgageAmount")), Format(CDec(rs("MortgageAmount")), "#,##0.00"), "")
+            txtDescription.Text = rs("UCCDesc") & ""
+            txtFileNumber.Text = rs("FileNumber") & ""
+            txtReceivedFrom.Text = rs("ReceivedFrom") & ""
             sReturnedDate = rs("DateReturned") & ""
             ReturnedDatePicker.Text = sReturnedDate
             sValidatedDate = rs("ValidatedDate") & ""
