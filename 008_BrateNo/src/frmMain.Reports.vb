@@ -31,6 +31,8 @@ Namespace BrateNo
 
         Friend WithEvents FeeAndReceptionReportMenuItem As New ToolStripMenuItem With {.Name = "FeeAndReceptionReportMenuItem", .Text = "Fee & Reception Report", .Tag = MenuItems.FeeAndReceptionReport}
 
+        Friend WithEvents MortgageRegistrationReportMenuItem As New ToolStripMenuItem With {.Name = "MortgageRegistrationReportMenuItem", .Text = "Mortgage Registration Report", .Tag = MenuItems.MortgageRegistrationReport}
+
         Friend WithEvents PartyLookupListReportMenuItem As New ToolStripMenuItem With {.Name = "PartyLookupListReportMenuItem", .Text = "Party Lookup List Report", .Tag = MenuItems.PartyLookupListReport}
 
         Private Sub frmMain_AddReportMenuItems(sender As Object, e As EventArgs) Handles MyBase.Load
@@ -38,14 +40,14 @@ Namespace BrateNo
                                                                          CustomerStatementsReportMenuItem, AccountBalancesReportMenuItem,
                                                                          DocumentStatisticsReportMenuItem, ERecordingFeesReportMenuItem, PartyLookupListReportMenuItem,
                                                                          ReceiptReportsMenuItem, IndexReportMenuItem, DocumentReportMenuItem,
-                                                                         FeeAndReceptionReportMenuItem})
+                                                                         FeeAndReceptionReportMenuItem, MortgageRegistrationReportMenuItem})
         End Sub
 
         ''' <summary>
         ''' The report dialogs: the birth and death, birth copies, sales, turn around time, time check, customer
         ''' account, document statistics, eRecording fees, receipt
-        ''' reports, document range and fee and
-        ''' reception dialogs are owned
+        ''' reports, document range, fee and
+        ''' reception and mortgage registration dialogs are owned
         ''' by the main window, which hosts the previews they open; the print statistics form and the
         ''' party lookup list's preview are windows of the main window.
         ''' </summary>
@@ -53,7 +55,8 @@ Namespace BrateNo
                 PrintStatisticsReportMenuItem.Click, SalesReportMenuItem.Click, TurnAroundTimeReportMenuItem.Click, TimeCheckReportMenuItem.Click,
                 CustomerStatementsReportMenuItem.Click, AccountBalancesReportMenuItem.Click, DocumentStatisticsReportMenuItem.Click,
                 ERecordingFeesReportMenuItem.Click, PartyLookupListReportMenuItem.Click, ReceiptReportsMenuItem.Click,
-                IndexReportMenuItem.Click, DocumentReportMenuItem.Click, FeeAndReceptionReportMenuItem.Click
+                IndexReportMenuItem.Click, DocumentReportMenuItem.Click, FeeAndReceptionReportMenuItem.Click,
+                MortgageRegistrationReportMenuItem.Click
             Select Case CType(CType(sender, ToolStripMenuItem).Tag, MenuItems)
                 Case MenuItems.BirthAndDeathReport
                     Dim dialog As New Global.BrateNo.Forms.ReportDialogs.BirthDeathRecordReportCriteriaForm
@@ -91,6 +94,9 @@ Namespace BrateNo
                     dialog.Show(Me)
                 Case MenuItems.FeeAndReceptionReport
                     Dim dialog As New Global.BrateNo.Forms.ReportDialogs.FeeAndReceptionReportForm
+                    dialog.Show(Me)
+                Case MenuItems.MortgageRegistrationReport
+                    Dim dialog As New Global.BrateNo.Forms.ReportDialogs.MortgageRegistrationReportForm
                     dialog.Show(Me)
                 Case MenuItems.PartyLookupListReport
                     ' The list takes no criteria: it previews at once.
