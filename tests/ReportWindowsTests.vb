@@ -444,4 +444,34 @@ Public Class ReportWindowsTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub DeedReportsCountTheDaysDeedsByClassAndListTheSchedules()
+        Using main = OpenMain()
+            modMain.AppOptions.SetOption("deed_class_exempt", "1")
+            modMain.AppOptions.SetOption("deed_class_full", "2")
+            modMain.AppOptions.SetOption("deed_class_a", "3")
+            modMain.AppOptions.SetOption("deed_class_bx", "4")
+            TestDatabase.Execute("INSERT INTO Instruments (InstrumentID, Name, Code) VALUES (5, 'GRANT DEED', 'GD')",
+                                 "INSERT INTO Documents (DocID, DocNumber, RecordDateTime, DocumentDate, Consideration) VALUES (1, '2024-000101', '2024-03-05 09:15:00', '2024-03-01 00:00:00', 250000), (2, '2024-000102', '2024-03-05 10:00:00', '2024-03-02 00:00:00', 0), (3, '2024-000103', '2024-03-05 11:00:00', '2024-03-03 00:00:00', 0), (4, '2024-000104', '2024-03-06 11:00:00', '2024-03-03 00:00:00', 0)",
+                                 "INSERT INTO DocInstruments (DocID, InstrumentID, IsPrimary) VALUES (1, 5, 1), (2, 5, 1), (3, 5, 1), (4, 5, 1)",
+                                 "INSERT INTO DocClasses (DocID, ClassID) VALUES (1, 2), (1, 4), (2, 1), (3, 3), (4, 3)",
+                                 "INSERT INTO Parties (PartyID, DocID, PartyType, SortOrder, PartyName) VALUES (1, 3, 2, 1, 'JONES MARY'), (2, 1, 1, 1, 'SMITH JOHN')",
+                                 "INSERT INTO PartyAddresses (PartyID, Address1, City, State, Zip) VALUES (1, '12 OAK ST', 'LAKE CITY', 'CA', '96001')",
+                                 "INSERT INTO Subdivisions (SubdivisionID, SubdivisionName) VALUES (3, 'OAK HILLS')",
+                                 "INSERT INTO Legals (DocID, SubdivisionID, Lot, Block, Sort) VALUES (3, 3, '4', '2', 1)")
+            Dim dialog = OpenFromMenu(Of BrateNo.Forms.ReportDialogs.DeedReportsForm)(main, MenuItems.DeedReports)
+            Find(Of BrateNo.CustomDatePicker)(dialog, "RecordDate").Text = "3/5/2024"
+            Find(Of Button)(dialog, "btnPreview").PerformClick()
+
+            ' The day's certificate (one exempt, one full, one of Schedule A and one of B), Schedule A's deed to its grantee and Schedule B's.
+            Dim texts = PreviewTexts(main, "Deed Reports")
+            Assert.Contains("JONES MARY", texts)
+            Assert.Contains("12 OAK ST LAKE CITY CA 96001", texts)
+            Assert.Contains("Lot 4 Blk 2 OAK HILLS", texts)
+            Assert.Contains("2024-000101", texts)
+            Assert.DoesNotContain("2024-000104", texts)
+            modMain.MainForm = Nothing
+        End Using
+    End Sub
+
 End Class

@@ -33,6 +33,8 @@ Namespace BrateNo
 
         Friend WithEvents MortgageRegistrationReportMenuItem As New ToolStripMenuItem With {.Name = "MortgageRegistrationReportMenuItem", .Text = "Mortgage Registration Report", .Tag = MenuItems.MortgageRegistrationReport}
 
+        Friend WithEvents DeedReportsMenuItem As New ToolStripMenuItem With {.Name = "DeedReportsMenuItem", .Text = "Deed Reports", .Tag = MenuItems.DeedReports}
+
         Friend WithEvents PartyLookupListReportMenuItem As New ToolStripMenuItem With {.Name = "PartyLookupListReportMenuItem", .Text = "Party Lookup List Report", .Tag = MenuItems.PartyLookupListReport}
 
         Private Sub frmMain_AddReportMenuItems(sender As Object, e As EventArgs) Handles MyBase.Load
@@ -40,14 +42,15 @@ Namespace BrateNo
                                                                          CustomerStatementsReportMenuItem, AccountBalancesReportMenuItem,
                                                                          DocumentStatisticsReportMenuItem, ERecordingFeesReportMenuItem, PartyLookupListReportMenuItem,
                                                                          ReceiptReportsMenuItem, IndexReportMenuItem, DocumentReportMenuItem,
-                                                                         FeeAndReceptionReportMenuItem, MortgageRegistrationReportMenuItem})
+                                                                         FeeAndReceptionReportMenuItem, MortgageRegistrationReportMenuItem, DeedReportsMenuItem})
         End Sub
 
         ''' <summary>
         ''' The report dialogs: the birth and death, birth copies, sales, turn around time, time check, customer
         ''' account, document statistics, eRecording fees, receipt
         ''' reports, document range, fee and
-        ''' reception and mortgage registration dialogs are owned
+        ''' reception, mortgage registration and deed
+        ''' reports dialogs are owned
         ''' by the main window, which hosts the previews they open; the print statistics form and the
         ''' party lookup list's preview are windows of the main window.
         ''' </summary>
@@ -56,7 +59,7 @@ Namespace BrateNo
                 CustomerStatementsReportMenuItem.Click, AccountBalancesReportMenuItem.Click, DocumentStatisticsReportMenuItem.Click,
                 ERecordingFeesReportMenuItem.Click, PartyLookupListReportMenuItem.Click, ReceiptReportsMenuItem.Click,
                 IndexReportMenuItem.Click, DocumentReportMenuItem.Click, FeeAndReceptionReportMenuItem.Click,
-                MortgageRegistrationReportMenuItem.Click
+                MortgageRegistrationReportMenuItem.Click, DeedReportsMenuItem.Click
             Select Case CType(CType(sender, ToolStripMenuItem).Tag, MenuItems)
                 Case MenuItems.BirthAndDeathReport
                     Dim dialog As New Global.BrateNo.Forms.ReportDialogs.BirthDeathRecordReportCriteriaForm
@@ -97,6 +100,9 @@ Namespace BrateNo
                     dialog.Show(Me)
                 Case MenuItems.MortgageRegistrationReport
                     Dim dialog As New Global.BrateNo.Forms.ReportDialogs.MortgageRegistrationReportForm
+                    dialog.Show(Me)
+                Case MenuItems.DeedReports
+                    Dim dialog As New Global.BrateNo.Forms.ReportDialogs.DeedReportsForm
                     dialog.Show(Me)
                 Case MenuItems.PartyLookupListReport
                     ' The list takes no criteria: it previews at once.

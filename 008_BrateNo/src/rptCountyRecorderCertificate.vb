@@ -10,6 +10,12 @@ Public Class rptCountyRecorderCertificate
     Public iScheduleBxCount As Integer
     Public bMonthly As Boolean
 
+    Public Sub New()
+        MyBase.New()
+        InitializeComponent()
+    End Sub
+
+
     Private Sub rptCountyRecorderCertificate_ReportStart(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.ReportStart
         Dim sCountyName As String = AppOptions.GetOption("county_name")
         ' Every "County" is removed, so "Cass County" prints as "Cass " inside the county blank.

@@ -15,6 +15,12 @@ Public Class rptCountyRecorderCertificateMh
 
     Public bMonthly As Boolean
 
+    Public Sub New()
+        MyBase.New()
+        InitializeComponent()
+    End Sub
+
+
     Protected Overrides Sub Dispose(ByVal disposing As Boolean)
         If disposing Then
         End If

@@ -1,6 +1,12 @@
 Namespace BrateNo
 Public Class rptScheduleA
 
+    Public Sub New()
+        MyBase.New()
+        InitializeComponent()
+    End Sub
+
+
     Private Sub Detail1_Format(sender As Object, e As EventArgs) Handles Detail1.Format
 
     End Sub

@@ -3,6 +3,12 @@ Imports BrateNo.DataAccessLayer
 Namespace BrateNo
 Public Class rptScheduleAmh
 
+    Public Sub New()
+        MyBase.New()
+        InitializeComponent()
+    End Sub
+
+
     Private Sub PageHeader1_BeforePrint(sender As Object, _
 ByVal e As EventArgs) Handles PageHeader1.BeforePrint
 
