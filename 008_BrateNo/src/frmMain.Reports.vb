@@ -46,13 +46,9 @@ Namespace BrateNo
         End Sub
 
         ''' <summary>
-        ''' The report dialogs: the birth and death, birth copies, sales, turn around time, time check, customer
-        ''' account, document statistics, eRecording fees, receipt
-        ''' reports, document range, fee and
-        ''' reception, mortgage registration and deed
-        ''' reports dialogs are owned
-        ''' by the main window, which hosts the previews they open; the print statistics form and the
-        ''' party lookup list's preview are windows of the main window.
+        ''' The report dialogs (criteria windows) are owned by the main window, which hosts the previews
+        ''' they open; the print statistics form and the party lookup list's preview are windows of the
+        ''' main window.
         ''' </summary>
         Private Sub ReportMenuItem_Click(sender As Object, e As EventArgs) Handles BirthAndDeathReportMenuItem.Click, BirthCopiesReportMenuItem.Click,
                 PrintStatisticsReportMenuItem.Click, SalesReportMenuItem.Click, TurnAroundTimeReportMenuItem.Click, TimeCheckReportMenuItem.Click,
