@@ -30,14 +30,14 @@ Partial Public Class frmDocument
 
     ''' <summary>
     ''' After the instrument or the document changes: the birth or death instrument shows its tab, and
-    ''' with the Birth or Death tab shown the document's stored record of that kind (or a new one) is
-    ''' shown there.
+    ''' with an instrument whose Birth or Death tab is shown the document's stored record of that kind
+    ''' (or a new one) is shown there.
     ''' </summary>
     Private Sub _ShowBirthDeath()
         Dim instrumentId As String = cboInstrument.SelectedValue & ""
         If instrumentId = BirthInstrument Then tabBirth.PageVisible = True
         If instrumentId = DeathInstrument Then tabDeath.PageVisible = True
-        If Not tabBirth.PageVisible AndAlso Not tabDeath.PageVisible Then
+        If instrumentId = "" OrElse Not (tabBirth.PageVisible OrElse tabDeath.PageVisible) Then
             _birthDeath = Nothing
             Exit Sub
         End If
@@ -74,7 +74,7 @@ Partial Public Class frmDocument
                 DeathFirstNameTextBox.Text = .FirstName : DeathMiddleNameTextBox.Text = .MiddleName : DeathLastNameTextBox.Text = .LastName : TextBoxDeathSuffix.Text = .Suffix
                 DeathBirthDatePicker.Date = .BirthDate
                 DeathDeathDatePicker.Date = .DeathDate
-                DeathSSNTextBox.Text = .Ssn
+                DeathSSNTextBox.Text = .Ssn & ""
                 DeathMothersNameTextBox.Text = .Mother : DeathFathersNameTextBox.Text = .Father
                 DeathMaleRadioButton.Checked = String.Equals(.Gender, "male", StringComparison.OrdinalIgnoreCase)
                 DeathFemaleRadioButton.Checked = String.Equals(.Gender, "female", StringComparison.OrdinalIgnoreCase)
