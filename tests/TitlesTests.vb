@@ -258,14 +258,24 @@ Public Class TitlesTests
         watch.Start()
     End Sub
 
-    ''' <summary>The payment window takes the receipt's total in cash.</summary>
-    Private Shared Sub PayInCash()
-        WhenShown(Of BrateNo.frmReceiptPayment)(Sub(payment)
-                                                     Dim total = payment.ReceiptTotal
-                                                     payment.Controls.Find("txtAmount", True).Single().Text = total.ToString()
-                                                     CType(payment.Controls.Find("btnAdd", True).Single(), System.Windows.Forms.Button).PerformClick()
-                                                     CType(payment.Controls.Find("btnOK", True).Single(), System.Windows.Forms.Button).PerformClick()
-                                                 End Sub)
+    ''' <summary>Each payment window shown, as many as asked, takes its receipt's total in cash.</summary>
+    Private Shared Sub PayInCash(Optional times As Integer = 1)
+        Dim paid As New List(Of BrateNo.frmReceiptPayment)
+        Dim watch As New System.Windows.Forms.Timer With {.Interval = 50}
+        AddHandler watch.Tick, Sub()
+                                   Dim payment = System.Windows.Forms.Application.OpenForms.OfType(Of BrateNo.frmReceiptPayment)().FirstOrDefault(Function(f) f.Visible AndAlso Not paid.Contains(f))
+                                   If payment Is Nothing Then Return
+                                   paid.Add(payment)
+                                   If paid.Count = times Then watch.Stop()
+                                   payment.Controls.Find("txtAmount", True).Single().Text = payment.ReceiptTotal.ToString()
+                                   CType(payment.Controls.Find("btnAdd", True).Single(), System.Windows.Forms.Button).PerformClick()
+                                   CType(payment.Controls.Find("btnOK", True).Single(), System.Windows.Forms.Button).PerformClick()
+                               End Sub
+        watch.Start()
+    End Sub
+
+    Private Shared Sub OpenTitle(titleId As Integer)
+        GetType(BrateNo.Forms.Titles.TitleForm).Assembly.GetType("BrateNo.FormOpenAndClose").GetMethod("OpenTitle").Invoke(Nothing, {titleId})
     End Sub
 
     <Fact>
@@ -311,7 +321,7 @@ Public Class TitlesTests
             preview.Close()
             form.Close()
 
-            GetType(BrateNo.Forms.Titles.TitleForm).Assembly.GetType("BrateNo.FormOpenAndClose").GetMethod("OpenTitle").Invoke(Nothing, {titleId})
+            OpenTitle(titleId)
             Dim opened = main.MdiChildren.OfType(Of BrateNo.Forms.Titles.TitleForm)().Single()
             Assert.Equal("ANN LEE", opened.Controls.Find("OwnerTextBox", True).Single().Text)
             Assert.Equal("1FTFW1ET5DFC10312", opened.Controls.Find("VINText", True).Single().Text)
@@ -319,6 +329,50 @@ Public Class TitlesTests
             opened.Close()
             modMain.MainForm = Nothing
         End Using
+    End Sub
+
+    <Fact>
+    Public Sub StoredTitleReceiptsOnlyItsNewLiensAndTerminatesEachLienReleasedToItsHolder()
+        Using main = StartTitlesOffice()
+            modMain.AppOptions.SetOption(CSA.Titles.Options.Keys.CreateTerminationOnRelease, "yes")
+            TestDatabase.Execute("INSERT INTO Documents (DocID, DocNumber, DepartmentID, Pages) VALUES (41, 'L-41', 1, 1)")
+            Dim stored As New BrateNo.Title With {.TitleType = TitleTypes.Regular, .Number = "T-900", .VIN = "VIN900", .OwnerName = "BO PARK", .IssuedBy = 1, .ReceiptID = 77, .BrandCode = 0}
+            stored.TitleLiens.Add(New TitleLien With {.LienHolder = "FIRST BANK", .DocID = 41, .Pages = 1})
+            Call New CSA.Titles.Data.Repository().Titles.Save(stored)
+
+            OpenTitle(stored.ID)
+            Dim form = main.MdiChildren.OfType(Of BrateNo.Forms.Titles.TitleForm)().Single()
+            Member(Of DevExpress.XtraBars.BarButtonItem)(form, "UnlockTool").PerformClick()
+            Member(Of System.Windows.Forms.TabControl)(form, "TabControl1").SelectedIndex = 1
+            Dim liens = CType(Member(Of System.Windows.Forms.BindingSource)(form, "LiensBinding").DataSource, IList(Of TitleLien))
+            ' The first lien is released as its box does it; Add Existing Lien copies the user's last lien, which has its document.
+            liens(0).Released = True
+            liens(0).ReleaseDateTime = Now
+            Member(Of System.Windows.Forms.Button)(form, "AddLienButton").PerformClick()
+            Member(Of System.Windows.Forms.Button)(form, "CreateNewLienButton").PerformClick()
+            liens(2).LienHolder = "SECOND BANK"
+            liens(2).Pages = 1
+
+            PayInCash(2)
+            WhenShown(Of BrateNo.TitleLiensPrintForm)(Sub(print) print.CancelButton.PerformClick())
+            Member(Of DevExpress.XtraBars.BarButtonItem)(form, "SaveTool").PerformClick()
+            form.Close()
+            modMain.MainForm = Nothing
+        End Using
+
+        ' The termination: receipted to the lien holder, its document related both ways to the lien's.
+        Dim termDocId = CInt(TestDatabase.Scalar("SELECT TermDocID FROM TitleLiens WHERE LienHolder = 'FIRST BANK' AND DocID = 41 AND Released = 1"))
+        Assert.Equal(7L, CLng(TestDatabase.Scalar("SELECT InstrumentID FROM DocInstruments WHERE DocID = " & termDocId)))
+        Assert.Equal("FIRST BANK", TestDatabase.Scalar("SELECT CustomerName FROM Receipts WHERE ReceiptID = (SELECT ReceiptID FROM Documents WHERE DocID = " & termDocId & ")"))
+        Assert.Equal(2L, CLng(TestDatabase.Scalar("SELECT COUNT(*) FROM RelatedDocs WHERE (DocID = 41 AND RelatedDocID = " & termDocId & ") OR (DocID = " & termDocId & " AND RelatedDocID = 41)")))
+        ' The lien-only receipt: the new lien's document alone; the copied lien keeps the document it had.
+        Dim lienDocId = CInt(TestDatabase.Scalar("SELECT DocID FROM TitleLiens WHERE LienHolder = 'SECOND BANK'"))
+        Dim lienReceiptId = CInt(TestDatabase.Scalar("SELECT ReceiptID FROM Documents WHERE DocID = " & lienDocId))
+        Assert.Equal(6L, CLng(TestDatabase.Scalar("SELECT InstrumentID FROM DocInstruments WHERE DocID = " & lienDocId)))
+        Assert.Equal(1L, CLng(TestDatabase.Scalar("SELECT COUNT(*) FROM ReceiptItems WHERE ReceiptID = " & lienReceiptId)))
+        Assert.Equal(-5D, CDec(TestDatabase.Scalar("SELECT SUM(Amount) FROM Transactions WHERE PaymentType = 'Charge' AND ReceiptID = " & lienReceiptId)))
+        Assert.Equal(2L, CLng(TestDatabase.Scalar("SELECT COUNT(*) FROM TitleLiens WHERE DocID = 41")))
+        Assert.Equal(77L, CLng(TestDatabase.Scalar("SELECT ReceiptID FROM Titles WHERE Number = 'T-900'")))
     End Sub
 
 End Class
