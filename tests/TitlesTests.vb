@@ -246,11 +246,11 @@ Public Class TitlesTests
         Next
     End Sub
 
-    ''' <summary>Answers the next window of the type once it shows, as the user would.</summary>
-    Private Shared Sub WhenShown(Of T As System.Windows.Forms.Form)(answer As Action(Of T))
+    ''' <summary>Answers the next window of the type (and title, when given) once it shows, as the user would.</summary>
+    Private Shared Sub WhenShown(Of T As System.Windows.Forms.Form)(answer As Action(Of T), Optional text As String = Nothing)
         Dim watch As New System.Windows.Forms.Timer With {.Interval = 50}
         AddHandler watch.Tick, Sub()
-                                   Dim shown = System.Windows.Forms.Application.OpenForms.OfType(Of T)().FirstOrDefault(Function(f) f.Visible)
+                                   Dim shown = System.Windows.Forms.Application.OpenForms.OfType(Of T)().FirstOrDefault(Function(f) f.Visible AndAlso (text Is Nothing OrElse f.Text = text))
                                    If shown Is Nothing Then Return
                                    watch.Stop()
                                    answer(shown)
@@ -274,8 +274,14 @@ Public Class TitlesTests
         watch.Start()
     End Sub
 
-    Private Shared Sub OpenTitle(titleId As Integer)
-        GetType(BrateNo.Forms.Titles.TitleForm).Assembly.GetType("BrateNo.FormOpenAndClose").GetMethod("OpenTitle").Invoke(Nothing, {titleId})
+    ''' <summary>Titles > Find Title... with the title's number typed in, as the user would.</summary>
+    Private Shared Sub FindTitle(main As BrateNo.frmMain, number As String)
+        WhenShown(Of System.Windows.Forms.Form)(Sub(ask)
+                                                    ask.Controls.OfType(Of System.Windows.Forms.TextBox)().Single().Text = number
+                                                    ask.Controls.OfType(Of System.Windows.Forms.Button)().Single(Function(b) b.Text = "OK").PerformClick()
+                                                End Sub, "Find Title")
+        main.MainMenuStrip.Items.OfType(Of System.Windows.Forms.ToolStripMenuItem)().SelectMany(Function(m) m.DropDownItems.OfType(Of System.Windows.Forms.ToolStripMenuItem)()).
+            Single(Function(i) i.Name = "FindTitleMenuItem").PerformClick()
     End Sub
 
     <Fact>
@@ -321,7 +327,7 @@ Public Class TitlesTests
             preview.Close()
             form.Close()
 
-            OpenTitle(titleId)
+            FindTitle(main, "t-0001")
             Dim opened = main.MdiChildren.OfType(Of BrateNo.Forms.Titles.TitleForm)().Single()
             Assert.Equal("ANN LEE", opened.Controls.Find("OwnerTextBox", True).Single().Text)
             Assert.Equal("1FTFW1ET5DFC10312", opened.Controls.Find("VINText", True).Single().Text)
@@ -340,7 +346,7 @@ Public Class TitlesTests
             stored.TitleLiens.Add(New TitleLien With {.LienHolder = "FIRST BANK", .DocID = 41, .Pages = 1})
             Call New CSA.Titles.Data.Repository().Titles.Save(stored)
 
-            OpenTitle(stored.ID)
+            FindTitle(main, "T-900")
             Dim form = main.MdiChildren.OfType(Of BrateNo.Forms.Titles.TitleForm)().Single()
             Member(Of DevExpress.XtraBars.BarButtonItem)(form, "UnlockTool").PerformClick()
             Member(Of System.Windows.Forms.TabControl)(form, "TabControl1").SelectedIndex = 1

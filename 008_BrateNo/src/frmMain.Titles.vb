@@ -7,6 +7,7 @@ Namespace BrateNo
         Friend WithEvents AddRegularTitleMenuItem As New ToolStripMenuItem With {.Name = "AddRegularTitleMenuItem", .Text = "Add Regular Title", .Tag = MenuItems.AddRegularTitle}
         Friend WithEvents AddWatercraftTitleMenuItem As New ToolStripMenuItem With {.Name = "AddWatercraftTitleMenuItem", .Text = "Add Watercraft Title", .Tag = MenuItems.AddWatercraftTitle}
         Friend WithEvents AddOlderTitleMenuItem As New ToolStripMenuItem With {.Name = "AddOlderTitleMenuItem", .Text = "Add an Older Title..."}
+        Friend WithEvents FindTitleMenuItem As New ToolStripMenuItem With {.Name = "FindTitleMenuItem", .Text = "Find Title..."}
         Friend WithEvents ManageTitlesBodyTypesMenuItem As New ToolStripMenuItem With {.Name = "ManageTitlesBodyTypesMenuItem", .Text = "Body Types", .Tag = MenuItems.ManageTitlesBodyTypes}
         Friend WithEvents ManageTitlesBrandsMenuItem As New ToolStripMenuItem With {.Name = "ManageTitlesBrandsMenuItem", .Text = "Brands", .Tag = MenuItems.ManageTitlesBrands}
         Friend WithEvents ManageTitlesColorsMenuItem As New ToolStripMenuItem With {.Name = "ManageTitlesColorsMenuItem", .Text = "Colors", .Tag = MenuItems.ManageTitlesColors}
@@ -14,11 +15,12 @@ Namespace BrateNo
         Friend WithEvents ManageTitlesModelsMenuItem As New ToolStripMenuItem With {.Name = "ManageTitlesModelsMenuItem", .Text = "Models", .Tag = MenuItems.ManageTitlesModels}
         Friend WithEvents ManageTitlesOdometerFlagsMenuItem As New ToolStripMenuItem With {.Name = "ManageTitlesOdometerFlagsMenuItem", .Text = "Odometer Flags", .Tag = MenuItems.ManageTitlesOdometerFlags}
         Friend WithEvents ManageTitlesProtectedVINsMenuItem As New ToolStripMenuItem With {.Name = "ManageTitlesProtectedVINsMenuItem", .Text = "Protected VINs", .Tag = MenuItems.ManageTitlesProtectedVINs}
+        Friend WithEvents CancelledTitlesReportMenuItem As New ToolStripMenuItem With {.Name = "CancelledTitlesReportMenuItem", .Text = "Cancelled Titles Report", .Tag = MenuItems.CancelledTitlesReport}
         Friend WithEvents DealersTitleReportMenuItem As New ToolStripMenuItem With {.Name = "DealersTitleReportMenuItem", .Text = "Dealer's Title Report"}
 
         Private Sub frmMain_AddTitlesMenu(sender As Object, e As EventArgs) Handles MyBase.Load
-            TitlesMenu.DropDownItems.AddRange(New ToolStripItem() {AddRegularTitleMenuItem, AddWatercraftTitleMenuItem, AddOlderTitleMenuItem, New ToolStripSeparator, ManageTitlesBodyTypesMenuItem, ManageTitlesBrandsMenuItem, ManageTitlesColorsMenuItem, ManageTitlesMakesMenuItem,
-                ManageTitlesModelsMenuItem, ManageTitlesOdometerFlagsMenuItem, New ToolStripSeparator, ManageTitlesProtectedVINsMenuItem, New ToolStripSeparator, DealersTitleReportMenuItem})
+            TitlesMenu.DropDownItems.AddRange(New ToolStripItem() {AddRegularTitleMenuItem, AddWatercraftTitleMenuItem, AddOlderTitleMenuItem, FindTitleMenuItem, New ToolStripSeparator, ManageTitlesBodyTypesMenuItem, ManageTitlesBrandsMenuItem, ManageTitlesColorsMenuItem, ManageTitlesMakesMenuItem,
+                ManageTitlesModelsMenuItem, ManageTitlesOdometerFlagsMenuItem, New ToolStripSeparator, ManageTitlesProtectedVINsMenuItem, New ToolStripSeparator, CancelledTitlesReportMenuItem, DealersTitleReportMenuItem})
             MainMenu.Items.Insert(MainMenu.Items.IndexOf(WindowMenu), TitlesMenu)
         End Sub
 
@@ -72,5 +74,34 @@ Namespace BrateNo
             form.Show()
         End Sub
 
+        ''' <summary>Every cancelled title in the cancelled titles report, in the preview, for users who may run it.</summary>
+        Private Sub CancelledTitlesReportMenuItem_Click(sender As Object, e As EventArgs) Handles CancelledTitlesReportMenuItem.Click
+            If Not CurrentUser.HasRights("tl_cancel_report") Then
+                InsRightsMessage()
+                Return
+            End If
+            Dim report As New Global.BrateNo.CancelledTitlesReport With {.CriteriaString = "All cancelled titles"}
+            report.DataSource = New CSA.Titles.Data.Repository().TitlesReports.GetCancelledTitles()
+            report.Run()
+            Dim preview As New Global.BrateNo.frmPreview With {.Text = "Cancelled Titles Report", .MdiParent = Me}
+            preview.arView.Document = report.Document
+            preview.Show()
+        End Sub
+        ''' <summary>Opens the stored title of the number or VIN asked for (the newest when several hold the VIN).</summary>
+        Private Sub FindTitleMenuItem_Click(sender As Object, e As EventArgs) Handles FindTitleMenuItem.Click
+            Dim wanted As String = InputBox("Title number or VIN:", "Find Title").Trim()
+            If wanted = "" Then Return
+            Dim titleId As Object
+            Using cmd As New System.Data.OleDb.OleDbCommand("SELECT ID FROM Titles WHERE Number = ? OR VIN = ? ORDER BY ID DESC", SharedConnection)
+                cmd.Parameters.AddWithValue("@Number", wanted)
+                cmd.Parameters.AddWithValue("@VIN", wanted)
+                titleId = cmd.ExecuteScalar()
+            End Using
+            If titleId Is Nothing Then
+                MessageBox.Show("No title has the number or VIN " & wanted & ".", "Find Title", MessageBoxButtons.OK, MessageBoxIcon.Information)
+                Return
+            End If
+            FormOpenAndClose.OpenTitle(CInt(titleId))
+        End Sub
     End Class
 End Namespace

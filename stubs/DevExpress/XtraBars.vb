@@ -294,8 +294,10 @@ Namespace DevExpress.XtraBars
 
         Public ReadOnly Property LinksPersistInfo As New LinksInfo
 
+        ''' <summary>A link added once the bars are built shows at once.</summary>
         Public Sub AddItem(item As BarItem)
             LinksPersistInfo.Add(New LinkPersistInfo(item))
+            If Manager IsNot Nothing Then Manager.RebuildBars()
         End Sub
 
         Protected Overrides Function NewStripItem(inMenu As Boolean) As ToolStripItem

@@ -2210,6 +2210,7 @@ INSERT INTO [Keys] ([KeyID], [KeyName]) VALUES ('birthdeath_override_copies', 'O
 INSERT INTO [Keys] ([KeyID], [KeyName]) VALUES ('tl_add', 'AddNewTitle');
 INSERT INTO [Keys] ([KeyID], [KeyName]) VALUES ('tl_edit', 'EditTitles');
 INSERT INTO [Keys] ([KeyID], [KeyName]) VALUES ('titles_verify_protected_vin', 'VerifyProtectedVINS');
+INSERT INTO [Keys] ([KeyID], [KeyName]) VALUES ('tl_cancel_report', 'CancelledTitlesReportAccess');
 -- The eRecording workflow: who may work its queues (the management window lists users holding it), and the steps
 -- a queue can run, as the eRecording queue database update installs them.
 INSERT INTO [Keys] ([KeyID], [KeyName]) VALUES ('er_access', 'eRecordingAccess');

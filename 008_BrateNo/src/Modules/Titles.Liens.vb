@@ -416,6 +416,17 @@ Namespace BrateNo
             End Set
         End Property
 
+        ''' <summary>The full name of the user who issued the title.</summary>
+        Public ReadOnly Property IssuedByFullName As String
+            Get
+                If Not IssuedBy.HasValue Then Return ""
+                Using cn = CSA.Titles.DataManager.OpenConnection(), cmd As New System.Data.OleDb.OleDbCommand("SELECT FullName FROM Users WHERE UserID = ?", cn)
+                    cmd.Parameters.AddWithValue("?", IssuedBy.Value)
+                    Return cmd.ExecuteScalar() & ""
+                End Using
+            End Get
+        End Property
+
         Public ReadOnly Property Status As String
             Get
                 If Cancelled.GetValueOrDefault() Then Return "Cancelled"

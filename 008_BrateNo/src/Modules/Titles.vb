@@ -259,6 +259,17 @@ Namespace CSA.Titles
                 End Using
                 Return table
             End Function
+
+            ''' <summary>The cancelled titles, by number: when and why each was cancelled.</summary>
+            Public Function GetCancelledTitles() As DataTable
+                Dim table As New DataTable("Titles")
+                Using cn = DataManager.OpenConnection(), cmd As New OleDbCommand("SELECT Number, CancelledDateTime AS CanceledDate, Make1 AS Make, VIN, CancelledDescription AS Description, Year FROM Titles WHERE Cancelled = 1 ORDER BY Number", cn)
+                    Using adapter As New OleDbDataAdapter(cmd)
+                        adapter.Fill(table)
+                    End Using
+                End Using
+                Return table
+            End Function
         End Class
 
         ''' <summary>VINs flagged as protected: a title with one needs leave to change it while the flag is in force.</summary>

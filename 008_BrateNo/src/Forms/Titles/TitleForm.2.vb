@@ -40,6 +40,7 @@ Partial Public Class TitleForm
 
     Public Sub New()
         InitializeComponent()
+        _BindShownValuesOneWay()
         _LoadLookups()
     End Sub
 

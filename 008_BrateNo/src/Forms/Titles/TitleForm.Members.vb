@@ -137,5 +137,46 @@ Partial Public Class TitleForm
             If kept IsNot Nothing Then combo.SelectedValue = kept
         Next
     End Sub
+    ''' <summary>
+    ''' The links' documents and receipt, the issuing user and the status are only shown: their
+    ''' bindings never write back (a link left blank has no number to give its title or lien).
+    ''' </summary>
+    Private Sub _BindShownValuesOneWay()
+        For Each shown As Control In {ViewReceiptLink, ViewDocumentLink, IssuedByTextBox, StatusLabel, ViewLienDocumentLinkLabel, ViewTermDocumentLinkLabel}
+            For Each binding As Binding In shown.DataBindings
+                binding.DataSourceUpdateMode = DataSourceUpdateMode.Never
+            Next
+        Next
+    End Sub
+    ''' <summary>Adds Cancel Title... to the window's Title menu.</summary>
+    Private Sub TitleForm_AddCancelTitle(sender As Object, e As EventArgs) Handles MyBase.Load
+        Dim cancelItem As New DevExpress.XtraBars.BarButtonItem(BarManager1, "Cancel Title...") With {.Name = "CancelTitleBarButton"}
+        TitleMenu.AddItem(cancelItem)
+        AddHandler cancelItem.ItemClick, AddressOf CancelTitleBarButton_ItemClick
+    End Sub
+
+    ''' <summary>
+    ''' Cancels the stored title, while it is not being edited, as of the date, time and reason asked;
+    ''' for users who may edit titles.
+    ''' </summary>
+    Private Sub CancelTitleBarButton_ItemClick(sender As Object, e As DevExpress.XtraBars.ItemClickEventArgs)
+        If Not CurrentUser.HasRights("tl_edit") Then
+            InsRightsMessage()
+            Return
+        End If
+        If _title Is Nothing OrElse _title.ID <= 0 OrElse _title.Cancelled.GetValueOrDefault() OrElse Not UnlockTool.Enabled Then
+            Beep()
+            Return
+        End If
+        Using dialog As New TitleCancelForm With {.FormTitle = "Cancel Title"}
+            If dialog.ShowDialog(Me) <> DialogResult.OK Then Return
+            _title.Cancelled = True
+            _title.CancelledDateTime = dialog.SelectedCancelDateTime
+            _title.CancelledDescription = dialog.CancelReasonText.Text
+        End Using
+        _title.TitleAction = LogActionTypes.Update
+        _repo.Titles.Save(_title)
+        _LoadTitle(_title.ID)
+    End Sub
 End Class
 End Namespace
