@@ -26,6 +26,7 @@ Partial Public Class frmDocument
         tbbViewDetails.Enabled = Not bIsNewDoc
         tbbPT55Report.Enabled = Not bIsNewDoc
         FlagForDeletionBarButton.Enabled = Not bIsNewDoc
+        linkViewReceipt.Enabled = iReceiptID > 0 AndAlso CurrentUser.HasRights("rec_access")
         Dim flagged As Boolean = Not bIsNewDoc AndAlso HasIDocFlag()
         FlagForDeletionBarButton.Visibility = If(flagged, DevExpress.XtraBars.BarItemVisibility.Never, DevExpress.XtraBars.BarItemVisibility.Always)
         RestartIDocSyncBarButton.Visibility = If(flagged, DevExpress.XtraBars.BarItemVisibility.Always, DevExpress.XtraBars.BarItemVisibility.Never)
@@ -184,6 +185,11 @@ Partial Public Class frmDocument
         ' The designer's own value, set before the window exists, is not the user's choice.
         If Not IsHandleCreated Then Exit Sub
         AppOptions.SetOptionByUser("doc_nav_type", CurrentUser.UserID, cboNavType.EditValue & "")
+    End Sub
+
+    ''' <summary>View Receipt...: the receipt the document was recorded on, in the receipt window.</summary>
+    Private Sub linkViewReceipt_LinkClicked(ByVal sender As Object, ByVal e As LinkLabelLinkClickedEventArgs) Handles linkViewReceipt.LinkClicked
+        OpenReceipt(iReceiptID)
     End Sub
 
     ''' <summary>The hidden box past the last field sends the tab key back to the first field of the tab shown.</summary>
