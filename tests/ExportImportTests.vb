@@ -46,7 +46,7 @@ Public Class ExportImportTests
         Return connectionString
     End Function
 
-    Private Shared Function _NewFolder() As String
+    Friend Shared Function _NewFolder() As String
         Dim folder = Path.Combine(Path.GetTempPath(), "BrateNoTests", Guid.NewGuid().ToString("N"))
         Directory.CreateDirectory(folder)
         Return folder
@@ -267,7 +267,7 @@ Public Class ExportImportTests
     ''' documents in the Recorder department: a warranty deed with a grantor's address, a grantee,
     ''' a legal and a page image, and a mortgage relating to it. Returns the resource folder.
     ''' </summary>
-    Private Shared Function _RecordTwoDocuments(folder As String) As String
+    Friend Shared Function _RecordTwoDocuments(folder As String) As String
         Dim file As String = New System.Data.Common.DbConnectionStringBuilder With {.ConnectionString = TestDatabase.Create()}("Data Source").ToString()
         SqlServer.SqliteFiles.DataFolder = Path.GetDirectoryName(file)
         Assert.True(modMain.SetDatabase("(local)", "BrateNo"))

@@ -12,6 +12,7 @@ Public Class frmLog
     Private _serverName As String
     Private _databaseName As String
     Dim dtLog As New DataTable
+    Dim loadingSections As Boolean
 
 
     Property ServerName() As String
@@ -114,7 +115,10 @@ Public Class frmLog
         For Each dr In dt.Rows
             lstSection.Add(dr("ConversionSection"))
         Next
+        ' The new list selects its blank entry, which would reload the sections again.
+        loadingSections = True
         cboSection.DataSource = lstSection
+        loadingSections = False
 
     End Sub
 
@@ -378,13 +382,14 @@ Public Class frmLog
 
     Sub ShowFieldData()
         If gridLog.CurrentRow Is Nothing Then Exit Sub
-        Dim Comment As String = gridLog.CurrentRow.Cells(6).Value.ToString
+        ' Mono's grid enters a row's cell while binding it, before the row has its values.
+        Dim Comment As String = gridLog.CurrentRow.Cells(3).Value & ""
         ' Cells 7 to 10 are Original Value, New Value, Exception and Detail, in designer column
         ' order.
-        Dim OriginalValue As String = gridLog.CurrentRow.Cells(7).Value.ToString
-        Dim NewValue As String = gridLog.CurrentRow.Cells(8).Value.ToString
-        Dim EValue As String = gridLog.CurrentRow.Cells(9).Value.ToString
-        Dim iValue As String = gridLog.CurrentRow.Cells(10).Value.ToString
+        Dim OriginalValue As String = gridLog.CurrentRow.Cells(7).Value & ""
+        Dim NewValue As String = gridLog.CurrentRow.Cells(8).Value & ""
+        Dim EValue As String = gridLog.CurrentRow.Cells(9).Value & ""
+        Dim iValue As String = gridLog.CurrentRow.Cells(10).Value & ""
         ' Row is computed but only the total row count is displayed.
         Dim Row As Integer = gridLog.CurrentCellAddress.Y + 1
         txtComment.Text = Comment
@@ -450,6 +455,7 @@ Public Class frmLog
     End Sub
 
     Private Sub cboSection_SelectedValueChanged(sender As Object, e As EventArgs) Handles cboSection.SelectedValueChanged
+        If loadingSections Then Exit Sub
         ' Choosing a section narrows only the type list. Clearing it reloads all three lists
         ' unfiltered.
         If Not String.IsNullOrWhiteSpace(cboSection.Text) Then

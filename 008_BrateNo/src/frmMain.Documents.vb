@@ -19,6 +19,8 @@ Namespace BrateNo
 
         Friend WithEvents AddNewDeathCertificateMenuItem As New ToolStripMenuItem With {.Name = "AddNewDeathCertificateMenuItem", .Text = "Add New Death Certificate", .Tag = MenuItems.AddNewDeathCertificate}
 
+        Friend WithEvents SearchDocumentsMenuItem As New ToolStripMenuItem With {.Name = "SearchDocumentsMenuItem", .Text = "Search Documents", .Tag = MenuItems.SearchDocuments}
+
         Private Sub frmMain_AddDocumentMenuItems(sender As Object, e As EventArgs) Handles MyBase.Load
             FileMenu.DropDownItems.Insert(0, DirectIndexingMenuItem)
             FileMenu.DropDownItems.Insert(1, PrintDocumentLabelsMenuItem)
@@ -28,6 +30,7 @@ Namespace BrateNo
             FileMenu.DropDownItems.Insert(5, BatchScanMenuItem)
             FileMenu.DropDownItems.Insert(6, AddNewBirthCertificateMenuItem)
             FileMenu.DropDownItems.Insert(7, AddNewDeathCertificateMenuItem)
+            FileMenu.DropDownItems.Insert(0, SearchDocumentsMenuItem)
         End Sub
 
         ''' <summary>A new document indexed directly (the document window in direct indexing mode).</summary>
@@ -44,6 +47,12 @@ Namespace BrateNo
             document.MdiParent = Me
             document.Show()
             document.NewBirthDeathDoc(If(sender Is AddNewBirthCertificateMenuItem, Tyler.BirthAndDeath.Enums.Types.Birth, Tyler.BirthAndDeath.Enums.Types.Death))
+        End Sub
+
+        Private Sub SearchDocumentsMenuItem_Click(sender As Object, e As EventArgs) Handles SearchDocumentsMenuItem.Click
+            Dim form As New frmDocSearch
+            form.MdiParent = Me
+            form.Show()
         End Sub
 
         Private Sub PrintDocumentLabelsMenuItem_Click(sender As Object, e As EventArgs) Handles PrintDocumentLabelsMenuItem.Click

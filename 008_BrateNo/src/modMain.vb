@@ -20,8 +20,20 @@ Public Module modMain
     Public SqlConnectionString As String = String.Empty
     ''' <summary>The selected database for the OleDb code.</summary>
     Public DBConStr As String = String.Empty
-    ''' <summary>An open connection to the selected database, shared by the OleDb code.</summary>
-    Public SharedConnection As OleDbConnection
+    ''' <summary>
+    ''' An open connection to the selected database, shared by the OleDb code; code that closes it
+    ''' when done (the conversion review) finds it open again at its next use.
+    ''' </summary>
+    Public Property SharedConnection As OleDbConnection
+        Get
+            If _sharedConnection IsNot Nothing AndAlso _sharedConnection.State = ConnectionState.Closed Then _sharedConnection.Open()
+            Return _sharedConnection
+        End Get
+        Set(value As OleDbConnection)
+            _sharedConnection = value
+        End Set
+    End Property
+    Private _sharedConnection As OleDbConnection
     Public ProcessesRunning As New List(Of BackgroundProcess)
     ''' <summary>This run of the program, as the check-out records name it.</summary>
     Public ApplicationId As String = Guid.NewGuid().ToString()
@@ -73,7 +85,7 @@ Public Module modMain
             Return False
         End Try
 
-        If SharedConnection IsNot Nothing Then SharedConnection.Close()
+        If _sharedConnection IsNot Nothing Then _sharedConnection.Close()
         SharedConnection = connection
         SqlConnectionString = sql.ConnectionString
         DBConStr = ole.ConnectionString

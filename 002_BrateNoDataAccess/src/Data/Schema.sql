@@ -2136,6 +2136,7 @@ INSERT INTO [Keys] ([KeyID], [KeyName]) VALUES ('doc_access', 'AccessDocuments')
 INSERT INTO [Keys] ([KeyID], [KeyName]) VALUES ('doc_edit', 'EditDocument');
 INSERT INTO [Keys] ([KeyID], [KeyName]) VALUES ('direct_indexing', 'AllowDirectIndexing');
 INSERT INTO [Keys] ([KeyID], [KeyName]) VALUES ('print_doc_labels', 'PrintDocumentLabels');
+INSERT INTO [Keys] ([KeyID], [KeyName]) VALUES ('email_images', 'EmailImages');
 INSERT INTO [Keys] ([KeyID], [KeyName]) VALUES ('documents_view_internal_notes', 'ViewInternalNotes');
 INSERT INTO [Keys] ([KeyID], [KeyName]) VALUES ('view_nonvalidated', 'ViewNonValidatedDocuments');
 INSERT INTO [Keys] ([KeyID], [KeyName]) VALUES ('view_nonvalidated_images', 'ViewNonValidatedImages');

@@ -3,7 +3,8 @@ Imports System.Data.OleDb
 Namespace BrateNo
 ''' <summary>
 ''' What the document windows ask before opening, deleting or re-opening a document: whether it
-''' exists, whether an instrument of it is restricted, and whether a window shows it.
+''' exists, whether an instrument of it is restricted, and whether a window shows it; and the page
+''' shown for an image file that is missing.
 ''' </summary>
 Public Module DocumentsModule
 
@@ -37,6 +38,17 @@ Public Module DocumentsModule
             MessageBox.Show("This document is checked out by " & held.UserFullName & " on " & held.Workstation & ".", "Document Checked Out", MessageBoxButtons.OK, MessageBoxIcon.Information)
         End If
         Return held
+    End Function
+
+    ''' <summary>What is shown and printed for a page whose image file is missing: a white page naming the file.</summary>
+    Public Function GetImageNotFound(ByVal path As String) As Bitmap
+        Dim page As New Bitmap(850, 1100)
+        Using g = Graphics.FromImage(page), font As New Font("Arial", 14, FontStyle.Bold), small As New Font("Arial", 9)
+            g.Clear(Color.White)
+            g.DrawString("Image Not Found", font, Brushes.Black, New RectangleF(50, 450, 750, 40), New StringFormat With {.Alignment = StringAlignment.Center})
+            g.DrawString(path, small, Brushes.DimGray, New RectangleF(50, 500, 750, 100), New StringFormat With {.Alignment = StringAlignment.Center})
+        End Using
+        Return page
     End Function
 
     Private Function Scalar(ByVal sql As String, ByVal docID As Integer) As Object
