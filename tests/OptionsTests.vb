@@ -172,10 +172,22 @@ Public Class OptionsTests
                                         fillIn.Stop()
                                         Find(Of TextBox)(instrument, "txtInstName").Text = "Warranty Deed"
                                         Find(Of TextBox)(instrument, "txtInstCode").Text = "WD"
-                                        Dim recording = CType(Find(Of DataGridView)(instrument, "gridDepts").DataSource, DataTable).Select("DeptID = '1'").Single()
-                                        recording("Selected") = True
-                                        recording("FeeStructureID") = 7
-                                        Find(Of Button)(instrument, "btnOK").PerformClick()
+                                        ' The Recording department ticked and its fee structure picked in the grid, as clicked.
+                                        Dim grid = Find(Of DataGridView)(instrument, "gridDepts")
+                                        Find(Of TabControl)(instrument, "TabControl1").SelectedIndex = 1
+                                        grid.CurrentCell = grid.Rows(0).Cells("CheckBoxes")
+                                        grid.BeginEdit(True)
+                                        CType(grid.CurrentCell, DataGridViewCheckBoxCell).EditingCellFormattedValue = True
+                                        grid.NotifyCurrentCellDirty(True)
+                                        grid.CurrentCell = grid.Rows(0).Cells("comboFees")
+                                        grid.BeginEdit(True)
+                                        CType(grid.EditingControl, ComboBox).SelectedIndex = 0
+                                        Using refused = SetupTests.WhenShown(Of BrateNo.frmWarnList)(Sub(warnings)
+                                                                                                       warnings.Close()
+                                                                                                       instrument.BeginInvoke(New Action(AddressOf instrument.Close))
+                                                                                                   End Sub)
+                                            Find(Of Button)(instrument, "btnOK").PerformClick()
+                                        End Using
                                     End Sub
             fillIn.Start()
             Find(Of Button)(list, "ButtonAdd").PerformClick()

@@ -223,6 +223,40 @@ Public Class ReceiptTests
     End Sub
 
     <Fact>
+    Public Sub PrepaymentOnANewDatabaseIsNumberedInTheDrawerShownAndIsRefundable()
+        SelectFreshDatabase()
+        TestDatabase.Execute("INSERT INTO Customers (CustomerID, Name, SelectionName, Active, Credit, Debit) VALUES (9, 'TITLE CO', 'TITLE CO', 1, 0, 1)",
+                "INSERT INTO PaymentTypes (PaymentTypeID, Name, Reference, OnAccount, RefRequired, ChargeDefault, NonChargeDefault, Refund, DefaultRefund) VALUES (1, 'Cash', '', 0, 0, 1, 1, 1, 1)",
+                "INSERT INTO CashDrawers (CashDrawerID, Name, Workstation, Active) VALUES (4, 'Drawer 1', 'REC-01', 1)")
+        modMain.CurrentConnectionInfo = New BrateNo.Common.Core.DatabaseConnectionInfo With {.Name = "BrateNo", .Server = "(local)", .Database = "BrateNo"}
+
+        Using main As New BrateNo.frmMain
+            modMain.MainForm = main
+            main.Show()
+            ' A POA of 50, then at once a refund of 15 on the customer's account.
+            For Each entry In {New With {.Menu = "New POA", .Amount = "50"}, New With {.Menu = "New Refund on Account", .Amount = "15"}}
+                SetupTests.MenuItem(main, entry.Menu).PerformClick()
+                Dim form = main.MdiChildren.OfType(Of BrateNo.Forms.ReceiptingAndPayments.POAForm)().Single()
+                Dim customers = Control(Of ComboBox)(form, "cboCustomer")
+                customers.SelectedIndex = customers.FindStringExact("TITLE CO")
+                Control(Of Button)(form, "btnSelect").PerformClick()
+                If entry.Amount = "15" Then Assert.Equal(Format(50D, "Currency"), Control(Of TextBox)(form, "txtBalance").Text)
+                Control(Of ComboBox)(form, "cboPaymentType").SelectedIndex = Control(Of ComboBox)(form, "cboPaymentType").FindStringExact("Cash")
+                Control(Of TextBox)(form, "txtAmount").Text = entry.Amount
+                Control(Of Button)(form, "btnAdd").PerformClick()
+                Control(Of TextBox)(form, "txtNotes").Text = "Closing out"
+                Control(Of Button)(form, "btnSave").PerformClick()
+                Assert.True(form.IsDisposed)
+            Next
+            modMain.MainForm = Nothing
+        End Using
+
+        Assert.Equal("1,4", TestDatabase.Scalar("SELECT ReceiptNumber || ',' || CashDrawerID FROM Receipts WHERE Type = 'POA'"))
+        Assert.Equal(15D, CDec(TestDatabase.Scalar("SELECT SUM(Amount) FROM Transactions WHERE TransactionType = 'ROA'")))
+        Assert.Equal(35D, CDec(modMain.GetOpenPOAs(9, Now).Rows.Cast(Of System.Data.DataRow).Single()("Balance")))
+    End Sub
+
+    <Fact>
     Public Sub FeeFormulasTakeTheirInputValuesAndAnUnreadableFormulaChargesNothing()
         SelectFreshDatabase()
         TestDatabase.Execute("INSERT INTO Instruments (InstrumentID, Name) VALUES (5, 'Mortgage')",

@@ -192,4 +192,14 @@ Public Class ReportsTests
         Assert.Equal({"JOHN"}, item.Owners.Select(Function(owner) owner.OwnerFirstName))
     End Sub
 
+    <Fact>
+    Public Sub BirthAndDeathReportPreviewOpensInTheMainWindow()
+        Using main = SetupTests.MainWindow()
+            SetupTests.MenuItem(main, "Birth and Death Report").PerformClick()
+            Dim criteria = System.Windows.Forms.Application.OpenForms.OfType(Of BrateNo.Forms.ReportDialogs.BirthDeathRecordReportCriteriaForm)().Single()
+            CType(criteria.Controls.Find("PreviewButton", True).Single(), System.Windows.Forms.Button).PerformClick()
+            Assert.Single(main.MdiChildren.OfType(Of BrateNo.frmPreview)())
+        End Using
+    End Sub
+
 End Class

@@ -29,6 +29,37 @@ Public Class SetupTests
         dialog.Close()
     End Sub
 
+    ''' <summary>
+    ''' Acts on the first visible window of type T once it shows (a dialog shown modally holds the
+    ''' test); disposing what this returns stops the wait.
+    ''' </summary>
+    Friend Shared Function WhenShown(Of T As Form)(ByVal act As Action(Of T)) As Timer
+        Dim wait As New Timer With {.Interval = 50}
+        AddHandler wait.Tick, Sub()
+                                  Dim shown = Application.OpenForms.OfType(Of T)().FirstOrDefault(Function(f) f.Visible)
+                                  If shown Is Nothing Then Return
+                                  wait.Stop()
+                                  act(shown)
+                              End Sub
+        wait.Start()
+        Return wait
+    End Function
+
+    ''' <summary>The main window on a fresh database, logged in as admin.</summary>
+    Friend Shared Function MainWindow() As BrateNo.frmMain
+        SelectFreshDatabase()
+        modMain.CurrentUser = BrateNo.CurrentUserInfo.Login("admin", "admin")
+        modMain.CurrentConnectionInfo = New BrateNo.Common.Core.DatabaseConnectionInfo With {.Name = "BrateNo", .Server = "(local)", .Database = "BrateNo"}
+        Dim main As New BrateNo.frmMain
+        modMain.MainForm = main
+        main.Show()
+        Return main
+    End Function
+
+    Friend Shared Function MenuItem(ByVal main As BrateNo.frmMain, ByVal text As String) As ToolStripMenuItem
+        Return main.MainMenuStrip.Items.OfType(Of ToolStripMenuItem)().SelectMany(Function(m) m.DropDownItems.OfType(Of ToolStripMenuItem)()).Single(Function(i) i.Text = text)
+    End Function
+
     Private Shared Function Listed(ByVal list As Form, ByVal grid As String) As IEnumerable(Of Object)
         Return CType(Find(Of DevExpress.XtraGrid.GridControl)(list, grid).DataSource, IEnumerable).Cast(Of Object)()
     End Function
@@ -88,12 +119,14 @@ Public Class SetupTests
     End Sub
 
     <Fact>
-    Public Sub AdjustmentTypeSavedByItsEditorIsListedWithItsChargeAccount()
+    Public Sub AdjustmentTypeSavedByItsEditorIsListedWithTheRevenueAccountMadeInItsEditorAndItsSign()
         SelectFreshDatabase()
-        Using command = modMain.SharedConnection.CreateCommand()
-            command.CommandText = "INSERT INTO Accounts (AccountID, Name, AccountNumber, Active, SortOrder, AccountType) VALUES (4, 'Returned Checks', '100-400', 1, 1, 3)"
-            command.ExecuteNonQuery()
+        Using editor As New BrateNo.Forms.Customers.EditAccountDetails(True, New BrateNo.Common.POCO.Account With {.Active = True})
+            Find(Of ComboBox)(editor, "ComboBoxAccountType").SelectedIndex = 0
+            Find(Of DevExpress.XtraEditors.TextEdit)(editor, "TextEditSortOrder").Text = "4"
+            SaveThrough(editor, "ButtonOk", "TextBoxAccountName", "Returned Checks", "TextBoxAccountNumber", "100-400")
         End Using
+        Dim accountId = CInt(TestDatabase.Scalar("SELECT AccountID FROM Accounts WHERE Name = 'Returned Checks' AND SortOrder = 4"))
 
         Using editor As New BrateNo.Forms.ReceiptingAndPayments.EditAdjustmentType(True, New BrateNo.Common.POCO.ReceiptAdjustmentType())
             editor.Show()
@@ -102,7 +135,7 @@ Public Class SetupTests
             While accounts.DataSource Is Nothing AndAlso waited.Elapsed.TotalSeconds < 20
                 Application.DoEvents()
             End While
-            accounts.SelectedValue = 4
+            accounts.SelectedValue = accountId
             Find(Of RadioButton)(editor, "RadioButtonNegative").Checked = True
             Find(Of RadioButton)(editor, "RadioButtonAffectsCashFalse").Checked = True
             SaveThrough(editor, "ButtonOk", "TextBoxName", "NSF", "TextBoxDescription", "Returned check")
@@ -110,8 +143,8 @@ Public Class SetupTests
 
         Using list As New BrateNo.Forms.ReceiptingAndPayments.AdjustmentTypesList
             Dim saved = Listed(list, "GridControlAdjustmentTypes").Cast(Of BrateNo.Common.POCO.ReceiptAdjustmentType).Single(Function(a) a.Name = "NSF")
-            Assert.Equal(4, saved.RevenueAccountID)
-            Assert.True(saved.IsNegative)
+            Assert.Equal(accountId, saved.RevenueAccountID)
+            Assert.Equal("Negative", saved.IsNegativeText)
             Assert.False(saved.AffectsCash)
         End Using
     End Sub
@@ -312,6 +345,127 @@ Public Class SetupTests
             Assert.Equal({"Recording", "[pages] * 5"}, {storedItem.Name, storedItem.Formula})
             Assert.Equal(6, storedItem.AccountId)
         End Using
+    End Sub
+
+    <Fact>
+    Public Sub NewCustomerSavedByItsEditorIsListedUnderTheNameTyped()
+        SelectFreshDatabase()
+        modMain.CurrentUser = BrateNo.CurrentUserInfo.Login("admin", "admin")
+        ' What the customer list's Add hands the editor.
+        Dim info = New BrateNo.Services.CustomerService(modMain.SqlConnectionString).GetCustomerListInitializationInfo(1).EditCustomerInitializationInfo
+        info.IsNew = True
+        info.Customer = New BrateNo.Common.POCO.Customer With {.PrintReturnLabels = True, .IsActive = True}
+
+        Using editor As New BrateNo.Forms.Customers.EditCustomer(info), refused = WhenShown(Of BrateNo.Forms.MiscellaneousDialogs.DisplayValidationResultsForm)(Sub(list) list.Close())
+            SaveThrough(editor, "ButtonOk", "TextBoxName", "ACME TITLE", "TextBoxCity", "Fargo")
+        End Using
+
+        Assert.Equal("ACME TITLE", TestDatabase.Scalar("SELECT SelectionName FROM Customers WHERE Name = 'ACME TITLE' AND City = 'Fargo'"))
+    End Sub
+
+    <Fact>
+    Public Sub NewAdjustmentListsItsTypesAndPaymentTypesByName()
+        Using main = MainWindow()
+            TestDatabase.Execute("INSERT INTO ReceiptAdjustmentTypes (ReceiptAdjustmentTypeID, Name, IsNegative, AffectsCash) VALUES (2, 'NSF', 1, 0)",
+                "INSERT INTO PaymentTypes (PaymentTypeID, Name, Refund) VALUES (1, 'Cash', 1)")
+            MenuItem(main, "New Adjustment").PerformClick()
+            Dim adjustment = main.MdiChildren.OfType(Of BrateNo.Forms.ReceiptingAndPayments.AdjustmentReceiptForm)().Single()
+            Dim types = Find(Of ComboBox)(adjustment, "ComboBoxAdjustmentTypes")
+            Dim waited = Stopwatch.StartNew()
+            While types.DataSource Is Nothing AndAlso waited.Elapsed.TotalSeconds < 20
+                Application.DoEvents()
+            End While
+            Dim payments = Find(Of ComboBox)(adjustment, "ComboBoxPaymentTypes")
+            Assert.Equal({"", "NSF"}, types.Items.Cast(Of Object).Select(Function(i) types.GetItemText(i)))
+            Assert.Equal({"", "Cash"}, payments.Items.Cast(Of Object).Select(Function(i) payments.GetItemText(i)))
+            adjustment.Close()
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub SeededAdministratorMayValidateAndKeepTheERecordingVendors()
+        Using main = MainWindow()
+            MenuItem(main, "Return && Validate Documents").PerformClick()
+            Dim returns = Application.OpenForms.OfType(Of BrateNo.Forms.Documents.frmReturnDocuments)().Single()
+            Assert.True(Find(Of CheckBox)(returns, "chkMarkAsValidated").Enabled)
+            returns.Close()
+            Using vendors As New BrateNo.eRecordingManageVendorsForm
+                vendors.Show()
+                Assert.True(Find(Of Button)(vendors, "AddButton").Enabled)
+            End Using
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub SubdivisionAddedInTheCitiesWindowOfTheMainWindowIsSaved()
+        Using main = MainWindow()
+            TestDatabase.Execute("INSERT INTO Cities (CityID, CityName) VALUES (2, 'Fargo')")
+            MenuItem(main, "Manage Cities & Subdivisions").PerformClick()
+            Dim cities = main.MdiChildren.OfType(Of BrateNo.Forms.CitySubdivision.MaintainCitiesAndSubdivisionsForm)().Single()
+            Dim tree = Find(Of TreeView)(cities, "TreeViewCitiesAndSubdivisions")
+            Dim waited = Stopwatch.StartNew()
+            While tree.Nodes.Count = 0 AndAlso waited.Elapsed.TotalSeconds < 20
+                Application.DoEvents()
+            End While
+            tree.SelectedNode = tree.Nodes.Cast(Of TreeNode).Single(Function(n) n.Text = "Fargo")
+
+            WhenShown(Of BrateNo.Forms.CitySubdivision.MaintainSubdivisionDetailsForm)(
+                Sub(details)
+                    Find(Of TextBox)(details, "txtSubName").Text = "Oak Park"
+                    Find(Of Button)(details, "btnOK").PerformClick()
+                End Sub)
+            Find(Of Button)(cities, "btnAddSubdiv").PerformClick()
+            Find(Of Button)(cities, "btnOK").PerformClick()
+        End Using
+
+        Assert.Equal("Oak Park", TestDatabase.Scalar("SELECT SubdivisionName FROM Subdivisions WHERE CityID = 2"))
+    End Sub
+
+    <Fact>
+    Public Sub SetupListsOpenedFromTheMenuCloseWithTheirCloseButtons()
+        Using main = MainWindow()
+            For Each list In {({"Locked Record Admin", "btnCancel"}), ({"Manage eRecording Vendors", "CloseButton"}), ({"Manage Adjustment Types", "ButtonClose"})}
+                Dim press As New Timer With {.Interval = 50}
+                AddHandler press.Tick, Sub()
+                                           Dim shown = Application.OpenForms.OfType(Of Form)().FirstOrDefault(Function(f) f.Owner Is main AndAlso f.Visible)
+                                           If shown Is Nothing Then Return
+                                           press.Stop()
+                                           Find(Of Button)(shown, list(1)).PerformClick()
+                                       End Sub
+                Dim open = Application.OpenForms.Cast(Of Form).Count(Function(f) f.Visible)
+                press.Start()
+                MenuItem(main, list(0)).PerformClick()
+                press.Stop()
+                Assert.Equal(open, Application.OpenForms.Cast(Of Form).Count(Function(f) f.Visible))
+            Next
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub DeclinedValidationKeepsTheEditDialogOpenWithWhatWasTyped()
+        SelectFreshDatabase()
+        Dim retry As Timer = Nothing
+        Using editor As New BrateNo.Forms.ReceiptingAndPayments.EditPaymentType(True, New BrateNo.Common.POCO.PaymentType())
+            WhenShown(Of BrateNo.Forms.ReceiptingAndPayments.EditPaymentType)(
+                Sub(shown)
+                    Find(Of TextBox)(shown, "TextBoxReference").Text = "MO #"
+                    ' OK without a name: the list of what is wrong is closed; then the name is typed and OK pressed again.
+                    WhenShown(Of BrateNo.Forms.MiscellaneousDialogs.DisplayValidationResultsForm)(Sub(list) list.BeginInvoke(New Action(AddressOf Find(Of Button)(list, "btnClose").PerformClick)))
+                    shown.BeginInvoke(New Action(Sub()
+                                                     Find(Of Button)(shown, "ButtonOK").PerformClick()
+                                                     retry = WhenShown(Of BrateNo.Forms.ReceiptingAndPayments.EditPaymentType)(
+                                                         Sub(again)
+                                                             Find(Of TextBox)(again, "TextBoxName").Text = "Money Order"
+                                                             Find(Of Button)(again, "ButtonOK").PerformClick()
+                                                         End Sub)
+                                                 End Sub))
+                End Sub)
+            Dim result = editor.ShowDialog()
+            retry.Dispose()
+            Assert.Equal(DialogResult.OK, result)
+        End Using
+
+        Assert.Equal("MO #", TestDatabase.Scalar("SELECT Reference FROM PaymentTypes WHERE Name = 'Money Order'"))
     End Sub
 
 End Class

@@ -205,6 +205,28 @@ Public Class StartTests
     End Sub
 
     <Fact>
+    Public Sub BatchAssignedToWorkflowTakesDocumentsCheckedInAgainButNotThoseCheckedOut()
+        SelectFreshDatabase()
+        modMain.CurrentUser = BrateNo.CurrentUserInfo.Login("admin", "admin")
+        TestDatabase.Execute("INSERT INTO WorkflowTasks (TaskID, TaskName, ReportSort, Type, TaskKey) VALUES (3, 'Indexing', 2, 1, 3)")
+        ' D10 was unlocked and saved (checked in again), D11 is checked out now, D12 never was.
+        For Each doc In {New With {.Id = 10, .CheckedIn = "1"}, New With {.Id = 11, .CheckedIn = "0"}, New With {.Id = 12, .CheckedIn = ""}}
+            TestDatabase.Execute("INSERT INTO Documents (DocID, DocNumber, DocNumberPadded, DepartmentID) VALUES (" & doc.Id & ", 'D" & doc.Id & "', '" & ("D" & doc.Id).PadLeft(20, "0"c) & "', 1)")
+            If doc.CheckedIn <> "" Then TestDatabase.Execute("INSERT INTO DocumentCheckout (DocID, UserID, CheckedIn) VALUES (" & doc.Id & ", 1, " & doc.CheckedIn & ")")
+        Next
+
+        Using assign As New BrateNo.AssignToBatchForm
+            assign.Show()
+            assign.Controls.Find("NumberFromTextBox", True).Single().Text = "D10"
+            assign.Controls.Find("NumberToTextBox", True).Single().Text = "D12"
+            DocumentFormTests.AnswerMessageBox("Yes", "OK")
+            CType(assign.Controls.Find("ProcessButton", True).Single(), Button).PerformClick()
+        End Using
+
+        Assert.Equal("10,12", TestDatabase.Scalar("SELECT GROUP_CONCAT(ItemID) FROM (SELECT ItemID FROM EventLog WHERE WorkflowTaskID = 3 AND EventDateTime IS NULL ORDER BY ItemID)"))
+    End Sub
+
+    <Fact>
     Public Sub EveryWindowTheMenusOfferOpensInTheMainWindow()
         SelectFreshDatabase()
         modMain.CurrentUser = BrateNo.CurrentUserInfo.Login("admin", "admin")

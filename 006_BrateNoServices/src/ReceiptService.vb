@@ -271,8 +271,8 @@ Public Class ReceiptService
     <ExcludeFromCodeCoverage(ExcludeFromCodeCoverageReasons.ConstructorShouldNotBeTested)>
     Public Overloads Function GetEditReceiptAdjustmentTypeInitializationInfo() _
         As EditReceiptAdjustmentTypeInitializationInfo
-        ' Lookups for editing an adjustment type: refund-flagged payment types and active Charge
-        ' revenue accounts. Each list is headed by an initial entry whose text is "". The first
+        ' Lookups for editing an adjustment type: refund-flagged payment types and active Revenue
+        ' accounts. Each list is headed by an initial entry whose text is "". The first
         ' call also constructs the account processor.
         Dim initInfo As EditReceiptAdjustmentTypeInitializationInfo = New EditReceiptAdjustmentTypeInitializationInfo()
         Dim paymentTypeCriteria As PaymentTypeCriteria = New PaymentTypeCriteria()
@@ -281,7 +281,7 @@ Public Class ReceiptService
         paymentTypeCriteria.InitialEntryText = ""
         paymentTypeCriteria.OnlyIncludeFlaggedAsRefund = True
         accountCriteria.IncludeInactive = False
-        accountCriteria.RevenueAccountTypeFilter = RevenueAccountTypes.Charge
+        accountCriteria.RevenueAccountTypeFilter = RevenueAccountTypes.Revenue
         accountCriteria.IncludeInitialEntry = True
         accountCriteria.InitialEntryText = ""
         initInfo.PaymentTypes = _receiptProcessor.Value.GetPaymentTypesForSelection(paymentTypeCriteria)
@@ -461,10 +461,12 @@ Public Class ReceiptService
         Dim adjTypeCriteria As ReceiptAdjustmentTypeCriteria = New ReceiptAdjustmentTypeCriteria()
         Dim paymentTypeCriteria As PaymentTypeCriteria = New PaymentTypeCriteria()
         Dim cashDrawerCriteria As CashDrawerCriteria = New CashDrawerCriteria()
-        ' Adjustment types and payment types get a leading initial entry. Cash drawers get none,
+        ' Adjustment types and payment types get a leading blank entry. Cash drawers get none,
         ' and inactive drawers are left out.
         adjTypeCriteria.IncludeInitialEntry = True
+        adjTypeCriteria.InitialEntryText = ""
         paymentTypeCriteria.IncludeInitialEntry = True
+        paymentTypeCriteria.InitialEntryText = ""
         ' Only payment types flagged as refund are offered for adjustments.
         paymentTypeCriteria.OnlyIncludeFlaggedAsRefund = True
         cashDrawerCriteria.IncludeInactive = False

@@ -138,10 +138,10 @@ Public Class AssignToBatchForm
                 End If
 
 
-                ' Return list of documents that are currently checked out
+                ' Return list of documents that are currently checked out (a checkout not yet checked in)
                 documentList = (From d In documents
                                 Where (From dc In dcDocProData.DocumentCheckouts
-                                       Where dc.DocID = d.DocID).Any).ToList
+                                       Where dc.DocID = d.DocID And Not If(dc.CheckedIn, False)).Any).ToList
 
 #End Region
 

@@ -76,35 +76,36 @@ Namespace BrateNo
                 GlobalOptionsMenuItem.Click,
                 ManageERecordingWorkflowMenuItem.Click
             Dim form As Form = Nothing
+            ' The report dialog, the options and the setup lists are dialogs (their Close and Done
+            ' buttons close them through a DialogResult): the main window owns them while they are open.
+            Dim dialog As Form = Nothing
             Select Case CType(CType(sender, ToolStripMenuItem).Tag, MenuItems)
                 Case MenuItems.ManageWorkstationsSettings : form = New Global.BrateNo.Forms.OptionsHardwareSystemSetup.WorkstationSettingsForm
-                Case MenuItems.LockedRecordAdmin : form = New Global.BrateNo.CheckOutAdminForm
-                Case MenuItems.ManageERecordingVendors : form = New Global.BrateNo.eRecordingManageVendorsForm
+                Case MenuItems.LockedRecordAdmin : dialog = New Global.BrateNo.CheckOutAdminForm
+                Case MenuItems.ManageERecordingVendors : dialog = New Global.BrateNo.eRecordingManageVendorsForm
                 Case MenuItems.ManageERecordingWorkflow : form = New Global.BrateNo.eRecordingManagementForm
-                Case MenuItems.ManageAdjustmentTypes : form = New Global.BrateNo.Forms.ReceiptingAndPayments.AdjustmentTypesList
-                Case MenuItems.ManageCustomers : form = New Global.BrateNo.Forms.Customers.CustomersList
+                Case MenuItems.ManageAdjustmentTypes : dialog = New Global.BrateNo.Forms.ReceiptingAndPayments.AdjustmentTypesList
+                Case MenuItems.ManageCustomers : dialog = New Global.BrateNo.Forms.Customers.CustomersList
                 Case MenuItems.ManageRevenueAccounts : form = New Global.BrateNo.Forms.Customers.AccountsList
                 Case MenuItems.ManageCitiesAndSubdivisions : form = New Global.BrateNo.Forms.CitySubdivision.MaintainCitiesAndSubdivisionsForm
                 Case MenuItems.ManageTRS : form = New Global.BrateNo.ImportTRSForm
-                Case MenuItems.ManageCashDrawers : form = New Global.BrateNo.Forms.ReceiptingAndPayments.CashDrawerList
-                Case MenuItems.ManagePaymentTypes : form = New Global.BrateNo.Forms.ReceiptingAndPayments.PaymentTypesList
-                Case MenuItems.ManageFeeStructures : form = New Global.BrateNo.Forms.ReceiptingAndPayments.FeeStructuresList
-                Case MenuItems.ManageDepartments : form = New Global.BrateNo.Forms.OptionsHardwareSystemSetup.DepartmentsList
-                Case MenuItems.ManageExtendedFields : form = New Global.BrateNo.Forms.Documents.ExtendedFieldGroupList
-                Case MenuItems.ManageBookTypes : form = New Global.BrateNo.Forms.Documents.BookTypesList
-                Case MenuItems.InstrumentListReport
-                    Using dialog As New Global.BrateNo.frmInstrumentList
-                        dialog.ShowDialog(Me)
-                    End Using
-                Case MenuItems.GlobalOptions
-                    Using dialog As New Global.BrateNo.frmOptions
-                        dialog.ShowDialog(Me)
-                    End Using
+                Case MenuItems.ManageCashDrawers : dialog = New Global.BrateNo.Forms.ReceiptingAndPayments.CashDrawerList
+                Case MenuItems.ManagePaymentTypes : dialog = New Global.BrateNo.Forms.ReceiptingAndPayments.PaymentTypesList
+                Case MenuItems.ManageFeeStructures : dialog = New Global.BrateNo.Forms.ReceiptingAndPayments.FeeStructuresList
+                Case MenuItems.ManageDepartments : dialog = New Global.BrateNo.Forms.OptionsHardwareSystemSetup.DepartmentsList
+                Case MenuItems.ManageExtendedFields : dialog = New Global.BrateNo.Forms.Documents.ExtendedFieldGroupList
+                Case MenuItems.ManageBookTypes : dialog = New Global.BrateNo.Forms.Documents.BookTypesList
+                Case MenuItems.InstrumentListReport : dialog = New Global.BrateNo.frmInstrumentList
+                Case MenuItems.GlobalOptions : dialog = New Global.BrateNo.frmOptions
                 Case MenuItems.ReceiptAuditLogReport : form = New Global.BrateNo.frmReceiptAuditReport
                 Case MenuItems.AddReceipt : form = New Global.BrateNo.frmReceipt
                 Case MenuItems.ManageSecurity : form = New Global.BrateNo.frmSecurity
                 Case MenuItems.ManageInstrumentTypes : form = New Global.BrateNo.frmInstruments
             End Select
+            If dialog IsNot Nothing Then
+                dialog.ShowDialog(Me)
+                dialog.Dispose()
+            End If
             If form Is Nothing Then Return
             form.MdiParent = Me
             form.Show()

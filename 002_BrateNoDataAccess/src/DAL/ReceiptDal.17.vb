@@ -414,7 +414,7 @@ Namespace DAL
                     .Name = item.at.Name,
                     .Description = item.at.Description,
                     .IsNegative = item.at.IsNegative,
-                    .IsNegativeText = If(item.at.IsNegative, "Yes", "No"),
+                    .IsNegativeText = If(item.at.IsNegative, "Negative", "Positive"),
                     .AffectsCash = item.at.AffectsCash,
                     .AffectsCashText = If(item.at.AffectsCash, "Yes", "No"),
                     .RevenueAccountID = item.at.RevenueAccountID.GetValueOrDefault(),

@@ -1393,7 +1393,7 @@ CREATE TABLE [Receipts] (
     [ReturnCity] nvarchar(50) COLLATE NOCASE,
     [ReturnState] nvarchar(2) COLLATE NOCASE,
     [ReturnZip] nvarchar(15) COLLATE NOCASE,
-    [Void] bit,
+    [Void] bit DEFAULT 0,
     [Printed] bit,
     [Changed] bit,
     [CreateDateTime] datetime,
@@ -1909,7 +1909,7 @@ CREATE TABLE [Transactions] (
     [PaymentType] varchar(20) COLLATE NOCASE,
     [Private] bit DEFAULT 0,
     [TransactionType] varchar(50) COLLATE NOCASE,
-    [Void] bit,
+    [Void] bit DEFAULT 0,
     [ReceiptVoid] bit,
     [CreatedDateStamp] datetime
 );
@@ -2220,6 +2220,23 @@ INSERT INTO [WorkflowSteps] ([Name], [Instance], [Description], [Active], [Sort]
 INSERT INTO [WorkflowSteps] ([Name], [Instance], [Description], [Active], [Sort]) VALUES ('Reject Package at Current Queue', 'ERecordingModule.Workflow.RejectPackage', 'When placed in a Queues path the package will be set to Rejected status if there are any rejection reasons.', 1, 3);
 INSERT INTO [WorkflowSteps] ([Name], [Instance], [Description], [Active], [Sort]) VALUES ('Move To Next Queue', 'ERecordingModule.Workflow.MovePackage', 'Attempts to move the package to the next Queue if the status is still Received.', 1, 4);
 INSERT INTO [WorkflowSteps] ([Name], [Instance], [Description], [Active], [Sort]) VALUES ('Close viewing tab', 'ERecordingModule.Workflow.CloseTab', 'Closes the current tab that the package information is displayed in.', 1, 5);
+-- The other rights the program checks.
+INSERT INTO [Keys] ([KeyID], [KeyName]) VALUES ('access_watermark_default', 'AccessWatermarkDefault');
+INSERT INTO [Keys] ([KeyID], [KeyName]) VALUES ('allow_preserve_export', 'AllowPreserveExport');
+INSERT INTO [Keys] ([KeyID], [KeyName]) VALUES ('doc_mod_filenum', 'ModifyFileNumber');
+INSERT INTO [Keys] ([KeyID], [KeyName]) VALUES ('doc_mod_inst', 'ModifyInstrument');
+INSERT INTO [Keys] ([KeyID], [KeyName]) VALUES ('doc_mod_num', 'ModifyDocumentNumber');
+INSERT INTO [Keys] ([KeyID], [KeyName]) VALUES ('eRecording_AllowEditEVendors', 'eRecordingAllowEditEVendors');
+INSERT INTO [Keys] ([KeyID], [KeyName]) VALUES ('eRecording_AllowEditRecordDate', 'eRecordingAllowEditRecordDate');
+INSERT INTO [Keys] ([KeyID], [KeyName]) VALUES ('eRecording_AllowEditRecordTime', 'eRecordingAllowEditRecordTime');
+INSERT INTO [Keys] ([KeyID], [KeyName]) VALUES ('erequests_access', 'AccessERequests');
+INSERT INTO [Keys] ([KeyID], [KeyName]) VALUES ('mod_rec_date', 'ModifyRecordDate');
+INSERT INTO [Keys] ([KeyID], [KeyName]) VALUES ('mod_rec_time', 'ModifyRecordTime');
+INSERT INTO [Keys] ([KeyID], [KeyName]) VALUES ('mod_ret_date', 'ModifyReturnedDate');
+INSERT INTO [Keys] ([KeyID], [KeyName]) VALUES ('mod_val_date', 'ModifyValidatedDate');
+INSERT INTO [Keys] ([KeyID], [KeyName]) VALUES ('rec_mod_cd', 'ManageCashDrawers');
+INSERT INTO [Keys] ([KeyID], [KeyName]) VALUES ('slideshow_interval', 'ChangeSlideshowInterval');
+INSERT INTO [Keys] ([KeyID], [KeyName]) VALUES ('util_validate', 'ValidateDocuments');
 -- The widgets the program holds (Widgets.InternalKey is the WidgetControls value), in the General catalog.
 INSERT INTO [WidgetCatalog] ([ID], [Name]) VALUES (1, 'General');
 INSERT INTO [Widgets] ([ID], [Name], [ViewSecurityKeyID], [InternalKey]) VALUES (1, 'Contact Information', NULL, 3);

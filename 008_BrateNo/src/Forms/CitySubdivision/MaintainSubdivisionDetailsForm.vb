@@ -109,8 +109,9 @@ Public Class MaintainSubdivisionDetailsForm
     End Function
 
     Private Function _ValidateFromCityAndSubdivisionsForm(ByVal subdivisionName As String, ByVal subdivisionCode As String, ByVal nameExists As Boolean, ByRef codeExists As Boolean) As Boolean
-        ' DirectCast throws if Owner is not this form type.
-        Dim frmCities As MaintainCitiesAndSubdivisionsForm = DirectCast(Owner, MaintainCitiesAndSubdivisionsForm)
+        ' Shown over the management window in the main window, the dialog is owned by the main
+        ' window, whose active window is the management window.
+        Dim frmCities As MaintainCitiesAndSubdivisionsForm = If(TryCast(Owner, MaintainCitiesAndSubdivisionsForm), DirectCast(Owner.ActiveMdiChild, MaintainCitiesAndSubdivisionsForm))
 
         For Each city As TreeNode In frmCities.TreeViewCitiesAndSubdivisions.Nodes
             ' City and subdivision matching here ignores case, unlike the list check below, which

@@ -55,7 +55,6 @@ Partial Class EditAccountDetails
         'ButtonOk
         '
         Me.ButtonOk.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
-        Me.ButtonOk.DialogResult = System.Windows.Forms.DialogResult.OK
         Me.ButtonOk.Location = New System.Drawing.Point(85, 193)
         Me.ButtonOk.Name = "ButtonOk"
         Me.ButtonOk.Size = New System.Drawing.Size(75, 23)

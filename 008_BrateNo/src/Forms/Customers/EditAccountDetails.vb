@@ -140,7 +140,7 @@ Public Class EditAccountDetails
         _account.Name = TextBoxAccountName.Text.Trim()
         _account.AccountNumber = TextBoxAccountNumber.Text.Trim()
         ' The sort order mask allows an empty value, which is stored as 0.
-        _account.SortOrder = If(IsNumeric(Me.TextEditSortOrder.EditValue), Me.TextEditSortOrder.EditValue, 0)
+        _account.SortOrder = If(IsNumeric(Me.TextEditSortOrder.EditValue), CInt(Me.TextEditSortOrder.EditValue), 0)
         _account.AccountTypeName = ComboBoxAccountType.Text
         ' The first group entry means no group and is stored as Nothing. This matches _LoadFields,
         ' which selects index 0 when AccountGroupId is empty.
@@ -165,12 +165,10 @@ Public Class EditAccountDetails
             Dim dialogRes As Windows.Forms.DialogResult = resultForm.ShowDialog(Me)
 
             'if user wants to save despite warnings
+            ' Saved, the dialog closes with OK; declined warnings keep it open for corrections.
             If dialogRes = System.Windows.Forms.DialogResult.OK Then
                 accountServ.SaveAccount(_account, False)
-            Else
-                ' ButtonOk has DialogResult OK, which would close the form after this handler.
-                ' Resetting to None keeps the dialog open so the fields can be corrected.
-                Me.DialogResult = Windows.Forms.DialogResult.None
+                Me.DialogResult = Windows.Forms.DialogResult.OK
             End If
         Else
             Me.DialogResult = Windows.Forms.DialogResult.OK

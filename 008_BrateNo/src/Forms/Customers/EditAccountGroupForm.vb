@@ -177,11 +177,8 @@ Public Class EditAccountGroupForm
       End If
     End If
 
-    ' ButtonOK has DialogResult OK and would close the form. Resetting it to None keeps the dialog
-    ' open when the user does not accept the validation results.
-    If (threadResult <> Windows.Forms.DialogResult.OK) Then
-      DialogResult = Windows.Forms.DialogResult.None
-    End If
+    ' Saved, the dialog closes with OK; declined warnings keep it open for corrections.
+    If (threadResult = Windows.Forms.DialogResult.OK) Then DialogResult = Windows.Forms.DialogResult.OK
 
   End Sub
 

@@ -262,6 +262,8 @@ Public Class EditCustomer
         _customer.CustomerType = If(_customer.Debit, "Debit", If(_customer.Credit, "Credit", "Cash"))
 
         Dim cService As New Services.CustomerService(SqlConnectionString)
+        ' A customer without a selection name (a new one) is listed under the name typed.
+        If String.IsNullOrWhiteSpace(_customer.SelectionName) Then _customer.SelectionName = cService.GetSelectionNameFromCustomerName(_customer.Name)
         ' When no validation items come back, this is the only save call made.
         Dim validationItems As List(Of ValidationItem) = cService.SaveCustomer(_customer, True)
 
@@ -271,13 +273,11 @@ Public Class EditCustomer
             Dim displayValidationResults = New DisplayValidationResultsForm(validationItems)
             Dim displayValidationResult = displayValidationResults.ShowDialog(Me)
 
+            ' Saved, the dialog closes with OK; declined warnings keep it open for corrections.
             If displayValidationResult = DialogResult.OK Then
                 cService.SaveCustomer(_customer, False)
+                DialogResult = Windows.Forms.DialogResult.OK
                 successful = True
-            Else
-                ' Clearing DialogResult keeps the form open, because ButtonOk's own DialogResult
-                ' of OK would otherwise close it.
-                DialogResult = Windows.Forms.DialogResult.None
             End If
         Else
             DialogResult = Windows.Forms.DialogResult.OK

@@ -223,9 +223,8 @@ Public Class EditBookTypeForm
             If result = DialogResult.OK Then documentService.SaveBookType(_bookType, False)
         End If
 
-        ' The OK button's DialogResult would close the form; None keeps it open so the user can
-        ' keep editing.
-        If result <> DialogResult.OK Then DialogResult = Windows.Forms.DialogResult.None
+        ' Saved, the dialog closes with OK; declined warnings keep it open for corrections.
+        If result = DialogResult.OK Then DialogResult = Windows.Forms.DialogResult.OK
 
     End Sub
 

@@ -52,17 +52,16 @@ Public Class EditExtendedFieldForm
                     saveResult = dialog.ShowDialog(Me)
                 End If
 
-                If saveResult <> DialogResult.OK Then
-                    ' ButtonOk carries DialogResult.OK, so this is what keeps the form open after
-                    ' a rejected save.
-                    Me.DialogResult = DialogResult.None
-                End If
+                ' Saved, the dialog closes with OK; declined warnings keep it open for corrections.
+                If saveResult = DialogResult.OK Then Me.DialogResult = DialogResult.OK
             Else
                 ' The user declined the warning, so the edits are discarded and the form closes as
                 ' Cancel.
                 _CopyCustomField(_originalExtendedField, _extendedField)
                 Me.DialogResult = DialogResult.Cancel
             End If
+        Else
+            Me.DialogResult = DialogResult.OK
         End If
     End Sub
 

@@ -220,11 +220,8 @@ Public Class EditExtendedFieldGroupForm
             End If
         End If
 
-        ' ButtonOk has DialogResult OK, which would close the form. Resetting to None keeps the
-        ' dialog open after a declined validation.
-        If answer <> Windows.Forms.DialogResult.OK Then
-            DialogResult = Windows.Forms.DialogResult.None
-        End If
+        ' Saved, the dialog closes with OK; declined warnings keep it open for corrections.
+        If answer = Windows.Forms.DialogResult.OK Then DialogResult = Windows.Forms.DialogResult.OK
     End Sub
 
     Private Sub EditExtendedFieldGroupForm_Load(sender As Object, e As System.EventArgs) Handles MyBase.Load

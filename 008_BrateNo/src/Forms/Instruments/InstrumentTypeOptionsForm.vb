@@ -176,6 +176,8 @@ Public Class InstrumentTypeOptionsForm
 
     Private Sub btnOK_Click(sender As Object, e As EventArgs) Handles btnOK.Click
 
+        ' The department ticked or the fee structure picked last is still being edited in the grid.
+        gridDepts.EndEdit()
         If _IsFormValid() Then
             _SaveInstrument()
             ' DialogResult is set before Close so the caller sees OK.
@@ -292,11 +294,16 @@ Public Class InstrumentTypeOptionsForm
     End Sub
 
     ''' <summary>
-    ''' Handling this event, even with an empty body, stops the grid from showing its default error
-    ''' dialog. One case is a FeeStructureID of 0, which has no matching row in _feesData.
+    ''' Handling this event stops the grid from showing its default error dialog. One case is a
+    ''' FeeStructureID of 0, which has no matching row in _feesData.
     ''' </summary>
     Private Sub gridDepts_DataError(sender As Object, e As DataGridViewDataErrorEventArgs) Handles gridDepts.DataError
-
+        ' A fee structure picked in the grid can come back as its name: the row takes its ID.
+        Dim picked As ComboBox = TryCast(gridDepts.EditingControl, ComboBox)
+        If picked IsNot Nothing AndAlso e.ColumnIndex = comboFees.Index Then
+            CType(gridDepts.Rows(e.RowIndex).DataBoundItem, DataRowView)("FeeStructureID") = picked.SelectedValue
+            gridDepts.CancelEdit()
+        End If
     End Sub
 
 #End Region

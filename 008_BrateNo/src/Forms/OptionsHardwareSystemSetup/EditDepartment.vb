@@ -64,9 +64,8 @@ Public Class EditDepartment
             End If
         End If
 
-        If result <> DialogResult.OK Then
-            DialogResult = DialogResult.None
-        End If
+        ' Saved, the dialog closes with OK; declined warnings keep it open for corrections.
+        If result = DialogResult.OK Then DialogResult = DialogResult.OK
     End Sub
 
 End Class

@@ -166,7 +166,6 @@ Partial Class EditAdjustmentType
         '
         'ButtonOk
         '
-        Me.ButtonOk.DialogResult = System.Windows.Forms.DialogResult.OK
         Me.ButtonOk.Location = New System.Drawing.Point(111, 266)
         Me.ButtonOk.Name = "ButtonOk"
         Me.ButtonOk.Size = New System.Drawing.Size(75, 23)

@@ -170,11 +170,8 @@ Public Class EditAdjustmentType
                 service.SaveReceiptAdjustmentType(_adjustmentType, False)
             End If
         End If
-        ' ButtonOk closes the dialog with OK by default. Setting None keeps it open when the user
-        ' declines the validation results.
-        If Not dlgResult = Windows.Forms.DialogResult.OK Then
-            Me.DialogResult = Windows.Forms.DialogResult.None
-        End If
+        ' Saved, the dialog closes with OK; declined warnings keep it open for corrections.
+        If dlgResult = Windows.Forms.DialogResult.OK Then Me.DialogResult = Windows.Forms.DialogResult.OK
     End Sub
 
     Private Sub EditAdjustmentType_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load

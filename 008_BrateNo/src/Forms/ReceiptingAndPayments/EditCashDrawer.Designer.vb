@@ -78,7 +78,6 @@ Partial Class EditCashDrawer
         '
         'ButtonOK
         '
-        Me.ButtonOK.DialogResult = System.Windows.Forms.DialogResult.OK
         Me.ButtonOK.Location = New System.Drawing.Point(108, 189)
         Me.ButtonOK.Name = "ButtonOK"
         Me.ButtonOK.Size = New System.Drawing.Size(80, 23)

@@ -58,11 +58,8 @@ Public Class EditCashDrawer
       End If
     End If
 
-    If result <> DialogResult.OK Then
-      ' ButtonOK's DialogResult is OK in the designer, so the form would close on its own; None
-      ' keeps it open when the user declines the warnings.
-      DialogResult = DialogResult.None
-    End If
+    ' Saved, the dialog closes with OK; declined warnings keep it open for corrections.
+    If result = DialogResult.OK Then DialogResult = DialogResult.OK
   End Sub
   Private Sub ButtonUseCurrentWorkstation_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonUseCurrentWorkstation.Click
     TextBoxWorkstation.Text = _machineName

@@ -200,7 +200,6 @@ Partial Class EditFeeInput
         '
         'ButtonOK
         '
-        Me.ButtonOK.DialogResult = System.Windows.Forms.DialogResult.OK
         Me.ButtonOK.Location = New System.Drawing.Point(155, 268)
         Me.ButtonOK.Name = "ButtonOK"
         Me.ButtonOK.Size = New System.Drawing.Size(80, 23)

@@ -97,9 +97,8 @@ Public Class EditFeeInput
                 End If
             End If
 
-            If result <> DialogResult.OK Then
-                DialogResult = DialogResult.None
-            End If
+            ' Saved, the dialog closes with OK; declined warnings keep it open for corrections.
+            If result = DialogResult.OK Then DialogResult = DialogResult.OK
         End With
     End Sub
 End Class

@@ -127,7 +127,6 @@ Partial Class EditFeeItem
         '
         'ButtonOK
         '
-        Me.ButtonOK.DialogResult = System.Windows.Forms.DialogResult.OK
         Me.ButtonOK.Location = New System.Drawing.Point(190, 292)
         Me.ButtonOK.Name = "ButtonOK"
         Me.ButtonOK.Size = New System.Drawing.Size(80, 23)

@@ -83,9 +83,8 @@ Public Class EditFeeItem
             result = validationForm.ShowDialog(Me)
         End If
 
-        If result <> DialogResult.OK Then
-            DialogResult = DialogResult.None
-        End If
+        ' Saved, the dialog closes with OK; declined warnings keep it open for corrections.
+        If result = DialogResult.OK Then DialogResult = DialogResult.OK
     End Sub
 
     Private Sub TextBox_Enter(sender As Object, e As System.EventArgs) Handles TextBoxName.Enter, TextBoxFormula.Enter

@@ -54,7 +54,6 @@ Partial Class EditFeeStructure
         'ButtonOk
         '
         Me.ButtonOk.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
-        Me.ButtonOk.DialogResult = System.Windows.Forms.DialogResult.OK
         Me.ButtonOk.Location = New System.Drawing.Point(380, 451)
         Me.ButtonOk.Name = "ButtonOk"
         Me.ButtonOk.Size = New System.Drawing.Size(75, 23)

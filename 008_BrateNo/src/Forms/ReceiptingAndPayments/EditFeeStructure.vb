@@ -214,11 +214,8 @@ Public Class EditFeeStructure
             _SaveRelatedInstrumentTypes()
         End If
 
-        If (result <> DialogResult.OK) Then
-            ' ButtonOk has DialogResult OK, so without this the form would close even after the
-            ' warnings were rejected.
-            Me.DialogResult = DialogResult.None
-        End If
+        ' Saved, the dialog closes with OK; declined warnings keep it open for corrections.
+        If (result = DialogResult.OK) Then Me.DialogResult = DialogResult.OK
     End Sub
 
     Private Sub CheckBoxActive_CheckedChanged(ByVal sender As Object, ByVal e As EventArgs) Handles CheckBoxActive.CheckedChanged

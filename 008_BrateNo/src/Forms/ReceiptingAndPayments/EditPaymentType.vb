@@ -96,11 +96,8 @@ Public Class EditPaymentType
                 End If
             End If
 
-            If result <> DialogResult.OK Then
-                ' ButtonOK's DialogResult would close the form after this handler; None keeps it
-                ' open so the user can correct the fields or cancel.
-                DialogResult = DialogResult.None
-            End If
+            ' Saved, the dialog closes with OK; declined warnings keep it open for corrections.
+            If result = DialogResult.OK Then DialogResult = DialogResult.OK
         End With
     End Sub
 

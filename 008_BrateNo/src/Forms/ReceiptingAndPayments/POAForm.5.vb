@@ -128,6 +128,7 @@ Partial Public Class POAForm
             Else
                 receiptNumber = Val(AppOptions.GetOption("next_receipt_number"))
             End If
+            If receiptNumber = 0 Then receiptNumber = 1
 
             ' Create Receipt Entry
             ID = _selectedCustomerId

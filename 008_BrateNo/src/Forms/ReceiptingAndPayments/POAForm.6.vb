@@ -146,6 +146,7 @@ Partial Public Class POAForm
         Else
             receiptNumber = CInt(Val(AppOptions.GetOption("next_receipt_number")))
         End If
+        If receiptNumber = 0 Then receiptNumber = 1
 
         ' If the picked date plus the typed time does not parse, the current local time is used
         ' instead, in the format chosen by use_long_time_format.

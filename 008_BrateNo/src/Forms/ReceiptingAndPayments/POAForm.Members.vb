@@ -8,7 +8,8 @@ Partial Public Class POAForm
     End Sub
 
     ''' <summary>
-    ''' The cash drawers a POA can be taken into (with the drawer of this POA), this one's chosen.
+    ''' The cash drawers a POA can be taken into (with the drawer of this POA), this one's chosen;
+    ''' a new POA is taken into the drawer shown first.
     ''' </summary>
     Private Sub _LoadCashDrawers()
         Dim receiptService As New Services.ReceiptService(SqlConnectionString)
@@ -17,7 +18,7 @@ Partial Public Class POAForm
         cboCashDrawers.DisplayMember = "DisplayText"
         cboCashDrawers.ValueMember = "Value"
         cboCashDrawers.DataSource = receiptService.GetCashDrawersForSelection(criteria)
-        If CashDrawerId > 0 Then cboCashDrawers.SelectedValue = CashDrawerId
+        If CashDrawerId > 0 Then cboCashDrawers.SelectedValue = CashDrawerId Else CashDrawerId = CInt(Val(cboCashDrawers.SelectedValue & ""))
     End Sub
 
     ''' <summary>

@@ -220,10 +220,8 @@ Partial Public Class BirthDeathRecordReportCriteriaForm
         Dim preview As New frmPreview(indicatorControl, report, Me, "Fetching report data...", "Rendering report...")
 
         preview.Text = If(String.IsNullOrWhiteSpace(previewTabText), "Preview", previewTabText)
-        ' Setting MdiParent and Show go through the form's message queue. EndInvoke waits until
-        ' both are done.
-        Dim result As IAsyncResult = Me.BeginInvoke(New SetMDIParent(AddressOf _SetParentInThread), preview)
-        Me.EndInvoke(result)
+        ' Setting MdiParent and Show run on the form's thread; Invoke waits until both are done.
+        Me.Invoke(New SetMDIParent(AddressOf _SetParentInThread), preview)
 
     End Sub
 
