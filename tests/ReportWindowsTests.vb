@@ -11,7 +11,7 @@ Imports Xunit
 Public Class ReportWindowsTests
 
     ''' <summary>The main window on a fresh database, the administrator logged in.</summary>
-    Private Shared Function OpenMain() As BrateNo.frmMain
+    Friend Shared Function OpenMain() As BrateNo.frmMain
         DocumentFormTests.StartTheProgramOnce()
         Dim file As String = New System.Data.Common.DbConnectionStringBuilder With {.ConnectionString = TestDatabase.Create()}("Data Source").ToString()
         SqlServer.SqliteFiles.DataFolder = Path.GetDirectoryName(file)

@@ -194,7 +194,7 @@ Public Class ReportsTests
 
     <Fact>
     Public Sub BirthAndDeathReportPreviewOpensInTheMainWindow()
-        Using main = SetupTests.MainWindow()
+        Using main = ReportWindowsTests.OpenMain()
             SetupTests.MenuItem(main, "Birth and Death Report").PerformClick()
             Dim criteria = System.Windows.Forms.Application.OpenForms.OfType(Of BrateNo.Forms.ReportDialogs.BirthDeathRecordReportCriteriaForm)().Single()
             CType(criteria.Controls.Find("PreviewButton", True).Single(), System.Windows.Forms.Button).PerformClick()

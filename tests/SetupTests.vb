@@ -45,17 +45,6 @@ Public Class SetupTests
         Return wait
     End Function
 
-    ''' <summary>The main window on a fresh database, logged in as admin.</summary>
-    Friend Shared Function MainWindow() As BrateNo.frmMain
-        SelectFreshDatabase()
-        modMain.CurrentUser = BrateNo.CurrentUserInfo.Login("admin", "admin")
-        modMain.CurrentConnectionInfo = New BrateNo.Common.Core.DatabaseConnectionInfo With {.Name = "BrateNo", .Server = "(local)", .Database = "BrateNo"}
-        Dim main As New BrateNo.frmMain
-        modMain.MainForm = main
-        main.Show()
-        Return main
-    End Function
-
     Friend Shared Function MenuItem(ByVal main As BrateNo.frmMain, ByVal text As String) As ToolStripMenuItem
         Return main.MainMenuStrip.Items.OfType(Of ToolStripMenuItem)().SelectMany(Function(m) m.DropDownItems.OfType(Of ToolStripMenuItem)()).Single(Function(i) i.Text = text)
     End Function
@@ -365,7 +354,7 @@ Public Class SetupTests
 
     <Fact>
     Public Sub NewAdjustmentListsItsTypesAndPaymentTypesByName()
-        Using main = MainWindow()
+        Using main = ReportWindowsTests.OpenMain()
             TestDatabase.Execute("INSERT INTO ReceiptAdjustmentTypes (ReceiptAdjustmentTypeID, Name, IsNegative, AffectsCash) VALUES (2, 'NSF', 1, 0)",
                 "INSERT INTO PaymentTypes (PaymentTypeID, Name, Refund) VALUES (1, 'Cash', 1)")
             MenuItem(main, "New Adjustment").PerformClick()
@@ -384,7 +373,7 @@ Public Class SetupTests
 
     <Fact>
     Public Sub SeededAdministratorMayValidateAndKeepTheERecordingVendors()
-        Using main = MainWindow()
+        Using main = ReportWindowsTests.OpenMain()
             MenuItem(main, "Return && Validate Documents").PerformClick()
             Dim returns = Application.OpenForms.OfType(Of BrateNo.Forms.Documents.frmReturnDocuments)().Single()
             Assert.True(Find(Of CheckBox)(returns, "chkMarkAsValidated").Enabled)
@@ -398,7 +387,7 @@ Public Class SetupTests
 
     <Fact>
     Public Sub SubdivisionAddedInTheCitiesWindowOfTheMainWindowIsSaved()
-        Using main = MainWindow()
+        Using main = ReportWindowsTests.OpenMain()
             TestDatabase.Execute("INSERT INTO Cities (CityID, CityName) VALUES (2, 'Fargo')")
             MenuItem(main, "Manage Cities & Subdivisions").PerformClick()
             Dim cities = main.MdiChildren.OfType(Of BrateNo.Forms.CitySubdivision.MaintainCitiesAndSubdivisionsForm)().Single()
@@ -423,7 +412,7 @@ Public Class SetupTests
 
     <Fact>
     Public Sub SetupListsOpenedFromTheMenuCloseWithTheirCloseButtons()
-        Using main = MainWindow()
+        Using main = ReportWindowsTests.OpenMain()
             For Each list In {({"Locked Record Admin", "btnCancel"}), ({"Manage eRecording Vendors", "CloseButton"}), ({"Manage Adjustment Types", "ButtonClose"})}
                 Dim press As New Timer With {.Interval = 50}
                 AddHandler press.Tick, Sub()

@@ -59,6 +59,25 @@ Namespace BrateNo
             If state IsNot Nothing Then LoadWorkflow(state.TaskId.Value)
         End Sub
 
+        ''' <summary>
+        ''' Opens the document double-clicked in the document window, unlocked to be worked from the
+        ''' queue of the task selected (a document checked out elsewhere is not opened).
+        ''' </summary>
+        Private Sub gvWorkflow_DoubleClick(sender As Object, e As EventArgs) Handles gvWorkflow.DoubleClick
+            Dim row As DataRow = gvWorkflow.GetFocusedDataRow()
+            Dim state = TryCast(tvwWorkflowTasks.SelectedNode?.Tag, DocumentWorkflowState)
+            If row Is Nothing OrElse state Is Nothing Then Return
+            Dim source As EnumsAndStructs.DocOpenSource
+            Select Case state.TaskType
+                Case WorkflowTaskKeys.Scanned : source = EnumsAndStructs.DocOpenSource.ScanQueue
+                Case WorkflowTaskKeys.Indexed : source = EnumsAndStructs.DocOpenSource.IndexQueue
+                Case WorkflowTaskKeys.Validated : source = EnumsAndStructs.DocOpenSource.ValidationQueue
+                Case WorkflowTaskKeys.Returned : source = EnumsAndStructs.DocOpenSource.ReturnQueue
+                Case Else : source = EnumsAndStructs.DocOpenSource.OtherWorkflow
+            End Select
+            FormOpenAndClose.OpenDocument(CInt(row("DocID")), source, Me, True)
+        End Sub
+
         ''' <summary>Takes the document's row off the workflow grid; True when it had one.</summary>
         Public Function RemoveWorkflowTask(ByVal docId As Integer) As Boolean
             For rowHandle = gvWorkflow.RowCount - 1 To 0 Step -1

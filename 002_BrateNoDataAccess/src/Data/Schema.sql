@@ -2234,6 +2234,7 @@ INSERT INTO [Keys] ([KeyID], [KeyName]) VALUES ('mod_rec_date', 'ModifyRecordDat
 INSERT INTO [Keys] ([KeyID], [KeyName]) VALUES ('mod_rec_time', 'ModifyRecordTime');
 INSERT INTO [Keys] ([KeyID], [KeyName]) VALUES ('mod_ret_date', 'ModifyReturnedDate');
 INSERT INTO [Keys] ([KeyID], [KeyName]) VALUES ('mod_val_date', 'ModifyValidatedDate');
+INSERT INTO [Keys] ([KeyID], [KeyName]) VALUES ('no_charge_item', 'NoChargeItem');
 INSERT INTO [Keys] ([KeyID], [KeyName]) VALUES ('rec_mod_cd', 'ManageCashDrawers');
 INSERT INTO [Keys] ([KeyID], [KeyName]) VALUES ('slideshow_interval', 'ChangeSlideshowInterval');
 INSERT INTO [Keys] ([KeyID], [KeyName]) VALUES ('util_validate', 'ValidateDocuments');
