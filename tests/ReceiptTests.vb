@@ -35,6 +35,179 @@ Public Class ReceiptTests
         Return form
     End Function
 
+    ''' <summary>Once a window of the kind shows (a dialog waits in its own loop), fills it in as the user would.</summary>
+    Private Shared Sub WhenShown(Of T As Form)(fill As Action(Of T))
+        Dim wait As New Timer With {.Interval = 50}
+        AddHandler wait.Tick, Sub()
+                                  Dim shown = Application.OpenForms.OfType(Of T)().FirstOrDefault(Function(f) f.Visible)
+                                  If shown Is Nothing Then Return
+                                  wait.Stop()
+                                  fill(shown)
+                              End Sub
+        wait.Start()
+    End Sub
+
+    ''' <summary>Answers the next input boxes of the title with the texts given, in turn.</summary>
+    Private Shared Sub AnswerInputBox(title As String, ParamArray answers As String())
+        Dim left As New Queue(Of String)(answers)
+        Dim answer As New Timer With {.Interval = 50}
+        AddHandler answer.Tick, Sub()
+                                    Dim box = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(f) f.Visible AndAlso f.Text = title AndAlso f.Controls.OfType(Of TextBox)().Any())
+                                    If box Is Nothing Then Return
+                                    box.Controls.OfType(Of TextBox)().Single().Text = left.Dequeue()
+                                    If left.Count = 0 Then answer.Stop()
+                                    box.Controls.OfType(Of Button)().Single(Function(b) b.Text = "OK").PerformClick()
+                                End Sub
+        answer.Start()
+    End Sub
+
+    ''' <summary>Takes payments in the receipt's payment dialog: each (type, amount, reference), then OK.</summary>
+    Private Shared Sub Pay(form As BrateNo.frmReceipt, customer As String, ParamArray payments As String()())
+        WhenShown(Of BrateNo.frmReceiptPayment)(
+            Sub(payment)
+                If customer IsNot Nothing Then Control(Of ComboBox)(payment, "cboName").Text = customer
+                Dim paymentType = Control(Of ComboBox)(payment, "cboPaymentType")
+                For Each paid In payments
+                    paymentType.SelectedIndex = paymentType.FindStringExact(paid(0))
+                    Control(Of TextBox)(payment, "txtAmount").Text = paid(1)
+                    Control(Of TextBox)(payment, "txtReference").Text = paid(2)
+                    Control(Of Button)(payment, "btnAdd").PerformClick()
+                Next
+                Control(Of Button)(payment, "btnOK").PerformClick()
+            End Sub)
+        Control(Of Button)(form, "btnPayments").PerformClick()
+    End Sub
+
+    Private Shared Function BarItem(form As BrateNo.frmReceipt, name As String) As DevExpress.XtraBars.BarButtonItem
+        Return CType(GetType(BrateNo.frmReceipt).GetProperty(name, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public Or Reflection.BindingFlags.Instance).GetValue(form), DevExpress.XtraBars.BarButtonItem)
+    End Function
+
+    ''' <summary>Adds the instrument by the Add button beside the instrument list.</summary>
+    Private Shared Sub AddInstrument(form As BrateNo.frmReceipt, instrument As String)
+        Dim instruments = Control(Of ComboBox)(form, "cboInstrumentType")
+        instruments.SelectedIndex = instruments.FindStringExact(instrument)
+        Control(Of Button)(form, "btnAddInstrument").PerformClick()
+    End Sub
+
+    ''' <summary>A deed of two flat fees (two accounts) and a mortgage charged by its pages; cash and checks.</summary>
+    Private Shared ReadOnly FeeSetup As String() = {
+        "INSERT INTO Instruments (InstrumentID, Name) VALUES (5, 'Warranty Deed')",
+        "INSERT INTO Instruments (InstrumentID, Name) VALUES (6, 'Mortgage')",
+        "INSERT INTO FeeStructures (FeeStructureID, Name, Active) VALUES (3, 'Deeds', 1)",
+        "INSERT INTO FeeItems (FeeItemID, FeeStructureID, AccountID, Name, Formula, Active) VALUES (7, 3, 6, 'Recording', '15', 1)",
+        "INSERT INTO FeeItems (FeeItemID, FeeStructureID, AccountID, Name, Formula, Active) VALUES (8, 3, 7, 'Surcharge', '2.5', 1)",
+        "INSERT INTO FeeStructures (FeeStructureID, Name, Active) VALUES (4, 'Mortgages', 1)",
+        "INSERT INTO FeeInputs (FeeInputID, Name, Code, Type) VALUES (1, 'Pages', 'PG', 'i')",
+        "INSERT INTO FeeItems (FeeItemID, FeeStructureID, AccountID, Name, Formula, Active) VALUES (9, 4, 6, 'Recording', '10 + 2 * PG', 1)",
+        "INSERT INTO DeptInstruments (DeptID, FeeStructureID, InstrumentID) VALUES (1, 3, 5)",
+        "INSERT INTO DeptInstruments (DeptID, FeeStructureID, InstrumentID) VALUES (1, 4, 6)",
+        "INSERT INTO PaymentTypes (PaymentTypeID, Name, Reference, OnAccount, RefRequired, ChargeDefault, NonChargeDefault, Refund, DefaultRefund) VALUES (1, 'Cash', '', 0, 0, 0, 1, 1, 1)",
+        "INSERT INTO PaymentTypes (PaymentTypeID, Name, Reference, OnAccount, RefRequired, ChargeDefault, NonChargeDefault, Refund, DefaultRefund) VALUES (2, 'Check', 'Check No', 0, 1, 0, 0, 0, 0)"}
+
+    <Fact>
+    Public Sub ReceiptMadeInTheReceiptWindowIsSavedListedReopenedPreviewedAndVoided()
+        SelectFreshDatabase()
+        TestDatabase.Execute(FeeSetup)
+        TestDatabase.Execute("INSERT INTO CashDrawers (CashDrawerID, Name, Workstation, Active) VALUES (1, 'Front Counter', '" & Environment.MachineName & "', 1)",
+                "INSERT INTO CashDrawers (CashDrawerID, Name, Workstation, Active) VALUES (2, 'Vault', 'OTHER-PC', 1)")
+        modMain.AppOptions.SetOption("next_receipt_number", "1001")
+        modMain.CurrentConnectionInfo = New BrateNo.Common.Core.DatabaseConnectionInfo With {.Name = "BrateNo", .Server = "(local)", .Database = "BrateNo"}
+
+        Using main As New BrateNo.frmMain
+            modMain.MainForm = main
+            main.Show()
+            main.MainMenuStrip.Items.OfType(Of ToolStripMenuItem)().SelectMany(Function(m) m.DropDownItems.OfType(Of ToolStripMenuItem)()).
+                Single(Function(i) Equals(i.Tag, BrateNo.Common.Enums.MenuItems.AddReceipt)).PerformClick()
+            Dim form = main.MdiChildren.OfType(Of BrateNo.frmReceipt)().Single()
+            Dim drawers = Control(Of ComboBox)(form, "cboCashDrawers")
+            Assert.Equal({"Front Counter"}, drawers.Items.Cast(Of Object).Select(Function(d) drawers.GetItemText(d)))
+
+            ' The deed's two fees, and the mortgage's for the 3 pages asked for.
+            AddInstrument(form, "Warranty Deed")
+            AnswerInputBox("Edit Charge", "3")
+            AddInstrument(form, "Mortgage")
+            Assert.Equal(Format(33.5D, "Currency"), Control(Of Label)(form, "lblReceiptTotal").Text)
+
+            Pay(form, "DOE JANE", {"Cash", "20", ""})
+            DocumentFormTests.AnswerMessageBox("OK")
+            Control(Of Button)(form, "btnSave").PerformClick()
+            Assert.False(form.IsDisposed)
+            Assert.Equal(0L, CLng(TestDatabase.Scalar("SELECT COUNT(*) FROM Receipts")))
+
+            Pay(form, Nothing, {"Check", "13.50", "1234"})
+            Control(Of Button)(form, "btnSave").PerformClick()
+            Assert.True(form.IsDisposed)
+
+            Dim receiptId As Integer = CInt(TestDatabase.Scalar("SELECT ReceiptID FROM Receipts WHERE ReceiptNumber = '1001'"))
+            Assert.Equal(1L, CLng(TestDatabase.Scalar("SELECT CashDrawerID FROM Receipts WHERE ReceiptID = " & receiptId)))
+            Assert.Equal("7:6:-15,8:7:-2.5,9:6:-16", TestDatabase.Scalar("SELECT group_concat(FeeItemID || ':' || AccountID || ':' || Amount) FROM (SELECT * FROM Transactions WHERE PaymentType = 'Charge' AND ReceiptID = " & receiptId & " ORDER BY FeeItemID)"))
+            Assert.Equal(33.5D, CDec(TestDatabase.Scalar("SELECT SUM(Amount) FROM Transactions WHERE TransactionType = 'Payment' AND ReceiptID = " & receiptId)))
+
+            Dim grid = CType(main.fStart.Controls.Find("ReceiptsGrid", True).Single(), DataGridView)
+            Assert.Equal("1001", grid.Rows(0).Cells("Receipt #").Value.ToString())
+            Dim opened = New BrateNo.frmReceipt
+            opened.OpenReceipt(receiptId)
+            opened.MdiParent = main
+            opened.Show()
+            Assert.Equal(Format(33.5D, "Currency"), Control(Of Label)(opened, "lblPaymentTotal").Text)
+
+            BarItem(opened, "tbbPrint").PerformClick()
+            Assert.NotEmpty(Control(Of GrapeCity.ActiveReports.Viewer.Win.Viewer)(main.MdiChildren.OfType(Of BrateNo.frmPreview)().Single(), "arView").Document.Pages)
+
+            AnswerInputBox("Void Receipt", "Entered twice")
+            BarItem(opened, "tbbVoidReceipt").PerformClick()
+            Assert.True(CBool(TestDatabase.Scalar("SELECT Void FROM Receipts WHERE ReceiptID = " & receiptId)))
+            Assert.True(Control(Of Label)(opened, "lblVoid").Visible)
+            modMain.MainForm = Nothing
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ChargesMoveCloneAndEditAsTheirButtonsSayAndSaveInTheOrderShown()
+        SelectFreshDatabase()
+        TestDatabase.Execute(FeeSetup)
+        modMain.AppOptions.SetOption("next_receipt_number", "1001")
+        Dim form As New BrateNo.frmReceipt
+        form.Show()
+        Dim view = CType(GetType(BrateNo.frmReceipt).GetProperty("gvEntries", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public Or Reflection.BindingFlags.Instance).GetValue(form), DevExpress.XtraGrid.Views.Grid.GridView)
+        Dim shown = Function() String.Join(", ", form.dtEntries.Rows.Cast(Of DataRow).Select(Function(r) r("Description") & " " & CDec(r("ChargeTotal")).ToString("0.00")))
+        Dim click = Sub(button As String) Control(Of Button)(form, button).PerformClick()
+
+        AddInstrument(form, "Warranty Deed")
+        AnswerInputBox("Edit Charge", "1")
+        AddInstrument(form, "Mortgage")
+        Assert.Equal("Warranty Deed 17.50, Mortgage 12.00", shown())
+
+        ' Up from the bottom, not past the top, and back down.
+        click("btnMoveUp")
+        Assert.Equal("Mortgage 12.00, Warranty Deed 17.50", shown())
+        Assert.Equal(0, view.FocusedRowHandle)
+        click("btnMoveUp")
+        Assert.Equal("Mortgage 12.00, Warranty Deed 17.50", shown())
+        click("btnMoveDown")
+        Assert.Equal("Warranty Deed 17.50, Mortgage 12.00", shown())
+
+        ' The mortgage's pages asked again (its last answer offered); the deed has no inputs, its charge is typed.
+        AnswerInputBox("Edit Charge", "4")
+        click("btnEditCharge")
+        view.FocusedRowHandle = 0
+        AnswerInputBox("Edit Charge", "20")
+        click("btnEditCharge")
+        Assert.Equal("Warranty Deed 20.00, Mortgage 18.00", shown())
+
+        view.FocusedRowHandle = 1
+        Control(Of TextBox)(form, "txtClone").Text = "2"
+        click("btnClone")
+        Assert.Equal("Warranty Deed 20.00, Mortgage 18.00, Mortgage 18.00, Mortgage 18.00", shown())
+        Assert.Equal(Format(74D, "Currency"), Control(Of Label)(form, "lblReceiptTotal").Text)
+
+        form.dtPayments.Rows.Add("Cash", 74D, "")
+        click("btnSave")
+        Assert.Equal("Warranty Deed:20,Mortgage:18,Mortgage:18,Mortgage:18", TestDatabase.Scalar("SELECT group_concat(Description || ':' || ChargeTotal) FROM (SELECT * FROM ReceiptItems ORDER BY SortOrder)"))
+        ' The copies charge the mortgage's fee item as the first does; the typed charge goes to the deed's first account.
+        Assert.Equal("-:6:-20,9:6:-18,9:6:-18,9:6:-18", TestDatabase.Scalar("SELECT group_concat(IFNULL(FeeItemID, '-') || ':' || AccountID || ':' || Amount) FROM (SELECT * FROM Transactions WHERE PaymentType = 'Charge' ORDER BY TransactionID)"))
+    End Sub
+
     <Fact>
     Public Sub SavedReceiptKeepsItsFeeAndPaymentAndOpensWithTheirTotals()
         SelectFreshDatabase()
@@ -348,9 +521,9 @@ Public Class ReceiptTests
     Public Sub UnpaidChargeIsPaidFromTheCustomersPrepaidBalances()
         SelectFreshDatabase()
         ' Two prepaid receipts of customer 9: 10 left on the first, 100 on the second.
-        TestDatabase.Execute("INSERT INTO Receipts (ReceiptID, ReceiptNumber, CustomerID, Type, Void) VALUES (50, '50', 9, 'POA', 0)",
+        TestDatabase.Execute("INSERT INTO Receipts (ReceiptID, ReceiptNumber, CustomerID, Type, Void, ReceiptDateTime) VALUES (50, '50', 9, 'POA', 0, '2020-01-02 00:00:00')",
                 "INSERT INTO Transactions (ReceiptID, Amount, TransactionType, PaymentType, POAReceiptID, Void) VALUES (50, 10, 'POA', 'Cash', 50, 0)",
-                "INSERT INTO Receipts (ReceiptID, ReceiptNumber, CustomerID, Type, Void) VALUES (51, '51', 9, 'POA', 0)",
+                "INSERT INTO Receipts (ReceiptID, ReceiptNumber, CustomerID, Type, Void, ReceiptDateTime) VALUES (51, '51', 9, 'POA', 0, '2020-01-02 00:00:00')",
                 "INSERT INTO Transactions (ReceiptID, Amount, TransactionType, PaymentType, POAReceiptID, Void) VALUES (51, 100, 'POA', 'Cash', 51, 0)")
 
         Dim form = NewReceipt(9, 25D)

@@ -27,6 +27,13 @@ Partial Public Class frmReceipt
         dtInputs.Columns.Add("EntryID", GetType(Integer))
         dtInputs.Columns.Add("InternalType")
         dtInputs.Columns.Add("Value")
+        dtInputs.Columns.Add("FeeInputID", GetType(Integer))
+
+        dtCharges = New DataTable
+        dtCharges.Columns.Add("EntryID", GetType(Integer))
+        dtCharges.Columns.Add("FeeItemID", GetType(Integer))
+        dtCharges.Columns.Add("AccountID", GetType(Integer))
+        dtCharges.Columns.Add("Amount", GetType(Decimal))
 
         dtPayments = New DataTable
         dtPayments.Columns.Add("PaymentType")
@@ -38,9 +45,11 @@ Partial Public Class frmReceipt
 
     Private Sub frmReceipt_Load(sender As Object, e As EventArgs) Handles Me.Load
         LoadInstruments()
+        LoadCashDrawers()
         If iReceiptID = 0 Then
             ReceiptDatePicker.Date = Today
             txtReceiptTime.Text = Now.ToShortTimeString
+            _SetLocked(False)
         End If
         ShowTotals()
     End Sub
@@ -141,7 +150,9 @@ Partial Public Class frmReceipt
             lblCustomer.Text = FormatAddress(ciCustomer)
             lblReturnTo.Text = FormatAddress(ciReturnTo)
             txtMemo.Text = rdr("Memo") & ""
-            lblVoid.Visible = CBool(Val(rdr("Void") & ""))
+            lblVoid.Visible = Not IsDBNull(rdr("Void")) AndAlso CBool(rdr("Void"))
+            _cashDrawerId = Val(rdr("CashDrawerID") & "")
+            cboCashDrawers.SelectedValue = _cashDrawerId
         End If
         rdr.Close()
 
@@ -164,6 +175,22 @@ Partial Public Class frmReceipt
         End While
         rdr.Close()
 
+        ' Each item's charges as saved, one a fee item; what was paid from prepaid balances shows in
+        ' the payment status.
+        dtCharges.Rows.Clear()
+        cmd.CommandText = SQLCompat("SELECT ReceiptItemID, FeeItemID, AccountID, -Amount AS Amount FROM Transactions WHERE ReceiptID = " & receiptId & _
+            " AND PaymentType = 'Charge' AND Void = <FALSE /> ORDER BY TransactionID")
+        rdr = cmd.ExecuteReader
+        While rdr.Read
+            dtCharges.Rows.Add(GetEntryID(Val(rdr("ReceiptItemID") & "")), rdr("FeeItemID"), Val(rdr("AccountID") & ""), Val(rdr("Amount") & ""))
+        End While
+        rdr.Close()
+        cmd.CommandText = SQLCompat("SELECT SUM(Amount) FROM Transactions WHERE ReceiptID = " & receiptId & " AND PaymentType = 'On Account' AND POAReceiptID <> 0 AND Void = <FALSE />")
+        Dim paidOnAccount As Decimal = Val(cmd.ExecuteScalar() & "")
+        lblPOA.Text = "      " & Format(paidOnAccount, "Currency") & " paid from prepaid balance"
+        lblPOA.Visible = paidOnAccount > 0
+        linkDetails.Visible = lblPOA.Visible
+
         dtPayments.Rows.Clear()
         cmd.CommandText = SQLCompat("SELECT PaymentType, Amount, PaymentReference FROM Transactions WHERE ReceiptID = " & receiptId & _
             " AND PaymentType <> 'Charge' AND TransactionType = 'Payment' AND Void = <FALSE /> ORDER BY TransactionID")
@@ -176,6 +203,7 @@ Partial Public Class frmReceipt
 
         Me.Text = "Receipt " & txtReceiptNumber.Text
         ShowTotals()
+        _SetLocked(True)
     End Sub
 
     ''' <summary>
@@ -192,6 +220,17 @@ Partial Public Class frmReceipt
 
         If dtEntries.Select().Length = 0 Then
             MessageBox.Show("There are no items on this receipt.", "Receipt", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            Return False
+        End If
+
+        ' What the payments leave owing must be covered by the customer's prepaid balances, which
+        ' pay it when the receipt is saved (DoDebitPayoff).
+        Dim prepaid As Decimal = 0
+        If Val(ciCustomer.CustomerID & "") > 0 Then
+            prepaid = GetOpenPOAs(Val(ciCustomer.CustomerID & ""), Now).Rows.Cast(Of DataRow).Sum(Function(r) CDec(Val(r("Balance") & "")))
+        End If
+        If ReceiptTotal() - PaymentTotal() > prepaid Then
+            MessageBox.Show("Payments should equal charges. Proof must be zero.", "Receipt", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             Return False
         End If
 
@@ -251,10 +290,19 @@ Partial Public Class frmReceipt
                 cmd.CommandText = "SELECT TOP 1 ReceiptItemID FROM ReceiptItems ORDER BY ReceiptItemID DESC"
                 dr("ReceiptItemID") = CInt(cmd.ExecuteScalar())
 
-                cmd.CommandText = "INSERT INTO Transactions ([ReceiptID], [ReceiptItemID], [AccountID], [Amount], [DocumentID], [TransactionType], [PaymentType], [Void], [ReceiptVoid], CreatedDateStamp) VALUES (" & _
-                    iReceiptID & ", " & dr("ReceiptItemID") & ", " & Val(dr("AccountID") & "") & ", " & -Val(dr("ChargeTotal") & "") & ", " & Val(dr("DocumentID") & "") & _
-                    ", 'Document', 'Charge', 0, 0, '" & Now & "')"
-                cmd.ExecuteNonQuery()
+                ' One charge a fee item of the entry; an entry with none charges its total to its account.
+                Dim charges = dtCharges.Select("EntryID = " & dr("EntryID")).Select(Function(c) New Object() {c("FeeItemID"), c("AccountID"), c("Amount")}).ToList()
+                If charges.Count = 0 Then charges.Add({DBNull.Value, Val(dr("AccountID") & ""), Val(dr("ChargeTotal") & "")})
+                For Each charge In charges
+                    cmd.CommandText = "INSERT INTO Transactions ([ReceiptID], [ReceiptItemID], [FeeItemID], [AccountID], [Amount], [DocumentID], [TransactionType], [PaymentType], [Void], [ReceiptVoid], CreatedDateStamp) " & _
+                        "VALUES (?, ?, ?, ?, ?, ?, 'Document', 'Charge', 0, 0, ?)"
+                    cmd.Parameters.Clear()
+                    For Each value In {iReceiptID, dr("ReceiptItemID"), charge(0), charge(1), -CDec(charge(2)), Val(dr("DocumentID") & ""), Now}
+                        cmd.Parameters.AddWithValue("?", value)
+                    Next
+                    cmd.ExecuteNonQuery()
+                    cmd.Parameters.Clear()
+                Next
             Next
 
             For Each dr As DataRow In dtPayments.Rows
@@ -299,8 +347,10 @@ Partial Public Class frmReceipt
     ''' payments and any change it hands back.
     ''' </summary>
     Private Sub btnPayments_Click(sender As Object, e As EventArgs) Handles btnPayments.Click
-        Using payment As New frmReceiptPayment With {.ReceiptTotal = ReceiptTotal(), .EditMode = (iReceiptID <> 0)}
-            If payment.ShowDialog(Me) = DialogResult.OK Then
+        ' The dialog hands its payments to its owner, this receipt (given as Owner: ShowDialog(Me)
+        ' makes the main window the owner of a dialog over an MDI child under Mono).
+        Using payment As New frmReceiptPayment With {.ReceiptTotal = ReceiptTotal(), .EditMode = (iReceiptID <> 0), .Owner = Me}
+            If payment.ShowDialog() = DialogResult.OK Then
                 txtReceivedFrom.Text = ciCustomer.Name
                 lblCustomer.Text = FormatAddress(ciCustomer)
                 ShowTotals()
@@ -311,7 +361,7 @@ Partial Public Class frmReceipt
     ''' <summary>
     ''' Voids the saved receipt with all its transactions, for the reason the user gives.
     ''' </summary>
-    Private Sub tbbVoidReceipt_ItemClick(sender As Object, e As DevExpress.XtraBars.ItemClickEventArgs) Handles tbbVoidReceipt.ItemClick
+    Private Sub tbbVoidReceipt_ItemClick(sender As Object, e As DevExpress.XtraBars.ItemClickEventArgs) Handles tbbVoidReceipt.ItemClick, VoidERecordingBarButton.ItemClick
         If iReceiptID = 0 Then Return
         Dim voidReason As String = InputBox("Reason for voiding this receipt:", "Void Receipt").Trim()
         If voidReason = "" Then Return

@@ -148,6 +148,33 @@ Partial Public Class frmReceiptPayment
         End Using
     End Sub
 
+    ''' <summary>
+    ''' Deleting over the return name (Back, Delete) must not pick the customer the text still begins.
+    ''' </summary>
+    Private Sub ReturnNameComboBox_KeyDown(sender As Object, e As KeyEventArgs) Handles ReturnNameComboBox.KeyDown
+        _returnDeletePressed = (e.KeyCode = Keys.Back OrElse e.KeyCode = Keys.Delete)
+    End Sub
+
+    ''' <summary>A return-to customer picked from the list brings its address.</summary>
+    Private Sub ReturnNameComboBox_SelectedValueChanged(sender As Object, e As EventArgs) Handles ReturnNameComboBox.SelectedValueChanged
+        Dim selected = TryCast(ReturnNameComboBox.SelectedItem, Common.POCO.Customer)
+        If _settingReturnTo OrElse _formLoading OrElse _returnDeletePressed OrElse selected Is Nothing Then Return
+        _settingReturnTo = True
+        ReturnToName = selected.Name
+        txtReturnAdd1.Text = selected.AddressLine1 & ""
+        txtReturnAdd2.Text = selected.AddressLine2 & ""
+        txtReturnCity.Text = selected.City & ""
+        cboReturnState.Text = selected.State & ""
+        txtReturnZip.Text = selected.Zip & ""
+        _settingReturnTo = False
+    End Sub
+
+    ''' <summary>The return name typed is kept when the customer lists are loaded again (group filter).</summary>
+    Private Sub ReturnNameComboBox_TextChanged(sender As Object, e As EventArgs) Handles ReturnNameComboBox.TextChanged
+        If _settingReturnTo OrElse _formLoading Then Return
+        ReturnToName = ReturnNameComboBox.Text
+    End Sub
+
     Private Sub _SaveState()
         AppOptions.SetOptionByUser("receipt_payment_state", CurrentUser.UserID, _controlStateSerialization.GetState(), Nothing)
     End Sub

@@ -379,6 +379,13 @@ Public Module modMain
     End Sub
 
     ''' <summary>
+    ''' Prints the receipt's tracking receipt in the workstation's suspended_receipt_size format.
+    ''' </summary>
+    Public Sub PrintTrackingReceipt(ByVal receiptId As Integer)
+        _PrintReceiptAs(receiptId, AppOptions.GetOptionByWorkstation("suspended_receipt_size"), "MelriBex Tracking Receipt")
+    End Sub
+
+    ''' <summary>
     ''' Prints a POA (or refund on account) in the workstation's poa_type format.
     ''' </summary>
     Public Sub PrintPOA(ByVal receiptId As Integer)

@@ -13,7 +13,7 @@ Namespace DAL
 #Region "Cash Drawers"
 
         ''' <summary>
-        ''' Lists drawers ordered by name, optionally active only and without those of the given
+        ''' Lists drawers ordered by name, optionally active only and only those of the given
         ''' workstation, plus the drawers used by the given receipts.
         ''' </summary>
         <ExcludeFromCodeCoverage(ExcludeFromCodeCoverageReasons.DatabaseAccess)>
@@ -34,8 +34,7 @@ Namespace DAL
                 End If
 
                 If Not String.IsNullOrWhiteSpace(criteria.WorkstationFilter) Then
-                    ' Removes the given workstation's drawers rather than keeping only them.
-                    cashDrawers = cashDrawers.Where(Function(result) Not result.Workstation = criteria.WorkstationFilter)
+                    cashDrawers = cashDrawers.Where(Function(result) result.Workstation = criteria.WorkstationFilter)
                 End If
 
                 ' This is for the case that the Cash Drawer couldn't be found in the workstation filter anymore
