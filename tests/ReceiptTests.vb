@@ -145,10 +145,8 @@ Public Class ReceiptTests
 
             Dim grid = CType(main.fStart.Controls.Find("ReceiptsGrid", True).Single(), DataGridView)
             Assert.Equal("1001", grid.Rows(0).Cells("Receipt #").Value.ToString())
-            Dim opened = New BrateNo.frmReceipt
-            opened.OpenReceipt(receiptId)
-            opened.MdiParent = main
-            opened.Show()
+            grid.GetType().GetMethod("OnCellDoubleClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(grid, {New DataGridViewCellEventArgs(0, 0)})
+            Dim opened = main.MdiChildren.OfType(Of BrateNo.frmReceipt)().Single()
             Assert.Equal(Format(33.5D, "Currency"), Control(Of Label)(opened, "lblPaymentTotal").Text)
 
             BarItem(opened, "tbbPrint").PerformClick()

@@ -122,7 +122,7 @@ Namespace BrateNo
         ''' <summary>Shows the day's receipts: the user's own, or everyone's.</summary>
         Public Sub LoadReceipts()
             Dim mine As Boolean = ReceiptsGridSelectorTreeView.SelectedNode Is Nothing OrElse ReceiptsGridSelectorTreeView.SelectedNode.Name = "MyReceipts"
-            Dim sql As String = "SELECT ReceiptNumber AS [Receipt #], ReceiptDateTime AS [Date/Time], CustomerName AS Customer, Void FROM Receipts " &
+            Dim sql As String = "SELECT ReceiptNumber AS [Receipt #], ReceiptDateTime AS [Date/Time], CustomerName AS Customer, Void, ReceiptID, Type FROM Receipts " &
                                 "WHERE ReceiptDateTime >= ?" & If(mine, " AND UserID = ?", "") & " ORDER BY ReceiptDateTime DESC"
             Using cmd As New OleDbCommand(sql, SharedConnection)
                 cmd.Parameters.AddWithValue("@Today", Today)
@@ -132,8 +132,21 @@ Namespace BrateNo
                     da.Fill(receipts)
                 End Using
                 ReceiptsGrid.DataSource = receipts
+                ReceiptsGrid.Columns("ReceiptID").Visible = False
+                ReceiptsGrid.Columns("Type").Visible = False
             End Using
             _receiptsValid = True
+        End Sub
+
+        ''' <summary>A receipt double-clicked opens in its window: a POA or refund on account, an adjustment, else the receipt.</summary>
+        Private Sub ReceiptsGrid_CellDoubleClick(sender As Object, e As DataGridViewCellEventArgs) Handles ReceiptsGrid.CellDoubleClick
+            If e.RowIndex < 0 Then Return
+            Dim row = CType(ReceiptsGrid.Rows(e.RowIndex).DataBoundItem, DataRowView)
+            Select Case row("Type") & ""
+                Case "POA", "ROA" : OpenPOA(CLng(row("ReceiptID")))
+                Case "Adjustment" : OpenAdjustment(CLng(row("ReceiptID")))
+                Case Else : OpenReceipt(CLng(row("ReceiptID")))
+            End Select
         End Sub
 
     End Class
