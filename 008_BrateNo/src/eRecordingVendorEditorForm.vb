@@ -179,9 +179,8 @@ Public Class eRecordingVendorEditorForm
             SetValues()
 
             RaiseEvent VendorSelected(currentVendor)
-
-        Else
-            _cancel = True
+            ' Saved, the dialog closes with OK; refused warnings keep it open for corrections.
+            DialogResult = DialogResult.OK
         End If
 
 
