@@ -19,11 +19,7 @@ Public Class ERecordingTests
 
     ''' <summary>A package as the workflow carries it.</summary>
     Private Class Package
-        Implements ERecordingModule.IRequestPackage
-        Public Property ePackageId As Integer Implements ERecordingModule.IRequestPackage.ePackageId
-        Public Property PackageNumber As String Implements ERecordingModule.IRequestPackage.PackageNumber
-        Public Property CurrentQueueId As Integer Implements ERecordingModule.IRequestPackage.CurrentQueueId
-        Public Property Status As ERecordingModule.TypeDefinition.PackageStatus Implements ERecordingModule.IRequestPackage.Status
+        Inherits ERecordingModule.RequestPackage
     End Class
 
     <Fact>

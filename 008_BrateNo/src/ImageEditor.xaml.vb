@@ -615,7 +615,7 @@ Namespace BrateNo
 
             For Each layer In AnnotationViewer.Annotations.Layers
                 For Each item In layer.Items
-                    For Each lock In layer.Items
+                    For Each lock As WpfAnnotationUI In layer.Items
                         lock.CanRotate = True
                     Next
                 Next
@@ -748,7 +748,7 @@ Namespace BrateNo
         Private Function GetStampPreview(label As LabelDefinition, dpi As Integer) As UIElement
             ' The label's Width and Height are multiplied by dpi to size the bitmap, and
             ' SetResolution keeps any physical units drawn on it at that scale.
-            Dim bitmap As Bitmap = New Bitmap(label.Width * dpi, label.Height * dpi)
+            Dim bitmap As Bitmap = New Bitmap(CInt(label.Width * dpi), CInt(label.Height * dpi))
 
             bitmap.SetResolution(dpi, dpi)
 

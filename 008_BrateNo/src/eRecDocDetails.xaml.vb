@@ -51,11 +51,11 @@ Partial Public Class eRecDocDetails
         SetDollarWarningVisibility()
     End Sub
 
-    Private Sub MortgageTaxText_TextChanged(sender As Object, e As Controls.TextChangedEventArgs) Handles MortgageTaxText.TextChanged
+    Private Sub MortgageTaxText_TextChanged(sender As Object, e As System.Windows.Controls.TextChangedEventArgs) Handles MortgageTaxText.TextChanged
         SetDollarWarningVisibility()
     End Sub
 
-    Private Sub DeedTaxText_TextChanged(sender As Object, e As Controls.TextChangedEventArgs) Handles DeedTaxText.TextChanged
+    Private Sub DeedTaxText_TextChanged(sender As Object, e As System.Windows.Controls.TextChangedEventArgs) Handles DeedTaxText.TextChanged
         SetDollarWarningVisibility()
     End Sub
 End Class

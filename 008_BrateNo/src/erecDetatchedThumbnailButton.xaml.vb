@@ -67,7 +67,7 @@ Partial Public Class erecDetatchedThumbnailButton
     End Sub
 
     Private Sub ResetBinding()
-        Dim isCheckedBinding As New Data.Binding("IsChecked")
+        Dim isCheckedBinding As New System.Windows.Data.Binding("IsChecked")
         isCheckedBinding.ElementName = "UserControl"
         isCheckedBinding.Mode = BindingMode.OneWay
         checkBox.SetBinding(ToggleButton.IsCheckedProperty, isCheckedBinding)

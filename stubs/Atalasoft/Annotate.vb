@@ -18,12 +18,16 @@ Namespace Atalasoft.Annotate
     End Class
 
     Public Class AnnotationPen
+        Public Sub New(color As Color)
+            Me.New(color, 1)
+        End Sub
         Public Sub New(color As Color, width As Single)
             Me.Color = color
             Me.Width = width
         End Sub
         Public Property Color As Color
         Public Property Width As Single
+        Public Property Brush As AnnotationBrush
     End Class
 
     Public Class AnnotationImage

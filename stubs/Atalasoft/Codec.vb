@@ -25,6 +25,11 @@ Namespace Atalasoft.Imaging.Codec
     Public Class TiffEncoder
         Inherits ImageEncoder
 
+        ''' <summary>Deflate, which keeps any page as it is.</summary>
+        Public Sub New()
+            Me.New(TiffCompression.Deflate)
+        End Sub
+
         Public Sub New(compression As TiffCompression)
             Me.Compression = compression
         End Sub

@@ -8,7 +8,7 @@ Namespace BrateNo.DocImaging
     Public Class ImageSource
         Implements IImageSource
 
-        Private _image As Image
+        Private _image As System.Drawing.Image
         Private Const _defaultMode As ImageSourceModes = ImageSourceModes.CacheToDisk
         Private _sourceType As ImageSourceTypeEnum
         Private _sourceMode As ImageSourceModes
@@ -46,21 +46,22 @@ Namespace BrateNo.DocImaging
         ''' <param name="mode"></param>
         Public Sub New(ByVal stream As IO.Stream, ByVal mode As ImageSourceModes)
             _sourceType = ImageSourceTypeEnum.MemoryStream
+            _sourceMode = mode
             'set up the bitmap as usual
-            Dim bmp As Image
+            Dim bmp As System.Drawing.Image
 
             'from a stream
-            bmp = Image.FromStream(stream)
+            bmp = System.Drawing.Image.FromStream(stream)
 
             ' A stream has no file to link back to, so LinkToSource is rejected.
             Select Case mode
                 Case ImageSourceModes.CacheToDisk
                     CacheToDisk(DirectCast(bmp, Bitmap))
 
-                Case ImageSourceModes.SaveToMemory
+                Case ImageSourceModes.KeepInMemory
                     'copy from bitmap source into this one
                     _image = New Bitmap(bmp)
-                Case ImageSourceModes.LinkToSource
+                Case ImageSourceModes.LinkToSourceFile
                     Throw New ArgumentException("Can't link to source file on stream", "mode")
             End Select
 
@@ -83,13 +84,14 @@ Namespace BrateNo.DocImaging
             ' The caller keeps ownership of image. Both modes work from a copy, so the caller may
             ' dispose the original afterwards.
             _sourceType = ImageSourceTypeEnum.ImageObject
+            _sourceMode = mode
 
             Select Case mode
                 Case ImageSourceModes.CacheToDisk
                     CacheToDisk(New Bitmap(image))
-                Case ImageSourceModes.SaveToMemory
+                Case ImageSourceModes.KeepInMemory
                     _image = New Bitmap(image)
-                Case ImageSourceModes.LinkToSource
+                Case ImageSourceModes.LinkToSourceFile
                     Throw New ArgumentException("Can't link to source file on in-memory image", "mode")
             End Select
 
