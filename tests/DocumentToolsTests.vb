@@ -8,7 +8,8 @@ Imports D = BrateNo.Tests.DocumentFormTests
 ''' <summary>
 ''' The document window's menus, pages and vital records: a birth certificate with its copies, the
 ''' PT-55 report, the page order, change department and copy fields, each through frmDocument as the
-''' program opens it. Needs a display (xvfb).
+''' program opens it; a document's label from File > Print Document Labels. Needs a display (xvfb)
+''' and, for the label, a printer (CUPS, see README).
 ''' </summary>
 <Collection("modMain")>
 Public Class DocumentToolsTests
@@ -200,6 +201,42 @@ Public Class DocumentToolsTests
         End Using
         Assert.Equal("SMITH JOHN", D.Scalar("SELECT GROUP_CONCAT(PartyName) FROM Parties WHERE DocID = " & docId))
         Assert.Equal("12", D.Scalar("SELECT GROUP_CONCAT(Legal) FROM Legals WHERE DocID = " & docId))
+    End Sub
+
+    ''' <summary>The jobs the printer has taken, done or not (CUPS).</summary>
+    Private Shared Function PrinterJobs(ByVal printer As String) As Integer
+        Using lpstat = Process.Start(New ProcessStartInfo("lpstat", "-W all -o " & printer) With {.UseShellExecute = False, .RedirectStandardOutput = True})
+            Return lpstat.StandardOutput.ReadToEnd().Split({vbLf}, StringSplitOptions.RemoveEmptyEntries).Length
+        End Using
+    End Function
+
+    <Fact>
+    Public Sub DocumentLabelFromTheFileMenuPrintsOnThePrinterChosenAndTheWindowCloses()
+        D.SelectFreshDatabase()
+        D.SaveNewDeed()
+        modMain.CurrentConnectionInfo = New BrateNo.Common.Core.DatabaseConnectionInfo With {.Name = "BrateNo", .Server = "(local)", .Database = "BrateNo"}
+        Using main As New BrateNo.frmMain
+            modMain.MainForm = main
+            main.Show()
+            SetupTests.MenuItem(main, "Print Document Labels").PerformClick()
+            Dim form = main.MdiChildren.OfType(Of BrateNo.frmPrintLabels)().Single()
+            Child(Of TextBox)(form, "txtDocFrom").Text = Now.Year & "-000001"
+            Dim printer As String = Nothing
+            AnswerDialog(Of BrateNo.frmPrinter)(Sub(f)
+                                                    Child(Of ComboBox)(f, "cboPrinters").SelectedIndex = 0
+                                                    printer = Child(Of ComboBox)(f, "cboPrinters").Text
+                                                    Child(Of Button)(f, "btnOK").PerformClick()
+                                                End Sub)
+            Dim printerBox = Child(Of ButtonEdit)(form, "txtDocLabelPrinter")
+            printerBox.PerformButtonClick(printerBox.Properties.Buttons(0))
+            Dim jobs As Integer = PrinterJobs(printer)
+
+            Child(Of Button)(form, "btnPrint").PerformClick()
+            Assert.Equal(jobs + 1, PrinterJobs(printer))
+
+            Child(Of Button)(form, "btnClose").PerformClick()
+            Assert.True(form.IsDisposed)
+        End Using
     End Sub
 
 End Class

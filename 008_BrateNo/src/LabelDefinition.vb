@@ -580,8 +580,11 @@ Partial Public Class LabelDefinition
     Private Sub LoadFields(ByVal DocID As Integer, ByRef dc As ServerDataDC)
         Dim c As New Collection
         Dim documentFee As Double
+        ' The receipt is joined on the document's row itself (not through di.Document, which
+        ' needs an APPLY join that SQLite lacks).
         Dim docFees = From di In dc.DocInstruments
-                      Group Join r In dc.Receipts On di.Document.ReceiptID Equals r.ReceiptID
+                      Join d In dc.Documents On d.DocID Equals di.DocID
+                      Group Join r In dc.Receipts On d.ReceiptID Equals r.ReceiptID
                       Into g = Group
                       From r In g.DefaultIfEmpty
                       Where di.DocID = DocID And di.IsPrimary

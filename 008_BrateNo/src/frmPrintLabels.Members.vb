@@ -78,7 +78,7 @@ Partial Class frmPrintLabels
             sql &= " AND DepartmentID = ?"
             cmd.Parameters.AddWithValue("@DeptID", CInt(DepartmentComboBox.SelectedValue))
         Else
-            sql &= " AND DepartmentID IN (SELECT DeptID FROM UserDepts WHERE UserID = ?)"
+            sql &= " AND DepartmentID IN (SELECT DeptID FROM UserDept WHERE UserID = ?)"
             cmd.Parameters.AddWithValue("@UserID", CurrentUser.UserID)
         End If
 

@@ -94,7 +94,10 @@ Public Module modMain
     End Function
 
     Private Sub LoadLabels()
-        LabelResourcePath = System.IO.Path.Combine(AppOptions.GetOption("resource_path"), "Labels")
+        ' With no resource folder set, the labels folder is the program's own, as its images folder is.
+        Dim resourcePath As String = AppOptions.GetOption("resource_path")
+        If resourcePath = "" Then resourcePath = System.IO.Path.GetDirectoryName(GetType(modMain).Assembly.Location)
+        LabelResourcePath = System.IO.Path.Combine(resourcePath, "Labels")
         ShowVolCert = AppOptions.GetOption("show_volcert").Equals("true", StringComparison.OrdinalIgnoreCase)
         If AppOptions.GetOption("volcert_display") <> "" Then VolCertLabel = AppOptions.GetOption("volcert_display")
     End Sub

@@ -2246,6 +2246,8 @@ INSERT INTO [Widgets] ([ID], [Name], [ViewSecurityKeyID], [InternalKey]) VALUES 
 INSERT INTO [Widgets] ([ID], [Name], [ViewSecurityKeyID], [InternalKey]) VALUES (4, 'Documents Recorded', NULL, 6);
 INSERT INTO [WidgetCatalogWidgets] ([CatalogID], [WidgetID]) SELECT 1, [ID] FROM [Widgets];
 INSERT INTO [RoleKeys] ([RoleID], [KeyID]) SELECT 1, [KeyID] FROM [Keys];
+-- The office's one label definition: every document prints the label layout DocumentLabel.xml of the labels folder.
+INSERT INTO [Options] ([DeptID], [UserID], [OptionKey], [OptionValue]) VALUES (0, 0, 'label_definitions', '<Labels><Label Name="Document Label" FileName="DocumentLabel.xml" PrinterType="1" BatchScanning="false" Condition="" /></Labels>');
 -- A database made from this script holds every table the program's database updates add, so it
 -- starts at the newest version and patch level that DatabaseVersion knows.
 INSERT INTO [Options] ([DeptID], [UserID], [OptionKey], [OptionValue]) VALUES (0, 0, 'db_ver', '480');
