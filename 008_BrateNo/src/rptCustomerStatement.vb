@@ -867,7 +867,7 @@ Public Class rptCustomerStatement
         ' get open POA receipts for statement customers - 1/12/2007
 
         sSQL = "SELECT ReceiptID, ReceiptNumber, ReceiptDateTime, Receipts.Memo, Receipts.Type as PaymentType " & _
-               "FROM Receipts WHERE Receipts.CustomerID = " & CustomerID & " AND Receipts.Type = 'POA' AND Receipts.Void = <FALSE />" & _
+               "FROM Receipts WHERE Receipts.CustomerID = " & CustomerID & " AND Receipts.Type = 'POA ' AND Receipts.Void = <FALSE />" & _
                " AND Receipts.ReceiptDateTime >= " & "<DT>" & StartDate.ToShortDateString() & " 12:00:00 AM</DT>" & _
                " AND Receipts.ReceiptDateTime <= " & "<DT>" & EndDate.ToShortDateString() & " 11:59:59 PM</DT>"
 

@@ -308,6 +308,8 @@ Public Module TSql
                     If t.Text.StartsWith("N", StringComparison.OrdinalIgnoreCase) Then t.Text = t.Text.Substring(1)
                     Dim literalDate As Date
                     If IsCultureDate(t.Text.Substring(1, t.Text.Length - 2), literalDate) Then t.Text = "'" & StoredDate(literalDate) & "'"
+                    ' SQL Server compares strings as if padded with spaces ('POA ' = 'POA'): a literal after a comparison loses its trailing spaces.
+                    If {"=", "<", ">"}.Contains(PreviousWord(tokens, i).Text) Then t.Text = "'" & t.Text.Substring(1, t.Text.Length - 2).TrimEnd(" "c) & "'"
                 Case "w", "b"
                     Dim name = Unbracket(t.Upper)
                     If name = "DBO" AndAlso nextText = "." Then
@@ -339,7 +341,7 @@ Public Module TSql
                     End If
                 Case "p"
                     ' + next to a string literal joins strings, as || does in SQLite.
-                    If t.Text = "+" AndAlso (nextIndex >= 0 AndAlso tokens(nextIndex).Kind = "s" OrElse PreviousWordKind(tokens, i) = "s") Then t.Text = "||"
+                    If t.Text = "+" AndAlso (nextIndex >= 0 AndAlso tokens(nextIndex).Kind = "s" OrElse PreviousWord(tokens, i).Kind = "s") Then t.Text = "||"
             End Select
             i += 1
         End While
@@ -353,11 +355,11 @@ Public Module TSql
         Return -1
     End Function
 
-    Private Function PreviousWordKind(tokens As List(Of Token), i As Integer) As String
+    Private Function PreviousWord(tokens As List(Of Token), i As Integer) As Token
         For j = i - 1 To 0 Step -1
-            If tokens(j).Kind <> "sp" Then Return tokens(j).Kind
+            If tokens(j).Kind <> "sp" Then Return tokens(j)
         Next
-        Return ""
+        Return New Token("", "")
     End Function
 
     ' Index of the ")" that closes the "(" at openIndex.
