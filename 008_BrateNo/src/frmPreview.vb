@@ -26,5 +26,29 @@ Public Class frmPreview
         MyBase.New(indicator, report, criteriaForm, getDataProgressMessage, renderReportProgressMessage)
         InitializeComponent()
     End Sub
+
+    ''' <summary>
+    ''' Runs the report and shows it under the title as a window of the criteria form's owner, the
+    ''' main window that hosts the previews; the criteria form closes.
+    ''' </summary>
+    Public Shared Sub ShowReport(ByVal criteriaForm As Form, ByVal title As String, ByVal report As SectionReport)
+        report.Run()
+        Dim preview As New frmPreview(criteriaForm) With {.Text = title, .MdiParent = criteriaForm.Owner}
+        preview.arView.Document = report.Document
+        preview.Show()
+        criteriaForm.Close()
+    End Sub
+
+    ''' <summary>As ShowReport, the reports run in turn and their pages shown one after another.</summary>
+    Public Shared Sub ShowReports(ByVal criteriaForm As Form, ByVal title As String, ByVal reports As IEnumerable(Of SectionReport))
+        Dim preview As New frmPreview(criteriaForm) With {.Text = title, .MdiParent = criteriaForm.Owner}
+        For Each report In reports
+            report.Run()
+            preview.arView.Document.Pages.AddRange(report.Document.Pages)
+        Next
+        preview.arView.Document = preview.arView.Document
+        preview.Show()
+        criteriaForm.Close()
+    End Sub
 End Class
 End Namespace

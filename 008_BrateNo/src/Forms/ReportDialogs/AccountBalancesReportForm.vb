@@ -40,14 +40,7 @@ Public Class AccountBalancesReportForm
             balances.LoadData(customerId, EffectiveDate.DateOnly.Value)
             report = balances
         End If
-        report.Run()
-        Dim preview As New frmPreview(Me)
-        preview.arView.Document = report.Document
-        preview.Text = "Account Balances"
-        preview.MdiParent = Me.Owner
-        preview.Show()
-        Me.Cursor = Cursors.Default
-        Me.Close()
+        frmPreview.ShowReport(Me, "Account Balances", report)
     End Sub
 
 End Class

@@ -25,14 +25,7 @@ Public Class CustomerStatementReportForm
         Me.Cursor = Cursors.WaitCursor
         Dim report As New rptCustomerStatement
         report.LoadData(CInt(cboCustomer.SelectedValue), StartDate.DateOnly.Value, EndDate.DateOnly.Value)
-        report.Run()
-        Dim preview As New frmPreview(Me)
-        preview.arView.Document = report.Document
-        preview.Text = "Customer Statement"
-        preview.MdiParent = Me.Owner
-        preview.Show()
-        Me.Cursor = Cursors.Default
-        Me.Close()
+        frmPreview.ShowReport(Me, "Customer Statement", report)
     End Sub
 
 End Class

@@ -39,17 +39,8 @@ Public Class DeedReportsForm
             reports.Add(New rptScheduleA With {.DataSource = scheduleA})
             reports.Add(New rptScheduleBx With {.DataSource = scheduleB, .dtRecordDate = day, .bShowParties = chkShowParties.Checked})
         End If
-        Dim preview As New frmPreview(Me) With {.Text = "Deed Reports", .MdiParent = Me.Owner}
-        For Each report In reports
-            ' A schedule with no documents of its class is left out.
-            If TypeOf report.DataSource Is DataTable AndAlso CType(report.DataSource, DataTable).Rows.Count = 0 Then Continue For
-            report.Run()
-            preview.arView.Document.Pages.AddRange(report.Document.Pages)
-        Next
-        preview.arView.Document = preview.arView.Document
-        preview.Show()
-        Me.Cursor = Cursors.Default
-        Me.Close()
+        ' A schedule with no documents of its class is left out.
+        frmPreview.ShowReports(Me, "Deed Reports", reports.Where(Function(report) Not (TypeOf report.DataSource Is DataTable AndAlso CType(report.DataSource, DataTable).Rows.Count = 0)))
     End Sub
 
     ''' <summary>

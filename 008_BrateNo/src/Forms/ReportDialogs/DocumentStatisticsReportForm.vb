@@ -19,14 +19,7 @@ Public Class DocumentStatisticsReportForm
         report.DocumentTo = DocumentTo.Text.Trim()
         report.ExcludeDocsWithoutImage = chkExcludeDocsWithoutImage.Checked
         report.ExcludeRestricted = chkExcludeRestricted.Checked
-        report.Run()
-        Dim preview As New frmPreview(Me)
-        preview.arView.Document = report.Document
-        preview.Text = "Document Statistics Report"
-        preview.MdiParent = Me.Owner
-        preview.Show()
-        Me.Cursor = Cursors.Default
-        Me.Close()
+        frmPreview.ShowReport(Me, "Document Statistics Report", report)
     End Sub
 
 End Class

@@ -30,14 +30,7 @@ Public Class ERecordingFeesReportForm
         Next
         Dim report As New rptePackageFeesAndTaxesTotals With {.DataSource = totals, .bShowTrustTax = chkShowTrustTax.Checked, .bShowMortgageTax = chkShowMortgageTax.Checked,
                                                              .CriteriaString = "Receipt Dates: " & StartDate.DateOnly.Value.ToShortDateString() & " - " & EndDate.DateOnly.Value.ToShortDateString()}
-        report.Run()
-        Dim preview As New frmPreview(Me)
-        preview.arView.Document = report.Document
-        preview.Text = "eRecording Fees Report"
-        preview.MdiParent = Me.Owner
-        preview.Show()
-        Me.Cursor = Cursors.Default
-        Me.Close()
+        frmPreview.ShowReport(Me, "eRecording Fees Report", report)
     End Sub
 
 End Class

@@ -82,12 +82,7 @@ Public Class IndexReportForm
         dataSet.Tables.Add(documents)
         report.DataSource = dataSet
         report.DataMember = "Documents"
-        report.Run()
-        Dim preview As New frmPreview(Me) With {.Text = "Index Report", .MdiParent = Me.Owner}
-        preview.arView.Document = report.Document
-        preview.Show()
-        Me.Cursor = Cursors.Default
-        Me.Close()
+        frmPreview.ShowReport(Me, "Index Report", report)
     End Sub
 
     ''' <summary>Each document of the dates (or, with no dates, of the numbers) in full, one after another.</summary>
@@ -104,17 +99,12 @@ Public Class IndexReportForm
             Exit Sub
         End If
         Me.Cursor = Cursors.WaitCursor
-        Dim preview As New frmPreview(Me) With {.Text = "Document Report", .MdiParent = Me.Owner}
-        For Each documentId In New Services.ReportsService(SqlConnectionString).GetDocumentIdsForDocumentReport(criteria)
-            Dim report As New rptDocument
-            report.PrepareReport(documentId)
-            report.Run()
-            preview.arView.Document.Pages.AddRange(report.Document.Pages)
-        Next
-        preview.arView.Document = preview.arView.Document
-        preview.Show()
-        Me.Cursor = Cursors.Default
-        Me.Close()
+        frmPreview.ShowReports(Me, "Document Report", New Services.ReportsService(SqlConnectionString).GetDocumentIdsForDocumentReport(criteria).Select(
+            Function(documentId)
+                Dim report As New rptDocument
+                report.PrepareReport(documentId)
+                Return report
+            End Function))
     End Sub
 
 End Class

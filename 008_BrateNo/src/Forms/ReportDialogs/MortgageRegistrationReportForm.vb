@@ -23,12 +23,7 @@ Public Class MortgageRegistrationReportForm
         Dim report As New rptMortgageRegistration With {.CertificationDate = CertificationDate.DateOnly.Value,
                                                         .MortgageFeesCollectedLabel = txtMortgageFeesLabel.Text, .HeritageTrustCollectedLabel = txtHeritageTrustLabel.Text}
         report.LoadData(CInt(nudYear.Value))
-        report.Run()
-        Dim preview As New frmPreview(Me) With {.Text = "Mortgage Registration Report", .MdiParent = Me.Owner}
-        preview.arView.Document = report.Document
-        preview.Show()
-        Me.Cursor = Cursors.Default
-        Me.Close()
+        frmPreview.ShowReport(Me, "Mortgage Registration Report", report)
     End Sub
 
 End Class

@@ -28,11 +28,7 @@ Public Class ReceiptReportsForm
             Dim adjustments As New rptFNRReceipts With {.CriteriaString = "Receipt Dates: " & BeginDate.DateOnly.Value.ToShortDateString() & " - " & EndDate.DateOnly.Value.ToShortDateString()}
             adjustments.LoadData(New AdjustmentReportCriteria With {.BeginDate = BeginDate.DateOnly, .EndDate = lastSecond,
                                                                     .ReceiptNumberRangeBegin = BeginReceiptNumber.Text.Trim(), .ReceiptNumberRangeEnd = EndReceiptNumber.Text.Trim()})
-            adjustments.Run()
-            Dim adjustmentsPreview As New frmPreview(Me) With {.Text = "Receipt Adjustments", .MdiParent = Me.Owner}
-            adjustmentsPreview.arView.Document = adjustments.Document
-            adjustmentsPreview.Show()
-            Me.Close()
+            frmPreview.ShowReport(Me, "Receipt Adjustments", adjustments)
             Exit Sub
         End If
 
