@@ -52,6 +52,7 @@ Public Class DeedReportsForm
     Private Function _Documents(ByVal classOption As String, ByVal first As Date, ByVal last As Date) As DataTable
         Dim documents As New DataTable
         Dim legals As New DataTable
+        Dim classId = Val(AppOptions.GetOption(classOption))
         Using cn As New OleDb.OleDbConnection(DBConStr)
             cn.Open()
             Using da As New OleDb.OleDbDataAdapter("SELECT Documents.DocID, Documents.DocNumber, Documents.DocumentDate, Documents.RecordDateTime AS recorddatetime, Documents.Consideration, Instruments.Code, " &
@@ -60,12 +61,17 @@ Public Class DeedReportsForm
                                                    "FROM Documents INNER JOIN DocClasses ON DocClasses.DocID = Documents.DocID " &
                                                    "LEFT JOIN DocInstruments ON DocInstruments.DocID = Documents.DocID AND DocInstruments.IsPrimary = 1 LEFT JOIN Instruments ON Instruments.InstrumentID = DocInstruments.InstrumentID " &
                                                    "WHERE DocClasses.ClassID = ? AND Documents.RecordDateTime >= ? AND Documents.RecordDateTime < ? ORDER BY Documents.DocNumber", cn)
-                da.SelectCommand.Parameters.AddWithValue("@ClassID", Val(AppOptions.GetOption(classOption)))
+                da.SelectCommand.Parameters.AddWithValue("@ClassID", classId)
                 da.SelectCommand.Parameters.AddWithValue("@From", first)
                 da.SelectCommand.Parameters.AddWithValue("@To", last)
                 da.Fill(documents)
             End Using
-            Using da As New OleDb.OleDbDataAdapter("SELECT Legals.DocID, Legals.Lot, Legals.Block, Legals.Legal, Subdivisions.SubdivisionName FROM Legals LEFT JOIN Subdivisions ON Legals.SubdivisionID = Subdivisions.SubdivisionID ORDER BY Legals.Sort", cn)
+            ' The legals of those documents alone, not the whole table, for each class asked for.
+            Using da As New OleDb.OleDbDataAdapter("SELECT Legals.DocID, Legals.Lot, Legals.Block, Legals.Legal, Subdivisions.SubdivisionName FROM Legals LEFT JOIN Subdivisions ON Legals.SubdivisionID = Subdivisions.SubdivisionID " &
+                                                   "WHERE Legals.DocID IN (SELECT DocClasses.DocID FROM DocClasses INNER JOIN Documents ON Documents.DocID = DocClasses.DocID WHERE DocClasses.ClassID = ? AND Documents.RecordDateTime >= ? AND Documents.RecordDateTime < ?) ORDER BY Legals.Sort", cn)
+                da.SelectCommand.Parameters.AddWithValue("@ClassID", classId)
+                da.SelectCommand.Parameters.AddWithValue("@From", first)
+                da.SelectCommand.Parameters.AddWithValue("@To", last)
                 da.Fill(legals)
             End Using
             For Each column In {"Grantee", "GranteeInfo", "LegalDesc1", "LegalDesc2", "LegalDesc3", "AttachLegal", "Continued"}
