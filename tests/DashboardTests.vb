@@ -7,7 +7,7 @@ Imports Xunit
 <Collection("modMain")>
 Public Class DashboardTests
 
-    Private Shared Sub SelectFreshDatabase()
+    Friend Shared Sub SelectFreshDatabase()
         Dim file As String = New System.Data.Common.DbConnectionStringBuilder With {.ConnectionString = TestDatabase.Create()}("Data Source").ToString()
         SqlServer.SqliteFiles.DataFolder = Path.GetDirectoryName(file)
         Assert.True(modMain.SetDatabase("(local)", "BrateNo"))

@@ -13,10 +13,7 @@ Public Class ReportWindowsTests
     ''' <summary>The main window on a fresh database, the administrator logged in.</summary>
     Friend Shared Function OpenMain() As BrateNo.frmMain
         DocumentFormTests.StartTheProgramOnce()
-        Dim file As String = New System.Data.Common.DbConnectionStringBuilder With {.ConnectionString = TestDatabase.Create()}("Data Source").ToString()
-        SqlServer.SqliteFiles.DataFolder = Path.GetDirectoryName(file)
-        Assert.True(modMain.SetDatabase("(local)", "BrateNo"))
-        modMain.CurrentUser = BrateNo.CurrentUserInfo.Login("admin", "admin")
+        DashboardTests.SelectFreshDatabase()
         modMain.CurrentConnectionInfo = New BrateNo.Common.Core.DatabaseConnectionInfo With {.Name = "BrateNo", .Server = "(local)", .Database = "BrateNo"}
         Dim main As New BrateNo.frmMain
         modMain.MainForm = main
@@ -31,15 +28,11 @@ Public Class ReportWindowsTests
         Return main.OwnedForms.Concat(main.MdiChildren).OfType(Of T)().Single()
     End Function
 
-    Private Shared Function Find(Of T As Control)(ByVal owner As Control, ByVal name As String) As T
-        Return CType(owner.Controls.Find(name, True).Single(), T)
-    End Function
-
     ''' <summary>The texts the preview window of that title shows on its pages, in order.</summary>
     Private Shared Function PreviewTexts(ByVal main As BrateNo.frmMain, ByVal title As String) As List(Of String)
         Dim preview = main.MdiChildren.OfType(Of BrateNo.frmPreview)().Single(Function(p) p.Text = title)
         Dim texts As New List(Of String)
-        For Each page In Find(Of GrapeCity.ActiveReports.Viewer.Win.Viewer)(preview, "arView").Document.Pages
+        For Each page In OptionsTests.Find(Of GrapeCity.ActiveReports.Viewer.Win.Viewer)(preview, "arView").Document.Pages
             Dim items = CType(page.GetType().GetField("Items", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(page), IEnumerable)
             For Each item In items
                 Dim text = item.GetType().GetField("Text")
@@ -56,8 +49,8 @@ Public Class ReportWindowsTests
                                  "INSERT INTO Documents (DocID, DocNumber, RecordDateTime) VALUES (1, '2024-000101', '2024-03-05 09:15:00'), (2, '2024-000102', '2024-03-06 10:00:00')",
                                  "INSERT INTO DocInstruments (DocID, InstrumentID) VALUES (1, 5), (2, 5)")
             Dim dialog = OpenFromMenu(Of BrateNo.frmTimeCheckReport)(main, MenuItems.TimeCheckReport)
-            Find(Of BrateNo.CustomDatePicker)(dialog, "RecordDateStart").Text = "3/5/2024"
-            Find(Of Button)(dialog, "btnPreview").PerformClick()
+            OptionsTests.Find(Of BrateNo.CustomDatePicker)(dialog, "RecordDateStart").Text = "3/5/2024"
+            OptionsTests.Find(Of Button)(dialog, "btnPreview").PerformClick()
 
             Dim texts = PreviewTexts(main, "Time Check Report")
             Assert.Contains("2024-000101", texts)
@@ -97,9 +90,9 @@ Public Class ReportWindowsTests
         WriteDbf(Path.Combine(folder, "first.dbf"), {("LNDKEY", 6), ("SECTN", 3)}, {"MT001", "01"}, {"MT001", "12"}, {"MT002", "36"})
         Using main = OpenMain()
             Dim form = OpenFromMenu(Of BrateNo.ImportTRSForm)(main, MenuItems.ManageTRS)
-            Find(Of TextBox)(form, "ImportPathTextBox").Text = folder
+            OptionsTests.Find(Of TextBox)(form, "ImportPathTextBox").Text = folder
             RegistrationsTests.AnswerMessageBox("OK")
-            Find(Of Button)(form, "ImportButton").PerformClick()
+            OptionsTests.Find(Of Button)(form, "ImportButton").PerformClick()
 
             Assert.Equal({"6N10W1", "6N10W12", "7N11W36"}, {CStr(TestDatabase.Scalar("SELECT group_concat(Township || TwpDir || TwpFrac || Range || RgeDir || RgeFrac || Section, ',') FROM (SELECT * FROM TRS ORDER BY TRSID)"))}.Single().Split(","c))
             modMain.MainForm = Nothing
@@ -111,11 +104,11 @@ Public Class ReportWindowsTests
         Using main = OpenMain()
             TestDatabase.Execute("INSERT INTO Documents (DocID, DocNumber, DepartmentID, RecordDateTime) VALUES (1, '2024-B-0001', 1, '2024-02-01 09:00:00'), (2, '2024-D-0001', 1, '2024-02-02 09:00:00')",
                                  "INSERT INTO BirthAndDeath (DocID, RecordType, FirstName, LastName, BirthDate) VALUES (1, 'Birth', 'ANN', 'YOUNG', '2024-01-20 00:00:00'), (2, 'Death', 'CARL', 'MILLS', '1940-05-05 00:00:00')")
-            Dim page = Find(Of TabPage)(main.fStart, "BirthDeathPage")
-            Find(Of TabControl)(main.fStart, "NavigationTabs").SelectedTab = page
+            Dim page = OptionsTests.Find(Of TabPage)(main.fStart, "BirthDeathPage")
+            OptionsTests.Find(Of TabControl)(main.fStart, "NavigationTabs").SelectedTab = page
             Dim grid = page.Controls.OfType(Of DevExpress.XtraGrid.GridControl)().Single()
-            Find(Of TextBox)(page, "LastNameTextBox").Text = "young"
-            Find(Of Button)(page, "SearchButton").PerformClick()
+            OptionsTests.Find(Of TextBox)(page, "LastNameTextBox").Text = "young"
+            OptionsTests.Find(Of Button)(page, "SearchButton").PerformClick()
             RegistrationsTests.WaitFor(Function() TypeOf grid.DataSource Is IList AndAlso CType(grid.DataSource, IList).Count > 0)
             Assert.Equal({"2024-B-0001"}, CType(grid.DataSource, List(Of Tyler.BirthAndDeath.Domain.BirthAndDeath)).Select(Function(r) r.DocNumber))
 
@@ -147,10 +140,10 @@ Public Class ReportWindowsTests
         Using main = OpenMain()
             AddCustomerAccount()
             Dim dialog = OpenFromMenu(Of BrateNo.Forms.ReportDialogs.CustomerStatementReportForm)(main, MenuItems.CustomerStatementsReport)
-            Find(Of ComboBox)(dialog, "cboCustomer").SelectedValue = 7
-            Find(Of BrateNo.CustomDatePicker)(dialog, "StartDate").Text = "3/1/2024"
-            Find(Of BrateNo.CustomDatePicker)(dialog, "EndDate").Text = "3/31/2024"
-            Find(Of Button)(dialog, "btnPreview").PerformClick()
+            OptionsTests.Find(Of ComboBox)(dialog, "cboCustomer").SelectedValue = 7
+            OptionsTests.Find(Of BrateNo.CustomDatePicker)(dialog, "StartDate").Text = "3/1/2024"
+            OptionsTests.Find(Of BrateNo.CustomDatePicker)(dialog, "EndDate").Text = "3/31/2024"
+            OptionsTests.Find(Of Button)(dialog, "btnPreview").PerformClick()
 
             Dim statement = PreviewTexts(main, "Customer Statement")
             Assert.Contains("R-1001", statement)
@@ -159,8 +152,8 @@ Public Class ReportWindowsTests
             Assert.Contains("$100.00", statement)
 
             Dim balances = OpenFromMenu(Of BrateNo.Forms.ReportDialogs.AccountBalancesReportForm)(main, MenuItems.AccountBalancesReport)
-            Find(Of BrateNo.CustomDatePicker)(balances, "EffectiveDate").Text = "3/31/2024"
-            Find(Of Button)(balances, "btnPreview").PerformClick()
+            OptionsTests.Find(Of BrateNo.CustomDatePicker)(balances, "EffectiveDate").Text = "3/31/2024"
+            OptionsTests.Find(Of Button)(balances, "btnPreview").PerformClick()
             Dim accounts = PreviewTexts(main, "Account Balances")
             Assert.Contains("All Customers", accounts)
             Assert.Contains("$500.00", accounts)
@@ -176,9 +169,9 @@ Public Class ReportWindowsTests
                                  "INSERT INTO DocInstruments (DocID, InstrumentID) VALUES (1, 5), (2, 5)",
                                  "INSERT INTO Images (DocID, PageNumber, ImageTypeID) VALUES (1, 1, 1), (1, 2, 1), (2, 1, 1)")
             Dim dialog = OpenFromMenu(Of BrateNo.Forms.ReportDialogs.DocumentStatisticsReportForm)(main, MenuItems.DocumentStatisticsReport)
-            Find(Of BrateNo.CustomDatePicker)(dialog, "DateFrom").Text = "3/1/2024"
-            Find(Of BrateNo.CustomDatePicker)(dialog, "DateTo").Text = "3/31/2024"
-            Find(Of Button)(dialog, "btnPreview").PerformClick()
+            OptionsTests.Find(Of BrateNo.CustomDatePicker)(dialog, "DateFrom").Text = "3/1/2024"
+            OptionsTests.Find(Of BrateNo.CustomDatePicker)(dialog, "DateTo").Text = "3/31/2024"
+            OptionsTests.Find(Of Button)(dialog, "btnPreview").PerformClick()
 
             Dim texts = PreviewTexts(main, "Document Statistics Report")
             Assert.Contains("2024-000101", texts)
@@ -196,10 +189,10 @@ Public Class ReportWindowsTests
                                  "INSERT INTO Receipts (ReceiptID, ReceiptNumber, Type, ReceiptDateTime, ePackageID, Void) VALUES (1, 'R-1', 'Receipt', '2024-03-04 09:00:00', 1, 0), (2, 'R-2', 'Receipt', '2024-03-04 11:00:00', 2, 0)",
                                  "INSERT INTO ReceiptItems (ReceiptID, ChargeTotal) VALUES (1, 25), (2, 40)")
             Dim dialog = OpenFromMenu(Of BrateNo.Forms.ReportDialogs.ERecordingFeesReportForm)(main, MenuItems.ERecordingFeesReport)
-            Find(Of BrateNo.CustomDatePicker)(dialog, "StartDate").Text = "3/4/2024"
-            Find(Of BrateNo.CustomDatePicker)(dialog, "EndDate").Text = "3/4/2024"
-            Find(Of CheckBox)(dialog, "chkShowMortgageTax").Checked = True
-            Find(Of Button)(dialog, "btnPreview").PerformClick()
+            OptionsTests.Find(Of BrateNo.CustomDatePicker)(dialog, "StartDate").Text = "3/4/2024"
+            OptionsTests.Find(Of BrateNo.CustomDatePicker)(dialog, "EndDate").Text = "3/4/2024"
+            OptionsTests.Find(Of CheckBox)(dialog, "chkShowMortgageTax").Checked = True
+            OptionsTests.Find(Of Button)(dialog, "btnPreview").PerformClick()
 
             Dim texts = PreviewTexts(main, "eRecording Fees Report")
             Assert.Equal(1, texts.Where(Function(t) t = "SIMPLIFILE").Count())
@@ -213,8 +206,7 @@ Public Class ReportWindowsTests
     Public Sub PartyLookupListReportListsThePartiesByName()
         Using main = OpenMain()
             TestDatabase.Execute("INSERT INTO PartyLookup (PartyName, PartyCode) VALUES ('ZENITH BANK', 'ZB'), ('ACME TITLE', 'AT')")
-            main.MainMenuStrip.Items.OfType(Of ToolStripMenuItem)().SelectMany(Function(m) m.DropDownItems.OfType(Of ToolStripMenuItem)()).
-                Single(Function(i) MenuItems.PartyLookupListReport.Equals(i.Tag)).PerformClick()
+            OpenFromMenu(Of BrateNo.frmPreview)(main, MenuItems.PartyLookupListReport)
 
             Dim texts = PreviewTexts(main, "Party Lookup List")
             Assert.True(texts.IndexOf("ACME TITLE") < texts.IndexOf("ZENITH BANK"))
@@ -232,9 +224,9 @@ Public Class ReportWindowsTests
             ReportsTests.AddReceipt(modMain.SqlConnectionString, "R-1002", #3/4/2024 2:30:00 PM#, "Check", False, Tuple.Create(1, 40D))
             ReportsTests.AddReceipt(modMain.SqlConnectionString, "R-1003", #3/5/2024 10:00:00 AM#, "Cash", False, Tuple.Create(2, 7D))
             Dim dialog = OpenFromMenu(Of BrateNo.Forms.ReportDialogs.ReceiptReportsForm)(main, MenuItems.ReceiptReports)
-            Find(Of BrateNo.CustomDatePicker)(dialog, "BeginDate").Text = "3/4/2024"
-            Find(Of BrateNo.CustomDatePicker)(dialog, "EndDate").Text = "3/5/2024"
-            Find(Of Button)(dialog, "btnPreview").PerformClick()
+            OptionsTests.Find(Of BrateNo.CustomDatePicker)(dialog, "BeginDate").Text = "3/4/2024"
+            OptionsTests.Find(Of BrateNo.CustomDatePicker)(dialog, "EndDate").Text = "3/5/2024"
+            OptionsTests.Find(Of Button)(dialog, "btnPreview").PerformClick()
             RegistrationsTests.WaitFor(Function() PreviewTexts(main, "Revenue Summary").Count > 0)
 
             ' 3/4: 65 recording and 10.50 state, 75.50 in all; 3/5: 7 state.
@@ -247,10 +239,10 @@ Public Class ReportWindowsTests
             main.MdiChildren.OfType(Of BrateNo.frmPreview)().Single().Close()
 
             dialog = OpenFromMenu(Of BrateNo.Forms.ReportDialogs.ReceiptReportsForm)(main, MenuItems.ReceiptReports)
-            Find(Of BrateNo.CustomDatePicker)(dialog, "BeginDate").Text = "3/4/2024"
-            Find(Of BrateNo.CustomDatePicker)(dialog, "EndDate").Text = "3/5/2024"
-            Find(Of RadioButton)(dialog, "rbByReceipt").Checked = True
-            Find(Of Button)(dialog, "btnPreview").PerformClick()
+            OptionsTests.Find(Of BrateNo.CustomDatePicker)(dialog, "BeginDate").Text = "3/4/2024"
+            OptionsTests.Find(Of BrateNo.CustomDatePicker)(dialog, "EndDate").Text = "3/5/2024"
+            OptionsTests.Find(Of RadioButton)(dialog, "rbByReceipt").Checked = True
+            OptionsTests.Find(Of Button)(dialog, "btnPreview").PerformClick()
             RegistrationsTests.WaitFor(Function() PreviewTexts(main, "Revenue Summary").Count > 0)
             Dim byReceipt = PreviewTexts(main, "Revenue Summary")
             Assert.Equal({"R-1001", "R-1002", "R-1003"}, byReceipt.Where(Function(t) t.StartsWith("R-")))
@@ -266,10 +258,10 @@ Public Class ReportWindowsTests
                                  "INSERT INTO Receipts (ReceiptID, ReceiptNumber, Type, ReceiptDateTime, Void, UserID) VALUES (1, 'A-3001', 'Adjustment', '2024-03-04 09:00:00', 0, 1)",
                                  "INSERT INTO Transactions (ReceiptID, Amount, TransactionType, PaymentType, AffectsCash, Void) VALUES (1, -12.25, 'Write Off', 'Cash', 0, 0)")
             Dim dialog = OpenFromMenu(Of BrateNo.Forms.ReportDialogs.ReceiptReportsForm)(main, MenuItems.ReceiptReports)
-            Find(Of BrateNo.CustomDatePicker)(dialog, "BeginDate").Text = "3/4/2024"
-            Find(Of BrateNo.CustomDatePicker)(dialog, "EndDate").Text = "3/4/2024"
-            Find(Of RadioButton)(dialog, "rbAdjustments").Checked = True
-            Find(Of Button)(dialog, "btnPreview").PerformClick()
+            OptionsTests.Find(Of BrateNo.CustomDatePicker)(dialog, "BeginDate").Text = "3/4/2024"
+            OptionsTests.Find(Of BrateNo.CustomDatePicker)(dialog, "EndDate").Text = "3/4/2024"
+            OptionsTests.Find(Of RadioButton)(dialog, "rbAdjustments").Checked = True
+            OptionsTests.Find(Of Button)(dialog, "btnPreview").PerformClick()
 
             Dim texts = PreviewTexts(main, "Receipt Adjustments")
             Assert.Contains("A-3001", texts)
@@ -288,9 +280,9 @@ Public Class ReportWindowsTests
                                  "INSERT INTO Subdivisions (SubdivisionID, SubdivisionName) VALUES (3, 'OAK HILLS')",
                                  "INSERT INTO Legals (DocID, SubdivisionID, Lot, Block, Sort) VALUES (1, 3, '4', '2', 1)")
             Dim dialog = OpenFromMenu(Of BrateNo.Forms.ReportDialogs.IndexReportForm)(main, MenuItems.IndexReport)
-            Find(Of BrateNo.CustomDatePicker)(dialog, "StartDate").Text = "3/1/2024"
-            Find(Of BrateNo.CustomDatePicker)(dialog, "EndDate").Text = "3/31/2024"
-            Find(Of Button)(dialog, "btnPreview").PerformClick()
+            OptionsTests.Find(Of BrateNo.CustomDatePicker)(dialog, "StartDate").Text = "3/1/2024"
+            OptionsTests.Find(Of BrateNo.CustomDatePicker)(dialog, "EndDate").Text = "3/31/2024"
+            OptionsTests.Find(Of Button)(dialog, "btnPreview").PerformClick()
 
             ' The deed under each of its grantees by name, the other grantee listed beneath, with its grantor and legal.
             Dim grantees = PreviewTexts(main, "Index Report")
@@ -302,10 +294,10 @@ Public Class ReportWindowsTests
             main.MdiChildren.OfType(Of BrateNo.frmPreview)().Single().Close()
 
             dialog = OpenFromMenu(Of BrateNo.Forms.ReportDialogs.IndexReportForm)(main, MenuItems.IndexReport)
-            Find(Of BrateNo.CustomDatePicker)(dialog, "StartDate").Text = "3/1/2024"
-            Find(Of BrateNo.CustomDatePicker)(dialog, "EndDate").Text = "3/31/2024"
-            Find(Of RadioButton)(dialog, "rbTractIndex").Checked = True
-            Find(Of Button)(dialog, "btnPreview").PerformClick()
+            OptionsTests.Find(Of BrateNo.CustomDatePicker)(dialog, "StartDate").Text = "3/1/2024"
+            OptionsTests.Find(Of BrateNo.CustomDatePicker)(dialog, "EndDate").Text = "3/31/2024"
+            OptionsTests.Find(Of RadioButton)(dialog, "rbTractIndex").Checked = True
+            OptionsTests.Find(Of Button)(dialog, "btnPreview").PerformClick()
             Dim tracts = PreviewTexts(main, "Index Report")
             Assert.Equal(1, tracts.Where(Function(t) t = "2024-000101").Count())
             Assert.Contains("OAK HILLS", tracts)
@@ -314,38 +306,26 @@ Public Class ReportWindowsTests
         End Using
     End Sub
 
-    ''' <summary>Runs the step when the next modal dialog of the type shows, as the user would fill it.</summary>
-    Private Shared Sub WhenShown(Of T As Form)(ByVal fill As Action(Of T))
-        Dim wait As New Timer With {.Interval = 50}
-        AddHandler wait.Tick, Sub()
-                                  Dim dialog = Application.OpenForms.OfType(Of T)().FirstOrDefault(Function(f) f.Visible)
-                                  If dialog Is Nothing Then Return
-                                  wait.Stop()
-                                  fill(dialog)
-                              End Sub
-        wait.Start()
-    End Sub
-
     <Fact>
     Public Sub DashboardAddedThroughAddNewShowsTheWidgetAddedWithItsDataAfterARestart()
         Using main = OpenMain()
             TestDatabase.Execute("INSERT INTO Documents (DocID, DocNumber, RecordDateTime) VALUES (1, 'D-1', datetime('now', 'localtime')), (2, 'D-2', datetime('now', 'localtime'))",
                                  "INSERT INTO DocInstruments (DocID, InstrumentID, IsPrimary) VALUES (1, 1, 1), (2, 1, 1)")
-            Dim page = Find(Of TabPage)(main.fStart, "DashboardsPage")
-            Find(Of TabControl)(main.fStart, "NavigationTabs").SelectedTab = page
+            Dim page = OptionsTests.Find(Of TabPage)(main.fStart, "DashboardsPage")
+            OptionsTests.Find(Of TabControl)(main.fStart, "NavigationTabs").SelectedTab = page
             Dim strip = page.Controls.OfType(Of ToolStrip)().Single()
             Dim choices = strip.Items.OfType(Of ToolStripComboBox)().Single()
-            WhenShown(Of BrateNo.Forms.Dashboards.NewDashboardForm)(Sub(dialog)
-                                                                        Find(Of TextBox)(dialog, "NameTextBox").Text = "Recording"
-                                                                        Find(Of Button)(dialog, "OkButton").PerformClick()
-                                                                    End Sub)
+            SetupTests.WhenShown(Of BrateNo.Forms.Dashboards.NewDashboardForm)(Sub(dialog)
+                                                                                   OptionsTests.Find(Of TextBox)(dialog, "NameTextBox").Text = "Recording"
+                                                                                   OptionsTests.Find(Of Button)(dialog, "OkButton").PerformClick()
+                                                                               End Sub)
             choices.SelectedItem = choices.Items.Cast(Of BrateNo.Common.POCO.UserDashboard)().Single(Function(d) d.Name = "Add New...")
-            WhenShown(Of BrateNo.Forms.Dashboards.WidgetSelector)(Sub(selector)
-                                                                      Dim widgets = Find(Of ListBox)(selector, "ListBoxWidgets")
-                                                                      widgets.SelectedItems.Add(widgets.Items.Cast(Of BrateNo.Common.Entities.WidgetEntity)().Single(Function(w) w.Name = "Documents Recorded"))
-                                                                      Find(Of Button)(selector, "ButtonAddWidget").PerformClick()
-                                                                      Find(Of Button)(selector, "ButtonClose").PerformClick()
-                                                                  End Sub)
+            SetupTests.WhenShown(Of BrateNo.Forms.Dashboards.WidgetSelector)(Sub(selector)
+                                                                                 Dim widgets = OptionsTests.Find(Of ListBox)(selector, "ListBoxWidgets")
+                                                                                 widgets.SelectedItems.Add(widgets.Items.Cast(Of BrateNo.Common.Entities.WidgetEntity)().Single(Function(w) w.Name = "Documents Recorded"))
+                                                                                 OptionsTests.Find(Of Button)(selector, "ButtonAddWidget").PerformClick()
+                                                                                 OptionsTests.Find(Of Button)(selector, "ButtonClose").PerformClick()
+                                                                             End Sub)
             strip.Items.OfType(Of ToolStripButton)().Single(Function(b) b.Text = "Add Widget").PerformClick()
             Dim dashboard = page.Controls.OfType(Of BrateNo.Controls.Dashboards.MainDashboard)().Single()
             Assert.Equal("Recording", dashboard.Dashboard.Name)
@@ -357,7 +337,7 @@ Public Class ReportWindowsTests
         Using main As New BrateNo.frmMain
             modMain.MainForm = main
             main.Show()
-            Dim dashboard = Find(Of TabPage)(main.fStart, "DashboardsPage").Controls.OfType(Of BrateNo.Controls.Dashboards.MainDashboard)().Single()
+            Dim dashboard = OptionsTests.Find(Of TabPage)(main.fStart, "DashboardsPage").Controls.OfType(Of BrateNo.Controls.Dashboards.MainDashboard)().Single()
             Assert.Equal("Recording", dashboard.Dashboard.Name)
             RegistrationsTests.WaitFor(Function() dashboard.Widgets.Count = 1 AndAlso dashboard.Widgets(0).Controls.Find("LabelCount", True).Single().Text = "2")
             Assert.Equal("2", dashboard.Widgets.Single().Controls.Find("LabelCount", True).Single().Text)
@@ -373,10 +353,10 @@ Public Class ReportWindowsTests
                                  "INSERT INTO DocInstruments (DocID, InstrumentID, IsPrimary) VALUES (1, 5, 1), (2, 5, 1), (3, 5, 1)",
                                  "INSERT INTO Parties (DocID, PartyType, SortOrder, PartyName) VALUES (1, 1, 1, 'SMITH JOHN'), (2, 1, 1, 'BROWN ANN'), (3, 1, 1, 'GREEN TOM')")
             Dim dialog = OpenFromMenu(Of BrateNo.Forms.ReportDialogs.IndexReportForm)(main, MenuItems.DocumentReport)
-            Find(Of BrateNo.CustomDatePicker)(dialog, "StartDate").Text = ""
-            Find(Of TextBox)(dialog, "DocumentNumberStart").Text = "2024-000101"
-            Find(Of TextBox)(dialog, "DocumentNumberEnd").Text = "2024-000102"
-            Find(Of Button)(dialog, "btnPreview").PerformClick()
+            OptionsTests.Find(Of BrateNo.CustomDatePicker)(dialog, "StartDate").Text = ""
+            OptionsTests.Find(Of TextBox)(dialog, "DocumentNumberStart").Text = "2024-000101"
+            OptionsTests.Find(Of TextBox)(dialog, "DocumentNumberEnd").Text = "2024-000102"
+            OptionsTests.Find(Of Button)(dialog, "btnPreview").PerformClick()
 
             Dim texts = PreviewTexts(main, "Document Report")
             Assert.True(texts.IndexOf("SMITH JOHN") < texts.IndexOf("BROWN ANN"))
@@ -397,9 +377,9 @@ Public Class ReportWindowsTests
                                  "INSERT INTO Receipts (ReceiptID, ReceiptNumber, Type, ReceiptDateTime, Void) VALUES (1, 'R-1', 'Receipt', '2024-03-05 09:00:00', 0)",
                                  "INSERT INTO Transactions (ReceiptID, DocumentID, Amount, TransactionType, Void) VALUES (1, 1, -21, 'Fee', 0), (1, 1, -4.5, 'Fee', 0)")
             Dim dialog = OpenFromMenu(Of BrateNo.Forms.ReportDialogs.FeeAndReceptionReportForm)(main, MenuItems.FeeAndReceptionReport)
-            Find(Of BrateNo.CustomDatePicker)(dialog, "BeginDate").Text = "3/1/2024"
-            Find(Of BrateNo.CustomDatePicker)(dialog, "EndDate").Text = "3/31/2024"
-            Find(Of Button)(dialog, "btnPreview").PerformClick()
+            OptionsTests.Find(Of BrateNo.CustomDatePicker)(dialog, "BeginDate").Text = "3/1/2024"
+            OptionsTests.Find(Of BrateNo.CustomDatePicker)(dialog, "EndDate").Text = "3/31/2024"
+            OptionsTests.Find(Of Button)(dialog, "btnPreview").PerformClick()
             RegistrationsTests.WaitFor(Function() PreviewTexts(main, "Fee & Reception Report").Count > 0)
 
             Dim texts = PreviewTexts(main, "Fee & Reception Report")
@@ -428,8 +408,8 @@ Public Class ReportWindowsTests
                                  "INSERT INTO ReceiptItems (ReceiptItemID, DocID) VALUES (1, 1), (2, 2)",
                                  "INSERT INTO ReceiptInputs (ReceiptItemID, FeeInputID, Value) VALUES (1, 2, '100000'), (2, 2, '25000')")
             Dim dialog = OpenFromMenu(Of BrateNo.Forms.ReportDialogs.MortgageRegistrationReportForm)(main, MenuItems.MortgageRegistrationReport)
-            Find(Of NumericUpDown)(dialog, "nudYear").Value = 2023
-            Find(Of Button)(dialog, "btnPreview").PerformClick()
+            OptionsTests.Find(Of NumericUpDown)(dialog, "nudYear").Value = 2023
+            OptionsTests.Find(Of Button)(dialog, "btnPreview").PerformClick()
 
             ' February 2023: two mortgages (one charged the fee) of 125,000 in all, 200 registration and 5 heritage trust fees.
             Dim texts = PreviewTexts(main, "Mortgage Registration Report")
@@ -460,8 +440,8 @@ Public Class ReportWindowsTests
                                  "INSERT INTO Subdivisions (SubdivisionID, SubdivisionName) VALUES (3, 'OAK HILLS')",
                                  "INSERT INTO Legals (DocID, SubdivisionID, Lot, Block, Sort) VALUES (3, 3, '4', '2', 1)")
             Dim dialog = OpenFromMenu(Of BrateNo.Forms.ReportDialogs.DeedReportsForm)(main, MenuItems.DeedReports)
-            Find(Of BrateNo.CustomDatePicker)(dialog, "RecordDate").Text = "3/5/2024"
-            Find(Of Button)(dialog, "btnPreview").PerformClick()
+            OptionsTests.Find(Of BrateNo.CustomDatePicker)(dialog, "RecordDate").Text = "3/5/2024"
+            OptionsTests.Find(Of Button)(dialog, "btnPreview").PerformClick()
 
             ' The day's certificate (one exempt, one full, one of Schedule A and one of B), Schedule A's deed to its grantee and Schedule B's.
             Dim texts = PreviewTexts(main, "Deed Reports")
