@@ -62,10 +62,6 @@ Module WorkflowModule
 
         End Sub
 
-        ''' <summary>
-        ''' Removes the entry that DoEaIntegration registered. The field holds only this instance's
-        ''' latest run.
-        ''' </summary>
         Private Sub IntegrationSoapExporter_DoWork(sender As Object, e As DoWorkEventArgs) Handles IntegrationSoapExporter.DoWork
             ' Sends the document (its ID in the Integer array DoEaIntegration passes) to the
             ' assessor's document service that the ea_service_url option names, as its document set;
@@ -78,6 +74,10 @@ Module WorkflowModule
             WorkflowTaskComplete(docId, WorkflowTaskKeys.EaIntegration)
         End Sub
 
+        ''' <summary>
+        ''' Removes the entry that DoEaIntegration registered. The field holds only this instance's
+        ''' latest run.
+        ''' </summary>
         Private Sub EaSoapExporter_RunWorkerCompleted(sender As System.Object, e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles IntegrationSoapExporter.RunWorkerCompleted
             ProcessesRunning.Remove(_backgroundIntegrationProcess)
         End Sub
