@@ -17,11 +17,6 @@ Public Class ERecordingTests
         Assert.True(modMain.SetDatabase("(local)", "BrateNo"))
     End Sub
 
-    ''' <summary>A package as the workflow carries it.</summary>
-    Private Class Package
-        Inherits ERecordingModule.RequestPackage
-    End Class
-
     <Fact>
     Public Sub RejectedPackageIsNoLongerPendingAndItsQueueUsersAreTheOnesToNotify()
         SelectFreshDatabase()
@@ -35,7 +30,7 @@ Public Class ERecordingTests
         Assert.True(ERecordingModule.Repository.Packages.IsPackageStatusReceived(20))
         Assert.Equal({11, 12}, ERecordingModule.Repository.Workflows.GetUsersAllowedAccessToQueue(3).OrderBy(Function(id) id))
 
-        ERecordingModule.Repository.Packages.SavePackage(New Package With {
+        ERecordingModule.Repository.Packages.SavePackage(New ERecordingModule.RequestPackage With {
             .ePackageId = 20, .PackageNumber = "PKG-20", .CurrentQueueId = 4, .Status = ERecordingModule.TypeDefinition.PackageStatus.Rejected})
 
         Assert.False(ERecordingModule.Repository.Packages.IsPackageStatusReceived(20))
@@ -194,7 +189,7 @@ Public Class ERecordingTests
         SelectFreshDatabase()
         AddWorkflowQueues()
         Assert.True(ERecordingModule.Repository.Packages.UserHasUncheckedPackages(CInt(modMain.CurrentUser.UserID)))
-        Dim package As New Package With {.ePackageId = 20, .PackageNumber = "PKG-20", .CurrentQueueId = 3, .Status = ERecordingModule.TypeDefinition.PackageStatus.Received}
+        Dim package As New ERecordingModule.RequestPackage With {.ePackageId = 20, .PackageNumber = "PKG-20", .CurrentQueueId = 3, .Status = ERecordingModule.TypeDefinition.PackageStatus.Received}
         Dim told As New List(Of Integer)
         Dim tabClosed As Boolean = False
         Dim controller As New ERecordingModule.ERecordingStateController With {
@@ -220,7 +215,7 @@ Public Class ERecordingTests
         SelectFreshDatabase()
         AddWorkflowQueues()
         TestDatabase.Execute("INSERT INTO ePackageRejections (ePackageID, DocumentSequence, eRejectionReasonID, eRejectionText) VALUES (20, 1, 2, 'Missing signature')")
-        Dim package As New Package With {.ePackageId = 20, .PackageNumber = "PKG-20", .CurrentQueueId = 3, .Status = ERecordingModule.TypeDefinition.PackageStatus.Received}
+        Dim package As New ERecordingModule.RequestPackage With {.ePackageId = 20, .PackageNumber = "PKG-20", .CurrentQueueId = 3, .Status = ERecordingModule.TypeDefinition.PackageStatus.Received}
 
         Assert.Equal(ERecordingModule.TypeDefinition.StepStatus.Complete, New ERecordingModule.ERecordingStateController().Process(package))
         ERecordingModule.Repository.Packages.SavePackage(package)
@@ -237,7 +232,7 @@ Public Class ERecordingTests
         AddWorkflowQueues()
         TestDatabase.Execute("UPDATE WorkflowTaskSteps SET WorkflowStepID = 4 WHERE WorkflowTaskID = 4 AND WorkflowStepID = 2",
                 "INSERT INTO WorkflowSteps (ID, Name, Instance, Active, Sort) VALUES (9, 'Custom', 'ERecordingModule.Workflow.NoSuchStep', 1, 9)")
-        Dim package As New Package With {.ePackageId = 20, .PackageNumber = "PKG-20", .CurrentQueueId = 4, .Status = ERecordingModule.TypeDefinition.PackageStatus.Received}
+        Dim package As New ERecordingModule.RequestPackage With {.ePackageId = 20, .PackageNumber = "PKG-20", .CurrentQueueId = 4, .Status = ERecordingModule.TypeDefinition.PackageStatus.Received}
         Dim controller As New ERecordingModule.ERecordingStateController
 
         Assert.Equal(ERecordingModule.TypeDefinition.StepStatus.Failed, controller.Process(package))
@@ -353,7 +348,7 @@ Public Class ERecordingTests
                 "INSERT INTO ePackageDocuments (ePackageID, DocID, DocumentSequence) VALUES (20, 30, 1)")
         modMain.AppOptions.SetOption("erecording_cash_drawer", "2")
         modMain.AppOptions.SetOption("erecording_department", "1")
-        Dim package As New Package With {.ePackageId = 20, .PackageNumber = "PKG-20", .CurrentQueueId = 4, .Status = ERecordingModule.TypeDefinition.PackageStatus.Received}
+        Dim package As New ERecordingModule.RequestPackage With {.ePackageId = 20, .PackageNumber = "PKG-20", .CurrentQueueId = 4, .Status = ERecordingModule.TypeDefinition.PackageStatus.Received}
         Dim controller As New BrateNo.ERecordingController(package, New List(Of BrateNo.eRecording.UI.DocumentBinding))
 
         Assert.True(controller.Process(package, New List(Of BrateNo.eRecording.UI.DocumentBinding)), String.Join(" ", controller.Errors))
