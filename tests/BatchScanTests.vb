@@ -28,7 +28,7 @@ Public Class BatchScanTests
                              "INSERT INTO DocInstruments (DocID, InstrumentID, IsPrimary) VALUES (40, 5, 1)")
     End Sub
 
-    Private Shared Function Member(Of T)(owner As Object, name As String) As T
+    Friend Shared Function Member(Of T)(owner As Object, name As String) As T
         Return CType(owner.GetType().GetProperty(name, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public Or Reflection.BindingFlags.Instance).GetValue(owner), T)
     End Function
 

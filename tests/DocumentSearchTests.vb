@@ -10,12 +10,8 @@ Imports Xunit
 <Collection("modMain")>
 Public Class DocumentSearchTests
 
-    Private Shared Function Find(Of T As Control)(ByVal parent As Control, ByVal name As String) As T
-        Return CType(parent.Controls.Find(name, True).Single(), T)
-    End Function
-
     Private Shared Function ResultsBarItem(ByVal search As Control, ByVal name As String) As ToolStripItem
-        Return Find(Of BrateNo.Controls.GridSearchControls.DocumentSearchControl)(search, "DocumentSearch1").Controls.OfType(Of ToolStrip)().Single().Items(name)
+        Return OptionsTests.Find(Of BrateNo.Controls.GridSearchControls.DocumentSearchControl)(search, "DocumentSearch1").Controls.OfType(Of ToolStrip)().Single().Items(name)
     End Function
 
     ''' <summary>
@@ -39,13 +35,13 @@ Public Class DocumentSearchTests
     End Function
 
     Private Shared Function Search(ByVal form As Form, ByVal numberFrom As String, ByVal numberTo As String, ByVal book As String, ByVal page As String, ByVal department As String) As String()
-        Find(Of TextBox)(form, "DocNumberFrom").Text = numberFrom
-        Find(Of TextBox)(form, "DocNumberTo").Text = numberTo
-        Find(Of TextBox)(form, "Book").Text = book
-        Find(Of TextBox)(form, "Page").Text = page
-        Find(Of ComboBox)(form, "DeptList").Text = department
-        Find(Of Button)(form, "SearchButton").PerformClick()
-        Return Find(Of BrateNo.Controls.GridSearchControls.DocumentSearchControl)(form, "DocumentSearch1").Results.Select(Function(r) r.DocNumber).ToArray()
+        OptionsTests.Find(Of TextBox)(form, "DocNumberFrom").Text = numberFrom
+        OptionsTests.Find(Of TextBox)(form, "DocNumberTo").Text = numberTo
+        OptionsTests.Find(Of TextBox)(form, "Book").Text = book
+        OptionsTests.Find(Of TextBox)(form, "Page").Text = page
+        OptionsTests.Find(Of ComboBox)(form, "DeptList").Text = department
+        OptionsTests.Find(Of Button)(form, "SearchButton").PerformClick()
+        Return OptionsTests.Find(Of BrateNo.Controls.GridSearchControls.DocumentSearchControl)(form, "DocumentSearch1").Results.Select(Function(r) r.DocNumber).ToArray()
     End Function
 
     ''' <summary>
@@ -63,7 +59,7 @@ Public Class DocumentSearchTests
             Dim form = main.MdiChildren.OfType(Of BrateNo.frmDocSearch)().Single()
 
             Assert.Equal({"2024-000101", "2024-000102", "2024-000103"}, Search(form, "2024-000101", "2024-000104", "", "", "All Departments"))
-            Dim first = Find(Of BrateNo.Controls.GridSearchControls.DocumentSearchControl)(form, "DocumentSearch1").Results(0)
+            Dim first = OptionsTests.Find(Of BrateNo.Controls.GridSearchControls.DocumentSearchControl)(form, "DocumentSearch1").Results(0)
             Assert.Equal({"SMITH JOHN", "JONES MARY", "Warranty Deed", "Recorder"}, {first.Grantor, first.Grantee, first.Instrument, first.Department})
             Assert.Equal({"2024-000102"}, Search(form, "", "", "12", "346", "All Departments"))
             Assert.Empty(Search(form, "1999-000001", "", "", "", "All Departments"))
@@ -90,12 +86,12 @@ Public Class DocumentSearchTests
         Dim fill As New Timer With {.Interval = 100}
         AddHandler fill.Tick, Sub()
                                   Dim email = Application.OpenForms.OfType(Of BrateNo.Forms.ImportExportEmail.EmailSearchResultsImagesForm)().FirstOrDefault()
-                                  If email Is Nothing OrElse Find(Of ComboBox)(email, "ComboBoxMaxMessageSize").Items.Count = 0 Then Return
+                                  If email Is Nothing OrElse OptionsTests.Find(Of ComboBox)(email, "ComboBoxMaxMessageSize").Items.Count = 0 Then Return
                                   fill.Stop()
-                                  Find(Of RadioButton)(email, "RadioButtonSendFromAllDocuments").Checked = True
-                                  Find(Of TextBox)(email, "TextBoxTo").Text = "clerk@title.test"
-                                  Find(Of TextBox)(email, "TextBoxSubject").Text = "Book 12"
-                                  Find(Of Button)(email, "ButtonSend").PerformClick()
+                                  OptionsTests.Find(Of RadioButton)(email, "RadioButtonSendFromAllDocuments").Checked = True
+                                  OptionsTests.Find(Of TextBox)(email, "TextBoxTo").Text = "clerk@title.test"
+                                  OptionsTests.Find(Of TextBox)(email, "TextBoxSubject").Text = "Book 12"
+                                  OptionsTests.Find(Of Button)(email, "ButtonSend").PerformClick()
                               End Sub
         Using form As New BrateNo.frmDocSearch
             form.Show()
@@ -123,18 +119,18 @@ Public Class DocumentSearchTests
             "INSERT INTO HistoricalIndexImages (HistoricalIndexListingId, RelativePath, FileName, PageNumber) VALUES (1, 'Plats', 'a-0001.tif', 1)")
         Using form As New BrateNo.HistoricalIndexForm
             form.Show()
-            Dim listings = Find(Of ListView)(form, "CurrentListingListView")
+            Dim listings = OptionsTests.Find(Of ListView)(form, "CurrentListingListView")
             Assert.Equal({"Plat Book A"}, listings.Items.Cast(Of ListViewItem)().Select(Function(i) i.Text))
             listings.Items(0).Selected = True
             listings.GetType().GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(listings, {EventArgs.Empty})
-            Dim viewer = Find(Of Atalasoft.Imaging.WinControls.ImageViewer)(form, "imgMain")
+            Dim viewer = OptionsTests.Find(Of Atalasoft.Imaging.WinControls.ImageViewer)(form, "imgMain")
             Assert.Equal(New System.Drawing.Size(850, 1100), viewer.Image.Size)
 
-            Find(Of ComboBox)(form, "BookComboBox").Text = "12"
-            Find(Of Button)(form, "SearchButton").PerformClick()
+            OptionsTests.Find(Of ComboBox)(form, "BookComboBox").Text = "12"
+            OptionsTests.Find(Of Button)(form, "SearchButton").PerformClick()
             Dim search = Application.OpenForms.OfType(Of BrateNo.frmDocSearch)().Single()
             Try
-                Assert.Equal({"2024-000101", "2024-000102"}, Find(Of BrateNo.Controls.GridSearchControls.DocumentSearchControl)(search, "DocumentSearch1").Results.Select(Function(r) r.DocNumber))
+                Assert.Equal({"2024-000101", "2024-000102"}, OptionsTests.Find(Of BrateNo.Controls.GridSearchControls.DocumentSearchControl)(search, "DocumentSearch1").Results.Select(Function(r) r.DocNumber))
             Finally
                 search.Close()
             End Try
@@ -153,14 +149,14 @@ Public Class DocumentSearchTests
             "INSERT INTO ConversionLog (DocID, ConversionSection, Type, Comment, ActionTaken, OriginalValue, NewValue) VALUES (0, 'Documents', 'Record Balancing', 'Documents converted', 'No Action', '2', '2')")
         Using form As New BrateNo.frmLog
             form.Show()
-            Assert.Equal(2, Find(Of DataGridView)(form, "gridLog").Rows.Cast(Of DataGridViewRow)().Count(Function(r) Not r.IsNewRow))
-            Dim counts = Find(Of Button)(form, "btnOK")
+            Assert.Equal(2, OptionsTests.Find(Of DataGridView)(form, "gridLog").Rows.Cast(Of DataGridViewRow)().Count(Function(r) Not r.IsNewRow))
+            Dim counts = OptionsTests.Find(Of Button)(form, "btnOK")
             Assert.True(counts.Enabled)
             counts.PerformClick()
         End Using
         Dim report = Application.OpenForms.OfType(Of BrateNo.frmBalanceReport)().Single()
         Try
-            Dim rows = Find(Of DataGridView)(report, "gridCounts").Rows
+            Dim rows = OptionsTests.Find(Of DataGridView)(report, "gridCounts").Rows
             Assert.Equal(1, rows.Count)
             Assert.Equal("Documents converted", rows(0).Cells("Comment").Value)
         Finally
@@ -180,20 +176,20 @@ Public Class DocumentSearchTests
         AddHandler closeWarnings.Tick, Sub()
                                            Dim list = Application.OpenForms.OfType(Of BrateNo.frmWarnList)().FirstOrDefault()
                                            If list Is Nothing OrElse Not list.Visible Then Return
-                                           warnings.AddRange(Find(Of ListView)(list, "lvWarnings").Items.Cast(Of ListViewItem)().Select(Function(i) i.Text))
+                                           warnings.AddRange(OptionsTests.Find(Of ListView)(list, "lvWarnings").Items.Cast(Of ListViewItem)().Select(Function(i) i.Text))
                                            list.Close()
                                        End Sub
         closeWarnings.Start()
         Using form As New BrateNo.frmMarriageSingleLookup
             form.LoadValidation(0, MarriageLicenseModule.Domain.TypeDefinition.ValidationType.Race)
             form.Show()
-            Dim ok = Find(Of Button)(form, "btnOkay")
+            Dim ok = OptionsTests.Find(Of Button)(form, "btnOkay")
             ok.PerformClick()
             Assert.Equal({"Please enter a value."}, warnings)
             Assert.True(form.Visible)
 
-            Find(Of TextBox)(form, "ValueTextBox").Text = "Samoan"
-            Find(Of TextBox)(form, "ExportValueTextBox").Text = "7"
+            OptionsTests.Find(Of TextBox)(form, "ValueTextBox").Text = "Samoan"
+            OptionsTests.Find(Of TextBox)(form, "ExportValueTextBox").Text = "7"
             ok.PerformClick()
             Assert.Equal(DialogResult.OK, form.DialogResult)
         End Using

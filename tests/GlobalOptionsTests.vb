@@ -10,23 +10,6 @@ Imports Xunit
 <Collection("modMain")>
 Public Class GlobalOptionsTests
 
-    Private Shared Function Member(Of T)(form As Object, name As String) As T
-        Return CType(form.GetType().GetProperty(name, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public Or Reflection.BindingFlags.Instance).GetValue(form), T)
-    End Function
-
-    ''' <summary>Does what the user does in the next window of this type that shows, once; disposing the timer returned gives up waiting.</summary>
-    Private Shared Function WhenShown(Of T As Form)(act As Action(Of T)) As Timer
-        Dim wait As New Timer With {.Interval = 50}
-        AddHandler wait.Tick, Sub()
-                                  Dim shown = Application.OpenForms.OfType(Of T)().FirstOrDefault(Function(f) f.Visible)
-                                  If shown Is Nothing Then Return
-                                  wait.Stop()
-                                  act(shown)
-                              End Sub
-        wait.Start()
-        Return wait
-    End Function
-
     <Fact>
     Public Sub OptionsSavedInTheWindowAreShownAgainAndTakeEffect()
         DocumentFormTests.SelectFreshDatabase()
@@ -38,15 +21,14 @@ Public Class GlobalOptionsTests
         Using main As New BrateNo.frmMain
             modMain.MainForm = main
             main.Show()
-            Dim globalOptions = main.MainMenuStrip.Items.OfType(Of ToolStripMenuItem)().SelectMany(Function(m) m.DropDownItems.OfType(Of ToolStripMenuItem)()).
-                Single(Function(i) i.Text = "Global Options")
+            Dim globalOptions = SetupTests.MenuItem(main, "Global Options")
 
-            WhenShown(Of BrateNo.frmOptions)(
+            SetupTests.WhenShown(Of BrateNo.frmOptions)(
                 Sub(options)
                     OptionsTests.Find(Of TextBox)(options, "txtTwpDigits").Text = "3"
                     OptionsTests.Find(Of TextBox)(options, "txtRgeDigits").Text = "3"
                     OptionsTests.Find(Of Control)(options, "txtResourcePath").Text = resources
-                    WhenShown(Of BrateNo.frmHoliday)(
+                    SetupTests.WhenShown(Of BrateNo.frmHoliday)(
                         Sub(holiday)
                             OptionsTests.Find(Of TextBox)(holiday, "NameTextBox").Text = "Martin Luther King Day"
                             OptionsTests.Find(Of RadioButton)(holiday, "WeekdayRadioButton").Checked = True
@@ -56,13 +38,13 @@ Public Class GlobalOptionsTests
                             OptionsTests.Find(Of Button)(holiday, "OKButton").PerformClick()
                         End Sub)
                     ' The user picks the Holidays page in the navigator and adds one there.
-                    Member(Of Control)(options, "Navigator").Controls.OfType(Of Button)().Single(Function(b) b.Text = "Holidays").PerformClick()
+                    BatchScanTests.Member(Of Control)(options, "Navigator").Controls.OfType(Of Button)().Single(Function(b) b.Text = "Holidays").PerformClick()
                     OptionsTests.Find(Of Button)(options, "btnAddHoliday").PerformClick()
                     OptionsTests.Find(Of Button)(options, "btnOK").PerformClick()
                 End Sub)
             globalOptions.PerformClick()
 
-            WhenShown(Of BrateNo.frmOptions)(
+            SetupTests.WhenShown(Of BrateNo.frmOptions)(
                 Sub(options)
                     Dim holiday = OptionsTests.Find(Of ListView)(options, "lvwHolidays").Items.Cast(Of ListViewItem).Single()
                     shownAgain = {OptionsTests.Find(Of TextBox)(options, "txtTwpDigits").Text, OptionsTests.Find(Of TextBox)(options, "txtRgeDigits").Text,
@@ -84,20 +66,20 @@ Public Class GlobalOptionsTests
         ' The document window takes a three-digit township and range into its legals; the user goes on
         ' past its note that the TRS is not in the lookup table.
         Dim warnings As String() = Nothing
-        Using answer = WhenShown(Of BrateNo.frmWarnList)(Sub(warnList)
-                                                             warnings = OptionsTests.Find(Of ListView)(warnList, "lvWarnings").Items.Cast(Of ListViewItem).Select(Function(i) i.Text).ToArray()
-                                                             Dim goOn = OptionsTests.Find(Of Button)(warnList, "btnContinue")
-                                                             If goOn.Enabled Then goOn.PerformClick() Else warnList.Close()
-                                                         End Sub),
+        Using answer = SetupTests.WhenShown(Of BrateNo.frmWarnList)(Sub(warnList)
+                                                                        warnings = OptionsTests.Find(Of ListView)(warnList, "lvWarnings").Items.Cast(Of ListViewItem).Select(Function(i) i.Text).ToArray()
+                                                                        Dim goOn = OptionsTests.Find(Of Button)(warnList, "btnContinue")
+                                                                        If goOn.Enabled Then goOn.PerformClick() Else warnList.Close()
+                                                                    End Sub),
               document As New BrateNo.frmDocument
             document.Show()
-            Member(Of DevExpress.XtraTab.XtraTabControl)(document, "tabSections").SelectedTabPage = Member(Of DevExpress.XtraTab.XtraTabPage)(document, "tabLegal")
-            Member(Of DevExpress.XtraEditors.SimpleButton)(document, "btnLegalNew").PerformClick()
-            Member(Of TextBox)(document, "txtTwp").Text = "123"
-            Member(Of TextBox)(document, "txtRge").Text = "456"
-            Member(Of TextBox)(document, "txtSec").Text = "7"
-            Member(Of DevExpress.XtraEditors.SimpleButton)(document, "btnLegalAdd").PerformClick()
-            Dim legal = DirectCast(Member(Of ListView)(document, "lvwLegals").Items.Cast(Of ListViewItem).Single().Tag, BrateNo.EnumsAndStructs.LegalInfo)
+            BatchScanTests.Member(Of DevExpress.XtraTab.XtraTabControl)(document, "tabSections").SelectedTabPage = BatchScanTests.Member(Of DevExpress.XtraTab.XtraTabPage)(document, "tabLegal")
+            BatchScanTests.Member(Of DevExpress.XtraEditors.SimpleButton)(document, "btnLegalNew").PerformClick()
+            BatchScanTests.Member(Of TextBox)(document, "txtTwp").Text = "123"
+            BatchScanTests.Member(Of TextBox)(document, "txtRge").Text = "456"
+            BatchScanTests.Member(Of TextBox)(document, "txtSec").Text = "7"
+            BatchScanTests.Member(Of DevExpress.XtraEditors.SimpleButton)(document, "btnLegalAdd").PerformClick()
+            Dim legal = DirectCast(BatchScanTests.Member(Of ListView)(document, "lvwLegals").Items.Cast(Of ListViewItem).Single().Tag, BrateNo.EnumsAndStructs.LegalInfo)
             Assert.Equal({"123", "456"}, {legal.Twp, legal.Rge})
         End Using
         Assert.Equal({"TRS combination (Twp: 123, Rge: 456, Sec: 7) does not exist."}, warnings)
@@ -132,8 +114,8 @@ Public Class GlobalOptionsTests
                          ({"navPastRecorders", "PastRecordersOptionControl1", "PastRecordersListView"})}
             Dim shown As New List(Of String)
             For Each page In pages
-                Member(Of Object)(options, "Navigator").SelectedItem = Member(Of Object)(options, page(0))
-                Dim box = OptionsTests.Find(Of Control)(Member(Of Control)(options, page(1)), page(2))
+                BatchScanTests.Member(Of Object)(options, "Navigator").SelectedItem = BatchScanTests.Member(Of Object)(options, page(0))
+                Dim box = OptionsTests.Find(Of Control)(BatchScanTests.Member(Of Control)(options, page(1)), page(2))
                 ' The public printing page reads its options in the background.
                 Dim waited = Stopwatch.StartNew()
                 While box.Text = "" AndAlso waited.ElapsedMilliseconds < 5000
@@ -143,7 +125,7 @@ Public Class GlobalOptionsTests
             Next
             Assert.Equal({"/scans/autoindex", "B-[inc:6]", "Recording", "Recording", "Not a title search.", "T-[inc:5]", "[consideration] * 0.002", "Recording", "Ann Berg"}, shown)
 
-            OptionsTests.Find(Of TextBox)(Member(Of Control)(options, "MortgageRegistrationsOptionControl1"), "txtMortgageDisclaimer").Text = "Not a title opinion."
+            OptionsTests.Find(Of TextBox)(BatchScanTests.Member(Of Control)(options, "MortgageRegistrationsOptionControl1"), "txtMortgageDisclaimer").Text = "Not a title opinion."
             OptionsTests.Find(Of Button)(options, "btnOK").PerformClick()
         End Using
         Assert.Equal("Not a title opinion.", modMain.AppOptions.GetOption("mortgage_disclaimer"))
@@ -153,11 +135,11 @@ Public Class GlobalOptionsTests
     ''' <summary>Presses OK and answers the list of warnings the window shows, if any; their texts.</summary>
     Private Shared Function PressOK(options As BrateNo.frmOptions, goOn As Boolean) As String()
         Dim warnings As String() = {}
-        Using answer = WhenShown(Of BrateNo.frmWarnList)(Sub(warnList)
-                                                             warnings = OptionsTests.Find(Of ListView)(warnList, "lvWarnings").Items.Cast(Of ListViewItem).Select(Function(i) i.Text).ToArray()
-                                                             Dim continueButton = OptionsTests.Find(Of Button)(warnList, "btnContinue")
-                                                             If goOn AndAlso continueButton.Enabled Then continueButton.PerformClick() Else warnList.Close()
-                                                         End Sub)
+        Using answer = SetupTests.WhenShown(Of BrateNo.frmWarnList)(Sub(warnList)
+                                                                        warnings = OptionsTests.Find(Of ListView)(warnList, "lvWarnings").Items.Cast(Of ListViewItem).Select(Function(i) i.Text).ToArray()
+                                                                        Dim continueButton = OptionsTests.Find(Of Button)(warnList, "btnContinue")
+                                                                        If goOn AndAlso continueButton.Enabled Then continueButton.PerformClick() Else warnList.Close()
+                                                                    End Sub)
             OptionsTests.Find(Of Button)(options, "btnOK").PerformClick()
         End Using
         Return warnings
