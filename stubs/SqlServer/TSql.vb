@@ -125,10 +125,8 @@ Public Module TSql
 #Region "Rewrite"
 
     Private ReadOnly TokenPattern As New Regex(
-        "(?<s>[Nn]?'(?:[^']|'')*')|(?<c>--[^\n]*|/\*.*?\*/)|(?<b>\[[^\]]*\])|(?<q>""[^""]*"")|(?<w>@@\w+|[@#:$]?[A-Za-z_][\w$]*)|(?<n>\d+(?:\.\d+)?)|(?<sp>\s+)|(?<p>.)",
+        "(?<s>[Nn]?'(?:[^']|'')*')|(?<c>--[^\n]*|/\*.*?\*/)|(?<b>\[[^\]]*\])|(?<q>""[^""]*"")|(?<w>@@\w+|[@#:$]?[A-Za-z_][\w$]*)|(?<n>0[xX][0-9A-Fa-f]+|\d+(?:\.\d+)?(?:[eE][+-]?\d+)?)|(?<sp>\s+)|(?<p>.)",
         RegexOptions.Singleline Or RegexOptions.Compiled)
-
-    Private ReadOnly NumberEndingKeywords As New HashSet(Of String) From {"ORDER", "GROUP", "AND", "OR", "AS", "FROM", "WHERE", "UNION", "HAVING", "THEN", "ELSE", "END", "WHEN"}
 
     Private Class Token
         Public Text As String
@@ -162,8 +160,9 @@ Public Module TSql
         For Each m As Match In TokenPattern.Matches(sql)
             For Each kind In {"s", "c", "b", "q", "w", "n", "sp", "p"}
                 If m.Groups(kind).Success Then
-                    ' T-SQL ends a number where a letter starts ("PartyID <> 3Order by"): SQLite needs the space.
-                    If kind = "w" AndAlso tokens.Count > 0 AndAlso tokens(tokens.Count - 1).Kind = "n" AndAlso NumberEndingKeywords.Contains(m.Value.ToUpperInvariant()) Then tokens.Add(New Token(" ", "sp"))
+                    ' T-SQL ends a number where a word starts ("PartyID <> 3Order by"): SQLite needs the space.
+                    ' (1E5 and 0x1F are numbers, each read whole.)
+                    If kind = "w" AndAlso tokens.Count > 0 AndAlso tokens(tokens.Count - 1).Kind = "n" Then tokens.Add(New Token(" ", "sp"))
                     If kind <> "c" Then tokens.Add(New Token(m.Value, kind))
                     Exit For
                 End If
