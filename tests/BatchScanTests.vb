@@ -15,9 +15,7 @@ Public Class BatchScanTests
 
     ''' <summary>Document 2026-000040 (a warranty deed) of the Recording department (code REC), indexed with one page.</summary>
     Private Sub SelectFreshDatabase()
-        Dim file As String = New System.Data.Common.DbConnectionStringBuilder With {.ConnectionString = TestDatabase.Create()}("Data Source").ToString()
-        SqlServer.SqliteFiles.DataFolder = Path.GetDirectoryName(file)
-        Assert.True(modMain.SetDatabase("(local)", "BrateNo"))
+        TestDatabase.SelectFreshDatabase()
         modMain.CurrentUser = BrateNo.CurrentUserInfo.Login("admin", "admin")
         modMain.CurrentConnectionInfo = New BrateNo.Common.Core.DatabaseConnectionInfo With {.Name = "BrateNo", .Server = "(local)", .Database = "BrateNo"}
         Directory.CreateDirectory(_resourceFolder)

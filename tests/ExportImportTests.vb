@@ -268,9 +268,7 @@ Public Class ExportImportTests
     ''' a legal and a page image, and a mortgage relating to it. Returns the resource folder.
     ''' </summary>
     Friend Shared Function _RecordTwoDocuments(folder As String) As String
-        Dim file As String = New System.Data.Common.DbConnectionStringBuilder With {.ConnectionString = TestDatabase.Create()}("Data Source").ToString()
-        SqlServer.SqliteFiles.DataFolder = Path.GetDirectoryName(file)
-        Assert.True(modMain.SetDatabase("(local)", "BrateNo"))
+        SelectFreshDatabase()
         modMain.CurrentUser = BrateNo.CurrentUserInfo.Login("admin", "admin")
         modMain.CurrentConnectionInfo = New BrateNo.Common.Core.DatabaseConnectionInfo With {.Name = "BrateNo", .Server = "(local)", .Database = "BrateNo"}
         Dim resourcePath = Path.Combine(folder, "res")

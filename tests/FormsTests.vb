@@ -76,9 +76,7 @@ Public Class FormsTests
 
     <Fact>
     Public Sub PastRecordersPageListsTheTermsAndTheEditFormSavesOne()
-        Dim file As String = New System.Data.Common.DbConnectionStringBuilder With {.ConnectionString = TestDatabase.Create()}("Data Source").ToString()
-        SqlServer.SqliteFiles.DataFolder = IO.Path.GetDirectoryName(file)
-        Assert.True(modMain.SetDatabase("(local)", "BrateNo"))
+        SelectFreshDatabase()
         For Each term In {({"SMITH ANN", New Date(2019, 1, 7), Nothing}), ({"JONES MARY", New Date(2010, 1, 4), New Date(2018, 12, 31)})}
             Using command = modMain.SharedConnection.CreateCommand()
                 command.CommandText = "INSERT INTO RecorderTermHistory (Name, TermStart, TermEnd) VALUES (?, ?, ?)"

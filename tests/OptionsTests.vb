@@ -12,12 +12,6 @@ Imports Xunit
 <Collection("modMain")>
 Public Class OptionsTests
 
-    Private Shared Sub SelectFreshDatabase()
-        Dim file As String = New System.Data.Common.DbConnectionStringBuilder With {.ConnectionString = TestDatabase.Create()}("Data Source").ToString()
-        SqlServer.SqliteFiles.DataFolder = Path.GetDirectoryName(file)
-        Assert.True(modMain.SetDatabase("(local)", "BrateNo"))
-    End Sub
-
     ''' <summary>The first column of each row the query returns.</summary>
     Private Shared Function Column(ByVal sql As String) As List(Of Object)
         Dim values As New List(Of Object)

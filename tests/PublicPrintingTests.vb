@@ -16,9 +16,7 @@ Public Class PublicPrintingTests
     ''' charge 25 cents a page, and a recorded deed with a public, a private and an extra page.
     ''' </summary>
     Private Shared Function _DeedToPrint() As PrintingDocument
-        Dim file As String = New System.Data.Common.DbConnectionStringBuilder With {.ConnectionString = TestDatabase.Create()}("Data Source").ToString()
-        SqlServer.SqliteFiles.DataFolder = IO.Path.GetDirectoryName(file)
-        Assert.True(modMain.SetDatabase("(local)", "BrateNo"))
+        SelectFreshDatabase()
         modMain.CurrentUser = BrateNo.CurrentUserInfo.Login("admin", "admin")
         modMain.MainForm = Nothing
         TestDatabase.Execute(

@@ -10,9 +10,7 @@ Imports Xunit
 Public Class ReceiptTests
 
     Private Shared Sub SelectFreshDatabase()
-        Dim file As String = New System.Data.Common.DbConnectionStringBuilder With {.ConnectionString = TestDatabase.Create()}("Data Source").ToString()
-        SqlServer.SqliteFiles.DataFolder = Path.GetDirectoryName(file)
-        Assert.True(modMain.SetDatabase("(local)", "BrateNo"))
+        TestDatabase.SelectFreshDatabase()
         modMain.CurrentUser = BrateNo.CurrentUserInfo.Login("admin", "admin")
         modMain.MainForm = Nothing
     End Sub

@@ -16,9 +16,7 @@ Public Class ReportsTests
 
     <Fact>
     Public Sub SalesReportListsEachSaleUnderItsJurisdictionBelowTheCountyHeader()
-        Dim file As String = New System.Data.Common.DbConnectionStringBuilder With {.ConnectionString = TestDatabase.Create()}("Data Source").ToString()
-        SqlServer.SqliteFiles.DataFolder = Path.GetDirectoryName(file)
-        Assert.True(modMain.SetDatabase("(local)", "BrateNo"))
+        SelectFreshDatabase()
         modMain.AppOptions.SetOption("county_name", "Lake County")
 
         ' The rows frmSalesReport hands the report, ordered by jurisdiction.

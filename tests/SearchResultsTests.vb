@@ -64,9 +64,7 @@ Public Class SearchResultsTests
     End Function
 
     Private Shared Sub SignInToFreshDatabase(ByVal resourcePath As String)
-        Dim file As String = New System.Data.Common.DbConnectionStringBuilder With {.ConnectionString = TestDatabase.Create()}("Data Source").ToString()
-        SqlServer.SqliteFiles.DataFolder = Path.GetDirectoryName(file)
-        Assert.True(modMain.SetDatabase("(local)", "BrateNo"))
+        SelectFreshDatabase()
         modMain.CurrentUser = BrateNo.CurrentUserInfo.Login("admin", "admin")
         modMain.AppOptions.SetOption("resource_path", resourcePath)
     End Sub

@@ -9,12 +9,6 @@ Imports Xunit
 <Collection("modMain")>
 Public Class SetupTests
 
-    Private Shared Sub SelectFreshDatabase()
-        Dim file As String = New System.Data.Common.DbConnectionStringBuilder With {.ConnectionString = TestDatabase.Create()}("Data Source").ToString()
-        SqlServer.SqliteFiles.DataFolder = Path.GetDirectoryName(file)
-        Assert.True(modMain.SetDatabase("(local)", "BrateNo"))
-    End Sub
-
     Private Shared Function Find(Of T As Control)(ByVal form As Control, ByVal name As String) As T
         Return CType(form.Controls.Find(name, True).Single(), T)
     End Function

@@ -14,13 +14,6 @@ Imports Xunit
 <Collection("modMain")>
 Public Class StartTests
 
-    ''' <summary>Makes a fresh database and selects it as the login does.</summary>
-    Private Shared Sub SelectFreshDatabase()
-        Dim file As String = New System.Data.Common.DbConnectionStringBuilder With {.ConnectionString = TestDatabase.Create()}("Data Source").ToString()
-        SqlServer.SqliteFiles.DataFolder = Path.GetDirectoryName(file)
-        Assert.True(modMain.SetDatabase("(local)", "BrateNo"))
-    End Sub
-
     <Fact>
     Public Sub OptionsKeepOfficeWorkstationAndUserApart()
         SelectFreshDatabase()
