@@ -22,7 +22,7 @@ Public Class DocumentSearchTests
     Private Shared Function RecordDocumentsOfThreeDepartments() As String
         DocumentFormTests.StartTheProgramOnce()
         Dim resourcePath = ExportImportTests._RecordTwoDocuments(ExportImportTests._NewFolder())
-        DocumentFormTests.Execute(
+        TestDatabase.Execute(
             "INSERT INTO Departments (DeptID, DeptName, Active) VALUES (102, 'Clerk', 1)",
             "INSERT INTO Departments (DeptID, DeptName, Active) VALUES (103, 'Assessor', 1)",
             "INSERT INTO UserDept (UserID, DeptID, [Default]) VALUES (1, 101, 0)",
@@ -114,7 +114,7 @@ Public Class DocumentSearchTests
     <Fact>
     Public Sub HistoricalIndexShowsAListingsPageAndSearchesTheDocuments()
         RecordDocumentsOfThreeDepartments()
-        DocumentFormTests.Execute(
+        TestDatabase.Execute(
             "INSERT INTO HistoricalIndexListings (HistoricalIndexListingId, Name) VALUES (1, 'Plat Book A')",
             "INSERT INTO HistoricalIndexImages (HistoricalIndexListingId, RelativePath, FileName, PageNumber) VALUES (1, 'Plats', 'a-0001.tif', 1)")
         Using form As New BrateNo.HistoricalIndexForm
@@ -144,7 +144,7 @@ Public Class DocumentSearchTests
     <Fact>
     Public Sub ConversionReviewListsTheLogAndShowsTheCounts()
         ExportImportTests._RecordTwoDocuments(ExportImportTests._NewFolder())
-        DocumentFormTests.Execute(
+        TestDatabase.Execute(
             "INSERT INTO ConversionLog (DocID, DocNumber, ConversionSection, Type, Comment, ActionTaken, OriginalValue, NewValue) VALUES (101, '2024-000101', 'Parties', 'Truncated', 'Name too long', 'New', 'SMITH JOHN ALLEN', 'SMITH JOHN')",
             "INSERT INTO ConversionLog (DocID, ConversionSection, Type, Comment, ActionTaken, OriginalValue, NewValue) VALUES (0, 'Documents', 'Record Balancing', 'Documents converted', 'No Action', '2', '2')")
         Using form As New BrateNo.frmLog
@@ -194,7 +194,7 @@ Public Class DocumentSearchTests
             Assert.Equal(DialogResult.OK, form.DialogResult)
         End Using
         closeWarnings.Stop()
-        Assert.Equal("Samoan|7|1", DocumentFormTests.Scalar("SELECT Race || '|' || ExportValue || '|' || Active FROM MarriageRaces").ToString())
+        Assert.Equal("Samoan|7|1", TestDatabase.Scalar("SELECT Race || '|' || ExportValue || '|' || Active FROM MarriageRaces").ToString())
     End Sub
 
 End Class

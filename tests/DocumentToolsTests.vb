@@ -33,7 +33,7 @@ Public Class DocumentToolsTests
     <Fact>
     Public Sub BirthCertificateFromTheFileMenuIsSavedWithItsCopiesOneVoided()
         D.SelectFreshDatabase()
-        D.Execute("INSERT INTO Instruments (InstrumentID, Name, Code, Active, ShowMainTab, ShowFeeTab, ShowRelatingTab, ShowLegalsTab, ShowExtendedTab, ShowAssessorTab, ShowCollateralTab) " &
+        TestDatabase.Execute("INSERT INTO Instruments (InstrumentID, Name, Code, Active, ShowMainTab, ShowFeeTab, ShowRelatingTab, ShowLegalsTab, ShowExtendedTab, ShowAssessorTab, ShowCollateralTab) " &
                   "VALUES (7, 'Birth Certificate', 'BC', 1, 0, 0, 0, 0, 0, 0, 0)",
                   "INSERT INTO DeptInstruments (DeptID, InstrumentID) VALUES (1, 7)")
         modMain.AppOptions.SetOption("birthdeath_birthdepartment", "1")
@@ -74,10 +74,10 @@ Public Class DocumentToolsTests
             form.Close()
         End Using
 
-        Dim recordId = D.Scalar("SELECT BirthDeathID FROM BirthAndDeath WHERE RecordType = 'Birth' AND FirstName = 'ANNA' AND LastName = 'LEE' AND DocID = " & docId)
+        Dim recordId = TestDatabase.Scalar("SELECT BirthDeathID FROM BirthAndDeath WHERE RecordType = 'Birth' AND FirstName = 'ANNA' AND LastName = 'LEE' AND DocID = " & docId)
         Assert.NotNull(recordId)
-        Assert.Equal("1|Misprint|JANE LEE", D.Scalar("SELECT Void || '|' || VoidReason || '|' || IssuedTo FROM SecurityPaperPrints WHERE TypeID = 1 AND SerialNumber = 'B-0041' AND ItemID = " & recordId))
-        Assert.Equal("0|JOHN LEE", D.Scalar("SELECT Void || '|' || IssuedTo FROM SecurityPaperPrints WHERE TypeID = 1 AND SerialNumber = 'B-0042' AND ItemID = " & recordId))
+        Assert.Equal("1|Misprint|JANE LEE", TestDatabase.Scalar("SELECT Void || '|' || VoidReason || '|' || IssuedTo FROM SecurityPaperPrints WHERE TypeID = 1 AND SerialNumber = 'B-0041' AND ItemID = " & recordId))
+        Assert.Equal("0|JOHN LEE", TestDatabase.Scalar("SELECT Void || '|' || IssuedTo FROM SecurityPaperPrints WHERE TypeID = 1 AND SerialNumber = 'B-0042' AND ItemID = " & recordId))
         Assert.Equal("43", modMain.AppOptions.GetOption("birthdeath_next_birth_number"))
 
         Using form As New BrateNo.frmDocument
@@ -100,7 +100,7 @@ Public Class DocumentToolsTests
     Public Sub PT55ReportPreviewsTheDocumentsTransferAndItsCertification()
         D.SelectFreshDatabase()
         Dim docId As Long = D.SaveNewDeed()
-        D.Execute("INSERT INTO PT55 (DocID, SeqNumber, ParcelNo, Memo) VALUES (" & docId & ", '17', '01-002', 'Sale')")
+        TestDatabase.Execute("INSERT INTO PT55 (DocID, SeqNumber, ParcelNo, Memo) VALUES (" & docId & ", '17', '01-002', 'Sale')")
         ' The office's PT-55 legal layout (the options window's PT-55 page).
         modMain.AppOptions.SetOption("PT55LegalFormat", "[lot] [block]")
         Using form As New BrateNo.frmDocument
@@ -135,9 +135,9 @@ Public Class DocumentToolsTests
             Using image As New System.Drawing.Bitmap(30 + page * 10, 50)
                 image.Save(Path.Combine(deeds, number & "-000" & page & ".tif"), System.Drawing.Imaging.ImageFormat.Tiff)
             End Using
-            D.Execute("INSERT INTO Images (ImageID, DocID, RelativePath, Filename, PageNumber, ImageTypeID) VALUES (" & 10 + page & ", " & docId & ", 'Deeds', '" & number & "-000" & page & ".tif', " & page & ", 1)")
+            TestDatabase.Execute("INSERT INTO Images (ImageID, DocID, RelativePath, Filename, PageNumber, ImageTypeID) VALUES (" & 10 + page & ", " & docId & ", 'Deeds', '" & number & "-000" & page & ".tif', " & page & ", 1)")
         Next
-        D.Execute("INSERT INTO Options (OptionKey, OptionValue) VALUES ('resource_path', '" & resourcePath & "')")
+        TestDatabase.Execute("INSERT INTO Options (OptionKey, OptionValue) VALUES ('resource_path', '" & resourcePath & "')")
 
         Dim width = Function(form As BrateNo.frmDocument) DirectCast(GetType(BrateNo.DocImageControl).GetProperty("imgMain", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(D.Field(Of BrateNo.DocImageControl)(form, "ImageControl")), Atalasoft.Annotate.UI.AnnotateViewer).Image.Width
         Using form As New BrateNo.frmDocument
@@ -149,8 +149,8 @@ Public Class DocumentToolsTests
             Assert.Equal(40, width(form))
             D.Field(Of BarButtonItem)(form, "tbbSave").PerformClick()
         End Using
-        Assert.Equal(number & "-0002.tif", D.Scalar("SELECT Filename FROM Images WHERE ImageID = 11 AND PageNumber = 2"))
-        Assert.Equal(number & "-0001.tif", D.Scalar("SELECT Filename FROM Images WHERE ImageID = 12 AND PageNumber = 1"))
+        Assert.Equal(number & "-0002.tif", TestDatabase.Scalar("SELECT Filename FROM Images WHERE ImageID = 11 AND PageNumber = 2"))
+        Assert.Equal(number & "-0001.tif", TestDatabase.Scalar("SELECT Filename FROM Images WHERE ImageID = 12 AND PageNumber = 1"))
         Using form As New BrateNo.frmDocument
             form.OpenDoc(docId)
             form.Show()
@@ -161,7 +161,7 @@ Public Class DocumentToolsTests
     <Fact>
     Public Sub DocumentMovedToAnotherDepartmentIsStoredThereWithItsInstrument()
         D.SelectFreshDatabase()
-        D.Execute("INSERT INTO Departments (DeptID, DeptName, UseAutoNumber, Active) VALUES (2, 'Vital Records', 0, 1)",
+        TestDatabase.Execute("INSERT INTO Departments (DeptID, DeptName, UseAutoNumber, Active) VALUES (2, 'Vital Records', 0, 1)",
                   "INSERT INTO UserDept (UserID, DeptID, [Default]) VALUES (1, 2, 0)",
                   "INSERT INTO DeptInstruments (DeptID, InstrumentID) VALUES (2, 5)")
         Dim docId As Long = D.SaveNewDeed()
@@ -176,8 +176,8 @@ Public Class DocumentToolsTests
             D.Field(Of BarButtonItem)(form, "tbbChangeDepartment").PerformClick()
             D.Field(Of BarButtonItem)(form, "tbbSave").PerformClick()
         End Using
-        Assert.Equal(2L, CLng(D.Scalar("SELECT DepartmentID FROM Documents WHERE DocID = " & docId)))
-        Assert.Equal(5L, CLng(D.Scalar("SELECT InstrumentID FROM DocInstruments WHERE IsPrimary = 1 AND DocID = " & docId)))
+        Assert.Equal(2L, CLng(TestDatabase.Scalar("SELECT DepartmentID FROM Documents WHERE DocID = " & docId)))
+        Assert.Equal(5L, CLng(TestDatabase.Scalar("SELECT InstrumentID FROM DocInstruments WHERE IsPrimary = 1 AND DocID = " & docId)))
     End Sub
 
     ''' <summary>A new document copies another's grantor and legal; copying again adds neither twice.</summary>
@@ -199,8 +199,8 @@ Public Class DocumentToolsTests
             D.Field(Of BarButtonItem)(form, "tbbSave").PerformClick()
             docId = form.lDocID
         End Using
-        Assert.Equal("SMITH JOHN", D.Scalar("SELECT GROUP_CONCAT(PartyName) FROM Parties WHERE DocID = " & docId))
-        Assert.Equal("12", D.Scalar("SELECT GROUP_CONCAT(Legal) FROM Legals WHERE DocID = " & docId))
+        Assert.Equal("SMITH JOHN", TestDatabase.Scalar("SELECT GROUP_CONCAT(PartyName) FROM Parties WHERE DocID = " & docId))
+        Assert.Equal("12", TestDatabase.Scalar("SELECT GROUP_CONCAT(Legal) FROM Legals WHERE DocID = " & docId))
     End Sub
 
     ''' <summary>The jobs the printer has taken, done or not (CUPS).</summary>
