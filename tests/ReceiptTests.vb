@@ -33,18 +33,6 @@ Public Class ReceiptTests
         Return form
     End Function
 
-    ''' <summary>Once a window of the kind shows (a dialog waits in its own loop), fills it in as the user would.</summary>
-    Private Shared Sub WhenShown(Of T As Form)(fill As Action(Of T))
-        Dim wait As New Timer With {.Interval = 50}
-        AddHandler wait.Tick, Sub()
-                                  Dim shown = Application.OpenForms.OfType(Of T)().FirstOrDefault(Function(f) f.Visible)
-                                  If shown Is Nothing Then Return
-                                  wait.Stop()
-                                  fill(shown)
-                              End Sub
-        wait.Start()
-    End Sub
-
     ''' <summary>Answers the next input boxes of the title with the texts given, in turn.</summary>
     Private Shared Sub AnswerInputBox(title As String, ParamArray answers As String())
         Dim left As New Queue(Of String)(answers)
@@ -61,7 +49,7 @@ Public Class ReceiptTests
 
     ''' <summary>Takes payments in the receipt's payment dialog: each (type, amount, reference), then OK.</summary>
     Private Shared Sub Pay(form As BrateNo.frmReceipt, customer As String, ParamArray payments As String()())
-        WhenShown(Of BrateNo.frmReceiptPayment)(
+        SetupTests.WhenShown(Of BrateNo.frmReceiptPayment)(
             Sub(payment)
                 If customer IsNot Nothing Then Control(Of ComboBox)(payment, "cboName").Text = customer
                 Dim paymentType = Control(Of ComboBox)(payment, "cboPaymentType")

@@ -24,13 +24,13 @@ Public Class SetupTests
     End Sub
 
     ''' <summary>
-    ''' Acts on the first visible window of type T once it shows (a dialog shown modally holds the
-    ''' test); disposing what this returns stops the wait.
+    ''' Acts on the first visible window of type T (of that title, when one is given) once it shows
+    ''' (a dialog shown modally holds the test); disposing what this returns stops the wait.
     ''' </summary>
-    Friend Shared Function WhenShown(Of T As Form)(ByVal act As Action(Of T)) As Timer
+    Friend Shared Function WhenShown(Of T As Form)(ByVal act As Action(Of T), Optional ByVal text As String = Nothing) As Timer
         Dim wait As New Timer With {.Interval = 50}
         AddHandler wait.Tick, Sub()
-                                  Dim shown = Application.OpenForms.OfType(Of T)().FirstOrDefault(Function(f) f.Visible)
+                                  Dim shown = Application.OpenForms.OfType(Of T)().FirstOrDefault(Function(f) f.Visible AndAlso (text Is Nothing OrElse f.Text = text))
                                   If shown Is Nothing Then Return
                                   wait.Stop()
                                   act(shown)

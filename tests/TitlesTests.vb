@@ -240,18 +240,6 @@ Public Class TitlesTests
         Next
     End Sub
 
-    ''' <summary>Answers the next window of the type (and title, when given) once it shows, as the user would.</summary>
-    Private Shared Sub WhenShown(Of T As System.Windows.Forms.Form)(answer As Action(Of T), Optional text As String = Nothing)
-        Dim watch As New System.Windows.Forms.Timer With {.Interval = 50}
-        AddHandler watch.Tick, Sub()
-                                   Dim shown = System.Windows.Forms.Application.OpenForms.OfType(Of T)().FirstOrDefault(Function(f) f.Visible AndAlso (text Is Nothing OrElse f.Text = text))
-                                   If shown Is Nothing Then Return
-                                   watch.Stop()
-                                   answer(shown)
-                               End Sub
-        watch.Start()
-    End Sub
-
     ''' <summary>Each payment window shown, as many as asked, takes its receipt's total in cash.</summary>
     Private Shared Sub PayInCash(Optional times As Integer = 1)
         Dim paid As New List(Of BrateNo.frmReceiptPayment)
@@ -270,10 +258,10 @@ Public Class TitlesTests
 
     ''' <summary>Titles > Find Title... with the title's number typed in, as the user would.</summary>
     Private Shared Sub FindTitle(main As BrateNo.frmMain, number As String)
-        WhenShown(Of System.Windows.Forms.Form)(Sub(ask)
-                                                    ask.Controls.OfType(Of System.Windows.Forms.TextBox)().Single().Text = number
-                                                    ask.Controls.OfType(Of System.Windows.Forms.Button)().Single(Function(b) b.Text = "OK").PerformClick()
-                                                End Sub, "Find Title")
+        SetupTests.WhenShown(Of System.Windows.Forms.Form)(Sub(ask)
+                                                               ask.Controls.OfType(Of System.Windows.Forms.TextBox)().Single().Text = number
+                                                               ask.Controls.OfType(Of System.Windows.Forms.Button)().Single(Function(b) b.Text = "OK").PerformClick()
+                                                           End Sub, "Find Title")
         main.MainMenuStrip.Items.OfType(Of System.Windows.Forms.ToolStripMenuItem)().SelectMany(Function(m) m.DropDownItems.OfType(Of System.Windows.Forms.ToolStripMenuItem)()).
             Single(Function(i) i.Name = "FindTitleMenuItem").PerformClick()
     End Sub
@@ -295,14 +283,14 @@ Public Class TitlesTests
             lien.Pages = 1
 
             PayInCash()
-            WhenShown(Of BrateNo.TitlePrintForm)(Sub(print)
-                                                     Dim titleRow = print.Controls.OfType(Of System.Windows.Forms.Panel)().First()
-                                                     titleRow.Controls.OfType(Of System.Windows.Forms.RadioButton)().Single(Function(r) r.Text = "Preview").Checked = True
-                                                     For Each offButton In print.Controls.OfType(Of System.Windows.Forms.Panel)().Skip(1).Select(Function(p) p.Controls.OfType(Of System.Windows.Forms.RadioButton)().Single(Function(r) r.Text = "Off"))
-                                                         offButton.Checked = True
-                                                     Next
-                                                     print.AcceptButton.PerformClick()
-                                                 End Sub)
+            SetupTests.WhenShown(Of BrateNo.TitlePrintForm)(Sub(print)
+                                                                Dim titleRow = print.Controls.OfType(Of System.Windows.Forms.Panel)().First()
+                                                                titleRow.Controls.OfType(Of System.Windows.Forms.RadioButton)().Single(Function(r) r.Text = "Preview").Checked = True
+                                                                For Each offButton In print.Controls.OfType(Of System.Windows.Forms.Panel)().Skip(1).Select(Function(p) p.Controls.OfType(Of System.Windows.Forms.RadioButton)().Single(Function(r) r.Text = "Off"))
+                                                                    offButton.Checked = True
+                                                                Next
+                                                                print.AcceptButton.PerformClick()
+                                                            End Sub)
             Member(Of DevExpress.XtraBars.BarButtonItem)(form, "SaveTool").PerformClick()
 
             Dim titleId = CInt(TestDatabase.Scalar("SELECT ID FROM Titles WHERE Number = 'T-0001'"))
@@ -354,7 +342,7 @@ Public Class TitlesTests
             liens(2).Pages = 1
 
             PayInCash(2)
-            WhenShown(Of BrateNo.TitleLiensPrintForm)(Sub(print) print.CancelButton.PerformClick())
+            SetupTests.WhenShown(Of BrateNo.TitleLiensPrintForm)(Sub(print) print.CancelButton.PerformClick())
             Member(Of DevExpress.XtraBars.BarButtonItem)(form, "SaveTool").PerformClick()
             form.Close()
             modMain.MainForm = Nothing
