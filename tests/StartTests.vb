@@ -221,13 +221,7 @@ Public Class StartTests
 
     <Fact>
     Public Sub EveryWindowTheMenusOfferOpensInTheMainWindow()
-        SelectFreshDatabase()
-        modMain.CurrentUser = BrateNo.CurrentUserInfo.Login("admin", "admin")
-        modMain.CurrentConnectionInfo = New BrateNo.Common.Core.DatabaseConnectionInfo With {.Name = "BrateNo", .Server = "(local)", .Database = "BrateNo"}
-
-        Using main As New BrateNo.frmMain
-            modMain.MainForm = main
-            main.Show()
+        Using main = ReportWindowsTests.OpenMain()
             Dim items = main.MainMenuStrip.Items.OfType(Of ToolStripMenuItem)().SelectMany(Function(m) m.DropDownItems.OfType(Of ToolStripMenuItem)()).
                 Where(Function(i) TypeOf i.Tag Is BrateNo.Common.Enums.MenuItems).ToList()
             ' A modal dialog the main window owns, or a message box a window shows as it opens, is
