@@ -44,7 +44,7 @@ Namespace Global.System.Data.Odbc
         ' The query on the connection's tables: each file named after FROM or JOIN is loaded and its
         ' name bracketed, since a name like titles.txt would read as schema.table.
         Protected Overrides Function ToSqlite() As SQLiteCommand
-            Dim command = NewSqliteCommand(Connection, String.Empty, Nothing)
+            Dim command = NewSqliteCommand(String.Empty, Nothing)
             command.CommandText = Regex.Replace(CommandText, "\b(FROM|JOIN)\s+(\[[^\]]+\]|[^\s,;()]+)", Function(m)
                                                                                                           Dim name = m.Groups(2).Value.Trim("["c, "]"c)
                                                                                                           Connection.LoadFile(name)

@@ -72,7 +72,7 @@ Namespace Global.System.Data.OleDb
 
         ''' <summary>The SQLite command that runs this one: the text rewritten, the parameters unnamed and in order.</summary>
         Protected Overrides Function ToSqlite() As SQLiteCommand
-            Dim command = NewSqliteCommand(Connection, SqlServer.TSql.Rewrite(CommandText), If(_transaction Is Nothing, Nothing, _transaction.Inner))
+            Dim command = NewSqliteCommand(SqlServer.TSql.Rewrite(CommandText), If(_transaction Is Nothing, Nothing, _transaction.Inner))
             ' Text with ? marks takes its parameters in order; other text (LINQ to SQL's @p0) by name.
             Dim byName As Boolean = Not CommandText.Contains("?")
             For Each p As OleDbParameter In _parameters

@@ -47,7 +47,7 @@ Namespace Global.System.Data.SqlClient
 
         ''' <summary>The SQLite command that runs this one: the text rewritten, the parameters by name.</summary>
         Protected Overrides Function ToSqlite() As SQLiteCommand
-            Dim command = NewSqliteCommand(Connection, SqlServer.TSql.Rewrite(CommandText), TryCast(_transaction, SQLiteTransaction))
+            Dim command = NewSqliteCommand(SqlServer.TSql.Rewrite(CommandText), TryCast(_transaction, SQLiteTransaction))
             For Each p As SqlParameter In _parameters
                 command.Parameters.Add(New SQLiteParameter(p.ParameterName, StoredValue(p)))
             Next

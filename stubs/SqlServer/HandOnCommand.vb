@@ -38,9 +38,9 @@ Public MustInherit Class HandOnCommand(Of TConnection As DbConnection)
     ''' <summary>The SQLite command that runs this one, its parameters bound.</summary>
     Protected MustOverride Function ToSqlite() As SQLiteCommand
 
-    ''' <summary>A SQLite command of the given text on the open connection behind a stand-in connection.</summary>
-    Protected Function NewSqliteCommand(ByVal connection As DbConnection, ByVal text As String, ByVal transaction As SQLiteTransaction) As SQLiteCommand
-        Dim handOn = TryCast(connection, IHandOnConnection)
+    ''' <summary>A SQLite command of the given text on the open connection behind this command's stand-in connection.</summary>
+    Protected Function NewSqliteCommand(ByVal text As String, ByVal transaction As SQLiteTransaction) As SQLiteCommand
+        Dim handOn = TryCast(_connection, IHandOnConnection)
         If handOn Is Nothing OrElse handOn.SqliteConnection Is Nothing Then
             Throw New InvalidOperationException("The command needs an open connection.")
         End If
