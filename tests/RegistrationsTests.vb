@@ -13,24 +13,6 @@ Public Class RegistrationsTests
         Return CType(owner.Controls.Find(name, True).Single(), T)
     End Function
 
-    ''' <summary>Answers the next message boxes with the buttons named, in turn, as the user would.</summary>
-    Friend Shared Sub AnswerMessageBox(ParamArray buttonTexts As String())
-        Dim answers As New Queue(Of String)(buttonTexts)
-        Dim answer As New Timer With {.Interval = 50}
-        AddHandler answer.Tick, Sub()
-                                    For Each open As Form In Application.OpenForms
-                                        If Not open.GetType().Name.Contains("MessageBox") Then Continue For
-                                        Dim button = open.Controls.OfType(Of Button)().FirstOrDefault(Function(b) b.Text.Replace("&", "") = answers.Peek())
-                                        If button Is Nothing Then Continue For
-                                        answers.Dequeue()
-                                        If answers.Count = 0 Then answer.Stop()
-                                        button.PerformClick()
-                                        Return
-                                    Next
-                                End Sub
-        answer.Start()
-    End Sub
-
     Friend Shared Sub WaitFor(ByVal done As Func(Of Boolean))
         Dim waited = Stopwatch.StartNew()
         While Not done() AndAlso waited.Elapsed.TotalSeconds < 20
@@ -89,7 +71,7 @@ Public Class RegistrationsTests
             Assert.Equal({"Larson Bakery", "Larson Hardware"}, found.Select(Function(r) r.BusinessName))
             Assert.Equal({"Eva"}, found(1).BindingOwners.Select(Function(o) o.OwnerFirstName))
 
-            AnswerMessageBox("Yes")
+            DocumentFormTests.AnswerMessageBox("Yes")
             Dim actions = Find(Of DevExpress.XtraEditors.DropDownButton)(registrationsPage, "DropDownButtonGridActions")
             CType(actions.DropDownControl, DevExpress.Utils.Menu.DXPopupMenu).Items(0).PerformClick()
             WaitFor(Function() CInt(TestDatabase.Scalar("SELECT COUNT(*) FROM EventLog WHERE Title = 'Renewal Notice Generated'")) > 0)

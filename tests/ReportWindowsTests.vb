@@ -91,7 +91,7 @@ Public Class ReportWindowsTests
         Using main = OpenMain()
             Dim form = OpenFromMenu(Of BrateNo.ImportTRSForm)(main, MenuItems.ManageTRS)
             OptionsTests.Find(Of TextBox)(form, "ImportPathTextBox").Text = folder
-            RegistrationsTests.AnswerMessageBox("OK")
+            DocumentFormTests.AnswerMessageBox("OK")
             OptionsTests.Find(Of Button)(form, "ImportButton").PerformClick()
 
             Assert.Equal({"6N10W1", "6N10W12", "7N11W36"}, {CStr(TestDatabase.Scalar("SELECT group_concat(Township || TwpDir || TwpFrac || Range || RgeDir || RgeFrac || Section, ',') FROM (SELECT * FROM TRS ORDER BY TRSID)"))}.Single().Split(","c))
