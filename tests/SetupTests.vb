@@ -354,10 +354,7 @@ Public Class SetupTests
             MenuItem(main, "New Adjustment").PerformClick()
             Dim adjustment = main.MdiChildren.OfType(Of BrateNo.Forms.ReceiptingAndPayments.AdjustmentReceiptForm)().Single()
             Dim types = Find(Of ComboBox)(adjustment, "ComboBoxAdjustmentTypes")
-            Dim waited = Stopwatch.StartNew()
-            While types.DataSource Is Nothing AndAlso waited.Elapsed.TotalSeconds < 20
-                Application.DoEvents()
-            End While
+            RegistrationsTests.WaitFor(Function() types.DataSource IsNot Nothing)
             Dim payments = Find(Of ComboBox)(adjustment, "ComboBoxPaymentTypes")
             Assert.Equal({"", "NSF"}, types.Items.Cast(Of Object).Select(Function(i) types.GetItemText(i)))
             Assert.Equal({"", "Cash"}, payments.Items.Cast(Of Object).Select(Function(i) payments.GetItemText(i)))
@@ -386,10 +383,7 @@ Public Class SetupTests
             MenuItem(main, "Manage Cities & Subdivisions").PerformClick()
             Dim cities = main.MdiChildren.OfType(Of BrateNo.Forms.CitySubdivision.MaintainCitiesAndSubdivisionsForm)().Single()
             Dim tree = Find(Of TreeView)(cities, "TreeViewCitiesAndSubdivisions")
-            Dim waited = Stopwatch.StartNew()
-            While tree.Nodes.Count = 0 AndAlso waited.Elapsed.TotalSeconds < 20
-                Application.DoEvents()
-            End While
+            RegistrationsTests.WaitFor(Function() tree.Nodes.Count > 0)
             tree.SelectedNode = tree.Nodes.Cast(Of TreeNode).Single(Function(n) n.Text = "Fargo")
 
             WhenShown(Of BrateNo.Forms.CitySubdivision.MaintainSubdivisionDetailsForm)(
