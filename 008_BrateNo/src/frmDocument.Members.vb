@@ -566,14 +566,7 @@ Partial Public Class frmDocument
             txtNotes.Text = rs("Notes") & ""
             TextBoxInternalNotes.Text = rs("InternalNotes") & ""
             eRecorded = (rs("eRecorded") & "" = SQL_TRUE Or rs("eRecorded") & "" = "True")
-            mReturnTo.CustomerID = rs("CustomerID") & ""
-            mReturnTo.Name = rs("ReturnTo") & ""
-            mReturnTo.Address1 = rs("ReturnAdd1") & ""
-            mReturnTo.Address2 = rs("ReturnAdd2") & ""
-            mReturnTo.City = rs("ReturnCity") & ""
-            mReturnTo.State = rs("ReturnState") & ""
-            mReturnTo.Zip = rs("ReturnZip") & ""
-            lblReturnTo.Text = modMain.FormatAddress(mReturnTo)
+            _ReadReturnTo(rs)
         End If
         rs.Close()
 
@@ -650,6 +643,18 @@ Partial Public Class frmDocument
         SetControlLockState(True)
         UpdateTools()
         _BoldTabsWithData()
+    End Sub
+
+    ''' <summary>The return-to of the Documents row read (its customer, name and address), shown under the return-to.</summary>
+    Private Sub _ReadReturnTo(ByVal rs As OleDbDataReader)
+        mReturnTo.CustomerID = rs("CustomerID") & ""
+        mReturnTo.Name = rs("ReturnTo") & ""
+        mReturnTo.Address1 = rs("ReturnAdd1") & ""
+        mReturnTo.Address2 = rs("ReturnAdd2") & ""
+        mReturnTo.City = rs("ReturnCity") & ""
+        mReturnTo.State = rs("ReturnState") & ""
+        mReturnTo.Zip = rs("ReturnZip") & ""
+        lblReturnTo.Text = modMain.FormatAddress(mReturnTo)
     End Sub
 
 #End Region

@@ -83,16 +83,9 @@ Partial Public Class frmDocument
                     cmd.Parameters.AddWithValue("@DocID", sourceId)
                     Using rs As OleDbDataReader = cmd.ExecuteReader
                         rs.Read()
-                        mReturnTo.CustomerID = rs("CustomerID") & ""
-                        mReturnTo.Name = rs("ReturnTo") & ""
-                        mReturnTo.Address1 = rs("ReturnAdd1") & ""
-                        mReturnTo.Address2 = rs("ReturnAdd2") & ""
-                        mReturnTo.City = rs("ReturnCity") & ""
-                        mReturnTo.State = rs("ReturnState") & ""
-                        mReturnTo.Zip = rs("ReturnZip") & ""
+                        _ReadReturnTo(rs)
                     End Using
                 End Using
-                lblReturnTo.Text = modMain.FormatAddress(mReturnTo)
             End If
         End Using
         bDirty = True
