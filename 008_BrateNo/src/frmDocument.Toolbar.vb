@@ -112,17 +112,13 @@ Partial Public Class frmDocument
         End Using
     End Sub
 
-    ''' <summary>Flag for iDoc Removal: the document is taken out of iDoc at the next sync.</summary>
-    Private Sub FlagForDeletionBarButton_ItemClick(ByVal sender As Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles FlagForDeletionBarButton.ItemClick
+    ''' <summary>
+    ''' Flag for iDoc Removal: the document is taken out of iDoc at the next sync; Flag to Restore to
+    ''' iDoc: the removal flag is cleared and the document syncs again.
+    ''' </summary>
+    Private Sub IDocRemovalFlag_ItemClick(ByVal sender As Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles FlagForDeletionBarButton.ItemClick, RestartIDocSyncBarButton.ItemClick
         Dim documentService As New Services.DocumentService(SqlConnectionString)
-        documentService.SetIDocRemovalFlag(True, CInt(lDocID), CurrentUser.UserID, GetMachineName())
-        UpdateTools()
-    End Sub
-
-    ''' <summary>Flag to Restore to iDoc: the removal flag is cleared and the document syncs again.</summary>
-    Private Sub RestartIDocSyncBarButton_ItemClick(ByVal sender As Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles RestartIDocSyncBarButton.ItemClick
-        Dim documentService As New Services.DocumentService(SqlConnectionString)
-        documentService.SetIDocRemovalFlag(False, CInt(lDocID), CurrentUser.UserID, GetMachineName())
+        documentService.SetIDocRemovalFlag(e.Item Is FlagForDeletionBarButton, CInt(lDocID), CurrentUser.UserID, GetMachineName())
         UpdateTools()
     End Sub
 
