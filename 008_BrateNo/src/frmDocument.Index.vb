@@ -18,13 +18,18 @@ Partial Public Class frmDocument
     ''' <summary>An amount typed is shown as an amount ("150000" as "150,000.00"); the save reads it back.</summary>
     Private Sub Amount_Leave(ByVal sender As Object, ByVal e As EventArgs) Handles txtConsideration.Leave, MortgageAmountTextBox.Leave
         Dim box As TextBox = CType(sender, TextBox)
-        If IsNumeric(box.Text) Then box.Text = Format(CDec(box.Text), "#,##0.00")
+        If IsNumeric(box.Text) Then box.Text = _AmountText(box.Text)
         If box Is txtConsideration Then
-            _RekeyField("consideration", box, If(mValidator Is Nothing OrElse Not mValidator.Consideration.HasValue, "", Format(mValidator.Consideration.Value, "#,##0.00")))
+            _RekeyField("consideration", box, _AmountText(mValidator?.Consideration))
         Else
-            _RekeyField("mortgageamount", box, If(mValidator Is Nothing OrElse Not mValidator.MortgageAmount.HasValue, "", Format(mValidator.MortgageAmount.Value, "#,##0.00")))
+            _RekeyField("mortgageamount", box, _AmountText(mValidator?.MortgageAmount))
         End If
     End Sub
+
+    ''' <summary>An amount as the window shows it ("150,000.00"); no amount shows as nothing.</summary>
+    Private Shared Function _AmountText(ByVal amount As Object) As String
+        Return If(IsNumeric(amount), Format(CDec(amount), "#,##0.00"), "")
+    End Function
 
     Private Sub ExpiratationDatePicker_Leave(ByVal sender As Object, ByVal e As EventArgs) Handles ExpiratationDatePicker.Leave
         _RekeyField("expirationdate", ExpiratationDatePicker, If(mValidator Is Nothing OrElse Not mValidator.ExpirationDate.HasValue, "", mValidator.ExpirationDate.Value.ToShortDateString))

@@ -554,8 +554,8 @@ Partial Public Class frmDocument
             txtRecordTime.Text = If(IsDate(rs("RecordDateTime")), CDate(rs("RecordDateTime")).ToLongTimeString, "")
             DocumentDatePicker.Text = If(IsDate(rs("DocumentDate")), CDate(rs("DocumentDate")).ToShortDateString, "")
             ExpiratationDatePicker.Text = If(IsDate(rs("ExpirationDate")), CDate(rs("ExpirationDate")).ToShortDateString, "")
-            txtConsideration.Text = If(IsNumeric(rs("Consideration")), Format(CDec(rs("Consideration")), "#,##0.00"), "")
-            MortgageAmountTextBox.Text = If(IsNumeric(rs("MortgageAmount")), Format(CDec(rs("MortgageAmount")), "#,##0.00"), "")
+            txtConsideration.Text = _AmountText(rs("Consideration"))
+            MortgageAmountTextBox.Text = _AmountText(rs("MortgageAmount"))
             txtDescription.Text = rs("UCCDesc") & ""
             txtFileNumber.Text = rs("FileNumber") & ""
             txtReceivedFrom.Text = rs("ReceivedFrom") & ""
