@@ -8,6 +8,7 @@ Partial Public Class frmDocument
     Private _legalInsertIndex As Integer
     Private _legalSortColumn As Integer = -1
     Private _legalSortDescending As Boolean
+    Private Shared ReadOnly _numericLegals As New LegalUtil.PatternProvider(LegalUtil.ResolutionModes.Numeric)
 
 #Region "Main tab"
 
@@ -208,16 +209,16 @@ Partial Public Class frmDocument
 
     ''' <summary>The section picture shows the parts the legal typed covers (quarters numbered 1-4, largest first).</summary>
     Private Sub txtLegal_TextChanged(ByVal sender As Object, ByVal e As EventArgs) Handles txtLegal.TextChanged
-        lglGrid.Value = New LegalUtil.PatternProvider(LegalUtil.ResolutionModes.Numeric).GetPattern(txtLegal.Text)
+        lglGrid.Value = _numericLegals.GetPattern(txtLegal.Text)
     End Sub
 
-    ''' <summary>A part clicked in the section picture writes the legal of the parts chosen.</summary>
+    ''' <summary>A part clicked in the section picture writes the legal of the parts chosen; with no legal being entered the picture stays the legal's.</summary>
     Private Sub lglGrid_ValueChanged(ByVal sender As Object, ByVal e As EventArgs) Handles lglGrid.ValueChanged
-        If Not (bLegalAddMode Or bLegalEditMode) Then
-            lglGrid.Value = New LegalUtil.PatternProvider(LegalUtil.ResolutionModes.Numeric).GetPattern(txtLegal.Text)
-            Exit Sub
+        If bLegalAddMode Or bLegalEditMode Then
+            txtLegal.Text = _numericLegals.GetMatchingPatternString(lglGrid.Value)
+        Else
+            txtLegal_TextChanged(txtLegal, EventArgs.Empty)
         End If
-        txtLegal.Text = New LegalUtil.PatternProvider(LegalUtil.ResolutionModes.Numeric).GetMatchingPatternString(lglGrid.Value)
     End Sub
 
 #End Region
