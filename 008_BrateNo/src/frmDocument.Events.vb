@@ -18,7 +18,6 @@ Partial Public Class frmDocument
         InitTables()
         colInstruments = New Collection
         colClasses = New Collection
-        colImagesToDelete = New Collection
         _ResetRemovedLists()
         iDeptID = CurrentUser.CurrentDeptID
         iOriginalDeptID = iDeptID
@@ -27,7 +26,9 @@ Partial Public Class frmDocument
         _LoadCities()
     End Sub
 
+    ''' <summary>The entries removed since the document was opened, deleted when it is saved: none.</summary>
     Private Sub _ResetRemovedLists()
+        colImagesToDelete = New Collection
         _removedLegals = New List(Of Integer)
         _removedRelated = New List(Of Integer)
         _removedAssessors = New List(Of Integer)
@@ -249,7 +250,6 @@ Partial Public Class frmDocument
 
         If bEditMode Then CheckInDoc(CInt(lDocID), -1)
         bEditMode = False
-        _ResetRemovedLists()
         OpenDoc(lDocID)
         Return True
     End Function
@@ -492,7 +492,6 @@ Partial Public Class frmDocument
         If docId <= 0 OrElse docId = lDocID Then Exit Sub
         If Not mLocked Then CheckInDoc(CInt(lDocID), -1)
         bEditMode = False
-        _ResetRemovedLists()
         OpenDoc(docId)
     End Sub
 

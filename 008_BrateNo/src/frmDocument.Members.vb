@@ -537,7 +537,7 @@ Partial Public Class frmDocument
         lDocID = docId
         bIsNewDoc = False
         If dtImages Is Nothing Then InitTables()
-        colImagesToDelete = New Collection
+        _ResetRemovedLists()
 
         cmd.Connection = SharedConnection
         cmd.CommandText = "SELECT * FROM Documents WHERE DocID = ?"
