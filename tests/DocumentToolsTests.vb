@@ -139,7 +139,7 @@ Public Class DocumentToolsTests
         Next
         TestDatabase.Execute("INSERT INTO Options (OptionKey, OptionValue) VALUES ('resource_path', '" & resourcePath & "')")
 
-        Dim width = Function(form As BrateNo.frmDocument) DirectCast(GetType(BrateNo.DocImageControl).GetProperty("imgMain", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(D.Field(Of BrateNo.DocImageControl)(form, "ImageControl")), Atalasoft.Annotate.UI.AnnotateViewer).Image.Width
+        Dim width = Function(form As BrateNo.frmDocument) D.Field(Of Atalasoft.Annotate.UI.AnnotateViewer)(D.Field(Of BrateNo.DocImageControl)(form, "ImageControl"), "imgMain").Image.Width
         Using form As New BrateNo.frmDocument
             form.OpenDoc(docId)
             form.Show()
