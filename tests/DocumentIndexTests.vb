@@ -59,15 +59,10 @@ Public Class DocumentIndexTests
 
     ''' <summary>A related document entered by number in the related document dialog; a release chosen from the list's menu.</summary>
     Private Shared Sub AddRelated(form As BrateNo.frmDocument, number As String, releaseMenuItem As String)
-        Dim fill As New Timer With {.Interval = 50}
-        AddHandler fill.Tick, Sub()
-                                  Dim dialog = Application.OpenForms.OfType(Of BrateNo.frmRelatedDoc)().FirstOrDefault()
-                                  If dialog Is Nothing OrElse Not dialog.Visible Then Return
-                                  fill.Stop()
-                                  dialog.DocumentNumber = number
-                                  dialog.Controls.OfType(Of Button)().Single(Function(b) b.Text = "OK").PerformClick()
-                              End Sub
-        fill.Start()
+        SetupTests.WhenShown(Of BrateNo.frmRelatedDoc)(Sub(dialog)
+                                                           dialog.DocumentNumber = number
+                                                           dialog.Controls.OfType(Of Button)().Single(Function(b) b.Text = "OK").PerformClick()
+                                                       End Sub)
         ShowPage(form, "tabRelating")
         F(Of SimpleButton)(form, "btnRelatedNew").PerformClick()
         Dim related = F(Of ListView)(form, "lvwRelateTo")
@@ -124,7 +119,7 @@ Public Class DocumentIndexTests
         Using main As New BrateNo.frmMain
             modMain.MainForm = main
             main.Show()
-            main.MainMenuStrip.Items.OfType(Of ToolStripMenuItem)().SelectMany(Function(m) m.DropDownItems.OfType(Of ToolStripMenuItem)()).Single(Function(i) i.Text = "Direct Indexing").PerformClick()
+            SetupTests.MenuItem(main, "Direct Indexing").PerformClick()
             Dim form = main.MdiChildren.OfType(Of BrateNo.frmDocument)().Single()
 
             TypeDocument(form, "D-1", New Date(2024, 12, 1), "150000", "90000", "FIRST LIEN")

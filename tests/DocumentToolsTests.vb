@@ -14,22 +14,6 @@ Imports D = BrateNo.Tests.DocumentFormTests
 <Collection("modMain")>
 Public Class DocumentToolsTests
 
-    ''' <summary>Answers the next dialog of type T once it shows, as the user would.</summary>
-    Private Shared Sub AnswerDialog(Of T As Form)(ByVal answer As Action(Of T))
-        Dim timer As New Timer With {.Interval = 50}
-        AddHandler timer.Tick, Sub()
-                                   Dim dialog = Application.OpenForms.OfType(Of T)().FirstOrDefault(Function(f) f.Visible)
-                                   If dialog Is Nothing Then Return
-                                   timer.Stop()
-                                   answer(dialog)
-                               End Sub
-        timer.Start()
-    End Sub
-
-    Private Shared Function Child(Of C As Control)(ByVal form As Form, ByVal name As String) As C
-        Return form.Controls.Find(name, True).OfType(Of C)().Single()
-    End Function
-
     <Fact>
     Public Sub BirthCertificateFromTheFileMenuIsSavedWithItsCopiesOneVoided()
         D.SelectFreshDatabase()
@@ -54,20 +38,20 @@ Public Class DocumentToolsTests
             D.Field(Of TextBox)(form, "BirthFirstNameTextBox").Text = "ANNA"
             D.Field(Of TextBox)(form, "BirthLastNameTextBox").Text = "LEE"
             For Each issued In {"JANE LEE", "JOHN LEE"}
-                AnswerDialog(Of BrateNo.BirthPrintForm)(Sub(f)
-                                                            Child(Of TextBox)(f, "IssuedToTextBox").Text = issued
-                                                            Child(Of TextBox)(f, "RelationshipTextBox").Text = "Parent"
-                                                            Child(Of Button)(f, "OkButton").PerformClick()
-                                                        End Sub)
+                SetupTests.WhenShown(Of BrateNo.BirthPrintForm)(Sub(f)
+                                                                    OptionsTests.Find(Of TextBox)(f, "IssuedToTextBox").Text = issued
+                                                                    OptionsTests.Find(Of TextBox)(f, "RelationshipTextBox").Text = "Parent"
+                                                                    OptionsTests.Find(Of Button)(f, "OkButton").PerformClick()
+                                                                End Sub)
                 D.Field(Of SimpleButton)(form, "BirthCopyAddButton").PerformClick()
             Next
             Dim copies = D.Field(Of ListView)(form, "BirthCopiesListView")
             copies.Items(1).Selected = False
             copies.Items(0).Selected = True
-            AnswerDialog(Of BrateNo.BirthPrintVoidForm)(Sub(f)
-                                                            Child(Of TextBox)(f, "ReasonTextBox").Text = "Misprint"
-                                                            Child(Of Button)(f, "OkButton").PerformClick()
-                                                        End Sub)
+            SetupTests.WhenShown(Of BrateNo.BirthPrintVoidForm)(Sub(f)
+                                                                    OptionsTests.Find(Of TextBox)(f, "ReasonTextBox").Text = "Misprint"
+                                                                    OptionsTests.Find(Of Button)(f, "OkButton").PerformClick()
+                                                                End Sub)
             D.Field(Of SimpleButton)(form, "BirthCopyVoidButton").PerformClick()
             D.Field(Of BarButtonItem)(form, "tbbSave").PerformClick()
             docId = form.lDocID
@@ -169,10 +153,10 @@ Public Class DocumentToolsTests
             form.OpenDoc(docId)
             form.Show()
             D.Field(Of BarButtonItem)(form, "tbbUnlock").PerformClick()
-            AnswerDialog(Of BrateNo.frmChangeDepartment)(Sub(f)
-                                                            Child(Of ComboBox)(f, "cboDepartments").SelectedValue = 2
-                                                            Child(Of Button)(f, "btnOK").PerformClick()
-                                                        End Sub)
+            SetupTests.WhenShown(Of BrateNo.frmChangeDepartment)(Sub(f)
+                                                                    OptionsTests.Find(Of ComboBox)(f, "cboDepartments").SelectedValue = 2
+                                                                    OptionsTests.Find(Of Button)(f, "btnOK").PerformClick()
+                                                                End Sub)
             D.Field(Of BarButtonItem)(form, "tbbChangeDepartment").PerformClick()
             D.Field(Of BarButtonItem)(form, "tbbSave").PerformClick()
         End Using
@@ -190,10 +174,10 @@ Public Class DocumentToolsTests
             form.Show()
             D.Field(Of ComboBox)(form, "cboInstrument").SelectedValue = 5
             For Each attempt In {1, 2}
-                AnswerDialog(Of BrateNo.frmCopyFields)(Sub(f)
-                                                           Child(Of TextBox)(f, "txtDocNumber").Text = Now.Year & "-000001"
-                                                           Child(Of Button)(f, "btnOK").PerformClick()
-                                                       End Sub)
+                SetupTests.WhenShown(Of BrateNo.frmCopyFields)(Sub(f)
+                                                                   OptionsTests.Find(Of TextBox)(f, "txtDocNumber").Text = Now.Year & "-000001"
+                                                                   OptionsTests.Find(Of Button)(f, "btnOK").PerformClick()
+                                                               End Sub)
                 D.Field(Of BarButtonItem)(form, "tbbCopyFields").PerformClick()
             Next
             D.Field(Of BarButtonItem)(form, "tbbSave").PerformClick()
@@ -220,21 +204,21 @@ Public Class DocumentToolsTests
             main.Show()
             SetupTests.MenuItem(main, "Print Document Labels").PerformClick()
             Dim form = main.MdiChildren.OfType(Of BrateNo.frmPrintLabels)().Single()
-            Child(Of TextBox)(form, "txtDocFrom").Text = Now.Year & "-000001"
+            OptionsTests.Find(Of TextBox)(form, "txtDocFrom").Text = Now.Year & "-000001"
             Dim printer As String = Nothing
-            AnswerDialog(Of BrateNo.frmPrinter)(Sub(f)
-                                                    Child(Of ComboBox)(f, "cboPrinters").SelectedIndex = 0
-                                                    printer = Child(Of ComboBox)(f, "cboPrinters").Text
-                                                    Child(Of Button)(f, "btnOK").PerformClick()
-                                                End Sub)
-            Dim printerBox = Child(Of ButtonEdit)(form, "txtDocLabelPrinter")
+            SetupTests.WhenShown(Of BrateNo.frmPrinter)(Sub(f)
+                                                            OptionsTests.Find(Of ComboBox)(f, "cboPrinters").SelectedIndex = 0
+                                                            printer = OptionsTests.Find(Of ComboBox)(f, "cboPrinters").Text
+                                                            OptionsTests.Find(Of Button)(f, "btnOK").PerformClick()
+                                                        End Sub)
+            Dim printerBox = OptionsTests.Find(Of ButtonEdit)(form, "txtDocLabelPrinter")
             printerBox.PerformButtonClick(printerBox.Properties.Buttons(0))
             Dim jobs As Integer = PrinterJobs(printer)
 
-            Child(Of Button)(form, "btnPrint").PerformClick()
+            OptionsTests.Find(Of Button)(form, "btnPrint").PerformClick()
             Assert.Equal(jobs + 1, PrinterJobs(printer))
 
-            Child(Of Button)(form, "btnClose").PerformClick()
+            OptionsTests.Find(Of Button)(form, "btnClose").PerformClick()
             Assert.True(form.IsDisposed)
         End Using
     End Sub
