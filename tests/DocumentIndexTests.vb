@@ -214,14 +214,7 @@ Public Class DocumentIndexTests
     Public Sub TownshipLongerThanTheOfficesDigitsIsMarkedAndRefused()
         SelectIndexingDatabase(twpDigits:=2)
         Dim warnings As New List(Of String)
-        Dim cancelWarnings As New Timer With {.Interval = 50}
-        AddHandler cancelWarnings.Tick, Sub()
-                                            Dim list = Application.OpenForms.OfType(Of BrateNo.frmWarnList)().FirstOrDefault()
-                                            If list Is Nothing OrElse Not list.Visible Then Return
-                                            warnings.AddRange(list.Controls.Find("lvWarnings", True).OfType(Of ListView).Single().Items.Cast(Of ListViewItem).Select(Function(i) i.Text))
-                                            list.Controls.Find("btnCancel", True).OfType(Of Button).Single().PerformClick()
-                                        End Sub
-        cancelWarnings.Start()
+        Dim cancelWarnings = DocumentFormTests.CancelWarningLists(warnings)
         Using form As New BrateNo.frmDocument
             form.Show()
             Dim twp = F(Of TextBox)(form, "txtTwp")
