@@ -12,8 +12,10 @@ Partial Public Class frmDocument
     ''' <summary>True once a page has been moved up or down since the pages were last stored.</summary>
     Private _pagesMoved As Boolean
 
-    ''' <summary>The viewer's page menu acts as the thumbnails' does.</summary>
+    ''' <summary>The viewer's page menu acts as the thumbnails' does (inserting as frmDocument.Scan.vb does).</summary>
     Private Sub frmDocument_LoadImagePages(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Load
+        AddHandler ImageControl.miImagePopInsertBefore.Click, AddressOf InsertBefore_Click
+        AddHandler ImageControl.miImagePopInsertAfter.Click, AddressOf InsertAfter_Click
         AddHandler ImageControl.miImagePopReplace.Click, AddressOf Replace_Click
         AddHandler ImageControl.miImagePopDeleteImage.Click, AddressOf DeleteImage_Click
         AddHandler ImageControl.miImagePopSetType.DropDownItemClicked, AddressOf SetType_DropDownItemClicked

@@ -17,12 +17,6 @@ Partial Public Class frmDocument
         ScanPages(iTotalImages + 1)
     End Sub
 
-    ''' <summary>The viewer's page menu inserts as the thumbnails' does.</summary>
-    Private Sub frmDocument_LoadScanning(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Load
-        AddHandler ImageControl.miImagePopInsertBefore.Click, AddressOf InsertBefore_Click
-        AddHandler ImageControl.miImagePopInsertAfter.Click, AddressOf InsertAfter_Click
-    End Sub
-
     Private Sub InsertBefore_Click(ByVal sender As Object, ByVal e As EventArgs) Handles tbbThumbInsertBefore.Click
         ScanPages(Math.Max(iCurrentImage, 1))
     End Sub
