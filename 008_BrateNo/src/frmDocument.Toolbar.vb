@@ -59,10 +59,15 @@ Partial Public Class frmDocument
         Using copyForm As New frmCopyFields
             If copyForm.ShowDialog(Me) <> DialogResult.OK Then Exit Sub
             Dim sourceId As Integer
-            Using cmd As New OleDbCommand("SELECT DocID FROM Documents WHERE DocNumber = ? AND DepartmentID = ?", SharedConnection)
+            Using cmd As New OleDbCommand("SELECT * FROM Documents WHERE DocNumber = ? AND DepartmentID = ?", SharedConnection)
                 cmd.Parameters.AddWithValue("@DocNumber", copyForm.txtDocNumber.Text.Trim)
                 cmd.Parameters.AddWithValue("@DeptID", iDeptID)
-                sourceId = CInt(Val(cmd.ExecuteScalar() & ""))
+                Using rs As OleDbDataReader = cmd.ExecuteReader
+                    If rs.Read Then
+                        sourceId = CInt(rs("DocID"))
+                        If copyForm.chkReturnTo.Checked Then _ReadReturnTo(rs)
+                    End If
+                End Using
             End Using
             If sourceId = 0 Then
                 MessageBox.Show("Document " & copyForm.txtDocNumber.Text.Trim & " was not found in this department.", "Copy Fields", MessageBoxButtons.OK, MessageBoxIcon.Information)
@@ -77,15 +82,6 @@ Partial Public Class frmDocument
                 Next
                 bLegalAddMode = False
                 UpdateLegalCount()
-            End If
-            If copyForm.chkReturnTo.Checked Then
-                Using cmd As New OleDbCommand("SELECT * FROM Documents WHERE DocID = ?", SharedConnection)
-                    cmd.Parameters.AddWithValue("@DocID", sourceId)
-                    Using rs As OleDbDataReader = cmd.ExecuteReader
-                        rs.Read()
-                        _ReadReturnTo(rs)
-                    End Using
-                End Using
             End If
         End Using
         bDirty = True
