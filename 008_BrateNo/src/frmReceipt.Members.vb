@@ -392,7 +392,8 @@ Partial Public Class frmReceipt
         End Try
     End Sub
 
-    Private Sub BarButtonItemViewTransactions_ItemClick(sender As Object, e As DevExpress.XtraBars.ItemClickEventArgs) Handles BarButtonItemViewTransactions.ItemClick
+    ''' <summary>View Transactions, the payment status (paid from prepaid balances) and its Details link open the receipt's transactions.</summary>
+    Private Sub BarButtonItemViewTransactions_ItemClick(sender As Object, e As EventArgs) Handles BarButtonItemViewTransactions.ItemClick, lblPOA.Click, linkDetails.LinkClicked
         If iReceiptID <> 0 Then ShowSupportReceiptDetails(iReceiptID, Global.BrateNo.Common.Enums.ReceiptTypes.Receipt)
     End Sub
 

@@ -148,15 +148,6 @@ Partial Public Class frmReceipt
         Next
     End Sub
 
-    ''' <summary>The payment status (paid from prepaid balances) opens the receipt's transactions.</summary>
-    Private Sub lblPOA_Click(sender As Object, e As EventArgs) Handles lblPOA.Click
-        If iReceiptID <> 0 Then ShowSupportReceiptDetails(iReceiptID, Global.BrateNo.Common.Enums.ReceiptTypes.Receipt)
-    End Sub
-
-    Private Sub linkDetails_LinkClicked(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles linkDetails.LinkClicked
-        lblPOA_Click(sender, e)
-    End Sub
-
     Private Sub SendEmailCheckBox_CheckedChanged(sender As Object, e As EventArgs) Handles SendEmailCheckBox.CheckedChanged
         SendEmailCheckBox.ImageKey = If(SendEmailCheckBox.Checked, "email", "email_gray")
     End Sub
