@@ -124,28 +124,14 @@ Partial Public Class frmReceipt
         infoForm.Show(Me)
     End Sub
 
-    ''' <summary>
-    ''' Offers each check paid for endorsement on the workstation's endorsement printer, with the
-    ''' office's endorsement text.
-    ''' </summary>
+    ''' <summary>Offers each check paid for endorsement, with the office's endorsement text.</summary>
     Private Sub tbbEndorseChecks_ItemClick(sender As Object, e As DevExpress.XtraBars.ItemClickEventArgs) Handles tbbEndorseChecks.ItemClick
         Dim checks = dtPayments.Select("PaymentType = 'Check'")
         If checks.Length = 0 Then
             MessageBox.Show("There is nothing paid by check on this receipt.", "No check to Endorse")
             Return
         End If
-        For Each check In checks
-            If MessageBox.Show("Would you like to endorse check #" & check("Reference") & "?", "Endorse Check", MessageBoxButtons.YesNo, MessageBoxIcon.Question) <> DialogResult.Yes Then Continue For
-            Dim text As String = AppOptions.GetOption("endorsement_text")
-            If text = "" Then
-                text = "Rec# " & txtReceiptNumber.Text & " For Dep Only County Recorder"
-            Else
-                text = text.Replace("[recnum]", txtReceiptNumber.Text).Replace("[recdate]", ReceiptDatePicker.Date)
-                text = text.Replace("[county]", AppOptions.GetOption("county_name")).Replace("[county_seat]", AppOptions.GetOption("county_seat"))
-                text = text.Replace("[clerk]", AppOptions.GetOption("clerk_name")).Replace("[office]", AppOptions.GetOption("office_name"))
-            End If
-            SendValidationText(text)
-        Next
+        EndorseChecks(checks, "Rec", txtReceiptNumber.Text, ReceiptDatePicker.Date)
     End Sub
 
     Private Sub SendEmailCheckBox_CheckedChanged(sender As Object, e As EventArgs) Handles SendEmailCheckBox.CheckedChanged

@@ -433,6 +433,33 @@ Public Module modMain
     End Sub
 
     ''' <summary>
+    ''' Offers each check among the payments (PaymentType, Reference) for endorsement on the
+    ''' endorsement printer: the office's endorsement text with the receipt's number and date, else
+    ''' "kind# number For Dep Only County Recorder". A check that can't be endorsed beeps.
+    ''' </summary>
+    Public Sub EndorseChecks(ByVal payments As IEnumerable(Of DataRow), ByVal kind As String, ByVal number As String, ByVal receiptDate As Date?)
+        For Each dr As DataRow In payments
+            If dr("PaymentType") <> "Check" Then Continue For
+            Try
+                If MessageBox.Show("Would you like to endorse check #" & dr("Reference") & "?", "Endorse Check", MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button1) = DialogResult.Yes Then
+                    Dim validationString As String = AppOptions.GetOption("endorsement_text")
+                    If validationString = "" Then
+                        validationString = kind & "# " & number & " For Dep Only County Recorder"
+                    Else
+                        validationString = validationString.Replace("[recnum]", number).Replace("[recdate]", receiptDate)
+                        validationString = validationString.Replace("[county]", AppOptions.GetOption("county_name")).Replace("[county_seat]", AppOptions.GetOption("county_seat"))
+                        validationString = validationString.Replace("[clerk]", AppOptions.GetOption("clerk_name")).Replace("[office]", AppOptions.GetOption("office_name"))
+                        validationString = validationString.Replace(Environment.NewLine, vbCrLf)
+                    End If
+                    SendValidationText(validationString)
+                End If
+            Catch exception As Exception
+                Beep()
+            End Try
+        Next
+    End Sub
+
+    ''' <summary>
     ''' True when the workstation has no network, so nothing can be sent from it; with showMessage
     ''' the user is told.
     ''' </summary>

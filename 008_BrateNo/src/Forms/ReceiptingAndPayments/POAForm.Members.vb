@@ -52,26 +52,7 @@ Partial Public Class POAForm
     ''' Offers each check payment for endorsement, with the office's endorsement text.
     ''' </summary>
     Private Sub _EndorseChecks()
-        Dim poaNumber As String = txtPOANum.Text.Trim()
-        For Each dr As DataRow In _paymentsDataTable.Rows
-            If dr("PaymentType") <> "Check" Then Continue For
-            Try
-                If MessageBox.Show("Would you like to endorse check #" & dr("Reference") & "?", "Endorse Check", MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button1) = DialogResult.Yes Then
-                    Dim validationString As String = AppOptions.GetOption("endorsement_text")
-                    If validationString = "" Then
-                        validationString = "POA# " & poaNumber & " For Dep Only County Recorder"
-                    Else
-                        validationString = validationString.Replace("[recnum]", poaNumber).Replace("[recdate]", PoaDatePicker.Date)
-                        validationString = validationString.Replace("[county]", AppOptions.GetOption("county_name")).Replace("[county_seat]", AppOptions.GetOption("county_seat"))
-                        validationString = validationString.Replace("[clerk]", AppOptions.GetOption("clerk_name")).Replace("[office]", AppOptions.GetOption("office_name"))
-                        validationString = validationString.Replace(Environment.NewLine, vbCrLf)
-                    End If
-                    SendValidationText(validationString)
-                End If
-            Catch exception As Exception
-                Beep()
-            End Try
-        Next
+        EndorseChecks(_paymentsDataTable.Rows.Cast(Of DataRow)(), "POA", txtPOANum.Text.Trim(), PoaDatePicker.Date)
     End Sub
 
     ''' <summary>
