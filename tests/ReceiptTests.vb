@@ -34,7 +34,7 @@ Public Class ReceiptTests
     End Function
 
     ''' <summary>Answers the next input boxes of the title with the texts given, in turn.</summary>
-    Private Shared Sub AnswerInputBox(title As String, ParamArray answers As String())
+    Friend Shared Sub AnswerInputBox(title As String, ParamArray answers As String())
         Dim left As New Queue(Of String)(answers)
         Dim answer As New Timer With {.Interval = 50}
         AddHandler answer.Tick, Sub()
@@ -64,10 +64,6 @@ Public Class ReceiptTests
         Control(Of Button)(form, "btnPayments").PerformClick()
     End Sub
 
-    Private Shared Function BarItem(form As BrateNo.frmReceipt, name As String) As DevExpress.XtraBars.BarButtonItem
-        Return CType(GetType(BrateNo.frmReceipt).GetProperty(name, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public Or Reflection.BindingFlags.Instance).GetValue(form), DevExpress.XtraBars.BarButtonItem)
-    End Function
-
     ''' <summary>Adds the instrument by the Add button beside the instrument list.</summary>
     Private Shared Sub AddInstrument(form As BrateNo.frmReceipt, instrument As String)
         Dim instruments = Control(Of ComboBox)(form, "cboInstrumentType")
@@ -92,18 +88,12 @@ Public Class ReceiptTests
 
     <Fact>
     Public Sub ReceiptMadeInTheReceiptWindowIsSavedListedReopenedPreviewedAndVoided()
-        SelectFreshDatabase()
-        TestDatabase.Execute(FeeSetup)
-        TestDatabase.Execute("INSERT INTO CashDrawers (CashDrawerID, Name, Workstation, Active) VALUES (1, 'Front Counter', '" & Environment.MachineName & "', 1)",
-                "INSERT INTO CashDrawers (CashDrawerID, Name, Workstation, Active) VALUES (2, 'Vault', 'OTHER-PC', 1)")
-        modMain.AppOptions.SetOption("next_receipt_number", "1001")
-        modMain.CurrentConnectionInfo = New BrateNo.Common.Core.DatabaseConnectionInfo With {.Name = "BrateNo", .Server = "(local)", .Database = "BrateNo"}
-
-        Using main As New BrateNo.frmMain
-            modMain.MainForm = main
-            main.Show()
-            main.MainMenuStrip.Items.OfType(Of ToolStripMenuItem)().SelectMany(Function(m) m.DropDownItems.OfType(Of ToolStripMenuItem)()).
-                Single(Function(i) Equals(i.Tag, BrateNo.Common.Enums.MenuItems.AddReceipt)).PerformClick()
+        Using main = ReportWindowsTests.OpenMain()
+            TestDatabase.Execute(FeeSetup)
+            TestDatabase.Execute("INSERT INTO CashDrawers (CashDrawerID, Name, Workstation, Active) VALUES (1, 'Front Counter', '" & Environment.MachineName & "', 1)",
+                    "INSERT INTO CashDrawers (CashDrawerID, Name, Workstation, Active) VALUES (2, 'Vault', 'OTHER-PC', 1)")
+            modMain.AppOptions.SetOption("next_receipt_number", "1001")
+            SetupTests.MenuItem(main, "New Receipt").PerformClick()
             Dim form = main.MdiChildren.OfType(Of BrateNo.frmReceipt)().Single()
             Dim drawers = Control(Of ComboBox)(form, "cboCashDrawers")
             Assert.Equal({"Front Counter"}, drawers.Items.Cast(Of Object).Select(Function(d) drawers.GetItemText(d)))
@@ -135,11 +125,11 @@ Public Class ReceiptTests
             Dim opened = main.MdiChildren.OfType(Of BrateNo.frmReceipt)().Single()
             Assert.Equal(Format(33.5D, "Currency"), Control(Of Label)(opened, "lblPaymentTotal").Text)
 
-            BarItem(opened, "tbbPrint").PerformClick()
+            BatchScanTests.Member(Of DevExpress.XtraBars.BarButtonItem)(opened, "tbbPrint").PerformClick()
             Assert.NotEmpty(Control(Of GrapeCity.ActiveReports.Viewer.Win.Viewer)(main.MdiChildren.OfType(Of BrateNo.frmPreview)().Single(), "arView").Document.Pages)
 
             AnswerInputBox("Void Receipt", "Entered twice")
-            BarItem(opened, "tbbVoidReceipt").PerformClick()
+            BatchScanTests.Member(Of DevExpress.XtraBars.BarButtonItem)(opened, "tbbVoidReceipt").PerformClick()
             Assert.True(CBool(TestDatabase.Scalar("SELECT Void FROM Receipts WHERE ReceiptID = " & receiptId)))
             Assert.True(Control(Of Label)(opened, "lblVoid").Visible)
             modMain.MainForm = Nothing
@@ -153,7 +143,7 @@ Public Class ReceiptTests
         modMain.AppOptions.SetOption("next_receipt_number", "1001")
         Dim form As New BrateNo.frmReceipt
         form.Show()
-        Dim view = CType(GetType(BrateNo.frmReceipt).GetProperty("gvEntries", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public Or Reflection.BindingFlags.Instance).GetValue(form), DevExpress.XtraGrid.Views.Grid.GridView)
+        Dim view = BatchScanTests.Member(Of DevExpress.XtraGrid.Views.Grid.GridView)(form, "gvEntries")
         Dim shown = Function() String.Join(", ", form.dtEntries.Rows.Cast(Of DataRow).Select(Function(r) r("Description") & " " & CDec(r("ChargeTotal")).ToString("0.00")))
         Dim click = Sub(button As String) Control(Of Button)(form, button).PerformClick()
 
@@ -381,15 +371,10 @@ Public Class ReceiptTests
 
     <Fact>
     Public Sub PrepaymentOnANewDatabaseIsNumberedInTheDrawerShownAndIsRefundable()
-        SelectFreshDatabase()
-        TestDatabase.Execute("INSERT INTO Customers (CustomerID, Name, SelectionName, Active, Credit, Debit) VALUES (9, 'TITLE CO', 'TITLE CO', 1, 0, 1)",
-                "INSERT INTO PaymentTypes (PaymentTypeID, Name, Reference, OnAccount, RefRequired, ChargeDefault, NonChargeDefault, Refund, DefaultRefund) VALUES (1, 'Cash', '', 0, 0, 1, 1, 1, 1)",
-                "INSERT INTO CashDrawers (CashDrawerID, Name, Workstation, Active) VALUES (4, 'Drawer 1', 'REC-01', 1)")
-        modMain.CurrentConnectionInfo = New BrateNo.Common.Core.DatabaseConnectionInfo With {.Name = "BrateNo", .Server = "(local)", .Database = "BrateNo"}
-
-        Using main As New BrateNo.frmMain
-            modMain.MainForm = main
-            main.Show()
+        Using main = ReportWindowsTests.OpenMain()
+            TestDatabase.Execute("INSERT INTO Customers (CustomerID, Name, SelectionName, Active, Credit, Debit) VALUES (9, 'TITLE CO', 'TITLE CO', 1, 0, 1)",
+                    "INSERT INTO PaymentTypes (PaymentTypeID, Name, Reference, OnAccount, RefRequired, ChargeDefault, NonChargeDefault, Refund, DefaultRefund) VALUES (1, 'Cash', '', 0, 0, 1, 1, 1, 1)",
+                    "INSERT INTO CashDrawers (CashDrawerID, Name, Workstation, Active) VALUES (4, 'Drawer 1', 'REC-01', 1)")
             ' A POA of 50, then at once a refund of 15 on the customer's account.
             For Each entry In {New With {.Menu = "New POA", .Amount = "50"}, New With {.Menu = "New Refund on Account", .Amount = "15"}}
                 SetupTests.MenuItem(main, entry.Menu).PerformClick()

@@ -203,9 +203,7 @@ Public Class TitlesTests
     ''' cash, numbers titles T-0001 on, and has a title layout; the user logged in, the main window shown.
     ''' </summary>
     Private Shared Function StartTitlesOffice() As BrateNo.frmMain
-        SelectFreshDatabase()
-        modMain.CurrentUser = BrateNo.CurrentUserInfo.Login("admin", "admin")
-        modMain.CurrentConnectionInfo = New BrateNo.Common.Core.DatabaseConnectionInfo With {.Name = "BrateNo", .Server = "(local)", .Database = "BrateNo"}
+        Dim main = ReportWindowsTests.OpenMain()
         Dim layout As String = New BrateNo.Classes.ReportDesigner.ReportDefinition().LayoutData
         TestDatabase.Execute("INSERT INTO Instruments (InstrumentID, Name) VALUES (5, 'Title')", "INSERT INTO Instruments (InstrumentID, Name) VALUES (6, 'Lien')",
                 "INSERT INTO Instruments (InstrumentID, Name) VALUES (7, 'Termination')",
@@ -221,14 +219,7 @@ Public Class TitlesTests
                           ({CSA.Titles.Options.Keys.RequireOdometerFlag, "no"}), ({CSA.Titles.Options.Keys.RequireUsedPriorState, "no"})}
             modMain.AppOptions.SetOption(pair(0), pair(1))
         Next
-        Dim main As New BrateNo.frmMain
-        modMain.MainForm = main
-        main.Show()
         Return main
-    End Function
-
-    Private Shared Function Member(Of T)(owner As Object, name As String) As T
-        Return CType(owner.GetType().GetProperty(name, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public Or Reflection.BindingFlags.Instance).GetValue(owner), T)
     End Function
 
     ''' <summary>Types the text into the form's box, as the user would, and leaves it (its binding takes the value).</summary>
@@ -258,27 +249,22 @@ Public Class TitlesTests
 
     ''' <summary>Titles > Find Title... with the title's number typed in, as the user would.</summary>
     Private Shared Sub FindTitle(main As BrateNo.frmMain, number As String)
-        SetupTests.WhenShown(Of System.Windows.Forms.Form)(Sub(ask)
-                                                               ask.Controls.OfType(Of System.Windows.Forms.TextBox)().Single().Text = number
-                                                               ask.Controls.OfType(Of System.Windows.Forms.Button)().Single(Function(b) b.Text = "OK").PerformClick()
-                                                           End Sub, "Find Title")
-        main.MainMenuStrip.Items.OfType(Of System.Windows.Forms.ToolStripMenuItem)().SelectMany(Function(m) m.DropDownItems.OfType(Of System.Windows.Forms.ToolStripMenuItem)()).
-            Single(Function(i) i.Name = "FindTitleMenuItem").PerformClick()
+        ReceiptTests.AnswerInputBox("Find Title", number)
+        SetupTests.MenuItem(main, "Find Title...").PerformClick()
     End Sub
 
     <Fact>
     Public Sub TitleAddedFromTheTitlesMenuIsReceiptedWithItsLienPreviewedAndReopensAsSaved()
         Using main = StartTitlesOffice()
-            main.MainMenuStrip.Items.OfType(Of System.Windows.Forms.ToolStripMenuItem)().SelectMany(Function(m) m.DropDownItems.OfType(Of System.Windows.Forms.ToolStripMenuItem)()).
-                Single(Function(i) Equals(i.Tag, BrateNo.Common.Enums.MenuItems.AddRegularTitle)).PerformClick()
+            SetupTests.MenuItem(main, "Add Regular Title").PerformClick()
             Dim form = main.MdiChildren.OfType(Of BrateNo.Forms.Titles.TitleForm)().Single()
             TypeInto(form, "OwnerTextBox", "ANN LEE")
             TypeInto(form, "VINText", "1FTFW1ET5DFC10312")
             TypeInto(form, "YearText", "2013")
             TypeInto(form, "PagesText", "2")
-            Member(Of System.Windows.Forms.TabControl)(form, "TabControl1").SelectedIndex = 1
-            Member(Of System.Windows.Forms.Button)(form, "AddLienButton").PerformClick()
-            Dim lien = CType(Member(Of System.Windows.Forms.BindingSource)(form, "LiensBinding").Current, TitleLien)
+            BatchScanTests.Member(Of System.Windows.Forms.TabControl)(form, "TabControl1").SelectedIndex = 1
+            BatchScanTests.Member(Of System.Windows.Forms.Button)(form, "AddLienButton").PerformClick()
+            Dim lien = CType(BatchScanTests.Member(Of System.Windows.Forms.BindingSource)(form, "LiensBinding").Current, TitleLien)
             lien.LienHolder = "FIRST BANK"
             lien.Pages = 1
 
@@ -291,7 +277,7 @@ Public Class TitlesTests
                                                                 Next
                                                                 print.AcceptButton.PerformClick()
                                                             End Sub)
-            Member(Of DevExpress.XtraBars.BarButtonItem)(form, "SaveTool").PerformClick()
+            BatchScanTests.Member(Of DevExpress.XtraBars.BarButtonItem)(form, "SaveTool").PerformClick()
 
             Dim titleId = CInt(TestDatabase.Scalar("SELECT ID FROM Titles WHERE Number = 'T-0001'"))
             Dim receiptId = CInt(TestDatabase.Scalar("SELECT ReceiptID FROM Titles WHERE ID = " & titleId))
@@ -313,7 +299,7 @@ Public Class TitlesTests
             Dim opened = main.MdiChildren.OfType(Of BrateNo.Forms.Titles.TitleForm)().Single()
             Assert.Equal("ANN LEE", opened.Controls.Find("OwnerTextBox", True).Single().Text)
             Assert.Equal("1FTFW1ET5DFC10312", opened.Controls.Find("VINText", True).Single().Text)
-            Assert.Equal({"FIRST BANK"}, CType(Member(Of System.Windows.Forms.BindingSource)(opened, "LiensBinding").DataSource, IEnumerable(Of TitleLien)).Select(Function(l) l.LienHolder))
+            Assert.Equal({"FIRST BANK"}, CType(BatchScanTests.Member(Of System.Windows.Forms.BindingSource)(opened, "LiensBinding").DataSource, IEnumerable(Of TitleLien)).Select(Function(l) l.LienHolder))
             opened.Close()
             modMain.MainForm = Nothing
         End Using
@@ -330,20 +316,20 @@ Public Class TitlesTests
 
             FindTitle(main, "T-900")
             Dim form = main.MdiChildren.OfType(Of BrateNo.Forms.Titles.TitleForm)().Single()
-            Member(Of DevExpress.XtraBars.BarButtonItem)(form, "UnlockTool").PerformClick()
-            Member(Of System.Windows.Forms.TabControl)(form, "TabControl1").SelectedIndex = 1
-            Dim liens = CType(Member(Of System.Windows.Forms.BindingSource)(form, "LiensBinding").DataSource, IList(Of TitleLien))
+            BatchScanTests.Member(Of DevExpress.XtraBars.BarButtonItem)(form, "UnlockTool").PerformClick()
+            BatchScanTests.Member(Of System.Windows.Forms.TabControl)(form, "TabControl1").SelectedIndex = 1
+            Dim liens = CType(BatchScanTests.Member(Of System.Windows.Forms.BindingSource)(form, "LiensBinding").DataSource, IList(Of TitleLien))
             ' The first lien is released as its box does it; Add Existing Lien copies the user's last lien, which has its document.
             liens(0).Released = True
             liens(0).ReleaseDateTime = Now
-            Member(Of System.Windows.Forms.Button)(form, "AddLienButton").PerformClick()
-            Member(Of System.Windows.Forms.Button)(form, "CreateNewLienButton").PerformClick()
+            BatchScanTests.Member(Of System.Windows.Forms.Button)(form, "AddLienButton").PerformClick()
+            BatchScanTests.Member(Of System.Windows.Forms.Button)(form, "CreateNewLienButton").PerformClick()
             liens(2).LienHolder = "SECOND BANK"
             liens(2).Pages = 1
 
             PayInCash(2)
             SetupTests.WhenShown(Of BrateNo.TitleLiensPrintForm)(Sub(print) print.CancelButton.PerformClick())
-            Member(Of DevExpress.XtraBars.BarButtonItem)(form, "SaveTool").PerformClick()
+            BatchScanTests.Member(Of DevExpress.XtraBars.BarButtonItem)(form, "SaveTool").PerformClick()
             form.Close()
             modMain.MainForm = Nothing
         End Using
