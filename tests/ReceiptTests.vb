@@ -175,6 +175,14 @@ Public Class ReceiptTests
         Assert.Equal("Warranty Deed 20.00, Mortgage 18.00, Mortgage 18.00, Mortgage 18.00", shown())
         Assert.Equal(Format(74D, "Currency"), Control(Of Label)(form, "lblReceiptTotal").Text)
 
+        ' A deleted copy takes its charges with it: the copy made again in its place charges once.
+        view.FocusedRowHandle = 3
+        click("btnDeleteCharge")
+        view.FocusedRowHandle = 1
+        Control(Of TextBox)(form, "txtClone").Text = "1"
+        click("btnClone")
+        Assert.Equal("Warranty Deed 20.00, Mortgage 18.00, Mortgage 18.00, Mortgage 18.00", shown())
+
         form.dtPayments.Rows.Add("Cash", 74D, "")
         click("btnSave")
         Assert.Equal("Warranty Deed:20,Mortgage:18,Mortgage:18,Mortgage:18", TestDatabase.Scalar("SELECT group_concat(Description || ':' || ChargeTotal) FROM (SELECT * FROM ReceiptItems ORDER BY SortOrder)"))

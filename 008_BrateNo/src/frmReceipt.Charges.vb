@@ -15,14 +15,18 @@ Partial Public Class frmReceipt
     ''' The entry's charges become the fee items of the item as calculated; its total is their sum.
     ''' </summary>
     Private Sub _SetEntryCharges(ByVal entry As DataRow, ByVal item As Automation.Receipts.ReceiptItem)
-        For Each charge In dtCharges.Select("EntryID = " & entry("EntryID"))
-            charge.Delete()
-        Next
+        _RemoveEntryCharges(entry("EntryID"))
         For Each fee In item.FeeStructure.Items
             dtCharges.Rows.Add(entry("EntryID"), fee.FeeItemID, fee.AccountID, fee.Total)
         Next
         entry("AccountID") = If(item.FeeStructure.Items.Any(), item.FeeStructure.Items(0).AccountID, 0)
         entry("ChargeTotal") = item.Amount
+    End Sub
+
+    Private Sub _RemoveEntryCharges(ByVal entryId As Integer)
+        For Each charge In dtCharges.Select("EntryID = " & entryId)
+            charge.Delete()
+        Next
     End Sub
 
     Private Function _NextEntryID() As Integer
@@ -60,9 +64,7 @@ Partial Public Class frmReceipt
         If item.FeeStructure.Inputs.Count = 0 Then
             Dim amount As String = InputBox("Charge:", "Edit Charge", Format(Val(entry("ChargeTotal") & ""), "0.00"))
             If Not IsNumeric(amount) Then Return
-            For Each charge In dtCharges.Select("EntryID = " & entryId)
-                charge.Delete()
-            Next
+            _RemoveEntryCharges(entryId)
             dtCharges.Rows.Add(entryId, DBNull.Value, entry("AccountID"), CDec(amount))
             entry("ChargeTotal") = CDec(amount)
         Else

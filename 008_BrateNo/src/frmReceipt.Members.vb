@@ -413,7 +413,7 @@ Partial Public Class frmReceipt
     End Sub
 
     Private Sub btnDeleteCharge_Click(sender As Object, e As EventArgs) Handles btnDeleteCharge.Click
-        ' The selected entries go with their inputs.
+        ' The selected entries go with their inputs and charges.
         Dim rows As New List(Of DataRow)
         For Each rowHandle As Integer In gvEntries.GetSelectedRows()
             Dim dr As DataRow = gvEntries.GetDataRow(rowHandle)
@@ -423,6 +423,7 @@ Partial Public Class frmReceipt
             For Each input As DataRow In dtInputs.Select("EntryID = " & Val(dr("EntryID") & ""))
                 input.Delete()
             Next
+            _RemoveEntryCharges(dr("EntryID"))
             dr.Delete()
         Next
         ShowTotals()
