@@ -178,15 +178,17 @@ Partial Public Class frmReceipt
         ' Each item's charges as saved, one a fee item; what was paid from prepaid balances shows in
         ' the payment status.
         dtCharges.Rows.Clear()
-        cmd.CommandText = SQLCompat("SELECT ReceiptItemID, FeeItemID, AccountID, -Amount AS Amount FROM Transactions WHERE ReceiptID = " & receiptId & _
+        cmd.CommandText = SQLCompat("SELECT ReceiptItemID, FeeItemID, AccountID, -Amount AS Amount FROM Transactions WHERE ReceiptID = ?" & _
             " AND PaymentType = 'Charge' AND Void = <FALSE /> ORDER BY TransactionID")
+        cmd.Parameters.AddWithValue("?", receiptId)
         rdr = cmd.ExecuteReader
         While rdr.Read
             dtCharges.Rows.Add(GetEntryID(Val(rdr("ReceiptItemID") & "")), rdr("FeeItemID"), Val(rdr("AccountID") & ""), Val(rdr("Amount") & ""))
         End While
         rdr.Close()
-        cmd.CommandText = SQLCompat("SELECT SUM(Amount) FROM Transactions WHERE ReceiptID = " & receiptId & " AND PaymentType = 'On Account' AND POAReceiptID <> 0 AND Void = <FALSE />")
+        cmd.CommandText = SQLCompat("SELECT SUM(Amount) FROM Transactions WHERE ReceiptID = ? AND PaymentType = 'On Account' AND POAReceiptID <> 0 AND Void = <FALSE />")
         Dim paidOnAccount As Decimal = Val(cmd.ExecuteScalar() & "")
+        cmd.Parameters.Clear()
         lblPOA.Text = "      " & Format(paidOnAccount, "Currency") & " paid from prepaid balance"
         lblPOA.Visible = paidOnAccount > 0
         linkDetails.Visible = lblPOA.Visible
