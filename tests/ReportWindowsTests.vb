@@ -103,7 +103,8 @@ Public Class ReportWindowsTests
     Public Sub BirthAndDeathSearchPageListsTheRecordsFoundAndOpensTheDocumentOfOne()
         Using main = OpenMain()
             TestDatabase.Execute("INSERT INTO Documents (DocID, DocNumber, DepartmentID, RecordDateTime) VALUES (1, '2024-B-0001', 1, '2024-02-01 09:00:00'), (2, '2024-D-0001', 1, '2024-02-02 09:00:00')",
-                                 "INSERT INTO BirthAndDeath (DocID, RecordType, FirstName, LastName, BirthDate) VALUES (1, 'Birth', 'ANN', 'YOUNG', '2024-01-20 00:00:00'), (2, 'Death', 'CARL', 'MILLS', '1940-05-05 00:00:00')")
+                                 "INSERT INTO BirthAndDeath (DocID, RecordType, FirstName, LastName, BirthDate) VALUES (1, 'Birth', 'ANN', 'YOUNG', '2024-01-20 00:00:00'), (2, 'Death', 'CARL', 'MILLS', '1940-05-05 00:00:00')",
+                                 "UPDATE BirthAndDeath SET Ssn = '" & New BrateNoSecUtil.Security().Encrypt("123456789", Tyler.BirthAndDeath.Data.BirthAndDeathRepository.SSN_KEY) & "' WHERE DocID = 2")
             Dim page = OptionsTests.Find(Of TabPage)(main.fStart, "BirthDeathPage")
             OptionsTests.Find(Of TabControl)(main.fStart, "NavigationTabs").SelectedTab = page
             Dim grid = page.Controls.OfType(Of DevExpress.XtraGrid.GridControl)().Single()
@@ -115,6 +116,12 @@ Public Class ReportWindowsTests
             Dim rows = grid.Controls.OfType(Of DataGridView)().Single()
             GetType(Control).GetMethod("OnDoubleClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(rows, {EventArgs.Empty})
             Assert.Equal(1, main.MdiChildren.OfType(Of BrateNo.frmDocument)().Single().lDocID)
+            ' The SSN typed finds the record whose stored (encrypted) SSN it is.
+            OptionsTests.Find(Of TextBox)(page, "LastNameTextBox").Text = ""
+            OptionsTests.Find(Of Control)(page, "SSNTextBox").Text = "123-45-6789"
+            OptionsTests.Find(Of Button)(page, "SearchButton").PerformClick()
+            RegistrationsTests.WaitFor(Function() CType(grid.DataSource, IList).Count = 1 AndAlso CType(grid.DataSource, List(Of Tyler.BirthAndDeath.Domain.BirthAndDeath))(0).DocID = 2)
+            Assert.Equal({"2024-D-0001"}, CType(grid.DataSource, List(Of Tyler.BirthAndDeath.Domain.BirthAndDeath)).Select(Function(r) r.DocNumber))
             modMain.MainForm = Nothing
         End Using
     End Sub

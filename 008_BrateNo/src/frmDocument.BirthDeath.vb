@@ -14,8 +14,7 @@ Namespace BrateNo
 Partial Public Class frmDocument
 
     Private Const BIRTH_COPY_TYPE As Integer = 1
-    ''' <summary>The key the stored SSNs of birth and death records are encrypted with (as AppUpdates' version 7 left them).</summary>
-    Private Const SSN_KEY As String = "ENCRYPTION_KEY_PLACEHOLDER"
+    Private Const SSN_KEY As String = Tyler.BirthAndDeath.Data.BirthAndDeathRepository.SSN_KEY
     ''' <summary>True once the copies of the record shown are listed (when its tab is first shown).</summary>
     Private _birthCopiesListed As Boolean
 

@@ -96,6 +96,9 @@ Namespace Tyler.BirthAndDeath
 
         Public Class BirthAndDeathRepository
 
+            ''' <summary>The key the stored SSNs of birth and death records are encrypted with (as AppUpdates' version 7 left them).</summary>
+            Public Const SSN_KEY As String = "ENCRYPTION_KEY_PLACEHOLDER"
+
             ''' <summary>The records matching every criterion given; blank text and empty dates are no criterion.</summary>
             Public Function Search(ByVal criteria As SearchCriteria) As List(Of Domain.BirthAndDeath)
                 Dim sql As New StringBuilder("SELECT b.BirthDeathID, b.DocID, d.DocNumber, d.DocumentDate, d.RecordDateTime, b.RecordType, b.FirstName, b.MiddleName, b.LastName, b.Suffix, b.Gender, b.Mother, b.Father, b.Ssn, b.BirthDate, b.DeathDate, b.CityBirth, b.CountyBirth, b.PlaceOfDeath FROM BirthAndDeath b LEFT JOIN Documents d ON d.DocID = b.DocID WHERE 1 = 1")
@@ -137,8 +140,9 @@ Namespace Tyler.BirthAndDeath
                 addText("b.LastName", criteria.LastName, criteria.LastNameTypeSearch)
                 addText("b.Mother", criteria.Mother, criteria.MotherTypeSearch)
                 addText("b.Father", criteria.Father, criteria.FatherTypeSearch)
-                ' The search bar's SSN box sends its mask ("   -  -") when left empty: only digits make it a criterion.
-                If criteria.DecryptedSsn IsNot Nothing AndAlso criteria.DecryptedSsn.Any(AddressOf Char.IsDigit) Then add("b.Ssn = ?", criteria.DecryptedSsn.Trim())
+                ' The SSN is stored encrypted (its digits, as the document window saves it), so it is matched once
+                ' read; the search bar's SSN box sends its mask ("   -  -") when left empty: only digits make it a criterion.
+                Dim ssnDigits = New String(If(criteria.DecryptedSsn, "").Where(AddressOf Char.IsDigit).ToArray())
                 sql.Append(" ORDER BY b.LastName, b.FirstName, d.DocNumber")
 
                 Dim records As New List(Of Domain.BirthAndDeath)
@@ -155,13 +159,14 @@ Namespace Tyler.BirthAndDeath
                                     .DocNumber = dr("DocNumber") & "", .DocumentDate = AsDate(dr("DocumentDate")), .RecordDateTime = AsDate(dr("RecordDateTime")),
                                     .Type = If(String.Equals(dr("RecordType") & "", "Death", StringComparison.OrdinalIgnoreCase), Enums.Types.Death, Enums.Types.Birth),
                                     .FirstName = dr("FirstName") & "", .MiddleName = dr("MiddleName") & "", .LastName = dr("LastName") & "", .Suffix = dr("Suffix") & "",
-                                    .Gender = dr("Gender") & "", .Mother = dr("Mother") & "", .Father = dr("Father") & "", .Ssn = dr("Ssn") & "",
+                                    .Gender = dr("Gender") & "", .Mother = dr("Mother") & "", .Father = dr("Father") & "", .Ssn = If(dr("Ssn") & "" = "", "", New BrateNoSecUtil.Security().Decrypt(dr("Ssn") & "", SSN_KEY)),
                                     .BirthDate = AsDate(dr("BirthDate")), .DeathDate = AsDate(dr("DeathDate")),
                                     .CityBirth = dr("CityBirth") & "", .CountyBirth = dr("CountyBirth") & "", .PlaceOfDeath = dr("PlaceOfDeath") & ""})
                             End While
                         End Using
                     End Using
                 End Using
+                If ssnDigits <> "" Then records.RemoveAll(Function(r) r.Ssn <> ssnDigits)
                 Return records
             End Function
 
