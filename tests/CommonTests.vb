@@ -104,13 +104,15 @@ Public Class CommonTests
     End Sub
 
     <Fact>
-    Public Sub SecretsDecryptOnlyWithTheKeyTheyWereEncryptedWith()
+    Public Sub SecretsEncryptEquallyUnderOneKeyAndDecryptOnlyWithIt()
         Dim security As New BrateNoSecUtil.Security()
 
         Dim stored = security.Encrypt("smtp-password", "first key")
 
         Assert.NotEqual("smtp-password", stored)
-        Assert.NotEqual(stored, security.Encrypt("smtp-password", "first key"))
+        Assert.Equal(stored, security.Encrypt("smtp-password", "first key"))
+        Assert.NotEqual(stored, security.Encrypt("smtp-password", "second key"))
+        Assert.NotEqual(stored, security.Encrypt("smtp-passworD", "first key"))
         Assert.Equal("smtp-password", security.Decrypt(stored, "first key"))
         Assert.Equal(String.Empty, security.Decrypt(security.Encrypt(String.Empty, ""), ""))
         Assert.ThrowsAny(Of CryptographicException)(Function() security.Decrypt(stored, "second key"))

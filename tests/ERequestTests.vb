@@ -6,7 +6,7 @@ Imports Xunit
 
 ''' <summary>
 ''' eRequests (vital-record orders): a request with its documents saved, listed and processed, the
-''' option sets of the request forms' PDF fields, and the birth record search, through ERequestService
+''' option sets of the request forms' PDF fields, and the birth and death record searches, through ERequestService
 ''' on a fresh database.
 ''' </summary>
 Public Class ERequestTests
@@ -129,6 +129,20 @@ Public Class ERequestTests
         Assert.Equal(2, service.PerformBirthSearch(New ERequestBirthSearchCriteria With {.LastName = "Lind", .LastNameSearchType = SearchTypes.BeginsWith}).Count)
         Assert.Empty(service.PerformBirthSearch(New ERequestBirthSearchCriteria With {.LastName = "Lind", .LastNameSearchType = SearchTypes.Equals, .Gender = "F"}))
         Assert.Equal(40, service.PerformBirthCertificateAutoSearch(New ERequestAutoSearchCriteria With {.FirstName = "ana", .LastName = "LINDQVIST", .DateOfBirth = New Date(2001, 5, 1)}).Single().DocumentId)
+    End Sub
+
+    <Fact>
+    Public Sub DeathSearchFindsTheStoredRecordByTheSsnTyped()
+        ' Stored SSNs are encrypted under the key the search encrypts the SSN typed with.
+        Dim security As New BrateNoSecUtil.Security()
+        Dim service As New ERequestService(NewDatabase(
+            "INSERT INTO Documents (DocID, DocNumber, RecordDateTime, Pages) VALUES (41, 'D-2020-41', '2020-01-09', 1)",
+            "INSERT INTO BirthAndDeath (BirthDeathID, DocID, RecordType, FirstName, LastName, DeathDate, Ssn) VALUES (1, 41, 'Death', 'Ana', 'Lindqvist', '2020-01-01', '" & security.Encrypt("123-45-6789", "<SSN_ENCRYPTION_KEY>") & "')",
+            "INSERT INTO BirthAndDeath (BirthDeathID, DocID, RecordType, FirstName, LastName, DeathDate, Ssn) VALUES (2, 0, 'Death', 'Per', 'Lindqvist', '2019-01-01', '" & security.Encrypt("987-65-4321", "<SSN_ENCRYPTION_KEY>") & "')"))
+
+        Dim found = service.PerformDeathSearch(New ERequestDeathSearchCriteria With {.SSN = " 123-45-6789 "}).Single()
+
+        Assert.Equal({"Ana", "D-2020-41"}, {found.FirstName, found.DocumentNumber})
     End Sub
 
 End Class

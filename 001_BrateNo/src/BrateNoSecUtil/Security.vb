@@ -7,7 +7,10 @@ Namespace BrateNoSecUtil
     ''' Encrypts and decrypts stored secrets (passwords, SSNs, option values) with a key the caller
     ''' names, and hashes values for comparison. Text is encrypted with AES-256 in CBC mode under a
     ''' key derived from the given key; the result carries its IV and an HMAC-SHA256 of IV and
-    ''' cipher text, and is returned as Base64. Decrypting text that is not Base64 throws
+    ''' cipher text, and is returned as Base64. The IV is taken from the value and the key (the
+    ''' first bytes of an HMAC of the value under the derived key), so one value encrypted with one
+    ''' key always gives the same text, which callers compare in SQL (the eRequest SSN search); text
+    ''' stored with another IV still decrypts, as the IV travels with it. Decrypting text that is not Base64 throws
     ''' FormatException; decrypting with another key, or text that was changed, throws
     ''' CryptographicException, so callers can try their next key.
     ''' </summary>
@@ -23,8 +26,10 @@ Namespace BrateNoSecUtil
             Dim keys = _DeriveKeys(key)
             Using aes As Aes = Aes.Create()
                 aes.Key = _Part(keys, 0, 32)
-                aes.GenerateIV()
                 Dim plainBytes = Encoding.UTF8.GetBytes(If(plainText, String.Empty))
+                Using ivMac As New HMACSHA256(keys)
+                    aes.IV = _Part(ivMac.ComputeHash(plainBytes), 0, IV_LENGTH)
+                End Using
                 Dim cipherBytes As Byte()
                 Using encryptor = aes.CreateEncryptor()
                     cipherBytes = encryptor.TransformFinalBlock(plainBytes, 0, plainBytes.Length)
