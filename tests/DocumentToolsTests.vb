@@ -187,6 +187,69 @@ Public Class DocumentToolsTests
         Assert.Equal("12", TestDatabase.Scalar("SELECT GROUP_CONCAT(Legal) FROM Legals WHERE DocID = " & docId))
     End Sub
 
+    ''' <summary>
+    ''' Map It opens the office's GIS URL with the selected parcel's number; the address goes to the
+    ''' desktop's xdg-open, here a script on PATH that writes down what it is handed.
+    ''' </summary>
+    <Fact>
+    Public Sub MapItOpensTheGisUrlForTheSelectedParcel()
+        D.SelectFreshDatabase()
+        Dim docId As Long = D.SaveNewDeed()
+        TestDatabase.Execute("INSERT INTO AssessorNumbers (DocID, AssessorNumber, Sort) VALUES (" & docId & ", '01-002 A', 1)")
+        modMain.AppOptions.SetOption("webfusion_url", "https://gis.example.org/parcel?id=")
+        Dim folder = Path.Combine(Path.GetTempPath(), "BrateNoTests", Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(folder)
+        Dim opened = Path.Combine(folder, "opened")
+        File.WriteAllText(Path.Combine(folder, "xdg-open"), "#!/bin/sh" & vbLf & "echo ""$1"" > """ & opened & ".part"" && mv """ & opened & ".part"" """ & opened & """" & vbLf)
+        Process.Start("chmod", "+x " & Path.Combine(folder, "xdg-open")).WaitForExit()
+        Dim searchPath = Environment.GetEnvironmentVariable("PATH")
+        Environment.SetEnvironmentVariable("PATH", folder & Path.PathSeparator & searchPath)
+        Try
+            Using form As New BrateNo.frmDocument
+                form.OpenDoc(docId)
+                form.Show()
+                D.Field(Of DevExpress.XtraTab.XtraTabControl)(form, "tabSections").SelectedTabPage = D.Field(Of DevExpress.XtraTab.XtraTabPage)(form, "tabAssessors")
+                D.Field(Of ListView)(form, "lvwAssessors").Items(0).Selected = True
+                D.Field(Of Button)(form, "btnMap").PerformClick()
+            End Using
+            RegistrationsTests.WaitFor(Function() File.Exists(opened))
+        Finally
+            Environment.SetEnvironmentVariable("PATH", searchPath)
+        End Try
+        Assert.Equal("https://gis.example.org/parcel?id=01-002%20A", File.ReadAllText(opened).Trim())
+    End Sub
+
+    ''' <summary>The return-to edited from the fees tab is shown there, saved with the document and shown again when it is reopened.</summary>
+    <Fact>
+    Public Sub ReturnToEditedIsSavedAndShownWhenTheDocumentIsReopened()
+        D.SelectFreshDatabase()
+        TestDatabase.Execute("UPDATE Instruments SET ShowFeeTab = 1 WHERE InstrumentID = 5")
+        Dim docId As Long = D.SaveNewDeed()
+        Dim entered = {"ACME TITLE", "12 MAIN ST", "SUITE 4", "SPRINGFIELD", "IL", "62701"}
+        Dim shown = "ACME TITLE" & vbCrLf & "12 MAIN ST" & vbCrLf & "SUITE 4" & vbCrLf & "SPRINGFIELD, IL 62701"
+        Using form As New BrateNo.frmDocument
+            form.OpenDoc(docId)
+            form.Show()
+            D.Field(Of BarButtonItem)(form, "tbbUnlock").PerformClick()
+            D.Field(Of DevExpress.XtraTab.XtraTabControl)(form, "tabSections").SelectedTabPage = D.Field(Of DevExpress.XtraTab.XtraTabPage)(form, "tabFees")
+            SetupTests.WhenShown(Of BrateNo.frmReturnTo)(Sub(f)
+                                                             For Each box In {"txtName", "txtAddress1", "txtAddress2", "txtCity", "txtState", "txtZip"}.Zip(entered, Function(name, text) New With {name, text})
+                                                                 OptionsTests.Find(Of TextBox)(f, box.name).Text = box.text
+                                                             Next
+                                                             OptionsTests.Find(Of Button)(f, "btnOK").PerformClick()
+                                                         End Sub)
+            D.Field(Of Button)(form, "btnEditReturnTo").PerformClick()
+            Assert.Equal(shown, D.Field(Of Label)(form, "lblReturnTo").Text)
+            D.Field(Of BarButtonItem)(form, "tbbSave").PerformClick()
+        End Using
+        Assert.Equal(String.Join("|", entered), TestDatabase.Scalar("SELECT ReturnTo || '|' || ReturnAdd1 || '|' || ReturnAdd2 || '|' || ReturnCity || '|' || ReturnState || '|' || ReturnZip FROM Documents WHERE DocID = " & docId))
+        Using form As New BrateNo.frmDocument
+            form.OpenDoc(docId)
+            form.Show()
+            Assert.Equal(shown, D.Field(Of Label)(form, "lblReturnTo").Text)
+        End Using
+    End Sub
+
     ''' <summary>The jobs the printer has taken, done or not (CUPS).</summary>
     Private Shared Function PrinterJobs(ByVal printer As String) As Integer
         Using lpstat = Process.Start(New ProcessStartInfo("lpstat", "-W all -o " & printer) With {.UseShellExecute = False, .RedirectStandardOutput = True})

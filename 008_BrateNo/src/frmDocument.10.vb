@@ -273,6 +273,18 @@ Partial Public Class frmDocument
             AutoIndex_Selected(CType(sender, ListView).Name, lvwAssessors.SelectedItems(0).Tag)
         End If
     End Sub
+    ''' <summary>Map It: the office's GIS URL (Global Options) opened for the selected parcel, its number appended.</summary>
+    Private Sub btnMap_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnMap.Click
+        Dim gisUrl As String = AppOptions.GetOption("webfusion_url") & ""
+        If gisUrl = "" Or lvwAssessors.SelectedItems.Count <> 1 Then Exit Sub
+        Dim address As String = gisUrl & Uri.EscapeDataString(lvwAssessors.SelectedItems(0).Text)
+        Try
+            Process.Start(address)
+        Catch ex As System.ComponentModel.Win32Exception
+            ' Mono (6.6 on) no longer hands an address to the desktop: its xdg-open is started with it.
+            Process.Start("xdg-open", """" & address & """")
+        End Try
+    End Sub
     ''' <summary>
     ''' With 12 entries: none selected shows "12 entries", the fifth alone selected shows "5/12",
     ''' and three selected shows "3 selected (12 total)".

@@ -618,6 +618,17 @@ Partial Public Class frmDocument
         _BoldTabsWithData()
     End Sub
 
+    ''' <summary>The return-to's Edit... (fees and death tabs): its name and address, edited in frmReturnTo, shown on both tabs.</summary>
+    Private Sub btnEditReturnTo_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnEditReturnTo.Click, DeathReturnEditButton.Click
+        Using returnToForm As New frmReturnTo(mReturnTo)
+            If returnToForm.ShowDialog(Me) <> DialogResult.OK Then Exit Sub
+            mReturnTo = returnToForm.ReturnTo
+        End Using
+        lblReturnTo.Text = modMain.FormatAddress(mReturnTo)
+        DeathReturnToLabel.Text = lblReturnTo.Text
+        bDirty = True
+    End Sub
+
 #End Region
 
 End Class
