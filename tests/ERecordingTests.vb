@@ -14,23 +14,23 @@ Public Class ERecordingTests
     <Fact>
     Public Sub RejectedPackageIsNoLongerPendingAndItsQueueUsersAreTheOnesToNotify()
         SelectFreshDatabase()
-        TestDatabase.Execute("INSERT INTO WorkflowTasks (TaskID, TaskName, Type, ReportSort, [Group]) VALUES (3, 'Review', 2, 1, 1)",
-                "INSERT INTO WorkflowTasks (TaskID, TaskName, Type, ReportSort, [Group]) VALUES (4, 'Receipt', 2, 99, 1)",
-                "INSERT INTO UserWorkflowTasks (UserID, TaskID, DefaultView) VALUES (11, 3, 1)",
-                "INSERT INTO UserWorkflowTasks (UserID, TaskID, DefaultView) VALUES (12, 3, 0)",
-                "INSERT INTO UserWorkflowTasks (UserID, TaskID, DefaultView) VALUES (13, 4, 1)",
-                "INSERT INTO ePackage (ePackageID, StatusID, PackageNumber, WorkflowTaskID) VALUES (20, 1, 'PKG-20', 3)")
+        TestDatabase.Execute("INSERT INTO WorkflowTasks (TaskID, TaskName, Type, ReportSort, [Group]) VALUES (15, 'Review', 2, 1, 1)",
+                "INSERT INTO WorkflowTasks (TaskID, TaskName, Type, ReportSort, [Group]) VALUES (16, 'Receipt', 2, 99, 1)",
+                "INSERT INTO UserWorkflowTasks (UserID, TaskID, DefaultView) VALUES (11, 15, 1)",
+                "INSERT INTO UserWorkflowTasks (UserID, TaskID, DefaultView) VALUES (12, 15, 0)",
+                "INSERT INTO UserWorkflowTasks (UserID, TaskID, DefaultView) VALUES (13, 16, 1)",
+                "INSERT INTO ePackage (ePackageID, StatusID, PackageNumber, WorkflowTaskID) VALUES (20, 1, 'PKG-20', 15)")
 
         Assert.True(ERecordingModule.Repository.Packages.IsPackageStatusReceived(20))
-        Assert.Equal({11, 12}, ERecordingModule.Repository.Workflows.GetUsersAllowedAccessToQueue(3).OrderBy(Function(id) id))
+        Assert.Equal({11, 12}, ERecordingModule.Repository.Workflows.GetUsersAllowedAccessToQueue(15).OrderBy(Function(id) id))
 
         ERecordingModule.Repository.Packages.SavePackage(New ERecordingModule.RequestPackage With {
-            .ePackageId = 20, .PackageNumber = "PKG-20", .CurrentQueueId = 4, .Status = ERecordingModule.TypeDefinition.PackageStatus.Rejected})
+            .ePackageId = 20, .PackageNumber = "PKG-20", .CurrentQueueId = 16, .Status = ERecordingModule.TypeDefinition.PackageStatus.Rejected})
 
         Assert.False(ERecordingModule.Repository.Packages.IsPackageStatusReceived(20))
         Assert.Equal(4L, CLng(TestDatabase.Scalar("SELECT StatusID FROM ePackage WHERE ePackageID = 20")))
-        Assert.Equal(4L, CLng(TestDatabase.Scalar("SELECT WorkflowTaskID FROM ePackage WHERE ePackageID = 20")))
-        Assert.Equal({13}, ERecordingModule.Repository.Workflows.GetUsersAllowedAccessToQueue(4))
+        Assert.Equal(16L, CLng(TestDatabase.Scalar("SELECT WorkflowTaskID FROM ePackage WHERE ePackageID = 20")))
+        Assert.Equal({13}, ERecordingModule.Repository.Workflows.GetUsersAllowedAccessToQueue(16))
     End Sub
 
     Private Shared Function Find(Of T As Control)(ByVal form As Control, ByVal name As String) As T
@@ -51,7 +51,7 @@ Public Class ERecordingTests
                 "INSERT INTO UserRoles (UserID, RoleID) VALUES (11, 5)",
                 "INSERT INTO RoleKeys (RoleID, KeyID) VALUES (5, 'er_access')",
                 "INSERT INTO ActionItems (ID, Title, Active, Sort, Type) VALUES (1, 'Check legal description', 1, 1, 1)",
-                "INSERT INTO WorkflowTasks (TaskID, TaskName, Type, ReportSort, [Group]) VALUES (3, 'Receipt', 2, 99, 1)")
+                "INSERT INTO WorkflowTasks (TaskID, TaskName, Type, ReportSort, [Group]) VALUES (16, 'Receipt', 2, 99, 1)")
 
         Using form As New BrateNo.eRecordingManagementForm
             form.Show()
@@ -135,10 +135,10 @@ Public Class ERecordingTests
         Using connection = SqlServer.SqliteFiles.OpenConnection(connectionString)
             Using command = connection.CreateCommand()
                 command.CommandText = "INSERT INTO Users (UserID, UserName, Active, SystemUser) VALUES (11, 'clerk', 1, 0);" &
-                    "INSERT INTO WorkflowTasks (TaskID, TaskName, Type, ReportSort, [Group]) VALUES (4, 'Receipt', 2, 99, 1);" &
-                    "INSERT INTO WorkflowTasks (TaskID, TaskName, Type, ReportSort, [Group]) VALUES (3, 'Review', 2, 1, 1);" &
-                    "INSERT INTO ePackage (ePackageID, StatusID, PackageNumber, WorkflowTaskID, GovToGovePackageFileName) VALUES (20, 1, 'PKG-20', 3, '');" &
-                    "INSERT INTO ePackage (ePackageID, StatusID, PackageNumber, WorkflowTaskID, GovToGovePackageFileName, PriorPackageNumber) VALUES (21, 1, 'PKG-21', 3, '', 'PKG-20')"
+                    "INSERT INTO WorkflowTasks (TaskID, TaskName, Type, ReportSort, [Group]) VALUES (16, 'Receipt', 2, 99, 1);" &
+                    "INSERT INTO WorkflowTasks (TaskID, TaskName, Type, ReportSort, [Group]) VALUES (15, 'Review', 2, 1, 1);" &
+                    "INSERT INTO ePackage (ePackageID, StatusID, PackageNumber, WorkflowTaskID, GovToGovePackageFileName) VALUES (20, 1, 'PKG-20', 15, '');" &
+                    "INSERT INTO ePackage (ePackageID, StatusID, PackageNumber, WorkflowTaskID, GovToGovePackageFileName, PriorPackageNumber) VALUES (21, 1, 'PKG-21', 15, '', 'PKG-20')"
                 command.ExecuteNonQuery()
             End Using
         End Using
@@ -151,7 +151,7 @@ Public Class ERecordingTests
             .DateTime = New Date(2026, 3, 2, 10, 0, 0), .Title = "Rejected", .Details = "Returned to submitter"})
 
         Assert.Equal("clerk", service.GetRejectedByUser(20))
-        Assert.Equal(3, service.GetStartingQueueForPackage(21))
+        Assert.Equal(15, service.GetStartingQueueForPackage(21))
         Assert.Equal(1, service.GetRejectionCount("PKG-20"))
         Dim prior = service.GetPriorPackageListing("PKG-20").Single()
         Assert.Equal(New Date(2026, 3, 2, 10, 0, 0), prior.RejectedOn)
@@ -167,14 +167,14 @@ Public Class ERecordingTests
     ''' workflow steps a new database holds (2 finalize, 3 reject, 4 move on, 5 close the tab).
     ''' </summary>
     Private Shared Sub AddWorkflowQueues()
-        TestDatabase.Execute("INSERT INTO WorkflowTasks (TaskID, TaskName, Type, ReportSort, [Group]) VALUES (3, 'Review', 2, 1, 1)",
-                "INSERT INTO WorkflowTasks (TaskID, TaskName, Type, ReportSort, [Group]) VALUES (4, 'Receipt', 2, 99, 1)",
-                "INSERT INTO WorkflowTaskSteps (WorkflowTaskID, WorkflowStepID) VALUES (3, 4)",
-                "INSERT INTO WorkflowTaskSteps (WorkflowTaskID, WorkflowStepID) VALUES (3, 3)",
-                "INSERT INTO WorkflowTaskSteps (WorkflowTaskID, WorkflowStepID) VALUES (4, 5)",
-                "INSERT INTO WorkflowTaskSteps (WorkflowTaskID, WorkflowStepID) VALUES (4, 2)",
-                "INSERT INTO UserWorkflowTasks (UserID, TaskID, DefaultView) VALUES (1, 3, 1)",
-                "INSERT INTO ePackage (ePackageID, StatusID, PackageNumber, WorkflowTaskID, GovToGovePackageFileName) VALUES (20, 1, 'PKG-20', 3, '')")
+        TestDatabase.Execute("INSERT INTO WorkflowTasks (TaskID, TaskName, Type, ReportSort, [Group]) VALUES (15, 'Review', 2, 1, 1)",
+                "INSERT INTO WorkflowTasks (TaskID, TaskName, Type, ReportSort, [Group]) VALUES (16, 'Receipt', 2, 99, 1)",
+                "INSERT INTO WorkflowTaskSteps (WorkflowTaskID, WorkflowStepID) VALUES (15, 4)",
+                "INSERT INTO WorkflowTaskSteps (WorkflowTaskID, WorkflowStepID) VALUES (15, 3)",
+                "INSERT INTO WorkflowTaskSteps (WorkflowTaskID, WorkflowStepID) VALUES (16, 5)",
+                "INSERT INTO WorkflowTaskSteps (WorkflowTaskID, WorkflowStepID) VALUES (16, 2)",
+                "INSERT INTO UserWorkflowTasks (UserID, TaskID, DefaultView) VALUES (1, 15, 1)",
+                "INSERT INTO ePackage (ePackageID, StatusID, PackageNumber, WorkflowTaskID, GovToGovePackageFileName) VALUES (20, 1, 'PKG-20', 15, '')")
         modMain.CurrentUser = BrateNo.CurrentUserInfo.Login("admin", "admin")
     End Sub
 
@@ -183,7 +183,7 @@ Public Class ERecordingTests
         SelectFreshDatabase()
         AddWorkflowQueues()
         Assert.True(ERecordingModule.Repository.Packages.UserHasUncheckedPackages(CInt(modMain.CurrentUser.UserID)))
-        Dim package As New ERecordingModule.RequestPackage With {.ePackageId = 20, .PackageNumber = "PKG-20", .CurrentQueueId = 3, .Status = ERecordingModule.TypeDefinition.PackageStatus.Received}
+        Dim package As New ERecordingModule.RequestPackage With {.ePackageId = 20, .PackageNumber = "PKG-20", .CurrentQueueId = 15, .Status = ERecordingModule.TypeDefinition.PackageStatus.Received}
         Dim told As New List(Of Integer)
         Dim tabClosed As Boolean = False
         Dim controller As New ERecordingModule.ERecordingStateController With {
@@ -191,7 +191,7 @@ Public Class ERecordingTests
 
         Assert.Equal(ERecordingModule.TypeDefinition.StepStatus.Complete, controller.Process(package))
         ERecordingModule.Repository.Packages.SavePackage(package)
-        Assert.Equal(4, package.CurrentQueueId)
+        Assert.Equal(16, package.CurrentQueueId)
         Assert.True(ERecordingModule.Repository.Packages.IsPackageStatusReceived(20))
         Assert.False(tabClosed)
 
@@ -200,7 +200,7 @@ Public Class ERecordingTests
         Assert.Equal(2L, CLng(TestDatabase.Scalar("SELECT StatusID FROM ePackage WHERE ePackageID = 20")))
         Assert.Equal("Accepted", CStr(TestDatabase.Scalar("SELECT Title FROM ePackageHistory WHERE ePackageID = 20 AND StatusID = 2")))
         Assert.True(tabClosed)
-        Assert.Equal({4, 4}, told)
+        Assert.Equal({16, 16}, told)
         Assert.False(ERecordingModule.Repository.Packages.UserHasUncheckedPackages(CInt(modMain.CurrentUser.UserID)))
     End Sub
 
@@ -209,13 +209,13 @@ Public Class ERecordingTests
         SelectFreshDatabase()
         AddWorkflowQueues()
         TestDatabase.Execute("INSERT INTO ePackageRejections (ePackageID, DocumentSequence, eRejectionReasonID, eRejectionText) VALUES (20, 1, 2, 'Missing signature')")
-        Dim package As New ERecordingModule.RequestPackage With {.ePackageId = 20, .PackageNumber = "PKG-20", .CurrentQueueId = 3, .Status = ERecordingModule.TypeDefinition.PackageStatus.Received}
+        Dim package As New ERecordingModule.RequestPackage With {.ePackageId = 20, .PackageNumber = "PKG-20", .CurrentQueueId = 15, .Status = ERecordingModule.TypeDefinition.PackageStatus.Received}
 
         Assert.Equal(ERecordingModule.TypeDefinition.StepStatus.Complete, New ERecordingModule.ERecordingStateController().Process(package))
         ERecordingModule.Repository.Packages.SavePackage(package)
 
         Assert.Equal(ERecordingModule.TypeDefinition.PackageStatus.Rejected, package.Status)
-        Assert.Equal(3, package.CurrentQueueId)
+        Assert.Equal(15, package.CurrentQueueId)
         Assert.Equal(4L, CLng(TestDatabase.Scalar("SELECT StatusID FROM ePackage WHERE ePackageID = 20")))
         Assert.Equal("admin", New BrateNo.Services.ERecordingService(modMain.SqlConnectionString).GetRejectedByUser(20))
     End Sub
@@ -224,19 +224,19 @@ Public Class ERecordingTests
     Public Sub ResetPutsThePackageBackInTheFirstQueueAndAStepThatCannotRunFailsTheRun()
         SelectFreshDatabase()
         AddWorkflowQueues()
-        TestDatabase.Execute("UPDATE WorkflowTaskSteps SET WorkflowStepID = 4 WHERE WorkflowTaskID = 4 AND WorkflowStepID = 2",
+        TestDatabase.Execute("UPDATE WorkflowTaskSteps SET WorkflowStepID = 4 WHERE WorkflowTaskID = 16 AND WorkflowStepID = 2",
                 "INSERT INTO WorkflowSteps (ID, Name, Instance, Active, Sort) VALUES (9, 'Custom', 'ERecordingModule.Workflow.NoSuchStep', 1, 9)")
-        Dim package As New ERecordingModule.RequestPackage With {.ePackageId = 20, .PackageNumber = "PKG-20", .CurrentQueueId = 4, .Status = ERecordingModule.TypeDefinition.PackageStatus.Received}
+        Dim package As New ERecordingModule.RequestPackage With {.ePackageId = 20, .PackageNumber = "PKG-20", .CurrentQueueId = 16, .Status = ERecordingModule.TypeDefinition.PackageStatus.Received}
         Dim controller As New ERecordingModule.ERecordingStateController
 
         Assert.Equal(ERecordingModule.TypeDefinition.StepStatus.Failed, controller.Process(package))
         Assert.Equal({"There is no queue after this one to move the package to."}, controller.Messages)
 
-        Assert.Equal(3, controller.Reset(package))
-        Assert.Equal(3L, CLng(TestDatabase.Scalar("SELECT WorkflowTaskID FROM ePackage WHERE ePackageID = 20")))
+        Assert.Equal(15, controller.Reset(package))
+        Assert.Equal(15L, CLng(TestDatabase.Scalar("SELECT WorkflowTaskID FROM ePackage WHERE ePackageID = 20")))
         Assert.True(ERecordingModule.Repository.Packages.IsPackageStatusReceived(20))
 
-        TestDatabase.Execute("INSERT INTO WorkflowTaskSteps (WorkflowTaskID, WorkflowStepID) VALUES (3, 9)")
+        TestDatabase.Execute("INSERT INTO WorkflowTaskSteps (WorkflowTaskID, WorkflowStepID) VALUES (15, 9)")
         Dim custom As New ERecordingModule.ERecordingStateController
         Assert.Equal(ERecordingModule.TypeDefinition.StepStatus.Failed, custom.Process(package))
         Assert.Equal({"The workflow step ERecordingModule.Workflow.NoSuchStep is not known."}, custom.Messages)
@@ -287,11 +287,11 @@ Public Class ERecordingTests
         Directory.CreateDirectory(Path.Combine(resources, "Labels"))
         File.WriteAllText(Path.Combine(resources, "Labels", "Received.xml"), "<stamp />")
         modMain.AppOptions.SetOption("resource_path", resources)
-        TestDatabase.Execute("INSERT INTO WorkflowTasks (TaskID, TaskName, Type, ReportSort, [Group]) VALUES (3, 'Review', 2, 1, 1)",
-                "INSERT INTO WorkflowTasks (TaskID, TaskName, Type, ReportSort, [Group]) VALUES (4, 'Receipt', 2, 99, 1)",
-                "INSERT INTO UserWorkflowTasks (UserID, TaskID, DefaultView) VALUES (1, 4, 1)",
+        TestDatabase.Execute("INSERT INTO WorkflowTasks (TaskID, TaskName, Type, ReportSort, [Group]) VALUES (15, 'Review', 2, 1, 1)",
+                "INSERT INTO WorkflowTasks (TaskID, TaskName, Type, ReportSort, [Group]) VALUES (16, 'Receipt', 2, 99, 1)",
+                "INSERT INTO UserWorkflowTasks (UserID, TaskID, DefaultView) VALUES (1, 16, 1)",
                 "INSERT INTO Documents (DocID, DocNumber) VALUES (10, 'D10')",
-                "INSERT INTO EventLog (EntryID, ItemType, ItemID, WorkflowTaskID, EventDateTime) VALUES (1, 2, 10, 3, NULL)")
+                "INSERT INTO EventLog (EntryID, ItemType, ItemID, WorkflowTaskID, EventDateTime) VALUES (1, 2, 10, 15, NULL)")
 
         Using form As New BrateNo.eRecordingManagementForm
             form.Show()
@@ -301,7 +301,7 @@ Public Class ERecordingTests
             Dim queues = Find(Of ListView)(form, "UserTasksListView")
             Check(queues, "Review")
             queues.Items.Cast(Of ListViewItem).Single(Function(item) item.Text = "Receipt").Checked = False
-            Find(Of ComboBox)(form, "UserDefaultViewComboBox").SelectedValue = 3
+            Find(Of ComboBox)(form, "UserDefaultViewComboBox").SelectedValue = 15
             Check(Find(Of ListView)(form, "UserStampsListView"), "Received.xml")
             Find(Of Button)(form, "UserSaveButton").PerformClick()
 
@@ -309,7 +309,7 @@ Public Class ERecordingTests
             form.Close()
         End Using
 
-        Assert.Equal("3:1", TestDatabase.Scalar("SELECT GROUP_CONCAT(TaskID || ':' || DefaultView) FROM UserWorkflowTasks WHERE UserID = 1"))
+        Assert.Equal("15:1", TestDatabase.Scalar("SELECT GROUP_CONCAT(TaskID || ':' || DefaultView) FROM UserWorkflowTasks WHERE UserID = 1"))
         Assert.Equal("Received.xml", TestDatabase.Scalar("SELECT GROUP_CONCAT(Filename) FROM UserStamps WHERE UserID = 1"))
         Using start As New BrateNo.frmStartPage
             start.Show()
@@ -329,8 +329,8 @@ Public Class ERecordingTests
     Public Sub PackageProcessedAtTheReceiptQueueIsReceiptedForItsVendorWithItsDocumentsFees()
         SelectFreshDatabase()
         AddWorkflowQueues()
-        TestDatabase.Execute("INSERT INTO WorkflowTaskSteps (WorkflowTaskID, WorkflowStepID) VALUES (4, 1)",
-                "UPDATE ePackage SET WorkflowTaskID = 4, eVendorID = 1 WHERE ePackageID = 20",
+        TestDatabase.Execute("INSERT INTO WorkflowTaskSteps (WorkflowTaskID, WorkflowStepID) VALUES (16, 1)",
+                "UPDATE ePackage SET WorkflowTaskID = 16, eVendorID = 1 WHERE ePackageID = 20",
                 "INSERT INTO eVendors (eVendorID, VendorName, VendorCode, CustomerID, PaymentType) VALUES (1, 'Simplifile', 'SIMP', 7, 'ACH')",
                 "INSERT INTO Customers (CustomerID, Name, Address1, City, State, Zip) VALUES (7, 'North Title', '1 Main St', 'Lake City', 'MN', '55041')",
                 "INSERT INTO Instruments (InstrumentID, Name, Code, Active) VALUES (5, 'Warranty Deed', 'WD', 1)",
@@ -342,7 +342,7 @@ Public Class ERecordingTests
                 "INSERT INTO ePackageDocuments (ePackageID, DocID, DocumentSequence) VALUES (20, 30, 1)")
         modMain.AppOptions.SetOption("erecording_cash_drawer", "2")
         modMain.AppOptions.SetOption("erecording_department", "1")
-        Dim package As New ERecordingModule.RequestPackage With {.ePackageId = 20, .PackageNumber = "PKG-20", .CurrentQueueId = 4, .Status = ERecordingModule.TypeDefinition.PackageStatus.Received}
+        Dim package As New ERecordingModule.RequestPackage With {.ePackageId = 20, .PackageNumber = "PKG-20", .CurrentQueueId = 16, .Status = ERecordingModule.TypeDefinition.PackageStatus.Received}
         Dim controller As New BrateNo.ERecordingController(package, New List(Of BrateNo.eRecording.UI.DocumentBinding))
 
         Assert.True(controller.Process(package, New List(Of BrateNo.eRecording.UI.DocumentBinding)), String.Join(" ", controller.Errors))

@@ -293,16 +293,13 @@ Public Class ProcessorsTests
             department.UseAutoNumber = True
             department.NextAvailableNumber = 7
             department.DocumentNumberFormat = "W[inc:4]"
-            Dim created As New WorkflowTaskEntity With {.TaskName = "Created", .TaskKey = WorkflowTaskKeys.Created, .WorkflowTaskTypeId = 1}
-            Dim indexed As New WorkflowTaskEntity With {.TaskName = "Indexed", .TaskKey = WorkflowTaskKeys.Indexed, .WorkflowTaskTypeId = 1}
-            context.WorkflowTaskEntities.Add(created)
-            context.WorkflowTaskEntities.Add(indexed)
+            ' The document tasks of a new database, each its key's ID.
             Dim schema As New WorkflowSchemaEntity With {.SchemaName = "Recording"}
             context.WorkflowSchemaEntities.Add(schema)
             context.SaveChanges()
-            context.WorkflowSchemaTaskEntities.Add(New WorkflowSchemaTaskEntity With {.SchemaId = schema.SchemaId, .TaskId = created.TaskId, .TaskOrder = 1})
-            context.WorkflowSchemaTaskEntities.Add(New WorkflowSchemaTaskEntity With {.SchemaId = schema.SchemaId, .TaskId = indexed.TaskId, .TaskOrder = 2})
-            context.UserWorkflowTaskEntities.Add(New UserWorkflowTaskEntity With {.UserId = 1, .TaskId = indexed.TaskId})
+            context.WorkflowSchemaTaskEntities.Add(New WorkflowSchemaTaskEntity With {.SchemaId = schema.SchemaId, .TaskId = WorkflowTaskKeys.Created, .TaskOrder = 1})
+            context.WorkflowSchemaTaskEntities.Add(New WorkflowSchemaTaskEntity With {.SchemaId = schema.SchemaId, .TaskId = WorkflowTaskKeys.Indexed, .TaskOrder = 2})
+            context.UserWorkflowTaskEntities.Add(New UserWorkflowTaskEntity With {.UserId = 1, .TaskId = WorkflowTaskKeys.Indexed})
             Dim deed As New InstrumentEntity With {.Name = "Deed", .Code = "DEED", .WorkflowSchemaId = schema.SchemaId}
             context.InstrumentEntities.Add(deed)
             context.SaveChanges()

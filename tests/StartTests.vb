@@ -174,8 +174,7 @@ Public Class StartTests
     Public Sub WorkflowGridListsTheDocumentsWaitingInTheTask()
         SelectFreshDatabase()
         modMain.CurrentUser = BrateNo.CurrentUserInfo.Login("admin", "admin")
-        For Each statement In {"INSERT INTO WorkflowTasks (TaskID, TaskName, ReportSort, TaskKey) VALUES (3, 'Need to be Indexed', 1, 3), (4, 'Need to be Validated', 2, 4)",
-                               "INSERT INTO UserWorkflowTasks (UserID, TaskID) VALUES (1, 3), (1, 4)",
+        For Each statement In {"INSERT INTO UserWorkflowTasks (UserID, TaskID) VALUES (1, 3), (1, 4)",
                                "INSERT INTO Documents (DocID, DocNumber) VALUES (10, 'D10'), (11, 'D11')",
                                "INSERT INTO EventLog (EntryID, ItemType, ItemID, WorkflowTaskID, EventDateTime) VALUES (1, 2, 10, 3, NULL), (2, 2, 11, 3, '2026-01-05 10:00:00'), (3, 2, 11, 4, NULL)"}
             Using command = modMain.SharedConnection.CreateCommand()
@@ -201,7 +200,6 @@ Public Class StartTests
     Public Sub BatchAssignedToWorkflowTakesDocumentsCheckedInAgainButNotThoseCheckedOut()
         SelectFreshDatabase()
         modMain.CurrentUser = BrateNo.CurrentUserInfo.Login("admin", "admin")
-        TestDatabase.Execute("INSERT INTO WorkflowTasks (TaskID, TaskName, ReportSort, Type, TaskKey) VALUES (3, 'Indexing', 2, 1, 3)")
         ' D10 was unlocked and saved (checked in again), D11 is checked out now, D12 never was.
         For Each doc In {New With {.Id = 10, .CheckedIn = "1"}, New With {.Id = 11, .CheckedIn = "0"}, New With {.Id = 12, .CheckedIn = ""}}
             TestDatabase.Execute("INSERT INTO Documents (DocID, DocNumber, DocNumberPadded, DepartmentID) VALUES (" & doc.Id & ", 'D" & doc.Id & "', '" & ("D" & doc.Id).PadLeft(20, "0"c) & "', 1)")
@@ -212,6 +210,7 @@ Public Class StartTests
             assign.Show()
             assign.Controls.Find("NumberFromTextBox", True).Single().Text = "D10"
             assign.Controls.Find("NumberToTextBox", True).Single().Text = "D12"
+            CType(assign.Controls.Find("WorkflowTaskComboBox", True).Single(), ComboBox).SelectedValue = 3
             DocumentFormTests.AnswerMessageBox("Yes", "OK")
             CType(assign.Controls.Find("ProcessButton", True).Single(), Button).PerformClick()
         End Using

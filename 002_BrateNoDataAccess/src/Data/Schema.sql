@@ -2220,6 +2220,17 @@ INSERT INTO [WorkflowSteps] ([Name], [Instance], [Description], [Active], [Sort]
 INSERT INTO [WorkflowSteps] ([Name], [Instance], [Description], [Active], [Sort]) VALUES ('Reject Package at Current Queue', 'ERecordingModule.Workflow.RejectPackage', 'When placed in a Queues path the package will be set to Rejected status if there are any rejection reasons.', 1, 3);
 INSERT INTO [WorkflowSteps] ([Name], [Instance], [Description], [Active], [Sort]) VALUES ('Move To Next Queue', 'ERecordingModule.Workflow.MovePackage', 'Attempts to move the package to the next Queue if the status is still Received.', 1, 4);
 INSERT INTO [WorkflowSteps] ([Name], [Instance], [Description], [Active], [Sort]) VALUES ('Close viewing tab', 'ERecordingModule.Workflow.CloseTab', 'Closes the current tab that the package information is displayed in.', 1, 5);
+-- The document workflow: a document task (Type 1) for each task the program completes (WorkflowTaskKeys), its
+-- TaskID its key, and one schema holding them in key order, which an instrument type can take.
+INSERT INTO [WorkflowTasks] ([TaskID], [TaskName], [ReportSort], [Type], [TaskKey], [WorkflowTaskTypeId]) VALUES (1, 'Created', 1, 1, 1, 1);
+INSERT INTO [WorkflowTasks] ([TaskID], [TaskName], [ReportSort], [Type], [TaskKey], [WorkflowTaskTypeId]) VALUES (2, 'Scanned', 2, 1, 2, 2);
+INSERT INTO [WorkflowTasks] ([TaskID], [TaskName], [ReportSort], [Type], [TaskKey], [WorkflowTaskTypeId]) VALUES (3, 'Indexed', 3, 1, 3, 3);
+INSERT INTO [WorkflowTasks] ([TaskID], [TaskName], [ReportSort], [Type], [TaskKey], [WorkflowTaskTypeId]) VALUES (4, 'Validated', 4, 1, 4, 4);
+INSERT INTO [WorkflowTasks] ([TaskID], [TaskName], [ReportSort], [Type], [TaskKey], [WorkflowTaskTypeId]) VALUES (5, 'Returned', 5, 1, 5, 5);
+INSERT INTO [WorkflowTasks] ([TaskID], [TaskName], [ReportSort], [Type], [TaskKey], [WorkflowTaskTypeId]) VALUES (7, 'AutoIndexed', 7, 1, 7, 7);
+INSERT INTO [WorkflowTasks] ([TaskID], [TaskName], [ReportSort], [Type], [TaskKey], [WorkflowTaskTypeId]) VALUES (8, 'EaIntegration', 8, 1, 8, 8);
+INSERT INTO [WorkflowSchemas] ([SchemaID], [SchemaName]) VALUES (1, 'Document Workflow');
+INSERT INTO [WorkflowSchemaTasks] ([SchemaID], [TaskID], [TaskOrder]) SELECT 1, [TaskID], [TaskKey] FROM [WorkflowTasks] WHERE [Type] = 1;
 -- The other rights the program checks.
 INSERT INTO [Keys] ([KeyID], [KeyName]) VALUES ('access_watermark_default', 'AccessWatermarkDefault');
 INSERT INTO [Keys] ([KeyID], [KeyName]) VALUES ('allow_preserve_export', 'AllowPreserveExport');
