@@ -84,6 +84,8 @@ Public Class OptionsTests
         Assert.True(clerk.HasRights("rec_add"))
         Assert.False(clerk.HasRights("doc_edit"))
         Assert.Null(BrateNo.CurrentUserInfo.Login("clerk", "wrong"))
+        ' The system user that a new database holds for batch processes is inactive: no login takes it.
+        Assert.Null(BrateNo.CurrentUserInfo.Login("system", ""))
     End Sub
 
     <Fact>

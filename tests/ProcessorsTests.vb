@@ -158,15 +158,15 @@ Public Class ProcessorsTests
         Using context As New BrateNoDataContext(connectionString)
             context.RoleEntities.Add(New RoleEntity With {.RoleId = 2, .RoleName = "Cashiers", .Description = "Receipts only"})
             context.RoleKeyEntities.Add(New RoleKeyEntity With {.RoleId = 2, .KeyId = "rec_add"})
-            context.UserEntities.Add(New UserEntity With {.UserId = 2, .UserName = "cashier", .FullName = "Front Counter", .Password = String.Empty, .Active = True})
-            context.UserRoleEntities.Add(New UserRoleEntity With {.UserId = 2, .RoleId = 2})
+            context.UserEntities.Add(New UserEntity With {.UserId = 3, .UserName = "cashier", .FullName = "Front Counter", .Password = String.Empty, .Active = True})
+            context.UserRoleEntities.Add(New UserRoleEntity With {.UserId = 3, .RoleId = 2})
             context.SaveChanges()
         End Using
         Dim security As New SecurityProcessor(connectionString)
 
-        Assert.True(security.IsUserAuthorized(2, "rec_add"))
+        Assert.True(security.IsUserAuthorized(3, "rec_add"))
         Assert.True(security.IsUserAuthorized("cashier", "rec_add"))
-        Assert.False(security.IsUserAuthorized(2, "rec_access"))
+        Assert.False(security.IsUserAuthorized(3, "rec_access"))
         Assert.True(security.IsUserAuthorized("admin", "rec_access"))
         Assert.False(security.IsUserAuthorized("nobody", "rec_add"))
     End Sub

@@ -200,11 +200,13 @@ Public Class StartTests
     Public Sub BatchAssignedToWorkflowTakesDocumentsCheckedInAgainButNotThoseCheckedOut()
         SelectFreshDatabase()
         modMain.CurrentUser = BrateNo.CurrentUserInfo.Login("admin", "admin")
-        ' D10 was unlocked and saved (checked in again), D11 is checked out now, D12 never was.
+        ' D10 was unlocked and saved (checked in again), D11 is checked out now, D12 never was and
+        ' waits in the Scanned queue of a new database.
         For Each doc In {New With {.Id = 10, .CheckedIn = "1"}, New With {.Id = 11, .CheckedIn = "0"}, New With {.Id = 12, .CheckedIn = ""}}
             TestDatabase.Execute("INSERT INTO Documents (DocID, DocNumber, DocNumberPadded, DepartmentID) VALUES (" & doc.Id & ", 'D" & doc.Id & "', '" & ("D" & doc.Id).PadLeft(20, "0"c) & "', 1)")
             If doc.CheckedIn <> "" Then TestDatabase.Execute("INSERT INTO DocumentCheckout (DocID, UserID, CheckedIn) VALUES (" & doc.Id & ", 1, " & doc.CheckedIn & ")")
         Next
+        TestDatabase.Execute("INSERT INTO EventLog (EntryID, ItemType, ItemID, WorkflowTaskID, UserID) VALUES (1, 2, 12, 2, 0)")
 
         Using assign As New BrateNo.AssignToBatchForm
             assign.Show()
@@ -216,6 +218,8 @@ Public Class StartTests
         End Using
 
         Assert.Equal("10,12", TestDatabase.Scalar("SELECT GROUP_CONCAT(ItemID) FROM (SELECT ItemID FROM EventLog WHERE WorkflowTaskID = 3 AND EventDateTime IS NULL ORDER BY ItemID)"))
+        ' D12 left the Scanned queue, taken out by the system user that batch processes run under.
+        Assert.Equal("system", TestDatabase.Scalar("SELECT UserName FROM EventLog INNER JOIN Users ON Users.UserID = EventLog.UserID WHERE WorkflowTaskID = 0 AND EventDateTime IS NOT NULL AND EntryID = 1"))
     End Sub
 
     <Fact>

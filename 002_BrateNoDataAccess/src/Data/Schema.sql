@@ -2115,9 +2115,11 @@ CREATE TABLE [ZipCodes] (
 
 -- The first rows a new county starts from: one department, and an administrator who signs in
 -- as admin with the password admin (stored as its MD5 hash, as the sign-in compares it) and holds
--- every security key through the Administrators role.
+-- every security key through the Administrators role; and the system user that batch processes run
+-- under (the first user with SystemUser set), inactive, so no login takes it.
 INSERT INTO [Departments] ([DeptID], [DeptName], [UseAutoNumber], [DocNumberPrefix], [DocNumberLength], [NextAvailNumber], [DocNumberFormat], [Active], [UseAutoNumberDirectIndex]) VALUES (1, 'Recording', 1, '', 6, 1, '[year]-[inc:6]', 1, 0);
 INSERT INTO [Users] ([UserID], [UserName], [FullName], [Password], [Active], [Internal], [RequireReceiptLogin], [WorkflowEnabled], [LockDeptFilter], [SystemUser], [TrackPrinting], [PublicPrinting]) VALUES (1, 'admin', 'Administrator', '21232f297a57a5a743894a0e4a801fc3', 1, 0, 0, 1, 0, 0, 0, 0);
+INSERT INTO [Users] ([UserID], [UserName], [FullName], [Active], [SystemUser]) VALUES (2, 'system', 'System', 0, 1);
 INSERT INTO [UserDept] ([UserDeptID], [UserID], [DeptID], [Default]) VALUES (1, 1, 1, 1);
 INSERT INTO [Roles] ([RoleID], [RoleName], [Description]) VALUES (1, 'Administrators', 'Every right in the program');
 INSERT INTO [UserRoles] ([UserRoleID], [UserID], [RoleID]) VALUES (1, 1, 1);
