@@ -14,6 +14,7 @@ Imports Xunit
 ''' written into a temp folder, its columns mapped as the wizard maps them (the field's table and
 ''' column read from the database), run through DataIntegrationService.
 ''' </summary>
+<Collection("modMain")>
 Public Class DataIntegrationTests
 
     Private Const Header As String = "DOCNO,GRANTOR,GRANTEE,INSTRUMENT"
@@ -230,7 +231,7 @@ Public Class DataIntegrationTests
             Assert.False(context.DocumentEntities.Any(Function(d) d.DocumentNumber = "301"))
             Assert.Equal(1, context.DocumentEntities.Count(Function(d) d.DocumentNumber = "200"))
         End Using
-        Assert.True(File.Exists(Path.Combine(Path.GetDirectoryName(run.OutputFolder), "images", "Recording", "2024", "Mar", "04", "300.0002.tif")))
+        Assert.True(File.Exists(Path.Combine(Path.GetDirectoryName(run.OutputFolder), "Images", "Recording", "2024", "Mar", "04", "300.0002.tif")))
         Dim summary = OutputText(run, "images_create_summary")
         Assert.Contains("Number of documents created: 1", summary)
         Assert.Contains("  Number of documents that already exist: 1", summary)
@@ -324,16 +325,32 @@ Public Class DataIntegrationTests
         Dim imagesFolder = Path.Combine(Path.GetDirectoryName(run.OutputFolder), "scans")
         run.WizardData.SharedSettingsPage1.ImagesFolder = imagesFolder
         Directory.CreateDirectory(imagesFolder)
-        For Each name In {"500.1.tif", "500.2.tif"}
-            File.WriteAllText(Path.Combine(imagesFolder, name), name)
+        For Each page In {1, 2}
+            Using image As New System.Drawing.Bitmap(40 * page, 50)
+                image.Save(Path.Combine(imagesFolder, "500." & page & ".tif"), System.Drawing.Imaging.ImageFormat.Tiff)
+            End Using
         Next
 
         Call New DataIntegrationService(run.ConnectionString, run.WizardData).ProcessDataAndImages(ImportArgs(run))
 
+        Dim documentId As Integer
         Using context As New BrateNoDataContext(run.ConnectionString)
             Dim document = context.DocumentEntities.Single(Function(d) d.DocumentNumber = "500")
+            documentId = document.DocumentId
             Assert.Equal(2, context.PartyEntities.Count(Function(p) p.DocumentId = document.DocumentId))
             Assert.Equal({"500.0001.tif", "500.0002.tif"}, context.ImageEntities.Where(Function(i) i.DocumentId = document.DocumentId).OrderBy(Function(i) i.PageNumber).Select(Function(i) i.Filename).ToArray())
+        End Using
+        ' The document window shows the pages from the office's resource folder.
+        DocumentFormTests.StartTheProgramOnce()
+        TestDatabase.SelectDatabase(run.ConnectionString)
+        modMain.CurrentUser = BrateNo.CurrentUserInfo.Login("admin", "admin")
+        modMain.MainForm = Nothing
+        Using form As New BrateNo.frmDocument
+            form.OpenDoc(documentId)
+            form.Show()
+            Dim viewer = DocumentFormTests.Field(Of BrateNo.DocImageControl)(form, "ImageControl")
+            Assert.Equal("1 of 2", DocumentFormTests.Field(Of System.Windows.Forms.ToolStripTextBox)(viewer, "tstCurrentImage").Text)
+            Assert.Equal(40, DocumentFormTests.Field(Of Atalasoft.Annotate.UI.AnnotateViewer)(viewer, "imgMain").Image.Width)
         End Using
     End Sub
 

@@ -20,7 +20,12 @@ Public Module TestDatabase
 
     ''' <summary>Makes a fresh database and selects it as the login does.</summary>
     Public Sub SelectFreshDatabase()
-        Dim file As String = New System.Data.Common.DbConnectionStringBuilder With {.ConnectionString = Create()}("Data Source").ToString()
+        SelectDatabase(Create())
+    End Sub
+
+    ''' <summary>Selects the database of the connection string (one Create made) as the login does.</summary>
+    Public Sub SelectDatabase(connectionString As String)
+        Dim file As String = New System.Data.Common.DbConnectionStringBuilder With {.ConnectionString = connectionString}("Data Source").ToString()
         SqlServer.SqliteFiles.DataFolder = Path.GetDirectoryName(file)
         Assert.True(modMain.SetDatabase("(local)", "BrateNo"))
     End Sub

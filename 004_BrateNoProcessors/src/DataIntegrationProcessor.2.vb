@@ -121,9 +121,9 @@ Partial Public Class DataIntegrationProcessor
         ' The file is copied only when the save produced an image id, so a failed insert leaves no
         ' image file behind.
         If newImage.ImageId > 0 Then
-            ' The destination is ResourcePath\images followed by the same relative path stored on
+            ' The destination is ResourcePath\Images followed by the same relative path stored on
             ' the image record, so the record and the file location match.
-            Dim destinationFullPath As String = Path.Combine(ResourcePath, "images", newImage.RelativePath)
+            Dim destinationFullPath As String = Path.Combine(ResourcePath, "Images", newImage.RelativePath)
             If Not Directory.Exists(destinationFullPath) Then
                 Directory.CreateDirectory(destinationFullPath)
             End If
