@@ -158,15 +158,15 @@ Public Class ProcessorsTests
         Using context As New BrateNoDataContext(connectionString)
             context.RoleEntities.Add(New RoleEntity With {.RoleId = 2, .RoleName = "Cashiers", .Description = "Receipts only"})
             context.RoleKeyEntities.Add(New RoleKeyEntity With {.RoleId = 2, .KeyId = "rec_add"})
-            context.UserEntities.Add(New UserEntity With {.UserId = 2, .UserName = "cashier", .FullName = "Front Counter", .Password = String.Empty, .Active = True})
-            context.UserRoleEntities.Add(New UserRoleEntity With {.UserId = 2, .RoleId = 2})
+            context.UserEntities.Add(New UserEntity With {.UserId = 3, .UserName = "cashier", .FullName = "Front Counter", .Password = String.Empty, .Active = True})
+            context.UserRoleEntities.Add(New UserRoleEntity With {.UserId = 3, .RoleId = 2})
             context.SaveChanges()
         End Using
         Dim security As New SecurityProcessor(connectionString)
 
-        Assert.True(security.IsUserAuthorized(2, "rec_add"))
+        Assert.True(security.IsUserAuthorized(3, "rec_add"))
         Assert.True(security.IsUserAuthorized("cashier", "rec_add"))
-        Assert.False(security.IsUserAuthorized(2, "rec_access"))
+        Assert.False(security.IsUserAuthorized(3, "rec_access"))
         Assert.True(security.IsUserAuthorized("admin", "rec_access"))
         Assert.False(security.IsUserAuthorized("nobody", "rec_add"))
     End Sub
@@ -293,16 +293,13 @@ Public Class ProcessorsTests
             department.UseAutoNumber = True
             department.NextAvailableNumber = 7
             department.DocumentNumberFormat = "W[inc:4]"
-            Dim created As New WorkflowTaskEntity With {.TaskName = "Created", .TaskKey = WorkflowTaskKeys.Created, .WorkflowTaskTypeId = 1}
-            Dim indexed As New WorkflowTaskEntity With {.TaskName = "Indexed", .TaskKey = WorkflowTaskKeys.Indexed, .WorkflowTaskTypeId = 1}
-            context.WorkflowTaskEntities.Add(created)
-            context.WorkflowTaskEntities.Add(indexed)
+            ' The document tasks of a new database, each its key's ID.
             Dim schema As New WorkflowSchemaEntity With {.SchemaName = "Recording"}
             context.WorkflowSchemaEntities.Add(schema)
             context.SaveChanges()
-            context.WorkflowSchemaTaskEntities.Add(New WorkflowSchemaTaskEntity With {.SchemaId = schema.SchemaId, .TaskId = created.TaskId, .TaskOrder = 1})
-            context.WorkflowSchemaTaskEntities.Add(New WorkflowSchemaTaskEntity With {.SchemaId = schema.SchemaId, .TaskId = indexed.TaskId, .TaskOrder = 2})
-            context.UserWorkflowTaskEntities.Add(New UserWorkflowTaskEntity With {.UserId = 1, .TaskId = indexed.TaskId})
+            context.WorkflowSchemaTaskEntities.Add(New WorkflowSchemaTaskEntity With {.SchemaId = schema.SchemaId, .TaskId = WorkflowTaskKeys.Created, .TaskOrder = 1})
+            context.WorkflowSchemaTaskEntities.Add(New WorkflowSchemaTaskEntity With {.SchemaId = schema.SchemaId, .TaskId = WorkflowTaskKeys.Indexed, .TaskOrder = 2})
+            context.UserWorkflowTaskEntities.Add(New UserWorkflowTaskEntity With {.UserId = 1, .TaskId = WorkflowTaskKeys.Indexed})
             Dim deed As New InstrumentEntity With {.Name = "Deed", .Code = "DEED", .WorkflowSchemaId = schema.SchemaId}
             context.InstrumentEntities.Add(deed)
             context.SaveChanges()
