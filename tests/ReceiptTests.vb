@@ -218,6 +218,28 @@ Public Class ReceiptTests
     End Sub
 
     <Fact>
+    Public Sub ViewTransactionsShowsTheSavedReceiptsDetailsItemsAndTransactions()
+        SelectFreshDatabase()
+        TestDatabase.Execute("INSERT INTO Instruments (InstrumentID, Name) VALUES (5, 'Warranty Deed')")
+        modMain.AppOptions.SetOption("next_receipt_number", "1001")
+        Control(Of Button)(NewReceipt(0, 25D, New Object() {"Cash", 25D, ""}), "btnSave").PerformClick()
+
+        Dim opened As New BrateNo.frmReceipt
+        opened.OpenReceipt(CInt(TestDatabase.Scalar("SELECT ReceiptID FROM Receipts")))
+        opened.Show()
+        BatchScanTests.Member(Of DevExpress.XtraBars.BarButtonItem)(opened, "BarButtonItemViewTransactions").PerformClick()
+        Dim details = Application.OpenForms.OfType(Of BrateNo.Forms.Support.ReceiptTransactionsForm)().Single()
+        RegistrationsTests.WaitFor(Function() details.Text.EndsWith("1001"))
+        Dim rows = Function(grid As String) BatchScanTests.Member(Of DevExpress.XtraGrid.Views.Grid.GridView)(details, "GridView" & grid)
+        Assert.Equal("SMITH JOHN", rows("ReceiptDetails").GetRowCellValue(0, "CustomerName"))
+        Assert.Equal("Warranty Deed", rows("ReceiptItems").GetRowCellValue(0, "InstrumentName"))
+        ' The charge and the cash paid.
+        Assert.Equal({-25D, 25D}, Enumerable.Range(0, rows("Transactions").RowCount).Select(Function(r) CDec(rows("Transactions").GetRowCellValue(r, "Amount"))))
+        details.Close()
+        opened.Close()
+    End Sub
+
+    <Fact>
     Public Sub PaymentsTakenInThePaymentDialogAreSavedWithTheChangeGivenBack()
         SelectFreshDatabase()
         TestDatabase.Execute("INSERT INTO Instruments (InstrumentID, Name) VALUES (5, 'Warranty Deed')",

@@ -236,14 +236,17 @@ Namespace DAL
 
         Public Function GetSupportReceiptDetails(receiptId As Long) As SupportReceiptDetailsGridItem
             Using context As New BrateNoDataContext(_connectionString)
-                Return (From r In context.ReceiptEntities
+                ' The ids are shown as text, which the store can't make of a nullable id: the row is read first.
+                Dim found = (From r In context.ReceiptEntities
                         From cd In context.CashDrawerEntities.Where(Function(item) item.CashDrawerID = r.CashDrawerId).DefaultIfEmpty()
                         From u In context.UserEntities.Where(Function(item) item.UserId = r.UserId).DefaultIfEmpty()
                         Where r.ReceiptId = receiptId
+                        Select r, CashDrawerName = cd.Name, u.UserName).ToList()
+                Return (From row In found Let r = row.r
                         Select New SupportReceiptDetailsGridItem With {
                             .ReceiptID = r.ReceiptId,
-                            .CashDrawerName = cd.Name,
-                            .Username = u.UserName,
+                            .CashDrawerName = row.CashDrawerName,
+                            .Username = row.UserName,
                             .ReceiptNumber = r.ReceiptNumber,
                             .Type = r.Type,
                             .ReceiptDateTime = r.ReceiptDateTime,
