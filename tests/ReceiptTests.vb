@@ -251,6 +251,7 @@ Public Class ReceiptTests
         ' The receipt's Payments button opens this dialog over the receipt.
         Dim payment As New BrateNo.frmReceiptPayment With {.ReceiptTotal = form.ReceiptTotal()}
         payment.Show(form)
+        Assert.Equal(Format(25D, "Currency"), Control(Of Control)(payment, "lblCharges").Text)
         Control(Of ComboBox)(payment, "cboName").Text = "DOE JANE"
         Dim paymentType = Control(Of ComboBox)(payment, "cboPaymentType")
         Assert.Equal("Cash", paymentType.Text)

@@ -27,6 +27,7 @@ Partial Public Class frmReceiptPayment
             _LoadPaymentsFromReceipt(DirectCast(Owner, frmReceipt))
         End If
 
+        lblCharges.Text = Format(ReceiptTotal, "Currency")
         _LoadPaymentTypes()
         _CalcProof()
         _UpdatePaymentButtons()
