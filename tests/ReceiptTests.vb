@@ -186,8 +186,8 @@ Public Class ReceiptTests
         form.dtPayments.Rows.Add("Cash", 74D, "")
         click("btnSave")
         Assert.Equal("Warranty Deed:20,Mortgage:18,Mortgage:18,Mortgage:18", TestDatabase.Scalar("SELECT group_concat(Description || ':' || ChargeTotal) FROM (SELECT * FROM ReceiptItems ORDER BY SortOrder)"))
-        ' The copies charge the mortgage's fee item as the first does; the typed charge goes to the deed's first account.
-        Assert.Equal("-:6:-20,9:6:-18,9:6:-18,9:6:-18", TestDatabase.Scalar("SELECT group_concat(IFNULL(FeeItemID, '-') || ':' || AccountID || ':' || Amount) FROM (SELECT * FROM Transactions WHERE PaymentType = 'Charge' ORDER BY TransactionID)"))
+        ' The copies charge the mortgage's fee item as the first does; the deed's typed charge is shared by its fee items as 15 and 2.50 are.
+        Assert.Equal("7:6:-17.14,8:7:-2.86,9:6:-18,9:6:-18,9:6:-18", TestDatabase.Scalar("SELECT group_concat(IFNULL(FeeItemID, '-') || ':' || AccountID || ':' || Amount) FROM (SELECT * FROM Transactions WHERE PaymentType = 'Charge' ORDER BY TransactionID)"))
     End Sub
 
     <Fact>

@@ -56,7 +56,9 @@ Partial Public Class frmReceipt
     ''' <summary>
     ''' Edits the entry's charge: each input of its fee structure is asked for (the value given
     ''' before offered) and the fees worked out again; a structure with no inputs has its charge
-    ''' typed instead. An answer left empty (or Cancel) leaves the entry as it was.
+    ''' typed instead, shared by its fee items as their calculated totals are (each on its own account; the
+    ''' cents left over, or all of it where they come to nothing, on the first). An answer left empty (or
+    ''' Cancel) leaves the entry as it was.
     ''' </summary>
     Private Sub _EditEntry(ByVal entry As DataRow)
         Dim entryId As Integer = entry("EntryID")
@@ -64,9 +66,18 @@ Partial Public Class frmReceipt
         If item.FeeStructure.Inputs.Count = 0 Then
             Dim amount As String = InputBox("Charge:", "Edit Charge", Format(Val(entry("ChargeTotal") & ""), "0.00"))
             If Not IsNumeric(amount) Then Return
-            _RemoveEntryCharges(entryId)
-            dtCharges.Rows.Add(entryId, DBNull.Value, entry("AccountID"), CDec(amount))
-            entry("ChargeTotal") = CDec(amount)
+            Dim fees = item.FeeStructure.Items, calculated As Decimal = item.Amount
+            If fees.Count = 0 Then
+                _RemoveEntryCharges(entryId)
+                dtCharges.Rows.Add(entryId, DBNull.Value, entry("AccountID"), CDec(amount))
+                entry("ChargeTotal") = CDec(amount)
+            Else
+                For Each fee In fees
+                    fee.Total = If(calculated = 0, 0D, Math.Round(CDec(amount) * fee.Total / calculated, 2))
+                Next
+                fees(0).Total += CDec(amount) - item.Amount
+                _SetEntryCharges(entry, item)
+            End If
         Else
             For Each feeInput In item.FeeStructure.Inputs.OrderBy(Function(i) i.SortOrder)
                 Dim given = dtInputs.Select("EntryID = " & entryId & " AND FeeInputID = " & feeInput.FeeInputID)
