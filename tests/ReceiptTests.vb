@@ -417,6 +417,7 @@ Public Class ReceiptTests
                 Control(Of ComboBox)(form, "cboPaymentType").SelectedIndex = Control(Of ComboBox)(form, "cboPaymentType").FindStringExact("Cash")
                 Control(Of TextBox)(form, "txtAmount").Text = entry.Amount
                 Control(Of Button)(form, "btnAdd").PerformClick()
+                Assert.Equal("Total: " & Format(CDec(entry.Amount), "Currency"), Control(Of Control)(form, "ugPayments").Controls.OfType(Of Label)().Single().Text)
                 Control(Of TextBox)(form, "txtNotes").Text = "Closing out"
                 Control(Of Button)(form, "btnSave").PerformClick()
                 Assert.True(form.IsDisposed)

@@ -473,6 +473,13 @@ Namespace Infragistics.Win.UltraWinGrid
             UpdateSummaries()
         End Sub
 
+        ''' <summary>Rows added to the bound list raise no RowsAdded under Mono: the summaries follow the list's changes.</summary>
+        Protected Overrides Sub OnDataSourceChanged(e As EventArgs)
+            MyBase.OnDataSourceChanged(e)
+            Dim list = TryCast(ListBindingHelper.GetList(DataSource, DataMember), IBindingList)
+            If list IsNot Nothing Then AddHandler list.ListChanged, Sub() UpdateSummaries()
+        End Sub
+
         Public Overrides Sub Refresh()
             UpdateSummaries()
             MyBase.Refresh()
