@@ -107,6 +107,21 @@ Public Class DashboardTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub StartPageClosedComesBackFromTheFileMenuAndTheMainWindowStillCloses()
+        Dim main = ReportWindowsTests.OpenMain()
+        Dim page = main.fStart
+        page.Close()
+        Assert.False(page.Visible)
+        SetupTests.MenuItem(main, "&Start Page").PerformClick()
+        Assert.Same(page, main.fStart)
+        Assert.True(page.Visible AndAlso Not page.IsDisposed)
+        Assert.Same(page, main.ActiveMdiChild)
+        main.Close()
+        Assert.True(main.IsDisposed)
+        modMain.MainForm = Nothing
+    End Sub
+
     ''' <summary>Lets the window messages run (the widget's count and its label's fade) until the condition holds.</summary>
     Private Shared Function PumpUntil(ByVal condition As Func(Of Boolean)) As Boolean
         Dim watch = Diagnostics.Stopwatch.StartNew()

@@ -20,6 +20,7 @@ Namespace BrateNo
         End Sub
 
         Private Sub StartPageMenuItem_Click(sender As Object, e As EventArgs) Handles StartPageMenuItem.Click
+            fStart.Show()
             fStart.Activate()
         End Sub
 

@@ -111,6 +111,16 @@ Namespace BrateNo
             If Me.Visible Then LoadReceipts()
         End Sub
 
+        ''' <summary>
+        ''' Closed by the user (its close box, Ctrl+F4) the start page is only hidden: File > Start Page shows it
+        ''' again, and the windows that refresh it keep working on it.
+        ''' </summary>
+        Private Sub frmStartPage_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
+            If e.CloseReason <> CloseReason.UserClosing Then Return
+            e.Cancel = True
+            Hide()
+        End Sub
+
         Private Sub frmStartPage_Activated(sender As Object, e As EventArgs) Handles Me.Activated
             If Not _receiptsValid Then LoadReceipts()
         End Sub
