@@ -107,6 +107,28 @@ Public Class DocumentSearchTests
     End Sub
 
     ''' <summary>
+    ''' Export... on the results hands the documents found to the export window as its grid contents;
+    ''' its Export writes them (the page images) by the profile.
+    ''' </summary>
+    <Fact>
+    Public Sub FoundDocumentsAreTheExportWindowsGridContentsAndAreExported()
+        Dim target = Path.Combine(RecordDocumentsOfThreeDepartments(), "dest")
+        Using form As New BrateNo.frmDocSearch
+            form.Show()
+            Assert.Equal({"2024-000101", "2024-000102"}, Search(form, "", "", "12", "", "Recorder"))
+            ResultsBarItem(form, "ExportButton").PerformClick()
+        End Using
+        Using export = Application.OpenForms.OfType(Of BrateNo.frmExport)().Single()
+            Dim docs = CType(GetType(BrateNo.frmExport).GetField("Docs", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(export), Collection)
+            Assert.Equal({"101", "102"}, docs.Cast(Of String)())
+            Assert.True(OptionsTests.Find(Of RadioButton)(export, "radGridContents").Checked)
+            OptionsTests.Find(Of TextBox)(export, "txtPath").Text = target
+            OptionsTests.Find(Of Button)(export, "btnExport").PerformClick()
+        End Using
+        Assert.Equal({Path.Combine(target, "Export", "Recorder", "2024", "Mar", "07", "2024-000101-0001.tif")}, Directory.GetFiles(target, "*.tif", SearchOption.AllDirectories))
+    End Sub
+
+    ''' <summary>
     ''' The historical index lists its listings and shows a listing's page, the placeholder when the
     ''' file is missing; a search by book matching several documents opens the document search with
     ''' them listed.

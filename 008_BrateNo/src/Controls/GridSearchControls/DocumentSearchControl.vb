@@ -10,7 +10,7 @@ Namespace BrateNo.Controls.GridSearchControls
     ''' The document search: its criteria over the grid of the documents found (by record date and
     ''' number). A document double-clicked, or chosen and opened, opens in the document window; one
     ''' found alone opens at once under ForceShowSingle. The documents found, or those chosen, are
-    ''' e-mailed (their page images) or exported for DADS.
+    ''' e-mailed (their page images), exported (the export window's grid contents) or exported for DADS.
     ''' </summary>
     Public Class DocumentSearchControl
         Inherits UserControl
@@ -20,6 +20,7 @@ Namespace BrateNo.Controls.GridSearchControls
         Friend WithEvents ClearButton As New Button With {.Name = "ClearButton", .Text = "Clear", .Location = New Point(4, 32)}
         Friend WithEvents OpenButton As New ToolStripButton With {.Name = "OpenButton", .Text = "Open", .Enabled = False}
         Friend WithEvents EmailButton As New ToolStripButton With {.Name = "EmailButton", .Text = "Email Images", .Enabled = False}
+        Friend WithEvents ExportButton As New ToolStripButton With {.Name = "ExportButton", .Text = "Export...", .Enabled = False}
         Friend WithEvents DadsExportButton As New ToolStripButton With {.Name = "DadsExportButton", .Text = "DADS Export", .Enabled = False}
         Friend ReadOnly ResultsLabel As New ToolStripLabel With {.Name = "ResultsLabel"}
         Friend ReadOnly ResultsGrid As New DevExpress.XtraGrid.GridControl With {.Name = "ResultsGrid", .Dock = DockStyle.Fill}
@@ -44,7 +45,7 @@ Namespace BrateNo.Controls.GridSearchControls
             criteriaPanel.Controls.Add(SearchCriteria1)
             criteriaPanel.Controls.Add(buttons)
             Dim resultsBar As New ToolStrip With {.Dock = DockStyle.Top, .GripStyle = ToolStripGripStyle.Hidden}
-            resultsBar.Items.AddRange(New ToolStripItem() {OpenButton, EmailButton, DadsExportButton, New ToolStripSeparator, ResultsLabel})
+            resultsBar.Items.AddRange(New ToolStripItem() {OpenButton, EmailButton, ExportButton, DadsExportButton, New ToolStripSeparator, ResultsLabel})
             Controls.Add(ResultsGrid)
             Controls.Add(resultsBar)
             Controls.Add(criteriaPanel)
@@ -77,6 +78,7 @@ Namespace BrateNo.Controls.GridSearchControls
                 .CanEmailImages = CurrentUser.HasRights(Common.Keys.Security.DocumentKeys.EmailImages)}) With {.Data = Results}
             OpenButton.Enabled = Results.Count > 0
             EmailButton.Enabled = Results.Count > 0 AndAlso _resultsViewModel.SendDocumentsViaEmailCommand.CanExecute(Nothing)
+            ExportButton.Enabled = Results.Count > 0
             DadsExportButton.Enabled = Results.Count > 0
             Cursor = Cursors.Default
             If ForceShowSingle AndAlso Results.Count = 1 Then OpenResult(Results(0))
@@ -107,6 +109,16 @@ Namespace BrateNo.Controls.GridSearchControls
 
         Private Sub EmailButton_Click(sender As Object, e As EventArgs) Handles EmailButton.Click
             _resultsViewModel.SendDocumentsViaEmailCommand.Execute(New ObservableCollection(Of Object)(SelectedResults()))
+        End Sub
+
+        ''' <summary>The documents chosen (more than one), else all those found, are the export window's grid contents.</summary>
+        Private Sub ExportButton_Click(sender As Object, e As EventArgs) Handles ExportButton.Click
+            Dim chosen = SelectedResults()
+            Dim export As New frmExport
+            For Each result In If(chosen.Count > 1, chosen, Results)
+                export.Docs.Add(result.DocID.ToString())
+            Next
+            export.Show(MainForm)
         End Sub
 
         Private Sub DadsExportButton_Click(sender As Object, e As EventArgs) Handles DadsExportButton.Click
