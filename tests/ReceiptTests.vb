@@ -230,11 +230,12 @@ Public Class ReceiptTests
         BatchScanTests.Member(Of DevExpress.XtraBars.BarButtonItem)(opened, "BarButtonItemViewTransactions").PerformClick()
         Dim details = Application.OpenForms.OfType(Of BrateNo.Forms.Support.ReceiptTransactionsForm)().Single()
         RegistrationsTests.WaitFor(Function() details.Text.EndsWith("1001"))
-        Dim rows = Function(grid As String) BatchScanTests.Member(Of DevExpress.XtraGrid.Views.Grid.GridView)(details, "GridView" & grid)
-        Assert.Equal("SMITH JOHN", rows("ReceiptDetails").GetRowCellValue(0, "CustomerName"))
-        Assert.Equal("Warranty Deed", rows("ReceiptItems").GetRowCellValue(0, "InstrumentName"))
+        ' What the three grids show.
+        Dim shown = Function(grid As String) details.Controls.Find("GridControl" & grid, True).Single().Controls.OfType(Of DataGridView)().Single().Rows.Cast(Of DataGridViewRow)()
+        Assert.Equal("SMITH JOHN", shown("ReceiptDetails").Single().Cells("colCustomerName").Value)
+        Assert.Equal("Warranty Deed", shown("ReceiptItems").Single().Cells("colInstrumentName").Value)
         ' The charge and the cash paid.
-        Assert.Equal({-25D, 25D}, Enumerable.Range(0, rows("Transactions").RowCount).Select(Function(r) CDec(rows("Transactions").GetRowCellValue(r, "Amount"))))
+        Assert.Equal({-25D, 25D}, shown("Transactions").Select(Function(r) CDec(r.Cells("colAmount").Value)))
         details.Close()
         opened.Close()
     End Sub

@@ -718,6 +718,8 @@ Namespace DevExpress.XtraGrid.Views.Base
                 dc.Tag = column
                 g.Columns.Add(dc)
             Next
+            ' The columns cleared took the rows shown with them.
+            If g.ColumnCount > 0 Then g.RowCount = _rows.Count
             ApplyViewOptions()
             If IsValidRowHandle(current) Then FocusedRowHandle = current
             _holdFocusEvents -= 1
