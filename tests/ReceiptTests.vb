@@ -186,8 +186,8 @@ Public Class ReceiptTests
         form.dtPayments.Rows.Add("Cash", 74D, "")
         click("btnSave")
         Assert.Equal("Warranty Deed:20,Mortgage:18,Mortgage:18,Mortgage:18", TestDatabase.Scalar("SELECT group_concat(Description || ':' || ChargeTotal) FROM (SELECT * FROM ReceiptItems ORDER BY SortOrder)"))
-        ' The copies charge the mortgage's fee item as the first does; the typed charge goes to the deed's first account.
-        Assert.Equal("-:6:-20,9:6:-18,9:6:-18,9:6:-18", TestDatabase.Scalar("SELECT group_concat(IFNULL(FeeItemID, '-') || ':' || AccountID || ':' || Amount) FROM (SELECT * FROM Transactions WHERE PaymentType = 'Charge' ORDER BY TransactionID)"))
+        ' The copies charge the mortgage's fee item as the first does; the deed's typed charge is shared by its fee items as 15 and 2.50 are.
+        Assert.Equal("7:6:-17.14,8:7:-2.86,9:6:-18,9:6:-18,9:6:-18", TestDatabase.Scalar("SELECT group_concat(IFNULL(FeeItemID, '-') || ':' || AccountID || ':' || Amount) FROM (SELECT * FROM Transactions WHERE PaymentType = 'Charge' ORDER BY TransactionID)"))
     End Sub
 
     <Fact>
@@ -218,6 +218,29 @@ Public Class ReceiptTests
     End Sub
 
     <Fact>
+    Public Sub ViewTransactionsShowsTheSavedReceiptsDetailsItemsAndTransactions()
+        SelectFreshDatabase()
+        TestDatabase.Execute("INSERT INTO Instruments (InstrumentID, Name) VALUES (5, 'Warranty Deed')")
+        modMain.AppOptions.SetOption("next_receipt_number", "1001")
+        Control(Of Button)(NewReceipt(0, 25D, New Object() {"Cash", 25D, ""}), "btnSave").PerformClick()
+
+        Dim opened As New BrateNo.frmReceipt
+        opened.OpenReceipt(CInt(TestDatabase.Scalar("SELECT ReceiptID FROM Receipts")))
+        opened.Show()
+        BatchScanTests.Member(Of DevExpress.XtraBars.BarButtonItem)(opened, "BarButtonItemViewTransactions").PerformClick()
+        Dim details = Application.OpenForms.OfType(Of BrateNo.Forms.Support.ReceiptTransactionsForm)().Single()
+        RegistrationsTests.WaitFor(Function() details.Text.EndsWith("1001"))
+        ' What the three grids show.
+        Dim shown = Function(grid As String) details.Controls.Find("GridControl" & grid, True).Single().Controls.OfType(Of DataGridView)().Single().Rows.Cast(Of DataGridViewRow)()
+        Assert.Equal("SMITH JOHN", shown("ReceiptDetails").Single().Cells("colCustomerName").Value)
+        Assert.Equal("Warranty Deed", shown("ReceiptItems").Single().Cells("colInstrumentName").Value)
+        ' The charge and the cash paid.
+        Assert.Equal({-25D, 25D}, shown("Transactions").Select(Function(r) CDec(r.Cells("colAmount").Value)))
+        details.Close()
+        opened.Close()
+    End Sub
+
+    <Fact>
     Public Sub PaymentsTakenInThePaymentDialogAreSavedWithTheChangeGivenBack()
         SelectFreshDatabase()
         TestDatabase.Execute("INSERT INTO Instruments (InstrumentID, Name) VALUES (5, 'Warranty Deed')",
@@ -229,6 +252,7 @@ Public Class ReceiptTests
         ' The receipt's Payments button opens this dialog over the receipt.
         Dim payment As New BrateNo.frmReceiptPayment With {.ReceiptTotal = form.ReceiptTotal()}
         payment.Show(form)
+        Assert.Equal(Format(25D, "Currency"), Control(Of Control)(payment, "lblCharges").Text)
         Control(Of ComboBox)(payment, "cboName").Text = "DOE JANE"
         Dim paymentType = Control(Of ComboBox)(payment, "cboPaymentType")
         Assert.Equal("Cash", paymentType.Text)
@@ -394,6 +418,7 @@ Public Class ReceiptTests
                 Control(Of ComboBox)(form, "cboPaymentType").SelectedIndex = Control(Of ComboBox)(form, "cboPaymentType").FindStringExact("Cash")
                 Control(Of TextBox)(form, "txtAmount").Text = entry.Amount
                 Control(Of Button)(form, "btnAdd").PerformClick()
+                Assert.Equal("Total: " & Format(CDec(entry.Amount), "Currency"), Control(Of Control)(form, "ugPayments").Controls.OfType(Of Label)().Single().Text)
                 Control(Of TextBox)(form, "txtNotes").Text = "Closing out"
                 Control(Of Button)(form, "btnSave").PerformClick()
                 Assert.True(form.IsDisposed)
