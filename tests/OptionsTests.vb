@@ -145,57 +145,6 @@ Public Class OptionsTests
     End Sub
 
     <Fact>
-    Public Sub InstrumentTypeAddedFromTheListIsKeptWithItsDepartmentAndFeeAndListed()
-        SelectFreshDatabase()
-        TestDatabase.Execute("INSERT INTO FeeStructures (FeeStructureID, Name, Active) VALUES (7, 'Deed Fees', 1)")
-        modMain.CurrentUser = BrateNo.CurrentUserInfo.Login("admin", "admin")
-        modMain.CurrentConnectionInfo = New BrateNo.Common.Core.DatabaseConnectionInfo With {.Name = "BrateNo", .Server = "(local)", .Database = "BrateNo"}
-
-        Using main As New BrateNo.frmMain
-            modMain.MainForm = main
-            main.Show()
-            main.MainMenuStrip.Items.OfType(Of ToolStripMenuItem)().SelectMany(Function(m) m.DropDownItems.OfType(Of ToolStripMenuItem)()).
-                Single(Function(i) Equals(i.Tag, BrateNo.Common.Enums.MenuItems.ManageInstrumentTypes)).PerformClick()
-            Dim list = main.MdiChildren.OfType(Of BrateNo.frmInstruments)().Single()
-
-            ' Add opens the options form as a dialog: it is filled in and saved once it shows.
-            Dim fillIn As New Timer With {.Interval = 50}
-            AddHandler fillIn.Tick, Sub()
-                                        Dim instrument = Application.OpenForms.OfType(Of BrateNo.Forms.Instruments.InstrumentTypeOptionsForm)().FirstOrDefault()
-                                        If instrument Is Nothing OrElse Not instrument.Visible Then Return
-                                        fillIn.Stop()
-                                        Find(Of TextBox)(instrument, "txtInstName").Text = "Warranty Deed"
-                                        Find(Of TextBox)(instrument, "txtInstCode").Text = "WD"
-                                        ' The Recording department ticked and its fee structure picked in the grid, as clicked.
-                                        Dim grid = Find(Of DataGridView)(instrument, "gridDepts")
-                                        Find(Of TabControl)(instrument, "TabControl1").SelectedIndex = 1
-                                        grid.CurrentCell = grid.Rows(0).Cells("CheckBoxes")
-                                        grid.BeginEdit(True)
-                                        CType(grid.CurrentCell, DataGridViewCheckBoxCell).EditingCellFormattedValue = True
-                                        grid.NotifyCurrentCellDirty(True)
-                                        grid.CurrentCell = grid.Rows(0).Cells("comboFees")
-                                        grid.BeginEdit(True)
-                                        CType(grid.EditingControl, ComboBox).SelectedIndex = 0
-                                        Using refused = SetupTests.WhenShown(Of BrateNo.frmWarnList)(Sub(warnings)
-                                                                                                       warnings.Close()
-                                                                                                       instrument.BeginInvoke(New Action(AddressOf instrument.Close))
-                                                                                                   End Sub)
-                                            Find(Of Button)(instrument, "btnOK").PerformClick()
-                                        End Using
-                                    End Sub
-            fillIn.Start()
-            Find(Of Button)(list, "ButtonAdd").PerformClick()
-
-            Assert.Equal({"Warranty Deed"}, Find(Of ListView)(list, "ListViewInstruments").Items.Cast(Of ListViewItem).Select(Function(i) i.Text).ToArray())
-            list.Close()
-        End Using
-
-        Assert.Equal({CObj("WD")}, Column("SELECT Code FROM Instruments WHERE Name = 'Warranty Deed'"))
-        Assert.Equal(7, CInt(Column("SELECT DeptInstruments.FeeStructureID FROM DeptInstruments INNER JOIN Instruments ON Instruments.InstrumentID = DeptInstruments.InstrumentID " &
-                                    "WHERE Instruments.Name = 'Warranty Deed' AND DeptInstruments.DeptID = 1").Single()))
-    End Sub
-
-    <Fact>
     Public Sub DateWrittenAsCultureTextReadsBackAsADate()
         SelectFreshDatabase()
         Dim written As New Date(2024, 3, 4, 9, 30, 0)

@@ -398,6 +398,62 @@ Public Class SetupTests
         Assert.Equal("Oak Park", TestDatabase.Scalar("SELECT SubdivisionName FROM Subdivisions WHERE CityID = 2"))
     End Sub
 
+    ''' <summary>Clicks the middle of the grid's cell as the user does (mouse down, up, click).</summary>
+    Private Shared Sub Click(ByVal grid As DataGridView, ByVal cell As DataGridViewCell)
+        Dim box = grid.GetCellDisplayRectangle(cell.ColumnIndex, cell.RowIndex, False)
+        For Each mouse In {"OnMouseDown", "OnMouseUp", "OnMouseClick"}
+            GetType(Control).GetMethod(mouse, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(grid, {New MouseEventArgs(MouseButtons.Left, 1, box.X + box.Width \ 2, box.Y + box.Height \ 2, 0)})
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' Setup > Manage Instrument Types > Add: the Recording department ticked in the Depts and Groups
+    ''' grid before its fee structure is picked; Edit reopens the saved type.
+    ''' </summary>
+    <Fact>
+    Public Sub InstrumentTypeTickedBeforeItsFeeIsPickedReopensTickedWithTheFeeNamed()
+        Using main = ReportWindowsTests.OpenMain()
+            TestDatabase.Execute("INSERT INTO FeeStructures (FeeStructureID, Name, Active) VALUES (7, 'Deed Fees', 1)")
+            MenuItem(main, "Manage Instrument Types").PerformClick()
+            Dim list = main.MdiChildren.OfType(Of BrateNo.frmInstruments)().Single()
+            Dim shown As Object() = Nothing
+            Using fillIn = WhenShown(Of BrateNo.Forms.Instruments.InstrumentTypeOptionsForm)(
+                Sub(editor)
+                    Find(Of TextBox)(editor, "txtInstName").Text = "Warranty Deed"
+                    Find(Of TextBox)(editor, "txtInstCode").Text = "WD"
+                    Find(Of TabControl)(editor, "TabControl1").SelectedIndex = 1
+                    Dim grid = Find(Of DataGridView)(editor, "gridDepts")
+                    Click(grid, grid.Rows(0).Cells("CheckBoxes"))
+                    Click(grid, grid.Rows(0).Cells("comboFees"))
+                    Click(grid, grid.Rows(0).Cells("comboFees"))
+                    Dim fees = CType(grid.EditingControl, ComboBox)
+                    fees.SelectedIndex = fees.FindStringExact("Deed Fees")
+                    ' Refused, the warnings and the dialog are closed, and nothing is listed.
+                    Using refused = WhenShown(Of BrateNo.frmWarnList)(Sub(warnings)
+                                                                        warnings.Close()
+                                                                        editor.BeginInvoke(New Action(AddressOf editor.Close))
+                                                                    End Sub)
+                        Find(Of Button)(editor, "btnOK").PerformClick()
+                    End Using
+                End Sub)
+                Find(Of Button)(list, "ButtonAdd").PerformClick()
+            End Using
+            Dim saved = Find(Of ListView)(list, "ListViewInstruments").Items.Cast(Of ListViewItem).Single(Function(i) i.Text = "Warranty Deed")
+            saved.Selected = True
+            Using reopen = WhenShown(Of BrateNo.Forms.Instruments.InstrumentTypeOptionsForm)(
+                Sub(editor)
+                    Dim row = Find(Of DataGridView)(editor, "gridDepts").Rows(0)
+                    shown = {row.Cells("CheckBoxes").Value, row.Cells("comboFees").FormattedValue}
+                    editor.Close()
+                End Sub)
+                Find(Of Button)(list, "ButtonEdit").PerformClick()
+            End Using
+            list.Close()
+            Assert.Equal({CObj(True), "Deed Fees"}, shown)
+        End Using
+        Assert.Equal("WD", TestDatabase.Scalar("SELECT Code FROM Instruments WHERE Name = 'Warranty Deed'"))
+    End Sub
+
     <Fact>
     Public Sub SetupListsOpenedFromTheMenuCloseWithTheirCloseButtons()
         Using main = ReportWindowsTests.OpenMain()

@@ -67,6 +67,7 @@ Public Class InstrumentTypeOptionsForm
 
         ' The fee combo column is bound before the grid gets its rows, so the FeeStructureID cell
         ' values can be shown as names.
+        comboFees.CellTemplate = New FeeStructureCell
         comboFees.DataSource = _feesData
         comboFees.DisplayMember = "Name"
         comboFees.ValueMember = "FeeStructureID"
@@ -294,17 +295,35 @@ Public Class InstrumentTypeOptionsForm
     End Sub
 
     ''' <summary>
-    ''' Handling this event stops the grid from showing its default error dialog. One case is a
-    ''' FeeStructureID of 0, which has no matching row in _feesData.
+    ''' Handling this event, even with an empty body, stops the grid from showing its default error
+    ''' dialog. One case is a FeeStructureID of 0, which has no matching row in _feesData.
     ''' </summary>
     Private Sub gridDepts_DataError(sender As Object, e As DataGridViewDataErrorEventArgs) Handles gridDepts.DataError
-        ' A fee structure picked in the grid can come back as its name: the row takes its ID.
-        Dim picked As ComboBox = TryCast(gridDepts.EditingControl, ComboBox)
-        If picked IsNot Nothing AndAlso e.ColumnIndex = comboFees.Index Then
-            CType(gridDepts.Rows(e.RowIndex).DataBoundItem, DataRowView)("FeeStructureID") = picked.SelectedValue
-            gridDepts.CancelEdit()
-        End If
+
     End Sub
+
+    ''' <summary>
+    ''' The fee structure cell as the framework's combo cell binds it, which Mono's does not: it
+    ''' shows the name of its FeeStructureID (none for 0), starts its list there, and takes the
+    ''' FeeStructureID of the one picked (Mono's shows the number, starts at the first and hands on
+    ''' the name, which the row refuses).
+    ''' </summary>
+    Private Class FeeStructureCell
+        Inherits DataGridViewComboBoxCell
+
+        Protected Overrides Function GetFormattedValue(value As Object, rowIndex As Integer, ByRef cellStyle As DataGridViewCellStyle, valueTypeConverter As System.ComponentModel.TypeConverter, formattedValueTypeConverter As System.ComponentModel.TypeConverter, context As DataGridViewDataErrorContexts) As Object
+            Return CType(DataSource, DataTable).Select("FeeStructureID = " & Val(value & "")).Select(Function(fee) fee("Name")).FirstOrDefault()
+        End Function
+
+        Public Overrides Sub InitializeEditingControl(rowIndex As Integer, initialFormattedValue As Object, dataGridViewCellStyle As DataGridViewCellStyle)
+            MyBase.InitializeEditingControl(rowIndex, initialFormattedValue, dataGridViewCellStyle)
+            DataGridView.EditingControl.Text = CStr(initialFormattedValue)
+        End Sub
+
+        Public Overrides Function ParseFormattedValue(formattedValue As Object, cellStyle As DataGridViewCellStyle, formattedValueTypeConverter As System.ComponentModel.TypeConverter, valueTypeConverter As System.ComponentModel.TypeConverter) As Object
+            Return If(CType(DataGridView.EditingControl, ComboBox).SelectedValue, Value)
+        End Function
+    End Class
 
 #End Region
 
@@ -342,10 +361,11 @@ Public Class InstrumentTypeOptionsForm
         rs = cmd.ExecuteReader()
 
         ' These column names must match the grid columns' DataPropertyName values: Selected,
-        ' DeptName and FeeStructureID. Only FeeStructureID has a type (Integer), so the fee combo
-        ' column can match it against FeeStructureID in _feesData. The other columns hold strings,
-        ' and later tests such as = True and Val(...) depend on late-bound conversion.
-        _departmentData.Columns.Add("Selected")
+        ' DeptName and FeeStructureID. Selected is a Boolean, which the check box column draws as
+        ' ticked (Mono's draws no other value ticked), and FeeStructureID an Integer, so the fee
+        ' combo column can match it against FeeStructureID in _feesData. The other columns hold
+        ' strings, and later tests such as Val(...) depend on late-bound conversion.
+        _departmentData.Columns.Add("Selected", GetType(Boolean))
         _departmentData.Columns.Add("DeptID")
         _departmentData.Columns.Add("DeptName")
         _departmentData.Columns.Add("FeeStructureID", GetType(Integer))
