@@ -30,7 +30,7 @@ Public Class BatchScanTests
         Return CType(owner.GetType().GetProperty(name, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public Or Reflection.BindingFlags.Instance).GetValue(owner), T)
     End Function
 
-    ''' <summary>A page whose Code 39 barcode reads <paramref name="barcode"/> (narrow bars 2 pixels, wide 6); none when empty.</summary>
+    ''' <summary>A page whose Code 39 barcode reads <paramref name="barcode"/> (narrow bars 2 pixels, wide 6); none when empty; a TIFF when the name ends so.</summary>
     Private Sub WriteBarcodePage(Optional barcode As String = "REC-2026-000040", Optional file As String = "page1.png")
         Dim patterns As New Dictionary(Of Char, String) From {
             {"*"c, "010010100"}, {"R"c, "100000110"}, {"E"c, "100011000"}, {"C"c, "101001000"}, {"-"c, "010000101"},
@@ -48,7 +48,7 @@ Public Class BatchScanTests
                     x += 2
                 Next
             End Using
-            page.Save(Path.Combine(_resourceFolder, file), Imaging.ImageFormat.Png)
+            page.Save(Path.Combine(_resourceFolder, file), If(file.EndsWith(".tif"), Imaging.ImageFormat.Tiff, Imaging.ImageFormat.Png))
         End Using
     End Sub
 
@@ -152,6 +152,35 @@ Public Class BatchScanTests
         Assert.Equal("2026-000040-0002.tif", TestDatabase.Scalar("SELECT Filename FROM Images WHERE DocID = 40 AND PageNumber = 2"))
         Assert.Equal(2L, CLng(TestDatabase.Scalar("SELECT COUNT(*) FROM Images WHERE DocID = 40")))
         Assert.Equal("2026-000041-0001.tif", TestDatabase.Scalar("SELECT Filename FROM Images WHERE DocID = 41 AND PageNumber = 1"))
+    End Sub
+
+    ''' <summary>
+    ''' The scanner (its stand-in fed from a folder) gives a page whose file carries no resolution (a
+    ''' TIFF as Mono writes it): it comes at the scanner's 200 dpi and is stored at 200 dpi.
+    ''' </summary>
+    <Fact>
+    Public Sub PageWithoutResolutionIsScannedAndStoredAtTheScannersResolution()
+        SelectFreshDatabase()
+        WriteBarcodePage(file:="page1.tif")
+        Environment.SetEnvironmentVariable("BRATENO_SCANNER_FOLDER", _resourceFolder)
+        Try
+            Using main As New BrateNo.frmMain
+                modMain.MainForm = main
+                main.Show()
+                Member(Of ToolStripMenuItem)(main, "BatchScanMenuItem").PerformClick()
+                Dim form = main.MdiChildren.OfType(Of BrateNo.frmBatchScan)().Single()
+                Member(Of ToolStripButton)(form, "tbbScan").PerformClick()
+                AnswerOK("Batch Scanning")
+                Member(Of ToolStripButton)(form, "tbbProcessBatch").PerformClick()
+                modMain.MainForm = Nothing
+            End Using
+        Finally
+            Environment.SetEnvironmentVariable("BRATENO_SCANNER_FOLDER", Nothing)
+        End Try
+
+        Using stored As New Bitmap(Path.Combine(_resourceFolder, "Images", "Recording", "2026", "Mar", "02", "2026-000040-0001.tif"))
+            Assert.Equal({200.0F, 200.0F}, {stored.HorizontalResolution, stored.VerticalResolution})
+        End Using
     End Sub
 
     ''' <summary>In the page view (a thumbnail double-clicked), Page Down shows the next page, Escape the thumbnails again.</summary>

@@ -106,7 +106,8 @@ Partial Public Class frmBatchScan
     Private Sub AddScannedPage(ByVal page As Bitmap)
         Dim scan As New ScanData
         scan.TempFilename = scan.GUID & ".tif"
-        page.Save(sTempPath & scan.TempFilename, Imaging.ImageFormat.Tiff)
+        ' Through the TIFF encoder the program's temp pages take, which keeps the page's resolution (Mono's framework encoder writes none).
+        AtalaImage.FromBitmap(page).Save(sTempPath & scan.TempFilename, New Atalasoft.Imaging.Codec.TiffEncoder(), Nothing)
 
         Dim sBarcode As String = ReadBarcode(page)
         If sBarcode <> "" AndAlso sBarcode.Contains("-") Then
@@ -311,9 +312,7 @@ Partial Public Class frmBatchScan
                     If DocsWithAnnotations.Any(Function(a) a.DocId = scan.DocID AndAlso a.PageNumber = scan.Page) Then
                         docImage.Image = BurnAnnotations(scan)
                     Else
-                        Using bmp As New Bitmap(sTempPath & scan.TempFilename)
-                            docImage.Image = New Bitmap(bmp)
-                        End Using
+                        docImage.Image = New AtalaImage(sTempPath & scan.TempFilename).ToBitmap()
                     End If
                     docImage.Save(autoDoc, db)
                 Next
@@ -343,7 +342,7 @@ Partial Public Class frmBatchScan
         LoadImageForBurn(sFile, imgMain, scan)
         SetRedactionViewMode(False, imgMain)
         imgMain.Burn()
-        Dim burnt As New Bitmap(imgMain.Image.ToBitmap())
+        Dim burnt As Bitmap = imgMain.Image.ToBitmap()
         imgMain.Image = Nothing
         imgMain.Annotations.Layers.Clear()
         Return burnt

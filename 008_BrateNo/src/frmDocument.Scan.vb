@@ -36,7 +36,8 @@ Partial Public Class frmDocument
     ''' <summary>The page goes to a temp file and into dtImages at its place; the pages from there on move up one.</summary>
     Private Sub twainDoc_ImageAcquired(ByVal sender As Object, ByVal e As Atalasoft.Twain.AcquireEventArgs) Handles twainDoc.ImageAcquired
         Dim sFilename As String = Path.Combine(Path.GetTempPath(), Guid.NewGuid.ToString & ".tif")
-        e.Image.Save(sFilename, System.Drawing.Imaging.ImageFormat.Tiff)
+        ' Through the program's TIFF encoder, which keeps the page's resolution (Mono's framework encoder writes none).
+        Atalasoft.Imaging.AtalaImage.FromBitmap(e.Image).Save(sFilename, New Atalasoft.Imaging.Codec.TiffEncoder(), Nothing)
         e.Image.Dispose()
         For Each dr As DataRow In dtImages.Rows
             If Val(dr!Page) >= _scanPage Then dr!Page = Val(dr!Page) + 1
@@ -93,9 +94,7 @@ Partial Public Class frmDocument
                 If Not CBool(dr!New) Then Continue For
                 Dim sTempFile As String = Path.Combine(dr!Path & "", dr!Filename & "")
                 Dim docImage As New Automation.Documents.DocumentImage With {.DocumentId = row.DocID, .PageNumber = dr!Page}
-                Using bmp As New Bitmap(sTempFile)
-                    docImage.Image = New Bitmap(bmp)
-                End Using
+                docImage.Image = New Atalasoft.Imaging.AtalaImage(sTempFile).ToBitmap()
                 docImage.Save(autoDoc, db)
                 File.Delete(sTempFile)
             Next

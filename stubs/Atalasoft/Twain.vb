@@ -1,7 +1,9 @@
 ' Stand-in for Atalasoft's TWAIN acquisition (Atalasoft.Twain). A scanner is a device that can't be had here:
 ' this is a plain stand-in with one source, a feeder loaded from the folder that the appSettings key
 ' "ScannerFolder" (else the environment variable BRATENO_SCANNER_FOLDER) names: each acquisition yields the
-' folder's page images in name order. With no folder named, it yields one blank white letter page (200 dpi).
+' folder's page images in name order, at their resolution; a page whose file carries none (Mono reads it as 0) comes
+' at the device's 200 dpi, as a scanner hands out every page. With no folder named, it yields one blank white letter
+' page (200 dpi).
 Imports System.Configuration
 
 Namespace Atalasoft.Twain
@@ -54,6 +56,8 @@ Namespace Atalasoft.Twain
         Public ReadOnly Property Identity As Identity
 
         Private Shared ReadOnly _pageExtensions As String() = {".tif", ".tiff", ".png", ".bmp", ".jpg", ".jpeg", ".gif"}
+        ''' <summary>The resolution the device scans at (the program asks for none).</summary>
+        Private Const Dpi As Single = 200
 
         ''' <summary>Yields the pages of the folder named (else one blank page), then reports the acquisition finished.</summary>
         Public Sub Acquire()
@@ -61,7 +65,7 @@ Namespace Atalasoft.Twain
             If String.IsNullOrEmpty(folder) Then folder = Environment.GetEnvironmentVariable("BRATENO_SCANNER_FOLDER")
             If String.IsNullOrEmpty(folder) Then
                 Dim page As New Bitmap(1700, 2200)
-                page.SetResolution(200, 200)
+                page.SetResolution(Dpi, Dpi)
                 Using g = Graphics.FromImage(page)
                     g.Clear(Color.White)
                 End Using
@@ -71,7 +75,7 @@ Namespace Atalasoft.Twain
                     ' A copy, so the file is not held open while the page is used.
                     Using stored As New Bitmap(file)
                         Dim page As New Bitmap(stored)
-                        page.SetResolution(stored.HorizontalResolution, stored.VerticalResolution)
+                        page.SetResolution(If(stored.HorizontalResolution > 0, stored.HorizontalResolution, Dpi), If(stored.VerticalResolution > 0, stored.VerticalResolution, Dpi))
                         _owner.OnImageAcquired(New AcquireEventArgs(page))
                     End Using
                 Next
