@@ -155,6 +155,34 @@ Public Class DocumentIndexTests
         End Using
     End Sub
 
+    ''' <summary>
+    ''' Document > Preview Integration XML of a deed with a lot-and-block legal in a subdivision and a
+    ''' section legal, an assessor number and a related document lists each legal and the parcel.
+    ''' </summary>
+    <Fact>
+    Public Sub PreviewIntegrationXmlListsEachLegalAndTheParcelOfADeed()
+        SelectIndexingDatabase()
+        Dim listing As String = Nothing
+        Using form As New BrateNo.frmDocument
+            form.Show()
+            TypeDocument(form, "D-1", Today, "1000")
+            AddLegal(form, "LOT5BLOCK2OAKHILLS", lot:="5", block:="2")
+            AddLegal(form, "32", twp:="12", rge:="34", sec:="5")
+            AddRelated(form, "OLD-1", "miRelatedPartialRelease")
+            F(Of TextEdit)(form, "txtAssessorFrom").Text = "12-345-678"
+            PressEnter(F(Of TextEdit)(form, "txtAssessorFrom"))
+            Click(form, "tbbSave")
+            SetupTests.WhenShown(Of BrateNo.PreviewIntegrationXmlForm)(Sub(preview)
+                                                                           listing = preview.Controls.Find("XmlTextBox", True).Single().Text
+                                                                           preview.Close()
+                                                                       End Sub)
+            Click(form, "PreviewIntegrationBarButton")
+        End Using
+        Dim document = System.Xml.Linq.XElement.Parse(listing)
+        Assert.Equal({"OAK CITYOAK HILLSLot: 5Block: 2", "51234Lot: Block: "}, document.Elements("LegalSummary").Select(Function(l) l.Value))
+        Assert.Equal("12-345-678", document.Element("ParcelNumber").Value)
+    End Sub
+
     Private Shared Function StoredLegals(docId As Long) As String()
         Dim legals As New List(Of String)
         Using command = modMain.SharedConnection.CreateCommand()

@@ -238,7 +238,7 @@ Public Class SetupTests
             Dim ticks = Find(Of CheckedListBox)(merge, "lstMerge")
             Assert.Equal({"Oak Park", "Oak Park Addn"}, ticks.Items.Cast(Of System.Data.DataRowView).Select(Function(r) CStr(r("SubdivisionName"))))
             ticks.SetItemChecked(1, True)
-            Find(Of ComboBox)(merge, "cboKeep").SelectedValue = 10L
+            Find(Of ComboBox)(merge, "cboKeep").SelectedValue = 10
             Find(Of Button)(merge, "btnMerge").PerformClick()
             Assert.Equal(DialogResult.OK, merge.DialogResult)
         End Using

@@ -80,7 +80,11 @@ Public Class HandOnDataReader
     End Function
 
     Public Overrides Function GetSchemaTable() As DataTable
-        Return _inner.GetSchemaTable()
+        Dim schema = _inner.GetSchemaTable()
+        For Each column As DataRow In schema.Rows
+            column("DataType") = GetFieldType(CInt(column("ColumnOrdinal")))
+        Next
+        Return schema
     End Function
 
     Public Overrides Function GetEnumerator() As IEnumerator
@@ -99,7 +103,13 @@ Public Class HandOnDataReader
         Return _inner.GetDataTypeName(ordinal)
     End Function
 
+    ''' <summary>
+    ''' A column declared INTEGER (the schema's INTEGER PRIMARY KEY, SQL Server's int identity) is
+    ''' an Int32, as SQL Server gives it; SQLite types it Int64, which a DataSet that buffers the
+    ''' reader (LINQ to SQL's, for a second query while it is open) then refuses to GetInt32.
+    ''' </summary>
     Public Overrides Function GetFieldType(ByVal ordinal As Integer) As Type
+        If _inner.GetDataTypeName(ordinal) = "INTEGER" Then Return GetType(Integer)
         Return _inner.GetFieldType(ordinal)
     End Function
 
