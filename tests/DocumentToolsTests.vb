@@ -188,7 +188,7 @@ Public Class DocumentToolsTests
     End Sub
 
     ''' <summary>The jobs the printer has taken, done or not (CUPS).</summary>
-    Private Shared Function PrinterJobs(ByVal printer As String) As Integer
+    Friend Shared Function PrinterJobs(ByVal printer As String) As Integer
         Using lpstat = Process.Start(New ProcessStartInfo("lpstat", "-W all -o " & printer) With {.UseShellExecute = False, .RedirectStandardOutput = True})
             Return lpstat.StandardOutput.ReadToEnd().Split({vbLf}, StringSplitOptions.RemoveEmptyEntries).Length
         End Using

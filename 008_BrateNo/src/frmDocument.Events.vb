@@ -507,7 +507,7 @@ Partial Public Class frmDocument
         DeleteDoc()
     End Sub
 
-    Private Sub tbbLabels_ItemClick(ByVal sender As Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles tbbLabels.ItemClick
+    Private Sub tbbLabels_ItemClick(ByVal sender As Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles tbbLabels.ItemClick, blLabels.ItemClick
         Dim messageShown As Boolean = False
         PrintDocLabels(CInt(lDocID), messageShown)
     End Sub
