@@ -93,6 +93,20 @@ Namespace DevExpress.XtraTab
             RaiseEvent SelectedPageChanged(Me, New TabPageChangedEventArgs(prev, page))
         End Sub
 
+        ''' <summary>
+        ''' After a page is taken out or put back: the page selected before stays selected (another
+        ''' when it was the one taken out) and it alone shows, as the vendor's control does; the
+        ''' framework's control keeps the selected index and leaves the page now there hidden.
+        ''' </summary>
+        Friend Sub ShowSelected(selected As TabPage)
+            If selected Is Nothing OrElse Not TabPages.Contains(selected) Then selected = SelectedTab
+            If selected Is Nothing Then Return
+            SelectedTab = selected
+            For Each page As TabPage In TabPages
+                page.Visible = page Is selected
+            Next
+        End Sub
+
         Public Sub BeginInit() Implements ISupportInitialize.BeginInit
         End Sub
 
@@ -121,15 +135,19 @@ Namespace DevExpress.XtraTab
                 If Not value Then
                     _owner = TryCast(Parent, XtraTabControl)
                     If _owner Is Nothing Then Return
+                    Dim selected = _owner.SelectedTab
                     _order = _owner.TabPages.Cast(Of TabPage)().ToList()
                     _owner.TabPages.Remove(Me)
+                    _owner.ShowSelected(If(selected Is Me, Nothing, selected))
                 ElseIf _owner IsNot Nothing Then
+                    Dim selected = _owner.SelectedTab
                     Dim index = 0
                     For Each p In _order
                         If p Is Me Then Exit For
                         If _owner.TabPages.Contains(p) Then index += 1
                     Next
                     _owner.TabPages.Insert(Math.Min(index, _owner.TabPages.Count), Me)
+                    _owner.ShowSelected(selected)
                 End If
             End Set
         End Property
