@@ -183,6 +183,27 @@ Public Class DocumentIndexTests
         Assert.Equal("12-345-678", document.Element("ParcelNumber").Value)
     End Sub
 
+    ''' <summary>A document not in the system released in full stays released through a later save of the document.</summary>
+    <Fact>
+    Public Sub FullReleaseOfADocumentNotInTheSystemIsKeptByALaterSave()
+        SelectIndexingDatabase()
+        Dim docId As Long
+        Using form As New BrateNo.frmDocument
+            form.Show()
+            TypeDocument(form, "D-1", Today, "")
+            AddRelated(form, "OLD-1", "miRelatedFullRelease")
+            Click(form, "tbbSave")
+            docId = form.lDocID
+        End Using
+        Using form As New BrateNo.frmDocument
+            form.OpenDoc(docId)
+            form.Show()
+            Click(form, "tbbUnlock")
+            Click(form, "tbbSave")
+        End Using
+        Assert.Equal("0|1|1", TestDatabase.Scalar("SELECT PartialRelease || '|' || FullRelease || '|' || Released FROM RelatedDocs WHERE DocID = " & docId))
+    End Sub
+
     Private Shared Function StoredLegals(docId As Long) As String()
         Dim legals As New List(Of String)
         Using command = modMain.SharedConnection.CreateCommand()

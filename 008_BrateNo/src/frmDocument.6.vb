@@ -312,7 +312,7 @@ Partial Public Class frmDocument
         rs = cmd.ExecuteReader
         Do While rs.Read
             ' Resetting the structure clears every field for each row. Unlinked references
-            ' therefore keep DocID 0 and Released False because those fields are never assigned.
+            ' therefore keep DocID 0 because that field is never assigned.
             ri = Nothing
             ' A positive RelatedDocID links to an indexed document. Otherwise the row shows the
             ' number, book, page and VolCert stored on the RelatedDocs row itself.
@@ -323,7 +323,6 @@ Partial Public Class frmDocument
                 ri.Page = rs!Page & ""
                 ri.VolCert = rs!VolCert & ""
                 ri.InstrumentType = rs!Name & ""
-                ri.Released = CBool((rs("Released") IsNot Nothing AndAlso rs("Released") IsNot DBNull.Value) AndAlso rs("Released"))
 
                 ' A missing SortOrder takes one more than the last sort used, starting from 0. For
                 ' example, a null after a row with 4 gets 5.
@@ -346,6 +345,7 @@ Partial Public Class frmDocument
                 End If
                 ri.Sort = MaxSort
             End If
+            ri.Released = CBool((rs("Released") IsNot Nothing AndAlso rs("Released") IsNot DBNull.Value) AndAlso rs("Released"))
             ' A full release also marks the row as the original release.
             If rs("FullRelease") = True Then
                 ri.FullRelease = True
