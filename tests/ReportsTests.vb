@@ -191,12 +191,22 @@ Public Class ReportsTests
     End Sub
 
     <Fact>
-    Public Sub BirthAndDeathReportPreviewOpensInTheMainWindow()
+    Public Sub BirthAndDeathReportPreviewOpensInTheMainWindowAndCountsItsRecords()
         Using main = ReportWindowsTests.OpenMain()
+            AddVitalRecord(modMain.SqlConnectionString, "2024-B-0001", #2/1/2024#, "Birth", "ANN", "YOUNG", #1/20/2024#)
+            AddVitalRecord(modMain.SqlConnectionString, "2024-D-0001", #2/2/2024#, "Death", "CARL", "MILLS", #5/5/1940#, #1/30/2024#)
             SetupTests.MenuItem(main, "Birth and Death Report").PerformClick()
             Dim criteria = System.Windows.Forms.Application.OpenForms.OfType(Of BrateNo.Forms.ReportDialogs.BirthDeathRecordReportCriteriaForm)().Single()
+            OptionsTests.Find(Of System.Windows.Forms.RadioButton)(criteria, "BothRadioButton").Checked = True
             CType(criteria.Controls.Find("PreviewButton", True).Single(), System.Windows.Forms.Button).PerformClick()
-            Assert.Single(main.MdiChildren.OfType(Of BrateNo.frmPreview)())
+            Dim preview = main.MdiChildren.OfType(Of BrateNo.frmPreview)().Single()
+
+            ' Its two records, counted under them, and no "No Results Found" above them.
+            RegistrationsTests.WaitFor(Function() ReportWindowsTests.PreviewTexts(main, preview.Text).Count > 0)
+            Dim texts = ReportWindowsTests.PreviewTexts(main, preview.Text)
+            Assert.Contains("2024-D-0001", texts)
+            Assert.DoesNotContain("No Results Found", texts)
+            Assert.Equal("2", texts.Last(Function(t) IsNumeric(t)))
         End Using
     End Sub
 

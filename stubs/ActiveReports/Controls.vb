@@ -194,6 +194,7 @@ Namespace GrapeCity.ActiveReports.SectionReportModel
         Private _count As Integer
         Private _min As Object
         Private _max As Object
+        Private _texts As Integer
         Private ReadOnly _distinct As New HashSet(Of String)
 
         Friend ReadOnly Property IsSummary As Boolean
@@ -203,7 +204,7 @@ Namespace GrapeCity.ActiveReports.SectionReportModel
         End Property
 
         Friend Sub ResetSummary()
-            _sum = 0 : _count = 0 : _min = Nothing : _max = Nothing : _distinct.Clear()
+            _sum = 0 : _count = 0 : _texts = 0 : _min = Nothing : _max = Nothing : _distinct.Clear()
         End Sub
 
         Friend Sub Accumulate(ByVal v As Object, ByVal distinctKey As Object)
@@ -217,6 +218,8 @@ Namespace GrapeCity.ActiveReports.SectionReportModel
                 _sum += d
                 If _min Is Nothing OrElse d < CDec(_min) Then _min = d
                 If _max Is Nothing OrElse d > CDec(_max) Then _max = d
+            ElseIf v.ToString().Trim() <> "" Then
+                _texts += 1
             End If
         End Sub
 
@@ -226,7 +229,7 @@ Namespace GrapeCity.ActiveReports.SectionReportModel
                 Case SummaryFunc.Avg : Return If(_count = 0, 0D, _sum / _count)
                 Case SummaryFunc.Min : Return If(_min, 0D)
                 Case SummaryFunc.Max : Return If(_max, 0D)
-                Case Else : Return _sum
+                Case Else : Return If(_min Is Nothing AndAlso _texts > 0, CObj(_texts), _sum)   ' a sum of texts (a title number) counts them
             End Select
         End Function
     End Class

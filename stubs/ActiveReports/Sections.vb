@@ -59,6 +59,8 @@ Namespace GrapeCity.ActiveReports.SectionReportModel
             Dim bottom As Single = 0
             For Each c In Controls.OrderBy(Function(x) x.Top).ToList()
                 If Not c.Visible Then Continue For
+                ' A page header or footer keeps its height: a control placed below it doesn't print.
+                If (TypeOf Me Is PageHeader OrElse TypeOf Me Is PageFooter) AndAlso c.Top > Height Then Continue For
                 Dim top = c.Top
                 Dim shift = moves.Where(Function(m) m.Key <= top + 0.001!).OrderBy(Function(m) m.Key).Select(Function(m) m.Value).LastOrDefault()
                 Dim items As New List(Of PageItem)
@@ -66,7 +68,8 @@ Namespace GrapeCity.ActiveReports.SectionReportModel
                 For Each i In items
                     band.Items.Add(If(shift = 0, i, i.Moved(0, shift)))
                 Next
-                If Math.Abs(h - c.Height) > 0.001! Then moves.Add(New KeyValuePair(Of Single, Single)(c.Top + c.Height, shift + h - c.Height))
+                ' A line is drawn between its points (its Top and Height are not kept with them): it moves nothing.
+                If Math.Abs(h - c.Height) > 0.001! AndAlso Not TypeOf c Is Line Then moves.Add(New KeyValuePair(Of Single, Single)(c.Top + c.Height, shift + h - c.Height))
                 bottom = Math.Max(bottom, top + shift + h)
             Next
             band.Height = Height
