@@ -20,7 +20,7 @@ Public Class ReceiptTests
     End Function
 
     ''' <summary>Fills a new receipt with one item charging the fee, and the payments.</summary>
-    Private Shared Function NewReceipt(customerId As Integer, fee As Decimal, ParamArray payments As Object()()) As BrateNo.frmReceipt
+    Friend Shared Function NewReceipt(customerId As Integer, fee As Decimal, ParamArray payments As Object()()) As BrateNo.frmReceipt
         Dim form As New BrateNo.frmReceipt
         form.Show()
         ' ciCustomer is what the payment dialog hands the receipt.
@@ -250,7 +250,7 @@ Public Class ReceiptTests
         Dim receiptId As Integer = CInt(TestDatabase.Scalar("SELECT ReceiptID FROM Receipts WHERE ReceiptNumber = '1001'"))
         Assert.Equal("DOE JANE", TestDatabase.Scalar("SELECT CustomerName FROM Receipts WHERE ReceiptID = " & receiptId))
         Assert.Equal("1234", TestDatabase.Scalar("SELECT PaymentReference FROM Transactions WHERE PaymentType = 'Check' AND TransactionType = 'Payment' AND Amount = 10 AND ReceiptID = " & receiptId))
-        Assert.Equal(20D, CDec(TestDatabase.Scalar("SELECT Amount FROM Transactions WHERE PaymentType = 'Cash' AND TransactionType = 'Payment' AND ReceiptID = " & receiptId)))
+        Assert.Equal(20D, CDec(TestDatabase.Scalar("SELECT SUM(Amount) FROM Transactions WHERE PaymentType = 'Cash' AND TransactionType = 'Payment' AND ReceiptID = " & receiptId)))
         Assert.Equal(-5D, CDec(TestDatabase.Scalar("SELECT Amount FROM Transactions WHERE PaymentType = 'Cash' AND TransactionType = 'Refund' AND ReceiptID = " & receiptId)))
     End Sub
 

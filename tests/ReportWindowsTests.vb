@@ -157,6 +157,18 @@ Public Class ReportWindowsTests
             Assert.Contains("2024-000101", statement)
             Assert.Contains("P-2001", statement)
             Assert.Contains("$100.00", statement)
+            main.MdiChildren.OfType(Of BrateNo.frmPreview)().Single().Close()
+
+            ' A charge customer's receipt of 15 saved in the receipt window, paid by a 15 check: its day's statement totals it paid, nothing outstanding.
+            TestDatabase.Execute("INSERT INTO Customers (CustomerID, Name, Credit, Debit, Active) VALUES (8, 'BAY ESCROW', 1, 0, 1)")
+            OptionsTests.Find(Of Button)(ReceiptTests.NewReceipt(8, 15D, New Object() {"Check", 15D, "101"}), "btnSave").PerformClick()
+            dialog = OpenFromMenu(Of BrateNo.Forms.ReportDialogs.CustomerStatementReportForm)(main, MenuItems.CustomerStatementsReport)
+            OptionsTests.Find(Of ComboBox)(dialog, "cboCustomer").SelectedValue = 8
+            OptionsTests.Find(Of BrateNo.CustomDatePicker)(dialog, "StartDate").Text = Today.ToShortDateString()
+            OptionsTests.Find(Of BrateNo.CustomDatePicker)(dialog, "EndDate").Text = Today.ToShortDateString()
+            OptionsTests.Find(Of Button)(dialog, "btnPreview").PerformClick()
+            Dim paid = PreviewTexts(main, "Customer Statement")
+            Assert.Equal({"$15.00", "$0.00", "$0.00", "$0.00"}, paid.Skip(paid.IndexOf("Previous Balance:") - 4).Take(4))
 
             Dim balances = OpenFromMenu(Of BrateNo.Forms.ReportDialogs.AccountBalancesReportForm)(main, MenuItems.AccountBalancesReport)
             OptionsTests.Find(Of BrateNo.CustomDatePicker)(balances, "EffectiveDate").Text = "3/31/2024"

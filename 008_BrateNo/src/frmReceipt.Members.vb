@@ -194,8 +194,9 @@ Partial Public Class frmReceipt
         linkDetails.Visible = lblPOA.Visible
 
         dtPayments.Rows.Clear()
-        cmd.CommandText = SQLCompat("SELECT PaymentType, Amount, PaymentReference FROM Transactions WHERE ReceiptID = " & receiptId & _
-            " AND PaymentType <> 'Charge' AND TransactionType = 'Payment' AND Void = <FALSE /> ORDER BY TransactionID")
+        ' A payment is kept in parts, one an item it paid.
+        cmd.CommandText = SQLCompat("SELECT PaymentType, SUM(Amount) AS Amount, PaymentReference FROM Transactions WHERE ReceiptID = " & receiptId & _
+            " AND PaymentType <> 'Charge' AND TransactionType = 'Payment' AND Void = <FALSE /> GROUP BY PaymentType, PaymentReference ORDER BY MIN(TransactionID)")
         rdr = cmd.ExecuteReader
         While rdr.Read
             dtPayments.Rows.Add(rdr("PaymentType") & "", Val(rdr("Amount") & ""), rdr("PaymentReference") & "")
@@ -307,17 +308,31 @@ Partial Public Class frmReceipt
                 Next
             Next
 
+            ' A payment pays the items in turn, each part kept with its item and document (a statement
+            ' and the open items read what an item was paid); what is left when all are paid, and an
+            ' On Account payment, stay with the receipt.
+            Dim owing = dtEntries.Select().Select(Function(entry) New Object() {entry("ReceiptItemID"), CInt(Val(entry("DocumentID") & "")), CDec(Val(entry("ChargeTotal") & ""))}).ToList()
             For Each dr As DataRow In dtPayments.Rows
                 If dr.RowState = DataRowState.Deleted Then Continue For
-                ' Change comes back from the payment dialog as a negative row, kept as a refund in the
-                ' refund type chosen there.
-                cmd.CommandText = "INSERT INTO Transactions ([ReceiptID], [Amount], [TransactionType], [PaymentType], [PaymentReference], [Void], [ReceiptVoid], CreatedDateStamp) VALUES (" & _
-                    iReceiptID & ", " & Val(dr("Amount") & "") & ", '" & If(Val(dr("Amount") & "") < 0, "Refund", "Payment") & "', ?, ?, 0, 0, '" & Now & "')"
-                cmd.Parameters.Clear()
-                cmd.Parameters.AddWithValue("@PaymentType", dr("PaymentType") & "")
-                cmd.Parameters.AddWithValue("@PaymentReference", dr("Reference") & "")
-                cmd.ExecuteNonQuery()
-                cmd.Parameters.Clear()
+                Dim left As Decimal = Val(dr("Amount") & "")
+                Do
+                    Dim item = If(left > 0 AndAlso dr("PaymentType") & "" <> "On Account", owing.FirstOrDefault(Function(o) CDec(o(2)) > 0), Nothing)
+                    Dim part = If(item Is Nothing, left, Math.Min(left, CDec(item(2))))
+                    ' Change comes back from the payment dialog as a negative row, kept as a refund in the
+                    ' refund type chosen there.
+                    cmd.CommandText = "INSERT INTO Transactions ([ReceiptID], [ReceiptItemID], [DocumentID], [Amount], [TransactionType], [PaymentType], [PaymentReference], [Void], [ReceiptVoid], CreatedDateStamp) VALUES (" & _
+                        iReceiptID & ", ?, ?, ?, '" & If(part < 0, "Refund", "Payment") & "', ?, ?, 0, 0, '" & Now & "')"
+                    cmd.Parameters.Clear()
+                    cmd.Parameters.AddWithValue("@ReceiptItemID", If(item Is Nothing, DBNull.Value, item(0)))
+                    cmd.Parameters.AddWithValue("@DocumentID", If(item Is Nothing, DBNull.Value, item(1)))
+                    cmd.Parameters.AddWithValue("@Amount", part)
+                    cmd.Parameters.AddWithValue("@PaymentType", dr("PaymentType") & "")
+                    cmd.Parameters.AddWithValue("@PaymentReference", dr("Reference") & "")
+                    cmd.ExecuteNonQuery()
+                    cmd.Parameters.Clear()
+                    If item IsNot Nothing Then item(2) = CDec(item(2)) - part
+                    left -= part
+                Loop While left > 0
             Next
 
             DoDebitPayoff(con, trans)
