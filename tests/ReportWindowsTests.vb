@@ -238,7 +238,9 @@ Public Class ReportWindowsTests
     Public Sub RevenueSummaryTotalsEachDaysReceiptsByAccountGroupAndEachReceiptByReceipt()
         Using main = OpenMain()
             TestDatabase.Execute("INSERT INTO AccountGroups (ID, ReportName, Sort) VALUES (1, 'Recording', 1), (2, 'State', 2)",
-                                 "INSERT INTO Accounts (AccountID, Name, GroupId) VALUES (1, 'Recording Fee', 1), (2, 'State Tax', 2)")
+                                 "INSERT INTO Accounts (AccountID, Name, GroupId) VALUES (1, 'Recording Fee', 1), (2, 'State Tax', 2)",
+                                 "INSERT INTO Receipts (ReceiptID, ReceiptNumber, Type, ReceiptDateTime, Void) VALUES (10, 'A-1', 'Adjustment', '2024-03-04 15:00:00', 0), (11, 'A-2', 'Adjustment', '2024-03-04 16:00:00', 0)",
+                                 "INSERT INTO Transactions (ReceiptID, AccountID, Amount, TransactionType, PaymentType, Void) VALUES (10, 1, 12.5, 'Overage', 'Cash', 0), (11, 1, -5, 'NSF', 'Cash', 0)")
             ReportsTests.AddReceipt(modMain.SqlConnectionString, "R-1001", #3/4/2024 9:00:00 AM#, "Cash", False, Tuple.Create(1, 25D), Tuple.Create(2, 10.5D))
             ReportsTests.AddReceipt(modMain.SqlConnectionString, "R-1002", #3/4/2024 2:30:00 PM#, "Check", False, Tuple.Create(1, 40D))
             ReportsTests.AddReceipt(modMain.SqlConnectionString, "R-1003", #3/5/2024 10:00:00 AM#, "Cash", False, Tuple.Create(2, 7D))
@@ -248,13 +250,13 @@ Public Class ReportWindowsTests
             OptionsTests.Find(Of Button)(dialog, "btnPreview").PerformClick()
             RegistrationsTests.WaitFor(Function() PreviewTexts(main, "Revenue Summary").Count > 0)
 
-            ' 3/4: 65 recording and 10.50 state, 75.50 in all; 3/5: 7 state.
+            ' 3/4: 65 charged and 12.50 and -5 adjusted in recording, 10.50 in state, 83 in all; 3/5: 7 state.
             Dim byDay = PreviewTexts(main, "Revenue Summary")
             Assert.Contains("Recording", byDay)
-            Assert.Contains("$65.00", byDay)
+            Assert.Contains("$72.50", byDay)
             Assert.Contains("$10.50", byDay)
-            Assert.Contains("$75.50", byDay)
-            Assert.Contains((82.5D).ToString("C"), byDay)
+            Assert.Contains("$83.00", byDay)
+            Assert.Contains((90D).ToString("C"), byDay)
             main.MdiChildren.OfType(Of BrateNo.frmPreview)().Single().Close()
 
             dialog = OpenFromMenu(Of BrateNo.Forms.ReportDialogs.ReceiptReportsForm)(main, MenuItems.ReceiptReports)

@@ -55,7 +55,8 @@ Public Class ReportsTests
     End Sub
 
     ''' <summary>
-    ''' A receipt with its fee postings on revenue accounts and its payment.
+    ''' A receipt with its fees charged on revenue accounts (stored negative, as the receipt window
+    ''' saves them) and its payment.
     ''' </summary>
     Friend Shared Sub AddReceipt(connectionString As String, number As String, receiptDate As Date, paymentType As String, voided As Boolean, ParamArray fees() As Tuple(Of Integer, Decimal))
         Using context As New BrateNo.DataAccess.Data.BrateNoDataContext(connectionString)
@@ -64,7 +65,7 @@ Public Class ReportsTests
             context.ReceiptEntities.Add(receipt)
             context.SaveChanges()
             For Each fee In fees
-                context.TransactionEntities.Add(New BrateNo.Common.Entities.TransactionEntity With {.ReceiptId = receipt.ReceiptId, .AccountId = fee.Item1, .Amount = fee.Item2, .TransactionType = "Fee", .Void = False})
+                context.TransactionEntities.Add(New BrateNo.Common.Entities.TransactionEntity With {.ReceiptId = receipt.ReceiptId, .AccountId = fee.Item1, .Amount = -fee.Item2, .TransactionType = "Document", .PaymentType = "Charge", .Void = False})
             Next
             context.TransactionEntities.Add(New BrateNo.Common.Entities.TransactionEntity With {.ReceiptId = receipt.ReceiptId, .Amount = fees.Sum(Function(fee) fee.Item2), .TransactionType = "Payment", .PaymentType = paymentType, .Void = False})
             context.SaveChanges()

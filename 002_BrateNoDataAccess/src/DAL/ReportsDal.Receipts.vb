@@ -13,9 +13,10 @@ Namespace DAL
 #Region "Receipt, revenue and eRecording fee reports"
 
         ''' <summary>
-        ''' One row per revenue posting (a transaction on a revenue account) of the receipts, with the
-        ''' account's group, the receipt's payment type and the instrument groups of its document;
-        ''' the criteria's filter is applied to these rows.
+        ''' One row per revenue posting of the receipts: a charge (stored negative, PaymentType
+        ''' 'Charge') as the amount charged, an adjustment on its revenue account as stored; what was
+        ''' paid on account is no revenue. Each with the account's group, the receipt's payment type
+        ''' and the instrument groups of its document; the criteria's filter is applied to these rows.
         ''' </summary>
         Public Function GetRevenueSummaryReportData(criteria As RevenueSummaryReportCriteria(Of RevenueSummaryReportItem)) As List(Of RevenueSummaryReportItem)
             Dim items As List(Of RevenueSummaryReportItem)
@@ -23,6 +24,7 @@ Namespace DAL
                 Dim rows = (From transaction In dataContext.TransactionEntities
                             Where transaction.AccountId.HasValue AndAlso transaction.AccountId.Value > 0
                             Join receipt In dataContext.ReceiptEntities On transaction.ReceiptId Equals receipt.ReceiptId
+                            Where transaction.PaymentType = "Charge" OrElse receipt.Type = "Adjustment"
                             Join account In dataContext.AccountEntities On transaction.AccountId Equals account.AccountId
                             Group Join receiptItem In dataContext.ReceiptItemEntities On transaction.ReceiptItemId Equals receiptItem.ReceiptItemId Into foundItems = Group
                             From receiptItem In foundItems.DefaultIfEmpty()
@@ -50,7 +52,7 @@ Namespace DAL
                                             .PaymentType = paymentType,
                                             .ReceiptNumber = row.receipt.ReceiptNumber,
                                             .ReceiptDateTime = receiptDate,
-                                            .ReceiptTotal = row.transaction.Amount.GetValueOrDefault(),
+                                            .ReceiptTotal = If(row.receipt.Type = "Adjustment", 1, -1) * row.transaction.Amount.GetValueOrDefault(),
                                             .ReceiptDay = receiptDate.Date,
                                             .ReceiptMonth = receiptDate.Month,
                                             .ReceiptYear = receiptDate.Year,
