@@ -97,7 +97,10 @@ Namespace BrateNo
                 Case MenuItems.ManageBookTypes : dialog = New Global.BrateNo.Forms.Documents.BookTypesList
                 Case MenuItems.InstrumentListReport : dialog = New Global.BrateNo.frmInstrumentList
                 Case MenuItems.GlobalOptions : dialog = New Global.BrateNo.frmOptions
-                Case MenuItems.ReceiptAuditLogReport : form = New Global.BrateNo.frmReceiptAuditReport
+                Case MenuItems.ReceiptAuditLogReport
+                    ' A report's criteria window: owned by the main window, which hosts its preview.
+                    Dim criteria As New Global.BrateNo.frmReceiptAuditReport
+                    criteria.Show(Me)
                 Case MenuItems.AddReceipt : form = New Global.BrateNo.frmReceipt
                 Case MenuItems.ManageSecurity : form = New Global.BrateNo.frmSecurity
                 Case MenuItems.ManageInstrumentTypes : form = New Global.BrateNo.frmInstruments

@@ -299,7 +299,8 @@ Public Class frmReceiptAuditReport
         Application.DoEvents()
 
         SetFormLockState(True)
-        If DoReport(True) Then Me.Hide() ' preview
+        ' Mono raises no Activated when the message box closes: with no records the window unlocks as Activated does.
+        If DoReport(True) Then Me.Hide() Else frmReceiptAuditReport_Activated(Me, EventArgs.Empty) ' preview
         Me.Cursor = Cursors.Default
         Application.DoEvents()
 
