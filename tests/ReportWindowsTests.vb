@@ -295,7 +295,7 @@ Public Class ReportWindowsTests
     Public Sub IndexReportListsEachDocumentUnderItsGranteesAndItsLegals()
         Using main = OpenMain()
             TestDatabase.Execute("INSERT INTO Instruments (InstrumentID, Name) VALUES (5, 'WARRANTY DEED')",
-                                 "INSERT INTO Documents (DocID, DocNumber, DepartmentID, RecordDateTime) VALUES (1, '2024-000101', 1, '2024-03-05 09:15:00'), (2, '2024-000102', 1, '2024-04-06 10:00:00')",
+                                 "INSERT INTO Documents (DocID, DocNumber, DepartmentID, RecordDateTime, Consideration) VALUES (1, '2024-000101', 1, '2024-03-05 09:15:00', 150000), (2, '2024-000102', 1, '2024-04-06 10:00:00', NULL)",
                                  "INSERT INTO DocInstruments (DocID, InstrumentID, IsPrimary, Book, Page) VALUES (1, 5, 1, '12', '345'), (2, 5, 1, '12', '346')",
                                  "INSERT INTO Parties (DocID, PartyType, SortOrder, PartyName) VALUES (1, 1, 1, 'SMITH JOHN'), (1, 2, 1, 'JONES MARY'), (1, 2, 2, 'ADAMS ANN'), (2, 2, 1, 'LATER LARRY')",
                                  "INSERT INTO Subdivisions (SubdivisionID, SubdivisionName) VALUES (3, 'OAK HILLS')",
@@ -305,8 +305,9 @@ Public Class ReportWindowsTests
             OptionsTests.Find(Of BrateNo.CustomDatePicker)(dialog, "EndDate").Text = "3/31/2024"
             OptionsTests.Find(Of Button)(dialog, "btnPreview").PerformClick()
 
-            ' The deed under each of its grantees by name, the other grantee listed beneath, with its grantor and legal.
+            ' The deed under each of its grantees by name, the other grantee listed beneath, with its grantor, consideration and legal.
             Dim grantees = PreviewTexts(main, "Index Report")
+            Assert.Equal(2, grantees.Where(Function(t) t = "$150,000.00").Count())
             Assert.Equal({"ADAMS ANN", "JONES MARY", "JONES MARY", "ADAMS ANN"}, grantees.Where(Function(t) t = "ADAMS ANN" OrElse t = "JONES MARY"))
             Assert.Equal(2, grantees.Where(Function(t) t = "2024-000101").Count())
             Assert.Contains("SMITH JOHN", grantees)

@@ -204,6 +204,7 @@ Namespace DAL
                     .VolCert = item.row.DocInstrument.VolCert,
                     .Consideration = If(item.row.Document.Consideration.HasValue, FormatCurrency(item.row.Document.Consideration.Value), String.Empty),
                     .MortgageAmount = If(item.row.Document.MortgageAmount.HasValue, FormatCurrency(item.row.Document.MortgageAmount.Value), String.Empty),
+                    .ConsiderationMortgage = BrateNo.Common.Core.FormatHelpers.FormatConsiderationMortgageString(item.row.Document.Consideration, item.row.Document.MortgageAmount),
                     .FileNumber = item.row.Document.FileNumber,
                     .ReleasedBy = item.row.Document.ReleasedBy,
                     .UCCDescription = item.row.Document.UCCDescription,
