@@ -29,7 +29,7 @@ Public Class ReportWindowsTests
     End Function
 
     ''' <summary>The texts the preview window of that title shows on its pages, in order.</summary>
-    Private Shared Function PreviewTexts(ByVal main As BrateNo.frmMain, ByVal title As String) As List(Of String)
+    Friend Shared Function PreviewTexts(ByVal main As BrateNo.frmMain, ByVal title As String) As List(Of String)
         Dim preview = main.MdiChildren.OfType(Of BrateNo.frmPreview)().Single(Function(p) p.Text = title)
         Dim texts As New List(Of String)
         For Each page In OptionsTests.Find(Of GrapeCity.ActiveReports.Viewer.Win.Viewer)(preview, "arView").Document.Pages
@@ -157,6 +157,18 @@ Public Class ReportWindowsTests
             Assert.Contains("2024-000101", statement)
             Assert.Contains("P-2001", statement)
             Assert.Contains("$100.00", statement)
+            main.MdiChildren.OfType(Of BrateNo.frmPreview)().Single().Close()
+
+            ' A charge customer's receipt of 15 saved in the receipt window, paid by a 15 check: its day's statement totals it paid, nothing outstanding.
+            TestDatabase.Execute("INSERT INTO Customers (CustomerID, Name, Credit, Debit, Active) VALUES (8, 'BAY ESCROW', 1, 0, 1)")
+            OptionsTests.Find(Of Button)(ReceiptTests.NewReceipt(8, 15D, New Object() {"Check", 15D, "101"}), "btnSave").PerformClick()
+            dialog = OpenFromMenu(Of BrateNo.Forms.ReportDialogs.CustomerStatementReportForm)(main, MenuItems.CustomerStatementsReport)
+            OptionsTests.Find(Of ComboBox)(dialog, "cboCustomer").SelectedValue = 8
+            OptionsTests.Find(Of BrateNo.CustomDatePicker)(dialog, "StartDate").Text = Today.ToShortDateString()
+            OptionsTests.Find(Of BrateNo.CustomDatePicker)(dialog, "EndDate").Text = Today.ToShortDateString()
+            OptionsTests.Find(Of Button)(dialog, "btnPreview").PerformClick()
+            Dim paid = PreviewTexts(main, "Customer Statement")
+            Assert.Equal({"$15.00", "$0.00", "$0.00", "$0.00"}, paid.Skip(paid.IndexOf("Previous Balance:") - 4).Take(4))
 
             Dim balances = OpenFromMenu(Of BrateNo.Forms.ReportDialogs.AccountBalancesReportForm)(main, MenuItems.AccountBalancesReport)
             OptionsTests.Find(Of BrateNo.CustomDatePicker)(balances, "EffectiveDate").Text = "3/31/2024"
@@ -226,7 +238,9 @@ Public Class ReportWindowsTests
     Public Sub RevenueSummaryTotalsEachDaysReceiptsByAccountGroupAndEachReceiptByReceipt()
         Using main = OpenMain()
             TestDatabase.Execute("INSERT INTO AccountGroups (ID, ReportName, Sort) VALUES (1, 'Recording', 1), (2, 'State', 2)",
-                                 "INSERT INTO Accounts (AccountID, Name, GroupId) VALUES (1, 'Recording Fee', 1), (2, 'State Tax', 2)")
+                                 "INSERT INTO Accounts (AccountID, Name, GroupId) VALUES (1, 'Recording Fee', 1), (2, 'State Tax', 2)",
+                                 "INSERT INTO Receipts (ReceiptID, ReceiptNumber, Type, ReceiptDateTime, Void) VALUES (10, 'A-1', 'Adjustment', '2024-03-04 15:00:00', 0), (11, 'A-2', 'Adjustment', '2024-03-04 16:00:00', 0)",
+                                 "INSERT INTO Transactions (ReceiptID, AccountID, Amount, TransactionType, PaymentType, Void) VALUES (10, 1, 12.5, 'Overage', 'Cash', 0), (11, 1, -5, 'NSF', 'Cash', 0)")
             ReportsTests.AddReceipt(modMain.SqlConnectionString, "R-1001", #3/4/2024 9:00:00 AM#, "Cash", False, Tuple.Create(1, 25D), Tuple.Create(2, 10.5D))
             ReportsTests.AddReceipt(modMain.SqlConnectionString, "R-1002", #3/4/2024 2:30:00 PM#, "Check", False, Tuple.Create(1, 40D))
             ReportsTests.AddReceipt(modMain.SqlConnectionString, "R-1003", #3/5/2024 10:00:00 AM#, "Cash", False, Tuple.Create(2, 7D))
@@ -236,13 +250,13 @@ Public Class ReportWindowsTests
             OptionsTests.Find(Of Button)(dialog, "btnPreview").PerformClick()
             RegistrationsTests.WaitFor(Function() PreviewTexts(main, "Revenue Summary").Count > 0)
 
-            ' 3/4: 65 recording and 10.50 state, 75.50 in all; 3/5: 7 state.
+            ' 3/4: 65 charged and 12.50 and -5 adjusted in recording, 10.50 in state, 83 in all; 3/5: 7 state.
             Dim byDay = PreviewTexts(main, "Revenue Summary")
             Assert.Contains("Recording", byDay)
-            Assert.Contains("$65.00", byDay)
+            Assert.Contains("$72.50", byDay)
             Assert.Contains("$10.50", byDay)
-            Assert.Contains("$75.50", byDay)
-            Assert.Contains((82.5D).ToString("C"), byDay)
+            Assert.Contains("$83.00", byDay)
+            Assert.Contains((90D).ToString("C"), byDay)
             main.MdiChildren.OfType(Of BrateNo.frmPreview)().Single().Close()
 
             dialog = OpenFromMenu(Of BrateNo.Forms.ReportDialogs.ReceiptReportsForm)(main, MenuItems.ReceiptReports)
@@ -281,7 +295,7 @@ Public Class ReportWindowsTests
     Public Sub IndexReportListsEachDocumentUnderItsGranteesAndItsLegals()
         Using main = OpenMain()
             TestDatabase.Execute("INSERT INTO Instruments (InstrumentID, Name) VALUES (5, 'WARRANTY DEED')",
-                                 "INSERT INTO Documents (DocID, DocNumber, DepartmentID, RecordDateTime) VALUES (1, '2024-000101', 1, '2024-03-05 09:15:00'), (2, '2024-000102', 1, '2024-04-06 10:00:00')",
+                                 "INSERT INTO Documents (DocID, DocNumber, DepartmentID, RecordDateTime, Consideration) VALUES (1, '2024-000101', 1, '2024-03-05 09:15:00', 150000), (2, '2024-000102', 1, '2024-04-06 10:00:00', NULL)",
                                  "INSERT INTO DocInstruments (DocID, InstrumentID, IsPrimary, Book, Page) VALUES (1, 5, 1, '12', '345'), (2, 5, 1, '12', '346')",
                                  "INSERT INTO Parties (DocID, PartyType, SortOrder, PartyName) VALUES (1, 1, 1, 'SMITH JOHN'), (1, 2, 1, 'JONES MARY'), (1, 2, 2, 'ADAMS ANN'), (2, 2, 1, 'LATER LARRY')",
                                  "INSERT INTO Subdivisions (SubdivisionID, SubdivisionName) VALUES (3, 'OAK HILLS')",
@@ -291,8 +305,9 @@ Public Class ReportWindowsTests
             OptionsTests.Find(Of BrateNo.CustomDatePicker)(dialog, "EndDate").Text = "3/31/2024"
             OptionsTests.Find(Of Button)(dialog, "btnPreview").PerformClick()
 
-            ' The deed under each of its grantees by name, the other grantee listed beneath, with its grantor and legal.
+            ' The deed under each of its grantees by name, the other grantee listed beneath, with its grantor, consideration and legal.
             Dim grantees = PreviewTexts(main, "Index Report")
+            Assert.Equal(2, grantees.Where(Function(t) t = "$150,000.00").Count())
             Assert.Equal({"ADAMS ANN", "JONES MARY", "JONES MARY", "ADAMS ANN"}, grantees.Where(Function(t) t = "ADAMS ANN" OrElse t = "JONES MARY"))
             Assert.Equal(2, grantees.Where(Function(t) t = "2024-000101").Count())
             Assert.Contains("SMITH JOHN", grantees)

@@ -55,7 +55,8 @@ Public Class ReportsTests
     End Sub
 
     ''' <summary>
-    ''' A receipt with its fee postings on revenue accounts and its payment.
+    ''' A receipt with its fees charged on revenue accounts (stored negative, as the receipt window
+    ''' saves them) and its payment.
     ''' </summary>
     Friend Shared Sub AddReceipt(connectionString As String, number As String, receiptDate As Date, paymentType As String, voided As Boolean, ParamArray fees() As Tuple(Of Integer, Decimal))
         Using context As New BrateNo.DataAccess.Data.BrateNoDataContext(connectionString)
@@ -64,7 +65,7 @@ Public Class ReportsTests
             context.ReceiptEntities.Add(receipt)
             context.SaveChanges()
             For Each fee In fees
-                context.TransactionEntities.Add(New BrateNo.Common.Entities.TransactionEntity With {.ReceiptId = receipt.ReceiptId, .AccountId = fee.Item1, .Amount = fee.Item2, .TransactionType = "Fee", .Void = False})
+                context.TransactionEntities.Add(New BrateNo.Common.Entities.TransactionEntity With {.ReceiptId = receipt.ReceiptId, .AccountId = fee.Item1, .Amount = -fee.Item2, .TransactionType = "Document", .PaymentType = "Charge", .Void = False})
             Next
             context.TransactionEntities.Add(New BrateNo.Common.Entities.TransactionEntity With {.ReceiptId = receipt.ReceiptId, .Amount = fees.Sum(Function(fee) fee.Item2), .TransactionType = "Payment", .PaymentType = paymentType, .Void = False})
             context.SaveChanges()
@@ -191,12 +192,22 @@ Public Class ReportsTests
     End Sub
 
     <Fact>
-    Public Sub BirthAndDeathReportPreviewOpensInTheMainWindow()
+    Public Sub BirthAndDeathReportPreviewOpensInTheMainWindowAndCountsItsRecords()
         Using main = ReportWindowsTests.OpenMain()
+            AddVitalRecord(modMain.SqlConnectionString, "2024-B-0001", #2/1/2024#, "Birth", "ANN", "YOUNG", #1/20/2024#)
+            AddVitalRecord(modMain.SqlConnectionString, "2024-D-0001", #2/2/2024#, "Death", "CARL", "MILLS", #5/5/1940#, #1/30/2024#)
             SetupTests.MenuItem(main, "Birth and Death Report").PerformClick()
             Dim criteria = System.Windows.Forms.Application.OpenForms.OfType(Of BrateNo.Forms.ReportDialogs.BirthDeathRecordReportCriteriaForm)().Single()
+            OptionsTests.Find(Of System.Windows.Forms.RadioButton)(criteria, "BothRadioButton").Checked = True
             CType(criteria.Controls.Find("PreviewButton", True).Single(), System.Windows.Forms.Button).PerformClick()
-            Assert.Single(main.MdiChildren.OfType(Of BrateNo.frmPreview)())
+            Dim preview = main.MdiChildren.OfType(Of BrateNo.frmPreview)().Single()
+
+            ' Its two records, counted under them, and no "No Results Found" above them.
+            RegistrationsTests.WaitFor(Function() ReportWindowsTests.PreviewTexts(main, preview.Text).Count > 0)
+            Dim texts = ReportWindowsTests.PreviewTexts(main, preview.Text)
+            Assert.Contains("2024-D-0001", texts)
+            Assert.DoesNotContain("No Results Found", texts)
+            Assert.Equal("2", texts.Last(Function(t) IsNumeric(t)))
         End Using
     End Sub
 
