@@ -1,8 +1,9 @@
 ' Stand-in for the VB PowerPacks DataRepeater (Microsoft.VisualBasic.PowerPacks), which is not to be had: a
 ' scrolling list with one item a row of the data source. Each item is a copy of ItemTemplate whose controls are
-' copies of the template's controls, bound to that row the way the template's controls are bound; DrawItem is
-' raised as an item is shown, the item clicked becomes the current one (the data source's position follows),
-' and Delete on an item raises DeletingItems and then takes the row out unless cancelled.
+' copies of the template's controls, bound to that row the way the template's controls are bound, and handled by
+' the handlers the program joined to the template's controls; DrawItem is raised as an item is shown and again
+' on Refresh, a changed row shows its values again, the item clicked becomes the current one (the data source's
+' position follows), and Delete on an item raises DeletingItems and then takes the row out unless cancelled.
 
 Namespace Microsoft.VisualBasic.PowerPacks
 
@@ -107,9 +108,41 @@ Namespace Microsoft.VisualBasic.PowerPacks
             If _dataSource IsNot Nothing Then DataSource = _dataSource
         End Sub
 
-        ''' <summary>Rows added, taken out or reset rebuild the items; a change inside a row is shown by its bindings.</summary>
+        ''' <summary>Rows added, taken out or reset rebuild the items; a changed row's item reads its values again (but in the box being typed in).</summary>
         Private Sub OnListChanged(sender As Object, e As ListChangedEventArgs)
-            If e.ListChangedType <> ListChangedType.ItemChanged Then BuildItems()
+            If e.ListChangedType <> ListChangedType.ItemChanged Then
+                BuildItems()
+            ElseIf Not _reading AndAlso e.NewIndex >= 0 AndAlso e.NewIndex < _items.Count Then
+                ' A box shown again writes its value back (Mono pulls a binding as its control changes): that change is not read again.
+                _reading = True
+                ReadValues(_items(e.NewIndex))
+                _reading = False
+            End If
+        End Sub
+
+        Private _reading As Boolean
+
+        Private Shared Sub ReadValues(parent As Control)
+            For Each c As Control In parent.Controls
+                If Not c.Focused Then
+                    For Each b As Binding In c.DataBindings
+                        b.ReadValue()
+                    Next
+                End If
+                ReadValues(c)
+            Next
+        End Sub
+
+        ''' <summary>Redraws the items: DrawItem is raised for each again.</summary>
+        Public Overrides Sub Refresh()
+            MyBase.Refresh()
+            DrawItems()
+        End Sub
+
+        Private Sub DrawItems()
+            For Each item In _items
+                RaiseEvent DrawItem(Me, New DataRepeaterItemEventArgs(item))
+            Next
         End Sub
 
         Private Sub BuildItems()
@@ -129,9 +162,7 @@ Namespace Microsoft.VisualBasic.PowerPacks
             Next
             _currentIndex = If(count = 0, -1, Math.Max(0, Math.Min(If(_manager Is Nothing, 0, _manager.Position), count - 1)))
             ' Items are drawn once all are there, so CurrentItem can be read while one is drawn.
-            For Each item In _items
-                RaiseEvent DrawItem(Me, New DataRepeaterItemEventArgs(item))
-            Next
+            DrawItems()
             ResumeLayout()
         End Sub
 
@@ -141,16 +172,18 @@ Namespace Microsoft.VisualBasic.PowerPacks
             For Each c As Control In ItemTemplate.Controls
                 item.Controls.Add(CopyOf(c, row))
             Next
+            ' Mono binds a control's bindings when its binding context is set, not when it is put on a parent that has one.
+            item.BindingContext = BindingContext
             AddHandler item.Enter, Sub() If _currentIndex <> item.ItemIndex Then CurrentItemIndex = item.ItemIndex
             HandOnKeys(item)
             AddHandler item.Click, Sub() CurrentItemIndex = item.ItemIndex
             Return item
         End Function
 
-        ''' <summary>Keys pressed in an item's controls come to the repeater (Delete takes the row out).</summary>
+        ''' <summary>Delete pressed in an item's controls takes the row out, as on the repeater (their other keys reach the template's handlers).</summary>
         Private Sub HandOnKeys(parent As Control)
             For Each c As Control In parent.Controls
-                AddHandler c.KeyDown, Sub(sender, e) OnKeyDown(e)
+                AddHandler c.KeyDown, Sub(sender, e) DeleteOn(e)
                 HandOnKeys(c)
             Next
         End Sub
@@ -172,8 +205,10 @@ Namespace Microsoft.VisualBasic.PowerPacks
                     DirectCast(copy, ComboBox).Items.Add(entry)
                 Next
             End If
+            HandOnHandlers(template, copy)
             For Each b As Binding In template.DataBindings
-                copy.DataBindings.Add(New Binding(b.PropertyName, row, b.BindingMemberInfo.BindingField, b.FormattingEnabled, b.DataSourceUpdateMode) With {.NullValue = b.NullValue, .FormatString = b.FormatString})
+                ' FormattingEnabled is set again: Mono's Binding drops the constructor's.
+                copy.DataBindings.Add(New Binding(b.PropertyName, row, b.BindingMemberInfo.BindingField, b.FormattingEnabled, b.DataSourceUpdateMode) With {.FormattingEnabled = b.FormattingEnabled, .NullValue = b.NullValue, .FormatString = b.FormatString})
             Next
             For Each child As Control In template.Controls
                 copy.Controls.Add(CopyOf(child, row))
@@ -181,8 +216,29 @@ Namespace Microsoft.VisualBasic.PowerPacks
             Return copy
         End Function
 
+        ''' <summary>The handlers of the program's forms and controls joined to the template's events are joined to the copy's.</summary>
+        Private Shared Sub HandOnHandlers(template As Control, copy As Control)
+            Dim events = GetType(Component).GetProperty("Events", System.Reflection.BindingFlags.NonPublic Or System.Reflection.BindingFlags.Instance)
+            Dim from = DirectCast(events.GetValue(template), EventHandlerList), [to] = DirectCast(events.GetValue(copy), EventHandlerList)
+            Dim type = template.GetType()
+            While type IsNot Nothing
+                ' The events' keys are the static objects the control classes keep them under.
+                For Each key In type.GetFields(System.Reflection.BindingFlags.Static Or System.Reflection.BindingFlags.Public Or System.Reflection.BindingFlags.NonPublic Or System.Reflection.BindingFlags.DeclaredOnly).Where(Function(f) f.FieldType Is GetType(Object)).Select(Function(f) f.GetValue(Nothing))
+                    If from(key) Is Nothing Then Continue For
+                    For Each handler In from(key).GetInvocationList().Where(Function(d) TypeOf d.Target Is ContainerControl AndAlso d.Target IsNot template)
+                        [to].AddHandler(key, handler)
+                    Next
+                Next
+                type = type.BaseType
+            End While
+        End Sub
+
         Protected Overrides Sub OnKeyDown(e As KeyEventArgs)
             MyBase.OnKeyDown(e)
+            DeleteOn(e)
+        End Sub
+
+        Private Sub DeleteOn(e As KeyEventArgs)
             If e.KeyCode = Keys.Delete AndAlso Not e.Handled AndAlso _currentIndex >= 0 AndAlso _manager IsNot Nothing Then
                 Dim args As New DataRepeaterAddRemoveItemsCancelEventArgs(_currentIndex, 1)
                 RaiseEvent DeletingItems(Me, args)
@@ -190,11 +246,12 @@ Namespace Microsoft.VisualBasic.PowerPacks
             End If
         End Sub
 
+        ''' <summary>The items take the new width before Resize is raised (the framework lays a control out before it), so its handlers place their controls in the wider items.</summary>
         Protected Overrides Sub OnResize(eventargs As EventArgs)
-            MyBase.OnResize(eventargs)
             For Each item In _items
                 item.Width = Math.Max(ItemTemplate.Width, ClientSize.Width - SystemInformation.VerticalScrollBarWidth)
             Next
+            MyBase.OnResize(eventargs)
         End Sub
     End Class
 
