@@ -45,21 +45,26 @@ Public Class CustomDatePicker
     End Property
 
     ''' <summary>
-    ''' The date in the box, or Nothing when it holds none; setting Nothing clears the box.
+    ''' The date in the box at the time of day it was given (the box shows the date alone), or Nothing
+    ''' when it holds none; setting Nothing clears the box.
     ''' </summary>
     <System.ComponentModel.Browsable(False)> _
     Public Property [Date] As Date?
         Get
-            Return DateValue
+            If Not HasDate Then Return Nothing
+            Return DateOnly.Value.Add(_timeOfDay)
         End Get
         Set(value As Date?)
             If value.HasValue Then
                 DateTextBox.Text = value.Value.ToShortDateString
+                _timeOfDay = value.Value.TimeOfDay
             Else
                 DateTextBox.Text = ""
             End If
         End Set
     End Property
+
+    Private _timeOfDay As TimeSpan
 
     ''' <summary>
     ''' The date without its time of day.

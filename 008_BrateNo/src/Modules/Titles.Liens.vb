@@ -49,6 +49,8 @@ Namespace CSA.Titles
             Public Event PropertyChanged As PropertyChangedEventHandler Implements INotifyPropertyChanged.PropertyChanged
 
             Private _amount As Decimal?
+            Private _released As Boolean? = False
+            Private _releaseDateTime As Date?
 
             Public Property ID As Integer
             Public Property TitleID As Integer
@@ -57,8 +59,26 @@ Namespace CSA.Titles
             Public Property Line2 As String
             Public Property Line3 As String
             Public Property Line4 As String
-            Public Property Released As Boolean? = False
+            ''' <summary>Released and its date, set by the row's Released box, show in the row.</summary>
+            Public Property Released As Boolean?
+                Get
+                    Return _released
+                End Get
+                Set(value As Boolean?)
+                    _released = value
+                    RaiseEvent PropertyChanged(Me, New PropertyChangedEventArgs("Released"))
+                End Set
+            End Property
+
             Public Property ReleaseDateTime As Date?
+                Get
+                    Return _releaseDateTime
+                End Get
+                Set(value As Date?)
+                    _releaseDateTime = value
+                    RaiseEvent PropertyChanged(Me, New PropertyChangedEventArgs("ReleaseDateTime"))
+                End Set
+            End Property
             Public Property Notes As String
             Public Property DocID As Integer?
             Public Property Pages As Integer?

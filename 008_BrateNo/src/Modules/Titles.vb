@@ -125,13 +125,13 @@ Namespace CSA.Titles
             Watercraft
         End Enum
 
-        ''' <summary>Where a title or lien stands against what is stored.</summary>
+        ''' <summary>Where a title or lien stands against what is stored (a title as read or saved is Unchanged, which the title form also calls Clean).</summary>
         Public Enum DomainObjectStates
             [New]
             NewReadOnly
             Added
             Clean
-            Unchanged
+            Unchanged = Clean
             Dirty
             [ReadOnly]
             Detached
@@ -147,7 +147,7 @@ Namespace CSA.Titles
             TitleOdometerFlags
         End Enum
 
-        ''' <summary>A coded lookup value; the combos show it as "code - name".</summary>
+        ''' <summary>A coded lookup value; the combos show it as "code - name", a blank entry as nothing.</summary>
         Public MustInherit Class TitleLookup
             Public Property ID As Integer
             Public Property Code As String
@@ -156,7 +156,7 @@ Namespace CSA.Titles
 
             Public ReadOnly Property CodeNameCombo As String
                 Get
-                    If String.IsNullOrEmpty(Code) Then Return Name
+                    If String.IsNullOrEmpty(Code) Then Return If(Name, "")
                     Return Code & " - " & Name
                 End Get
             End Property

@@ -142,6 +142,12 @@ Partial Public Class TitleForm
         End If
         PurchaseDatePicker.Date = _title.PurchaseDate
         IssueDatePicker.Date = _title.IssueDate
+        ' A stored title shows the pages of its recorded document (the receipt recorded it with the pages typed).
+        If _title.DocID.HasValue Then
+            Using dc As New ServerDataDC
+                PagesText.Text = (From d In dc.Documents Where d.DocID = _title.DocID Select d.Pages).FirstOrDefault() & ""
+            End Using
+        End If
         _SetComboValue(MakeCombo, _title.Make1, False, False)
         _SetComboValue(SecondaryMakeCombo, _title.Make2, False, False)
         _SetComboValue(BodyTypeCombo, _title.Body, False, False)

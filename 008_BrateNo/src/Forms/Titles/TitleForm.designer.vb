@@ -924,7 +924,7 @@ Partial Class TitleForm
         'LienReleasedDateText
         '
         Me.LienReleasedDateText.Anchor = CType((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
-        Me.LienReleasedDateText.DataBindings.Add(New System.Windows.Forms.Binding("Text", Me.LiensBinding, "ReleaseDateTime", True, System.Windows.Forms.DataSourceUpdateMode.OnPropertyChanged, Nothing, "d"))
+        Me.LienReleasedDateText.DataBindings.Add(New System.Windows.Forms.Binding("Text", Me.LiensBinding, "ReleaseDateTime", True, System.Windows.Forms.DataSourceUpdateMode.OnPropertyChanged, Nothing, "d") With {.FormattingEnabled = True})
         Me.LienReleasedDateText.Location = New System.Drawing.Point(-537, 100)
         Me.LienReleasedDateText.Name = "LienReleasedDateText"
         Me.LienReleasedDateText.Size = New System.Drawing.Size(115, 20)
@@ -1444,7 +1444,7 @@ Partial Class TitleForm
         '
         'IssueTimeTextBox
         '
-        Me.IssueTimeTextBox.DataBindings.Add(New System.Windows.Forms.Binding("Text", Me.TitleBinding, "IssueDate", True, System.Windows.Forms.DataSourceUpdateMode.OnPropertyChanged, Nothing, "t"))
+        Me.IssueTimeTextBox.DataBindings.Add(New System.Windows.Forms.Binding("Text", Me.TitleBinding, "IssueDate", True, System.Windows.Forms.DataSourceUpdateMode.Never, Nothing, "t") With {.FormattingEnabled = True})
         Me.LockStateManager.SetFormStateOptions(Me.IssueTimeTextBox, True)
         Me.IssueTimeTextBox.Location = New System.Drawing.Point(312, 26)
         Me.IssueTimeTextBox.Name = "IssueTimeTextBox"
