@@ -1447,6 +1447,35 @@ CREATE TABLE [ReportDefinitions] (
     [ReportType] int DEFAULT 0,
     [LayoutData] text COLLATE NOCASE
 );
+-- The office's plain title and title application layouts (ReportTypeEnum Title and TitleApplication), in the form
+-- ReportDefinition.LayoutData keeps, which the title window prints and previews over the title.
+INSERT INTO [ReportDefinitions] ([Name], [Description], [ReportType], [LayoutData]) VALUES ('Title', 'Plain title', 3,
+    '<ActiveReportsLayout PrintWidth="7.5"><Section Type="PageHeader" Height="0" /><Section Type="Detail" Height="2.8">'
+    || '<Control Type="Label" Text="Certificate of Title" Left="0" Top="0" Width="7.5" Height="0.3" />'
+    || '<Control Type="Label" Text="Title number:" Left="0" Top="0.4" Width="1.5" /><Control Type="TextBox" DataField="Number" Left="1.5" Top="0.4" Width="3.0" />'
+    || '<Control Type="Label" Text="VIN:" Left="0" Top="0.7" Width="1.5" /><Control Type="TextBox" DataField="VIN" Left="1.5" Top="0.7" Width="3.0" />'
+    || '<Control Type="Label" Text="Year:" Left="0" Top="1.0" Width="1.5" /><Control Type="TextBox" DataField="Year" Left="1.5" Top="1.0" Width="1.0" />'
+    || '<Control Type="Label" Text="Make:" Left="0" Top="1.3" Width="1.5" /><Control Type="TextBox" DataField="Make1" Left="1.5" Top="1.3" Width="1.0" />'
+    || '<Control Type="Label" Text="Model:" Left="0" Top="1.6" Width="1.5" /><Control Type="TextBox" DataField="Model" Left="1.5" Top="1.6" Width="1.0" />'
+    || '<Control Type="Label" Text="Owners:" Left="0" Top="1.9" Width="1.5" /><Control Type="TextBox" DataField="OwnerName" Left="1.5" Top="1.9" Width="4.0" />'
+    || '<Control Type="TextBox" DataField="OwnerName2" Left="1.5" Top="2.2" Width="4.0" />'
+    || '<Control Type="Label" Text="Odometer:" Left="0" Top="2.5" Width="1.5" /><Control Type="TextBox" DataField="OdometerRead" Left="1.5" Top="2.5" Width="1.5" />'
+    || '</Section><Section Type="PageFooter" Height="0" /></ActiveReportsLayout>');
+INSERT INTO [ReportDefinitions] ([Name], [Description], [ReportType], [LayoutData]) VALUES ('Title Application', 'Plain title application', 4,
+    '<ActiveReportsLayout PrintWidth="7.5"><Section Type="PageHeader" Height="0" /><Section Type="Detail" Height="3.7">'
+    || '<Control Type="Label" Text="Application for Title" Left="0" Top="0" Width="7.5" Height="0.3" />'
+    || '<Control Type="Label" Text="Title number:" Left="0" Top="0.4" Width="1.5" /><Control Type="TextBox" DataField="Number" Left="1.5" Top="0.4" Width="3.0" />'
+    || '<Control Type="Label" Text="VIN:" Left="0" Top="0.7" Width="1.5" /><Control Type="TextBox" DataField="VIN" Left="1.5" Top="0.7" Width="3.0" />'
+    || '<Control Type="Label" Text="Year:" Left="0" Top="1.0" Width="1.5" /><Control Type="TextBox" DataField="Year" Left="1.5" Top="1.0" Width="1.0" />'
+    || '<Control Type="Label" Text="Make:" Left="0" Top="1.3" Width="1.5" /><Control Type="TextBox" DataField="Make1" Left="1.5" Top="1.3" Width="1.0" />'
+    || '<Control Type="Label" Text="Model:" Left="0" Top="1.6" Width="1.5" /><Control Type="TextBox" DataField="Model" Left="1.5" Top="1.6" Width="1.0" />'
+    || '<Control Type="Label" Text="Owners:" Left="0" Top="1.9" Width="1.5" /><Control Type="TextBox" DataField="OwnerName" Left="1.5" Top="1.9" Width="4.0" />'
+    || '<Control Type="TextBox" DataField="OwnerName2" Left="1.5" Top="2.2" Width="4.0" />'
+    || '<Control Type="Label" Text="Address:" Left="0" Top="2.5" Width="1.5" /><Control Type="TextBox" DataField="OwnerAddress1" Left="1.5" Top="2.5" Width="4.0" />'
+    || '<Control Type="TextBox" DataField="OwnerAddress2" Left="1.5" Top="2.8" Width="4.0" />'
+    || '<Control Type="TextBox" DataField="OwnerCity" Left="1.5" Top="3.1" Width="2.0" /><Control Type="TextBox" DataField="OwnerState" Left="3.6" Top="3.1" Width="0.5" /><Control Type="TextBox" DataField="OwnerZip" Left="4.2" Top="3.1" Width="1.2" />'
+    || '<Control Type="Label" Text="Odometer:" Left="0" Top="3.4" Width="1.5" /><Control Type="TextBox" DataField="OdometerRead" Left="1.5" Top="3.4" Width="1.5" />'
+    || '</Section><Section Type="PageFooter" Height="0" /></ActiveReportsLayout>');
 CREATE TABLE [ReportSubDefinitions] (
     [ReportSubDefinitionID] INTEGER PRIMARY KEY,
     [ReportDefinitionID] int DEFAULT 0,
@@ -1603,6 +1632,22 @@ CREATE TABLE [States] (
     [Code] int,
     PRIMARY KEY ([StateID])
 );
+-- The states of the US with their postal abbreviations (IDs 1-51 by name, DC included); the address lists read them,
+-- the title window's prior states those up to 52. The database updates add the other countries' rows from 53 on.
+INSERT INTO [States] ([StateID], [Abbreviation], [Name]) VALUES
+    (1, 'AL', 'Alabama'), (2, 'AK', 'Alaska'), (3, 'AZ', 'Arizona'), (4, 'AR', 'Arkansas'),
+    (5, 'CA', 'California'), (6, 'CO', 'Colorado'), (7, 'CT', 'Connecticut'), (8, 'DE', 'Delaware'),
+    (9, 'DC', 'District of Columbia'), (10, 'FL', 'Florida'), (11, 'GA', 'Georgia'), (12, 'HI', 'Hawaii'),
+    (13, 'ID', 'Idaho'), (14, 'IL', 'Illinois'), (15, 'IN', 'Indiana'), (16, 'IA', 'Iowa'),
+    (17, 'KS', 'Kansas'), (18, 'KY', 'Kentucky'), (19, 'LA', 'Louisiana'), (20, 'ME', 'Maine'),
+    (21, 'MD', 'Maryland'), (22, 'MA', 'Massachusetts'), (23, 'MI', 'Michigan'), (24, 'MN', 'Minnesota'),
+    (25, 'MS', 'Mississippi'), (26, 'MO', 'Missouri'), (27, 'MT', 'Montana'), (28, 'NE', 'Nebraska'),
+    (29, 'NV', 'Nevada'), (30, 'NH', 'New Hampshire'), (31, 'NJ', 'New Jersey'), (32, 'NM', 'New Mexico'),
+    (33, 'NY', 'New York'), (34, 'NC', 'North Carolina'), (35, 'ND', 'North Dakota'), (36, 'OH', 'Ohio'),
+    (37, 'OK', 'Oklahoma'), (38, 'OR', 'Oregon'), (39, 'PA', 'Pennsylvania'), (40, 'RI', 'Rhode Island'),
+    (41, 'SC', 'South Carolina'), (42, 'SD', 'South Dakota'), (43, 'TN', 'Tennessee'), (44, 'TX', 'Texas'),
+    (45, 'UT', 'Utah'), (46, 'VT', 'Vermont'), (47, 'VA', 'Virginia'), (48, 'WA', 'Washington'),
+    (49, 'WV', 'West Virginia'), (50, 'WI', 'Wisconsin'), (51, 'WY', 'Wyoming');
 CREATE TABLE [SubdivisionAliases] (
     [AliasID] INTEGER PRIMARY KEY,
     [SubdivisionID] int DEFAULT 0,
