@@ -29,7 +29,7 @@ Public Class ReportWindowsTests
     End Function
 
     ''' <summary>The texts the preview window of that title shows on its pages, in order.</summary>
-    Private Shared Function PreviewTexts(ByVal main As BrateNo.frmMain, ByVal title As String) As List(Of String)
+    Friend Shared Function PreviewTexts(ByVal main As BrateNo.frmMain, ByVal title As String) As List(Of String)
         Dim preview = main.MdiChildren.OfType(Of BrateNo.frmPreview)().Single(Function(p) p.Text = title)
         Dim texts As New List(Of String)
         For Each page In OptionsTests.Find(Of GrapeCity.ActiveReports.Viewer.Win.Viewer)(preview, "arView").Document.Pages

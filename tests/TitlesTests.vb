@@ -200,11 +200,10 @@ Public Class TitlesTests
 
     ''' <summary>
     ''' An office that records titles (instrument 5, fee 10) and liens (instrument 6, fee 5), takes
-    ''' cash, numbers titles T-0001 on, and has a title layout; the user logged in, the main window shown.
+    ''' cash and numbers titles T-0001 on; the user logged in, the main window shown.
     ''' </summary>
     Private Shared Function StartTitlesOffice() As BrateNo.frmMain
         Dim main = ReportWindowsTests.OpenMain()
-        Dim layout As String = New BrateNo.Classes.ReportDesigner.ReportDefinition().LayoutData
         TestDatabase.Execute("INSERT INTO Instruments (InstrumentID, Name) VALUES (5, 'Title')", "INSERT INTO Instruments (InstrumentID, Name) VALUES (6, 'Lien')",
                 "INSERT INTO Instruments (InstrumentID, Name) VALUES (7, 'Termination')",
                 "INSERT INTO FeeStructures (FeeStructureID, Name, Active) VALUES (3, 'Titles', 1)", "INSERT INTO FeeStructures (FeeStructureID, Name, Active) VALUES (4, 'Liens', 1)",
@@ -212,11 +211,10 @@ Public Class TitlesTests
                 "INSERT INTO FeeItems (FeeItemID, FeeStructureID, AccountID, Name, Formula, Active) VALUES (8, 4, 6, 'Lien fee', '5', 1)",
                 "INSERT INTO DeptInstruments (DeptID, FeeStructureID, InstrumentID) VALUES (1, 3, 5)", "INSERT INTO DeptInstruments (DeptID, FeeStructureID, InstrumentID) VALUES (1, 4, 6)",
                 "INSERT INTO DeptInstruments (DeptID, FeeStructureID, InstrumentID) VALUES (1, 4, 7)",
-                "INSERT INTO PaymentTypes (PaymentTypeID, Name, Reference, OnAccount, RefRequired, ChargeDefault, NonChargeDefault, Refund, DefaultRefund) VALUES (1, 'Cash', '', 0, 0, 1, 1, 1, 1)",
-                "INSERT INTO ReportDefinitions (ReportDefinitionID, Name, ReportType, LayoutData) VALUES (2, 'Title', " & CInt(BrateNo.ReportDesigner.ReportTypeEnum.Title) & ", '" & layout.Replace("'", "''") & "')")
+                "INSERT INTO PaymentTypes (PaymentTypeID, Name, Reference, OnAccount, RefRequired, ChargeDefault, NonChargeDefault, Refund, DefaultRefund) VALUES (1, 'Cash', '', 0, 0, 1, 1, 1, 1)")
         For Each pair In {({CSA.Titles.Options.Keys.RecordedTitleDocType, "5"}), ({CSA.Titles.Options.Keys.RecordedLienDocType, "6"}), ({CSA.Titles.Options.Keys.TerminationDocType, "7"}),
                           ({CSA.Titles.Options.Keys.AutoNumberFormat, "T-[inc:4]"}), ({CSA.Titles.Options.Keys.NextAutoNumber, "1"}), ({"next_receipt_number", "501"}),
-                          ({CSA.Titles.Options.Keys.RequireOdometerFlag, "no"}), ({CSA.Titles.Options.Keys.RequireUsedPriorState, "no"})}
+                          ({CSA.Titles.Options.Keys.RequireOdometerFlag, "no"})}
             modMain.AppOptions.SetOption(pair(0), pair(1))
         Next
         Return main
@@ -262,10 +260,19 @@ Public Class TitlesTests
             TypeInto(form, "VINText", "1FTFW1ET5DFC10312")
             TypeInto(form, "YearText", "2013")
             TypeInto(form, "PagesText", "2")
+            ' The time typed key by key; a state picked from the list; the blank make shows blank.
+            For i = 1 To "2:30 PM".Length
+                form.Controls.Find("IssueTimeTextBox", True).Single().Text = "2:30 PM".Substring(0, i)
+            Next
+            Dim priorState = OptionsTests.Find(Of System.Windows.Forms.ComboBox)(form, "PriorStateCombo")
+            priorState.SelectedIndex = priorState.FindStringExact("IA")
+            Dim make = OptionsTests.Find(Of System.Windows.Forms.ComboBox)(form, "MakeCombo")
+            Assert.Equal("", make.GetItemText(make.Items(0)))
             BatchScanTests.Member(Of System.Windows.Forms.TabControl)(form, "TabControl1").SelectedIndex = 1
             BatchScanTests.Member(Of System.Windows.Forms.Button)(form, "AddLienButton").PerformClick()
             Dim lien = CType(BatchScanTests.Member(Of System.Windows.Forms.BindingSource)(form, "LiensBinding").Current, TitleLien)
             lien.LienHolder = "FIRST BANK"
+            lien.Amount = 1500D
             lien.Pages = 1
 
             PayInCash()
@@ -283,6 +290,8 @@ Public Class TitlesTests
             Dim receiptId = CInt(TestDatabase.Scalar("SELECT ReceiptID FROM Titles WHERE ID = " & titleId))
             Assert.Equal("501", TestDatabase.Scalar("SELECT ReceiptNumber FROM Receipts WHERE ReceiptID = " & receiptId))
             Assert.Equal("ANN LEE", TestDatabase.Scalar("SELECT CustomerName FROM Receipts WHERE ReceiptID = " & receiptId))
+            Assert.Equal("IA", TestDatabase.Scalar("SELECT State FROM Titles WHERE ID = " & titleId))
+            Assert.Equal(Today.AddHours(14.5), CDate(TestDatabase.Scalar("SELECT IssueDate FROM Titles WHERE ID = " & titleId)))
             Assert.Equal(-15D, CDec(TestDatabase.Scalar("SELECT SUM(Amount) FROM Transactions WHERE PaymentType = 'Charge' AND ReceiptID = " & receiptId)))
             Assert.Equal(15D, CDec(TestDatabase.Scalar("SELECT SUM(Amount) FROM Transactions WHERE PaymentType = 'Cash' AND ReceiptID = " & receiptId)))
             ' The title's document and the lien's, each of its instrument, both on the receipt.
@@ -290,16 +299,21 @@ Public Class TitlesTests
             Assert.Equal(6L, CLng(TestDatabase.Scalar("SELECT InstrumentID FROM DocInstruments WHERE DocID = (SELECT DocID FROM TitleLiens WHERE TitleID = " & titleId & ")")))
             Assert.Equal(2L, CLng(TestDatabase.Scalar("SELECT COUNT(*) FROM Documents WHERE ReceiptID = " & receiptId)))
 
+            ' The title through the layout a new database holds.
             Dim preview = main.MdiChildren.OfType(Of BrateNo.frmPreview)().Single()
-            Assert.Equal("Title T-0001", preview.Text)
+            Assert.Equal({"Title number:", "T-0001", "VIN:", "1FTFW1ET5DFC10312", "Year:", "2013"}, ReportWindowsTests.PreviewTexts(main, "Title T-0001").Skip(1).Take(6))
             preview.Close()
             form.Close()
 
             FindTitle(main, "t-0001")
             Dim opened = main.MdiChildren.OfType(Of BrateNo.Forms.Titles.TitleForm)().Single()
             Assert.Equal("ANN LEE", opened.Controls.Find("OwnerTextBox", True).Single().Text)
-            Assert.Equal("1FTFW1ET5DFC10312", opened.Controls.Find("VINText", True).Single().Text)
-            Assert.Equal({"FIRST BANK"}, CType(BatchScanTests.Member(Of System.Windows.Forms.BindingSource)(opened, "LiensBinding").DataSource, IEnumerable(Of TitleLien)).Select(Function(l) l.LienHolder))
+            Assert.Equal({"1FTFW1ET5DFC10312", "2:30 PM", "2"}, {"VINText", "IssueTimeTextBox", "PagesText"}.Select(Function(n) opened.Controls.Find(n, True).Single().Text))
+            ' The stored lien shown in its item.
+            BatchScanTests.Member(Of System.Windows.Forms.TabControl)(opened, "TabControl1").SelectedIndex = 1
+            Dim item = BatchScanTests.Member(Of Microsoft.VisualBasic.PowerPacks.DataRepeater)(opened, "LienRepeater").CurrentItem
+            Assert.Equal({"FIRST BANK", "1500", "1"}, {"LienHolderComboBox", "LoanAmount", "LienPagesTextBox"}.Select(Function(n) item.Controls(n).Text))
+            Assert.False(CType(item.Controls("ReleasedCheckBox"), System.Windows.Forms.CheckBox).Checked)
             opened.Close()
             modMain.MainForm = Nothing
         End Using
@@ -310,18 +324,24 @@ Public Class TitlesTests
         Using main = StartTitlesOffice()
             modMain.AppOptions.SetOption(CSA.Titles.Options.Keys.CreateTerminationOnRelease, "yes")
             TestDatabase.Execute("INSERT INTO Documents (DocID, DocNumber, DepartmentID, Pages) VALUES (41, 'L-41', 1, 1)")
-            Dim stored As New BrateNo.Title With {.TitleType = TitleTypes.Regular, .Number = "T-900", .VIN = "VIN900", .OwnerName = "BO PARK", .IssuedBy = 1, .ReceiptID = 77, .BrandCode = 0}
+            Dim stored As New BrateNo.Title With {.TitleType = TitleTypes.Regular, .Number = "T-900", .VIN = "VIN900", .OwnerName = "BO PARK", .State = "IA", .IssueDate = New Date(2026, 3, 2, 14, 30, 0), .IssuedBy = 1, .ReceiptID = 77, .BrandCode = 0}
             stored.TitleLiens.Add(New TitleLien With {.LienHolder = "FIRST BANK", .DocID = 41, .Pages = 1})
             Call New CSA.Titles.Data.Repository().Titles.Save(stored)
 
             FindTitle(main, "T-900")
             Dim form = main.MdiChildren.OfType(Of BrateNo.Forms.Titles.TitleForm)().Single()
-            BatchScanTests.Member(Of DevExpress.XtraBars.BarButtonItem)(form, "UnlockTool").PerformClick()
+            Dim unlock = BatchScanTests.Member(Of DevExpress.XtraBars.BarButtonItem)(form, "UnlockTool")
+            ' Cancel relocks the unlocked title.
+            unlock.PerformClick()
+            BatchScanTests.Member(Of DevExpress.XtraBars.BarButtonItem)(form, "CancelTool").PerformClick()
+            Assert.Equal({"True", "Automobile Title T-900"}, {unlock.Enabled.ToString(), form.Text})
+            unlock.PerformClick()
             BatchScanTests.Member(Of System.Windows.Forms.TabControl)(form, "TabControl1").SelectedIndex = 1
             Dim liens = CType(BatchScanTests.Member(Of System.Windows.Forms.BindingSource)(form, "LiensBinding").DataSource, IList(Of TitleLien))
-            ' The first lien is released as its box does it; Add Existing Lien copies the user's last lien, which has its document.
-            liens(0).Released = True
-            liens(0).ReleaseDateTime = Now
+            ' The first lien's Released box is ticked, and shows its release date; Add Existing Lien copies the user's last lien, which has its document.
+            Dim item = BatchScanTests.Member(Of Microsoft.VisualBasic.PowerPacks.DataRepeater)(form, "LienRepeater").CurrentItem
+            GetType(System.Windows.Forms.Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(item.Controls("ReleasedCheckBox"), {EventArgs.Empty})
+            Assert.Equal(Today.ToShortDateString(), item.Controls("LienReleasedDateText").Text)
             BatchScanTests.Member(Of System.Windows.Forms.Button)(form, "AddLienButton").PerformClick()
             BatchScanTests.Member(Of System.Windows.Forms.Button)(form, "CreateNewLienButton").PerformClick()
             liens(2).LienHolder = "SECOND BANK"
@@ -336,6 +356,7 @@ Public Class TitlesTests
 
         ' The termination: receipted to the lien holder, its document related both ways to the lien's.
         Dim termDocId = CInt(TestDatabase.Scalar("SELECT TermDocID FROM TitleLiens WHERE LienHolder = 'FIRST BANK' AND DocID = 41 AND Released = 1"))
+        Assert.Equal(Today, CDate(TestDatabase.Scalar("SELECT ReleaseDateTime FROM TitleLiens WHERE TermDocID = " & termDocId)).Date)
         Assert.Equal(7L, CLng(TestDatabase.Scalar("SELECT InstrumentID FROM DocInstruments WHERE DocID = " & termDocId)))
         Assert.Equal("FIRST BANK", TestDatabase.Scalar("SELECT CustomerName FROM Receipts WHERE ReceiptID = (SELECT ReceiptID FROM Documents WHERE DocID = " & termDocId & ")"))
         Assert.Equal(2L, CLng(TestDatabase.Scalar("SELECT COUNT(*) FROM RelatedDocs WHERE (DocID = 41 AND RelatedDocID = " & termDocId & ") OR (DocID = " & termDocId & " AND RelatedDocID = 41)")))
@@ -347,6 +368,7 @@ Public Class TitlesTests
         Assert.Equal(-5D, CDec(TestDatabase.Scalar("SELECT SUM(Amount) FROM Transactions WHERE PaymentType = 'Charge' AND ReceiptID = " & lienReceiptId)))
         Assert.Equal(2L, CLng(TestDatabase.Scalar("SELECT COUNT(*) FROM TitleLiens WHERE DocID = 41")))
         Assert.Equal(77L, CLng(TestDatabase.Scalar("SELECT ReceiptID FROM Titles WHERE Number = 'T-900'")))
+        Assert.Equal(New Date(2026, 3, 2, 14, 30, 0), CDate(TestDatabase.Scalar("SELECT IssueDate FROM Titles WHERE Number = 'T-900'")))
     End Sub
 
 End Class
