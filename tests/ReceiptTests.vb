@@ -117,7 +117,7 @@ Public Class ReceiptTests
             Dim receiptId As Integer = CInt(TestDatabase.Scalar("SELECT ReceiptID FROM Receipts WHERE ReceiptNumber = '1001'"))
             Assert.Equal(1L, CLng(TestDatabase.Scalar("SELECT CashDrawerID FROM Receipts WHERE ReceiptID = " & receiptId)))
             Assert.Equal("7:6:-15,8:7:-2.5,9:6:-16", TestDatabase.Scalar("SELECT group_concat(FeeItemID || ':' || AccountID || ':' || Amount) FROM (SELECT * FROM Transactions WHERE PaymentType = 'Charge' AND ReceiptID = " & receiptId & " ORDER BY FeeItemID)"))
-            Assert.Equal(33.5D, CDec(TestDatabase.Scalar("SELECT SUM(Amount) FROM Transactions WHERE TransactionType = 'Payment' AND ReceiptID = " & receiptId)))
+            Assert.Equal(33.5D, CDec(TestDatabase.Scalar("SELECT SUM(Amount) FROM Transactions WHERE PaymentType <> 'Charge' AND ReceiptID = " & receiptId)))
 
             Dim grid = CType(main.fStart.Controls.Find("ReceiptsGrid", True).Single(), DataGridView)
             Assert.Equal("1001", grid.Rows(0).Cells("Receipt #").Value.ToString())
@@ -203,7 +203,7 @@ Public Class ReceiptTests
         Dim receiptId As Integer = CInt(TestDatabase.Scalar("SELECT ReceiptID FROM Receipts WHERE ReceiptNumber = '1001'"))
         Assert.Equal("1002", modMain.AppOptions.GetOption("next_receipt_number"))
         Assert.Equal(-25D, CDec(TestDatabase.Scalar("SELECT SUM(Amount) FROM Transactions WHERE PaymentType = 'Charge' AND ReceiptID = " & receiptId)))
-        Assert.Equal(25D, CDec(TestDatabase.Scalar("SELECT SUM(Amount) FROM Transactions WHERE TransactionType = 'Payment' AND PaymentType = 'Cash' AND ReceiptID = " & receiptId)))
+        Assert.Equal(25D, CDec(TestDatabase.Scalar("SELECT SUM(Amount) FROM Transactions WHERE PaymentType = 'Cash' AND ReceiptID = " & receiptId)))
         Assert.Equal(25D, CDec(TestDatabase.Scalar("SELECT ChargeTotal FROM ReceiptItems WHERE ReceiptID = " & receiptId)))
 
         Dim opened As New BrateNo.frmReceipt
@@ -273,8 +273,8 @@ Public Class ReceiptTests
         Control(Of Button)(form, "btnSave").PerformClick()
         Dim receiptId As Integer = CInt(TestDatabase.Scalar("SELECT ReceiptID FROM Receipts WHERE ReceiptNumber = '1001'"))
         Assert.Equal("DOE JANE", TestDatabase.Scalar("SELECT CustomerName FROM Receipts WHERE ReceiptID = " & receiptId))
-        Assert.Equal("1234", TestDatabase.Scalar("SELECT PaymentReference FROM Transactions WHERE PaymentType = 'Check' AND TransactionType = 'Payment' AND Amount = 10 AND ReceiptID = " & receiptId))
-        Assert.Equal(20D, CDec(TestDatabase.Scalar("SELECT SUM(Amount) FROM Transactions WHERE PaymentType = 'Cash' AND TransactionType = 'Payment' AND ReceiptID = " & receiptId)))
+        Assert.Equal("1234", TestDatabase.Scalar("SELECT PaymentReference FROM Transactions WHERE PaymentType = 'Check' AND Amount = 10 AND ReceiptID = " & receiptId))
+        Assert.Equal(20D, CDec(TestDatabase.Scalar("SELECT SUM(Amount) FROM Transactions WHERE PaymentType = 'Cash' AND TransactionType <> 'Refund' AND ReceiptID = " & receiptId)))
         Assert.Equal(-5D, CDec(TestDatabase.Scalar("SELECT Amount FROM Transactions WHERE PaymentType = 'Cash' AND TransactionType = 'Refund' AND ReceiptID = " & receiptId)))
     End Sub
 
@@ -522,8 +522,9 @@ Public Class ReceiptTests
     <Fact>
     Public Sub UnpaidChargeIsPaidFromTheCustomersPrepaidBalances()
         SelectFreshDatabase()
-        ' Two prepaid receipts of customer 9: 10 left on the first, 100 on the second.
-        TestDatabase.Execute("INSERT INTO Receipts (ReceiptID, ReceiptNumber, CustomerID, Type, Void, ReceiptDateTime) VALUES (50, '50', 9, 'POA', 0, '2020-01-02 00:00:00')",
+        ' Two prepaid receipts of debit customer 9: 10 left on the first, 100 on the second.
+        TestDatabase.Execute("INSERT INTO Customers (CustomerID, Name, Credit, Debit, Active) VALUES (9, 'TITLE CO', 0, 1, 1)",
+                "INSERT INTO Receipts (ReceiptID, ReceiptNumber, CustomerID, Type, Void, ReceiptDateTime) VALUES (50, '50', 9, 'POA', 0, '2020-01-02 00:00:00')",
                 "INSERT INTO Transactions (ReceiptID, Amount, TransactionType, PaymentType, POAReceiptID, Void) VALUES (50, 10, 'POA', 'Cash', 50, 0)",
                 "INSERT INTO Receipts (ReceiptID, ReceiptNumber, CustomerID, Type, Void, ReceiptDateTime) VALUES (51, '51', 9, 'POA', 0, '2020-01-02 00:00:00')",
                 "INSERT INTO Transactions (ReceiptID, Amount, TransactionType, PaymentType, POAReceiptID, Void) VALUES (51, 100, 'POA', 'Cash', 51, 0)")
@@ -535,6 +536,24 @@ Public Class ReceiptTests
         Assert.Equal(10D, CDec(TestDatabase.Scalar("SELECT SUM(Amount) FROM Transactions WHERE PaymentType = 'On Account' AND POAReceiptID = 50 AND ReceiptID = " & receiptId)))
         Assert.Equal(15D, CDec(TestDatabase.Scalar("SELECT SUM(Amount) FROM Transactions WHERE PaymentType = 'On Account' AND POAReceiptID = 51 AND ReceiptID = " & receiptId)))
         Assert.Equal(3L, CLng(TestDatabase.Scalar("SELECT MIN(AccountID) FROM Transactions WHERE PaymentType = 'On Account' AND ReceiptID = " & receiptId)))
+    End Sub
+
+    <Fact>
+    Public Sub DebitCustomersReceiptPaidByCheckDrawsOnlyTheRestFromThePrepaidBalance()
+        SelectFreshDatabase()
+        TestDatabase.Execute("INSERT INTO Customers (CustomerID, Name, Credit, Debit, Active) VALUES (9, 'TITLE CO', 0, 1, 1)",
+                "INSERT INTO Receipts (ReceiptID, ReceiptNumber, CustomerID, Type, Void, ReceiptDateTime) VALUES (50, '50', 9, 'POA', 0, '2020-01-02 00:00:00')",
+                "INSERT INTO Transactions (ReceiptID, Amount, TransactionType, PaymentType, POAReceiptID, Void) VALUES (50, 100, 'POA', 'Cash', 50, 0)")
+
+        ' 25 of fees on two accounts, paid by a check of 25, then by a check of 10.
+        For Each check In {25D, 10D}
+            Dim form = NewReceipt(9, 25D, New Object() {"Check", check, "101"})
+            form.dtCharges.Rows.Add(1, 7, 6, 15D)
+            form.dtCharges.Rows.Add(1, 8, 7, 10D)
+            Control(Of Button)(form, "btnSave").PerformClick()
+        Next
+        ' The first drew nothing, the second the 15 its check left.
+        Assert.Equal(85D, CDec(modMain.GetOpenPOAs(9, Now).Rows.Cast(Of System.Data.DataRow).Single()("Balance")))
     End Sub
 
 End Class

@@ -194,9 +194,9 @@ Partial Public Class frmReceipt
         linkDetails.Visible = lblPOA.Visible
 
         dtPayments.Rows.Clear()
-        ' A payment is kept in parts, one an item it paid.
+        ' A payment is kept in parts, one a charge it paid; what was drawn from a prepaid balance names its POA.
         cmd.CommandText = SQLCompat("SELECT PaymentType, SUM(Amount) AS Amount, PaymentReference FROM Transactions WHERE ReceiptID = " & receiptId & _
-            " AND PaymentType <> 'Charge' AND TransactionType = 'Payment' AND Void = <FALSE /> GROUP BY PaymentType, PaymentReference ORDER BY MIN(TransactionID)")
+            " AND PaymentType <> 'Charge' AND TransactionType <> 'Refund' AND POAReceiptID IS NULL AND Void = <FALSE /> GROUP BY PaymentType, PaymentReference ORDER BY MIN(TransactionID)")
         rdr = cmd.ExecuteReader
         While rdr.Read
             dtPayments.Rows.Add(rdr("PaymentType") & "", Val(rdr("Amount") & ""), rdr("PaymentReference") & "")
@@ -226,10 +226,11 @@ Partial Public Class frmReceipt
             Return False
         End If
 
-        ' What the payments leave owing must be covered by the customer's prepaid balances, which
+        ' What the payments leave owing must be covered by a debit customer's prepaid balances, which
         ' pay it when the receipt is saved (DoDebitPayoff).
         Dim prepaid As Decimal = 0
-        If Val(ciCustomer.CustomerID & "") > 0 Then
+        Dim debit As Boolean = Val(ciCustomer.CustomerID & "") > 0 AndAlso New Services.CustomerService(SqlConnectionString).IsDebitCustomer(Val(ciCustomer.CustomerID & ""))
+        If debit Then
             prepaid = GetOpenPOAs(Val(ciCustomer.CustomerID & ""), Now).Rows.Cast(Of DataRow).Sum(Function(r) CDec(Val(r("Balance") & "")))
         End If
         If ReceiptTotal() - PaymentTotal() > prepaid Then
@@ -281,6 +282,7 @@ Partial Public Class frmReceipt
             End If
 
             Dim sortOrder As Integer = 0
+            Dim owing As New List(Of Object())
             For Each dr As DataRow In dtEntries.Rows
                 If dr.RowState = DataRowState.Deleted Then Continue For
                 sortOrder += 1
@@ -297,6 +299,7 @@ Partial Public Class frmReceipt
                 Dim charges = dtCharges.Select("EntryID = " & dr("EntryID")).Select(Function(c) New Object() {c("FeeItemID"), c("AccountID"), c("Amount")}).ToList()
                 If charges.Count = 0 Then charges.Add({DBNull.Value, Val(dr("AccountID") & ""), Val(dr("ChargeTotal") & "")})
                 For Each charge In charges
+                    owing.Add({dr("ReceiptItemID"), CInt(Val(dr("DocumentID") & "")), charge(1), CDec(charge(2))})
                     cmd.CommandText = "INSERT INTO Transactions ([ReceiptID], [ReceiptItemID], [FeeItemID], [AccountID], [Amount], [DocumentID], [TransactionType], [PaymentType], [Void], [ReceiptVoid], CreatedDateStamp) " & _
                         "VALUES (?, ?, ?, ?, ?, ?, 'Document', 'Charge', 0, 0, ?)"
                     cmd.Parameters.Clear()
@@ -308,34 +311,36 @@ Partial Public Class frmReceipt
                 Next
             Next
 
-            ' A payment pays the items in turn, each part kept with its item and document (a statement
-            ' and the open items read what an item was paid); what is left when all are paid, and an
-            ' On Account payment, stay with the receipt.
-            Dim owing = dtEntries.Select().Select(Function(entry) New Object() {entry("ReceiptItemID"), CInt(Val(entry("DocumentID") & "")), CDec(Val(entry("ChargeTotal") & ""))}).ToList()
+            ' A payment pays the charges in turn, each part kept with the charge's item, document, type
+            ' and account (a statement and the open items read what an item was paid, the prepaid payoff
+            ' and the balances what each charge was); what is left when all are paid, and an On Account
+            ' payment, stay with the receipt.
             For Each dr As DataRow In dtPayments.Rows
                 If dr.RowState = DataRowState.Deleted Then Continue For
                 Dim left As Decimal = Val(dr("Amount") & "")
                 Do
-                    Dim item = If(left > 0 AndAlso dr("PaymentType") & "" <> "On Account", owing.FirstOrDefault(Function(o) CDec(o(2)) > 0), Nothing)
-                    Dim part = If(item Is Nothing, left, Math.Min(left, CDec(item(2))))
+                    Dim item = If(left > 0 AndAlso dr("PaymentType") & "" <> "On Account", owing.FirstOrDefault(Function(o) CDec(o(3)) > 0), Nothing)
+                    Dim part = If(item Is Nothing, left, Math.Min(left, CDec(item(3))))
                     ' Change comes back from the payment dialog as a negative row, kept as a refund in the
                     ' refund type chosen there.
-                    cmd.CommandText = "INSERT INTO Transactions ([ReceiptID], [ReceiptItemID], [DocumentID], [Amount], [TransactionType], [PaymentType], [PaymentReference], [Void], [ReceiptVoid], CreatedDateStamp) VALUES (" & _
-                        iReceiptID & ", ?, ?, ?, '" & If(part < 0, "Refund", "Payment") & "', ?, ?, 0, 0, '" & Now & "')"
+                    cmd.CommandText = "INSERT INTO Transactions ([ReceiptID], [ReceiptItemID], [DocumentID], [AccountID], [Amount], [TransactionType], [PaymentType], [PaymentReference], [Void], [ReceiptVoid], CreatedDateStamp) VALUES (" & _
+                        iReceiptID & ", ?, ?, ?, ?, '" & If(part < 0, "Refund", If(item Is Nothing, "Payment", "Document")) & "', ?, ?, 0, 0, '" & Now & "')"
                     cmd.Parameters.Clear()
                     cmd.Parameters.AddWithValue("@ReceiptItemID", If(item Is Nothing, DBNull.Value, item(0)))
                     cmd.Parameters.AddWithValue("@DocumentID", If(item Is Nothing, DBNull.Value, item(1)))
+                    cmd.Parameters.AddWithValue("@AccountID", If(item Is Nothing, DBNull.Value, item(2)))
                     cmd.Parameters.AddWithValue("@Amount", part)
                     cmd.Parameters.AddWithValue("@PaymentType", dr("PaymentType") & "")
                     cmd.Parameters.AddWithValue("@PaymentReference", dr("Reference") & "")
                     cmd.ExecuteNonQuery()
                     cmd.Parameters.Clear()
-                    If item IsNot Nothing Then item(2) = CDec(item(2)) - part
+                    If item IsNot Nothing Then item(3) = CDec(item(3)) - part
                     left -= part
                 Loop While left > 0
             Next
 
-            DoDebitPayoff(con, trans)
+            ' Only a debit customer's receipt is paid from prepaid balances, as ReceiptProcessor does.
+            If debit Then DoDebitPayoff(con, trans)
 
             trans.Commit()
         Catch ex As Exception

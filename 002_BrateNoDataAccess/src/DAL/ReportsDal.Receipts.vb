@@ -30,8 +30,9 @@ Namespace DAL
                             From receiptItem In foundItems.DefaultIfEmpty()
                             Select transaction, receipt, account.GroupId, receiptItem).ToList()
                 Dim receiptIds = rows.Select(Function(row) row.receipt.ReceiptId).Distinct().ToList()
+                ' What was paid in (a charge is stored negative, a draw on a prepaid balance names its POA).
                 Dim payments = (From transaction In dataContext.TransactionEntities
-                                Where receiptIds.Contains(transaction.ReceiptId.Value) AndAlso transaction.TransactionType = "Payment"
+                                Where receiptIds.Contains(transaction.ReceiptId.Value) AndAlso transaction.Amount > 0 AndAlso Not transaction.POAReceiptId.HasValue
                                 Select transaction.ReceiptId, transaction.PaymentType).ToList()
                 Dim instrumentGroups = dataContext.InstrumentGroupInstrumentEntities.ToList()
                 Dim documentIds = rows.Where(Function(row) row.receiptItem IsNot Nothing AndAlso row.receiptItem.DocumentId.HasValue).Select(Function(row) row.receiptItem.DocumentId.Value).Distinct().ToList()
