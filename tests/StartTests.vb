@@ -90,6 +90,11 @@ Public Class StartTests
             Dim grid = CType(main.fStart.Controls.Find("ReceiptsGrid", True).Single(), DataGridView)
             Dim receipts = CType(grid.DataSource, System.Data.DataTable)
             Assert.Equal("1001", receipts.Rows.Cast(Of System.Data.DataRow)().Single()("Receipt #").ToString())
+            ' Shown, the Receipts page keeps the ids its double-click reads hidden.
+            Dim page = CType(main.fStart.Controls.Find("ReceiptsPage", True).Single(), TabPage)
+            CType(page.Parent, TabControl).SelectedTab = page
+            Application.DoEvents()
+            Assert.Equal({"Receipt #", "Date/Time", "Customer", "Void"}, grid.Columns.Cast(Of DataGridViewColumn).Where(Function(c) c.Visible).Select(Function(c) c.Name))
         End Using
     End Sub
 

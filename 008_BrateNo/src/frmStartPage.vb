@@ -142,10 +142,14 @@ Namespace BrateNo
                     da.Fill(receipts)
                 End Using
                 ReceiptsGrid.DataSource = receipts
-                ReceiptsGrid.Columns("ReceiptID").Visible = False
-                ReceiptsGrid.Columns("Type").Visible = False
             End Using
             _receiptsValid = True
+        End Sub
+
+        ''' <summary>The ids the double-click reads stay hidden: Mono makes the columns again when the page is first shown.</summary>
+        Private Sub ReceiptsGrid_DataBindingComplete(sender As Object, e As DataGridViewBindingCompleteEventArgs) Handles ReceiptsGrid.DataBindingComplete
+            ReceiptsGrid.Columns("ReceiptID").Visible = False
+            ReceiptsGrid.Columns("Type").Visible = False
         End Sub
 
         ''' <summary>A receipt double-clicked opens in its window: a POA or refund on account, an adjustment, else the receipt.</summary>
