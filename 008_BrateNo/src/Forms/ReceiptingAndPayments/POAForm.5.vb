@@ -374,47 +374,8 @@ Partial Public Class POAForm
 
             'Endorse Checks
             If AppOptions.GetOptionByWorkstation("print_endorsement") = "yes" Then
-                For Each dr In _paymentsDataTable.Rows
-                    If dr("PaymentType") = "Check" Then
-                        Try
-                            ' Each check asks separately. An exception only beeps, so the
-                            ' remaining checks are still offered.
-                            If MessageBox.Show("Would you like to endorse check #" & dr("Reference") & "?", "Endorse Check", MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button1) = DialogResult.Yes Then
-                                Dim validationString As String = AppOptions.GetOption("endorsement_text")
-                                If validationString = "" Then
-                                    ' A typed POA number takes precedence over the sequence number
-                                    ' in both the default and the template text.
-                                    validationString = "POA# " & If(txtPOANum.Text.Trim() <> "", txtPOANum.Text.Trim(), receiptNumber) & " For Dep Only County Recorder"
-                                Else
-                                    validationString = validationString.Replace("[recnum]", If(txtPOANum.Text.Trim() <> "", txtPOANum.Text.Trim(), receiptNumber))
-                                    validationString = validationString.Replace("[recdate]", PoaDatePicker.Date)
-                                    ' [recnum] and [recdate] are always replaced. The other
-                                    ' placeholders are looked up only when present in the
-                                    ' template.
-                                    If validationString.Contains("[county]") Then
-                                        validationString = validationString.Replace("[county]", AppOptions.GetOption("county_name"))
-                                    End If
-                                    If validationString.Contains("[county_seat]") Then
-                                        validationString = validationString.Replace("[county_seat]", AppOptions.GetOption("county_seat"))
-                                    End If
-                                    If validationString.Contains("[clerk]") Then
-                                        validationString = validationString.Replace("[clerk]", AppOptions.GetOption("clerk_name"))
-                                    End If
-                                    If validationString.Contains("[office]") Then
-                                        validationString = validationString.Replace("[office]", AppOptions.GetOption("office_name"))
-                                    End If
-                                    validationString = validationString.Replace(Environment.NewLine, vbCrLf)
-                                End If
-                                SendValidationText(validationString)
-                            End If
-
-                        Catch exception As Exception
-                            Beep()
-
-                        End Try
-
-                    End If
-                Next
+                ' A typed POA number takes precedence over the sequence number.
+                EndorseChecks(_paymentsDataTable.Rows.Cast(Of DataRow)(), "POA", If(txtPOANum.Text.Trim() <> "", txtPOANum.Text.Trim(), receiptNumber), PoaDatePicker.Date)
             End If
 
         Else
