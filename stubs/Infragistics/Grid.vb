@@ -473,11 +473,18 @@ Namespace Infragistics.Win.UltraWinGrid
             UpdateSummaries()
         End Sub
 
-        ''' <summary>Rows added to the bound list raise no RowsAdded under Mono: the summaries follow the list's changes.</summary>
+        ''' <summary>Rows added to the bound list raise no RowsAdded under Mono: the summaries follow the changes of the list bound now.</summary>
         Protected Overrides Sub OnDataSourceChanged(e As EventArgs)
             MyBase.OnDataSourceChanged(e)
-            Dim list = TryCast(ListBindingHelper.GetList(DataSource, DataMember), IBindingList)
-            If list IsNot Nothing Then AddHandler list.ListChanged, Sub() UpdateSummaries()
+            If _boundList IsNot Nothing Then RemoveHandler _boundList.ListChanged, AddressOf _BoundListChanged
+            _boundList = TryCast(ListBindingHelper.GetList(DataSource, DataMember), IBindingList)
+            If _boundList IsNot Nothing Then AddHandler _boundList.ListChanged, AddressOf _BoundListChanged
+        End Sub
+
+        Private _boundList As IBindingList
+
+        Private Sub _BoundListChanged(sender As Object, e As ListChangedEventArgs)
+            UpdateSummaries()
         End Sub
 
         Public Overrides Sub Refresh()
