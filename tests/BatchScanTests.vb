@@ -224,7 +224,7 @@ Public Class BatchScanTests
             Dim viewer = Member(Of Control)(show, "imgMain")
             For Each mouse In {"OnMouseDown", "OnMouseMove", "OnMouseUp"}
                 Dim offset = If(mouse = "OnMouseDown", -20, 20)
-                GetType(Control).GetMethod(mouse, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(viewer, {New MouseEventArgs(MouseButtons.Left, 1, viewer.ClientSize.Width \ 2 + offset, viewer.ClientSize.Height \ 2 + offset, 0)})
+                DocumentIndexTests.Raise(viewer, mouse, New MouseEventArgs(MouseButtons.Left, 1, viewer.ClientSize.Width \ 2 + offset, viewer.ClientSize.Height \ 2 + offset, 0))
             Next
             show.Close()
 

@@ -29,8 +29,8 @@ Public Class DocumentIndexTests
                              "UPDATE Departments SET UseAutoNumber = 0 WHERE DeptID = 1")
     End Sub
 
-    ''' <summary>Raises a control's event as a key or a change of focus does (its On... method).</summary>
-    Private Shared Sub Raise(control As Control, method As String, e As EventArgs)
+    ''' <summary>Raises a control's event as a key, the mouse or a change of focus does (its On... method).</summary>
+    Friend Shared Sub Raise(control As Control, method As String, e As EventArgs)
         control.GetType().GetMethod(method, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance, Nothing, {e.GetType()}, Nothing).Invoke(control, {e})
     End Sub
 

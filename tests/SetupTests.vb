@@ -402,7 +402,7 @@ Public Class SetupTests
     Private Shared Sub Click(ByVal grid As DataGridView, ByVal cell As DataGridViewCell)
         Dim box = grid.GetCellDisplayRectangle(cell.ColumnIndex, cell.RowIndex, False)
         For Each mouse In {"OnMouseDown", "OnMouseUp", "OnMouseClick"}
-            GetType(Control).GetMethod(mouse, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(grid, {New MouseEventArgs(MouseButtons.Left, 1, box.X + box.Width \ 2, box.Y + box.Height \ 2, 0)})
+            DocumentIndexTests.Raise(grid, mouse, New MouseEventArgs(MouseButtons.Left, 1, box.X + box.Width \ 2, box.Y + box.Height \ 2, 0))
         Next
     End Sub
 
