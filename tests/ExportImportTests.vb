@@ -588,7 +588,8 @@ Public Class ExportImportTests
 
     ''' <summary>
     ''' Save Profile under a new name: the window's settings go into a new profile of this
-    ''' workstation, which is listed and chosen; going back to Default loads its own settings.
+    ''' workstation, which is listed and chosen in the window, usable again once the name dialog
+    ''' has closed; going back to Default loads its own settings.
     ''' </summary>
     <Fact>
     Public Sub ExportSettingsSavedAsANewProfileAreListedAndLoadedAgain()
@@ -616,6 +617,7 @@ Public Class ExportImportTests
             _Control(Of System.Windows.Forms.Button)(form, "btnSaveProfile").PerformClick()
             answer.Dispose()
 
+            Assert.True(form.Enabled)
             Assert.Equal({"Default", "Nightly"}, CType(profiles.DataSource, List(Of BrateNo.Common.POCO.Lookups.StandardComboBoxItem)).Select(Function(p) p.DisplayText).OrderBy(Function(n) n).ToArray())
             Assert.Equal("Nightly", profiles.Text)
             Assert.Equal(target, pathBox.Text)

@@ -418,11 +418,10 @@ Public Class ReportWindowsTests
     <Fact>
     Public Sub MortgageRegistrationReportTotalsEachMonthsMortgagesAndTheirFees()
         Using main = OpenMain()
-            modMain.AppOptions.SetOption("mortgage_reg_fee_inst", "7")
             modMain.AppOptions.SetOption("mortgage_fee_input", "2")
             modMain.AppOptions.SetOption("mortgage_reg_fee_code", "MRF")
             modMain.AppOptions.SetOption("heritage_trust_fee_code", "HTF")
-            TestDatabase.Execute("INSERT INTO Instruments (InstrumentID, Name) VALUES (7, 'MORTGAGE'), (5, 'WARRANTY DEED')",
+            TestDatabase.Execute("INSERT INTO Instruments (InstrumentID, Name, MortgageRegistration) VALUES (7, 'MORTGAGE', 1), (5, 'WARRANTY DEED', 0)",
                                  "INSERT INTO Documents (DocID, DocNumber, RecordDateTime) VALUES (1, 'M-1', '2023-02-03 09:00:00'), (2, 'M-2', '2023-02-20 09:00:00'), (3, 'D-3', '2023-02-21 09:00:00'), (4, 'M-4', '2024-02-01 09:00:00')",
                                  "INSERT INTO DocInstruments (DocID, InstrumentID, IsPrimary) VALUES (1, 7, 1), (2, 7, 1), (3, 5, 1), (4, 7, 1)",
                                  "INSERT INTO FeeItems (FeeItemID, Name, LabelCode) VALUES (1, 'Registration', 'MRF'), (2, 'Heritage Trust', 'HTF')",
@@ -433,7 +432,7 @@ Public Class ReportWindowsTests
             OptionsTests.Find(Of NumericUpDown)(dialog, "nudYear").Value = 2023
             OptionsTests.Find(Of Button)(dialog, "btnPreview").PerformClick()
 
-            ' February 2023: two mortgages (one charged the fee) of 125,000 in all, 200 registration and 5 heritage trust fees.
+            ' February 2023: two mortgages of the ticked instrument (one charged the fee) of 125,000 in all, 200 registration and 5 heritage trust fees.
             Dim texts = PreviewTexts(main, "Mortgage Registration Report")
             Dim february = texts.Skip(texts.IndexOf(MonthName(2))).Take(10).ToList()
             Assert.Contains("1", february)

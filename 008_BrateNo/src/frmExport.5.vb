@@ -183,9 +183,9 @@ Partial Public Class frmExport
                 End If
             End If
 
-            ' The handler is detached and the dialog disposed only on OK.
+            ' The handler is detached and the dialog closed only on OK.
             RemoveHandler _saveExistingProfileAsForm.UserClosedForm, AddressOf _saveExistingProfileAsForm_UserClosedForm
-            _saveExistingProfileAsForm.Dispose()
+            _saveExistingProfileAsForm.Close()
             _saveExistingProfileAsForm = Nothing
         End If
     End Sub

@@ -64,17 +64,16 @@ Partial Public Class rptMortgageRegistration
 #End Region
 
     ''' <summary>
-    ''' The year's rows, a month each: the mortgages recorded (documents of the mortgage instrument,
-    ''' option mortgage_reg_fee_inst), those charged the registration fee, the indebtedness entered in
+    ''' The year's rows, a month each: the mortgages recorded (documents of the instruments ticked
+    ''' Mortgage Registration Report), those charged the registration fee, the indebtedness entered in
     ''' the fee input mortgage_fee_input, and the registration and heritage trust fees collected (fee
     ''' items coded mortgage_reg_fee_code and heritage_trust_fee_code).
     ''' </summary>
     Public Sub LoadData(ByVal year As Integer)
         Dim mortgages As New DataTable, fees As New DataTable, indebtedness As New DataTable
         Using cn As New OleDb.OleDbConnection(DBConStr)
-            Using da As New OleDb.OleDbDataAdapter("SELECT Documents.DocID, Documents.RecordDateTime FROM Documents INNER JOIN DocInstruments ON Documents.DocID = DocInstruments.DocID " &
-                                                   "WHERE DocInstruments.InstrumentID = ? AND Documents.RecordDateTime >= ? AND Documents.RecordDateTime < ?", cn)
-                da.SelectCommand.Parameters.AddWithValue("@InstrumentID", Val(AppOptions.GetOption("mortgage_reg_fee_inst")))
+            Using da As New OleDb.OleDbDataAdapter("SELECT DISTINCT Documents.DocID, Documents.RecordDateTime FROM Documents INNER JOIN DocInstruments ON Documents.DocID = DocInstruments.DocID INNER JOIN Instruments ON DocInstruments.InstrumentID = Instruments.InstrumentID " &
+                                                   "WHERE Instruments.MortgageRegistration = 1 AND Documents.RecordDateTime >= ? AND Documents.RecordDateTime < ?", cn)
                 da.SelectCommand.Parameters.AddWithValue("@From", New Date(year, 1, 1))
                 da.SelectCommand.Parameters.AddWithValue("@To", New Date(year + 1, 1, 1))
                 da.Fill(mortgages)
