@@ -132,8 +132,24 @@ Public Class ReceiptTests
             BatchScanTests.Member(Of DevExpress.XtraBars.BarButtonItem)(opened, "tbbVoidReceipt").PerformClick()
             Assert.True(CBool(TestDatabase.Scalar("SELECT Void FROM Receipts WHERE ReceiptID = " & receiptId)))
             Assert.True(Control(Of Label)(opened, "lblVoid").Visible)
+            ' The Receipt Audit Log's query lists the void.
+            Dim logged = New BrateNo.frmReceiptAuditReport().GetReportData().Tables("EventLogs").Rows.Cast(Of System.Data.DataRow)()
+            Assert.Equal({"1001 Receipt Voided"}, logged.Select(Function(r) r("ReceiptNumber") & " " & r("Title")))
             modMain.MainForm = Nothing
         End Using
+    End Sub
+
+    <Fact>
+    Public Sub ReceivedFromTypedIsKeptWhenThePaymentDialogIsLeftWithoutAName()
+        SelectFreshDatabase()
+        TestDatabase.Execute(FeeSetup)
+        Dim form As New BrateNo.frmReceipt
+        form.Show()
+        Control(Of TextBox)(form, "txtReceivedFrom").Text = "Carol White"
+        AddInstrument(form, "Warranty Deed")
+        Pay(form, Nothing, {"Cash", "17.50", ""})
+        Control(Of Button)(form, "btnSave").PerformClick()
+        Assert.Equal("Carol White", TestDatabase.Scalar("SELECT CustomerName FROM Receipts"))
     End Sub
 
     <Fact>

@@ -274,6 +274,23 @@ Partial Public Class frmReceipt
                 cmd.CommandText = "SELECT TOP 1 ReceiptID FROM Receipts ORDER BY ReceiptID DESC"
                 iReceiptID = CInt(cmd.ExecuteScalar())
             Else
+                ' The edit is logged as ReceiptProcessor.SaveReceipt logs one: Modified, each entry added and
+                ' each saved item no longer listed (ItemType Receipt, the Receipt Audit Log's).
+                Dim receiptLog = Global.BrateNo.Common.Enums.EventItemTypes.Receipt
+                LogEvents.LogEvent("Modified", "Receipt " & txtReceiptNumber.Text & " was modified.", receiptLog, iReceiptID, con, trans)
+                For Each dr As DataRow In dtEntries.Select("ReceiptItemID IS NULL")
+                    LogEvents.LogEvent("Item Added", dr("Description") & " item added to receipt.", receiptLog, iReceiptID, con, trans)
+                Next
+                Dim kept = dtEntries.Select().Select(Function(dr) Val(dr("ReceiptItemID") & "")).ToList()
+                Dim saved As New DataTable
+                cmd.CommandText = "SELECT ReceiptItems.ReceiptItemID, ReceiptItems.DocID, ReceiptItems.Description, Documents.DocNumber FROM ReceiptItems " & _
+                    "LEFT JOIN Documents ON Documents.DocID = ReceiptItems.DocID WHERE ReceiptItems.ReceiptID = " & iReceiptID
+                saved.Load(cmd.ExecuteReader())
+                For Each dr As DataRow In saved.Rows
+                    If kept.Contains(Val(dr("ReceiptItemID") & "")) Then Continue For
+                    LogEvents.LogEvent("Item Removed", If(Val(dr("DocID") & "") > 0, "Document " & dr("DocNumber") & " " & dr("Description") & " removed from receipt.",
+                        dr("Description") & " item removed from receipt."), receiptLog, iReceiptID, con, trans)
+                Next
                 'Remove items and transactions before re-saving
                 cmd.CommandText = "DELETE FROM Transactions WHERE ReceiptID = " & iReceiptID
                 cmd.ExecuteNonQuery()
@@ -373,7 +390,8 @@ Partial Public Class frmReceipt
         ' makes the main window the owner of a dialog over an MDI child under Mono).
         Using payment As New frmReceiptPayment With {.ReceiptTotal = ReceiptTotal(), .EditMode = (iReceiptID <> 0), .Owner = Me}
             If payment.ShowDialog() = DialogResult.OK Then
-                txtReceivedFrom.Text = ciCustomer.Name
+                ' A dialog left without a name keeps the name typed in Received From (the save takes it).
+                If ciCustomer.Name <> "" Then txtReceivedFrom.Text = ciCustomer.Name
                 lblCustomer.Text = FormatAddress(ciCustomer)
                 ShowTotals()
             End If
@@ -381,16 +399,27 @@ Partial Public Class frmReceipt
     End Sub
 
     ''' <summary>
-    ''' Voids the saved receipt with all its transactions, for the reason the user gives.
+    ''' Voids the saved receipt with all its transactions, the reason given added to its memo and
+    ''' logged 'Receipt Voided' (what the Receipt Audit Log and View Details list), in one transaction.
     ''' </summary>
     Private Sub tbbVoidReceipt_ItemClick(sender As Object, e As DevExpress.XtraBars.ItemClickEventArgs) Handles tbbVoidReceipt.ItemClick, VoidERecordingBarButton.ItemClick
         If iReceiptID = 0 Then Return
         Dim voidReason As String = InputBox("Reason for voiding this receipt:", "Void Receipt").Trim()
         If voidReason = "" Then Return
-        Dim service As New Services.ReceiptService(SqlConnectionString)
-        service.VoidAdjustmentAndRelatedTransactions(New Global.BrateNo.Common.Arguments.VoidAdjustmentArgs With {
-            .ReceiptId = iReceiptID, .UserId = CurrentUser.UserID, .VoidReason = voidReason, .Workstation = GetMachineName(),
-            .TransactionIds = service.GetReceiptTransactionsInfo(iReceiptID).Select(Function(t) t.TransactionId).ToList()})
+        Using cn As New OleDb.OleDbConnection(DBConStr), cmd As New OleDb.OleDbCommand
+            cn.Open()
+            cmd.Connection = cn
+            cmd.Transaction = cn.BeginTransaction
+            cmd.CommandText = SQLCompat("UPDATE Receipts SET Void = <TRUE />, Memo = ? WHERE ReceiptID = ?")
+            cmd.Parameters.AddWithValue("?", txtMemo.Text & Environment.NewLine & voidReason)
+            cmd.Parameters.AddWithValue("?", iReceiptID)
+            cmd.ExecuteNonQuery()
+            cmd.Parameters.RemoveAt(0)
+            cmd.CommandText = SQLCompat("UPDATE Transactions SET Void = <TRUE />, ReceiptVoid = <TRUE /> WHERE ReceiptID = ?")
+            cmd.ExecuteNonQuery()
+            LogEvents.LogEvent("Receipt Voided", "Receipt " & txtReceiptNumber.Text & " was voided: " & voidReason, Global.BrateNo.Common.Enums.EventItemTypes.Receipt, iReceiptID, cn, cmd.Transaction)
+            cmd.Transaction.Commit()
+        End Using
         OpenReceipt(iReceiptID)
         ShowTotals()
         If TypeOf MainForm Is frmMain Then CType(MainForm, frmMain).fStart.InvalidateReceipts()

@@ -78,7 +78,7 @@ Partial Public Class POAForm
             cmd.CommandText = SQLCompat("UPDATE Transactions SET Void = <TRUE />, ReceiptVoid = <TRUE /> WHERE ReceiptID = ?")
             cmd.ExecuteNonQuery()
         End Using
-        LogEvents.LogEvent("Voided", "POA " & txtPOANum.Text & " was voided: " & _voidMemo, BrateNo.Common.Enums.EventItemTypes.POA, ReceiptId)
+        LogEvents.LogEvent("POA Voided", "POA " & txtPOANum.Text & " was voided: " & _voidMemo, BrateNo.Common.Enums.EventItemTypes.POA, ReceiptId)
 
         OpenPOA(ReceiptId)
         If TypeOf MainForm Is frmMain Then CType(MainForm, frmMain).fStart.InvalidateReceipts()
