@@ -432,6 +432,48 @@ Public Class ReceiptTests
     End Sub
 
     <Fact>
+    Public Sub SavedPOAEditedIsSavedWithItsModifiedLogAndDetailRows()
+        Using main = ReportWindowsTests.OpenMain()
+            TestDatabase.Execute("INSERT INTO Customers (CustomerID, Name, SelectionName, Active, Credit, Debit) VALUES (9, 'TITLE CO', 'TITLE CO', 1, 0, 1)",
+                    "INSERT INTO PaymentTypes (PaymentTypeID, Name, Reference, OnAccount, RefRequired, ChargeDefault, NonChargeDefault, Refund, DefaultRefund) VALUES (1, 'Cash', '', 0, 0, 1, 1, 1, 1)",
+                    "INSERT INTO CashDrawers (CashDrawerID, Name, Workstation, Active) VALUES (4, 'Drawer 1', 'REC-01', 1)")
+            SetupTests.MenuItem(main, "New POA").PerformClick()
+            Dim form = main.MdiChildren.OfType(Of BrateNo.Forms.ReceiptingAndPayments.POAForm)().Single()
+            Dim customers = Control(Of ComboBox)(form, "cboCustomer")
+            customers.SelectedIndex = customers.FindStringExact("TITLE CO")
+            Control(Of Button)(form, "btnSelect").PerformClick()
+            Dim addCash = Sub(amount As String)
+                              Control(Of ComboBox)(form, "cboPaymentType").SelectedIndex = Control(Of ComboBox)(form, "cboPaymentType").FindStringExact("Cash")
+                              Control(Of TextBox)(form, "txtAmount").Text = amount
+                              Control(Of Button)(form, "btnAdd").PerformClick()
+                          End Sub
+            addCash("100")
+            Control(Of Button)(form, "btnSave").PerformClick()
+            Dim receiptId As Integer = CInt(TestDatabase.Scalar("SELECT ReceiptID FROM Receipts WHERE Type = 'POA'"))
+
+            ' Reopened, unlocked, a payment added and deleted, a word added to the notes, Save & Close.
+            form = New BrateNo.Forms.ReceiptingAndPayments.POAForm With {.MdiParent = main}
+            form.OpenPOA(receiptId)
+            form.Show()
+            BatchScanTests.Member(Of DevExpress.XtraBars.BarItem)(form, "tbbUnlock").PerformClick()
+            addCash("10")
+            Dim payments = Control(Of Infragistics.Win.UltraWinGrid.UltraGrid)(form, "ugPayments")
+            payments.ActiveRow = payments.Rows(payments.Rows.Count - 1)
+            Control(Of Button)(form, "btnDelete").PerformClick()
+            Control(Of TextBox)(form, "txtNotes").Text = "Corrected"
+            Control(Of Button)(form, "btnSave").PerformClick()
+            Assert.True(form.IsDisposed)
+            modMain.MainForm = Nothing
+        End Using
+
+        Dim entryId = TestDatabase.Scalar("SELECT EntryID FROM EventLog WHERE Title = 'Modified'")
+        Assert.Equal("Corrected", TestDatabase.Scalar("SELECT Memo FROM Receipts WHERE Type = 'POA'"))
+        Assert.Equal("4,5", TestDatabase.Scalar("SELECT group_concat(FieldID) FROM (SELECT FieldID FROM EventLogReceiptDetails WHERE EntryID = " & entryId & " ORDER BY FieldID)"))
+        ' Nothing is left locked: the database takes a write at once.
+        TestDatabase.Execute("DELETE FROM EventLog")
+    End Sub
+
+    <Fact>
     Public Sub FeeFormulasTakeTheirInputValuesAndAnUnreadableFormulaChargesNothing()
         SelectFreshDatabase()
         TestDatabase.Execute("INSERT INTO Instruments (InstrumentID, Name) VALUES (5, 'Mortgage')",

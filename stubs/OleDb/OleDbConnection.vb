@@ -27,11 +27,11 @@ Namespace Global.System.Data.OleDb
         End Property
 
         Public Shadows Function BeginTransaction() As OleDbTransaction
-            Return New OleDbTransaction(Me, Inner.BeginTransaction())
+            Return BeginTransaction(IsolationLevel.Unspecified)
         End Function
 
         Public Shadows Function BeginTransaction(ByVal isolationLevel As IsolationLevel) As OleDbTransaction
-            Return New OleDbTransaction(Me, Inner.BeginTransaction(isolationLevel))
+            Return New OleDbTransaction(Me, SqlServer.SqliteFiles.BeginTransaction(Inner, isolationLevel))
         End Function
 
         Protected Overrides Function BeginDbTransaction(ByVal isolationLevel As IsolationLevel) As DbTransaction

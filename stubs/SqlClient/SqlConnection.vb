@@ -27,7 +27,7 @@ Namespace Global.System.Data.SqlClient
         End Function
 
         Protected Overrides Function BeginDbTransaction(ByVal isolationLevel As IsolationLevel) As DbTransaction
-            Return Inner.BeginTransaction(isolationLevel)
+            Return SqlServer.SqliteFiles.BeginTransaction(Inner, isolationLevel)
         End Function
 
         Public Shadows Function CreateCommand() As SqlCommand

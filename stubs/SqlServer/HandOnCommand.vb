@@ -47,7 +47,7 @@ Public MustInherit Class HandOnCommand(Of TConnection As DbConnection)
         Dim command As SQLiteCommand = handOn.SqliteConnection.CreateCommand()
         command.CommandText = text
         command.CommandTimeout = CommandTimeout
-        command.Transaction = transaction
+        RunOn(command, handOn.SqliteConnection, transaction)
         Return command
     End Function
 

@@ -80,6 +80,7 @@ Public MustInherit Class HandOnConnection
 
     Public Overrides Sub Close()
         If Inner IsNot Nothing Then
+            RollBackOnClose(Inner)
             Inner.Dispose()
             Inner = Nothing
         End If

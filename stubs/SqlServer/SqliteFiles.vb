@@ -55,6 +55,67 @@ Public Module SqliteFiles
         Return TSql.OpenConnection(ToSqliteConnectionString(connectionString))
     End Function
 
+    ' SQL Server's connections write side by side, each locking only what it writes: the program
+    ' opens a transaction on one connection and, before it commits, writes through another (a
+    ' service's data context, a log entry). A SQLite file takes one writer at a time, so the second
+    ' would wait on the first until "database is locked". So while a connection of this thread holds
+    ' an open transaction, the other connections of this thread to the same file run their commands
+    ' on it, and a transaction they begin is a savepoint in its transaction (committed with it).
+    <ThreadStatic> Private _holders As List(Of SQLiteConnection)
+
+    ''' <summary>A connection the stand-ins open: it can hold a transaction begun inside its own (a savepoint).</summary>
+    Friend Sub AllowNestedTransactions(connection As SQLiteConnection)
+        connection.Flags = connection.Flags Or SQLiteConnectionFlags.AllowNestedTransactions
+    End Sub
+
+    Private Function HoldsTransaction(connection As SQLiteConnection) As Boolean
+        Try
+            Return connection.State = ConnectionState.Open AndAlso Not connection.AutoCommit
+        Catch ex As ObjectDisposedException
+            Return False
+        End Try
+    End Function
+
+    ''' <summary>The connection of this thread holding an open transaction on the connection's file (the connection itself first), or Nothing.</summary>
+    Private Function Holder(connection As SQLiteConnection) As SQLiteConnection
+        If _holders Is Nothing OrElse connection Is Nothing OrElse connection.State <> ConnectionState.Open Then Return Nothing
+        _holders.RemoveAll(Function(c) Not HoldsTransaction(c))
+        If _holders.Contains(connection) Then Return connection
+        Return _holders.FirstOrDefault(Function(c) c.FileName = connection.FileName)
+    End Function
+
+    ''' <summary>Begins a transaction on the connection, or a savepoint in the one another connection of this thread holds on its file.</summary>
+    Public Function BeginTransaction(connection As SQLiteConnection, isolationLevel As IsolationLevel) As SQLiteTransaction
+        Dim onto = If(Holder(connection), connection)
+        Dim transaction = onto.BeginTransaction(isolationLevel)
+        If _holders Is Nothing Then _holders = New List(Of SQLiteConnection)
+        If Not _holders.Contains(onto) Then _holders.Add(onto)
+        Return transaction
+    End Function
+
+    ''' <summary>
+    ''' Rolls back the transaction a connection holds as it closes, as SQL Server does: a command of
+    ''' another connection that ran on it and was never disposed would keep it, and the file locked.
+    ''' </summary>
+    Friend Sub RollBackOnClose(connection As SQLiteConnection)
+        If Not HoldsTransaction(connection) Then Return
+        Using rollback = connection.CreateCommand()
+            rollback.CommandText = "ROLLBACK"
+            rollback.ExecuteNonQuery()
+        End Using
+    End Sub
+
+    ''' <summary>Puts a command of the connection on the connection it runs on: its transaction's, else the one holding a transaction on its file, else its own.</summary>
+    Friend Sub RunOn(command As SQLiteCommand, connection As SQLiteConnection, transaction As SQLiteTransaction)
+        If transaction IsNot Nothing AndAlso transaction.Connection Is Nothing Then transaction = Nothing ' committed or rolled back
+        Dim onto = If(transaction IsNot Nothing, transaction.Connection, If(Holder(connection), connection))
+        If onto IsNot command.Connection Then
+            command.Transaction = Nothing
+            command.Connection = onto
+        End If
+        If command.Transaction IsNot transaction Then command.Transaction = transaction
+    End Sub
+
 End Module
 
 ''' <summary>EF's connection factory for contexts built from a connection string (in place of SqlConnectionFactory).</summary>

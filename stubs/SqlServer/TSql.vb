@@ -26,6 +26,7 @@ Public Module TSql
     Public Function OpenConnection(connectionString As String) As SQLiteConnection
         RegisterFunctions()
         Dim connection As New SQLiteConnection(connectionString)
+        AllowNestedTransactions(connection)
         connection.Open()
         Return connection
     End Function

@@ -15,6 +15,7 @@ Public NotInheritable Class TsqlConnection
     Public Sub New(connectionString As String)
         TSql.RegisterFunctions()
         Inner = New SQLiteConnection(connectionString)
+        AllowNestedTransactions(Inner)
         AddHandler Inner.StateChange, Sub(sender, e) OnStateChange(e)
     End Sub
 
@@ -66,11 +67,12 @@ Public NotInheritable Class TsqlConnection
     End Sub
 
     Public Overrides Sub Close()
+        RollBackOnClose(Inner)
         Inner.Close()
     End Sub
 
     Protected Overrides Function BeginDbTransaction(isolationLevel As IsolationLevel) As DbTransaction
-        Return New TsqlTransaction(Me, Inner.BeginTransaction(isolationLevel))
+        Return New TsqlTransaction(Me, SqliteFiles.BeginTransaction(Inner, isolationLevel))
     End Function
 
     Protected Overrides Function CreateDbCommand() As DbCommand
@@ -78,7 +80,10 @@ Public NotInheritable Class TsqlConnection
     End Function
 
     Protected Overrides Sub Dispose(disposing As Boolean)
-        If disposing Then Inner.Dispose()
+        If disposing Then
+            RollBackOnClose(Inner)
+            Inner.Dispose()
+        End If
         MyBase.Dispose(disposing)
     End Sub
 
@@ -181,8 +186,7 @@ Public NotInheritable Class TsqlCommand
             Return _transaction
         End Get
         Set(value As DbTransaction)
-            _transaction = value
-            Inner.Transaction = If(TypeOf value Is TsqlTransaction, DirectCast(value, TsqlTransaction).Inner, DirectCast(value, SQLiteTransaction))
+            _transaction = value ' taken when the command runs (Rewrite)
         End Set
     End Property
 
@@ -206,6 +210,8 @@ Public NotInheritable Class TsqlCommand
 
     Private Sub Rewrite()
         Inner.CommandText = TSql.Rewrite(Inner.CommandText)
+        Dim connection = If(TypeOf _connection Is TsqlConnection, DirectCast(_connection, TsqlConnection).Inner, DirectCast(_connection, SQLiteConnection))
+        RunOn(Inner, connection, If(TypeOf _transaction Is TsqlTransaction, DirectCast(_transaction, TsqlTransaction).Inner, DirectCast(_transaction, SQLiteTransaction)))
     End Sub
 
     Public Overrides Function ExecuteNonQuery() As Integer

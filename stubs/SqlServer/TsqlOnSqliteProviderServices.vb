@@ -81,7 +81,10 @@ Public Class TsqlCommandInterceptor
     Implements IDbCommandInterceptor
 
     Private Shared Sub Rewrite(command As DbCommand)
-        If TypeOf command Is SQLiteCommand Then command.CommandText = TSql.Rewrite(command.CommandText)
+        Dim sqlite = TryCast(command, SQLiteCommand)
+        If sqlite Is Nothing Then Return
+        sqlite.CommandText = TSql.Rewrite(sqlite.CommandText)
+        RunOn(sqlite, sqlite.Connection, sqlite.Transaction)
     End Sub
 
     Public Sub NonQueryExecuting(command As DbCommand, interceptionContext As DbCommandInterceptionContext(Of Integer)) Implements IDbCommandInterceptor.NonQueryExecuting
