@@ -198,6 +198,21 @@ Public Class ExportImportTests
         Assert.Equal(2, again.dtDocsSkipped.Rows.Count)
     End Sub
 
+    <Fact>
+    Public Sub DocumentImportedWithNoConsiderationIsFoundByTheDocumentSearchWithConsiderationZero()
+        Dim folder = _NewFolder()
+        Dim connectionString = TestDatabase.Create()
+        Dim dayFolder = Path.Combine(folder, "Export", "Recorder", "2024", "Mar", "07")
+        Directory.CreateDirectory(dayFolder)
+        Call <Document Number="2024-000102" RecordDateTime="3/7/2024 10:20:00 AM" Type="Mortgage" Pages="2" Department="Recorder" Book="12" Page="346"/>.Save(Path.Combine(dayFolder, "2024-000102.xml"))
+        Call New BrateNo.Import.Importer(connectionString, Path.Combine(folder, "Export")) With {.UserID = 1}.Import()
+
+        Dim criteria As New BrateNo.Common.Criteria.DocumentSearchCriteria(Of BrateNo.Common.POCO.DocumentsGridDocumentQueryableItem) With {
+            .DocumentNumber = "2024-000102", .DocumentNumberSearchOperator = BrateNo.Common.Enums.SearchOperators.OperatorAnd, .DepartmentFilters = New List(Of Integer)}
+        Dim found = New BrateNo.Services.DocumentService(connectionString).GetDocumentsForDocumentGrids(criteria).Single()
+        Assert.Equal(0D, found.ConsiderationNumeric)
+    End Sub
+
 
     ''' <summary>
     ''' A title plant's pipe-delimited file (read through the ODBC text driver) indexes documents

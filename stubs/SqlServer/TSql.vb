@@ -236,9 +236,58 @@ Public Module TSql
         End If
 
         Dim tokens = RewriteTokens(statement)
+        RewriteEmptyNumbers(Words(tokens))
         Dim text = String.Concat(tokens.Select(Function(t) t.Text))
         Return RewriteUpdatableCte(text)
     End Function
+
+    ' SQL Server stores '' written to a money, integer, float or bit column as 0; SQLite keeps the
+    ' text, which then reads back as no number. An '' that an INSERT's VALUES or an UPDATE's SET
+    ' writes to a column becomes 0 where the table declares the column such a number.
+    Private Sub RewriteEmptyNumbers(w As List(Of Token))
+        If w.Count < 4 Then Return
+        If w(0).Upper = "INSERT" Then
+            Dim open = w.FindIndex(Function(t) t.Text = "(")
+            Dim at = TopLevelIndex(w, "VALUES") + 1
+            If open < 2 OrElse at < open Then Return
+            Dim table = Unbracket(w(open - 1).Text)
+            Dim columns = Items(w, open, MatchingParen(w, open)).Select(Function(c) Unbracket(c.Last().Text)).ToList()
+            While at < w.Count AndAlso w(at).Text = "("
+                Dim close = MatchingParen(w, at)
+                Dim values = Items(w, at, close)
+                For k = 0 To Math.Min(values.Count, columns.Count) - 1
+                    ZeroIfNumber(values(k), table, columns(k))
+                Next
+                at = close + If(close + 1 < w.Count AndAlso w(close + 1).Text = ",", 2, 1)
+            End While
+        ElseIf w(0).Upper = "UPDATE" Then
+            Dim setAt = TopLevelIndex(w, "SET")
+            If setAt < 2 Then Return
+            Dim ends = {TopLevelIndex(w, "WHERE"), TopLevelIndex(w, "FROM"), w.Count}.Where(Function(k) k > setAt).Min()
+            For Each assignment In Items(w, setAt, ends)
+                Dim equals = assignment.FindIndex(Function(t) t.Text = "=")
+                If equals > 0 Then ZeroIfNumber(assignment.Skip(equals + 1).ToList(), Unbracket(w(setAt - 1).Text), Unbracket(assignment(equals - 1).Text))
+            Next
+        End If
+    End Sub
+
+    ' The items between the tokens at first and last, split at the commas of that level.
+    Private Function Items(w As List(Of Token), first As Integer, last As Integer) As List(Of List(Of Token))
+        Dim result As New List(Of List(Of Token)) From {New List(Of Token)}
+        Dim depth = 0
+        For k = first + 1 To last - 1
+            If w(k).Text = "(" Then depth += 1
+            If w(k).Text = ")" Then depth -= 1
+            If depth = 0 AndAlso w(k).Text = "," Then result.Add(New List(Of Token)) Else result.Last().Add(w(k))
+        Next
+        Return result
+    End Function
+
+    Private Sub ZeroIfNumber(value As List(Of Token), table As String, column As String)
+        If value.Count <> 1 OrElse value(0).Text <> "''" Then Return
+        value(0).Text = "COALESCE((SELECT 0 FROM pragma_table_info('" & table.Replace("'", "''") & "') p WHERE p.name = '" & column.Replace("'", "''") & "' COLLATE NOCASE AND (" &
+                        CatalogTypeName & " IN ('money', 'smallmoney', 'bit', 'float', 'real', 'decimal', 'numeric') OR p.type LIKE '%int%')), '')"
+    End Sub
 
     ' IF [NOT] EXISTS (query) statement: SQLite has no IF, so the test moves into the statement.
     ' INSERT ... VALUES (v) becomes INSERT ... SELECT v WHERE test; UPDATE and DELETE take the test
