@@ -472,6 +472,9 @@ Public Class ReportWindowsTests
             Assert.Contains("Lot 4 Blk 2 OAK HILLS", texts)
             Assert.Contains("2024-000101", texts)
             Assert.DoesNotContain("2024-000104", texts)
+            ' Schedule A's heading: the month's name and the year's last two digits; its one page is 1 of 1 (the count, then the page).
+            Assert.Equal({"For the month of", "March", ",  20", "24", "Page", "of", "1", "1"}, texts.SkipWhile(Function(t) t <> "Report Of The County Recorder - Schedule A").Skip(4).Take(8))
+            Assert.Contains(texts, Function(t) t.StartsWith("Number of transactions listed on the Schedule Bx report"))
             modMain.MainForm = Nothing
         End Using
     End Sub

@@ -198,6 +198,28 @@ Public Class TitlesTests
     End Sub
 
 
+    <Fact>
+    Public Sub PrintTitlePrintsThePageWithTheTitlesNumberAndVin()
+        Using main = ReportWindowsTests.OpenMain()
+            Call New CSA.Titles.Data.Repository().Titles.Save(New BrateNo.Title With {.TitleType = TitleTypes.Regular, .Number = "T-700", .VIN = "1HGCM82633A004352", .OwnerName = "BO PARK", .IssueDate = Today, .IssuedBy = 1, .BrandCode = 0})
+            FindTitle(main, "T-700")
+            Dim form = main.MdiChildren.OfType(Of BrateNo.Forms.Titles.TitleForm)().Single()
+            Dim started = Now.AddSeconds(-1)
+            BatchScanTests.Member(Of DevExpress.XtraBars.BarButtonItem)(form, "PrintTitleBarButton").PerformClick()
+
+            ' The page as the PDF printer (cups-pdf, .ci/run) wrote it, read back as text.
+            Dim printed As String = Nothing
+            RegistrationsTests.WaitFor(Function()
+                                           printed = New DirectoryInfo(Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.UserProfile), "PDF")).GetFiles("*.pdf").Where(Function(f) f.LastWriteTime >= started).
+                                               Select(Function(f) Process.Start(New ProcessStartInfo("pdftotext", """" & f.FullName & """ -") With {.UseShellExecute = False, .RedirectStandardOutput = True}).StandardOutput.ReadToEnd()).FirstOrDefault(Function(t) t.Contains("T-700"))
+                                           Return printed IsNot Nothing
+                                       End Function)
+            Assert.Contains("1HGCM82633A004352", printed)
+            form.Close()
+            modMain.MainForm = Nothing
+        End Using
+    End Sub
+
     ''' <summary>
     ''' An office that records titles (instrument 5, fee 10) and liens (instrument 6, fee 5), takes
     ''' cash and numbers titles T-0001 on; the user logged in, the main window shown.

@@ -75,10 +75,14 @@ Namespace GrapeCity.ActiveReports.Document
             MyBase.OnPrintPage(e)
             If _index <= _last Then
                 Dim state = e.Graphics.Save()
-                e.Graphics.PageUnit = GraphicsUnit.Pixel
+                ' The page drawn at the printer's resolution, scaled onto the paper in points (Mono's
+                ' print graphics draws in points, whatever its PageUnit).
+                Dim dpi = e.Graphics.DpiX
+                e.Graphics.PageUnit = GraphicsUnit.Point
+                e.Graphics.ScaleTransform(72.0! / dpi, 72.0! / dpi)
                 ' The page's own origin is the paper's corner: undo the printer's hard margins.
-                e.Graphics.TranslateTransform(-e.PageSettings.HardMarginX * e.Graphics.DpiX / 100.0!, -e.PageSettings.HardMarginY * e.Graphics.DpiY / 100.0!)
-                _doc.Pages(_index).Draw(e.Graphics, e.Graphics.DpiX, _doc.Pages.Count)
+                e.Graphics.TranslateTransform(-e.PageSettings.HardMarginX * dpi / 100.0!, -e.PageSettings.HardMarginY * dpi / 100.0!)
+                _doc.Pages(_index).Draw(e.Graphics, dpi)
                 e.Graphics.Restore(state)
             End If
             _index += 1
@@ -111,23 +115,23 @@ Namespace GrapeCity.ActiveReports.Document.Section
             Width = size.Width : Height = size.Height
         End Sub
 
-        ''' <summary>Draws the page on g in pixels, dpi pixels to the inch; pageCount fills the total page count fields.</summary>
-        Friend Sub Draw(ByVal g As Graphics, ByVal dpi As Single, ByVal pageCount As Integer)
+        ''' <summary>Draws the page on g in pixels, dpi pixels to the inch.</summary>
+        Friend Sub Draw(ByVal g As Graphics, ByVal dpi As Single)
             g.SmoothingMode = SmoothingMode.AntiAlias
             g.TextRenderingHint = Drawing.Text.TextRenderingHint.AntiAlias
             For Each item In Items
-                item.Draw(g, dpi, pageCount)
+                item.Draw(g, dpi)
             Next
         End Sub
 
         ''' <summary>The page as an image at dpi dots per inch, white paper.</summary>
-        Public Function ToBitmap(ByVal dpi As Single, ByVal pageCount As Integer) As Bitmap
+        Public Function ToBitmap(ByVal dpi As Single) As Bitmap
             Dim bmp As New Bitmap(Math.Max(1, CInt(Width * dpi)), Math.Max(1, CInt(Height * dpi)))
             bmp.SetResolution(dpi, dpi)
             Using g = Graphics.FromImage(bmp)
                 g.Clear(Color.White)
                 g.PageUnit = GraphicsUnit.Pixel
-                Draw(g, dpi, pageCount)
+                Draw(g, dpi)
             End Using
             Return bmp
         End Function
@@ -136,7 +140,7 @@ Namespace GrapeCity.ActiveReports.Document.Section
     ''' <summary>Something drawn on a page at a place in inches.</summary>
     Friend MustInherit Class PageItem
         Public Bounds As RectangleF
-        Public MustOverride Sub Draw(ByVal g As Graphics, ByVal dpi As Single, ByVal pageCount As Integer)
+        Public MustOverride Sub Draw(ByVal g As Graphics, ByVal dpi As Single)
 
         Protected Function Px(ByVal dpi As Single) As RectangleF
             Return New RectangleF(Bounds.X * dpi, Bounds.Y * dpi, Bounds.Width * dpi, Bounds.Height * dpi)
@@ -187,13 +191,13 @@ Namespace GrapeCity.ActiveReports.Document.Section
         Public Border As Border
         Public Padding As PaddingEx
 
-        Public Overrides Sub Draw(ByVal g As Graphics, ByVal dpi As Single, ByVal pageCount As Integer)
+        Public Overrides Sub Draw(ByVal g As Graphics, ByVal dpi As Single)
             Dim box = Px(dpi)
             If BackColor.A > 0 Then Using b As New SolidBrush(BackColor) : g.FillRectangle(b, box) : End Using
             Dim k = dpi / 72.0!
             Dim r As New RectangleF(box.X + Padding.Left * k, box.Y + Padding.Top * k, box.Width - (Padding.Left + Padding.Right) * k, box.Height - (Padding.Top + Padding.Bottom) * k)
             Using sf = Format(Alignment, VerticalAlignment, WordWrap), br As New SolidBrush(ForeColor), f = PxFont(Font, dpi)
-                g.DrawString(PageCountText.Fill(Text, pageCount), f, br, r, sf)
+                g.DrawString(Text, f, br, r, sf)
             End Using
             DrawBorder(g, box, Border, dpi)
         End Sub
@@ -222,7 +226,7 @@ Namespace GrapeCity.ActiveReports.Document.Section
             Return c
         End Function
 
-        Public Overrides Sub Draw(ByVal g As Graphics, ByVal dpi As Single, ByVal pageCount As Integer)
+        Public Overrides Sub Draw(ByVal g As Graphics, ByVal dpi As Single)
             Using p = PenFor(Color, Weight, BorderLineStyle.Solid, dpi)
                 g.DrawLine(p, X1 * dpi, Y1 * dpi, X2 * dpi, Y2 * dpi)
             End Using
@@ -236,7 +240,7 @@ Namespace GrapeCity.ActiveReports.Document.Section
         Public BackColor As Color = Color.Transparent
         Public Weight As Single = 1
 
-        Public Overrides Sub Draw(ByVal g As Graphics, ByVal dpi As Single, ByVal pageCount As Integer)
+        Public Overrides Sub Draw(ByVal g As Graphics, ByVal dpi As Single)
             Dim r = Px(dpi)
             If BackColor.A > 0 Then Using b As New SolidBrush(BackColor) : g.FillRectangle(b, r) : End Using
             If LineColor.A > 0 Then Using p = PenFor(LineColor, Weight, BorderLineStyle.Solid, dpi) : g.DrawRectangle(p, r.X, r.Y, r.Width, r.Height) : End Using
@@ -250,7 +254,7 @@ Namespace GrapeCity.ActiveReports.Document.Section
         Public Zoom As Boolean
         Public Border As Border
 
-        Public Overrides Sub Draw(ByVal g As Graphics, ByVal dpi As Single, ByVal pageCount As Integer)
+        Public Overrides Sub Draw(ByVal g As Graphics, ByVal dpi As Single)
             If Image IsNot Nothing Then
                 Dim r = Px(dpi)
                 If Zoom AndAlso Image.Width > 0 AndAlso Image.Height > 0 Then
@@ -267,20 +271,21 @@ Namespace GrapeCity.ActiveReports.Document.Section
     ''' <summary>Where a page break control stands: what follows goes on a new page.</summary>
     Friend Class BreakItem
         Inherits PageItem
-        Public Overrides Sub Draw(ByVal g As Graphics, ByVal dpi As Single, ByVal pageCount As Integer)
+        Public Overrides Sub Draw(ByVal g As Graphics, ByVal dpi As Single)
         End Sub
     End Class
 
     ''' <summary>
     ''' A total page count is only known when the run ends: until then a count field's text holds
-    ''' a mark, replaced by the count when the page is drawn.
+    ''' a mark, replaced by the count of the report's own pages when its run ends.
     ''' </summary>
     Friend Module PageCountText
         Public Const Mark As String = ChrW(&HE000) & "#" & ChrW(&HE001)
-        Public Function Fill(ByVal text As String, ByVal pageCount As Integer) As String
-            If text Is Nothing Then Return ""
-            Return text.Replace(Mark, pageCount.ToString())
-        End Function
+        Public Sub Fill(ByVal pages As IList(Of Page))
+            For Each item In pages.SelectMany(Function(p) p.Items).OfType(Of TextItem)().Where(Function(t) t.Text IsNot Nothing)
+                item.Text = item.Text.Replace(Mark, pages.Count.ToString())
+            Next
+        End Sub
     End Module
 
 End Namespace

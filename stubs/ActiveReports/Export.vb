@@ -36,7 +36,7 @@ Namespace GrapeCity.ActiveReports.Export.Pdf.Section
                 Dim w = page.Width * 72, h = page.Height * 72
                 Dim jpeg As Byte()
                 Dim pw, ph As Integer
-                Using bmp = page.ToBitmap(ImageResolution, n), ms As New MemoryStream
+                Using bmp = page.ToBitmap(ImageResolution), ms As New MemoryStream
                     bmp.Save(ms, ImageFormat.Jpeg)
                     jpeg = ms.ToArray()
                     pw = bmp.Width : ph = bmp.Height
@@ -127,7 +127,7 @@ Namespace GrapeCity.ActiveReports.Export.Image.Tiff.Section
             For Each i In Range(pageRange, document.Pages.Count)
                 Dim rows As Byte()
                 Dim width, height As Integer
-                Using bmp = document.Pages(i).ToBitmap(Dpi, document.Pages.Count)
+                Using bmp = document.Pages(i).ToBitmap(Dpi)
                     width = bmp.Width : height = bmp.Height
                     rows = Bitonal(bmp)
                 End Using

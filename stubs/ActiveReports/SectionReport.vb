@@ -96,6 +96,7 @@ Namespace GrapeCity.ActiveReports
             Try
                 Walk()
                 pages.Finish()
+                PageCountText.Fill(Document.Pages)
             Finally
                 _output = Nothing
             End Try

@@ -103,7 +103,7 @@ Namespace GrapeCity.ActiveReports.Viewer.Win
                         Dim state = e.Graphics.Save()
                         e.Graphics.TranslateTransform(r.X, r.Y)
                         e.Graphics.SetClip(New Rectangle(0, 0, r.Width, r.Height))
-                        p.Draw(e.Graphics, Dpi, pages.Count)
+                        p.Draw(e.Graphics, Dpi)
                         e.Graphics.Restore(state)
                         e.Graphics.DrawRectangle(Pens.Black, r)
                     End If
