@@ -43,9 +43,13 @@ Namespace DevExpress.XtraTab
 
         Private _pending As XtraTabPage
 
+        ''' <summary>Every page in the order it was first added, hidden ones too: a page shown again goes back to its place.</summary>
+        Friend ReadOnly AllPages As New List(Of TabPage)
+
         ' The designers choose the page before they add the pages.
         Protected Overrides Sub OnControlAdded(e As ControlEventArgs)
             MyBase.OnControlAdded(e)
+            If Not AllPages.Contains(e.Control) Then AllPages.Add(DirectCast(e.Control, TabPage))
             If e.Control Is _pending Then
                 _pending = Nothing
                 SelectedTab = DirectCast(e.Control, TabPage)
@@ -97,12 +101,13 @@ Namespace DevExpress.XtraTab
         ''' After a page is taken out or put back: the page selected before stays selected (another
         ''' when it was the one taken out) and it alone shows, as the vendor's control does; the
         ''' framework's control keeps the selected index and leaves the page now there hidden.
+        ''' Mono's TabPage.Visible sets nothing: the pages are shown and hidden as controls.
         ''' </summary>
         Friend Sub ShowSelected(selected As TabPage)
             If selected Is Nothing OrElse Not TabPages.Contains(selected) Then selected = SelectedTab
             If selected Is Nothing Then Return
             SelectedTab = selected
-            For Each page As TabPage In TabPages
+            For Each page As Control In TabPages
                 page.Visible = page Is selected
             Next
         End Sub
@@ -121,7 +126,6 @@ Namespace DevExpress.XtraTab
 
         Private _pageVisible As Boolean = True
         Private _owner As XtraTabControl
-        Private _order As List(Of TabPage)
 
         Public Property Appearance As New PageAppearance
 
@@ -136,13 +140,12 @@ Namespace DevExpress.XtraTab
                     _owner = TryCast(Parent, XtraTabControl)
                     If _owner Is Nothing Then Return
                     Dim selected = _owner.SelectedTab
-                    _order = _owner.TabPages.Cast(Of TabPage)().ToList()
                     _owner.TabPages.Remove(Me)
                     _owner.ShowSelected(If(selected Is Me, Nothing, selected))
                 ElseIf _owner IsNot Nothing Then
                     Dim selected = _owner.SelectedTab
                     Dim index = 0
-                    For Each p In _order
+                    For Each p In _owner.AllPages
                         If p Is Me Then Exit For
                         If _owner.TabPages.Contains(p) Then index += 1
                     Next
