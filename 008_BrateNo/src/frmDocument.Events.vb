@@ -105,8 +105,13 @@ Partial Public Class frmDocument
         lvwRelateFrom.Items.Clear()
         lvwAssessors.Items.Clear()
         lvwCollateral.Items.Clear()
+        ' The viewer, thumbnails and page box let go of the document shown before.
         dtImages.Rows.Clear()
+        ImageControl.imgMain.Images.Clear()
+        tvThumbs.Items.Clear()
+        iCurrentImage = 0
         iTotalImages = 0
+        UpdateCurrentImage()
         SetAutoDocMode(_NumbersItself())
         _CarryDirectIndexingFields(lastNumber)
         _ShowBirthDeath()

@@ -312,6 +312,14 @@ Namespace Atalasoft.Imaging
         Inherits System.Collections.ObjectModel.Collection(Of AtalaImage)
         Implements IDisposable
 
+        ''' <summary>The list emptied: a viewer over it then shows no page.</summary>
+        Friend Event Cleared As EventHandler
+
+        Protected Overrides Sub ClearItems()
+            MyBase.ClearItems()
+            RaiseEvent Cleared(Me, EventArgs.Empty)
+        End Sub
+
         Public Sub Dispose() Implements IDisposable.Dispose
             For Each img In Me
                 If img IsNot Nothing Then img.Dispose()

@@ -244,6 +244,10 @@ Namespace Atalasoft.Imaging.WinControls
         Public ReadOnly Property Images As New ImageCollection
         Public ReadOnly Property UndoManager As New UndoManager
 
+        Public Sub New()
+            AddHandler Images.Cleared, Sub() Image = Nothing
+        End Sub
+
         Private _undos As UndoCollection
         Public ReadOnly Property Undos As UndoCollection
             Get
