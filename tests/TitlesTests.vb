@@ -285,6 +285,7 @@ Public Class TitlesTests
                                                                 print.AcceptButton.PerformClick()
                                                             End Sub)
             BatchScanTests.Member(Of DevExpress.XtraBars.BarButtonItem)(form, "SaveTool").PerformClick()
+            Assert.Equal("T-0001", form.Controls.Find("TitleNumberTextBox", True).Single().Text)
 
             Dim titleId = CInt(TestDatabase.Scalar("SELECT ID FROM Titles WHERE Number = 'T-0001'"))
             Dim receiptId = CInt(TestDatabase.Scalar("SELECT ReceiptID FROM Titles WHERE ID = " & titleId))
@@ -315,6 +316,75 @@ Public Class TitlesTests
             Assert.Equal({"FIRST BANK", "1500", "1"}, {"LienHolderComboBox", "LoanAmount", "LienPagesTextBox"}.Select(Function(n) item.Controls(n).Text))
             Assert.False(CType(item.Controls("ReleasedCheckBox"), System.Windows.Forms.CheckBox).Checked)
             opened.Close()
+            modMain.MainForm = Nothing
+        End Using
+    End Sub
+
+    Private Declare Function XOpenDisplay Lib "libX11" (ByVal name As IntPtr) As IntPtr
+    Private Declare Function XSetInputFocus Lib "libX11" (ByVal display As IntPtr, ByVal window As IntPtr, ByVal revertTo As Integer, ByVal time As IntPtr) As Integer
+    Private Declare Function XCloseDisplay Lib "libX11" (ByVal display As IntPtr) As Integer
+
+    <Fact>
+    Public Sub CancelClosesANewTitle()
+        Using main = StartTitlesOffice()
+            SetupTests.MenuItem(main, "Add Regular Title").PerformClick()
+            Dim form = main.MdiChildren.OfType(Of BrateNo.Forms.Titles.TitleForm)().Single()
+            ' Closing asks to save the new title: No.
+            DocumentFormTests.AnswerMessageBox("No")
+            BatchScanTests.Member(Of DevExpress.XtraBars.BarButtonItem)(form, "CancelTool").PerformClick()
+            Assert.DoesNotContain(form, main.MdiChildren)
+            modMain.MainForm = Nothing
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub SaveAndProcessAfterARefusedSaveReachesThePaymentWindowAndSaves()
+        Using main = StartTitlesOffice()
+            SetupTests.MenuItem(main, "Add Regular Title").PerformClick()
+            Dim form = main.MdiChildren.OfType(Of BrateNo.Forms.Titles.TitleForm)().Single()
+            TypeInto(form, "OwnerTextBox", "ANN LEE")
+            TypeInto(form, "VINText", "1FTFW1ET5DFC10312")
+            TypeInto(form, "PagesText", "1")
+            Dim save = BatchScanTests.Member(Of DevExpress.XtraBars.BarButtonItem)(form, "SaveTool")
+            ' No prior state: the missing fields are listed and the list cancelled; then the state is picked.
+            Dim warnings As New List(Of String)
+            Using DocumentFormTests.CancelWarningLists(warnings)
+                save.PerformClick()
+            End Using
+            Assert.Contains("Please enter the prior state of a used vehicle.", warnings)
+            Dim priorState = OptionsTests.Find(Of System.Windows.Forms.ComboBox)(form, "PriorStateCombo")
+            priorState.SelectedIndex = priorState.FindStringExact("IA")
+
+            ' Back in the title window, which X now reports active (as a window manager makes the window the
+            ' user works in), Save & Process again from the program's message loop; a payment window that
+            ' fails to load is recorded and closed.
+            Dim display = XOpenDisplay(IntPtr.Zero)
+            XSetInputFocus(display, form.Handle, 1, IntPtr.Zero)
+            XCloseDisplay(display)
+            Dim program As New System.Windows.Forms.ApplicationContext, failure As Exception = Nothing
+            Dim record As Threading.ThreadExceptionEventHandler = Sub(sender, e) failure = e.Exception
+            AddHandler System.Windows.Forms.Application.ThreadException, record
+            SetupTests.WhenShown(Of BrateNo.frmReceiptPayment)(Sub(payment)
+                                                                  If failure IsNot Nothing Then payment.Close() : Return
+                                                                  payment.Controls.Find("txtAmount", True).Single().Text = payment.ReceiptTotal.ToString()
+                                                                  CType(payment.Controls.Find("btnAdd", True).Single(), System.Windows.Forms.Button).PerformClick()
+                                                                  CType(payment.Controls.Find("btnOK", True).Single(), System.Windows.Forms.Button).PerformClick()
+                                                              End Sub)
+            SetupTests.WhenShown(Of BrateNo.TitlePrintForm)(Sub(print) print.CancelButton.PerformClick())
+            Dim click As New System.Windows.Forms.Timer With {.Interval = 50, .Enabled = True}
+            AddHandler click.Tick, Sub()
+                                       click.Stop()
+                                       Try
+                                           save.PerformClick()
+                                       Finally
+                                           program.ExitThread()
+                                       End Try
+                                   End Sub
+            System.Windows.Forms.Application.Run(program)
+            RemoveHandler System.Windows.Forms.Application.ThreadException, record
+            Assert.Null(failure)
+            Assert.Equal("ANN LEE", TestDatabase.Scalar("SELECT CustomerName FROM Receipts WHERE ReceiptID = (SELECT ReceiptID FROM Titles WHERE Number = 'T-0001')"))
+            form.Close()
             modMain.MainForm = Nothing
         End Using
     End Sub

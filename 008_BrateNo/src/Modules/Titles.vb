@@ -125,11 +125,11 @@ Namespace CSA.Titles
             Watercraft
         End Enum
 
-        ''' <summary>Where a title or lien stands against what is stored (a title as read or saved is Unchanged, which the title form also calls Clean).</summary>
+        ''' <summary>Where a title or lien stands against what is stored (a title as read or saved is Unchanged, which the title form also calls Clean; a new one is Added, which it also calls New).</summary>
         Public Enum DomainObjectStates
             [New]
+            Added = [New]
             NewReadOnly
-            Added
             Clean
             Unchanged = Clean
             Dirty

@@ -186,6 +186,9 @@ Partial Public Class TitleForm
 				End If
 
 				_repo.Titles.Save(_title)
+				' The save numbers a new title: the Title Number box reads the number again, as its
+				' binding does not follow the title's change.
+				TitleNumberTextBox.DataBindings("Text").ReadValue()
 
 				For Each cfu As TitleLien In _title.Liens
 					' Liens are matched on Number and Sequence to carry CopiedLien over from

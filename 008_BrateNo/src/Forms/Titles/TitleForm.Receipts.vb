@@ -234,7 +234,9 @@ Partial Public Class TitleForm
     Private Function _PayAndSave(ByVal receipt As Automation.Receipts.Receipt) As Boolean
         Using payment As New frmReceiptPayment With {.ReceiptSource = ReceiptSources.Titles}
             payment.MyReceipt = receipt
-            If payment.ShowDialog() <> DialogResult.OK Then Return False
+            ' Shown with no owner every time: the payment window takes its charges from a receipt window
+            ' that owns it, and ShowDialog() alone makes Mono give it whichever window is active as owner.
+            If payment.ShowDialog(New NativeWindow()) <> DialogResult.OK Then Return False
         End Using
         If receipt.Save(ReceiptSources.Titles) <> ReceiptStatus.ReceiptCreatedStatusEnum.Created Then
             MessageBox.Show("The receipt could not be saved.", "Create Receipt", MessageBoxButtons.OK, MessageBoxIcon.Error)
