@@ -79,7 +79,6 @@ Partial Public Class frmDocument
         colInstruments = New Collection
         colClasses = New Collection
         DisplayClassList()
-        cboInstrument.SelectedIndex = -1
         txtBook.Text = ""
         txtPage.Text = ""
         VolCertTextBox.Text = ""
@@ -114,7 +113,10 @@ Partial Public Class frmDocument
         UpdateCurrentImage()
         SetAutoDocMode(_NumbersItself())
         _CarryDirectIndexingFields(lastNumber)
+        ' The birth or death tab still shown takes the new document's empty record; no instrument, no record.
         _ShowBirthDeath()
+        cboInstrument.SelectedIndex = -1
+        _birthDeath = Nothing
         bDirty = False
         SetControlLockState(False)
         UpdateLegalCount()
