@@ -360,6 +360,19 @@ Public Class TitlesTests
     End Sub
 
     <Fact>
+    Public Sub LeavingTheBlankOdometerFlagLeavesTheTitlesFlagBlank()
+        Using main = StartTitlesOffice()
+            SetupTests.MenuItem(main, "Add Regular Title").PerformClick()
+            Dim form = main.MdiChildren.OfType(Of BrateNo.Forms.Titles.TitleForm)().Single()
+            DocumentIndexTests.Raise(OptionsTests.Find(Of System.Windows.Forms.ComboBox)(form, "OdometerFlagCombo"), "OnLeave", EventArgs.Empty)
+            Assert.Null(CType(BatchScanTests.Member(Of System.Windows.Forms.BindingSource)(form, "TitleBinding").Current, Title).OdometerFlag)
+            DocumentFormTests.AnswerMessageBox("No")
+            form.Close()
+            modMain.MainForm = Nothing
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub SaveAndProcessAfterARefusedSaveReachesThePaymentWindowAndSaves()
         Using main = StartTitlesOffice()
             SetupTests.MenuItem(main, "Add Regular Title").PerformClick()

@@ -41,6 +41,8 @@ Partial Public Class TitleForm
     Public Sub New()
         InitializeComponent()
         _BindShownValuesOneWay()
+        ' A blank flag is stored as Nothing (.NET's default for a String; Mono's Binding stores DBNull and throws).
+        OdometerFlagCombo.DataBindings("SelectedValue").DataSourceNullValue = Nothing
         _LoadLookups()
     End Sub
 
