@@ -406,20 +406,7 @@ Partial Public Class frmReceipt
         If iReceiptID = 0 Then Return
         Dim voidReason As String = InputBox("Reason for voiding this receipt:", "Void Receipt").Trim()
         If voidReason = "" Then Return
-        Using cn As New OleDb.OleDbConnection(DBConStr), cmd As New OleDb.OleDbCommand
-            cn.Open()
-            cmd.Connection = cn
-            cmd.Transaction = cn.BeginTransaction
-            cmd.CommandText = SQLCompat("UPDATE Receipts SET Void = <TRUE />, Memo = ? WHERE ReceiptID = ?")
-            cmd.Parameters.AddWithValue("?", txtMemo.Text & Environment.NewLine & voidReason)
-            cmd.Parameters.AddWithValue("?", iReceiptID)
-            cmd.ExecuteNonQuery()
-            cmd.Parameters.RemoveAt(0)
-            cmd.CommandText = SQLCompat("UPDATE Transactions SET Void = <TRUE />, ReceiptVoid = <TRUE /> WHERE ReceiptID = ?")
-            cmd.ExecuteNonQuery()
-            LogEvents.LogEvent("Receipt Voided", "Receipt " & txtReceiptNumber.Text & " was voided: " & voidReason, Global.BrateNo.Common.Enums.EventItemTypes.Receipt, iReceiptID, cn, cmd.Transaction)
-            cmd.Transaction.Commit()
-        End Using
+        VoidReceiptAndTransactions(iReceiptID, txtMemo.Text & Environment.NewLine & voidReason, "Receipt Voided", "Receipt " & txtReceiptNumber.Text & " was voided: " & voidReason)
         OpenReceipt(iReceiptID)
         ShowTotals()
         If TypeOf MainForm Is frmMain Then CType(MainForm, frmMain).fStart.InvalidateReceipts()

@@ -460,6 +460,28 @@ Public Module modMain
     End Sub
 
     ''' <summary>
+    ''' Voids a saved receipt (or POA) with all its transactions and logs the void under the title given
+    ''' (ItemType Receipt, what the Receipt Audit Log reads), in one transaction; a memo given replaces
+    ''' the receipt's memo.
+    ''' </summary>
+    Public Sub VoidReceiptAndTransactions(ByVal receiptId As Integer, ByVal memo As String, ByVal title As String, ByVal details As String)
+        Using cn As New OleDb.OleDbConnection(DBConStr), cmd As New OleDb.OleDbCommand
+            cn.Open()
+            cmd.Connection = cn
+            cmd.Transaction = cn.BeginTransaction
+            cmd.CommandText = SQLCompat("UPDATE Receipts SET Void = <TRUE />, Memo = COALESCE(?, Memo) WHERE ReceiptID = ?")
+            cmd.Parameters.AddWithValue("?", If(memo, CObj(DBNull.Value)))
+            cmd.Parameters.AddWithValue("?", receiptId)
+            cmd.ExecuteNonQuery()
+            cmd.Parameters.RemoveAt(0)
+            cmd.CommandText = SQLCompat("UPDATE Transactions SET Void = <TRUE />, ReceiptVoid = <TRUE /> WHERE ReceiptID = ?")
+            cmd.ExecuteNonQuery()
+            LogEvents.LogEvent(title, details, Global.BrateNo.Common.Enums.EventItemTypes.Receipt, receiptId, cn, cmd.Transaction)
+            cmd.Transaction.Commit()
+        End Using
+    End Sub
+
+    ''' <summary>
     ''' True when the workstation has no network, so nothing can be sent from it; with showMessage
     ''' the user is told.
     ''' </summary>

@@ -69,16 +69,7 @@ Partial Public Class POAForm
         _voidMemo = InputBox("Reason for voiding this POA:", "Void POA").Trim()
         If _voidMemo = "" Then Return
 
-        Using cn As New OleDb.OleDbConnection(DBConStr), cmd As New OleDb.OleDbCommand
-            cn.Open()
-            cmd.Connection = cn
-            cmd.CommandText = SQLCompat("UPDATE Receipts SET Void = <TRUE /> WHERE ReceiptID = ?")
-            cmd.Parameters.AddWithValue("?", ReceiptId)
-            cmd.ExecuteNonQuery()
-            cmd.CommandText = SQLCompat("UPDATE Transactions SET Void = <TRUE />, ReceiptVoid = <TRUE /> WHERE ReceiptID = ?")
-            cmd.ExecuteNonQuery()
-        End Using
-        LogEvents.LogEvent("POA Voided", "POA " & txtPOANum.Text & " was voided: " & _voidMemo, BrateNo.Common.Enums.EventItemTypes.POA, ReceiptId)
+        VoidReceiptAndTransactions(ReceiptId, Nothing, "POA Voided", "POA " & txtPOANum.Text & " was voided: " & _voidMemo)
 
         OpenPOA(ReceiptId)
         If TypeOf MainForm Is frmMain Then CType(MainForm, frmMain).fStart.InvalidateReceipts()
