@@ -267,6 +267,12 @@ Public Class TitlesTests
         watch.Start()
     End Sub
 
+    ''' <summary>Titles > Add Regular Title: the new title's window.</summary>
+    Private Shared Function AddRegularTitle(main As BrateNo.frmMain) As BrateNo.Forms.Titles.TitleForm
+        SetupTests.MenuItem(main, "Add Regular Title").PerformClick()
+        Return main.MdiChildren.OfType(Of BrateNo.Forms.Titles.TitleForm)().Single()
+    End Function
+
     ''' <summary>Titles > Find Title... with the title's number typed in, as the user would.</summary>
     Private Shared Sub FindTitle(main As BrateNo.frmMain, number As String)
         ReceiptTests.AnswerInputBox("Find Title", number)
@@ -276,8 +282,7 @@ Public Class TitlesTests
     <Fact>
     Public Sub TitleAddedFromTheTitlesMenuIsReceiptedWithItsLienPreviewedAndReopensAsSaved()
         Using main = StartTitlesOffice()
-            SetupTests.MenuItem(main, "Add Regular Title").PerformClick()
-            Dim form = main.MdiChildren.OfType(Of BrateNo.Forms.Titles.TitleForm)().Single()
+            Dim form = AddRegularTitle(main)
             TypeInto(form, "OwnerTextBox", "ANN LEE")
             TypeInto(form, "VINText", "1FTFW1ET5DFC10312")
             TypeInto(form, "YearText", "2013")
@@ -349,8 +354,7 @@ Public Class TitlesTests
     <Fact>
     Public Sub CancelClosesANewTitle()
         Using main = StartTitlesOffice()
-            SetupTests.MenuItem(main, "Add Regular Title").PerformClick()
-            Dim form = main.MdiChildren.OfType(Of BrateNo.Forms.Titles.TitleForm)().Single()
+            Dim form = AddRegularTitle(main)
             ' Closing asks to save the new title: No.
             DocumentFormTests.AnswerMessageBox("No")
             BatchScanTests.Member(Of DevExpress.XtraBars.BarButtonItem)(form, "CancelTool").PerformClick()
@@ -362,8 +366,7 @@ Public Class TitlesTests
     <Fact>
     Public Sub LeavingTheBlankOdometerFlagLeavesTheTitlesFlagBlank()
         Using main = StartTitlesOffice()
-            SetupTests.MenuItem(main, "Add Regular Title").PerformClick()
-            Dim form = main.MdiChildren.OfType(Of BrateNo.Forms.Titles.TitleForm)().Single()
+            Dim form = AddRegularTitle(main)
             DocumentIndexTests.Raise(OptionsTests.Find(Of System.Windows.Forms.ComboBox)(form, "OdometerFlagCombo"), "OnLeave", EventArgs.Empty)
             Assert.Null(CType(BatchScanTests.Member(Of System.Windows.Forms.BindingSource)(form, "TitleBinding").Current, Title).OdometerFlag)
             DocumentFormTests.AnswerMessageBox("No")
@@ -375,8 +378,7 @@ Public Class TitlesTests
     <Fact>
     Public Sub SaveAndProcessAfterARefusedSaveReachesThePaymentWindowAndSaves()
         Using main = StartTitlesOffice()
-            SetupTests.MenuItem(main, "Add Regular Title").PerformClick()
-            Dim form = main.MdiChildren.OfType(Of BrateNo.Forms.Titles.TitleForm)().Single()
+            Dim form = AddRegularTitle(main)
             TypeInto(form, "OwnerTextBox", "ANN LEE")
             TypeInto(form, "VINText", "1FTFW1ET5DFC10312")
             TypeInto(form, "PagesText", "1")
