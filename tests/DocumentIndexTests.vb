@@ -379,4 +379,23 @@ Public Class DocumentIndexTests
         End Using
     End Sub
 
+    ''' <summary>Next from a document with a lot-and-block legal to one with none leaves the lot box empty.</summary>
+    <Fact>
+    Public Sub NextDocumentWithNoLegalLeavesTheLotBoxEmpty()
+        SelectIndexingDatabase()
+        Using form As New BrateNo.frmDocument
+            form.Show()
+            TypeDocument(form, "A", Today, "")
+            AddLegal(form, "LOT5BLOCK2OAKHILLS", lot:="5", block:="2")
+            Click(form, "tbbSaveAndNew")
+            TypeDocument(form, "B", Today, "")
+            Click(form, "tbbSave")
+
+            Click(form, "tbbNavPrev")
+            Assert.Equal("5", F(Of TextBox)(form, "txtLot").Text)
+            Click(form, "tbbNavNext")
+            Assert.Equal("", F(Of TextBox)(form, "txtLot").Text)
+        End Using
+    End Sub
+
 End Class

@@ -629,6 +629,8 @@ Partial Public Class frmDocument
         LoadParties(PartyType.GrantorType)
         LoadParties(PartyType.GranteeType)
         LoadLegals()
+        ' Mono's list raises no SelectedIndexChanged when its selected row is cleared away, so the boxes are set here.
+        DisplaySelectedLegal(False)
         LoadRelated()
         LoadDocClasses()
         LoadCustomFields()
