@@ -143,7 +143,9 @@ Public Class ExportImportTests
         End Using
         Dim dayFolder = Path.Combine(folder, "Export", "Recorder", "2024", "Mar", "07")
         Directory.CreateDirectory(dayFolder)
-        File.WriteAllBytes(Path.Combine(dayFolder, "2024-000101-0001.tif"), New Byte() {73, 73, 42, 0})
+        Using page As New System.Drawing.Bitmap(40, 50)
+            page.Save(Path.Combine(dayFolder, "2024-000101-0001.tif"), System.Drawing.Imaging.ImageFormat.Tiff)
+        End Using
         Dim deed = <Document Number="2024-000101" RecordDateTime="3/7/2024 10:15:00 AM" Type="Warranty Deed" Pages="1" Department="Recorder" Book="12" Page="345">
                        <Party Name="SMITH JOHN" Address1="12 Main St" Address2="" City="Fargo" State="ND" Zip="58102" Type="1" Sort="1"/>
                        <Party Name="JONES MARY" Address1="" Address2="" City="" State="" Zip="" Type="2" Sort="2"/>
@@ -196,6 +198,17 @@ Public Class ExportImportTests
         again.Import()
         Assert.Equal(0, again.dtImported.Rows.Count)
         Assert.Equal(2, again.dtDocsSkipped.Rows.Count)
+
+        ' The imported deed opens in the document window with its page, a document page.
+        DocumentFormTests.StartTheProgramOnce()
+        TestDatabase.SelectDatabase(connectionString)
+        modMain.CurrentUser = BrateNo.CurrentUserInfo.Login("admin", "admin")
+        modMain.MainForm = Nothing
+        Using form As New BrateNo.frmDocument
+            form.OpenDoc(CLng(Scalar("SELECT DocID FROM Documents WHERE DocNumber = '2024-000101'")))
+            form.Show()
+            Assert.Equal("1 of 1", DocumentFormTests.Field(Of System.Windows.Forms.ToolStripTextBox)(DocumentFormTests.Field(Of BrateNo.DocImageControl)(form, "ImageControl"), "tstCurrentImage").Text)
+        End Using
     End Sub
 
     <Fact>

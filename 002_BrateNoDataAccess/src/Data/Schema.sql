@@ -844,7 +844,7 @@ CREATE TABLE [Images] (
     [RelativePath] text COLLATE NOCASE,
     [Filename] text COLLATE NOCASE,
     [PageNumber] int,
-    [ImageTypeID] int,
+    [ImageTypeID] int DEFAULT 1,
     [LastModified] datetime
 );
 CREATE TABLE [ImageTypes] (
