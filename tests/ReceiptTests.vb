@@ -86,6 +86,54 @@ Public Class ReceiptTests
         "INSERT INTO PaymentTypes (PaymentTypeID, Name, Reference, OnAccount, RefRequired, ChargeDefault, NonChargeDefault, Refund, DefaultRefund) VALUES (1, 'Cash', '', 0, 0, 0, 1, 1, 1)",
         "INSERT INTO PaymentTypes (PaymentTypeID, Name, Reference, OnAccount, RefRequired, ChargeDefault, NonChargeDefault, Refund, DefaultRefund) VALUES (2, 'Check', 'Check No', 0, 1, 0, 0, 0, 0)"}
 
+    ''' <summary>A mortgage charged on its mortgage amount (the registration fee) and its pages, inputs of the types its document takes.</summary>
+    Friend Shared ReadOnly MortgageFees As String() = {
+        "INSERT INTO Instruments (InstrumentID, Name, MortgageRegistration) VALUES (6, 'Mortgage', 1)",
+        "INSERT INTO FeeStructures (FeeStructureID, Name, Active) VALUES (4, 'Mortgages', 1)",
+        "INSERT INTO FeeInputs (FeeInputID, Name, Code, Type, InternalType, SortOrder) VALUES (2, 'Mortgage Amount', '[mtg]', 'n', 'mtgamount', 1), (3, 'Pages', '[pages]', 'i', 'pages', 2)",
+        "INSERT INTO FeeItems (FeeItemID, FeeStructureID, AccountID, Name, Formula, Active, LabelCode) VALUES (10, 4, 6, 'Recording', '10 + 2 * [pages]', 1, 'REC'), (11, 4, 6, 'Registration', '[mtg] * 0.002', 1, 'MRF'), (12, 4, 7, 'Heritage Trust', '[pages]', 1, 'HTF')",
+        "INSERT INTO DeptInstruments (DeptID, FeeStructureID, InstrumentID) VALUES (1, 4, 6)"}
+
+    ''' <summary>Receipts a mortgage of 120,000 and 5 pages in the receipt window, its $265 paid in cash.</summary>
+    Friend Shared Sub ReceiptMortgage(form As BrateNo.frmReceipt)
+        AnswerInputBox("Edit Charge", "120000", "5")
+        AddInstrument(form, "Mortgage")
+        form.dtPayments.Rows.Add("Cash", 265D, "")
+        Control(Of Button)(form, "btnSave").PerformClick()
+    End Sub
+
+    <Fact>
+    Public Sub AMortgageReceiptedInTheReceiptWindowIsItsNumberedDocumentWithTheAmountAndPagesTyped()
+        SelectFreshDatabase()
+        TestDatabase.Execute(MortgageFees)
+        Dim form As New BrateNo.frmReceipt
+        form.Show()
+        ReceiptMortgage(form)
+        Dim receiptId = TestDatabase.Scalar("SELECT ReceiptID FROM Receipts")
+        Assert.Equal(Today.Year & "-000001 120000 5 " & receiptId, TestDatabase.Scalar("SELECT DocNumber || ' ' || MortgageAmount || ' ' || Pages || ' ' || ReceiptID FROM Documents"))
+        ' The item, its charges and the cash paid for them carry the document.
+        Assert.Equal("1", TestDatabase.Scalar("SELECT group_concat(DISTINCT d) FROM (SELECT DocID AS d FROM ReceiptItems UNION ALL SELECT DocumentID FROM Transactions)"))
+    End Sub
+
+    <Fact>
+    Public Sub AReopenedReceiptHoldsItsEntrysInputsAndKeepsThemAndItsDocumentWhenSavedAgain()
+        SelectFreshDatabase()
+        TestDatabase.Execute(MortgageFees)
+        Dim form As New BrateNo.frmReceipt
+        form.Show()
+        ReceiptMortgage(form)
+
+        Dim opened As New BrateNo.frmReceipt
+        opened.OpenReceipt(CInt(TestDatabase.Scalar("SELECT ReceiptID FROM Receipts")))
+        opened.Show()
+        ' The entry's inputs (entry, internal type, value, fee input), which its charge editor offers.
+        Assert.Equal({"1 mtgamount 120000 2", "1 pages 5 3"}, opened.dtInputs.Rows.Cast(Of DataRow).Select(Function(r) String.Join(" ", r.ItemArray)))
+        BatchScanTests.Member(Of DevExpress.XtraBars.BarButtonItem)(opened, "tbbUnlock").PerformClick()
+        Control(Of Button)(opened, "btnSave").PerformClick()
+        Assert.Equal("1:2=120000 1:3=5", TestDatabase.Scalar("SELECT group_concat(DocID || ':' || FeeInputID || '=' || Value, ' ') FROM ReceiptInputs INNER JOIN ReceiptItems ON ReceiptItems.ReceiptItemID = ReceiptInputs.ReceiptItemID"))
+        Assert.Equal(1L, CLng(TestDatabase.Scalar("SELECT COUNT(*) FROM Documents")))
+    End Sub
+
     <Fact>
     Public Sub ReceiptMadeInTheReceiptWindowIsSavedListedReopenedPreviewedAndVoided()
         Using main = ReportWindowsTests.OpenMain()

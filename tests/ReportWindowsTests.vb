@@ -421,26 +421,26 @@ Public Class ReportWindowsTests
             modMain.AppOptions.SetOption("mortgage_fee_input", "2")
             modMain.AppOptions.SetOption("mortgage_reg_fee_code", "MRF")
             modMain.AppOptions.SetOption("heritage_trust_fee_code", "HTF")
-            TestDatabase.Execute("INSERT INTO Instruments (InstrumentID, Name, MortgageRegistration) VALUES (7, 'MORTGAGE', 1), (5, 'WARRANTY DEED', 0)",
-                                 "INSERT INTO Documents (DocID, DocNumber, RecordDateTime) VALUES (1, 'M-1', '2023-02-03 09:00:00'), (2, 'M-2', '2023-02-20 09:00:00'), (3, 'D-3', '2023-02-21 09:00:00'), (4, 'M-4', '2024-02-01 09:00:00')",
-                                 "INSERT INTO DocInstruments (DocID, InstrumentID, IsPrimary) VALUES (1, 7, 1), (2, 7, 1), (3, 5, 1), (4, 7, 1)",
-                                 "INSERT INTO FeeItems (FeeItemID, Name, LabelCode) VALUES (1, 'Registration', 'MRF'), (2, 'Heritage Trust', 'HTF')",
-                                 "INSERT INTO Transactions (DocumentID, FeeItemID, Amount, TransactionType, Void) VALUES (1, 1, -200, 'Fee', 0), (1, 2, -3, 'Fee', 0), (2, 2, -2, 'Fee', 0), (4, 1, -50, 'Fee', 0)",
-                                 "INSERT INTO ReceiptItems (ReceiptItemID, DocID) VALUES (1, 1), (2, 2)",
-                                 "INSERT INTO ReceiptInputs (ReceiptItemID, FeeInputID, Value) VALUES (1, 2, '100000'), (2, 2, '25000')")
+            TestDatabase.Execute(ReceiptTests.MortgageFees)
+            ' A mortgage charged nothing, a deed this month and a mortgage of last year.
+            Dim recorded = Function(day As Date) "'" & day.ToString("yyyy-MM-dd") & " 08:00:00'"
+            TestDatabase.Execute("INSERT INTO Instruments (InstrumentID, Name, MortgageRegistration) VALUES (5, 'WARRANTY DEED', 0)",
+                                 "INSERT INTO Documents (DocID, DocNumber, RecordDateTime) VALUES (11, 'M-11', " & recorded(Today) & "), (12, 'D-12', " & recorded(Today) & "), (13, 'M-13', " & recorded(Today.AddYears(-1)) & ")",
+                                 "INSERT INTO DocInstruments (DocID, InstrumentID, IsPrimary) VALUES (11, 6, 1), (12, 5, 1), (13, 6, 1)")
+            SetupTests.MenuItem(main, "New Receipt").PerformClick()
+            ReceiptTests.ReceiptMortgage(main.MdiChildren.OfType(Of BrateNo.frmReceipt)().Single())
             Dim dialog = OpenFromMenu(Of BrateNo.Forms.ReportDialogs.MortgageRegistrationReportForm)(main, MenuItems.MortgageRegistrationReport)
-            OptionsTests.Find(Of NumericUpDown)(dialog, "nudYear").Value = 2023
+            OptionsTests.Find(Of NumericUpDown)(dialog, "nudYear").Value = Today.Year
             OptionsTests.Find(Of Button)(dialog, "btnPreview").PerformClick()
 
-            ' February 2023: two mortgages of the ticked instrument (one charged the fee) of 125,000 in all, 200 registration and 5 heritage trust fees.
+            ' This month: two mortgages of the ticked instrument (the one receipted charged the fee) of 120,000, 240 registration and 5 heritage trust fees.
             Dim texts = PreviewTexts(main, "Mortgage Registration Report")
-            Dim february = texts.Skip(texts.IndexOf(MonthName(2))).Take(10).ToList()
-            Assert.Contains("1", february)
-            Assert.Contains("2", february)
-            Assert.Contains("$125,000.00", texts)
-            Assert.Contains("$200.00", texts)
+            Dim month = texts.Skip(texts.IndexOf(MonthName(Today.Month))).Take(10).ToList()
+            Assert.Contains("1", month)
+            Assert.Contains("2", month)
+            Assert.Contains("$120,000.00", texts)
+            Assert.Contains("$240.00", texts)
             Assert.Contains("$5.00", texts)
-            Assert.Contains("2023", texts)
             modMain.MainForm = Nothing
         End Using
     End Sub

@@ -7,8 +7,17 @@ Partial Public Class frmReceipt
     ''' </summary>
     Public dtCharges As DataTable
 
+    ''' <summary>
+    ''' The entry's item; the inputs of an internal type its fee items name (pages, parties, amounts:
+    ''' what the entry's document takes, which the item leaves out) are asked and counted as well.
+    ''' </summary>
     Private Function _NewReceiptItem(ByVal instrumentId As Integer) As Automation.Receipts.ReceiptItem
-        Return New Automation.Receipts.ReceiptItem(CurrentUser.CurrentDeptID, instrumentId, 0, -1, 0, "Receipts")
+        Dim item As New Automation.Receipts.ReceiptItem(CurrentUser.CurrentDeptID, instrumentId, 0, -1, 0, "Receipts")
+        For Each feeInput In New Services.ReceiptService(SqlConnectionString).GetFeeInputsForFeeStructure(item.FeeStructure.ID, True).Where(Function(i) Not item.FeeStructure.Inputs.Any(Function(f) f.FeeInputID = i.FeeInputID))
+            item.FeeStructure.Inputs.Add(New Automation.Receipts.FeeInput With {.FeeInputID = feeInput.FeeInputID, .Name = feeInput.Name, .Code = feeInput.Code, .Type = feeInput.Type, .InternalType = feeInput.InternalType, .SortOrder = feeInput.SortOrder})
+        Next
+        item.Calculate()
+        Return item
     End Function
 
     ''' <summary>

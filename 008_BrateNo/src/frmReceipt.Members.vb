@@ -186,6 +186,15 @@ Partial Public Class frmReceipt
             dtCharges.Rows.Add(GetEntryID(Val(rdr("ReceiptItemID") & "")), rdr("FeeItemID"), Val(rdr("AccountID") & ""), Val(rdr("Amount") & ""))
         End While
         rdr.Close()
+        ' Each item's inputs as saved, which its charge editor offers again and the save keeps.
+        dtInputs.Rows.Clear()
+        cmd.CommandText = "SELECT ReceiptInputs.ReceiptItemID, FeeInputs.InternalType, ReceiptInputs.Value, ReceiptInputs.FeeInputID FROM ReceiptInputs INNER JOIN ReceiptItems ON ReceiptItems.ReceiptItemID = ReceiptInputs.ReceiptItemID " & _
+            "LEFT JOIN FeeInputs ON FeeInputs.FeeInputID = ReceiptInputs.FeeInputID WHERE ReceiptItems.ReceiptID = ? ORDER BY ReceiptInputs.ReceiptInputID"
+        rdr = cmd.ExecuteReader
+        While rdr.Read
+            dtInputs.Rows.Add(GetEntryID(Val(rdr("ReceiptItemID") & "")), rdr("InternalType"), rdr("Value"), rdr("FeeInputID"))
+        End While
+        rdr.Close()
         cmd.CommandText = SQLCompat("SELECT SUM(Amount) FROM Transactions WHERE ReceiptID = ? AND PaymentType = 'On Account' AND POAReceiptID <> 0 AND Void = <FALSE />")
         Dim paidOnAccount As Decimal = Val(cmd.ExecuteScalar() & "")
         cmd.Parameters.Clear()
@@ -210,8 +219,8 @@ Partial Public Class frmReceipt
     End Sub
 
     ''' <summary>
-    ''' Saves the receipt in one transaction: the header, one item per entry with its charge
-    ''' (stored negative, PaymentType 'Charge'), the payments and any change, then pays what is
+    ''' Saves the receipt in one transaction: the header, one item per entry with its document, its
+    ''' inputs and its charge (stored negative, PaymentType 'Charge'), the payments and any change, then pays what is
     ''' still owing from the customer's prepaid balances. A receipt already saved has its items
     ''' and transactions rewritten. Returns False when nothing was saved.
     ''' </summary>
@@ -220,6 +229,7 @@ Partial Public Class frmReceipt
         Dim trans As OleDb.OleDbTransaction
         Dim sSQL As String, receiptDate As String, receiptNumber As Integer
         Dim bNew As Boolean = (iReceiptID = 0)
+        Dim documentsMade As New List(Of DataRow)
 
         If dtEntries.Select().Length = 0 Then
             MessageBox.Show("There are no items on this receipt.", "Receipt", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
@@ -291,7 +301,11 @@ Partial Public Class frmReceipt
                     LogEvents.LogEvent("Item Removed", If(Val(dr("DocID") & "") > 0, "Document " & dr("DocNumber") & " " & dr("Description") & " removed from receipt.",
                         dr("Description") & " item removed from receipt."), receiptLog, iReceiptID, con, trans)
                 Next
-                'Remove items and transactions before re-saving
+                'Remove items, their inputs and transactions before re-saving
+                cmd.CommandText = "DELETE FROM ReceiptInputs WHERE ReceiptItemID IN (SELECT ReceiptItemID FROM ReceiptItems WHERE ReceiptID = ?)"
+                cmd.Parameters.AddWithValue("?", iReceiptID)
+                cmd.ExecuteNonQuery()
+                cmd.Parameters.Clear()
                 cmd.CommandText = "DELETE FROM Transactions WHERE ReceiptID = " & iReceiptID
                 cmd.ExecuteNonQuery()
                 cmd.CommandText = "DELETE FROM ReceiptItems WHERE ReceiptID = " & iReceiptID
@@ -303,6 +317,12 @@ Partial Public Class frmReceipt
             For Each dr As DataRow In dtEntries.Rows
                 If dr.RowState = DataRowState.Deleted Then Continue For
                 sortOrder += 1
+                ' An entry with no document yet is recorded now as its numbered document (an entry of a
+                ' saved receipt keeps its own).
+                If Val(dr("DocumentID") & "") = 0 Then
+                    dr("DocumentID") = _SaveEntryDocument(dr("EntryID"), Val(dr("InstrumentID") & ""), CDate(receiptDate), con, trans)
+                    documentsMade.Add(dr)
+                End If
                 cmd.CommandText = "INSERT INTO ReceiptItems ([ReceiptID], [DocID], [InstrumentID], [Description], [ChargeTotal], [SortOrder], [DepartmentID]) VALUES (" & _
                     iReceiptID & ", " & Val(dr("DocumentID") & "") & ", " & Val(dr("InstrumentID") & "") & ", ?, " & Val(dr("ChargeTotal") & "") & ", " & sortOrder & ", " & CurrentUser.CurrentDeptID & ")"
                 cmd.Parameters.Clear()
@@ -311,6 +331,15 @@ Partial Public Class frmReceipt
                 cmd.Parameters.Clear()
                 cmd.CommandText = "SELECT TOP 1 ReceiptItemID FROM ReceiptItems ORDER BY ReceiptItemID DESC"
                 dr("ReceiptItemID") = CInt(cmd.ExecuteScalar())
+                For Each given In dtInputs.Select("EntryID = " & dr("EntryID"))
+                    cmd.CommandText = "INSERT INTO ReceiptInputs ([ReceiptItemID], [FeeInputID], [Value]) VALUES (?, ?, ?)"
+                    cmd.Parameters.Clear()
+                    For Each value In {dr("ReceiptItemID"), given("FeeInputID"), given("Value") & ""}
+                        cmd.Parameters.AddWithValue("?", value)
+                    Next
+                    cmd.ExecuteNonQuery()
+                Next
+                cmd.Parameters.Clear()
 
                 ' One charge a fee item of the entry; an entry with none charges its total to its account.
                 Dim charges = dtCharges.Select("EntryID = " & dr("EntryID")).Select(Function(c) New Object() {c("FeeItemID"), c("AccountID"), c("Amount")}).ToList()
@@ -363,6 +392,10 @@ Partial Public Class frmReceipt
         Catch ex As Exception
             trans.Rollback()
             If bNew Then iReceiptID = 0
+            ' The documents rolled back are made again by the next save.
+            For Each dr In documentsMade
+                dr("DocumentID") = 0
+            Next
             con.Close()
             MessageBox.Show("The receipt could not be saved." & vbCrLf & ex.Message, "Receipt", MessageBoxButtons.OK, MessageBoxIcon.Error)
             Return False
@@ -379,6 +412,26 @@ Partial Public Class frmReceipt
 
         If TypeOf MainForm Is frmMain Then CType(MainForm, frmMain).fStart.InvalidateReceipts()
         Return True
+    End Function
+
+    ''' <summary>
+    ''' Records the entry's document as ReceiptProcessor.SaveReceipt does (Automation.Documents.Document,
+    ''' numbered by the department) in the save's transaction: at the receipt's time, for the receipt
+    ''' and its customer, with the parties, amounts, pages, document date and file number typed in the
+    ''' entry's inputs. Returns its DocID.
+    ''' </summary>
+    Private Function _SaveEntryDocument(ByVal entryId As Integer, ByVal instrumentId As Integer, ByVal recorded As Date, ByVal con As OleDb.OleDbConnection, ByVal trans As OleDb.OleDbTransaction) As Integer
+        Dim typed = Function(internalType As String) GetInternalInputValue(internalType, entryId)
+        Dim amount = Function(internalType As String) If(IsNumeric(typed(internalType)) AndAlso Val(typed(internalType)) > 0, CDec(typed(internalType)), New Decimal?)
+        Dim doc As New Automation.Documents.Document(instrumentId, CurrentUser.CurrentDeptID, recorded, CInt(Val(typed("pages"))), "Receipts") With {
+            .ReceiptID = iReceiptID, .CustomerID = CInt(Val(ciCustomer.CustomerID & "")), .ReceivedFrom = ciCustomer.Name, .FileNumber = typed("fileno"),
+            .Consideration = amount("cn"), .MortgageAmount = amount("mtgamount"), .DocumentDate = If(IsDate(typed("docdate")), CDate(typed("docdate")), New Date?),
+            .ReturnTo = New Automation.Documents.Document.NameAndAddress With {.Name = ciReturnTo.Name, .Address1 = ciReturnTo.Address1, .Address2 = ciReturnTo.Address2,
+                                                                           .City = ciReturnTo.City, .State = ciReturnTo.State, .Zip = ciReturnTo.Zip}}
+        If typed("grantor") <> "" Then doc.AddGrantor(typed("grantor"))
+        If typed("grantee") <> "" Then doc.AddGrantee(typed("grantee"))
+        doc.Save(New ServerDataDC(con) With {.Transaction = trans})
+        Return doc.DocID
     End Function
 
     ''' <summary>

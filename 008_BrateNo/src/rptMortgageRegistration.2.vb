@@ -79,7 +79,7 @@ Partial Public Class rptMortgageRegistration
                 da.Fill(mortgages)
             End Using
             Using da As New OleDb.OleDbDataAdapter("SELECT Transactions.DocumentID, FeeItems.LabelCode, SUM(Transactions.Amount) AS Amount FROM Transactions INNER JOIN FeeItems ON Transactions.FeeItemID = FeeItems.FeeItemID " &
-                                                   "WHERE Transactions.TransactionType = 'Fee' AND Transactions.Void = 0 GROUP BY Transactions.DocumentID, FeeItems.LabelCode", cn)
+                                                   "WHERE Transactions.PaymentType = 'Charge' AND Transactions.Void = 0 GROUP BY Transactions.DocumentID, FeeItems.LabelCode", cn)
                 da.Fill(fees)
             End Using
             Using da As New OleDb.OleDbDataAdapter("SELECT ReceiptItems.DocID, ReceiptInputs.Value FROM ReceiptInputs INNER JOIN ReceiptItems ON ReceiptInputs.ReceiptItemID = ReceiptItems.ReceiptItemID WHERE ReceiptInputs.FeeInputID = ?", cn)
@@ -87,7 +87,8 @@ Partial Public Class rptMortgageRegistration
                 da.Fill(indebtedness)
             End Using
         End Using
-        ' Fees are charged as negative amounts, so what was collected is their sum turned round.
+        ' Fees are charged as negative amounts (PaymentType 'Charge', under the document of the item), so
+        ' what was collected is their sum turned round.
         Dim collected = Function(docId As Long, code As String) -fees.Rows.Cast(Of DataRow)().Where(Function(r) Val(r("DocumentID") & "") = docId AndAlso (r("LabelCode") & "") = code AndAlso code <> "").Sum(Function(r) CDec(r("Amount")))
         Dim registrationCode = AppOptions.GetOption("mortgage_reg_fee_code")
         Dim heritageCode = AppOptions.GetOption("heritage_trust_fee_code")
