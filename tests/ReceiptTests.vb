@@ -106,11 +106,20 @@ Public Class ReceiptTests
     Public Sub AMortgageReceiptedInTheReceiptWindowIsItsNumberedDocumentWithTheAmountAndPagesTyped()
         SelectFreshDatabase()
         TestDatabase.Execute(MortgageFees)
+        ' The book, page and parcel the fee structure also asks for.
+        TestDatabase.Execute("INSERT INTO FeeInputs (FeeInputID, Name, Code, Type, InternalType, SortOrder) VALUES (4, 'Book', '[book]', 'n', 'book', 3), (5, 'Page', '[page]', 'n', 'page', 4), (6, 'Parcel', '[apn]', 'n', 'a_num', 5)",
+                             "INSERT INTO FeeItems (FeeItemID, FeeStructureID, AccountID, Name, Formula, Active) VALUES (13, 4, 6, 'Indexing', '0 * [book] * [page] * [apn]', 1)")
         Dim form As New BrateNo.frmReceipt
         form.Show()
-        ReceiptMortgage(form)
+        AnswerInputBox("Edit Charge", "120000", "5", "12", "34", "567")
+        AddInstrument(form, "Mortgage")
+        form.dtPayments.Rows.Add("Cash", 265D, "")
+        Control(Of Button)(form, "btnSave").PerformClick()
         Dim receiptId = TestDatabase.Scalar("SELECT ReceiptID FROM Receipts")
         Assert.Equal(Today.Year & "-000001 120000 5 " & receiptId, TestDatabase.Scalar("SELECT DocNumber || ' ' || MortgageAmount || ' ' || Pages || ' ' || ReceiptID FROM Documents"))
+        Assert.Equal("12 34 567 1", TestDatabase.Scalar("SELECT Book || ' ' || Page || ' ' || AssessorNumber || ' ' || FromReceipt FROM DocInstruments, AssessorNumbers"))
+        ' Its workflow's Created step is done.
+        Assert.Equal("Created", TestDatabase.Scalar("SELECT group_concat(Title) FROM EventLog WHERE ItemID = 1 AND Title = 'Created'"))
         ' The item, its charges and the cash paid for them carry the document.
         Assert.Equal("1", TestDatabase.Scalar("SELECT group_concat(DISTINCT d) FROM (SELECT DocID AS d FROM ReceiptItems UNION ALL SELECT DocumentID FROM Transactions)"))
     End Sub

@@ -417,8 +417,9 @@ Partial Public Class frmReceipt
     ''' <summary>
     ''' Records the entry's document as ReceiptProcessor.SaveReceipt does (Automation.Documents.Document,
     ''' numbered by the department) in the save's transaction: at the receipt's time, for the receipt
-    ''' and its customer, with the parties, amounts, pages, document date and file number typed in the
-    ''' entry's inputs. Returns its DocID.
+    ''' and its customer, with the parties, amounts, pages, document date, file number, book and page
+    ''' and assessor numbers typed in the entry's inputs, its workflow's Created step completed.
+    ''' Returns its DocID.
     ''' </summary>
     Private Function _SaveEntryDocument(ByVal entryId As Integer, ByVal instrumentId As Integer, ByVal recorded As Date, ByVal con As OleDb.OleDbConnection, ByVal trans As OleDb.OleDbTransaction) As Integer
         Dim typed = Function(internalType As String) GetInternalInputValue(internalType, entryId)
@@ -430,7 +431,19 @@ Partial Public Class frmReceipt
                                                                            .City = ciReturnTo.City, .State = ciReturnTo.State, .Zip = ciReturnTo.Zip}}
         If typed("grantor") <> "" Then doc.AddGrantor(typed("grantor"))
         If typed("grantee") <> "" Then doc.AddGrantee(typed("grantee"))
+        For Each assessorNumber In GetInternalInputValues("a_num", entryId).Where(Function(a) a.Trim <> "")
+            doc.AssessorNumbers.Add(New Automation.Documents.AssessorNumber(assessorNumber) With {.FromReceipt = True})
+        Next
         doc.Save(New ServerDataDC(con) With {.Transaction = trans})
+        ' The book and page typed stand where the instrument's book type numbers none.
+        If typed("book") & typed("page") <> "" Then
+            Dim cmd As New OleDb.OleDbCommand("UPDATE DocInstruments SET Book = ?, Page = ? WHERE DocID = ? AND (Book IS NULL OR Book = '')", con, trans)
+            For Each value In {typed("book"), typed("page"), doc.DocID}
+                cmd.Parameters.AddWithValue("?", value)
+            Next
+            cmd.ExecuteNonQuery()
+        End If
+        WorkflowTaskComplete(doc.DocID, EnumsAndStructs.WorkflowTaskKeys.Created, con, trans, True)
         Return doc.DocID
     End Function
 

@@ -6,7 +6,7 @@ Namespace BrateNo.Automation.Documents
         ''' <summary>
         ''' Adds the document on the caller's data context: its number from the department's
         ''' format (with the instrument's auto book and page), its auto file number, the primary
-        ''' instrument, the parties and the images. DocID and DocNumber are set from the saved row.
+        ''' instrument, the parties, the assessor numbers and the images. DocID and DocNumber are set from the saved row.
         ''' </summary>
         Public Sub Save(db As ServerDataDC)
             Dim autoBook As AutoBookInfo = GetAutoBook(db, _InstrumentID, _Pages)
@@ -15,7 +15,7 @@ Namespace BrateNo.Automation.Documents
 
             Dim row As New BrateNo.Document With {
                 .DocNumber = _DocNumber, .DepartmentID = _DepartmentID, .DocumentDate = _DocumentDate, .RecordDateTime = RecordDateTime,
-                .CustomerID = _CustomerID, .ReceiptID = _ReceiptID, .ReceivedFrom = _ReceivedFrom, .ReturnTo = _ReturnTo.Name,
+                .CustomerID = _CustomerID, .ReceiptID = _ReceiptID, .ReceivedFrom = _ReceivedFrom, .ReturnTo = _ReturnTo.Name, .ReturnAdd1 = _ReturnTo.Address1, .ReturnAdd2 = _ReturnTo.Address2,
                 .ReturnCity = _ReturnTo.City, .ReturnState = _ReturnTo.State, .ReturnZip = _ReturnTo.Zip, .Pages = _Pages,
                 .Consideration = _Consideration, .MortgageAmount = _MortgageAmount, .FileNumber = _FileNumber, .PrintReturnLabel = _PrintReturnLabel,
                 .eRecorded = _eRecorded, .CreateDateTime = Now, .CreatorID = CurrentUser.UserID, .LastModDateTime = Now, .LastModID = CurrentUser.UserID}
@@ -26,6 +26,9 @@ Namespace BrateNo.Automation.Documents
             Next
             For Each p In _Grantees
                 row.Parties.Add(New BrateNo.Party With {.PartyName = p.Name, .PartyType = 2, .SortOrder = p.Sort})
+            Next
+            For Each a In _AssessorNumbers
+                row.AssessorNumbers.Add(New BrateNo.AssessorNumber With {.AssessorNumber = a.AssessorNumber, .FromReceipt = a.FromReceipt})
             Next
             db.Documents.InsertOnSubmit(row)
             db.SubmitChanges()
