@@ -114,10 +114,10 @@ Partial Public Class frmDocument
         SetAutoDocMode(_NumbersItself())
         _CarryDirectIndexingFields(lastNumber)
         ' The birth or death tab still shown takes the new document's empty record; no instrument, no record.
-        ' Mono's bound combo moves its list's position to the first row on -1 and so chooses the first
-        ' instrument when another was chosen; the second -1 leaves it at none.
         _ShowBirthDeath()
         cboInstrument.SelectedIndex = -1
+        ' Mono's bound combo moves its list's position to the first row on -1 and so chooses the first
+        ' instrument when another was chosen; the second -1 leaves it at none.
         cboInstrument.SelectedIndex = -1
         _birthDeath = Nothing
         bDirty = False
