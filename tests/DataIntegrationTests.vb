@@ -341,10 +341,7 @@ Public Class DataIntegrationTests
             Assert.Equal({"500.0001.tif", "500.0002.tif"}, context.ImageEntities.Where(Function(i) i.DocumentId = document.DocumentId).OrderBy(Function(i) i.PageNumber).Select(Function(i) i.Filename).ToArray())
         End Using
         ' The document window shows the pages from the office's resource folder.
-        DocumentFormTests.StartTheProgramOnce()
-        TestDatabase.SelectDatabase(run.ConnectionString)
-        modMain.CurrentUser = BrateNo.CurrentUserInfo.Login("admin", "admin")
-        modMain.MainForm = Nothing
+        DocumentFormTests.LogInTo(run.ConnectionString)
         Using form As New BrateNo.frmDocument
             form.OpenDoc(documentId)
             form.Show()

@@ -200,10 +200,7 @@ Public Class ExportImportTests
         Assert.Equal(2, again.dtDocsSkipped.Rows.Count)
 
         ' The imported deed opens in the document window with its page, a document page.
-        DocumentFormTests.StartTheProgramOnce()
-        TestDatabase.SelectDatabase(connectionString)
-        modMain.CurrentUser = BrateNo.CurrentUserInfo.Login("admin", "admin")
-        modMain.MainForm = Nothing
+        DocumentFormTests.LogInTo(connectionString)
         Using form As New BrateNo.frmDocument
             form.OpenDoc(CLng(Scalar("SELECT DocID FROM Documents WHERE DocNumber = '2024-000101'")))
             form.Show()
