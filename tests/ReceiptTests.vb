@@ -125,7 +125,7 @@ Public Class ReceiptTests
     End Sub
 
     <Fact>
-    Public Sub AReopenedReceiptHoldsItsEntrysInputsAndKeepsThemAndItsDocumentWhenSavedAgain()
+    Public Sub AReopenedReceiptHoldsItsEntrysInputsAndSavedAgainKeepsItsDocumentWhichTakesTheEditedAmount()
         SelectFreshDatabase()
         TestDatabase.Execute(MortgageFees)
         Dim form As New BrateNo.frmReceipt
@@ -138,9 +138,13 @@ Public Class ReceiptTests
         ' The entry's inputs (entry, internal type, value, fee input), which its charge editor offers.
         Assert.Equal({"1 mtgamount 120000 2", "1 pages 5 3"}, opened.dtInputs.Rows.Cast(Of DataRow).Select(Function(r) String.Join(" ", r.ItemArray)))
         BatchScanTests.Member(Of DevExpress.XtraBars.BarButtonItem)(opened, "tbbUnlock").PerformClick()
+        ' The mortgage amount changed in the charge editor, its $10 more paid in cash.
+        AnswerInputBox("Edit Charge", "125000", "5")
+        Control(Of Button)(opened, "btnEditCharge").PerformClick()
+        opened.dtPayments.Rows.Add("Cash", 10D, "")
         Control(Of Button)(opened, "btnSave").PerformClick()
-        Assert.Equal("1:2=120000 1:3=5", TestDatabase.Scalar("SELECT group_concat(DocID || ':' || FeeInputID || '=' || Value, ' ') FROM ReceiptInputs INNER JOIN ReceiptItems ON ReceiptItems.ReceiptItemID = ReceiptInputs.ReceiptItemID"))
-        Assert.Equal(1L, CLng(TestDatabase.Scalar("SELECT COUNT(*) FROM Documents")))
+        Assert.Equal("1:2=125000 1:3=5", TestDatabase.Scalar("SELECT group_concat(DocID || ':' || FeeInputID || '=' || Value, ' ') FROM ReceiptInputs INNER JOIN ReceiptItems ON ReceiptItems.ReceiptItemID = ReceiptInputs.ReceiptItemID"))
+        Assert.Equal("1 125000", TestDatabase.Scalar("SELECT COUNT(*) || ' ' || MAX(MortgageAmount) FROM Documents"))
     End Sub
 
     <Fact>

@@ -318,11 +318,9 @@ Partial Public Class frmReceipt
                 If dr.RowState = DataRowState.Deleted Then Continue For
                 sortOrder += 1
                 ' An entry with no document yet is recorded now as its numbered document (an entry of a
-                ' saved receipt keeps its own).
-                If Val(dr("DocumentID") & "") = 0 Then
-                    dr("DocumentID") = _SaveEntryDocument(dr("EntryID"), Val(dr("InstrumentID") & ""), CDate(receiptDate), con, trans)
-                    documentsMade.Add(dr)
-                End If
+                ' saved receipt keeps its own, which takes the entry's values).
+                If Val(dr("DocumentID") & "") = 0 Then documentsMade.Add(dr)
+                dr("DocumentID") = _SaveEntryDocument(dr("EntryID"), Val(dr("DocumentID") & ""), Val(dr("InstrumentID") & ""), CDate(receiptDate), con, trans)
                 cmd.CommandText = "INSERT INTO ReceiptItems ([ReceiptID], [DocID], [InstrumentID], [Description], [ChargeTotal], [SortOrder], [DepartmentID]) VALUES (" & _
                     iReceiptID & ", " & Val(dr("DocumentID") & "") & ", " & Val(dr("InstrumentID") & "") & ", ?, " & Val(dr("ChargeTotal") & "") & ", " & sortOrder & ", " & CurrentUser.CurrentDeptID & ")"
                 cmd.Parameters.Clear()
@@ -419,9 +417,11 @@ Partial Public Class frmReceipt
     ''' numbered by the department) in the save's transaction: at the receipt's time, for the receipt
     ''' and its customer, with the parties, amounts, pages, document date, file number, book and page
     ''' and assessor numbers typed in the entry's inputs, its workflow's Created step completed.
-    ''' Returns its DocID.
+    ''' The entry's document kept (documentId above 0) takes, as ReceiptProcessor gives one that exists,
+    ''' the customer, the return-to, the pages, the file number (its own where none is typed, as the
+    ''' auto number stands for none) and the amounts typed above 0. Returns its DocID.
     ''' </summary>
-    Private Function _SaveEntryDocument(ByVal entryId As Integer, ByVal instrumentId As Integer, ByVal recorded As Date, ByVal con As OleDb.OleDbConnection, ByVal trans As OleDb.OleDbTransaction) As Integer
+    Private Function _SaveEntryDocument(ByVal entryId As Integer, ByVal documentId As Integer, ByVal instrumentId As Integer, ByVal recorded As Date, ByVal con As OleDb.OleDbConnection, ByVal trans As OleDb.OleDbTransaction) As Integer
         Dim typed = Function(internalType As String) GetInternalInputValue(internalType, entryId)
         Dim amount = Function(internalType As String) If(IsNumeric(typed(internalType)) AndAlso Val(typed(internalType)) > 0, CDec(typed(internalType)), New Decimal?)
         Dim doc As New Automation.Documents.Document(instrumentId, CurrentUser.CurrentDeptID, recorded, CInt(Val(typed("pages"))), "Receipts") With {
@@ -429,6 +429,16 @@ Partial Public Class frmReceipt
             .Consideration = amount("cn"), .MortgageAmount = amount("mtgamount"), .DocumentDate = If(IsDate(typed("docdate")), CDate(typed("docdate")), New Date?),
             .ReturnTo = New Automation.Documents.Document.NameAndAddress With {.Name = ciReturnTo.Name, .Address1 = ciReturnTo.Address1, .Address2 = ciReturnTo.Address2,
                                                                            .City = ciReturnTo.City, .State = ciReturnTo.State, .Zip = ciReturnTo.Zip}}
+        If documentId > 0 Then
+            Dim update As New OleDb.OleDbCommand("UPDATE Documents SET CustomerID = ?, ReturnTo = ?, ReturnAdd1 = ?, ReturnAdd2 = ?, ReturnCity = ?, ReturnState = ?, ReturnZip = ?, Pages = ?, " &
+                "FileNumber = COALESCE(NULLIF(?, ''), FileNumber), Consideration = COALESCE(?, Consideration), MortgageAmount = COALESCE(?, MortgageAmount) WHERE DocID = ?", con, trans)
+            For Each value In {doc.CustomerID, doc.ReturnTo.Name, doc.ReturnTo.Address1, doc.ReturnTo.Address2, doc.ReturnTo.City, doc.ReturnTo.State, doc.ReturnTo.Zip, doc.Pages,
+                               doc.FileNumber, doc.Consideration, doc.MortgageAmount, documentId}
+                update.Parameters.AddWithValue("?", value)
+            Next
+            update.ExecuteNonQuery()
+            Return documentId
+        End If
         If typed("grantor") <> "" Then doc.AddGrantor(typed("grantor"))
         If typed("grantee") <> "" Then doc.AddGrantee(typed("grantee"))
         For Each assessorNumber In GetInternalInputValues("a_num", entryId).Where(Function(a) a.Trim <> "")
