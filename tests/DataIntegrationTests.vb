@@ -340,13 +340,15 @@ Public Class DataIntegrationTests
             Assert.Equal(2, context.PartyEntities.Count(Function(p) p.DocumentId = document.DocumentId))
             Assert.Equal({"500.0001.tif", "500.0002.tif"}, context.ImageEntities.Where(Function(i) i.DocumentId = document.DocumentId).OrderBy(Function(i) i.PageNumber).Select(Function(i) i.Filename).ToArray())
         End Using
-        ' The document window shows the pages from the office's resource folder.
+        ' The document window shows the pages from the office's resource folder; its page box (60 wide) reads 1 of 2.
         DocumentFormTests.LogInTo(run.ConnectionString)
         Using form As New BrateNo.frmDocument
             form.OpenDoc(documentId)
             form.Show()
             Dim viewer = DocumentFormTests.Field(Of BrateNo.DocImageControl)(form, "ImageControl")
-            Assert.Equal("1 of 2", DocumentFormTests.Field(Of System.Windows.Forms.ToolStripTextBox)(viewer, "tstCurrentImage").Text)
+            Dim pageBox = DocumentFormTests.Field(Of System.Windows.Forms.ToolStripTextBox)(viewer, "tstCurrentImage")
+            Assert.Equal("1 of 2", pageBox.Text)
+            Assert.True(pageBox.TextBox.Width >= 60, "page box " & pageBox.TextBox.Width & " wide")
             Assert.Equal(40, DocumentFormTests.Field(Of Atalasoft.Annotate.UI.AnnotateViewer)(viewer, "imgMain").Image.Width)
         End Using
     End Sub

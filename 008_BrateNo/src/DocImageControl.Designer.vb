@@ -79,6 +79,7 @@ Namespace BrateNo
         '
         Me.tstCurrentImage.Name = "tstCurrentImage"
         Me.tstCurrentImage.Size = New System.Drawing.Size(60, 25)
+        Me.tstCurrentImage.TextBox.MinimumSize = New System.Drawing.Size(60, 0)
         Me.tstCurrentImage.TextBoxTextAlign = System.Windows.Forms.HorizontalAlignment.Center
         '
         'tsbNextImage

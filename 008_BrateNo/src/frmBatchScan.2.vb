@@ -281,6 +281,7 @@ Partial Public Class frmBatchScan
         Me.tbtScanner.Name = "tbtScanner"
         Me.tbtScanner.ReadOnly = True
         Me.tbtScanner.Size = New System.Drawing.Size(160, 25)
+        Me.tbtScanner.TextBox.MinimumSize = New System.Drawing.Size(160, 0)
         '
         'tbbPickScanner
         '
