@@ -79,8 +79,7 @@ Public Class ReceiptTests
         "INSERT INTO FeeItems (FeeItemID, FeeStructureID, AccountID, Name, Formula, Active) VALUES (7, 3, 6, 'Recording', '15', 1)",
         "INSERT INTO FeeItems (FeeItemID, FeeStructureID, AccountID, Name, Formula, Active) VALUES (8, 3, 7, 'Surcharge', '2.5', 1)",
         "INSERT INTO FeeStructures (FeeStructureID, Name, Active) VALUES (4, 'Mortgages', 1)",
-        "INSERT INTO FeeInputs (FeeInputID, Name, Code, Type) VALUES (1, 'Pages', 'PG', 'i')",
-        "INSERT INTO FeeItems (FeeItemID, FeeStructureID, AccountID, Name, Formula, Active) VALUES (9, 4, 6, 'Recording', '10 + 2 * PG', 1)",
+        "INSERT INTO FeeItems (FeeItemID, FeeStructureID, AccountID, Name, Formula, Active) VALUES (9, 4, 6, 'Recording', '10 + 2 * [pages]', 1)",
         "INSERT INTO DeptInstruments (DeptID, FeeStructureID, InstrumentID) VALUES (1, 3, 5)",
         "INSERT INTO DeptInstruments (DeptID, FeeStructureID, InstrumentID) VALUES (1, 4, 6)",
         "INSERT INTO PaymentTypes (PaymentTypeID, Name, Reference, OnAccount, RefRequired, ChargeDefault, NonChargeDefault, Refund, DefaultRefund) VALUES (1, 'Cash', '', 0, 0, 0, 1, 1, 1)",
@@ -90,7 +89,7 @@ Public Class ReceiptTests
     Friend Shared ReadOnly MortgageFees As String() = {
         "INSERT INTO Instruments (InstrumentID, Name, MortgageRegistration) VALUES (6, 'Mortgage', 1)",
         "INSERT INTO FeeStructures (FeeStructureID, Name, Active) VALUES (4, 'Mortgages', 1)",
-        "INSERT INTO FeeInputs (FeeInputID, Name, Code, Type, InternalType, SortOrder) VALUES (2, 'Mortgage Amount', '[mtg]', 'n', 'mtgamount', 1), (3, 'Pages', '[pages]', 'i', 'pages', 2)",
+        "INSERT INTO FeeInputs (FeeInputID, Name, Code, Type, InternalType, SortOrder) VALUES (2, 'Mortgage Amount', '[mtg]', 'n', 'mtgamount', 0)",
         "INSERT INTO FeeItems (FeeItemID, FeeStructureID, AccountID, Name, Formula, Active, LabelCode) VALUES (10, 4, 6, 'Recording', '10 + 2 * [pages]', 1, 'REC'), (11, 4, 6, 'Registration', '[mtg] * 0.002', 1, 'MRF'), (12, 4, 7, 'Heritage Trust', '[pages]', 1, 'HTF')",
         "INSERT INTO DeptInstruments (DeptID, FeeStructureID, InstrumentID) VALUES (1, 4, 6)"}
 
@@ -122,6 +121,12 @@ Public Class ReceiptTests
         Assert.Equal("Created", TestDatabase.Scalar("SELECT group_concat(Title) FROM EventLog WHERE ItemID = 1 AND Title = 'Created'"))
         ' The item, its charges and the cash paid for them carry the document.
         Assert.Equal("1", TestDatabase.Scalar("SELECT group_concat(DISTINCT d) FROM (SELECT DocID AS d FROM ReceiptItems UNION ALL SELECT DocumentID FROM Transactions)"))
+        ' File > Search Documents lists it, its parcel read with it.
+        Using search As New BrateNo.frmDocSearch
+            search.Show()
+            OptionsTests.Find(Of Button)(search, "SearchButton").PerformClick()
+            Assert.Equal({Today.Year & "-000001"}, OptionsTests.Find(Of BrateNo.Controls.GridSearchControls.DocumentSearchControl)(search, "DocumentSearch1").Results.Select(Function(r) r.DocNumber))
+        End Using
     End Sub
 
     <Fact>
@@ -136,10 +141,10 @@ Public Class ReceiptTests
         opened.OpenReceipt(CInt(TestDatabase.Scalar("SELECT ReceiptID FROM Receipts")))
         opened.Show()
         ' The entry's inputs (entry, internal type, value, fee input), which its charge editor offers.
-        Assert.Equal({"1 mtgamount 120000 2", "1 pages 5 3"}, opened.dtInputs.Rows.Cast(Of DataRow).Select(Function(r) String.Join(" ", r.ItemArray)))
+        Assert.Equal({"1 mtgamount 120000 2", "1 pages 5 1"}, opened.dtInputs.Rows.Cast(Of DataRow).Select(Function(r) String.Join(" ", r.ItemArray)))
         BatchScanTests.Member(Of DevExpress.XtraBars.BarButtonItem)(opened, "tbbUnlock").PerformClick()
         Control(Of Button)(opened, "btnSave").PerformClick()
-        Assert.Equal("1:2=120000 1:3=5", TestDatabase.Scalar("SELECT group_concat(DocID || ':' || FeeInputID || '=' || Value, ' ') FROM ReceiptInputs INNER JOIN ReceiptItems ON ReceiptItems.ReceiptItemID = ReceiptInputs.ReceiptItemID"))
+        Assert.Equal("1:2=120000 1:1=5", TestDatabase.Scalar("SELECT group_concat(DocID || ':' || FeeInputID || '=' || Value, ' ') FROM ReceiptInputs INNER JOIN ReceiptItems ON ReceiptItems.ReceiptItemID = ReceiptInputs.ReceiptItemID"))
         Assert.Equal(1L, CLng(TestDatabase.Scalar("SELECT COUNT(*) FROM Documents")))
     End Sub
 
@@ -183,7 +188,7 @@ Public Class ReceiptTests
             Assert.Equal(Format(33.5D, "Currency"), Control(Of Label)(opened, "lblPaymentTotal").Text)
 
             BatchScanTests.Member(Of DevExpress.XtraBars.BarButtonItem)(opened, "tbbPrint").PerformClick()
-            Assert.NotEmpty(Control(Of GrapeCity.ActiveReports.Viewer.Win.Viewer)(main.MdiChildren.OfType(Of BrateNo.frmPreview)().Single(), "arView").Document.Pages)
+            Assert.Contains("3 pages", ReportWindowsTests.PreviewTexts(main, "Receipt 1001"))
 
             AnswerInputBox("Void Receipt", "Entered twice")
             BatchScanTests.Member(Of DevExpress.XtraBars.BarButtonItem)(opened, "tbbVoidReceipt").PerformClick()
@@ -551,8 +556,8 @@ Public Class ReceiptTests
         SelectFreshDatabase()
         TestDatabase.Execute("INSERT INTO Instruments (InstrumentID, Name) VALUES (5, 'Mortgage')",
                 "INSERT INTO FeeStructures (FeeStructureID, Name, Active) VALUES (3, 'Mortgages', 1)",
-                "INSERT INTO FeeInputs (FeeInputID, Name, Code, Type) VALUES (1, 'Pages', 'PG', 'i')",
-                "INSERT INTO FeeInputs (FeeInputID, Name, Code, Type) VALUES (2, 'Extra pages', 'XPG', 'i')",
+                "INSERT INTO FeeInputs (FeeInputID, Name, Code, Type) VALUES (2, 'Pages', 'PG', 'i')",
+                "INSERT INTO FeeInputs (FeeInputID, Name, Code, Type) VALUES (3, 'Extra pages', 'XPG', 'i')",
                 "INSERT INTO FeeItems (FeeItemID, FeeStructureID, AccountID, Name, Formula, Active) VALUES (7, 3, 6, 'Recording', '10 + 2 * PG + XPG', 1)",
                 "INSERT INTO FeeItems (FeeItemID, FeeStructureID, AccountID, Name, Formula, Active) VALUES (8, 3, 6, 'Broken', '4 *', 1)",
                 "INSERT INTO DeptInstruments (DeptID, FeeStructureID, InstrumentID) VALUES (1, 3, 5)")

@@ -2168,6 +2168,9 @@ INSERT INTO [Users] ([UserID], [UserName], [FullName], [Active], [SystemUser]) V
 INSERT INTO [UserDept] ([UserDeptID], [UserID], [DeptID], [Default]) VALUES (1, 1, 1, 1);
 INSERT INTO [Roles] ([RoleID], [RoleName], [Description]) VALUES (1, 'Administrators', 'Every right in the program');
 INSERT INTO [UserRoles] ([UserRoleID], [UserID], [RoleID]) VALUES (1, 1, 1);
+-- Fee input 1 is the page count: the receipt letter, ReceiptHelper and ReceiptLayout print an entry's pages from
+-- its input of FeeInputID 1, so the inputs a clerk makes take 2 and up.
+INSERT INTO [FeeInputs] ([FeeInputID], [Name], [Code], [Type], [InternalType], [SortOrder]) VALUES (1, 'Pages', '[pages]', 'i', 'pages', 1);
 INSERT INTO [Keys] ([KeyID], [KeyName]) VALUES ('batch_scan_previous_images', 'ProcessBatchWithPreviousImages');
 INSERT INTO [Keys] ([KeyID], [KeyName]) VALUES ('batch_scan_allow_erase', 'BatchScanningAllowErase');
 INSERT INTO [Keys] ([KeyID], [KeyName]) VALUES ('batch_scan_allow_brightendarken', 'BatchScanningAllowLightenDarken');

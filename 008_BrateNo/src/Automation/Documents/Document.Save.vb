@@ -28,7 +28,7 @@ Namespace BrateNo.Automation.Documents
                 row.Parties.Add(New BrateNo.Party With {.PartyName = p.Name, .PartyType = 2, .SortOrder = p.Sort})
             Next
             For Each a In _AssessorNumbers
-                row.AssessorNumbers.Add(New BrateNo.AssessorNumber With {.AssessorNumber = a.AssessorNumber, .FromReceipt = a.FromReceipt})
+                row.AssessorNumbers.Add(New BrateNo.AssessorNumber With {.AssessorNumber = a.AssessorNumber, .FromReceipt = a.FromReceipt, .Sort = row.AssessorNumbers.Count + 1})
             Next
             db.Documents.InsertOnSubmit(row)
             db.SubmitChanges()
