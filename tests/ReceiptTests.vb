@@ -104,7 +104,7 @@ Public Class ReceiptTests
 
     <Fact>
     Public Sub AMortgageReceiptedInTheReceiptWindowIsItsNumberedDocumentWithTheAmountAndPagesTyped()
-        SelectFreshDatabase()
+        DocumentFormTests.LogInTo(TestDatabase.Create())
         TestDatabase.Execute(MortgageFees)
         ' The book, page and parcel the fee structure also asks for.
         TestDatabase.Execute("INSERT INTO FeeInputs (FeeInputID, Name, Code, Type, InternalType, SortOrder) VALUES (4, 'Book', '[book]', 'n', 'book', 3), (5, 'Page', '[page]', 'n', 'page', 4), (6, 'Parcel', '[apn]', 'n', 'a_num', 5)",
@@ -122,6 +122,14 @@ Public Class ReceiptTests
         Assert.Equal("Created", TestDatabase.Scalar("SELECT group_concat(Title) FROM EventLog WHERE ItemID = 1 AND Title = 'Created'"))
         ' The item, its charges and the cash paid for them carry the document.
         Assert.Equal("1", TestDatabase.Scalar("SELECT group_concat(DISTINCT d) FROM (SELECT DocID AS d FROM ReceiptItems UNION ALL SELECT DocumentID FROM Transactions)"))
+        ' The document window's Fees tab lists its charges, their total and what was paid.
+        Using document As New BrateNo.frmDocument
+            document.OpenDoc(1)
+            document.Show()
+            Dim fees = DocumentFormTests.Field(Of ListView)(document, "lvwFees").Items.Cast(Of ListViewItem)
+            Assert.Equal({"Recording 20", "Registration 240", "Heritage Trust 5", "Indexing 0"}, fees.Select(Function(i) i.Text & " " & CDbl(i.SubItems(1).Text)))
+            Assert.Equal(Format(265D, "Currency") & " " & Format(265D, "Currency"), DocumentFormTests.Field(Of Label)(document, "lblTotalFees").Text & " " & DocumentFormTests.Field(Of Label)(document, "lblAmountPaid").Text)
+        End Using
     End Sub
 
     <Fact>

@@ -171,7 +171,7 @@ Partial Class frmDocument
         Me.lblAmountPaid.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Left), System.Windows.Forms.AnchorStyles)
         Me.lblAmountPaid.Location = New System.Drawing.Point(99, 138)
         Me.lblAmountPaid.Name = "lblAmountPaid"
-        Me.lblAmountPaid.Size = New System.Drawing.Size(120, 13)
+        Me.lblAmountPaid.Size = New System.Drawing.Size(120, 16)
         Me.lblAmountPaid.TabIndex = 8
         '
         'Label27
@@ -190,7 +190,7 @@ Partial Class frmDocument
         Me.lblTotalFees.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Left), System.Windows.Forms.AnchorStyles)
         Me.lblTotalFees.Location = New System.Drawing.Point(99, 120)
         Me.lblTotalFees.Name = "lblTotalFees"
-        Me.lblTotalFees.Size = New System.Drawing.Size(120, 13)
+        Me.lblTotalFees.Size = New System.Drawing.Size(120, 16)
         Me.lblTotalFees.TabIndex = 6
         '
         'Label23

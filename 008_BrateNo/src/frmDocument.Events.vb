@@ -76,6 +76,10 @@ Partial Public Class frmDocument
         _ResetRemovedLists()
         mReturnTo = Nothing
         lblReturnTo.Text = ""
+        lvwFees.Items.Clear()
+        lblTotalFees.Text = ""
+        lblAmountPaid.Text = ""
+        lblCustomer.Text = ""
         colInstruments = New Collection
         colClasses = New Collection
         DisplayClassList()

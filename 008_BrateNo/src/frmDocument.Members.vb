@@ -638,6 +638,7 @@ Partial Public Class frmDocument
         _LoadImages()
         If bThumbsLoaded Then LoadThumbs()
 
+        _LoadFees(docId)
         ShowAssessorCount()
         _ShowBirthDeath()
         _documentOpened = Now
@@ -645,6 +646,40 @@ Partial Public Class frmDocument
         SetControlLockState(True)
         UpdateTools()
         _BoldTabsWithData()
+    End Sub
+
+    ''' <summary>
+    ''' The Fees tab: the document's charges (stored negative, PaymentType 'Charge') by fee item, their total, what
+    ''' its payments paid, voided ones and those of voided receipts left out, and the customer of its receipt.
+    ''' </summary>
+    Private Sub _LoadFees(ByVal docId As Long)
+        Dim total As Decimal = 0, paid As Decimal = 0
+        Dim customer As New EnumsAndStructs.CustomerInfo
+        lvwFees.Items.Clear()
+        Using cmd As New OleDbCommand("SELECT Transactions.PaymentType, Transactions.Amount, FeeItems.Name FROM Transactions LEFT JOIN FeeItems ON " _
+                                      & "FeeItems.FeeItemID = Transactions.FeeItemID WHERE Transactions.DocumentID = ? AND COALESCE(Transactions.Void, 0) = 0 " _
+                                      & "AND COALESCE(Transactions.ReceiptVoid, 0) = 0 ORDER BY Transactions.TransactionID", SharedConnection)
+            cmd.Parameters.AddWithValue("@DocID", docId)
+            Using rs As OleDbDataReader = cmd.ExecuteReader
+                Do While rs.Read
+                    If rs("PaymentType") & "" = "Charge" Then
+                        lvwFees.Items.Add(rs("Name") & "").SubItems.Add(Format(-Val(rs("Amount") & ""), "Currency"))
+                        total -= Val(rs("Amount") & "")
+                    Else
+                        paid += Val(rs("Amount") & "")
+                    End If
+                Loop
+            End Using
+            cmd.CommandText = "SELECT CustomerName, CustomerAdd1, CustomerAdd2, CustomerCity, CustomerState, CustomerZip FROM Receipts WHERE ReceiptID = ?"
+            cmd.Parameters(0).Value = iReceiptID
+            Using rs As OleDbDataReader = cmd.ExecuteReader
+                If rs.Read Then customer = New EnumsAndStructs.CustomerInfo With {.Name = rs("CustomerName") & "", .Address1 = rs("CustomerAdd1") & "",
+                    .Address2 = rs("CustomerAdd2") & "", .City = rs("CustomerCity") & "", .State = rs("CustomerState") & "", .Zip = rs("CustomerZip") & ""}
+            End Using
+        End Using
+        lblTotalFees.Text = Format(total, "Currency")
+        lblAmountPaid.Text = Format(paid, "Currency")
+        lblCustomer.Text = modMain.FormatAddress(customer)
     End Sub
 
     ''' <summary>The return-to of the Documents row read (its customer, name and address), shown under the return-to.</summary>
