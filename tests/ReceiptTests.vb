@@ -103,7 +103,7 @@ Public Class ReceiptTests
 
     <Fact>
     Public Sub AMortgageReceiptedInTheReceiptWindowIsItsNumberedDocumentWithTheAmountAndPagesTyped()
-        SelectFreshDatabase()
+        DocumentFormTests.LogInTo(TestDatabase.Create())
         TestDatabase.Execute(MortgageFees)
         ' The book, page and parcel the fee structure also asks for.
         TestDatabase.Execute("INSERT INTO FeeInputs (FeeInputID, Name, Code, Type, InternalType, SortOrder) VALUES (4, 'Book', '[book]', 'n', 'book', 3), (5, 'Page', '[page]', 'n', 'page', 4), (6, 'Parcel', '[apn]', 'n', 'a_num', 5)",
@@ -126,6 +126,14 @@ Public Class ReceiptTests
             search.Show()
             OptionsTests.Find(Of Button)(search, "SearchButton").PerformClick()
             Assert.Equal({Today.Year & "-000001"}, OptionsTests.Find(Of BrateNo.Controls.GridSearchControls.DocumentSearchControl)(search, "DocumentSearch1").Results.Select(Function(r) r.DocNumber))
+        End Using
+        ' The document window's Fees tab lists its charges, their total and what was paid.
+        Using document As New BrateNo.frmDocument
+            document.OpenDoc(1)
+            document.Show()
+            Dim fees = DocumentFormTests.Field(Of ListView)(document, "lvwFees").Items.Cast(Of ListViewItem)
+            Assert.Equal({"Recording 20", "Registration 240", "Heritage Trust 5", "Indexing 0"}, fees.Select(Function(i) i.Text & " " & CDbl(i.SubItems(1).Text)))
+            Assert.Equal(Format(265D, "Currency") & " " & Format(265D, "Currency"), DocumentFormTests.Field(Of Label)(document, "lblTotalFees").Text & " " & DocumentFormTests.Field(Of Label)(document, "lblAmountPaid").Text)
         End Using
     End Sub
 
