@@ -135,6 +135,11 @@ Public Class ReceiptTests
             Assert.Equal({"Recording 20", "Registration 240", "Heritage Trust 5", "Indexing 0"}, fees.Select(Function(i) i.Text & " " & CDbl(i.SubItems(1).Text)))
             Assert.Equal(Format(265D, "Currency") & " " & Format(265D, "Currency"), DocumentFormTests.Field(Of Label)(document, "lblTotalFees").Text & " " & DocumentFormTests.Field(Of Label)(document, "lblAmountPaid").Text)
         End Using
+        ' Its label's fees read as charged.
+        Dim label As New BrateNo.LabelDefinition
+        label.LoadFields(1)
+        Dim fields = CType(GetType(BrateNo.LabelDefinition).GetField("_fields", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(label), Collection)
+        Assert.Equal("265.00", fields.Cast(Of BrateNo.NameValuePair).Single(Function(f) f.Name = "[DocFees]").Value)
     End Sub
 
     <Fact>

@@ -775,15 +775,15 @@ Partial Public Class LabelDefinition
         Dim charges = _DocCharges(DocID, dc)
         For Each fee In (From f In dc.FeeItems Where f.LabelCode IsNot Nothing And f.LabelCode <> "" Select f.FeeItemID, f.LabelCode).ToList
             Dim feeItemId As Integer = fee.FeeItemID
-            Dim amount As Decimal = charges.Where(Function(c) c.FeeItemID = feeItemId).Sum(Function(c) c.Amount.GetValueOrDefault())
+            Dim amount As Decimal = charges.Where(Function(c) c.FeeItemID = feeItemId).Sum(Function(c) -c.Amount.GetValueOrDefault())
             col.Add(New NameValuePair("[fee:" & Replace(Replace(fee.LabelCode, "[", ""), "]", "") & "]", Format(amount, "0.00")))
         Next
         Return col
     End Function
 
-    ''' <summary>The document's charges, voided ones and those of voided receipts left out.</summary>
+    ''' <summary>The document's charges (stored negative), voided ones and those of voided receipts left out.</summary>
     Private Function GetDocFees(ByVal DocID As Integer, ByVal dc As ServerDataDC) As Double
-        Return _DocCharges(DocID, dc).Sum(Function(t) CDbl(t.Amount.GetValueOrDefault()))
+        Return _DocCharges(DocID, dc).Sum(Function(t) -CDbl(t.Amount.GetValueOrDefault()))
     End Function
 
     Private Function _DocCharges(ByVal DocID As Integer, ByVal dc As ServerDataDC) As List(Of Transaction)
