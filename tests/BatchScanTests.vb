@@ -27,7 +27,7 @@ Public Class BatchScanTests
     End Sub
 
     Friend Shared Function Member(Of T)(owner As Object, name As String) As T
-        Return CType(owner.GetType().GetProperty(name, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public Or Reflection.BindingFlags.Instance).GetValue(owner), T)
+        Return DocumentFormTests.Field(Of T)(owner, name)
     End Function
 
     ''' <summary>A page whose Code 39 barcode reads <paramref name="barcode"/> (narrow bars 2 pixels, wide 6); none when empty; a TIFF when the name ends so.</summary>

@@ -93,9 +93,9 @@ Public Class ReceiptTests
         "INSERT INTO FeeItems (FeeItemID, FeeStructureID, AccountID, Name, Formula, Active, LabelCode) VALUES (10, 4, 6, 'Recording', '10 + 2 * [pages]', 1, 'REC'), (11, 4, 6, 'Registration', '[mtg] * 0.002', 1, 'MRF'), (12, 4, 7, 'Heritage Trust', '[pages]', 1, 'HTF')",
         "INSERT INTO DeptInstruments (DeptID, FeeStructureID, InstrumentID) VALUES (1, 4, 6)"}
 
-    ''' <summary>Receipts a mortgage of 120,000 and 5 pages in the receipt window, its $265 paid in cash.</summary>
-    Friend Shared Sub ReceiptMortgage(form As BrateNo.frmReceipt)
-        AnswerInputBox("Edit Charge", "120000", "5")
+    ''' <summary>Receipts a mortgage of 120,000 and 5 pages (and the further inputs given) in the receipt window, its $265 paid in cash.</summary>
+    Friend Shared Sub ReceiptMortgage(form As BrateNo.frmReceipt, ParamArray moreInputs As String())
+        AnswerInputBox("Edit Charge", {"120000", "5"}.Concat(moreInputs).ToArray())
         AddInstrument(form, "Mortgage")
         form.dtPayments.Rows.Add("Cash", 265D, "")
         Control(Of Button)(form, "btnSave").PerformClick()
@@ -110,10 +110,7 @@ Public Class ReceiptTests
                              "INSERT INTO FeeItems (FeeItemID, FeeStructureID, AccountID, Name, Formula, Active) VALUES (13, 4, 6, 'Indexing', '0 * [book] * [page] * [apn]', 1)")
         Dim form As New BrateNo.frmReceipt
         form.Show()
-        AnswerInputBox("Edit Charge", "120000", "5", "12", "34", "567")
-        AddInstrument(form, "Mortgage")
-        form.dtPayments.Rows.Add("Cash", 265D, "")
-        Control(Of Button)(form, "btnSave").PerformClick()
+        ReceiptMortgage(form, "12", "34", "567")
         Dim receiptId = TestDatabase.Scalar("SELECT ReceiptID FROM Receipts")
         Assert.Equal(Today.Year & "-000001 120000 5 " & receiptId, TestDatabase.Scalar("SELECT DocNumber || ' ' || MortgageAmount || ' ' || Pages || ' ' || ReceiptID FROM Documents"))
         Assert.Equal("12 34 567 1", TestDatabase.Scalar("SELECT Book || ' ' || Page || ' ' || AssessorNumber || ' ' || FromReceipt FROM DocInstruments, AssessorNumbers"))
