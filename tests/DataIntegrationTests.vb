@@ -340,7 +340,8 @@ Public Class DataIntegrationTests
             Assert.Equal(2, context.PartyEntities.Count(Function(p) p.DocumentId = document.DocumentId))
             Assert.Equal({"500.0001.tif", "500.0002.tif"}, context.ImageEntities.Where(Function(i) i.DocumentId = document.DocumentId).OrderBy(Function(i) i.PageNumber).Select(Function(i) i.Filename).ToArray())
         End Using
-        ' The document window shows the pages from the office's resource folder; its page box (60 wide) reads 1 of 2.
+        ' The document window shows the pages from the office's resource folder; its page box (60 wide) reads 1 of 2,
+        ' and a page number too big for an Integer typed there with Enter is ignored.
         DocumentFormTests.LogInTo(run.ConnectionString)
         Using form As New BrateNo.frmDocument
             form.OpenDoc(documentId)
@@ -349,6 +350,9 @@ Public Class DataIntegrationTests
             Dim pageBox = DocumentFormTests.Field(Of System.Windows.Forms.ToolStripTextBox)(viewer, "tstCurrentImage")
             Assert.Equal("1 of 2", pageBox.Text)
             Assert.True(pageBox.TextBox.Width >= 60, "page box " & pageBox.TextBox.Width & " wide")
+            pageBox.Text = "99999999999"
+            DocumentIndexTests.Raise(pageBox.TextBox, "OnKeyDown", New System.Windows.Forms.KeyEventArgs(System.Windows.Forms.Keys.Enter))
+            Assert.Equal("1 of 2", pageBox.Text)
             Assert.Equal(40, DocumentFormTests.Field(Of Atalasoft.Annotate.UI.AnnotateViewer)(viewer, "imgMain").Image.Width)
         End Using
     End Sub
