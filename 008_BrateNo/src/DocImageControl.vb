@@ -127,7 +127,7 @@ Public Class DocImageControl
     Private Sub tstCurrentImage_KeyDown(sender As Object, e As KeyEventArgs) Handles tstCurrentImage.KeyDown
         If e.KeyCode = Keys.Enter Then
             e.SuppressKeyPress = True
-            Dim page As Integer = CInt(Math.Min(Val(tstCurrentImage.Text), Integer.MaxValue))
+            Dim page As Integer = CInt(Math.Max(Math.Min(Val(tstCurrentImage.Text), Integer.MaxValue), 0))
             RaiseEvent LoadPage(page)
         End If
     End Sub
