@@ -47,11 +47,13 @@ Public Class ReceiptTests
         answer.Start()
     End Sub
 
-    ''' <summary>Takes payments in the receipt's payment dialog: each (type, amount, reference), then OK.</summary>
-    Private Shared Sub Pay(form As BrateNo.frmReceipt, customer As String, ParamArray payments As String()())
+    ''' <summary>Takes payments in the receipt's payment dialog: the return-to picked from its list, each (type, amount, reference), then OK.</summary>
+    Private Shared Sub Pay(form As BrateNo.frmReceipt, customer As String, returnTo As String, ParamArray payments As String()())
         SetupTests.WhenShown(Of BrateNo.frmReceiptPayment)(
             Sub(payment)
                 If customer IsNot Nothing Then Control(Of ComboBox)(payment, "cboName").Text = customer
+                Dim returnNames = Control(Of ComboBox)(payment, "ReturnNameComboBox")
+                If returnTo IsNot Nothing Then returnNames.SelectedIndex = returnNames.FindStringExact(returnTo)
                 Dim paymentType = Control(Of ComboBox)(payment, "cboPaymentType")
                 For Each paid In payments
                     paymentType.SelectedIndex = paymentType.FindStringExact(paid(0))
@@ -180,13 +182,13 @@ Public Class ReceiptTests
             AddInstrument(form, "Mortgage")
             Assert.Equal(Format(33.5D, "Currency"), Control(Of Label)(form, "lblReceiptTotal").Text)
 
-            Pay(form, "DOE JANE", {"Cash", "20", ""})
+            Pay(form, "DOE JANE", Nothing, {"Cash", "20", ""})
             DocumentFormTests.AnswerMessageBox("OK")
             Control(Of Button)(form, "btnSave").PerformClick()
             Assert.False(form.IsDisposed)
             Assert.Equal(0L, CLng(TestDatabase.Scalar("SELECT COUNT(*) FROM Receipts")))
 
-            Pay(form, Nothing, {"Check", "13.50", "1234"})
+            Pay(form, Nothing, Nothing, {"Check", "13.50", "1234"})
             Control(Of Button)(form, "btnSave").PerformClick()
             Assert.True(form.IsDisposed)
 
@@ -223,9 +225,34 @@ Public Class ReceiptTests
         form.Show()
         Control(Of TextBox)(form, "txtReceivedFrom").Text = "Carol White"
         AddInstrument(form, "Warranty Deed")
-        Pay(form, Nothing, {"Cash", "17.50", ""})
+        Pay(form, Nothing, Nothing, {"Cash", "17.50", ""})
         Control(Of Button)(form, "btnSave").PerformClick()
         Assert.Equal("Carol White", TestDatabase.Scalar("SELECT CustomerName FROM Receipts"))
+    End Sub
+
+    <Fact>
+    Public Sub AReturnToPickedInThePaymentDialogIsTheReceiptsAndItsDocumentsAndStaysWhenTheReceiptIsPaidAgain()
+        Using main = ReportWindowsTests.OpenMain()
+            TestDatabase.Execute(FeeSetup)
+            TestDatabase.Execute("INSERT INTO Customers (CustomerID, Name, Address1, City, State, Zip, Active, Credit, Debit) VALUES (9, 'Acme Title Co', '5 Oak Ave', 'Springfield', 'KS', '67001', 1, 0, 0), (10, 'Baker Law Office', '12 Elm St', 'Topeka', 'KS', '66601', 1, 0, 0)")
+            SetupTests.MenuItem(main, "New Receipt").PerformClick()
+            Dim form = main.MdiChildren.OfType(Of BrateNo.frmReceipt)().Single()
+            AddInstrument(form, "Warranty Deed")
+            Pay(form, "Acme Title Co", "Baker Law Office", {"Cash", "17.50", ""})
+            Assert.Equal("Baker Law Office" & vbCrLf & "12 Elm St" & vbCrLf & "Topeka, KS 66601", Control(Of Label)(form, "lblReturnTo").Text)
+            Control(Of Button)(form, "btnSave").PerformClick()
+
+            ' Reopened, its payment dialog offers the return-to, and OK keeps it.
+            Dim opened As New BrateNo.frmReceipt
+            opened.OpenReceipt(CInt(TestDatabase.Scalar("SELECT ReceiptID FROM Receipts")))
+            opened.Show()
+            BatchScanTests.Member(Of DevExpress.XtraBars.BarButtonItem)(opened, "tbbUnlock").PerformClick()
+            Pay(opened, Nothing, Nothing)
+            Control(Of Button)(opened, "btnSave").PerformClick()
+            modMain.MainForm = Nothing
+        End Using
+        Assert.Equal("Baker Law Office|12 Elm St|Topeka|KS|66601", TestDatabase.Scalar("SELECT ReturnName || '|' || ReturnAdd1 || '|' || ReturnCity || '|' || ReturnState || '|' || ReturnZip FROM Receipts"))
+        Assert.Equal("Baker Law Office|12 Elm St|Topeka|KS|66601", TestDatabase.Scalar("SELECT ReturnTo || '|' || ReturnAdd1 || '|' || ReturnCity || '|' || ReturnState || '|' || ReturnZip FROM Documents"))
     End Sub
 
     <Fact>

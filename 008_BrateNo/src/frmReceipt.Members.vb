@@ -464,11 +464,13 @@ Partial Public Class frmReceipt
     Private Sub btnPayments_Click(sender As Object, e As EventArgs) Handles btnPayments.Click
         ' The dialog hands its payments to its owner, this receipt (given as Owner: ShowDialog(Me)
         ' makes the main window the owner of a dialog over an MDI child under Mono).
-        Using payment As New frmReceiptPayment With {.ReceiptTotal = ReceiptTotal(), .EditMode = (iReceiptID <> 0), .Owner = Me}
+        Using payment As New frmReceiptPayment With {.ReceiptTotal = ReceiptTotal(), .EditMode = (iReceiptID <> 0), .Owner = Me, .ReturnToName = ciReturnTo.Name,
+                .ReturnToAddress1 = ciReturnTo.Address1, .ReturnToAddress2 = ciReturnTo.Address2, .ReturnToCity = ciReturnTo.City, .ReturnToState = ciReturnTo.State, .ReturnToZip = ciReturnTo.Zip}
             If payment.ShowDialog() = DialogResult.OK Then
                 ' A dialog left without a name keeps the name typed in Received From (the save takes it).
                 If ciCustomer.Name <> "" Then txtReceivedFrom.Text = ciCustomer.Name
                 lblCustomer.Text = FormatAddress(ciCustomer)
+                lblReturnTo.Text = FormatAddress(ciReturnTo)
                 ShowTotals()
             End If
         End Using

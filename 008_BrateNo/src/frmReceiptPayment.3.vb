@@ -292,9 +292,7 @@ Partial Public Class frmReceiptPayment
             ci.Zip = txtReturnZip.Text & ""
         End If
 
-        If Not TypeOf payRecForm Is frmReceipt Then
-            payRecForm.ciReturnTo = ci
-        End If
+        payRecForm.ciReturnTo = ci
 
         ' The owner gets a copy, so later edits to this dialog's table do not reach it.
         payRecForm.dtPayments = _paymentsTable.Copy
