@@ -10,7 +10,7 @@ Imports Xunit
 <Collection("modMain")>
 Public Class DocumentSearchTests
 
-    Private Shared Function ResultsBarItem(ByVal search As Control, ByVal name As String) As ToolStripItem
+    Friend Shared Function ResultsBarItem(ByVal search As Control, ByVal name As String) As ToolStripItem
         Return OptionsTests.Find(Of BrateNo.Controls.GridSearchControls.DocumentSearchControl)(search, "DocumentSearch1").Controls.OfType(Of ToolStrip)().Single().Items(name)
     End Function
 
@@ -34,7 +34,7 @@ Public Class DocumentSearchTests
         Return resourcePath
     End Function
 
-    Private Shared Function Search(ByVal form As Form, ByVal numberFrom As String, ByVal numberTo As String, ByVal book As String, ByVal page As String, ByVal department As String) As String()
+    Friend Shared Function Search(ByVal form As Form, ByVal numberFrom As String, ByVal numberTo As String, ByVal book As String, ByVal page As String, ByVal department As String) As String()
         OptionsTests.Find(Of TextBox)(form, "DocNumberFrom").Text = numberFrom
         OptionsTests.Find(Of TextBox)(form, "DocNumberTo").Text = numberTo
         OptionsTests.Find(Of TextBox)(form, "Book").Text = book

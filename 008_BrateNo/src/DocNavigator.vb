@@ -14,6 +14,21 @@ Public Class DocNavigator
     End Function
 
     ''' <summary>
+    ''' Returns the first, previous, next or last DocID of a list (a search's results, in their shown
+    ''' order) from the current document; -1 when there is none.
+    ''' </summary>
+    Public Function GetDocID(currentDocID As Integer, direction As DocNavigationDirection, docIDs As IList(Of Integer)) As Integer
+        Dim at As Integer = docIDs.IndexOf(currentDocID)
+        Select Case direction
+            Case DocNavigationDirection.First : at = 0
+            Case DocNavigationDirection.Previous : at -= 1
+            Case DocNavigationDirection.Next : at += 1
+            Case DocNavigationDirection.Last : at = docIDs.Count - 1
+        End Select
+        Return If(at >= 0 AndAlso at < docIDs.Count, docIDs(at), -1)
+    End Function
+
+    ''' <summary>
     ''' Returns the found DocID. Returns -1 when the current document has no primary instrument, or
     ''' when sorting by book and page and it lacks either one.
     ''' </summary>

@@ -490,8 +490,8 @@ Partial Public Class frmDocument
 
     ''' <summary>
     ''' Shows the department's first, previous, next or last document in the order the navigation
-    ''' box names (record date, document number, book and page); a document being edited is checked
-    ''' in first.
+    ''' box names (record date, document number, book and page), or of the results of the search
+    ''' window that opened it; a document being edited is checked in first.
     ''' </summary>
     Private Sub _Navigate(ByVal direction As DocNavigationDirection)
         If bIsNewDoc Then Exit Sub
@@ -502,7 +502,13 @@ Partial Public Class frmDocument
             Case "Search Results" : sort = DocNavigationSort.SearchGrid
             Case Else : sort = DocNavigationSort.RecordDate
         End Select
-        Dim docId As Integer = New DocNavigator().GetDocID(CInt(lDocID), direction, sort)
+        Dim search As frmDocSearch = TryCast(OpeningOwner, frmDocSearch)
+        Dim docId As Integer
+        If sort <> DocNavigationSort.SearchGrid Then
+            docId = New DocNavigator().GetDocID(CInt(lDocID), direction, sort)
+        ElseIf search IsNot Nothing Then
+            docId = New DocNavigator().GetDocID(CInt(lDocID), direction, search.DocumentSearch1.Results.Select(Function(r) r.DocID).ToList())
+        End If
         If docId <= 0 OrElse docId = lDocID Then Exit Sub
         If Not mLocked Then CheckInDoc(CInt(lDocID), -1)
         bEditMode = False
