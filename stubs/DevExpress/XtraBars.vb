@@ -199,7 +199,8 @@ Namespace DevExpress.XtraBars
         ''' <summary>Makes the strip item that shows this item in a menu or on a tool bar.</summary>
         Friend Function CreateStripItem(link As LinkPersistInfo, inMenu As Boolean) As ToolStripItem
             Dim s = NewStripItem(inMenu)
-            s.Text = _caption
+            ' An editor shows its value, not its caption.
+            If Not TypeOf s Is ToolStripControlHost Then s.Text = _caption
             s.Name = Name
             s.Enabled = _enabled
             s.Visible = IsShown AndAlso (link Is Nothing OrElse link.Visible)
@@ -315,11 +316,11 @@ Namespace DevExpress.XtraBars
         End Function
     End Class
 
-    ''' <summary>An editor on a bar: a text box holding EditValue.</summary>
+    ''' <summary>An editor on a bar holding EditValue: a text box, or a list of its combo box's items (not typed in where the text editor is hidden).</summary>
     Public Class BarEditItem
         Inherits BarItem
         Private _editValue As Object
-        Private _box As ToolStripTextBox
+        Private _box As ToolStripControlHost
         Public Property Edit As RepositoryItem
         Public Property Width As Integer = 100
         Public Event EditValueChanged As EventHandler
@@ -334,12 +335,30 @@ Namespace DevExpress.XtraBars
             End Set
         End Property
         Protected Overrides Function NewStripItem(inMenu As Boolean) As ToolStripItem
-            _box = New ToolStripTextBox With {.Width = Width}
+            Dim combo = TryCast(Edit, RepositoryItemComboBox)
+            Dim list As ToolStripComboBox = Nothing
+            If combo Is Nothing Then
+                _box = New ToolStripTextBox With {.Width = Width}
+            Else
+                list = New ToolStripComboBox With {.Width = Width}
+                If combo.TextEditStyle = XtraEditors.Controls.TextEditStyles.HideTextEditor Then list.DropDownStyle = ComboBoxStyle.DropDownList
+                list.Items.AddRange(combo.Items.ToArray())
+                ' Mono's fonts are wider than the designer's: on its bar the list widens as far as its longest item needs.
+                AddHandler list.OwnerChanged, Sub(s, e)
+                                                  If list.Owner Is Nothing Then Return
+                                                  Dim longest = combo.Items.Select(Function(i) TextRenderer.MeasureText(i.ToString(), list.Owner.Font).Width).DefaultIfEmpty().Max()
+                                                  list.Width = Math.Max(list.Width, longest + SystemInformation.VerticalScrollBarWidth + 8)
+                                              End Sub
+                _box = list
+            End If
             _box.Text = If(_editValue, "").ToString()
-            AddHandler _box.TextChanged, Sub(s, e)
-                                             _editValue = _box.Text
-                                             RaiseEvent EditValueChanged(Me, EventArgs.Empty)
-                                         End Sub
+            Dim changed As EventHandler = Sub(s, e)
+                                              _editValue = _box.Text
+                                              RaiseEvent EditValueChanged(Me, EventArgs.Empty)
+                                          End Sub
+            AddHandler _box.TextChanged, changed
+            ' Under Mono a pick from the list raises no TextChanged.
+            If list IsNot Nothing Then AddHandler list.SelectedIndexChanged, changed
             Return _box
         End Function
     End Class
