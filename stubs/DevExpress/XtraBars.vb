@@ -353,6 +353,8 @@ Namespace DevExpress.XtraBars
             End If
             _box.Text = If(_editValue, "").ToString()
             Dim changed As EventHandler = Sub(s, e)
+                                              ' A value set in code, or a pick that raises both events, is already held: one change raises once.
+                                              If Equals(_editValue, _box.Text) Then Return
                                               _editValue = _box.Text
                                               RaiseEvent EditValueChanged(Me, EventArgs.Empty)
                                           End Sub
