@@ -422,23 +422,27 @@ Public Class ReportWindowsTests
             modMain.AppOptions.SetOption("mortgage_reg_fee_code", "MRF")
             modMain.AppOptions.SetOption("heritage_trust_fee_code", "HTF")
             TestDatabase.Execute(ReceiptTests.MortgageFees)
-            ' A mortgage charged nothing, a deed this month and a mortgage of last year.
+            ' A mortgage charged nothing (an indebtedness of 80,000 entered for it), a deed this month and a mortgage of last year.
             Dim recorded = Function(day As Date) "'" & day.ToString("yyyy-MM-dd") & " 08:00:00'"
             TestDatabase.Execute("INSERT INTO Instruments (InstrumentID, Name, MortgageRegistration) VALUES (5, 'WARRANTY DEED', 0)",
                                  "INSERT INTO Documents (DocID, DocNumber, RecordDateTime) VALUES (11, 'M-11', " & recorded(Today) & "), (12, 'D-12', " & recorded(Today) & "), (13, 'M-13', " & recorded(Today.AddYears(-1)) & ")",
-                                 "INSERT INTO DocInstruments (DocID, InstrumentID, IsPrimary) VALUES (11, 6, 1), (12, 5, 1), (13, 6, 1)")
+                                 "INSERT INTO DocInstruments (DocID, InstrumentID, IsPrimary) VALUES (11, 6, 1), (12, 5, 1), (13, 6, 1)",
+                                 "INSERT INTO ReceiptItems (ReceiptItemID, DocID) VALUES (90, 11)",
+                                 "INSERT INTO ReceiptInputs (ReceiptItemID, FeeInputID, Value) VALUES (90, 2, '80000')")
             SetupTests.MenuItem(main, "New Receipt").PerformClick()
             ReceiptTests.ReceiptMortgage(main.MdiChildren.OfType(Of BrateNo.frmReceipt)().Single())
             Dim dialog = OpenFromMenu(Of BrateNo.Forms.ReportDialogs.MortgageRegistrationReportForm)(main, MenuItems.MortgageRegistrationReport)
             OptionsTests.Find(Of NumericUpDown)(dialog, "nudYear").Value = Today.Year
             OptionsTests.Find(Of Button)(dialog, "btnPreview").PerformClick()
 
-            ' This month: two mortgages of the ticked instrument (the one receipted charged the fee) of 120,000, 240 registration and 5 heritage trust fees.
+            ' This month: two mortgages of the ticked instrument (the one receipted charged the fee), 240 registration and 5 heritage trust fees;
+            ' the indebtedness is the charged one's 120,000, not the 80,000 entered for the one charged nothing.
             Dim texts = PreviewTexts(main, "Mortgage Registration Report")
             Dim month = texts.Skip(texts.IndexOf(MonthName(Today.Month))).Take(10).ToList()
             Assert.Contains("1", month)
             Assert.Contains("2", month)
             Assert.Contains("$120,000.00", texts)
+            Assert.DoesNotContain("$200,000.00", texts)
             Assert.Contains("$240.00", texts)
             Assert.Contains("$5.00", texts)
             modMain.MainForm = Nothing

@@ -65,7 +65,7 @@ Partial Public Class rptMortgageRegistration
 
     ''' <summary>
     ''' The year's rows, a month each: the mortgages recorded (documents of the instruments ticked
-    ''' Mortgage Registration Report), those charged the registration fee, the indebtedness entered in
+    ''' Mortgage Registration Report), those charged the registration fee, the indebtedness of these entered in
     ''' the fee input mortgage_fee_input, and the registration and heritage trust fees collected (fee
     ''' items coded mortgage_reg_fee_code and heritage_trust_fee_code).
     ''' </summary>
@@ -102,8 +102,9 @@ Partial Public Class rptMortgageRegistration
         Next
         For monthNumber = 1 To 12
             Dim docIds = mortgages.Rows.Cast(Of DataRow)().Where(Function(r) CDate(r("RecordDateTime")).Month = monthNumber).Select(Function(r) CLng(r("DocID"))).ToList()
-            months.Rows.Add(MonthName(monthNumber), docIds.Count, docIds.Where(Function(id) collected(id, registrationCode) <> 0).Count(),
-                            indebtedness.Rows.Cast(Of DataRow)().Where(Function(r) docIds.Contains(CLng(Val(r("DocID") & "")))).Sum(Function(r) CDec(Val(r("Value") & ""))),
+            Dim charged = docIds.Where(Function(id) collected(id, registrationCode) <> 0).ToList()
+            months.Rows.Add(MonthName(monthNumber), docIds.Count, charged.Count,
+                            indebtedness.Rows.Cast(Of DataRow)().Where(Function(r) charged.Contains(CLng(Val(r("DocID") & "")))).Sum(Function(r) CDec(Val(r("Value") & ""))),
                             docIds.Sum(Function(id) collected(id, registrationCode)), docIds.Sum(Function(id) collected(id, heritageCode)))
         Next
         txtYear.Text = CStr(year)
