@@ -65,6 +65,8 @@ Namespace GrapeCity.ActiveReports.Document
         Protected Overrides Sub OnBeginPrint(ByVal e As PrintEventArgs)
             MyBase.OnBeginPrint(e)
             _index = 0 : _last = _doc.Pages.Count - 1
+            ' A report whose pages are wider than tall (a landscape report's) goes on landscape sheets.
+            If _last >= 0 Then DefaultPageSettings.Landscape = _doc.Pages(0).Width > _doc.Pages(0).Height
             If PrinterSettings.PrintRange = PrintRange.SomePages Then
                 _index = Math.Max(0, PrinterSettings.FromPage - 1)
                 _last = Math.Min(_last, PrinterSettings.ToPage - 1)
