@@ -43,13 +43,13 @@ Public Module StringExtensions
 		Dim lastMatchIndex As Integer = 0, result As String = str
 		Dim comparison As StringComparison = StringComparison.InvariantCultureIgnoreCase
 
-		Dim matchIndex As Integer = result.IndexOf(oldValue, comparison)
 		If oldValue Is Nothing Then
 			oldValue = String.Empty
 		End If
 		If newValue Is Nothing Then
 			newValue = String.Empty
 		End If
+		Dim matchIndex As Integer = If(oldValue.Length = 0, -1, result.IndexOf(oldValue, comparison))
 
 		While matchIndex > -1
 			result = result.Remove(matchIndex, oldValue.Length)
