@@ -150,6 +150,7 @@ Public Module XmlSerializerExtensions
         ' The key is the type handle, so each runtime type gets one shared serializer.
         Dim serializer As XmlSerializer = Nothing
 
+        SyncLock XmlSerializerExtensions.MsSerializers
         If Not XmlSerializerExtensions.MsSerializers.TryGetValue(type.TypeHandle, serializer) Then
 
             SyncLock XmlSerializerExtensions.MsSerializers
@@ -162,6 +163,7 @@ Public Module XmlSerializerExtensions
                 End If
             End SyncLock
         End If
+        End SyncLock
 
         Return serializer
     End Function
