@@ -93,8 +93,8 @@ Public Class FileExportSFTPFactory
                             ' exceptions caught above.
                             If Not errorMessages.Any() Then
 								' A blank or whitespace-only name falls back to a timestamp name
-								' with month-day-year and a 12-hour hhmmss time.
-								Dim remoteFileName As String = If(String.IsNullOrWhiteSpace(_remoteFileName), ("BrateNo Export " & Format(Now(), "MM-dd-yyyy hhmmss") & ".zip"), _remoteFileName)
+								' with month-day-year and a 24-hour HHmmss time.
+								Dim remoteFileName As String = If(String.IsNullOrWhiteSpace(_remoteFileName), ("BrateNo Export " & Format(Now(), "MM-dd-yyyy HHmmss") & ".zip"), _remoteFileName)
 
 								' The remote name is relative, so the file lands in
 								' DefaultDirectory.
@@ -102,12 +102,16 @@ Public Class FileExportSFTPFactory
                                 client.UploadFile(str, remoteFileName)
                                 _exportResult.Message = "Export Successful."
                                 bSuccess = True
+                            Else
+                                _errorMessage = String.Join(" ", errorMessages)
+                                _exportResult.Message = _errorMessage
                             End If
 
                         End Using
 
                     Catch ex As Exception
-
+                        _errorMessage = ex.Message
+                        _exportResult.Message = ex.Message
                     End Try
 
                 End Using
@@ -118,7 +122,7 @@ Public Class FileExportSFTPFactory
             _exportResult.Successful = bSuccess
 
         Catch exc As Exception
-            ' ErrorMessage is set only here, when an exception reaches this outer Catch.
+            ' Exceptions outside the inner Try reach this outer Catch.
             _errorMessage = exc.Message
             _exportResult.Successful = False
             _exportResult.Message = exc.Message
@@ -168,15 +172,19 @@ Public Class FileExportSFTPFactory
 								client.ChangeDirectory(_ftpCredentials.DefaultDirectory)
 								' This overload always uses the timestamp name and ignores any
 								' remote file name passed to the constructor.
-								client.UploadFile(str, "BrateNo Export " & Format(Now(), "MM-dd-yyyy hhmmss") & ".zip")
+								client.UploadFile(str, "BrateNo Export " & Format(Now(), "MM-dd-yyyy HHmmss") & ".zip")
 								_exportResult.Message = "Export Successful."
 								bSuccess = True
+							Else
+								_errorMessage = String.Join(" ", errorMessages)
+								_exportResult.Message = _errorMessage
 							End If
 
 						End Using
 
 					Catch ex As Exception
-
+						_errorMessage = ex.Message
+						_exportResult.Message = ex.Message
 					End Try
 
 				End Using
