@@ -18,7 +18,7 @@ End Class
 
 <SuppressUnmanagedCodeSecurity()>
 Friend Class SafeNativeMethods
-    Public Declare Ansi Function StrCmpLogicalW Lib "shlwapi.dll" (ByVal psz1 As String, ByVal psz2 As String) As Integer
+    Public Declare Unicode Function StrCmpLogicalW Lib "shlwapi.dll" (ByVal psz1 As String, ByVal psz2 As String) As Integer
 End Class
 
 End Namespace
