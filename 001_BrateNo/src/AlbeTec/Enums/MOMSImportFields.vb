@@ -101,8 +101,8 @@ Namespace AlbeTec.Enums
         <Description("Party1.FelonyLocationState")> aRecentJurisdictionState
         <Description("Party1.FelonyLocationCounty")> aRecentJurisdictionCounty
         <Description("Party2.HasFelonyConviction")> bFelonyConviction
-        <Description("Party1.FelonyLocationState")> bRecentJurisdictionState
-        <Description("Party1.FelonyLocationCounty")> bRecentJurisdictionCounty
+        <Description("Party2.FelonyLocationState")> bRecentJurisdictionState
+        <Description("Party2.FelonyLocationCounty")> bRecentJurisdictionCounty
         ''' <summary>
         ''' The After name members map to the party's Alternate name fields.
         ''' </summary>
