@@ -74,7 +74,7 @@ Public Class DocumentExportResult
 			' same value as yyyyMMdd and HHmmss. Consideration uses the current culture, so
 			' 1500.50 may be written as "1500,50". Notes are capped at 50 characters here but at
 			' 4000 on the notes line.
-			Return $"{Environment.NewLine}""{DocumentNumber.Truncate(20)}""|""{InstrumentCode.Truncate(50)}""|""{InstrumentName.Truncate(100)}""|""{If(RecordDateTime.HasValue, RecordDateTime.Value.ToString("yyyyMMdd"), String.Empty)}""|""{If(RecordDateTime.HasValue, RecordDateTime.Value.ToString("HHmmss"), String.Empty)}""|""{If(DocumentDate.HasValue, DocumentDate.Value.ToString("yyyyMMdd"), String.Empty)}""|""{Consideration.ToString().Truncate(20)}""|""{Book.ToString.Truncate(50)}""|""{Page.Truncate(50)}""|""{Notes.Truncate(50)}"""
+			Return $"{Environment.NewLine}""{DocumentNumber.Truncate(20)}""|""{InstrumentCode.Truncate(50)}""|""{InstrumentName.Truncate(100)}""|""{If(RecordDateTime.HasValue, RecordDateTime.Value.ToString("yyyyMMdd"), String.Empty)}""|""{If(RecordDateTime.HasValue, RecordDateTime.Value.ToString("HHmmss"), String.Empty)}""|""{If(DocumentDate.HasValue, DocumentDate.Value.ToString("yyyyMMdd"), String.Empty)}""|""{Consideration.ToString().Truncate(20)}""|""{If(Book, String.Empty).Truncate(50)}""|""{Page.Truncate(50)}""|""{Notes.Truncate(50)}"""
 		End Get
 	End Property
 
