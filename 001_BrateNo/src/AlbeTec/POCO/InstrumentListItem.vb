@@ -65,13 +65,13 @@ Namespace AlbeTec.POCO
             Dim cplR As Integer = If(Me.ConcealedPistolLicenseRenewalFormatId, 0)
             Dim cplR2 As Integer = If(il.ConcealedPistolLicenseRenewalFormatId, 0)
 
-            ' InstrumentName must not be Nothing here, since calling Equals on it would throw. The
+            ' InstrumentName is compared with String.Equals, so Nothing on either side is allowed. The
             ' other strings use VB's = operator, which treats Nothing and "" as equal. Lookups
             ' compare by name (BookType, CustomFieldGroup, WorkflowSchema, ERecordingSchema), not
             ' by ID. InstrumentID, InstrumentGroupIds, ShowBusinessRegistrationTab, ShowNotesTab
             ' and InstrumentDisplayName are left out, so items that differ only in these still
             ' compare equal.
-            Return InstrumentName.Equals(il.InstrumentName) AndAlso
+            Return String.Equals(InstrumentName, il.InstrumentName) AndAlso
                     Active = il.Active AndAlso
                    BookType = il.BookType AndAlso
                    IsDocumentType = il.IsDocumentType AndAlso
@@ -114,31 +114,30 @@ Namespace AlbeTec.POCO
         ''' for False.
         ''' </summary>
         Public Overrides Function GetHashCode() As Integer
-            ' Null strings hash to 0 instead of throwing.
+            ' Null strings hash to 0 instead of throwing; so do empty ones that Equals compares with =.
             Dim hash1 = If(InstrumentName Is Nothing, 0, InstrumentName.GetHashCode)
             Dim hash2 = Active.GetHashCode
-            ' The hash draws on the ID fields (BookTypeID, CustomFieldGroupId, WorkflowSchemaID,
-            ' ERecordingSchemaID, InstrumentID), while Equals looks at their names.
-            Dim hash3 = BookTypeID.GetHashCode
+            ' The hash draws on the name fields (BookType, CustomFieldGroup, WorkflowSchema,
+            ' ERecordingSchema), as Equals does, and leaves out the ID fields.
+            Dim hash3 = If(String.IsNullOrEmpty(BookType), 0, BookType.GetHashCode)
             Dim hash4 = IsDocumentType.GetHashCode
             Dim hash5 = ReceiptItemOnly.GetHashCode
-            Dim hash6 = If(InstrumentCode Is Nothing, 0, InstrumentCode.GetHashCode)
-            Dim hash7 = If(GrantorLabel Is Nothing, 0, GrantorLabel.GetHashCode)
-            Dim hash8 = If(GranteeLabel Is Nothing, 0, GranteeLabel.GetHashCode)
+            Dim hash6 = If(String.IsNullOrEmpty(InstrumentCode), 0, InstrumentCode.GetHashCode)
+            Dim hash7 = If(String.IsNullOrEmpty(GrantorLabel), 0, GrantorLabel.GetHashCode)
+            Dim hash8 = If(String.IsNullOrEmpty(GranteeLabel), 0, GranteeLabel.GetHashCode)
             Dim hash9 = UseInstrumentsLabelDefinitions.GetHashCode
-            Dim hash10 = If(PrimaryDocumentLabel Is Nothing, 0, PrimaryDocumentLabel.GetHashCode)
-            Dim hash11 = If(SecondaryDocumentLabel Is Nothing, 0, SecondaryDocumentLabel.GetHashCode)
-            Dim hash12 = CustomFieldGroupId.GetHashCode
-            Dim hash13 = WorkflowSchemaID.GetHashCode
+            Dim hash10 = If(String.IsNullOrEmpty(PrimaryDocumentLabel), 0, PrimaryDocumentLabel.GetHashCode)
+            Dim hash11 = If(String.IsNullOrEmpty(SecondaryDocumentLabel), 0, SecondaryDocumentLabel.GetHashCode)
+            Dim hash12 = If(String.IsNullOrEmpty(CustomFieldGroup), 0, CustomFieldGroup.GetHashCode)
+            Dim hash13 = If(String.IsNullOrEmpty(WorkflowSchema), 0, WorkflowSchema.GetHashCode)
             Dim hash14 = CanRelease.GetHashCode
             Dim hash15 = RestrictFromPublic.GetHashCode
             Dim hash16 = ExportToIDoc.GetHashCode
             Dim hash17 = AllowInERecording.GetHashCode
-            Dim hash18 = ERecordingSchemaID.GetHashCode
-            Dim hash19 = InstrumentID.GetHashCode
-            ' List(Of Integer) keeps Object's reference-based hash, so two lists with the same IDs
-            ' usually hash differently.
-            Dim hash20 = If(InstrumentGroupIds Is Nothing, 0, InstrumentGroupIds.GetHashCode)
+            Dim hash18 = If(String.IsNullOrEmpty(ERecordingSchema), 0, ERecordingSchema.GetHashCode)
+            Dim hash19 = MortgageRegistrationReport.GetHashCode
+            ' InstrumentID and InstrumentGroupIds are not part of Equals, so they stay out of the hash.
+            Dim hash20 = PT55Report.GetHashCode
             Dim hash21 = ShowMainTab.GetHashCode
             Dim hash22 = ShowFeesTab.GetHashCode
             Dim hash23 = ShowRelatingTab.GetHashCode
@@ -149,7 +148,7 @@ Namespace AlbeTec.POCO
             Dim hash28 = ShowBirthTab.GetHashCode
             Dim hash29 = ShowDeathTab.GetHashCode
             Dim hash30 = ShowConcealedPistolLicenseTab.GetHashCode
-            Dim hash31 = ShowBusinessRegistrationTab.GetHashCode
+            Dim hash31 = 0
             Dim hash32 = LienSearchReport.GetHashCode
             Dim hash33 = SalesReport.GetHashCode
             Dim hash34 = SalesReport.GetHashCode
