@@ -90,10 +90,10 @@ Namespace AlbeTec.Reports.Criteria
                 result = _AppendExpression(result, expression, DEFAULT_SEARCH_OPERATOR)
             End If
 
-            ' With only a begin date, rows must match that exact date and time. With only an end
+            ' With only a begin date, rows from that date and time on match. With only an end
             ' date, no date filter is added.
             If Me.BeginDate.HasValue AndAlso Not Me.EndDate.HasValue Then
-                Dim expression As Expression(Of Func(Of FeeAndReceptionReportIntermediateItem, Boolean)) = Function(resultItem) resultItem.RecordDateTime.Value = Me.BeginDate.Value
+                Dim expression As Expression(Of Func(Of FeeAndReceptionReportIntermediateItem, Boolean)) = Function(resultItem) resultItem.RecordDateTime.Value >= Me.BeginDate.Value
                 result = _AppendExpression(result, expression, DEFAULT_SEARCH_OPERATOR)
             End If
 
@@ -162,21 +162,21 @@ Namespace AlbeTec.Reports.Criteria
             End If
             If Not String.IsNullOrWhiteSpace(result.ToString()) Then
                 Dim labelTextBuilder As String = String.Empty
-                If Me.ClassNames.Any Then
+                If Me.ClassNames IsNot Nothing AndAlso Me.ClassNames.Any Then
                     result.Append("; Classes: ")
                     ' Builds "A, B, ". The Trim and TrimEnd below reduce it to "A, B".
                     labelTextBuilder = Me.ClassNames.Aggregate(labelTextBuilder, Function(current, className) current & String.Format("{0}, ", className))
                     labelTextBuilder = labelTextBuilder.Trim().TrimEnd(",")
                     result.Append(labelTextBuilder)
                 End If
-                If Me.BookNames.Any Then
+                If Me.BookNames IsNot Nothing AndAlso Me.BookNames.Any Then
                     labelTextBuilder = String.Empty
                     result.Append("; Books: ")
                     labelTextBuilder = Me.BookNames.Aggregate(labelTextBuilder, Function(current, bookName) current & String.Format("{0}, ", bookName))
                     labelTextBuilder = labelTextBuilder.Trim().TrimEnd(",")
                     result.Append(labelTextBuilder)
                 End If
-                If Me.InstrumentGroupNames.Any Then
+                If Me.InstrumentGroupNames IsNot Nothing AndAlso Me.InstrumentGroupNames.Any Then
                     labelTextBuilder = String.Empty
                     result.Append("; Instrument groups: ")
                     labelTextBuilder = Me.InstrumentGroupNames.Aggregate(labelTextBuilder, Function(current, instrumentGroupName) current & String.Format("{0}, ", instrumentGroupName))
