@@ -67,6 +67,7 @@ Namespace AlbeTec.Reports.Criteria
             End If
 
             If Not String.IsNullOrWhiteSpace(DocumentNumberStart) AndAlso Not String.IsNullOrWhiteSpace(DocumentNumberEnd) Then
+                If sb.Length > 0 Then sb.Append("; ")
                 sb.Append($"By Number: {DocumentNumberStart} - {DocumentNumberEnd}")
             End If
 
