@@ -46,7 +46,7 @@ Public Class AutoIndexDocument
 
     Public Function GetRelativePath() As String
 
-        If DateCreated Is Nothing Then
+        If RecordDate Is Nothing Then
             Return ""
         End If
 
