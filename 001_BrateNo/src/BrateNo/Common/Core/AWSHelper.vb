@@ -28,8 +28,8 @@ Public Module AWSHelper
     Private _jasonConfiguration As IConfigurationRoot
     Private _configCache As New Dictionary(Of String, String)
     ''' <summary>
-    ''' Built lazily on first use. If Build throws, the field stays Nothing and the next access
-    ''' tries again.
+    ''' Built lazily on first use. If Build throws, the error is thrown to the caller and the next
+    ''' access tries again.
     ''' </summary>
     Private ReadOnly Property JsonConfiguration As IConfigurationRoot
         Get
@@ -69,6 +69,7 @@ Public Module AWSHelper
                     _jasonConfiguration = builder.Build()
                 Catch ex As Exception
                     _WriteCommonLog($"Error loading json configuration: {ex.ToString()}")
+                    Throw
                 End Try
             End If
             Return _jasonConfiguration
@@ -83,9 +84,9 @@ Public Module AWSHelper
     ''' <returns></returns>
     ''' <remarks></remarks>
     Public Function PostFileToS3UsingPresignedURL(args As BrateNo.Common.Arguments.AWSPostFileToS3Args) As HttpResponseMessage
-        Dim httpClient As HttpClient = New HttpClient()
+        Using httpClient As HttpClient = New HttpClient()
         Dim requestMessage As HttpRequestMessage = New HttpRequestMessage(HttpMethod.Put, args.UploadURL)
-        Using fileStream As IO.FileStream = New IO.FileStream(args.PathToFile, IO.FileMode.Open)
+        Using fileStream As IO.FileStream = New IO.FileStream(args.PathToFile, IO.FileMode.Open, IO.FileAccess.Read, IO.FileShare.Read)
             Dim responseMessage As HttpResponseMessage
             ' This Using disposes the request and its content. The file stream is disposed by the
             ' outer Using, and the returned response belongs to the caller.
@@ -114,6 +115,10 @@ Public Module AWSHelper
                         Using requestMessage2 As HttpRequestMessage = New HttpRequestMessage(HttpMethod.Put, args.UploadURL)
                             requestMessage2.Headers.Accept.Add(New MediaTypeWithQualityHeaderValue("*/*"))
                             requestMessage2.Headers.TryAddWithoutValidation("Content-Type", args.ContentType)
+                            Dim contentStream2 As StreamContent = New StreamContent(New IO.FileStream(args.PathToFile, IO.FileMode.Open, IO.FileAccess.Read, IO.FileShare.Read))
+                            contentStream2.Headers.TryAddWithoutValidation("Content-Type", args.ContentType)
+                            requestMessage2.Content = contentStream2
+                            responseMessage.Dispose()
                             httpResponseMessageTask = httpClient.SendAsync(requestMessage2)
                             responseMessage = httpResponseMessageTask.Result
                             If responseMessage.StatusCode = HttpStatusCode.ServiceUnavailable Then
@@ -128,6 +133,7 @@ Public Module AWSHelper
             httpClient.Dispose()
             Return responseMessage
         End Using
+        End Using
     End Function
     Public Function GetParameter(parameterName As String, globalServiceUser As String, globalServicePwd As String, Optional invalidateCached As Boolean = False) As String
         _WriteCommonLog("Entered GetParameter")
@@ -135,7 +141,7 @@ Public Module AWSHelper
 
         _WriteCommonLog("Checking ParameterStore Access Keys")
         ' The parameter-store keys are fetched once per process and kept in module fields. If the
-        ' options call fails, the exception is swallowed and the keys stay blank, so the next call
+        ' options call fails, the exception is rethrown and the keys stay blank, so the next call
         ' tries again.
         If String.IsNullOrWhiteSpace(_dpParameterStoreAccessKey) Then
             _WriteCommonLog("Setting ParameterStore Access Keys")
@@ -156,6 +162,7 @@ Public Module AWSHelper
                 dpGlobalClient.Close()
             Catch ex As Exception
                 dpGlobalClient.Abort()
+                Throw
             End Try
         Else
             _WriteCommonLog("ParameterStore Access Keys already set")
@@ -209,6 +216,9 @@ Public Module AWSHelper
                     Thread.Sleep(TimeSpan.FromSeconds(sleepDuration))
                     retryCount += 1
                     sleepDuration *= retryCount
+                    If retryCount > 5 Then
+                        Throw
+                    End If
                 End Try
             Loop While retryCount <= 5 AndAlso Not gotData
         Else
@@ -246,6 +256,7 @@ Public Module AWSHelper
             Catch ex As Exception
                 _WriteCommonLog($"Exception calling DPGlobalService: {ex.ToString()}")
                 dpGlobalClient.Abort()
+                Throw
             End Try
         Else
             _WriteCommonLog("ParameterStore Access Keys already set")
@@ -290,6 +301,9 @@ Public Module AWSHelper
                     Thread.Sleep(TimeSpan.FromSeconds(sleepDuration))
                     retryCount += 1
                     sleepDuration *= retryCount
+                    If retryCount > 5 Then
+                        Throw
+                    End If
                 End Try
             Loop While retryCount <= 5 AndAlso Not gotData
         Else
@@ -399,7 +413,7 @@ Public Module AWSHelper
                 Dim tempName As String = objectKey.Replace("/", "_")
                 Dim tempLocation As String = IO.Path.GetTempPath() & tempName
 
-                Dim stsClient As AmazonSecurityTokenServiceClient = New AmazonSecurityTokenServiceClient(accessKey, secretAccessKey, endpointRegion)
+                Using stsClient As AmazonSecurityTokenServiceClient = New AmazonSecurityTokenServiceClient(accessKey, secretAccessKey, endpointRegion)
                 ' Short-lived role credentials are obtained on every attempt. 900 seconds is the
                 ' smallest duration STS accepts.
                 Dim assumeRoleReq As AssumeRoleRequest = New AssumeRoleRequest With {
@@ -409,8 +423,8 @@ Public Module AWSHelper
                         }
                 Dim assumeRoleRes As AssumeRoleResponse = stsClient.AssumeRole(assumeRoleReq)
 
-                Dim iamclient As IAmazonS3 = New AmazonS3Client(assumeRoleRes.Credentials, endpointRegion)
-                Dim transferClient As TransferUtility = New TransferUtility(iamclient)
+                Using iamclient As IAmazonS3 = New AmazonS3Client(assumeRoleRes.Credentials, endpointRegion)
+                Using transferClient As TransferUtility = New TransferUtility(iamclient)
 
                 Dim transferRequest As TransferUtilityDownloadRequest = New TransferUtilityDownloadRequest With {.FilePath = tempLocation,
                                                                             .BucketName = bucketName,
@@ -443,6 +457,9 @@ Public Module AWSHelper
                     'copied without error
                     gotObject = True
                 End If
+                End Using
+                End Using
+                End Using
             Catch ex As Exception
                 ' After each exception the wait is 1, 2, 4, 6, 8 and 10 seconds, up to six
                 ' attempts and about 31 seconds of sleeping.
@@ -472,7 +489,7 @@ Public Module AWSHelper
         Dim sleepDuration As Integer = 1
         Do
             Try
-                Dim stsClient As AmazonSecurityTokenServiceClient = New AmazonSecurityTokenServiceClient(accessKey, secretAccessKey, endpointRegion)
+                Using stsClient As AmazonSecurityTokenServiceClient = New AmazonSecurityTokenServiceClient(accessKey, secretAccessKey, endpointRegion)
                 Dim assumeRoleReq As AssumeRoleRequest = New AssumeRoleRequest With {
                             .DurationSeconds = 900,
                             .RoleArn = "arn:aws:iam::<AWS_ACCOUNT_ID>:role/S3-ReadWrite",
@@ -480,8 +497,8 @@ Public Module AWSHelper
                         }
                 Dim assumeRoleRes As AssumeRoleResponse = stsClient.AssumeRole(assumeRoleReq)
 
-                Dim iamclient As IAmazonS3 = New AmazonS3Client(assumeRoleRes.Credentials, endpointRegion)
-                Dim transferClient As TransferUtility = New TransferUtility(iamclient)
+                Using iamclient As IAmazonS3 = New AmazonS3Client(assumeRoleRes.Credentials, endpointRegion)
+                Using transferClient As TransferUtility = New TransferUtility(iamclient)
 
                 Dim transferRequest As TransferUtilityUploadRequest = New TransferUtilityUploadRequest With {
                                                   .FilePath = filePath,
@@ -496,6 +513,9 @@ Public Module AWSHelper
                 ' The local source file is removed once the upload finishes. Callers must not
                 ' expect it to exist afterwards.
                 IO.File.Delete(filePath)
+                End Using
+                End Using
+                End Using
             Catch ex As Exception
                 Thread.Sleep(TimeSpan.FromSeconds(sleepDuration))
                 retryCount += 1
@@ -632,15 +652,18 @@ Public Module AWSHelper
         ' call by that user.
         command = $"/C aws configure set aws_access_key_id {QuoteCommandArgument(accessKey)}"
         proc.StartInfo.Arguments = command
-        ' Started processes are never waited on. The one-second sleep below is all that lets the
-        ' three configure commands finish before the copy starts.
+        ' Each started process is waited on, so the three configure commands finish before the
+        ' copy starts.
         proc.Start()
+        proc.WaitForExit()
         command = $"/C aws configure set aws_secret_access_key {QuoteCommandArgument(secretKey)}"
         proc.StartInfo.Arguments = command
         proc.Start()
+        proc.WaitForExit()
         command = $"/C aws configure set default.region {QuoteCommandArgument(awsRegionName)}"
         proc.StartInfo.Arguments = command
         proc.Start()
+        proc.WaitForExit()
         ' The bucket key is optional. Without it, the whole bucket is copied.
         Threading.Thread.Sleep(TimeSpan.FromSeconds(1))
         Dim s3String As String = awsBucket
@@ -650,15 +673,14 @@ Public Module AWSHelper
         Dim s3Argument As String = QuoteCommandArgument("s3://" & s3String)
         Dim destinationArgument As String = QuoteCommandArgument(destinationPath)
         command = $"/C aws s3 cp {s3Argument} {destinationArgument} --recursive"
-        Process.Start("CMD.exe", command)
-        ' The recursive copy gets 30 seconds before the sync starts. Nothing checks that the copy
-        ' has finished.
+        Process.Start("CMD.exe", command).WaitForExit()
+        ' The recursive copy is waited on, and a further 30 seconds pass before the sync starts.
         Threading.Thread.Sleep(TimeSpan.FromSeconds(30))
         ' With --delete, local files that are not in the bucket folder are removed, so
-        ' destinationPath ends up mirroring the bucket. The method returns while this sync may
-        ' still be running.
+        ' destinationPath ends up mirroring the bucket. The method returns once this sync has
+        ' finished.
         command = $"/C aws s3 sync {s3Argument} {destinationArgument} --delete"
-        Process.Start("CMD.exe", command)
+        Process.Start("CMD.exe", command).WaitForExit()
     End Sub
 
     ''' <summary>
