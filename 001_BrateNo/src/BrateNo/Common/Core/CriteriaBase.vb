@@ -50,8 +50,9 @@ Public Class CriteriaBase
 
     ''' <summary>
     ''' Returns True at the first marked property that holds a value. Any Boolean counts, True or
-    ''' False alike. A non-empty list of Integer or NameValuePairInteger also counts, as does any
-    ''' other non-null value whose text is neither blank nor "0". A Nothing value never counts.
+    ''' False alike. A Date counts unless it is DateTime.MinValue. A non-empty list of Integer or
+    ''' NameValuePairInteger also counts, as does any other non-null value whose text is neither
+    ''' blank nor "0". A Nothing value never counts.
     ''' </summary>
     Public Function HasCriteria() As Boolean
         Dim hasSearchCriteria = False
@@ -73,7 +74,7 @@ Public Class CriteriaBase
             ElseIf TypeOf value Is Boolean AndAlso (CBool(value) OrElse Not CBool(value)) Then
                 hasSearchCriteria = True
                 Exit For
-            ElseIf Not value Is Nothing AndAlso Not TypeOf value Is List(Of Integer) AndAlso Not TypeOf value Is List(Of NameValuePairInteger) AndAlso Not String.IsNullOrWhiteSpace(value.ToString()) AndAlso value.ToString() <> "0" Then
+            ElseIf Not value Is Nothing AndAlso Not TypeOf value Is Date AndAlso Not TypeOf value Is List(Of Integer) AndAlso Not TypeOf value Is List(Of NameValuePairInteger) AndAlso Not String.IsNullOrWhiteSpace(value.ToString()) AndAlso value.ToString() <> "0" Then
                 hasSearchCriteria = True
                 Exit For
             End If
