@@ -40,6 +40,7 @@ Namespace BrateNo.Common.Core
             Dim request As HttpRequestMessage = New HttpRequestMessage(HttpMethod.Post, request_url)
             Dim payload As StringContent = Nothing
 
+            Using client
             Using request
 
 
@@ -47,7 +48,7 @@ Namespace BrateNo.Common.Core
                 request.Headers.Accept.Add(New MediaTypeWithQualityHeaderValue("*/*"))
                 request.Headers.TryAddWithoutValidation("Content-Type", "application/json")
 
-                Dim jo_ As JObject
+                Dim jo_ As JObject = Nothing
 
 
                 If args.GetStampPresignedURLArgs IsNot Nothing Then
@@ -79,10 +80,11 @@ Namespace BrateNo.Common.Core
 
                     While (response.StatusCode = HttpStatusCode.ServiceUnavailable AndAlso tries < args.TimesToRetryOnFail)
 
-                        Using new_request = New HttpRequestMessage(HttpMethod.Get, args.GetPresignedURLBaseAddress)
+                        Using new_request = New HttpRequestMessage(HttpMethod.Post, request_url)
                             new_request.Headers.Authorization = New AuthenticationHeaderValue("Bearer", args.AccessToken)
+                            new_request.Headers.Accept.Add(New MediaTypeWithQualityHeaderValue("*/*"))
                             new_request.Headers.TryAddWithoutValidation("Content-Type", "text/json")
-                            request.Content = payload
+                            new_request.Content = If(jo_ Is Nothing, Nothing, New StringContent(JsonConvert.SerializeObject(jo_), Encoding.UTF8, "application/json"))
                             res_task = client.SendAsync(new_request)
                             response = res_task.Result
 
@@ -104,7 +106,7 @@ Namespace BrateNo.Common.Core
 
             ' The response body was already read into memory by SendAsync's default completion
             ' option, so the returned response stays readable after the client is disposed.
-            client.Dispose()
+            End Using
 
             Return response
 
@@ -120,6 +122,7 @@ Namespace BrateNo.Common.Core
             Dim request As HttpRequestMessage = New HttpRequestMessage(HttpMethod.Post, initiate_ecertify_url_path)
             Dim payload As StringContent = Nothing
 
+            Using client
             Using request
 
 
@@ -128,7 +131,7 @@ Namespace BrateNo.Common.Core
                 request.Headers.TryAddWithoutValidation("Content-Type", "application/json")
 
 
-                Dim jo_ As JObject
+                Dim jo_ As JObject = Nothing
 
                 ' Without initiation arguments the POST goes out with no body.
                 If args.ECertifyInitiateECertificationArgs IsNot Nothing Then
@@ -153,10 +156,11 @@ Namespace BrateNo.Common.Core
 
                     While (response.StatusCode = HttpStatusCode.ServiceUnavailable AndAlso tries < args.TimesToRetryOnFail)
 
-                        Using new_request = New HttpRequestMessage(HttpMethod.Get, args.BaseAddress)
+                        Using new_request = New HttpRequestMessage(HttpMethod.Post, initiate_ecertify_url_path)
                             new_request.Headers.Authorization = New AuthenticationHeaderValue("Bearer", args.AccessToken)
+                            new_request.Headers.Accept.Add(New MediaTypeWithQualityHeaderValue("*/*"))
                             new_request.Headers.TryAddWithoutValidation("Content-Type", "text/json")
-                            request.Content = payload
+                            new_request.Content = If(jo_ Is Nothing, Nothing, New StringContent(JsonConvert.SerializeObject(jo_), Encoding.UTF8, "application/json"))
                             res_task = client.SendAsync(new_request)
                             response = res_task.Result
 
@@ -173,7 +177,7 @@ Namespace BrateNo.Common.Core
                 End If
             End Using
 
-            client.Dispose()
+            End Using
 
             Return response
 
@@ -190,6 +194,7 @@ Namespace BrateNo.Common.Core
 
             Dim request As HttpRequestMessage = New HttpRequestMessage(HttpMethod.Get, url)
 
+            Using client
             Using request
 
 
@@ -214,6 +219,7 @@ Namespace BrateNo.Common.Core
 
                         Using new_request = New HttpRequestMessage(HttpMethod.Get, url)
                             new_request.Headers.Authorization = New AuthenticationHeaderValue("Bearer", args.AccessToken)
+                            new_request.Headers.Accept.Add(New MediaTypeWithQualityHeaderValue("*/*"))
                             new_request.Headers.TryAddWithoutValidation("Content-Type", "text/json")
                             res_task = client.SendAsync(new_request)
                             response = res_task.Result
@@ -231,7 +237,7 @@ Namespace BrateNo.Common.Core
 
             End Using
 
-            client.Dispose()
+            End Using
 
             Return response
 
@@ -247,6 +253,7 @@ Namespace BrateNo.Common.Core
 
             Dim request As HttpRequestMessage = New HttpRequestMessage(HttpMethod.Get, url)
 
+            Using client
             Using request
 
 
@@ -271,6 +278,7 @@ Namespace BrateNo.Common.Core
 
                         Using new_request = New HttpRequestMessage(HttpMethod.Get, url)
                             new_request.Headers.Authorization = New AuthenticationHeaderValue("Bearer", args.AccessToken)
+                            new_request.Headers.Accept.Add(New MediaTypeWithQualityHeaderValue("*/*"))
                             new_request.Headers.TryAddWithoutValidation("Content-Type", "text/json")
                             res_task = client.SendAsync(new_request)
                             response = res_task.Result
@@ -288,7 +296,7 @@ Namespace BrateNo.Common.Core
 
             End Using
 
-            client.Dispose()
+            End Using
 
             Return response
 
