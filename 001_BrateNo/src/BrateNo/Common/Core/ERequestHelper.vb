@@ -42,6 +42,7 @@ Public Module ERequestHelper
         Dim content As New StringContent($"'{args.OrderResponse.ToXml()}'", Encoding.UTF8, "application/json")
         request.Content = content
 
+        Using client
         Using request
             request.Headers.Authorization = New AuthenticationHeaderValue("Bearer", args.AccessToken)
             request.Headers.Accept.Add(New MediaTypeWithQualityHeaderValue("*/*"))
@@ -67,7 +68,8 @@ Public Module ERequestHelper
                 Do While response.StatusCode = Net.HttpStatusCode.ServiceUnavailable AndAlso retryCount < args.TimesToRetryOnFail
                     ' A new message is built for every attempt because an HttpRequestMessage
                     ' cannot be sent twice.
-                    Using subsequentRequest = New HttpRequestMessage(HttpMethod.Get, postUri)
+                    Using subsequentRequest = New HttpRequestMessage(HttpMethod.Put, postUri)
+                        subsequentRequest.Content = New StringContent($"'{args.OrderResponse.ToXml()}'", Encoding.UTF8, "application/json")
                         subsequentRequest.Headers.Authorization = New AuthenticationHeaderValue("Bearer", args.AccessToken)
                         subsequentRequest.Headers.Accept.Add(New MediaTypeWithQualityHeaderValue("*/*"))
                         subsequentRequest.Headers.TryAddWithoutValidation("Content-Type", "application/json")
@@ -84,7 +86,7 @@ Public Module ERequestHelper
                 Loop
             End If
         End Using
-        client.Dispose()
+        End Using
         Return response
     End Function
     ''' <summary>
@@ -99,6 +101,7 @@ Public Module ERequestHelper
         client.BaseAddress = New Uri(args.ERequestSubmissionBaseURL)
         Dim request As New HttpRequestMessage(HttpMethod.Post, postUri)
 
+        Using client
         Using request
             request.Headers.Authorization = New AuthenticationHeaderValue("Bearer", args.AccessToken)
             request.Headers.Accept.Add(New MediaTypeWithQualityHeaderValue("*/*"))
@@ -116,10 +119,11 @@ Public Module ERequestHelper
                 System.Threading.Thread.Sleep(retryDelay)
                 retryDelay = retryDelay * 2
                 Do While response.StatusCode = Net.HttpStatusCode.ServiceUnavailable AndAlso retryCount < args.TimesToRetryOnFail
-                    Using subsequentRequest = New HttpRequestMessage(HttpMethod.Get, postUri)
+                    Using subsequentRequest = New HttpRequestMessage(HttpMethod.Post, postUri)
                         subsequentRequest.Headers.Authorization = New AuthenticationHeaderValue("Bearer", args.AccessToken)
+                        subsequentRequest.Headers.Accept.Add(New MediaTypeWithQualityHeaderValue("*/*"))
                         subsequentRequest.Headers.TryAddWithoutValidation("Content-Type", "text/plain")
-                        request.Content = content
+                        subsequentRequest.Content = New StringContent(JsonConvert.SerializeObject(args.ChangeOrderRequest), Encoding.UTF8, "application/json")
                         responseTask = client.SendAsync(subsequentRequest)
                         response = responseTask.Result
 
@@ -132,7 +136,7 @@ Public Module ERequestHelper
                 Loop
             End If
         End Using
-        client.Dispose()
+        End Using
         Return response
     End Function
 
@@ -148,6 +152,7 @@ Public Module ERequestHelper
         client.BaseAddress = New Uri(args.BaseAddress)
         Dim request As New HttpRequestMessage(HttpMethod.Get, getUri)
 
+        Using client
         Using request
             request.Headers.Authorization = New AuthenticationHeaderValue("Bearer", args.AccessToken)
             request.Headers.Accept.Add(New MediaTypeWithQualityHeaderValue("*/*"))
@@ -168,6 +173,7 @@ Public Module ERequestHelper
                 Do While response.StatusCode <> Net.HttpStatusCode.OK AndAlso retryCount < args.TimesToRetryOnFail
                     Using subsequentRequest = New HttpRequestMessage(HttpMethod.Get, getUri)
                         subsequentRequest.Headers.Authorization = New AuthenticationHeaderValue("Bearer", args.AccessToken)
+                        subsequentRequest.Headers.Accept.Add(New MediaTypeWithQualityHeaderValue("*/*"))
                         subsequentRequest.Headers.TryAddWithoutValidation("Content-Type", "text/json")
                         responseTask = client.SendAsync(subsequentRequest)
                         response = responseTask.Result
@@ -181,7 +187,7 @@ Public Module ERequestHelper
                 Loop
             End If
         End Using
-        client.Dispose()
+        End Using
         Return response
     End Function
 
@@ -197,6 +203,7 @@ Public Module ERequestHelper
         client.BaseAddress = New Uri(args.BaseAddress)
         Dim request As New HttpRequestMessage(HttpMethod.Put, postUri)
 
+        Using client
         Using request
             request.Headers.Authorization = New AuthenticationHeaderValue("Bearer", args.AccessToken)
             request.Headers.Accept.Add(New MediaTypeWithQualityHeaderValue("*/*"))
@@ -214,8 +221,9 @@ Public Module ERequestHelper
                 ' As in GetIdentityAttachments, once entered this loop stops only on 200 or when
                 ' the count is spent, and waits only after a 503.
                 Do While response.StatusCode <> Net.HttpStatusCode.OK AndAlso retryCount < args.TimesToRetryOnFail
-                    Using subsequentRequest = New HttpRequestMessage(HttpMethod.Get, postUri)
+                    Using subsequentRequest = New HttpRequestMessage(HttpMethod.Put, postUri)
                         subsequentRequest.Headers.Authorization = New AuthenticationHeaderValue("Bearer", args.AccessToken)
+                        subsequentRequest.Headers.Accept.Add(New MediaTypeWithQualityHeaderValue("*/*"))
                         subsequentRequest.Headers.TryAddWithoutValidation("Content-Type", "text/json")
                         responseTask = client.SendAsync(subsequentRequest)
                         response = responseTask.Result
@@ -229,7 +237,7 @@ Public Module ERequestHelper
                 Loop
             End If
         End Using
-        client.Dispose()
+        End Using
         Return response
     End Function
 #End Region
