@@ -47,8 +47,8 @@ Public Class EmailHelper
 
     Private _jasonConfiguration As IConfigurationRoot
     ''' <summary>
-    ''' Loaded once on first access and cached. If building fails, the property returns Nothing and
-    ''' the next access tries again.
+    ''' Loaded once on first access and cached. If building fails, the error is thrown to the caller
+    ''' and the next access tries again.
     ''' </summary>
     Private ReadOnly Property JsonConfiguration As IConfigurationRoot
         Get
@@ -80,10 +80,11 @@ Public Class EmailHelper
 
                 ' Build the configuration
                 Try
-                    ' A malformed JSON file ends up here and leaves the cached value as Nothing.
+                    ' A malformed JSON file ends up here; the cached value stays Nothing and the error is passed on.
                     _jasonConfiguration = builder.Build()
                 Catch ex As Exception
                     ' Handle exceptions related to loading configuration file
+                    Throw
                 End Try
 
             End If
@@ -390,7 +391,7 @@ Public Class EmailHelper
     ''' </summary>
     <ExcludeFromCodeCoverage()>
     Public Function SendEmail() As List(Of String)
-        ' If the configuration failed to load, JsonConfiguration is Nothing at this point. A
+        ' If the configuration fails to load, JsonConfiguration throws the load error here. A
         ' missing key yields Nothing for the credential.
         Dim globalDPServiceUser As String = JsonConfiguration.GetSection("ServiceCredentials:DPGlobalService:Username").Value
         Dim globalDPServicePwd As String = JsonConfiguration.GetSection("ServiceCredentials:DPGlobalService:Password").Value
