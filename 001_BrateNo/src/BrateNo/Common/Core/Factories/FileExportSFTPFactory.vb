@@ -98,10 +98,10 @@ Public Class FileExportSFTPFactory : Inherits AExternalFactory
                             End Try
 
                             If Not sftpErrorsList.Any Then
-                                ' The default name is local time as month-day-year, then hhmmss.
-                                ' hh is 12-hour with no AM/PM, so 02:05:09 and 14:05:09 both give
-                                ' 020509. Sends within the same second get the same name.
-                                Dim fileName = If(String.IsNullOrWhiteSpace(_remoteFileName), "BrateNo Export " & Format(Now(), "MM-dd-yyyy hhmmss") & ".zip", _remoteFileName)
+                                ' The default name is local time as month-day-year, then HHmmss.
+                                ' HH is 24-hour, so 02:05:09 and 14:05:09 give different names.
+                                ' Sends within the same second get the same name.
+                                Dim fileName = If(String.IsNullOrWhiteSpace(_remoteFileName), "BrateNo Export " & Format(Now(), "MM-dd-yyyy HHmmss") & ".zip", _remoteFileName)
                                 ' The file name is relative to DefaultDirectory. A missing
                                 ' directory throws and the upload is skipped. An existing file of
                                 ' that name is overwritten.
@@ -172,9 +172,8 @@ Public Class FileExportSFTPFactory : Inherits AExternalFactory
 
                             If Not sftpErrorsList.Any Then
                                 sftpClient.ChangeDirectory(_ftpCredentials.DefaultDirectory)
-                                ' Same naming as the other overloads' default, with the same
-                                ' 12-hour collisions.
-                                sftpClient.UploadFile(exportData, String.Concat("BrateNo Export ", Format(Now(), "MM-dd-yyyy hhmmss"), ".zip"))
+                                ' Same naming as the other overloads' default.
+                                sftpClient.UploadFile(exportData, String.Concat("BrateNo Export ", Format(Now(), "MM-dd-yyyy HHmmss"), ".zip"))
                                 _exportResult.Message = "Export Successful."
                                 sftpSuccess = True
                             Else
@@ -250,7 +249,7 @@ Public Class FileExportSFTPFactory : Inherits AExternalFactory
                             End Try
 
                             If Not sftpErrorsList.Any Then
-                                Dim fileName = If(String.IsNullOrWhiteSpace(_remoteFileName), "BrateNo Export " & Format(Now(), "MM-dd-yyyy hhmmss") & ".zip", _remoteFileName)
+                                Dim fileName = If(String.IsNullOrWhiteSpace(_remoteFileName), "BrateNo Export " & Format(Now(), "MM-dd-yyyy HHmmss") & ".zip", _remoteFileName)
                                 sftpClient.ChangeDirectory(_ftpCredentials.DefaultDirectory)
                                 sftpClient.UploadFile(exportData, fileName)
                                 _exportResult.Message = "Export Successful."
