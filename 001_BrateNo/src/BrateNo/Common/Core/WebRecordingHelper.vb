@@ -24,6 +24,7 @@ Public Module WebRecordingHelper
         Dim request As New HttpRequestMessage(HttpMethod.Get, postUri)
         Dim response As HttpResponseMessage
 
+        Using client
         Using request
             request.Headers.Authorization = New AuthenticationHeaderValue("Bearer", args.AccessToken)
             request.Headers.Accept.Add(New MediaTypeWithQualityHeaderValue("*/*"))
@@ -58,7 +59,7 @@ Public Module WebRecordingHelper
                 Loop
             End If
         End Using
-        client.Dispose()
+        End Using
     End Sub
 
     ''' <summary>
@@ -72,6 +73,7 @@ Public Module WebRecordingHelper
         Dim postUri = String.Format("{0}/InitiatePayment/{1}/{2}", args.WebRecordingSubmissionBaseURL, args.RecordingSystemIdentifier, args.WebRecordingCustomerId)
         Dim request As New HttpRequestMessage(HttpMethod.Post, postUri)
 
+        Using client
         Using request
             request.Headers.Authorization = New AuthenticationHeaderValue("Bearer", args.AccessToken)
             request.Headers.Accept.Add(New MediaTypeWithQualityHeaderValue("*/*"))
@@ -89,10 +91,11 @@ Public Module WebRecordingHelper
                 System.Threading.Thread.Sleep(retryDelay)
                 retryDelay = retryDelay * 2
                 Do While response.StatusCode = Net.HttpStatusCode.ServiceUnavailable AndAlso retryCount < args.TimesToRetryOnFail
-                    Using subsequentRequest = New HttpRequestMessage(HttpMethod.Get, postUri)
+                    Using subsequentRequest = New HttpRequestMessage(HttpMethod.Post, postUri)
                         subsequentRequest.Headers.Authorization = New AuthenticationHeaderValue("Bearer", args.AccessToken)
+                        subsequentRequest.Headers.Accept.Add(New MediaTypeWithQualityHeaderValue("*/*"))
                         subsequentRequest.Headers.TryAddWithoutValidation("Content-Type", "text/plain")
-                        request.Content = New StringContent(args.Amount.ToString)
+                        subsequentRequest.Content = New StringContent(args.Amount.ToString, Encoding.UTF8, "application/json")
                         responseTask = client.SendAsync(subsequentRequest)
                         response = responseTask.Result
 
@@ -105,7 +108,7 @@ Public Module WebRecordingHelper
                 Loop
             End If
         End Using
-        client.Dispose()
+        End Using
         Return response
     End Function
 
