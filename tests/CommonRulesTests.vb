@@ -22,6 +22,12 @@ Public Class CommonRulesTests
     End Sub
 
     <Fact>
+    Public Sub CleanInvalidXmlCharsKeepsCharactersAboveTheBasicPlane()
+        Dim name = "Smith " & Char.ConvertFromUtf32(&H2000B)
+        Assert.Equal(name, BrateNo.Common.Core.XmlHelpers.CleanInvalidXmlChars(name & ChrW(1)))
+    End Sub
+
+    <Fact>
     Public Sub UrlEncodeUppercasesOnlyTheHexDigits()
         Assert.Equal("a%2Fb+c", "a/b c".UppercaseURLEncode())
     End Sub

@@ -9,7 +9,7 @@ Public Module XmlHelpers
     ''' unchanged.
     ''' </summary>
     Public Function CleanInvalidXmlChars(text As String) As String
-        Dim re As String = "[^\x09\x0A\x0D\x20-\uD7FF\uE000-\uFFFD\u10000-\u10FFFF]"
+        Dim re As String = "[^\x09\x0A\x0D\x20-\uFFFD]|[\uD800-\uDBFF](?![\uDC00-\uDFFF])|(?<![\uD800-\uDBFF])[\uDC00-\uDFFF]"
         Dim returnText As String = String.Empty
 
         ' from xml spec valid chars: 
