@@ -418,10 +418,10 @@ Namespace BrateNo.Common.Enums
         <Description("Party2.HasFelonyConviction")>
         bFelonyConviction = 74
 
-        <Description("Party1.FelonyLocationState")>
+        <Description("Party2.FelonyLocationState")>
         bRecentJurisdictionState = 75
 
-        <Description("Party1.FelonyLocationCounty")>
+        <Description("Party2.FelonyLocationCounty")>
         bRecentJurisdictionCounty = 76
 
         <Description("Party1.AlternateFirstName")>
