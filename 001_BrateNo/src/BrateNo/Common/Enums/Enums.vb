@@ -137,7 +137,7 @@ Namespace BrateNo.Common.Enums
         <System.ComponentModel.Description("Return To Zip")> ReturnZip = 406
         <System.ComponentModel.Description("Returned Date")> DateReturned = 407
         <System.ComponentModel.Description("Received From")> ReceivedFrom = 408
-        <System.ComponentModel.Description("Return To Zip")> ReturnCityStateZip = 409 'TK-1120
+        <System.ComponentModel.Description("Return To City, State Zip")> ReturnCityStateZip = 409 'TK-1120
 
         ''' <summary>
         ''' Yes/no settings and tab visibility. Their numbers run from 500 to 523 without gaps.
