@@ -140,7 +140,7 @@ Namespace BrateNo.Common.OpenWeatherMapAPI.Forecast
     <System.Xml.Serialization.XmlTypeAttribute(AnonymousType:=True)>
     Public Class weatherdataLocationLocation
 
-        Private _geobaseid As Byte
+        Private _geobaseid As Integer
 
         Private _geobase As String
 
@@ -148,10 +148,10 @@ Namespace BrateNo.Common.OpenWeatherMapAPI.Forecast
 
         Private _latitude As Decimal
 
-        Private _altitude As Byte
+        Private _altitude As Integer
 
         <System.Xml.Serialization.XmlAttributeAttribute()>
-        Public Property geobaseid() As Byte
+        Public Property geobaseid() As Integer
             Get
                 Return Me._geobaseid
             End Get
@@ -196,7 +196,7 @@ Namespace BrateNo.Common.OpenWeatherMapAPI.Forecast
         End Property
 
         <System.Xml.Serialization.XmlAttributeAttribute()>
-        Public Property altitude() As Byte
+        Public Property altitude() As Integer
             Get
                 Return Me._altitude
             End Get
