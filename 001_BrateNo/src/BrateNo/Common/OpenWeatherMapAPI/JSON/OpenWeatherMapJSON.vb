@@ -34,7 +34,7 @@ Public Class Current
     Public Property feels_like As String
     Public Property pressure As String
     Public Property humidity As String
-    Public Property dew_postring As String
+    <JsonProperty("dew_point")> Public Property dew_postring As String
     Public Property uvi As String
     Public Property clouds As String
     Public Property visibility As String
@@ -61,7 +61,7 @@ Public Class Hourly
     Public Property feels_like As String
     Public Property pressure As String
     Public Property humidity As String
-    Public Property dew_postring As String
+    <JsonProperty("dew_point")> Public Property dew_postring As String
     Public Property uvi As String
     Public Property clouds As String
     Public Property visibility As String
@@ -103,7 +103,7 @@ Public Class Daily
     Public Property feels_like As Feels_Like
     Public Property pressure As String
     Public Property humidity As String
-    Public Property dew_postring As String
+    <JsonProperty("dew_point")> Public Property dew_postring As String
     Public Property wind_speed As String
     Public Property wind_deg As String
     Public Property wind_gust As String
