@@ -30,6 +30,14 @@ Namespace BrateNo.Common.POCO.DataIntegrationWizard
                 other.Range.Equals(Range, StringComparison.OrdinalIgnoreCase)
         End Function
 
+        Public Overrides Function GetHashCode() As Integer
+            Dim hash As Long = 17
+            For Each value As String In {City, Subdivision, Lot, Block, Section, Township, Range}
+                hash = ((hash * 31) + StringComparer.OrdinalIgnoreCase.GetHashCode(If(value, String.Empty))) And &H7FFFFFFFL
+            Next
+            Return CInt(hash)
+        End Function
+
     End Class
 
 End Namespace
