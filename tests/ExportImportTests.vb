@@ -384,6 +384,22 @@ Public Class ExportImportTests
         Assert.Equal({"2024-000101-0001.tif"}, _Rows(freshDatabase, "SELECT Filename FROM Images"))
     End Sub
 
+    ''' <summary>
+    ''' The Fidlar layout: DOC.txt's record of a document with notes and no book has the header's
+    ''' ten quoted fields, the notes last as the memo.
+    ''' </summary>
+    <Fact>
+    Public Sub FidlarDocumentRecordHasTheHeadersFields()
+        Dim folder = _NewFolder()
+        Dim exporter As New BrateNo.Export.Exporter()
+        exporter.CreateFidlarFiles(folder)
+        exporter.ExportFidlarResult(New BrateNo.Common.POCO.DocumentExportResult With {.DocumentNumber = "2024-17", .InstrumentCode = "DEED", .InstrumentName = "Deed", .Page = "34", .Notes = "Sale"}, folder)
+
+        Dim lines = File.ReadAllLines(Path.Combine(folder, "DOC.txt"))
+        Assert.Equal("""2024-17""|""DEED""|""Deed""|""""|""""|""""|""0""|""""|""34""|""Sale""", lines(1))
+        Assert.Equal(lines(0).Split("|"c).Length, lines(1).Split("|"c).Length)
+    End Sub
+
     Private Shared Function _Control(Of T As System.Windows.Forms.Control)(form As System.Windows.Forms.Form, name As String) As T
         Return CType(form.Controls.Find(name, True).Single(), T)
     End Function

@@ -56,7 +56,7 @@ Namespace BrateNo.Common.POCO
             Get
                 ' RecordDateTime is written as two fields, yyyyMMdd and a 24-hour HHmmss (3:07:09
                 ' PM gives "150709"); with no value, both fields are empty.
-                Dim result As String = String.Format("{0}""{1}""|""{2}""|""{3}""|""{4}""|""{5}""|""{6}""|""{7}""|""{8}""|""{9}""{10}",
+                Dim result As String = String.Format("{0}""{1}""|""{2}""|""{3}""|""{4}""|""{5}""|""{6}""|""{7}""|""{8}""|""{9}""|""{10}""",
                                                      Environment.NewLine,
                                                      DocumentNumber.Truncate(20),
                                                      InstrumentCode.Truncate(50),
@@ -65,7 +65,7 @@ Namespace BrateNo.Common.POCO
                                                      If(RecordDateTime.HasValue, RecordDateTime.Value.ToString("HHmmss"), String.Empty),
                                                      If(DocumentDate.HasValue, DocumentDate.Value.ToString("yyyyMMdd"), String.Empty),
                                                      Consideration.ToString.Truncate(20),
-                                                     Book.ToString.Truncate(50),
+                                                     If(Book, String.Empty).Truncate(50),
                                                      Page.Truncate(50),
                                                      Notes.Truncate(50))
                 Return result
