@@ -167,26 +167,25 @@ Public Class InstrumentListItem
         ' True flags survives. For example, ShowMainTab and ShowFeesTab both True give 1 Xor 1 =
         ' 0, the same as both False.
         Dim hActive As Integer = Active.GetHashCode()
-        Dim hBookType As Integer = BookTypeID.GetHashCode()
+        Dim hBookType As Integer = If(String.IsNullOrEmpty(BookType), 0, BookType.GetHashCode())
         Dim hIsDocumentType As Integer = IsDocumentType.GetHashCode()
         Dim hReceiptItemOnly As Integer = ReceiptItemOnly.GetHashCode()
-        Dim hInstrumentCode As Integer = If(InstrumentCode Is Nothing, 0, InstrumentCode.GetHashCode())
-        Dim hGrantorLabel As Integer = If(GrantorLabel Is Nothing, 0, GrantorLabel.GetHashCode())
-        Dim hGranteeLabel As Integer = If(GranteeLabel Is Nothing, 0, GranteeLabel.GetHashCode())
+        Dim hInstrumentCode As Integer = If(String.IsNullOrEmpty(InstrumentCode), 0, InstrumentCode.GetHashCode())
+        Dim hGrantorLabel As Integer = If(String.IsNullOrEmpty(GrantorLabel), 0, GrantorLabel.GetHashCode())
+        Dim hGranteeLabel As Integer = If(String.IsNullOrEmpty(GranteeLabel), 0, GranteeLabel.GetHashCode())
         Dim hUseInstrumentsLabelDefinitions As Integer = UseInstrumentsLabelDefinitions.GetHashCode()
-        Dim hPrimaryDocumentLabel As Integer = If(PrimaryDocumentLabel Is Nothing, 0, PrimaryDocumentLabel.GetHashCode())
-        Dim hSecondaryDocumentLabel As Integer = If(SecondaryDocumentLabel Is Nothing, 0, SecondaryDocumentLabel.GetHashCode())
-        Dim hCustomFieldGroupId As Integer = CustomFieldGroupId.GetHashCode()
-        Dim hWorkflowSchemaID As Integer = WorkflowSchemaID.GetHashCode()
+        Dim hPrimaryDocumentLabel As Integer = If(String.IsNullOrEmpty(PrimaryDocumentLabel), 0, PrimaryDocumentLabel.GetHashCode())
+        Dim hSecondaryDocumentLabel As Integer = If(String.IsNullOrEmpty(SecondaryDocumentLabel), 0, SecondaryDocumentLabel.GetHashCode())
+        Dim hCustomFieldGroupId As Integer = If(String.IsNullOrEmpty(CustomFieldGroup), 0, CustomFieldGroup.GetHashCode())
+        Dim hWorkflowSchemaID As Integer = If(String.IsNullOrEmpty(WorkflowSchema), 0, WorkflowSchema.GetHashCode())
         Dim hCanRelease As Integer = CanRelease.GetHashCode()
         Dim hRestrictFromPublic As Integer = RestrictFromPublic.GetHashCode()
         Dim hExportToIDoc As Integer = ExportToIDoc.GetHashCode()
         Dim hAllowInERecording As Integer = AllowInERecording.GetHashCode()
-        Dim hERecordingSchemaID As Integer = ERecordingSchemaID.GetHashCode()
-        Dim hInstrumentID As Integer = InstrumentID.GetHashCode()
-        ' This hashes the list reference, not its contents. Two separate lists holding the same
-        ' Ids usually give different values.
-        Dim hInstrumentGroupIds As Integer = If(InstrumentGroupIds Is Nothing, 0, InstrumentGroupIds.GetHashCode())
+        Dim hERecordingSchemaID As Integer = If(String.IsNullOrEmpty(ERecordingSchema), 0, ERecordingSchema.GetHashCode())
+        Dim hInstrumentID As Integer = 0
+        ' Equals ignores the group Ids, so they contribute 0.
+        Dim hInstrumentGroupIds As Integer = 0
         Dim hShowMainTab As Integer = ShowMainTab.GetHashCode()
         Dim hShowFeesTab As Integer = ShowFeesTab.GetHashCode()
         Dim hShowRelatingTab As Integer = ShowRelatingTab.GetHashCode()
@@ -197,7 +196,7 @@ Public Class InstrumentListItem
         Dim hShowBirthTab As Integer = ShowBirthTab.GetHashCode()
         Dim hShowDeathTab As Integer = ShowDeathTab.GetHashCode
         Dim hShowConcealedPistolLicenseTab As Integer = ShowConcealedPistolLicenseTab.GetHashCode()
-        Dim hShowBusinessRegistrationTab As Integer = ShowBusinessRegistrationTab.GetHashCode()
+        Dim hShowBusinessRegistrationTab As Integer = 0
         Dim hLienSearchReport As Integer = LienSearchReport.GetHashCode()
         Dim hSalesReport As Integer = SalesReport.GetHashCode()
         Dim hMortgageRegReport As Integer = SalesReport.GetHashCode()
