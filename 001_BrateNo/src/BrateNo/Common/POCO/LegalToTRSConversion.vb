@@ -14,9 +14,9 @@ Public Class LegalToTRSConversion
 
         ' All three parts must match, ignoring case under ordinal rules; any single mismatch
         ' leaves the result False.
-        If Me.LegalTownship.Equals(other.LegalTownship, StringComparison.OrdinalIgnoreCase) AndAlso
-        Me.LegalSection.Equals(other.LegalSection, StringComparison.OrdinalIgnoreCase) AndAlso
-        Me.LegalRange.Equals(other.LegalRange, StringComparison.OrdinalIgnoreCase) Then
+        If other IsNot Nothing AndAlso String.Equals(Me.LegalTownship, other.LegalTownship, StringComparison.OrdinalIgnoreCase) AndAlso
+        String.Equals(Me.LegalSection, other.LegalSection, StringComparison.OrdinalIgnoreCase) AndAlso
+        String.Equals(Me.LegalRange, other.LegalRange, StringComparison.OrdinalIgnoreCase) Then
             retVal = True
         End If
 
@@ -25,9 +25,9 @@ Public Class LegalToTRSConversion
 
     Public Overrides Function GetHashCode() As Integer
         ' A Nothing part adds 0 to the XOR, so missing parts do not throw here.
-        Dim result As Integer = If(Me.LegalTownship Is Nothing, 0, Me.LegalTownship.GetHashCode())
-        result = result Xor If(Me.LegalSection Is Nothing, 0, Me.LegalSection.GetHashCode())
-        result = result Xor If(Me.LegalRange Is Nothing, 0, Me.LegalRange.GetHashCode())
+        Dim result As Integer = If(Me.LegalTownship Is Nothing, 0, StringComparer.OrdinalIgnoreCase.GetHashCode(Me.LegalTownship))
+        result = result Xor If(Me.LegalSection Is Nothing, 0, StringComparer.OrdinalIgnoreCase.GetHashCode(Me.LegalSection))
+        result = result Xor If(Me.LegalRange Is Nothing, 0, StringComparer.OrdinalIgnoreCase.GetHashCode(Me.LegalRange))
         Return result
     End Function
 
