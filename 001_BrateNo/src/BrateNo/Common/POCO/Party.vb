@@ -51,13 +51,13 @@ Namespace BrateNo.Common.POCO
     End Function
 
     Public Overrides Function GetHashCode() As Integer
-      ' Xor of the raw field hashes. Any Nothing field throws NullReferenceException.
-      Return Me.PartyName.GetHashCode Xor
-        Me.AddressLine1.GetHashCode Xor
-        Me.AddressLine2.GetHashCode Xor
-        Me.City.GetHashCode Xor
-        Me.State.GetHashCode Xor
-        Me.ZipCode.GetHashCode
+      ' Xor of the trimmed, case-insensitive field hashes. Any Nothing field throws NullReferenceException.
+      Return StringComparer.OrdinalIgnoreCase.GetHashCode(Me.PartyName.Trim) Xor
+        StringComparer.OrdinalIgnoreCase.GetHashCode(Me.AddressLine1.Trim) Xor
+        StringComparer.OrdinalIgnoreCase.GetHashCode(Me.AddressLine2.Trim) Xor
+        StringComparer.OrdinalIgnoreCase.GetHashCode(Me.City.Trim) Xor
+        StringComparer.OrdinalIgnoreCase.GetHashCode(Me.State.Trim) Xor
+        StringComparer.OrdinalIgnoreCase.GetHashCode(Me.ZipCode.Trim)
     End Function
 
   End Class
