@@ -45,10 +45,14 @@ Namespace BrateNo.Common.Reports.Criteria
         Public Function ToExpression() As Expression(Of Func(Of GrantorAndGranteeIndexReportIntermediateItem, Boolean))
             Dim expr As Expression(Of Func(Of GrantorAndGranteeIndexReportIntermediateItem, Boolean)) = Nothing
 
-            ' The date condition is added only when both StartDate and EndDate are set; a single
-            ' bound filters nothing here, though ToString still shows it.
-            If StartDate.HasValue AndAlso EndDate.HasValue Then
-                Dim exprTemp As Expression(Of Func(Of GrantorAndGranteeIndexReportIntermediateItem, Boolean)) = Function(resultItem) resultItem.RecordDate.Value >= StartDate.Value AndAlso resultItem.RecordDate.Value <= EndDate.Value
+            ' Each date bound is added on its own, so a single StartDate or EndDate still filters.
+            If StartDate.HasValue Then
+                Dim exprTemp As Expression(Of Func(Of GrantorAndGranteeIndexReportIntermediateItem, Boolean)) = Function(resultItem) resultItem.RecordDate.Value >= StartDate.Value
+                expr = _AppendExpression(expr, exprTemp, DEFAULT_SEARCH_OPERATOR)
+            End If
+
+            If EndDate.HasValue Then
+                Dim exprTemp As Expression(Of Func(Of GrantorAndGranteeIndexReportIntermediateItem, Boolean)) = Function(resultItem) resultItem.RecordDate.Value <= EndDate.Value
                 expr = _AppendExpression(expr, exprTemp, DEFAULT_SEARCH_OPERATOR)
             End If
 
@@ -60,7 +64,7 @@ Namespace BrateNo.Common.Reports.Criteria
                 expr = _AppendExpression(expr, exprTemp, DEFAULT_SEARCH_OPERATOR)
             End If
 
-            ' Returns Nothing when neither the full date range nor any instrument group is set, so
+            ' Returns Nothing when no date bound and no instrument group is set, so
             ' callers must handle a missing condition.
             Return expr
         End Function
