@@ -79,10 +79,10 @@ Public Class FeeAndReceptionReportCriteria(Of T As FeeAndReceptionReportIntermed
             returnValue = _AppendExpression(returnValue, exp, DEFAULT_SEARCH_OPERATOR)
         End If
 
-        ' With only a begin date, records must match that exact date and time. With only an end
+        ' With only a begin date, records from that date and time on match. With only an end
         ' date, no date filter is added.
         If BeginDate.HasValue AndAlso Not EndDate.HasValue Then
-            Dim exp As Expression(Of Func(Of FeeAndReceptionReportIntermediateItem, Boolean)) = Function(resultItem) resultItem.RecordDateTime.Value = BeginDate.Value
+            Dim exp As Expression(Of Func(Of FeeAndReceptionReportIntermediateItem, Boolean)) = Function(resultItem) resultItem.RecordDateTime.Value >= BeginDate.Value
             returnValue = _AppendExpression(returnValue, exp, DEFAULT_SEARCH_OPERATOR)
         End If
 
@@ -152,7 +152,7 @@ Public Class FeeAndReceptionReportCriteria(Of T As FeeAndReceptionReportIntermed
         ' is an empty string.
         If Not String.IsNullOrWhiteSpace(returnValue.ToString) Then
             Dim resultString = String.Empty
-            If ClassNames.Any Then
+            If ClassNames IsNot Nothing AndAlso ClassNames.Any Then
                 returnValue.Append("; Classes: ")
                 resultString = ClassNames.Aggregate(resultString, Function(current, className) current & $"{className}, ")
                 ' Trim removes the trailing space, then TrimEnd removes the comma. For example,
@@ -160,7 +160,7 @@ Public Class FeeAndReceptionReportCriteria(Of T As FeeAndReceptionReportIntermed
                 resultString = resultString.Trim().TrimEnd(",")
                 returnValue.Append(resultString)
             End If
-            If BookNames.Any Then
+            If BookNames IsNot Nothing AndAlso BookNames.Any Then
                 resultString = String.Empty
                 returnValue.Append("; Books: ")
                 resultString = BookNames.Aggregate(resultString, Function(current, bookName) current & $"{bookName}, ")
@@ -168,7 +168,7 @@ Public Class FeeAndReceptionReportCriteria(Of T As FeeAndReceptionReportIntermed
                 returnValue.Append(resultString)
             End If
 
-            If InstrumentGroupNames.Any Then
+            If InstrumentGroupNames IsNot Nothing AndAlso InstrumentGroupNames.Any Then
                 resultString = String.Empty
                 returnValue.Append("; Instrument groups: ")
                 resultString = InstrumentGroupNames.Aggregate(resultString, Function(current, instrumentGroupName) current & $"{instrumentGroupName}, ")
