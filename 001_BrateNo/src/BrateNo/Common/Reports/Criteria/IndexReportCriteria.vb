@@ -88,6 +88,7 @@ Namespace BrateNo.Common.Reports.Criteria
             'Document number range
 
             If Not String.IsNullOrWhiteSpace(DocumentNumberStart) AndAlso Not String.IsNullOrWhiteSpace(DocumentNumberEnd) Then
+                If strSummary.Length > 0 Then strSummary.Append("; ")
                 strSummary.Append(String.Format("By Number: {0} - {1}", DocumentNumberStart, DocumentNumberEnd))
             End If
 
