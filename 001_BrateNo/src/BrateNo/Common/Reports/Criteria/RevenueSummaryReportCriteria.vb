@@ -79,8 +79,11 @@ Namespace BrateNo.Common.Reports.Criteria
             If BeginDate.HasValue AndAlso Not EndDate.HasValue Then
                 Dim expressionRec As Expression(Of Func(Of RevenueSummaryReportItem, Boolean))
 
+                Dim dayStart As Date = BeginDate.Value.Date
+                Dim nextDayStart As Date = dayStart.AddDays(1)
                 expressionRec =
-                    Function(resultItem) resultItem.ReceiptDateTime = BeginDate.Value
+                    Function(resultItem) resultItem.ReceiptDateTime >= dayStart And
+                                         resultItem.ReceiptDateTime < nextDayStart
                 resultExpression = _AppendExpression(resultExpression, expressionRec, DEFAULT_SEARCH_OPERATOR)
             End If
             ' Receipt date.
