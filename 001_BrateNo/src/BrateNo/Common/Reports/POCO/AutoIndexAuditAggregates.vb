@@ -406,7 +406,7 @@ Namespace BrateNo.Common.Reports.POCO
 
         ReadOnly Property LegalRangesPerDocument As Integer
             Get
-                Return Audits.Where(Function(x) x.GrantorsAllCorrect).Count
+                Return Audits.Where(Function(x) x.LegalRangesAllCorrect).Count
             End Get
         End Property
 
