@@ -8,11 +8,10 @@ Namespace BrateNo.Common.Reports.POCO
         ''' </summary>
         Public ReadOnly Property CustomerNameTruncated() As String
             Get
-                Dim truncatedName = CustomerName
+                Dim truncatedName = If(CustomerName, String.Empty)
 
-                ' A null CustomerName throws a NullReferenceException here, since Length is read
-                ' without a check.
-                If CustomerName.Length > 30 Then
+                ' A null CustomerName is shown as an empty name.
+                If truncatedName.Length > 30 Then
                     ' Names longer than 30 characters become the first 27 plus "...", so the
                     ' result is still 30 characters (a 35-character name shows 27 characters and
                     ' the ellipsis). A name of exactly 30 characters is returned unchanged.
