@@ -1,20 +1,18 @@
 Namespace BrateNo.Common.Validators
     Public Module URIValidator
-        Private Property IsValid As Boolean
-
         ''' <summary>
         ''' Accepts only absolute http or https addresses. Null, relative and other-scheme input
         ''' returns False.
         ''' </summary>
         Public Function IsValidHTTPOrHTTPSURI(ByVal url As String) As Boolean
             Dim result As Uri = Nothing
+            Dim valid As Boolean = False
 
-            IsValid = False
             If Uri.TryCreate(url, UriKind.Absolute, result) Then
-                IsValid = result.Scheme = Uri.UriSchemeHttp OrElse result.Scheme = Uri.UriSchemeHttps
+                valid = result.Scheme = Uri.UriSchemeHttp OrElse result.Scheme = Uri.UriSchemeHttps
             End If
 
-            Return IsValid
+            Return valid
         End Function
     End Module
 End Namespace
