@@ -196,10 +196,11 @@ Public Class CleanOperationInvoker
     ''' The lazy match removes each span from a '&lt;' to the nearest '&gt;', so
     ''' "a&lt;b&gt;c&lt;/b&gt;" becomes "ac". A greedy match would also drop the text between the
     ''' tags. '.' does not match a newline, so a tag that spans lines is left as it is. A lone
-    ''' '&lt;' with no closing '&gt;' also stays. Regex.Replace throws on a null input, so every
-    ''' field passed here must be non-null.
+    ''' '&lt;' with no closing '&gt;' also stays. A null input is returned as null, so optional
+    ''' fields may be left empty.
     ''' </summary>
     Public Shared Function StripHTML(ByVal input As String) As String
+        If input Is Nothing Then Return Nothing
         Return Regex.Replace(input, "<.*?>", String.Empty)
     End Function
 
