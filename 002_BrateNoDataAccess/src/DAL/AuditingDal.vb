@@ -38,6 +38,7 @@ Namespace DAL
                         dbTransaction.Commit()
                     Catch ex As Exception
                         dbTransaction.Rollback()
+                        Throw
                     Finally
                         dbTransaction.Dispose()
                     End Try
