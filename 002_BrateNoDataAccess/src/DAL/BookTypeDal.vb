@@ -248,14 +248,14 @@ Public Class BookTypeDal
                         .CurrentBookName = entity.CurrentBookName,
                         .MaxAvailablePages = entity.MaxPagesPerBook,
                         .NextAvailablePage = entity.NextAvailablePage,
-                        .IncrementType = entity.IncrementBy.Value,
+                        .IncrementType = If(entity.IncrementBy.HasValue, entity.IncrementBy.Value, 1),
                         .AutoBook = (entity.AutoBookEnabled.HasValue AndAlso entity.AutoBookEnabled.Value),
                         .CurrentVolCertName = entity.CurrentVolCertName,
                         .RowVersion = entity.RowVersion,
                         .BookTypeID = entity.BookTypeId,
-                        .PadPage = bookType.PadPage,
-                        .PagePaddingCharacter = bookType.PagePaddingCharacter,
-                        .PagePaddingLength = bookType.PagePaddingLength}
+                        .PadPage = entity.PadPage,
+                        .PagePaddingCharacter = entity.PagePaddingCharacter,
+                        .PagePaddingLength = entity.PagePaddingLength}
                 End Try
 
             End If
