@@ -217,4 +217,20 @@ Public Class DataAccessTests
         Assert.Equal(2, item.Pages)
     End Sub
 
+    <Fact>
+    Public Sub DeletingOnePageImageOfAVaultItemKeepsItsOtherPages()
+        Dim connectionString = TestDatabase.Create()
+        Dim pages = {New BookVaultImageEntity With {.BookVaultID = 1, .RelativePath = "vault", .FileName = "p1.tif", .PageNumber = 1},
+                     New BookVaultImageEntity With {.BookVaultID = 1, .RelativePath = "vault", .FileName = "p2.tif", .PageNumber = 2}}
+        Dim vault As New BookVaultDal(connectionString)
+        vault.AddBookVault(New BookVaultEntity With {.Name = "Plat Book 4", .Active = True})
+        For Each page In pages
+            vault.AddBookVaultImage(page)
+        Next
+
+        vault.DeleteImage(pages(1))
+
+        Assert.Equal({"p1.tif"}, vault.GetImagesByBookVault(1).Select(Function(i) i.FileName))
+    End Sub
+
 End Class

@@ -84,11 +84,10 @@ Namespace DAL
         <ExcludeFromCodeCoverage(ExcludeFromCodeCoverageReasons.DatabaseDelete)>
         Public Sub DeleteImage(ByRef imageEntity As BookVaultImageEntity)
             Using dbContext = New BrateNoDataContext(_connectionString)
-                ' Image rows are matched by their BookVaultID, not by an image key. A null
-                ' BookVaultID throws here, and SingleOrDefault throws if more than one image
-                ' belongs to the same vault item.
-                Dim bookVaultImageId As Integer = imageEntity.BookVaultID.Value
-                Dim dbImage As BookVaultImageEntity = dbContext.BookVaultImageEntities.Where(Function(images) images.BookVaultID = bookVaultImageId).SingleOrDefault()
+                ' Image rows are matched by the image's own key, so other images that belong to
+                ' the same vault item are left alone.
+                dbContext.BookVaultImageEntities.Attach(imageEntity)
+                Dim dbImage As BookVaultImageEntity = If(dbContext.Entry(imageEntity).GetDatabaseValues() Is Nothing, Nothing, imageEntity)
 
                 ' An image that is already gone is silently ignored.
                 If dbImage IsNot Nothing Then
