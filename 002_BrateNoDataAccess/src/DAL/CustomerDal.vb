@@ -405,7 +405,7 @@ Namespace DAL
             Using db As Data.BrateNoDataContext = New Data.BrateNoDataContext(_connectionString)
                 Return (From entity In db.CustomerEntities
                         Where entity.Name.Trim() = customerName.Trim()
-                        Select entity.CustomerId).FirstOrDefault()
+                        Select CType(entity.CustomerId, Integer?)).FirstOrDefault()
             End Using
         End Function
 
@@ -414,7 +414,7 @@ Namespace DAL
             Using db As Data.BrateNoDataContext = New Data.BrateNoDataContext(_connectionString)
                 Return (From entity In db.CustomerEntities
                         Where entity.SelectionName.Trim().ToLower() = customerNameToCheck.Trim().ToLower() OrElse entity.Name.Trim().ToLower() = customerNameToCheck.Trim().ToLower()
-                        Select entity.CustomerId).FirstOrDefault()
+                        Select CType(entity.CustomerId, Integer?)).FirstOrDefault()
             End Using
         End Function
         <ExcludeFromCodeCoverage(ExcludeFromCodeCoverageReasons.Integration)>
@@ -453,7 +453,7 @@ Namespace DAL
             Using db As Data.BrateNoDataContext = New Data.BrateNoDataContext(_connectionString)
                 Return (From entity In db.CustomerEntities
                         Where entity.AddressLine1.Trim().ToLower() = address1.Trim().ToLower() AndAlso entity.AddressLine2.Trim().ToLower() = address2.Trim().ToLower() AndAlso entity.Zip.Trim() = zipCode.Trim()
-                        Select entity.CustomerId).FirstOrDefault()
+                        Select CType(entity.CustomerId, Integer?)).FirstOrDefault()
             End Using
         End Function
         <ExcludeFromCodeCoverage(ExcludeFromCodeCoverageReasons.Legacy)>
