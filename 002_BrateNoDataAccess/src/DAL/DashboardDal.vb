@@ -190,17 +190,26 @@ Public Class DashboardDal
     Public Sub SaveUserDashboardWidgets(ByVal currentUserDashboardWidgets As List(Of UserDashboardWidgetEntity))
         ' An empty list throws here, because First needs at least one item. The first item's
         ' DashboardId picks the dashboard to clear, and every row on that dashboard is removed,
-        ' for every user. That removal is saved in its own context before any of these rows are
-        ' added.
-        RemoveDashboardWidgets(currentUserDashboardWidgets.First.DashboardId)
+        ' for every user. That removal and the adds share one transaction, so a failure keeps
+        ' the old rows.
+        Dim dashboardId = currentUserDashboardWidgets.First.DashboardId
         Using db As New BrateNoDataContext(_connectionString)
-            For Each widget In currentUserDashboardWidgets
-                db.UserDashboardWidgetEntities.Add(widget)
-            Next
+            Using transaction = db.Database.BeginTransaction()
+                Dim existingWidgets As List(Of UserDashboardWidgetEntity) = (From userDashboardWidgets In db.UserDashboardWidgetEntities
+                                                                             Where userDashboardWidgets.DashboardId = dashboardId).ToList()
 
-            ' All the new rows are saved in one call, so a failure here adds none of them. The
-            ' removal above is already saved by then.
-            db.SaveChanges()
+                db.UserDashboardWidgetEntities.RemoveRange(existingWidgets)
+                db.SaveChanges()
+
+                For Each widget In currentUserDashboardWidgets
+                    db.UserDashboardWidgetEntities.Add(widget)
+                Next
+
+                ' All the new rows are saved in one call, so a failure here adds none of them. The
+                ' removal above is rolled back with them.
+                db.SaveChanges()
+                transaction.Commit()
+            End Using
         End Using
     End Sub
 
