@@ -77,8 +77,8 @@ Namespace DAL
             Using brateNoDataContext As New Data.BrateNoDataContext(_connectionString)
 
                 ' Min over the nullable date yields Nothing when there are no documents or none
-                ' has a date, and .Value then throws.
-                Return (From document As Entity.DocumentEntity In brateNoDataContext.DocumentEntities Select document.DateRecorded).Min().Value
+                ' has a date, and DateTime.MinValue is then returned.
+                Return (From document As Entity.DocumentEntity In brateNoDataContext.DocumentEntities Select document.DateRecorded).Min().GetValueOrDefault()
 
             End Using
 
