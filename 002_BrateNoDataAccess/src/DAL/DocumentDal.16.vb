@@ -58,7 +58,7 @@ Namespace DAL
 
                 ' A return method can have several link rows for the same source, so Distinct
                 ' keeps each combo item only once.
-                returnMethods = query.Distinct().ToList()
+                returnMethods = query.Distinct().OrderBy(Function(item) item.DisplayText).ToList()
             End Using
 
             Return returnMethods
