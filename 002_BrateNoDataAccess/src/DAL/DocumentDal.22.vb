@@ -214,9 +214,9 @@ Partial Public Class DocumentDal
             Dim query = (From de In ctx.DocumentEntities
                          Where (de.DateRecorded = recordDate) And (de.ReceiptId <> receiptId)
                          Select de.DateRecorded)
-            ' Returns Nothing when no other receipt has this recorded time. SingleOrDefault throws
-            ' if more than one document matches.
-            result = query.SingleOrDefault()
+            ' Returns Nothing when no other receipt has this recorded time. Every match carries the
+            ' same recorded time, so the first one is returned when several documents match.
+            result = query.FirstOrDefault()
         End Using
 
         Return result
