@@ -51,6 +51,7 @@ Partial Public Class DocumentDal
 
         Dim imagesAddedToTheRepository As New List(Of String)  'This list is used if a rollback happens to roll back what has already been physically added to disk to this point.
         Dim imagesDeletedFromTheRepository As New Dictionary(Of String, String) 'This list is used if a rollback happens to roll back what has already been physically removed from disk to this point.
+        Dim tempImageDeletePath = Path.Combine(resourcePath, "images", "tempimagedelete" & Guid.NewGuid().ToString("N"))
 
         Using context = New BrateNoDataContext(_connectionString)
             Using transaction = context.Database.BeginTransaction
@@ -62,14 +63,14 @@ Partial Public Class DocumentDal
                     Dim imagesToDeleteAsFiles = (From i In context.ImageEntities Where i.DocumentId.HasValue AndAlso i.DocumentId.Value = documentId).ToList
 
                     ' Get a temp copy of the files on disk associated with the database records
-                    If Not Directory.Exists(Path.Combine(resourcePath, "images", "tempimagedelete")) Then
-                        Directory.CreateDirectory(Path.Combine(resourcePath, "images", "tempimagedelete"))
+                    If Not Directory.Exists(tempImageDeletePath) Then
+                        Directory.CreateDirectory(tempImageDeletePath)
                     End If
 
                     Dim imagePath As String, imageTempPath As String
                     For Each img In imagesToDeleteAsFiles
                         imagePath = Path.Combine(resourcePath, "images", img.RelativePath, img.Filename)
-                        imageTempPath = Path.Combine(resourcePath, "images", "tempimagedelete", img.Filename)
+                        imageTempPath = Path.Combine(tempImageDeletePath, img.Filename)
                         If File.Exists(imagePath) Then
                             File.Move(imagePath, imageTempPath)
                             ' The temp path uses the file name only, so two images with the same
@@ -135,12 +136,12 @@ Partial Public Class DocumentDal
                     ' rollback they have been moved back, so whatever remains is discarded. Errors
                     ' are swallowed so cleanup never replaces the returned result.
                     Try
-                        If Directory.Exists(Path.Combine(resourcePath, "images", "tempimagedelete")) Then
-                            For Each fil In Directory.GetFiles(Path.Combine(resourcePath, "images", "tempimagedelete"))
+                        If Directory.Exists(tempImageDeletePath) Then
+                            For Each fil In Directory.GetFiles(tempImageDeletePath)
                                 File.Delete(fil)
                             Next
 
-                            Directory.Delete(Path.Combine(resourcePath, "images", "tempimagedelete"))
+                            Directory.Delete(tempImageDeletePath)
                         End If
                     Catch ex As Exception
 
