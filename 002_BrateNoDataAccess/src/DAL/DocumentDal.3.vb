@@ -27,11 +27,11 @@ Namespace DAL
                                           Select ri.ChargeTotal
                                          ).Sum()
 
-                ' This sum is filtered by document and the "doc" label only, so it counts that
-                ' document's doc-fee transactions from any receipt.
+                ' This sum is filtered by receipt, document and the "doc" label, so it counts only
+                ' that document's doc-fee transactions on this receipt.
                 Dim receiptOGDocFeeTotal = (From t In brateNoDataContext.TransactionEntities
                                             Join fi In brateNoDataContext.FeeItemEntities On t.FeeItemId Equals fi.FeeItemId
-                                            Where fi.LabelCode = "doc" And t.DocumentId = documentId
+                                            Where fi.LabelCode = "doc" And t.DocumentId = documentId And t.ReceiptId = receiptId
                                             Select t.Amount
                                            ).Sum()
 
