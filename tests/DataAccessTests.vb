@@ -218,6 +218,24 @@ Public Class DataAccessTests
     End Sub
 
     <Fact>
+    Public Sub ANewDocumentIsSavedWithItsInstrumentWhetherItTakesANewIdOrItsOwn()
+        Dim connectionString = TestDatabase.Create()
+        Dim documents As New DocumentDal(connectionString)
+        For Each document In {New DocumentEntity With {.DocumentNumber = "2024-000001", .DepartmentId = 1, .DateRecorded = New Date(2024, 3, 4, 9, 30, 0)},
+                              New DocumentEntity With {.DocumentId = 500, .DocumentNumber = "2024-000500", .DepartmentId = 1}}
+            Assert.True(documents.AddOrUpdateDocumentEntityWithRelatedEntities(document, New EventLogEntity With {.Title = "Document Created", .ItemType = 2, .UserId = 1},
+                New DocumentInstrumentEntity With {.InstrumentId = 1, .IsPrimary = True}, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing,
+                False, False, False, False, False, False, False, False, insertNewWithIdentity:=document.DocumentId > 0))
+        Next
+
+        Using context As New BrateNoDataContext(connectionString)
+            Dim documentIds = context.DocumentEntities.Select(Function(d) d.DocumentId).OrderBy(Function(id) id).ToArray()
+            Assert.Equal(documentIds, context.DocumentInstrumentEntities.Select(Function(i) i.DocumentId).OrderBy(Function(id) id).ToArray())
+            Assert.Null(context.DocumentEntities.Single(Function(d) d.DocumentId = 500).DateRecorded)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub DeletingOnePageImageOfAVaultItemKeepsItsOtherPages()
         Dim connectionString = TestDatabase.Create()
         Dim pages = {New BookVaultImageEntity With {.BookVaultID = 1, .RelativePath = "vault", .FileName = "p1.tif", .PageNumber = 1},

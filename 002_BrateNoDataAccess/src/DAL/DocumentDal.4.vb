@@ -52,19 +52,21 @@ shouldAddGrantor As Boolean, shouldAddGrantee As Boolean, shouldAddGrantorAddres
                             Dim sqlFinal As String = sql & values
 
                             ' Arguments bind by position to @p0 to @p15, so their order must match
-                            ' the column list above. A null date is sent as New DateTime rather
-                            ' than as a database null.
+                            ' the column list above. A null date is sent as a database null.
                             context.Database.ExecuteSqlCommand(sqlFinal, documentEntity.DocumentId,
-                                                        documentEntity.DocumentNumber, documentEntity.DepartmentId, If(documentEntity.DocumentDate, New DateTime), If(documentEntity.DateRecorded, New DateTime),
+                                                        documentEntity.DocumentNumber, documentEntity.DepartmentId, If(CObj(documentEntity.DocumentDate), DBNull.Value), If(CObj(documentEntity.DateRecorded), DBNull.Value),
                                                         documentEntity.ReceivedFrom, documentEntity.ReturnTo,
                                                         documentEntity.ReturnAddressLine1, documentEntity.ReturnAddressLine2, documentEntity.ReturnCity, documentEntity.ReturnState, documentEntity.ReturnZip,
-                                                        If(documentEntity.DateReturned, New DateTime), documentEntity.Notes, documentEntity.Consideration, documentEntity.MortgageAmount)
+                                                        If(CObj(documentEntity.DateReturned), DBNull.Value), documentEntity.Notes, documentEntity.Consideration, documentEntity.MortgageAmount)
                             ' IDENTITY_INSERT can be on for only one table per session, so it is
                             ' turned off right after the insert. Later inserts on this connection
                             ' then get generated keys again.
                             context.Database.ExecuteSqlCommand("SET IDENTITY_INSERT [dbo].[Documents] OFF;")
+                            docInstrumentEntity.DocumentId = documentEntity.DocumentId
+                            context.DocumentInstrumentEntities.Add(docInstrumentEntity)
                         Else
                             context.DocumentEntities.Add(documentEntity)
+                            context.SaveChanges()
                             docInstrumentEntity.DocumentId = documentEntity.DocumentId
                             context.DocumentInstrumentEntities.Add(docInstrumentEntity)
                         End If
