@@ -27,8 +27,7 @@ Partial Public Class ERequestDal
 
             End Using
         Catch ex As Exception
-
-
+            Throw
         End Try
     End Sub
 
