@@ -96,6 +96,7 @@ Public Class ImageDal
                     transaction.Commit()
                 Catch ex As Exception
                     transaction.Rollback()
+                    succeeded = False
                 End Try
             End Using
         End Using
