@@ -29,6 +29,10 @@ Namespace DAL
                     entity.Workstation = criteria.WorkstationName
                 End If
 
+                If criteria.DepartmentId.HasValue Then
+                    entity.DepartmentId = criteria.DepartmentId.Value
+                End If
+
                 ' Encrypted values are UTF-8 bytes turned into Base64 and then encrypted, so
                 ' reading one back means decrypting and then decoding Base64. A blank key stores
                 ' the value as plain text.
@@ -94,8 +98,7 @@ Namespace DAL
         Public Function DoesOptionExist(criteria As OptionCriteria) As Boolean
             Dim doesExist As Boolean
             Using DbContext As BrateNoDataContext = New BrateNoDataContext(_connectionString)
-                ' Matches on key, plus user and workstation when given. Department is not a filter
-                ' here, so rows that differ only by department count as duplicates.
+                ' Matches on key, plus user, workstation and department when given.
                 Dim foundOptions As IQueryable(Of OptionEntity) =
                     (From optionEntity In DbContext.OptionEntities
                      Where optionEntity.OptionKey = criteria.OptionKey
@@ -107,6 +110,10 @@ Namespace DAL
 
                 If Not String.IsNullOrWhiteSpace(criteria.WorkstationName) Then
                     foundOptions = foundOptions.Where(Function(optionEntity) optionEntity.Workstation = criteria.WorkstationName)
+                End If
+
+                If criteria.DepartmentId.HasValue Then
+                    foundOptions = foundOptions.Where(Function(optionEntity) optionEntity.DepartmentId = criteria.DepartmentId.Value)
                 End If
 
                 Dim foundOptionsList = foundOptions.ToList()
@@ -157,8 +164,15 @@ Namespace DAL
             ' this only updates and never inserts.
             Dim foundOption = foundOptions.SingleOrDefault()
             If foundOption IsNot Nothing Then
-                ' The value is stored as given and is not encrypted, unlike in AddOption.
-                foundOption.OptionValue = criteria.OptionValue
+                ' The value is encrypted as in AddOption when a key is given, else stored as given.
+                If Not String.IsNullOrWhiteSpace(criteria.EncryptionKey) Then
+                    Dim tempStream() As Byte = System.Text.Encoding.UTF8.GetBytes(criteria.OptionValue)
+                    Dim tempString As String = Convert.ToBase64String(tempStream)
+                    Dim security As New BrateNoSecUtil.Security()
+                    foundOption.OptionValue = security.Encrypt(tempString, criteria.EncryptionKey)
+                Else
+                    foundOption.OptionValue = criteria.OptionValue
+                End If
                 ' SaveChanges on a caller's context also commits any other changes that context is
                 ' tracking.
                 dbContext.SaveChanges()
