@@ -215,10 +215,10 @@ Namespace DAL
                     Next
 
                     For Each itemToRemove In itemEntitiesToRemove
-                        ' This only takes the item out of the queue's collection and does not mark
-                        ' it Deleted. What SaveChanges does with the orphaned row follows the
-                        ' relationship mapping.
+                        ' This takes the item out of the queue's collection and marks it Deleted,
+                        ' so SaveChanges removes its row.
                         RemoveItemFromPrintQueue(queueEntity, itemToRemove)
+                        dbContext.PrintQueueItemEntities.Remove(itemToRemove)
                     Next
 
                     For Each itemToUpdate In itemEntitiesToUpdate
@@ -266,6 +266,7 @@ Namespace DAL
 
                     For Each itemEntityToRemove In itemEntitiesToRemove
                         RemoveItemFromPrintQueue(queueEntity, itemEntityToRemove)
+                        dbContext.PrintQueueItemEntities.Remove(itemEntityToRemove)
                     Next
 
                     For Each itemToUpdate In itemEntitiesToUpdate
