@@ -34,10 +34,12 @@ Namespace DAL
 
             Using dbContext = New BrateNoDataContext(_connectionString)
 
+                Using transaction = dbContext.Database.BeginTransaction()
                 'NOTE: Truncate command.... :-)
                 dbContext.Database.ExecuteSqlCommand("TRUNCATE TABLE MelriBexProtectedFields")
                 ' The TRUNCATE has already run outside change tracking, so this save has nothing
-                ' pending. If the list is Nothing or the final save fails, the table stays empty.
+                ' pending. If the list is Nothing or the final save fails, the transaction is not
+                ' committed and the previously saved set remains.
                 dbContext.SaveChanges()
 
                 For Each fieldId In protectedFieldIds
@@ -47,6 +49,8 @@ Namespace DAL
                 Next
 
                 dbContext.SaveChanges()
+                transaction.Commit()
+                End Using
 
             End Using
 
