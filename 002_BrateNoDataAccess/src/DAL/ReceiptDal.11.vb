@@ -31,8 +31,7 @@ Partial Public Class ReceiptDal
         Using context = New BrateNoDataContext(_connectionString)
             Return (From receiptEntity In context.ReceiptEntities
                 Where receiptEntity.Type <> String.Empty
-                Order By receiptEntity.Type
-                Select receiptEntity.Type).Distinct().ToList()
+                Select receiptEntity.Type).Distinct().OrderBy(Function(type) type).ToList()
         End Using
     End Function
 
