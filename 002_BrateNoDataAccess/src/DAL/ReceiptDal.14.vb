@@ -72,8 +72,9 @@ Partial Public Class ReceiptDal
                           Join sourceMethods In dbContext.SourceReturnMethodsEntities
                           On methods.ReturnMethodID Equals sourceMethods.ReturnMethodID
                           Where sourceId <= 0 Or sourceMethods.SourceID = sourceId
-                          Order By methods.ReturnMethodName
-                          Select methods).Distinct().ToList()
+                          Select methods
+                          Distinct
+                          Order By methods.ReturnMethodName).ToList()
 
             Return result
         End Using
