@@ -52,15 +52,14 @@ Namespace DAL
 
             Using BrateNoDataContext As New Data.BrateNoDataContext(_connectionString)
 
-                ' With no matching rows SQL SUM yields Nothing, and .Value then throws
-                ' InvalidOperationException.
+                ' With no matching rows SQL SUM yields Nothing, which is returned as zero.
                 Return (
                     From te In BrateNoDataContext.TransactionEntities
                     Where te.ReceiptId = receiptId And
                           te.Void = False And
                           te.TransactionType =
                           changeTransactionType
-                    Select te.Amount).Sum().Value
+                    Select te.Amount).Sum().GetValueOrDefault()
             End Using
         End Function
 
@@ -71,13 +70,13 @@ Namespace DAL
             Using BrateNoDataContext As New Data.BrateNoDataContext(_connectionString)
 
                 ' Only positive amounts of any transaction type are summed; zero and negative rows
-                ' are left out. No match makes .Value throw.
+                ' are left out. No match returns zero.
                 Return (
                     From te In BrateNoDataContext.TransactionEntities
                     Where te.ReceiptId = receiptId And
                           te.Void = False And
                           te.Amount > 0
-                    Select te.Amount).Sum().Value
+                    Select te.Amount).Sum().GetValueOrDefault()
             End Using
         End Function
     End Class
