@@ -51,7 +51,7 @@ Namespace DAL
 			Using db = New BrateNoDataContext(_connectionString)
 
 				Dim feeItemEntity = (From theFeeItem In db.FeeItemEntities
-									 Where theFeeItem.FeeStructureId = feeItemId
+									 Where theFeeItem.FeeItemID = feeItemId
 									 Select theFeeItem).SingleOrDefault
 
 				If feeItemEntity IsNot Nothing Then
