@@ -72,7 +72,7 @@ Namespace DAL
 
     <ExcludeFromCodeCoverage(ExcludeFromCodeCoverageReasons.CallsExternal)>
     Public Sub DeleteQueueItem(queueRecord As RecordSyncQueueEntity)
-      Dim foundRecord As New RecordSyncQueueEntity
+      Dim foundRecord As RecordSyncQueueEntity = Nothing
       Using context As New BrateNoDataContext(_connectionString)
         ' A document entry is the row with no ImageID; an image entry must match both ids.
         ' SingleOrDefault throws if more than one row matches.
@@ -210,9 +210,11 @@ Namespace DAL
         Dim foundRecord = (From recordSyncQueueEntity In context.HistoricalIndexRecordSyncQueueEntities
                            Where recordSyncQueueEntity.RecordSyncID = syncQueueEntity.RecordSyncID
                            Select recordSyncQueueEntity).SingleOrDefault
-        foundRecord.LastCheckedDate = Now
-        foundRecord.ResponseMessage = message
-        context.SaveChanges()
+        If foundRecord IsNot Nothing Then
+          foundRecord.LastCheckedDate = Now
+          foundRecord.ResponseMessage = message
+          context.SaveChanges()
+        End If
       End Using
     End Sub
 
