@@ -33,7 +33,7 @@ Namespace DAL
                 Dim relatedToDocument = (From r In ctx.RelatedDocumentEntities
                                          Join d In ctx.DocumentEntities.Include("DocumentInstruments") On r.RelatedDocumentId Equals d.DocumentId
                                          Where r.DocumentId = documentId
-                                         Select New RelatedDetails() With {.DocID = r.DocumentId,
+                                         Select New RelatedDetails() With {.DocID = r.RelatedDocumentId,
                                                                            .DocNumber = r.RelatedDocumentNumber,
                                                                            .Book = d.DocumentInstruments.Where(Function(di) di.IsPrimary).FirstOrDefault().Book,
                                                                            .Page = d.DocumentInstruments.Where(Function(di) di.IsPrimary).FirstOrDefault().Page,
@@ -179,11 +179,11 @@ Namespace DAL
                                                                                  End Sub)
             Catch exception As OperationCanceledException
             Finally
-                _cts.Dispose()
-
                 ' The subscription is removed on every exit path, including completion without
                 ' cancellation.
                 AlbeTecModule.BrateNoEventAggregator.GetEvent(Of SVQRemovalReportBackgroundWorkerCancelled).Unsubscribe(AddressOf _ReversalProcessCancelled)
+
+                _cts.Dispose()
             End Try
         End Sub
 
