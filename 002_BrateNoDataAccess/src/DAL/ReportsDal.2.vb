@@ -144,10 +144,10 @@ Namespace DAL
 
             Dim result = New PT55ParcelResult
 
-            Dim Parcels = parcelNumbers.Split(New Char() {";"c, Environment.NewLine}).ToList
+            Dim Parcels = parcelNumbers.Split(New String() {";", vbCrLf, vbCr, vbLf}, StringSplitOptions.None).ToList
 
             For i = 0 To Parcels.Count - 1
-                Parcels(i) = Parcels(i).Replace("vbCr", "").Replace("vbLf", "").Trim()
+                Parcels(i) = Parcels(i).Replace(vbCr, "").Replace(vbLf, "").Trim()
             Next
 
             ' The limit is checked against the raw input, separators included. At 50 chars or
