@@ -20,7 +20,7 @@ Namespace DAL
             Using context As New BrateNoDataContext(_connectionString)
                 ' The group join is a left join, so an instrument with no group still yields one
                 ' row when no filter is set. An instrument in several groups yields one row per
-                ' group, and Count counts rows.
+                ' group, so document ids are made distinct before counting.
                 Dim recordedDocsQuery = From documents In context.DocumentEntities
                                         Join docInstruments In context.DocumentInstrumentEntities On
                                                 documents.DocumentId Equals docInstruments.DocumentId
@@ -34,9 +34,10 @@ Namespace DAL
                                               And (instrumentGroupIds.Count = 0 OrElse
                                                        instrumentGroupIds.Contains(instrumentGroups.
                                                                                    InstrumentGroupId))
+                                        Select documents.DocumentId
 
 
-                recordedDocsCount = recordedDocsQuery.Count()
+                recordedDocsCount = recordedDocsQuery.Distinct().Count()
             End Using
 
             Return recordedDocsCount
