@@ -458,6 +458,28 @@ Public Class ProcessorsTests
     End Sub
 
     <Fact>
+    Public Sub EachTransferOnThePT55ReportShowsItsOwnFirstLegal()
+        Dim connectionString = TestDatabase.Create()
+        Using context As New BrateNoDataContext(connectionString)
+            Dim deed As New InstrumentEntity With {.Name = "Deed", .Code = "DEED", .PT55 = True}
+            context.InstrumentEntities.Add(deed)
+            context.SaveChanges()
+            For Each lot In {"5", "9"}
+                Dim documentId = AddDocument(connectionString, "2024-1" & lot)
+                context.DocumentInstrumentEntities.Add(New DocumentInstrumentEntity With {.DocumentId = documentId, .InstrumentId = deed.InstrumentId, .IsPrimary = True})
+                context.Pt55Entities.Add(New Pt55Entity With {.DocId = documentId, .SeqNumber = lot, .ParcelNo = "01-00" & lot})
+                context.LegalEntities.Add(New LegalEntity With {.DocumentId = documentId, .Lot = lot, .SortOrder = 1})
+            Next
+            context.SaveChanges()
+        End Using
+
+        Dim report = New ReportsProcessor(connectionString).GetPT55ReportData(New Common.Reports.Criteria.PT55ReportArgs With {
+            .StartDate = New Date(2024, 3, 1), .EndDate = New Date(2024, 3, 31), .PrintAdditionalLegalsPerInstrument = True, .LegalFormat = "[lot]"})
+
+        Assert.Equal({"2024-15:5", "2024-19:9"}, report.LargeReportResults.OrderBy(Function(r) r.DocumentNumber).Select(Function(r) r.DocumentNumber & ":" & r.LegalInfo.Trim()).ToArray())
+    End Sub
+
+    <Fact>
     Public Sub ADocumentSearchedByNumberThroughTheDocumentServiceComesBackWithItsInstrumentAndParties()
         Dim connectionString = TestDatabase.Create()
         Dim documentId = AddDocument(connectionString, "2024-17")

@@ -39,9 +39,9 @@ Namespace DAL
                         Order By legalEntity.SortOrder _
                            Select legalEntity).Include(Function(legal) legal.SubdivisionEntity) _
                                               .Include(Function(legal) legal.CityEntity)
-                    ' DistinctBy keeps the first legal for each SortOrder within this batch only.
+                    ' DistinctBy keeps the first legal for each SortOrder of each document within this batch only.
                     ' Duplicates across batches remain.
-                    resultList.AddRange(result.ToList().DistinctBy(Function(f) f.SortOrder))
+                    resultList.AddRange(result.ToList().DistinctBy(Function(f) New With {Key f.DocumentId, Key f.SortOrder}))
                 End While
             End Using
             Return resultList
