@@ -326,6 +326,7 @@ Namespace DAL
                                   Select activeUserName = userEntity.UserName).Any
                 End Using
             Catch ex As Exception
+                Throw
 
             End Try
 
