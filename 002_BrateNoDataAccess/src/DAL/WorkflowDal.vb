@@ -363,8 +363,7 @@ Partial Public Class WorkflowDal
 
     ''' <summary>
     ''' Without an outside context, this method opens its own context and transaction. If anything
-    ''' fails, the work is rolled back and the function ends without a Return, so the caller gets
-    ''' the default WorkflowTaskKeys value instead of an exception. With an outside context, no
+    ''' fails, the work is rolled back and the exception is passed on to the caller. With an outside context, no
     ''' transaction is opened here: the caller commits, and exceptions propagate.
     ''' </summary>
     Public Function WorkflowTaskComplete(documentId As Integer, taskKey As Integer, userId As Integer, machineName As String,
@@ -375,7 +374,7 @@ Partial Public Class WorkflowDal
 
         If outsideContext Is Nothing Then
 
-            Using ctx = New BrateNoDataContext()
+            Using ctx = New BrateNoDataContext(_connectionString)
                 Using dbContextTransaction = ctx.Database.BeginTransaction()
                     Try
 
@@ -384,6 +383,7 @@ Partial Public Class WorkflowDal
                         Return _taskKey
                     Catch ex As Exception
                         dbContextTransaction.Rollback()
+                        Throw
                     End Try
                 End Using
 
