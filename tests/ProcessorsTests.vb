@@ -480,6 +480,23 @@ Public Class ProcessorsTests
     End Sub
 
     <Fact>
+    Public Sub TheDocumentServiceListsTheClassesOfEveryDocumentAsked()
+        Dim connectionString = TestDatabase.Create()
+        Dim documentIds = {"2024-17", "2024-18"}.Select(Function(number) AddDocument(connectionString, number)).ToList()
+        Using context As New BrateNoDataContext(connectionString)
+            Dim mortgage As New ClassEntity With {.ClassName = "Mortgage"}
+            context.ClassEntities.Add(mortgage)
+            context.SaveChanges()
+            context.DocumentClassEntities.AddRange(documentIds.Select(Function(id) New DocumentClassEntity With {.DocumentId = id, .ClassId = mortgage.ClassId}))
+            context.SaveChanges()
+        End Using
+
+        Dim classes = New BrateNo.Services.DocumentService(connectionString).GetClassesForDocuments(documentIds, True)
+
+        Assert.Equal(documentIds.Select(Function(id) id & ":Mortgage"), classes.OrderBy(Function(c) c.DocumentId).Select(Function(c) c.DocumentId & ":" & c.ClassName))
+    End Sub
+
+    <Fact>
     Public Sub ADocumentSearchedByNumberThroughTheDocumentServiceComesBackWithItsInstrumentAndParties()
         Dim connectionString = TestDatabase.Create()
         Dim documentId = AddDocument(connectionString, "2024-17")

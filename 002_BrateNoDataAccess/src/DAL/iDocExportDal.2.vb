@@ -48,10 +48,9 @@ Namespace DAL
                                                                                                .ClassName = If(docClass.foundClass Is Nothing,
                                                                                                           String.Empty, docClass.foundClass.ClassName)})
                 ' DistinctBy runs in memory after the query executes, and only within this batch.
-                ' Rows arrive ordered by DocumentId, so each ClassId keeps the row with the lowest
-                ' DocumentId in the batch.
+                ' Each pair of DocumentId and ClassId keeps a single row in the batch.
                 result.AddRange(query _
-                    .DistinctBy(Function(item) item.ClassId) _
+                    .DistinctBy(Function(item) New With {Key item.DocumentId, Key item.ClassId}) _
                     .ToList())
             End While
             Return result
