@@ -126,20 +126,21 @@ Namespace Migrations
 
             ' Each object is dropped by the name Up created it under. If a name is changed in Up,
             ' it must be changed here as well.
-            Me.Sql("DROP STATISTIC [_dta_stat_1893581784_3_2] ON [dbo].[DocInstruments];")
-            Me.Sql("DROP STATISTIC [_dta_stat_514100872_17_4_3_2] ON [dbo].[Documents];")
-            Me.Sql("DROP STATISTIC [_dta_stat_514100872_17_5_4_3_2] ON [dbo].[Legals];")
-            Me.Sql("DROP STATISTIC [_dta_stat_514100872_2_1_4_3_17] ON [dbo].[Legals];")
-            Me.Sql("DROP STATISTIC [_dta_stat_514100872_3_5_17] ON [dbo].[Legals];")
-            Me.Sql("DROP STATISTIC [_dta_stat_514100872_4_3_1_5] ON [dbo].[Legals];")
-            Me.Sql("DROP STATISTIC [_dta_stat_514100872_4_3_2_1_5] ON [dbo].[Legals];")
-            Me.Sql("DROP STATISTIC [_dta_stat_514100872_4_5_17] ON [dbo].[Legals];")
-            Me.Sql("DROP STATISTIC [_dta_stat_514100872_5_17_1_3] ON [dbo].[Legals];")
-            Me.Sql("DROP STATISTIC [_dta_stat_514100872_5_17_1_4_3_2] ON [dbo].[Legals];")
+            Me.Sql("DROP STATISTICS [dbo].[DocInstruments].[_dta_stat_1893581784_3_2];")
+            Me.Sql("DROP STATISTICS [dbo].[Documents].[_dta_stat_1810105489_1_3];")
+            Me.Sql("DROP STATISTICS [dbo].[Legals].[_dta_stat_514100872_17_4_3_2];")
+            Me.Sql("DROP STATISTICS [dbo].[Legals].[_dta_stat_514100872_17_5_4_3_2];")
+            Me.Sql("DROP STATISTICS [dbo].[Legals].[_dta_stat_514100872_2_1_4_3_17];")
+            Me.Sql("DROP STATISTICS [dbo].[Legals].[_dta_stat_514100872_3_5_17];")
+            Me.Sql("DROP STATISTICS [dbo].[Legals].[_dta_stat_514100872_4_3_1_5];")
+            Me.Sql("DROP STATISTICS [dbo].[Legals].[_dta_stat_514100872_4_3_2_1_5];")
+            Me.Sql("DROP STATISTICS [dbo].[Legals].[_dta_stat_514100872_4_5_17];")
+            Me.Sql("DROP STATISTICS [dbo].[Legals].[_dta_stat_514100872_5_17_1_3];")
+            Me.Sql("DROP STATISTICS [dbo].[Legals].[_dta_stat_514100872_5_17_1_4_3_2];")
             Me.Sql("DROP INDEX [_dta_index_Parties_48_2133582639__K5_K4_K2_1_3] ON [dbo].[Parties];")
-            Me.Sql("DROP STATISTIC [_dta_stat_2133582639_2_4] ON [dbo].[Parties];")
-            Me.Sql("DROP STATISTIC [_dta_stat_2133582639_2_5] ON [dbo].[Parties];")
-            Me.Sql("DROP STATISTIC [_dta_stat_1922105888_2_3] ON [dbo].[ReceiptItems];")
+            Me.Sql("DROP STATISTICS [dbo].[Parties].[_dta_stat_2133582639_2_4];")
+            Me.Sql("DROP STATISTICS [dbo].[Parties].[_dta_stat_2133582639_2_5];")
+            Me.Sql("DROP STATISTICS [dbo].[ReceiptItems].[_dta_stat_1922105888_2_3];")
 
         End Sub
 
