@@ -378,8 +378,8 @@ Namespace Migrations
                 ' changes made in the database are overwritten from the enum on each run.
                 context.MenuItemEntities.AddOrUpdate(Function(menuItemEntity) menuItemEntity.MenuItemID, _menuItem)
             Next
-            context.Database.ExecuteSqlCommand("SET IDENTITY_INSERT dbo.MenuItems OFF")
             context.SaveChanges()
+            context.Database.ExecuteSqlCommand("SET IDENTITY_INSERT dbo.MenuItems OFF")
 
             ' Field 130 is the witness field. Every state that already has a field of type 14 gets
             ' a "Require Witness" entry, and states without one get none.
@@ -531,7 +531,7 @@ Namespace Migrations
                 Next
 
                 context.SaveChanges()
-                If String.IsNullOrWhiteSpace(exportProfileEncrypted) Then optionsDal.AddOption(New OptionCriteria With {.OptionKey = "Export_Profiles_Encrypted", .OptionValue = "True"})
+                If String.IsNullOrWhiteSpace(exportProfileEncrypted) Then optionsDal.AddOption(New OptionCriteria With {.OptionKey = "Export_Profiles_Encrypted", .OptionValue = "True"}) Else optionsDal.SetOption(New OptionCriteria With {.OptionKey = "Export_Profiles_Encrypted", .OptionValue = "True"}, Nothing)
             End If
 
             ' Genders are seeded only into an empty table. A table with any rows is left
@@ -637,8 +637,8 @@ Namespace Migrations
                 Dim options As New List(Of OptionEntity)
                 Dim keyNames As String() = [Enum].GetNames(GetType(EncryptedOptions))
                 For i = 0 To keyNames.Length - 1
-                    Dim keyName As String = keyNames(i)
-                    options.AddRange(context.OptionEntities.Where(Function(x) x.OptionKey.Equals(keyName, StringComparison.OrdinalIgnoreCase)))
+                    Dim keyName As String = keyNames(i).ToLower
+                    options.AddRange(context.OptionEntities.Where(Function(x) x.OptionKey.ToLower = keyName))
                 Next
 
                 For Each encryptedOption In options
@@ -1020,7 +1020,7 @@ Namespace Migrations
             sqlString.AppendLine("SET QUOTED_IDENTIFIER OFF;")
             ' Turns QUOTED_IDENTIFIER off as a database-level default for the database this
             ' context is connected to.
-            context.Database.ExecuteSqlCommand(TransactionalBehavior.EnsureTransaction, sqlString.ToString)
+            context.Database.ExecuteSqlCommand(TransactionalBehavior.DoNotEnsureTransaction, sqlString.ToString)
 
             '1-----
             Dim dpf500 = New MelriBexFieldEntity With {
