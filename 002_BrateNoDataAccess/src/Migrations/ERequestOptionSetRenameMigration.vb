@@ -66,8 +66,8 @@ Namespace Migrations
             DropForeignKey("dbo.ERequestPDFFieldValueOptions", "ERequestFieldValueOptionSetId", "dbo.ERequestFieldValueOptionSets")
             RenameColumn(table:="dbo.ERequestFieldValueOptionSets", name:="ERequestFieldValueOptionSetId", newName:="ERequestFieldValueOptionId")
             RenameColumn(table:="dbo.ERequestFieldValueOptionSets", name:="ERequestFieldValueOptionSetKey", newName:="ERequestFieldValueOptionKey")
-            AddForeignKey("dbo.eRequestPDFFields", "ERequestFieldValueOptionSetId", "dbo.ERequestFieldValueOptionSets", "ERequestFieldValueOptionSetId")
-            AddForeignKey("dbo.ERequestPDFFieldValueOptions", "ERequestFieldValueOptionSetId", "dbo.ERequestFieldValueOptionSets", "ERequestFieldValueOptionSetId")
+            AddForeignKey("dbo.eRequestPDFFields", "ERequestFieldValueOptionSetId", "dbo.ERequestFieldValueOptionSets", "ERequestFieldValueOptionId")
+            AddForeignKey("dbo.ERequestPDFFieldValueOptions", "ERequestFieldValueOptionSetId", "dbo.ERequestFieldValueOptionSets", "ERequestFieldValueOptionId")
         End Sub
     End Class
 End Namespace
