@@ -103,6 +103,7 @@ Public NotInheritable Class ERequestTablesUpdateMigration
         DropIndex("dbo.eRequestForms", New String() { "ReceiptInstrumentId" })
         DropIndex("dbo.eRequestForms", New String() { "ERequestTypeId" })
         DropTable("dbo.eRequestForms")
+        Sql($"DELETE FROM [dbo].[eRequestTypes] WHERE [eRequestTypeId] = {CInt(ERequestType.RECORDS)}")
         CreateIndex("dbo.eRequestTypes", "ReceiptDepartmentId")
         CreateIndex("dbo.eRequestTypes", "ReceiptInstrumentId")
         AddForeignKey("dbo.eRequestTypes", "ReceiptInstrumentId", "dbo.Instruments", "InstrumentID", cascadeDelete:=True)
