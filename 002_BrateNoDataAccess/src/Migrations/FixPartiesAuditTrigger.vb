@@ -141,9 +141,9 @@ declare @bit int ,
 		ELSE
 			BEGIN
 				if @Type = 1 OR @Type = 2
-					select @identifyingFieldSql = ', COALESCE((SELECT DISTINCT ' + @IdentifyingFieldColumn + ' FROM #ins i JOIN ' + @IdentifyingFieldForeignKeyTable + ' ON ' + 'i.' + @IdentifyingFieldForeignKey + ' = ' + @IdentifyingFieldForeignKeyTable + '.' + @IdentifyingFieldForeignKeyColumn + '),'''')'
+					select @identifyingFieldSql = ', COALESCE((SELECT DISTINCT ' + @IdentifyingFieldColumn + ' FROM ' + @IdentifyingFieldForeignKeyTable + ' WHERE ' + @IdentifyingFieldForeignKeyTable + '.' + @IdentifyingFieldForeignKeyColumn + ' = i.' + @IdentifyingFieldForeignKey + '),'''')'
 				else 
-					select @identifyingFieldSql = ', COALESCE((SELECT DISTINCT ' + @IdentifyingFieldColumn + ' FROM #del d JOIN ' + @IdentifyingFieldForeignKeyTable + ' ON ' + 'd.' + @IdentifyingFieldForeignKey + ' = ' + @IdentifyingFieldForeignKeyTable + '.' + @IdentifyingFieldForeignKeyColumn  + '),'''')'
+					select @identifyingFieldSql = ', COALESCE((SELECT DISTINCT ' + @IdentifyingFieldColumn + ' FROM ' + @IdentifyingFieldForeignKeyTable + ' WHERE ' + @IdentifyingFieldForeignKeyTable + '.' + @IdentifyingFieldForeignKeyColumn + ' = d.' + @IdentifyingFieldForeignKey + '),'''')'
 			END
 		
 		-- Get primary key columns for full outer join
@@ -190,7 +190,7 @@ declare @bit int ,
 				select @sql = @sql + 	',convert(varchar(Max),i.' + @fieldname + ')'
 				select @sql = @sql + 	@identifyingFieldSql				
 				select @sql = @sql + 	',''' + @UpdateDate + ''''
-				select @sql = @sql + 	',''' + @UserName + ''''
+				select @sql = @sql + 	',''' + replace(@UserName, '''', '''''') + ''''
 				select @sql = @sql + 	' from #ins i full outer join #del d'
 				select @sql = @sql + 	@PKCols
 							select @sql =
@@ -338,7 +338,7 @@ declare @bit int ,
 				select @sql = @sql + 	',convert(varchar(Max),i.' + @fieldname + ')'
 				select @sql = @sql + 	@identifyingFieldSql				
 				select @sql = @sql + 	',''' + @UpdateDate + ''''
-				select @sql = @sql + 	',''' + @UserName + ''''
+				select @sql = @sql + 	',''' + replace(@UserName, '''', '''''') + ''''
 				select @sql = @sql + 	' from #ins i full outer join #del d'
 				select @sql = @sql + 	@PKCols
 							select @sql =
