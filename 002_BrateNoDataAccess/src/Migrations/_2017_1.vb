@@ -138,12 +138,12 @@ Namespace Migrations
             DropColumn("GovernmentLots", "Description")
 
             'delete statistics widget catalog and its widget associations
-            Sql("DELETE FROM WidgetCatalogWidgets WHERE CatalogID = (SELECT ID From WidgetCatalog WHERE Name = 'Statistics')")
-            Sql("DELETE FROM WidgetCatalog WHERE Name = 'Statistics'")
+            Sql("DELETE FROM WidgetCatalogWidgets WHERE CatalogID IN (SELECT ID From WidgetCatalog WHERE Name IN ('Statistics', 'Metrics'))")
+            Sql("DELETE FROM WidgetCatalog WHERE Name IN ('Statistics', 'Metrics')")
 
             'delete widget record, associations with catalogs and assignments to dashboards
-            Sql("DELETE FROM UserDashboardWidgets WHERE WidgetID = (SELECT ID From Widgets WHERE Name = 'Submission Type Comparison')")
-            Sql("DELETE From Widgets WHERE Name = 'Submission Type Comparison'")
+            Sql("DELETE FROM UserDashboardWidgets WHERE WidgetID IN (SELECT ID From Widgets WHERE Name IN ('Submission Type Comparison', 'Recording Volume By Source'))")
+            Sql("DELETE From Widgets WHERE Name IN ('Submission Type Comparison', 'Recording Volume By Source')")
 
             'remove manage doc classes security key
             Sql("IF EXISTS (SELECT [KeyID] FROM [dbo].[Keys] Where [KeyID] = 'manage_doc_classes') BEGIN DELETE FROM [dbo].[Keys] WHERE [KeyID] = 'manage_doc_classes' END")
@@ -181,9 +181,9 @@ Namespace Migrations
         End Function
 
         Private Function _GetGovtLotsDescriptionAllowNullSql() As String
-            ' Every row gets an empty Description before the column becomes NOT NULL. If any NULL
+            ' Every row with a NULL Description gets an empty one before the column becomes NOT NULL. If any NULL
             ' were left, the ALTER COLUMN would fail.
-            Return "UPDATE [dbo].[GovernmentLots] SET [Description] = ''; ALTER TABLE [dbo].[GovernmentLots] ALTER COLUMN [Description] VARCHAR(50) NOT NULL; "
+            Return "UPDATE [dbo].[GovernmentLots] SET [Description] = '' WHERE [Description] IS NULL; ALTER TABLE [dbo].[GovernmentLots] ALTER COLUMN [Description] VARCHAR(50) NOT NULL; "
         End Function
 
         Private Function _GetGovtLotsDescriptionSql() As String
