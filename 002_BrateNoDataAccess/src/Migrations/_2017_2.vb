@@ -274,8 +274,6 @@ Namespace Migrations
             Me.DropTable("dbo.Sources")
             Me.DropTable("dbo.ReturnMethods")
 
-            Me.DropForeignKey("dbo.Customers", "SourceTypeID", "dbo.Sources")
-            Me.DropForeignKey("dbo.Customers", "ReturnMethodID", "dbo.ReturnMethods")
             Me.DropColumn("dbo.Customers", "SourceTypeID")
             Me.DropColumn("dbo.Customers", "ReturnMethodID")
 
