@@ -68,8 +68,8 @@ Namespace Migrations
         ''' from the form links.
         ''' </summary>
         Public Overrides Sub Down()
-            AddColumn("dbo.eRequestPDFFields", "eRequestTypeId", Function(c) c.Int(nullable:=False))
-            AddColumn("dbo.eRequestDocuments", "ERequestTypeId", Function(c) c.Int(nullable:=False))
+            AddColumn("dbo.eRequestPDFFields", "eRequestTypeId", Function(c) c.Int())
+            AddColumn("dbo.eRequestDocuments", "ERequestTypeId", Function(c) c.Int())
             DropForeignKey("dbo.eRequestPDFFields", "ERequestFormId", "dbo.eRequestForms")
             DropForeignKey("dbo.eRequestDocuments", "ERequestFormId", "dbo.eRequestForms")
             DropIndex("dbo.eRequestPDFFields", New String() {"ERequestFormId"})
