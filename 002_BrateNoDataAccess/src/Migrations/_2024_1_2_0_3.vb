@@ -6,7 +6,8 @@ Namespace Migrations
         Inherits DbMigration
 
         Public Overrides Sub Up()
-            ' These indexes cover the referencing columns whose foreign keys Down drops.
+            ' These indexes cover the referencing columns. Only PromptTypeID gets a foreign key,
+            ' the one Down drops.
             CreateIndex("dbo.AutoIndexEntryLocations", "FieldEntryID")
             CreateIndex("dbo.AutoIndexPrompts", "PromptTypeID")
             CreateIndex("dbo.AutoIndexPrompts", "FieldEntryID")
@@ -16,9 +17,7 @@ Namespace Migrations
         End Sub
 
         Public Overrides Sub Down()
-            DropForeignKey("dbo.AutoIndexEntryLocations", "FieldEntryID", "dbo.AutoIndexFieldEntries")
             DropForeignKey("dbo.AutoIndexPrompts", "PromptTypeID", "dbo.AutoIndexPromptTypes")
-            DropForeignKey("dbo.AutoIndexPrompts", "FieldEntryID", "dbo.AutoIndexFieldEntries")
             DropIndex("dbo.AutoIndexPrompts", New String() {"FieldEntryID"})
             DropIndex("dbo.AutoIndexPrompts", New String() {"PromptTypeID"})
             DropIndex("dbo.AutoIndexEntryLocations", New String() {"FieldEntryID"})
