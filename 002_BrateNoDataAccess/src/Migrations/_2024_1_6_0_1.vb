@@ -44,6 +44,8 @@ Namespace Migrations
             AlterColumn("dbo.Receipts", "CustomerZip", Function(c) c.String(maxLength:=10))
             AlterColumn("dbo.Documents", "ReturnZip", Function(c) c.String(maxLength:=10))
 
+            Sql("CREATE NONCLUSTERED INDEX [IX_FeeAndReceptionReportIndex1] ON [dbo].[Documents]( [DocID] ASC, [RecordDateTime] ASC, [DepartmentID] ASC )INCLUDE([DocNumber],[DocumentDate],[CustomerID],[ReceivedFrom],[ReturnTo],[ReturnAdd1],[ReturnAdd2],[ReturnCity],[ReturnState],[ReturnZip],[DateReturned],[Pages],[Notes],[Consideration],[UCCDesc],[FileNumber],[MortgageAmount]) WITH (PAD_INDEX = OFF, STATISTICS_NORECOMPUTE = OFF, SORT_IN_TEMPDB = OFF, DROP_EXISTING = OFF, ONLINE = OFF, ALLOW_ROW_LOCKS = ON, ALLOW_PAGE_LOCKS = ON, FILLFACTOR = 90) ON [PRIMARY];")
+
         End Sub
     End Class
 End Namespace
