@@ -57,11 +57,12 @@ Public Class AuditingProcessor
             End If
         End While
 
-        Dim zipFile As ZipFile = New ZipFile()
+        Using zipFile As ZipFile = New ZipFile()
 
-        ' String.Empty puts the XML entry at the root of the zip, with no folder path.
-        zipFile.AddFile(auditingXmlFileName, String.Empty)
-        zipFile.Save(auditingZipFileName)
+            ' String.Empty puts the XML entry at the root of the zip, with no folder path.
+            zipFile.AddFile(auditingXmlFileName, String.Empty)
+            zipFile.Save(auditingZipFileName)
+        End Using
 
         ' The XML file is only a staging copy. It is removed once its content is inside the zip.
         File.Delete(auditingXmlFileName)
