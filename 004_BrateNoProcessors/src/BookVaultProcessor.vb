@@ -152,7 +152,7 @@ Public Class BookVaultProcessor
                 Directory.CreateDirectory(exportSubPath)
             Else
                 'no children - create the directory for files
-                exportSubPath = Path.Combine(args.ExportPath, subDirectoryName, item.Name)
+                exportSubPath = Path.Combine(args.ExportPath, subDirectoryName, item.Name.ReplaceInvalidWindowsCharacters("_"))
 
                 If Not Directory.Exists(exportSubPath) Then
                     Directory.CreateDirectory(exportSubPath)
@@ -289,7 +289,9 @@ Public Class BookVaultProcessor
                 entityParentId = nextParent.ParentID
                 ' Each ancestor is prepended, so the outermost vault ends up first; the loop stops
                 ' at a vault with no ParentID.
-                parentPath = Path.Combine(nextParent.Name, parentPath)
+                parentPath = Path.Combine(nextParent.Name.ReplaceInvalidWindowsCharacters("_"), parentPath)
+            Else
+                Exit While
             End If
         End While
 
@@ -361,10 +363,11 @@ Public Class BookVaultProcessor
                 Directory.CreateDirectory(exportPath)
 
                 ' This criteria object is shared with the caller and every recursive call, so the
-                ' new ParentIdFilter stays on it after this call returns.
+                ' ParentIdFilter is set back to this vault after the recursive call returns.
                 criteria.ParentIdFilter = item.BookVaultID
 
                 _RecurseBookVaultEntitiesForExport(criteria, exportPath)
+                criteria.ParentIdFilter = parentId
             End If
         Next
 
@@ -469,6 +472,7 @@ Public Class BookVaultProcessor
 
                 criteria.ParentIdFilter = item.BookVaultID
                 result += _RecurseBookVaultEntitiesForExportMaxCount(criteria)
+                criteria.ParentIdFilter = parentId
             End If
 
         Next
