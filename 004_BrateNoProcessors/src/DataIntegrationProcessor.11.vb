@@ -157,6 +157,8 @@ Partial Public Class DataIntegrationProcessor
                     Return "Receipts"
                 ElseIf _wizardData.Step1Choice = DataIntegrationWizardStep1Choice.CustomerScreen Then
                     Return "Customers"
+                Else
+                    Return String.Empty
                 End If
             Case DataIntegrationWizardMelriBexFields.RealEstate
                 Return "AssessorNumbers"
