@@ -78,6 +78,7 @@ Partial Public Class DataIntegrationProcessor
         End If
 
         Dim result As New IterateMappedFieldsResults()
+        Dim pendingRecordTime As String = Nothing
         ' Columns are handled in FieldIndex order, so values set by earlier columns (city id,
         ' subdivision id, date recorded) are already on args when later columns are checked.
         For Each field In _wizardData.MappedFieldSettings.MappedFields.Where(
@@ -108,7 +109,7 @@ Partial Public Class DataIntegrationProcessor
                     End If
                 End If
             ElseIf hasCityNameField AndAlso field.MappedMelriBexField.Field = 37 AndAlso
-                (Not args.Legal.CityId.HasValue OrElse args.Legal.CityId.Value = 0) Then
+                (args.Legal Is Nothing OrElse Not args.Legal.CityId.HasValue OrElse args.Legal.CityId.Value = 0) Then
                 If String.IsNullOrWhiteSpace(fieldValue) Then
                     document.LegalsWithMissingCities += 1
                 Else
@@ -136,7 +137,7 @@ Partial Public Class DataIntegrationProcessor
                     End If
                 End If
             ElseIf hasSubdivisionNameField AndAlso field.MappedMelriBexField.Field = 13 AndAlso
-                (Not args.Legal.SubdivisionId.HasValue OrElse args.Legal.SubdivisionId.Value = 0) Then
+                (args.Legal Is Nothing OrElse Not args.Legal.SubdivisionId.HasValue OrElse args.Legal.SubdivisionId.Value = 0) Then
                 If String.IsNullOrWhiteSpace(fieldValue) Then
                     document.LegalsWithMissingSubdivisions += 1
                 Else
@@ -148,7 +149,7 @@ Partial Public Class DataIntegrationProcessor
                     End If
                 End If
             ElseIf hasSubdivisionCodeField AndAlso field.MappedMelriBexField.Field = 39 AndAlso
-                (Not args.Legal.SubdivisionId.HasValue OrElse args.Legal.SubdivisionId.Value = 0) Then
+                (args.Legal Is Nothing OrElse Not args.Legal.SubdivisionId.HasValue OrElse args.Legal.SubdivisionId.Value = 0) Then
                 ' A code of "0" counts as missing, not invalid.
                 If String.IsNullOrWhiteSpace(fieldValue) OrElse fieldValue.Trim().Equals("0") Then
                     document.LegalsWithMissingSubdivisions += 1
@@ -158,7 +159,7 @@ Partial Public Class DataIntegrationProcessor
                         If Not document.LegalsWithInvalidSubdivisions.Contains(fieldValue) Then
                             document.LegalsWithInvalidSubdivisions.Add(fieldValue)
                         End If
-                    Else
+                    ElseIf args.Legal IsNot Nothing Then
                         ' Only the code lookup writes the found id back, so the combination check
                         ' below can run on the same column.
                         args.Legal.SubdivisionId = subdivisionId.Value
@@ -297,8 +298,7 @@ Partial Public Class DataIntegrationProcessor
                 fieldValue = _GetRecordDate().ToString()
             ElseIf field.MappedMelriBexField.Field = _
                 DataIntegrationWizardMelriBexFields.Document_Document_Date AndAlso
-                IsDate(fieldValue) AndAlso CDate(fieldValue).ToShortTimeString().Equals("12:00 AM",
-                                                                                       StringComparison.OrdinalIgnoreCase) _
+                IsDate(fieldValue) AndAlso CDate(fieldValue).Hour = 0 AndAlso CDate(fieldValue).Minute = 0 _
                 AndAlso
                 _wizardData.Step2Choice <> DataIntegrationWizardStep2Choice.IDoNotHaveADateColumn Then
                 Dim fieldDate = CDate(fieldValue)
@@ -401,11 +401,19 @@ Partial Public Class DataIntegrationProcessor
                         ' because nothing later would set it.
                         If _wizardData.MappedFieldSettings.MappedFields.Any(Function(f) f.MappedMelriBexField IsNot Nothing AndAlso f.MappedMelriBexField.Field = 602) = False Then
                             args.Document.DateRecorded = New Date(args.Document.DateRecorded.Value.Year, args.Document.DateRecorded.Value.Month, args.Document.DateRecorded.Value.Day, _wizardData.SharedSettingsPage1.DefaultRecordTime.Hour, _wizardData.SharedSettingsPage1.DefaultRecordTime.Minute, _wizardData.SharedSettingsPage1.DefaultRecordTime.Second, _wizardData.SharedSettingsPage1.DefaultRecordTime.Millisecond)
+                        ElseIf pendingRecordTime IsNot Nothing Then
+                            Dim pendingTimeValue As DateTime
+                            If DateTime.TryParse(pendingRecordTime, pendingTimeValue) Then
+                                args.Document.DateRecorded = New DateTime(args.Document.DateRecorded.Value.Year, args.Document.DateRecorded.Value.Month, args.Document.DateRecorded.Value.Day, pendingTimeValue.Hour, pendingTimeValue.Minute, pendingTimeValue.Second, pendingTimeValue.Millisecond)
+                            Else
+                                args.Document.DateRecorded = New DateTime(args.Document.DateRecorded.Value.Year, args.Document.DateRecorded.Value.Month, args.Document.DateRecorded.Value.Day, _wizardData.SharedSettingsPage1.DefaultRecordTime.Hour, _wizardData.SharedSettingsPage1.DefaultRecordTime.Minute, _wizardData.SharedSettingsPage1.DefaultRecordTime.Second, _wizardData.SharedSettingsPage1.DefaultRecordTime.Millisecond)
+                            End If
                         End If
                     End If
                 ElseIf field.MappedMelriBexField.Field = 602 Then
-                    ' The time column only changes DateRecorded once it has a value, which in this
-                    ' loop happens when the 601 column comes earlier in FieldIndex order.
+                    ' The time column only changes DateRecorded once it has a value; it is also
+                    ' held for a 601 column that comes later to apply.
+                    pendingRecordTime = fieldValue
                     If args.Document IsNot Nothing AndAlso args.Document.DateRecorded.HasValue Then
                         Dim dateRecordedTimeValue As DateTime
                         Dim isDateValid = DateTime.TryParse(fieldValue, dateRecordedTimeValue)
