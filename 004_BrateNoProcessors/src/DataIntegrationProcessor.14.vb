@@ -17,9 +17,9 @@ Partial Public Class DataIntegrationProcessor
 #Region "Methods"
 
     Private Sub _ParseDocumentReturnToAddress(mappedField As DataIntegrationWizardMappedField, fieldValue As String, document As DocumentEntity, results As DataIntegrationWorkerReadFileResults)
-        ' The value is split on spaces only; a comma with no space after it stays joined to its
-        ' neighbour. Blank tokens from repeated spaces are dropped.
-        Dim addressParts As String() = fieldValue.Split(" ").ToList.Where(Function(p) Not String.IsNullOrWhiteSpace(p)).ToArray()
+        ' A space is added after every comma and one level of double spaces is collapsed, so a
+        ' comma with no space after it still splits. Blank tokens from repeated spaces are dropped.
+        Dim addressParts As String() = fieldValue.Replace(",", ", ").Replace("  ", " ").Split(" ").ToList.Where(Function(p) Not String.IsNullOrWhiteSpace(p)).ToArray()
 
         ' With fewer than three tokens nothing is assigned, so the document's existing return
         ' city, state and ZIP are left unchanged.
