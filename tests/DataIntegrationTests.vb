@@ -159,6 +159,27 @@ Public Class DataIntegrationTests
         Assert.Contains("LIEN", OutputText(run, "data_create_invalid_instruments"))
     End Sub
 
+    <Theory>
+    <InlineData(DataIntegrationWizardStep2Choice.Create)>
+    <InlineData(DataIntegrationWizardStep2Choice.updateDataOnly)>
+    <InlineData(DataIntegrationWizardStep2Choice.UpdateDataOnlyIfExists)>
+    Public Sub AnExistingDocumentSkipsAShortLineAndABlankLine(step2Choice As DataIntegrationWizardStep2Choice)
+        Dim run = NewRun(step2Choice,
+                         "2024-000101,BROWN ANN,GREEN TOM,DEED",
+                         "2024-000101,SMITH JOHN",
+                         "")
+        Using context As New BrateNoDataContext(run.ConnectionString)
+            context.DocumentEntities.Add(New DocumentEntity With {.DocumentNumber = "2024-000101", .DepartmentId = 1})
+            context.SaveChanges()
+        End Using
+
+        Process(run)
+
+        Using context As New BrateNoDataContext(run.ConnectionString)
+            Assert.Equal({"BROWN ANN", "GREEN TOM"}, context.PartyEntities.OrderBy(Function(p) p.PartyName).Select(Function(p) p.PartyName).ToArray())
+        End Using
+    End Sub
+
     <Fact>
     Public Sub AnalyzingImagesListsAFileNameFoundInTwoSourceFolders()
         Dim run = NewRun(DataIntegrationWizardStep2Choice.AnalyzeImages)

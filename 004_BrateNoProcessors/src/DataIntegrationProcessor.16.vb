@@ -106,7 +106,7 @@ Partial Public Class DataIntegrationProcessor
                     If mappedDocumentIdField IsNot Nothing Then
                         'verify the Document Id field is a number and keep it
                         documentIdHasValue = True
-                        documentIdText = fields(mappedDocumentIdField.FieldIndex).Trim()
+                        documentIdText = If(fields.Length > mappedDocumentIdField.FieldIndex, fields(mappedDocumentIdField.FieldIndex).Trim(), String.Empty)
 
                         If IsNumeric(documentIdText) Then
                             ' IsNumeric accepts decimals and CInt rounds them to even, so "12.5"
@@ -181,6 +181,9 @@ Partial Public Class DataIntegrationProcessor
                                     Dim potentialBadDoc = _documentDal.Value.GetDocumentIdByNumberAndDepartment(documentNumber, _wizardData.SharedSettingsPage1.DepartmentId)
 
                                     documentIdFieldHasValue = (potentialBadDoc > 0)
+                                    If documentIdFieldHasValue Then
+                                        documentIdNumber = potentialBadDoc
+                                    End If
 
                                 End If
 
@@ -288,10 +291,10 @@ Partial Public Class DataIntegrationProcessor
                                 End If
                             End If
 
-                            ' For a found document the second test holds whenever the number is
-                            ' non-blank, since the block above always leaves that number in
-                            ' result.Documents.
-                            Dim documentReadyToBeAdded As Boolean = (Not documentIdFieldHasValue AndAlso document.WasOrWillBeAdded) OrElse (documentIdFieldHasValue AndAlso result.Documents.Any(Function(item) item.DocumentNumber = documentNumber))
+                            ' For a found document whose line has the right field count the second
+                            ' test holds whenever the number is non-blank, since the block above
+                            ' always leaves that number in result.Documents.
+                            Dim documentReadyToBeAdded As Boolean = (Not documentIdFieldHasValue AndAlso document.WasOrWillBeAdded) OrElse (documentIdFieldHasValue AndAlso fields.Length = totalNumberOfFieldsInEachRecord AndAlso result.Documents.Any(Function(item) item.DocumentNumber = documentNumber))
 
                             If documentReadyToBeAdded Then
 
@@ -309,7 +312,7 @@ Partial Public Class DataIntegrationProcessor
 
                             End If
 
-                        ElseIf (Not String.IsNullOrWhiteSpace(documentNumber) AndAlso (_wizardData.Step2Choice = DataIntegrationWizardStep2Choice.updateDataOnly OrElse _wizardData.Step2Choice = DataIntegrationWizardStep2Choice.UpdateDocumentAndData) AndAlso Not isValidating) OrElse (_wizardData.Step2Choice = DataIntegrationWizardStep2Choice.UpdateDataOnlyIfExists AndAlso Not isValidating) Then
+                        ElseIf (Not String.IsNullOrWhiteSpace(documentNumber) AndAlso (_wizardData.Step2Choice = DataIntegrationWizardStep2Choice.updateDataOnly OrElse _wizardData.Step2Choice = DataIntegrationWizardStep2Choice.UpdateDocumentAndData) AndAlso Not isValidating) OrElse (Not String.IsNullOrWhiteSpace(documentNumber) AndAlso _wizardData.Step2Choice = DataIntegrationWizardStep2Choice.UpdateDataOnlyIfExists AndAlso Not isValidating) Then
                             Dim document As DataIntegrationWizardDocument
 
                             'process document and data update options based on the document number and version and data values from the data file
@@ -319,6 +322,7 @@ Partial Public Class DataIntegrationProcessor
                             'check to see if the line has the correct number of fields; if not mark it has having extra fields or missing fields
                             If fields.Length <> totalNumberOfFieldsInEachRecord Then
                                 document.WasOrWillBeAdded = False
+                                document.WasOrWillBeUpdated = False
 
                                 'mark this line as not having the right number of fields
                                 If fields.Length > totalNumberOfFieldsInEachRecord Then
@@ -331,8 +335,8 @@ Partial Public Class DataIntegrationProcessor
                             End If
 
                             ' Under UpdateDataOnlyIfExists neither flag is ever set, so existence
-                            ' alone decides whether the line is applied.
-                            If (document.WasOrWillBeAdded OrElse document.WasOrWillBeUpdated) OrElse (_wizardData.Step2Choice = DataIntegrationWizardStep2Choice.UpdateDataOnlyIfExists AndAlso document.WasFoundInSystemOrSource) Then
+                            ' and the line's field count decide whether the line is applied.
+                            If (document.WasOrWillBeAdded OrElse document.WasOrWillBeUpdated) OrElse (_wizardData.Step2Choice = DataIntegrationWizardStep2Choice.UpdateDataOnlyIfExists AndAlso document.WasFoundInSystemOrSource AndAlso fields.Length = totalNumberOfFieldsInEachRecord) Then
 
                                 'actually update the document in the repository
                                 Dim wasUpdatedOrCreated = _ProcessDocumentAndDataFromDataFile(line, result, documentSuccessfullyLocated, documentSortOrders)
@@ -431,7 +435,7 @@ Partial Public Class DataIntegrationProcessor
 
 
     ''' <summary>
-    ''' Builds the outcome file name from the prefix, an underscore, StartTime as yyyyMMddhhmmss and
+    ''' Builds the outcome file name from the prefix, an underscore, StartTime as yyyyMMddHHmmss and
     ''' ".txt". AnalyzeData splits only on existsInMelriBex. The update choices count a document
     ''' as updated only when it exists and willBeAddedOrUpdated is True. Create counts it as created
     ''' only when it does not exist and willBeAddedOrUpdated is True. Any other choice returns an
@@ -442,20 +446,20 @@ Partial Public Class DataIntegrationProcessor
         Dim retVal As String = String.Empty
 
         If _wizardData.Step2Choice = DataIntegrationWizardStep2Choice.AnalyzeData Then
-            retVal = String.Format("{0}_{1}.txt", If(existsInMelriBex, data_validate_docs_found_file_name, data_analyze_docsnotfound_file_name), StartTime.ToString("yyyyMMddhhmmss"))
+            retVal = String.Format("{0}_{1}.txt", If(existsInMelriBex, data_validate_docs_found_file_name, data_analyze_docsnotfound_file_name), StartTime.ToString("yyyyMMddHHmmss"))
 
         ElseIf _wizardData.Step2Choice = DataIntegrationWizardStep2Choice.updateDataOnly Or _wizardData.Step2Choice = DataIntegrationWizardStep2Choice.UpdateDocumentAndData Then
             If isValidating Then
-                retVal = String.Format("{0}_{1}.txt", If(existsInMelriBex AndAlso willBeAddedOrUpdated, data_validate_docs_updated_file_name, data_validate_docs_not_updated_file_name), StartTime.ToString("yyyyMMddhhmmss"))
+                retVal = String.Format("{0}_{1}.txt", If(existsInMelriBex AndAlso willBeAddedOrUpdated, data_validate_docs_updated_file_name, data_validate_docs_not_updated_file_name), StartTime.ToString("yyyyMMddHHmmss"))
             Else
-                retVal = String.Format("{0}_{1}.txt", If(existsInMelriBex AndAlso willBeAddedOrUpdated, data_docs_updated_file_name, data_docs_not_updated_file_name), StartTime.ToString("yyyyMMddhhmmss"))
+                retVal = String.Format("{0}_{1}.txt", If(existsInMelriBex AndAlso willBeAddedOrUpdated, data_docs_updated_file_name, data_docs_not_updated_file_name), StartTime.ToString("yyyyMMddHHmmss"))
             End If
 
         ElseIf _wizardData.Step2Choice = DataIntegrationWizardStep2Choice.Create Then
             If isValidating Then
-                retVal = String.Format("{0}_{1}.txt", If(Not existsInMelriBex AndAlso willBeAddedOrUpdated, data_validate_docs_created_file_name, data_validate_docs_not_created_file_name), StartTime.ToString("yyyyMMddhhmmss"))
+                retVal = String.Format("{0}_{1}.txt", If(Not existsInMelriBex AndAlso willBeAddedOrUpdated, data_validate_docs_created_file_name, data_validate_docs_not_created_file_name), StartTime.ToString("yyyyMMddHHmmss"))
             Else
-                retVal = String.Format("{0}_{1}.txt", If(Not existsInMelriBex AndAlso willBeAddedOrUpdated, data_docs_created_file_name, data_docs_not_created_file_name), StartTime.ToString("yyyyMMddhhmmss"))
+                retVal = String.Format("{0}_{1}.txt", If(Not existsInMelriBex AndAlso willBeAddedOrUpdated, data_docs_created_file_name, data_docs_not_created_file_name), StartTime.ToString("yyyyMMddHHmmss"))
             End If
 
         End If
