@@ -43,7 +43,7 @@ Partial Public Class DataIntegrationProcessor
         Else
           If _wizardData.SharedSettingsPage2.InvalidMappedInstrumentOption = DataIntegrationWizardInvalidInstrumentOptions.UseDefaultAndLog Then
             args.DocInstrument.InstrumentId = _wizardData.SharedSettingsPage1.InstrumentId
-            document.HasValidInstrument = True
+            document.HasValidInstrument = String.IsNullOrWhiteSpace(fieldValue)
             document.MappedInstrument = fieldValue
             document.FinalInstrument = _wizardData.SharedSettingsPage1.InstrumentName
           Else
@@ -302,7 +302,7 @@ Partial Public Class DataIntegrationProcessor
       End If
 
     ElseIf mappedField.MappedMelriBexField.DataType IsNot Nothing AndAlso mappedField.MappedMelriBexField.DataType.ToLower.Equals("int", StringComparison.OrdinalIgnoreCase) Then
-      If IsNumeric(fieldValue) AndAlso CLng(fieldValue) > sql_server_min_int_value AndAlso CLng(fieldValue) < sql_server_max_int_value Then
+      If IsNumeric(fieldValue) AndAlso CLng(fieldValue) >= sql_server_min_int_value AndAlso CLng(fieldValue) <= sql_server_max_int_value Then
         Try
           propertyInfo.SetValue(entity, CInt(fieldValue))
         Catch ex As OverflowException
