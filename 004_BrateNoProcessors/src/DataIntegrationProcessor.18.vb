@@ -31,18 +31,18 @@ Partial Public Class DataIntegrationProcessor
         Dim fileName = String.Empty
         If _wizardData.Step2Choice = DataIntegrationWizardStep2Choice.Analyze Then
             If _wizardData.Step1Choice = DataIntegrationWizardStep1Choice.DataAndImages Then
-                fileName = String.Format("data_and_images_analyze_invalid_instruments_{0}.txt", StartTime.ToString("yyyyMMddhhmmss"))
+                fileName = String.Format("data_and_images_analyze_invalid_instruments_{0}.txt", StartTime.ToString("yyyyMMddHHmmss"))
             Else
-                fileName = String.Format("data_analyze_invalid_instruments_{0}.txt", StartTime.ToString("yyyyMMddhhmmss"))
+                fileName = String.Format("data_analyze_invalid_instruments_{0}.txt", StartTime.ToString("yyyyMMddHHmmss"))
             End If
         ElseIf _wizardData.Step2Choice = DataIntegrationWizardStep2Choice.Create Then
             If _wizardData.Step1Choice = DataIntegrationWizardStep1Choice.DataAndImages Then
-                fileName = String.Format("{0}_{1}.txt", If(args.IsValidating, "data_and_images_create_validate_invalid_instruments", "data_and_images_create_invalid_instruments"), StartTime.ToString("yyyyMMddhhmmss"))
+                fileName = String.Format("{0}_{1}.txt", If(args.IsValidating, "data_and_images_create_validate_invalid_instruments", "data_and_images_create_invalid_instruments"), StartTime.ToString("yyyyMMddHHmmss"))
             ElseIf _wizardData.Step1Choice = DataIntegrationWizardStep1Choice.SelectExistingDataFile OrElse _wizardData.Step1Choice = DataIntegrationWizardStep1Choice.UploadNewDataFile Then
-                fileName = String.Format("{0}_{1}.txt", If(args.IsValidating, "data_create_validate_invalid_instruments", "data_create_invalid_instruments"), StartTime.ToString("yyyyMMddhhmmss"))
+                fileName = String.Format("{0}_{1}.txt", If(args.IsValidating, "data_create_validate_invalid_instruments", "data_create_invalid_instruments"), StartTime.ToString("yyyyMMddHHmmss"))
             End If
         ElseIf _wizardData.Step2Choice = DataIntegrationWizardStep2Choice.Update Then
-            fileName = String.Format("{0}_{1}.txt", If(args.IsValidating, "data_update_validate_invalid_instruments", "data_update_invalid_instruments"), StartTime.ToString("yyyyMMddhhmmss"))
+            fileName = String.Format("{0}_{1}.txt", If(args.IsValidating, "data_update_validate_invalid_instruments", "data_update_invalid_instruments"), StartTime.ToString("yyyyMMddHHmmss"))
         End If
 
         Dim outputFile = System.IO.Path.Combine(_wizardData.SharedSettingsPage1.OutputFileFolder, fileName)
