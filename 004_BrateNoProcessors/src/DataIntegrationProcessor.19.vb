@@ -12,11 +12,11 @@ Partial Public Class DataIntegrationProcessor
             Dim fileName As String = String.Empty
 
             If _wizardData.Step2Choice = DataIntegrationWizardStep2Choice.DataAnalyzeInvalidSubdivisionMappings Then
-                fileName = $"data_analyze_invalid_subdivision_mappings_{StartTime.ToString("yyyyMMddhhmmss")}.txt"
+                fileName = $"data_analyze_invalid_subdivision_mappings_{StartTime.ToString("yyyyMMddHHmmss")}.txt"
             ElseIf _wizardData.Step2Choice = DataIntegrationWizardStep2Choice.CreateDocumentRelationships Then
-                fileName = $"{If(args.IsValidating, "data_create_validate_invalid_subdivision_mappings", "data_create_invalid_subdivisions")}_{StartTime.ToString("yyyyMMddhhmmss")}.txt"
+                fileName = $"{If(args.IsValidating, "data_create_validate_invalid_subdivision_mappings", "data_create_invalid_subdivisions")}_{StartTime.ToString("yyyyMMddHHmmss")}.txt"
             ElseIf _wizardData.Step2Choice = DataIntegrationWizardStep2Choice.UpdateDocumentRelationships OrElse _wizardData.Step2Choice = DataIntegrationWizardStep2Choice.UpdateDocumentRelationshipsAndSubdivisionSetIDs Then
-                fileName = $"{If(args.IsValidating, "data_update_validate_invalid_subdivision_mappings", "data_update_invalid_subdivision_mappings")}_{StartTime.ToString("yyyyMMddhhmmss")}.txt"
+                fileName = $"{If(args.IsValidating, "data_update_validate_invalid_subdivision_mappings", "data_update_invalid_subdivision_mappings")}_{StartTime.ToString("yyyyMMddHHmmss")}.txt"
             End If
 
             ' If Step2Choice matches none of the branches above, fileName stays empty and
@@ -29,18 +29,17 @@ Partial Public Class DataIntegrationProcessor
 
             stringBuilder.AppendLine(title)
 
-            ' These two count documents that have at least one invalid legal. The two sums
-            ' below count the individual entries, so a document with three invalid
-            ' subdivisions adds 1 here and 3 to cntInvalidSubdivisions.
-            Dim cntDocsWithInvalidSubdivisions As Integer = results.Documents.Where(Function(d) d.LegalsWithInvalidSubdivisions.Any()).Count
-            Dim cntDocsWithInvalidCityAndSubdBComb As Integer = results.Documents.Where(Function(d) d.LegalsWithInvalidCitySubdivisionCombinations.Any()).Count
+            ' This counts each document that has at least one invalid legal of either kind
+            ' once. The two sums below count the individual entries, so a document with three
+            ' invalid subdivisions adds 1 here and 3 to cntInvalidSubdivisions.
+            Dim cntDocsWithInvalidMappings As Integer = results.Documents.Where(Function(d) d.LegalsWithInvalidSubdivisions.Any() OrElse d.LegalsWithInvalidCitySubdivisionCombinations.Any()).Count
             Dim cntInvalidSubdivisions As Integer = results.Documents.Sum(Function(d) d.LegalsWithInvalidSubdivisions.Count)
             Dim cntInvalidCityAndSubdBComb As Integer = results.Documents.Sum(Function(d) d.LegalsWithInvalidCitySubdivisionCombinations.Count)
 
             ' The analyze choice prints only totals. The create and update choices also report
             ' the added and skipped subdivisions.
             If _wizardData.Step2Choice = DataIntegrationWizardStep2Choice.DataAnalyzeInvalidSubdivisionMappings Then
-                stringBuilder.AppendLine($"Number of documents containing invalid subdivision mappings: {(cntDocsWithInvalidSubdivisions + cntDocsWithInvalidCityAndSubdBComb).ToString("N0")}")
+                stringBuilder.AppendLine($"Number of documents containing invalid subdivision mappings: {cntDocsWithInvalidMappings.ToString("N0")}")
                 stringBuilder.AppendLine($"Number of invalid subdivision mappings: {(cntInvalidSubdivisions + cntInvalidCityAndSubdBComb).ToString("N0")}")
                 stringBuilder.AppendLine($"     Subdivisions that do not exist in MelriBex: {cntInvalidSubdivisions.ToString("N0")}")
 
@@ -50,7 +49,7 @@ Partial Public Class DataIntegrationProcessor
                     stringBuilder.AppendLine($"     Subdivisions with invalid City/Subdivision combination: {cntInvalidCityAndSubdBComb.ToString("N0")}")
                 End If
             Else
-                stringBuilder.AppendLine($"Number of documents containing invalid subdivision mappings: {(cntDocsWithInvalidSubdivisions + cntDocsWithInvalidCityAndSubdBComb).ToString("N0")}")
+                stringBuilder.AppendLine($"Number of documents containing invalid subdivision mappings: {cntDocsWithInvalidMappings.ToString("N0")}")
                 stringBuilder.AppendLine($"Number of invalid subdivision mappings: {(cntInvalidSubdivisions + cntInvalidCityAndSubdBComb).ToString("N0")}")
                 stringBuilder.AppendLine($"     Subdivisions that do not exist in MelriBex: {cntInvalidSubdivisions.ToString("N0")}")
 
