@@ -154,7 +154,7 @@ Partial Public Class DataIntegrationProcessor
                 If (_wizardData.Step1Choice = DataIntegrationWizardStep1Choice.CreateOrAttachDocuments OrElse _wizardData.Step1Choice = DataIntegrationWizardStep1Choice.UpdateCurrentImages) AndAlso _wizardData.Step2Choice = DataIntegrationWizardStep2Choice.AnalyzeOnly Then
                     ' The name comes from StartTime rather than Now, so every append in one run
                     ' lands in the same file. AppendAllLines creates the file on first use.
-                    Dim dataFile As String = $"images_analyze_invalid_file_formats_{StartTime.ToString("yyyyMMddhhmmss")}.txt"
+                    Dim dataFile As String = $"images_analyze_invalid_file_formats_{StartTime.ToString("yyyyMMddHHmmss")}.txt"
                     Dim outputFile As String = IO.Path.Combine(_wizardData.SharedSettingsPage1.OutputFileFolder, dataFile)
                     Dim messages As New List(Of String)
                     messages.Add(fileInfo.FullName)
@@ -180,7 +180,7 @@ Partial Public Class DataIntegrationProcessor
                 ' Only JudgmentsCurrentJudgmentsAndLiens in analyze-only writes these lines, to a
                 ' "data_" rather than "images_" file.
                 If _wizardData.Step1Choice = DataIntegrationWizardStep1Choice.JudgmentsCurrentJudgmentsAndLiens AndAlso _wizardData.Step2Choice = DataIntegrationWizardStep2Choice.AnalyzeOnly Then
-                    Dim dataFile As String = $"data_analyze_invalid_file_formats_{StartTime.ToString("yyyyMMddhhmmss")}.txt"
+                    Dim dataFile As String = $"data_analyze_invalid_file_formats_{StartTime.ToString("yyyyMMddHHmmss")}.txt"
                     Dim outputFile As String = IO.Path.Combine(_wizardData.SharedSettingsPage1.OutputFileFolder, dataFile)
                     Dim messages As New List(Of String)
                     messages.Add(fileInfo.FullName)
@@ -202,7 +202,7 @@ Partial Public Class DataIntegrationProcessor
             foundExisting.PagesOLD.Add(pageNumber)
             results.DocumentsFoundInMelriBex.Add(foundExisting)
 
-            If _wizardData.Step1Choice = DataIntegrationWizardStep1Choice.CreateOrAttachDocuments AndAlso _wizardData.Step2Choice = DataIntegrationWizardStep2Choice.AnalyzeOnly Then
+            If _wizardData.Step1Choice = DataIntegrationWizardStep1Choice.CreateOrAttachDocuments Then
                 Dim dataFile As String = String.Empty
                 'must determine which file name to use based on the state of things going on
                 If _wizardData.Step2Choice = DataIntegrationWizardStep2Choice.AnalyzeOnly Then
@@ -220,7 +220,7 @@ Partial Public Class DataIntegrationProcessor
                         dataFile = images_attach_docsfound_in_melribex_file_name
                     End If
                 End If
-                Dim outputFileName As String = $"{dataFile}_{StartTime.ToString("yyyyMMddhhmmss")}.txt"
+                Dim outputFileName As String = $"{dataFile}_{StartTime.ToString("yyyyMMddHHmmss")}.txt"
                 Dim outputFile As String = IO.Path.Combine(_wizardData.SharedSettingsPage1.OutputFileFolder, outputFileName)
                 Dim messages As New List(Of String)
                 messages.Add(documentNumber)
@@ -262,7 +262,7 @@ Partial Public Class DataIntegrationProcessor
                     dataFile = images_attach_docsfound_in_data_file_file_name
                 End If
             End If
-            Dim outputFileName As String = $"{dataFile}_{StartTime.ToString("yyyyMMddhhmmss")}.txt"
+            Dim outputFileName As String = $"{dataFile}_{StartTime.ToString("yyyyMMddHHmmss")}.txt"
             Dim outputFile As String = IO.Path.Combine(_wizardData.SharedSettingsPage1.OutputFileFolder, outputFileName)
             Dim messages As New List(Of String)
             messages.Add(documentNumber)
@@ -285,7 +285,7 @@ Partial Public Class DataIntegrationProcessor
             If _wizardData.Step1Choice = DataIntegrationWizardStep1Choice.CreateOrAttachDocuments AndAlso _wizardData.Step2Choice = DataIntegrationWizardStep2Choice.AnalyzeOnly Then
                 ' This list is written only when analyzing CreateOrAttachDocuments, and
                 ' isValidating plays no part in it.
-                Dim outputFileName As String = $"images_analyze_docsnotfound_in_melribex_{StartTime.ToString("yyyyMMddhhmmss")}.txt"
+                Dim outputFileName As String = $"images_analyze_docsnotfound_in_melribex_{StartTime.ToString("yyyyMMddHHmmss")}.txt"
                 Dim outputFile As String = IO.Path.Combine(_wizardData.SharedSettingsPage1.OutputFileFolder, outputFileName)
                 Dim messages As New List(Of String)
                 messages.Add(documentNumber)
@@ -323,7 +323,7 @@ Partial Public Class DataIntegrationProcessor
                     dataFile = images_attach_docsnotfound_in_data_file_file_name
                 End If
             End If
-            Dim outputFileName As String = $"{dataFile}_{StartTime.ToString("yyyyMMddhhmmss")}.txt"
+            Dim outputFileName As String = $"{dataFile}_{StartTime.ToString("yyyyMMddHHmmss")}.txt"
             Dim outputFile As String = IO.Path.Combine(_wizardData.SharedSettingsPage1.OutputFileFolder, outputFileName)
             Dim messages As New List(Of String)
             messages.Add(documentNumber)
