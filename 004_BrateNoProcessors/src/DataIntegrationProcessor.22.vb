@@ -50,7 +50,7 @@ Partial Public Class DataIntegrationProcessor
 
             ' File names differ only by title and StartTime. Reports of the same kind from
             ' runs with the same StartTime write to the same path.
-            Dim fileOnly As String = $"{title}_{StartTime.ToString("yyyyMMddhhmmss")}.txt"
+            Dim fileOnly As String = $"{title}_{StartTime.ToString("yyyyMMddHHmmss")}.txt"
             Dim fileFull As String = Path.Combine(_wizardData.SharedSettingsPage1.OutputFileFolder, fileOnly)
 
             Dim sb As New System.Text.StringBuilder()
@@ -101,7 +101,7 @@ Partial Public Class DataIntegrationProcessor
 
             End If
 
-            Dim fileOnly As String = $"{title}_{StartTime.ToString("yyyyMMddhhmmss")}.txt"
+            Dim fileOnly As String = $"{title}_{StartTime.ToString("yyyyMMddHHmmss")}.txt"
             Dim fileFull As String = Path.Combine(_wizardData.SharedSettingsPage1.OutputFileFolder, fileOnly)
 
             Dim sb As New System.Text.StringBuilder()
@@ -197,23 +197,23 @@ Partial Public Class DataIntegrationProcessor
             ' even while validating. Every other non-create choice, including annotate and
             ' delete, falls through to the update names.
             If _wizardData.Step2Choice = DataIntegrationWizardStep2Choice.AnalyzeData Then
-                invalidTitle = $"data_analyze_invalid_tiff_images_{StartTime.ToString("yyyyMMddhhmmss")}.txt"
-                multipageTitle = $"data_analyze_multipage_tiff_images_{StartTime.ToString("yyyyMMddhhmmss")}.txt"
+                invalidTitle = $"data_analyze_invalid_tiff_images_{StartTime.ToString("yyyyMMddHHmmss")}.txt"
+                multipageTitle = $"data_analyze_multipage_tiff_images_{StartTime.ToString("yyyyMMddHHmmss")}.txt"
             ElseIf args.IsValidating Then
                 If _wizardData.Step2Choice = DataIntegrationWizardStep2Choice.CreateNewIndexData Then
-                    invalidTitle = $"data_create_validate_invalid_tiff_images_{StartTime.ToString("yyyyMMddhhmmss")}.txt"
-                    multipageTitle = $"data_create_validate_multipage_tiff_images_{StartTime.ToString("yyyyMMddhhmmss")}.txt"
+                    invalidTitle = $"data_create_validate_invalid_tiff_images_{StartTime.ToString("yyyyMMddHHmmss")}.txt"
+                    multipageTitle = $"data_create_validate_multipage_tiff_images_{StartTime.ToString("yyyyMMddHHmmss")}.txt"
                 Else
-                    invalidTitle = $"data_update_validate_invalid_tiff_images_{StartTime.ToString("yyyyMMddhhmmss")}.txt"
-                    multipageTitle = $"data_update_validate_multipage_tiff_images_{StartTime.ToString("yyyyMMddhhmmss")}.txt"
+                    invalidTitle = $"data_update_validate_invalid_tiff_images_{StartTime.ToString("yyyyMMddHHmmss")}.txt"
+                    multipageTitle = $"data_update_validate_multipage_tiff_images_{StartTime.ToString("yyyyMMddHHmmss")}.txt"
                 End If
             Else
                 If _wizardData.Step2Choice = DataIntegrationWizardStep2Choice.CreateNewIndexData Then
-                    invalidTitle = $"data_create_invalid_tiff_images_{StartTime.ToString("yyyyMMddhhmmss")}.txt"
-                    multipageTitle = $"data_create_multipage_tiff_images_{StartTime.ToString("yyyyMMddhhmmss")}.txt"
+                    invalidTitle = $"data_create_invalid_tiff_images_{StartTime.ToString("yyyyMMddHHmmss")}.txt"
+                    multipageTitle = $"data_create_multipage_tiff_images_{StartTime.ToString("yyyyMMddHHmmss")}.txt"
                 Else
-                    invalidTitle = $"data_update_invalid_tiff_images_{StartTime.ToString("yyyyMMddhhmmss")}.txt"
-                    multipageTitle = $"data_update_multipage_tiff_images_{StartTime.ToString("yyyyMMddhhmmss")}.txt"
+                    invalidTitle = $"data_update_invalid_tiff_images_{StartTime.ToString("yyyyMMddHHmmss")}.txt"
+                    multipageTitle = $"data_update_multipage_tiff_images_{StartTime.ToString("yyyyMMddHHmmss")}.txt"
                 End If
             End If
 
