@@ -23,18 +23,18 @@ Partial Public Class DataIntegrationProcessor
             ' Analyze mode wins over IsValidating, so an analyze run always gets the
             ' "data_analyze_" prefix whether or not it validates.
             If _wizardData.Step2Choice = DataIntegrationWizardStep2Choice.CreateOrUpdateAndAnalyzeFile Then
-                outputFileName = $"data_analyze_document_missing_images_{StartTime.ToString("yyyyMMddhhmmss")}.txt"
+                outputFileName = $"data_analyze_document_missing_images_{StartTime.ToString("yyyyMMddHHmmss")}.txt"
             ElseIf args.IsValidating Then
                 If _wizardData.Step2Choice = DataIntegrationWizardStep2Choice.CreateFile Then
-                    outputFileName = $"data_create_validate_document_missing_mages_{StartTime.ToString("yyyyMMddhhmmss")}.txt"
+                    outputFileName = $"data_create_validate_document_missing_mages_{StartTime.ToString("yyyyMMddHHmmss")}.txt"
                 Else
-                    outputFileName = $"data_update_validate_document_missing_images_{StartTime.ToString("yyyyMMddhhmmss")}.txt"
+                    outputFileName = $"data_update_validate_document_missing_images_{StartTime.ToString("yyyyMMddHHmmss")}.txt"
                 End If
             Else
                 If _wizardData.Step2Choice = DataIntegrationWizardStep2Choice.CreateFile Then
-                    outputFileName = $"data_create_document_missing_images_{StartTime.ToString("yyyyMMddhhmmss")}.txt"
+                    outputFileName = $"data_create_document_missing_images_{StartTime.ToString("yyyyMMddHHmmss")}.txt"
                 Else
-                    outputFileName = $"data_update_document_missing_mages_{StartTime.ToString("yyyyMMddhhmmss")}.txt"
+                    outputFileName = $"data_update_document_missing_mages_{StartTime.ToString("yyyyMMddHHmmss")}.txt"
                 End If
             End If
 
@@ -73,18 +73,18 @@ Partial Public Class DataIntegrationProcessor
         If results.Documents.Any(Function(doc) doc.ImagesThatWillBeAdded.Any()) Then
             Dim outputFileName As String
             If _wizardData.Step2Choice = DataIntegrationWizardStep2Choice.CreateOrUpdateAndAnalyzeFile Then
-                outputFileName = $"data_analyze_added_images_{StartTime.ToString("yyyyMMddhhmmss")}.txt"
+                outputFileName = $"data_analyze_added_images_{StartTime.ToString("yyyyMMddHHmmss")}.txt"
             ElseIf args.IsValidating Then
                 If _wizardData.Step2Choice = DataIntegrationWizardStep2Choice.CreateFile Then
-                    outputFileName = $"data_create_validate_added_images_{StartTime.ToString("yyyyMMddhhmmss")}.txt"
+                    outputFileName = $"data_create_validate_added_images_{StartTime.ToString("yyyyMMddHHmmss")}.txt"
                 Else
-                    outputFileName = $"data_update_validate_added_images_{StartTime.ToString("yyyyMMddhhmmss")}.txt"
+                    outputFileName = $"data_update_validate_added_images_{StartTime.ToString("yyyyMMddHHmmss")}.txt"
                 End If
             Else
                 If _wizardData.Step2Choice = DataIntegrationWizardStep2Choice.CreateFile Then
-                    outputFileName = $"data_create_added_images_{StartTime.ToString("yyyyMMddhhmmss")}.txt"
+                    outputFileName = $"data_create_added_images_{StartTime.ToString("yyyyMMddHHmmss")}.txt"
                 Else
-                    outputFileName = $"data_update_added_images_{StartTime.ToString("yyyyMMddhhmmss")}.txt"
+                    outputFileName = $"data_update_added_images_{StartTime.ToString("yyyyMMddHHmmss")}.txt"
                 End If
             End If
 
@@ -131,7 +131,7 @@ Partial Public Class DataIntegrationProcessor
 
 
         ' All reports share StartTime, so files from one run carry the same timestamp suffix.
-        Dim outputFileName = $"{data_analyze_lines_with_incorrect_field_count_name}_{StartTime.ToString("yyyyMMddhhmmss")}.txt"
+        Dim outputFileName = $"{data_analyze_lines_with_incorrect_field_count_name}_{StartTime.ToString("yyyyMMddHHmmss")}.txt"
         Dim outputFilePath = Path.Combine(_wizardData.SharedSettingsPage1.OutputFileFolder, outputFileName)
 
         Dim builder As New StringBuilder()
