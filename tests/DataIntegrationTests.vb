@@ -323,6 +323,16 @@ Public Class DataIntegrationTests
     End Sub
 
     <Fact>
+    Public Sub ACustomerAnalysisListsALineMissingAFieldOfTheFirstRow()
+        Dim run = NewImport(DataIntegrationWizardStep1Choice.CustomerImport, DataIntegrationWizardStep2Choice.AnalyzeCustomers, {DataIntegrationWizardMelriBexFields.CustomerName, DataIntegrationWizardMelriBexFields.CustomerPhone},
+                            "NAME,PHONE", "Acme Title,555-0100", "Bob Law")
+
+        Call New DataIntegrationService(run.ConnectionString, run.WizardData).ProcessCustomerImportFile(ImportArgs(run))
+
+        Assert.Contains("lines with missing fields (does not match 1st row):" & Environment.NewLine & "    Bob Law", OutputText(run, "customer_import_analyze_lines_with_incorrect_field_count"))
+    End Sub
+
+    <Fact>
     Public Sub AnInstrumentImportAddsOnlyTheInstrumentsNotYetKnown()
         Dim run = NewImport(DataIntegrationWizardStep1Choice.InstrumentImport, DataIntegrationWizardStep2Choice.CreateInstruments, {DataIntegrationWizardMelriBexFields.InstrumentName, DataIntegrationWizardMelriBexFields.InstrumentCode},
                             "NAME,CODE", "LIEN,LN", "DEED,DEED")

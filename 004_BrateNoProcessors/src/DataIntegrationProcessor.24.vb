@@ -16,6 +16,8 @@ Partial Public Class DataIntegrationProcessor
 
 #Region "Properties and Variables"
 
+    Private _customerImportExpectedPartsCount As Integer
+
 #End Region
 
 #Region "Private Methods"
@@ -50,7 +52,7 @@ Partial Public Class DataIntegrationProcessor
                 ' Add this city name to the list of cities added
                 If Not results.AddedCities.Contains(legalItem.CityName) Then results.AddedCities.Add(legalItem.CityName)
 
-            ElseIf _wizardData.SharedSettingsPage2.InvalidMappedCityOption = DataIntegrationWizardInvalidCityOptions.AddCity AndAlso Not String.IsNullOrWhiteSpace(legalItem.CityName) Then
+            ElseIf _wizardData.SharedSettingsPage2.InvalidMappedCityOption <> DataIntegrationWizardInvalidCityOptions.AddCity AndAlso Not String.IsNullOrWhiteSpace(legalItem.CityName) Then
                 ' Do not add city from mapped field value
                 If Not results.CitiesNotAdded.Contains(legalItem.CityName) Then results.CitiesNotAdded.Add(legalItem.CityName)
 
@@ -93,7 +95,7 @@ Partial Public Class DataIntegrationProcessor
                 ' Add this subdivision name to the list of subdivisions added
                 If Not results.AddedSubdivisions.Contains(legalItem.SubdivisionName) Then results.AddedSubdivisions.Add(legalItem.SubdivisionName)
 
-            ElseIf _wizardData.SharedSettingsPage2.InvalidMappedCityOption = DataIntegrationWizardInvalidCityOptions.AddCity AndAlso Not String.IsNullOrWhiteSpace(legalItem.SubdivisionName) Then
+            ElseIf _wizardData.SharedSettingsPage2.InvalidMappedSubdivisionOption <> DataIntegrationWizardInvalidSubdivisionOptions.AddSubdivision AndAlso Not String.IsNullOrWhiteSpace(legalItem.SubdivisionName) Then
                 ' Do not add subdivision
                 If Not results.SubdivisionsNotAdded.Contains(legalItem.SubdivisionName) Then results.SubdivisionsNotAdded.Add(legalItem.SubdivisionName)
 
@@ -123,6 +125,8 @@ Partial Public Class DataIntegrationProcessor
     Private Function _ReadCustomerImportFile(ByVal isValidating As Boolean) As DataIntegrationWorkerImportCustomerResults
         Dim results As DataIntegrationWorkerImportCustomerResults = New DataIntegrationWorkerImportCustomerResults()
         Dim lineNumber As Integer
+
+        _customerImportExpectedPartsCount = 0
 
         ' File.ReadLines streams the file one line at a time instead of loading it whole.
         For Each line In File.ReadLines(_wizardData.SharedSettingsPage1.DataFile)
@@ -166,9 +170,11 @@ Partial Public Class DataIntegrationProcessor
         ' used as given.
         lineParts = currentLine.Split(If(_wizardData.SharedSettingsPage1.DataFileDelimiter.Equals("vbtab", StringComparison.OrdinalIgnoreCase), vbTab, _wizardData.SharedSettingsPage1.DataFileDelimiter))
 
-        If expectedPartsCount = 0 Then
-            expectedPartsCount = lineParts.Length
+        If _customerImportExpectedPartsCount = 0 Then
+            _customerImportExpectedPartsCount = lineParts.Length
         End If
+
+        expectedPartsCount = _customerImportExpectedPartsCount
 
         ' SingleOrDefault throws if the same MelriBex field is mapped to more than one column.
         customerNameField = _wizardData.MappedFieldSettings.MappedFields.SingleOrDefault(Function(item) Not item.MappedMelriBexField Is Nothing AndAlso item.MappedMelriBexField.Field = DataIntegrationWizardMelriBexFields.CustomerName)
@@ -216,7 +222,7 @@ Partial Public Class DataIntegrationProcessor
             If customerIdField IsNot Nothing Then customerId = lineParts(customerIdField.FieldIndex).Trim()
 
             ' A non-numeric ID skips the lookup and leaves customerExists False.
-            If customerIdIsMapped AndAlso IsNumeric(customerId) Then
+            If customerIdIsMapped AndAlso IsNumeric(customerId) AndAlso CDbl(customerId) >= Integer.MinValue AndAlso CDbl(customerId) <= Integer.MaxValue Then
 
                 customerEntityId = CInt(customerId)
 
@@ -396,7 +402,7 @@ Partial Public Class DataIntegrationProcessor
                         ' Non-numeric text makes CLng throw, and the Catch reports it as invalid.
                         Dim intValue = CLng(currentValue)
 
-                        If intValue < sql_server_min_int_value OrElse intValue > sql_server_max_int_value Then
+                        If intValue < sql_server_min_int_value OrElse intValue > sql_server_max_int_value OrElse CDec(currentValue) <> intValue Then
                             results.InvalidFields.Add(New DataIntegrationWizardInvalidField With {.MelriBexField = field.MappedMelriBexField.Field,
                                 .Identifier = customerName,
                                 .FieldValue = currentValue,
@@ -432,9 +438,9 @@ Partial Public Class DataIntegrationProcessor
             ElseIf Not String.IsNullOrWhiteSpace(currentValue) AndAlso field.MappedMelriBexField.DataType IsNot Nothing AndAlso field.MappedMelriBexField.DataType.Equals("int", StringComparison.OrdinalIgnoreCase) Then
                 ' Operator precedence makes this Not (numeric And at least the minimum) OrElse
                 ' above the maximum. A non-numeric value makes the first part True, so OrElse
-                ' stops before CLng is reached. Example: "3000000000" is numeric but above
-                ' 2147483647, so it is invalid.
-                If Not (IsNumeric(currentValue) AndAlso CLng(currentValue) >= DataIntegrationProcessor.sql_server_min_int_value) OrElse CLng(currentValue) > DataIntegrationProcessor.sql_server_max_int_value Then
+                ' stops before CDbl is reached. Example: "3000000000" is numeric but above
+                ' 2147483647, so it is invalid, and so is a decimal such as "12.5".
+                If Not (IsNumeric(currentValue) AndAlso CDbl(currentValue) >= DataIntegrationProcessor.sql_server_min_int_value) OrElse CDbl(currentValue) > DataIntegrationProcessor.sql_server_max_int_value OrElse CDec(currentValue) <> Math.Truncate(CDec(currentValue)) Then
                     hasInvalidDataType = True
 
                     ' Stops at the first invalid field, so later fields are neither checked nor
