@@ -130,9 +130,9 @@ Partial Public Class DataIntegrationProcessor
         _WriteImportCustomersNotFoundCustomersResults(args, results)
 
         ' These two reports are written only when analyzing. The field-count report is
-        ' triggered by missing fields only, although its summary line also counts extra ones.
+        ' triggered by missing or extra fields.
         If _wizardData.Step2Choice = DataIntegrationWizardStep2Choice.AnalyzeCustomers Then
-            If results.LinesWithMissingFields.Any Then
+            If results.LinesWithMissingFields.Any OrElse results.LinesWithExtraFields.Any Then
                 _WriteAnalyzeImportCustomersIncorrectFieldCountResults(args, results)
             End If
             ' The missing-name report is written only when Customer Name is mapped, since
@@ -155,9 +155,9 @@ Partial Public Class DataIntegrationProcessor
             If _wizardData.Step2Choice = DataIntegrationWizardStep2Choice.AnalyzeCustomers Then
                 ' StartTime is in the name so each run writes its own file instead of
                 ' overwriting an earlier one.
-                fileName = $"customer_import_analyze_{StartTime.ToString("yyyyMMddhhmmss")}.txt"
+                fileName = $"customer_import_analyze_{StartTime.ToString("yyyyMMddHHmmss")}.txt"
             ElseIf _wizardData.Step2Choice = DataIntegrationWizardStep2Choice.ImportCustomers Then
-                fileName = $"customer_import_create_{If(args.IsValidating, "validate_", String.Empty)}summary_{StartTime.ToString("yyyyMMddhhmmss")}.txt"
+                fileName = $"customer_import_create_{If(args.IsValidating, "validate_", String.Empty)}summary_{StartTime.ToString("yyyyMMddHHmmss")}.txt"
             End If
 
             Dim outputFilePath As String = Path.Combine(_wizardData.SharedSettingsPage1.OutputFileFolder, fileName)
