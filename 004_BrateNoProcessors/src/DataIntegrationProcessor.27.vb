@@ -99,7 +99,7 @@ Partial Public Class DataIntegrationProcessor
                         ' caught below as invalid. "3000000000" converts, but it is above
                         ' 2147483647, so the range check flags it.
                         Dim convertedNumber As Long = CLng(val)
-                        If convertedNumber < sql_server_min_int_value OrElse convertedNumber > sql_server_max_int_value Then
+                        If convertedNumber < sql_server_min_int_value OrElse convertedNumber > sql_server_max_int_value OrElse CDec(val) <> convertedNumber Then
                             results.InvalidFields.Add(
                             New DataIntegrationWizardInvalidField() With {
                                 .MelriBexField = mappedField.MappedMelriBexField.Field,
@@ -146,7 +146,7 @@ Partial Public Class DataIntegrationProcessor
                 End If
             ElseIf Not String.IsNullOrWhiteSpace(val) AndAlso mappedField.MappedMelriBexField.DataType IsNot Nothing AndAlso mappedField.MappedMelriBexField.DataType.Equals("int", StringComparison.OrdinalIgnoreCase) Then
                 'these are the sql_server int/Integer max sizes
-                If Not IsNumeric(val) OrElse CLng(val) < sql_server_min_int_value OrElse CLng(val) > sql_server_max_int_value Then
+                If Not IsNumeric(val) OrElse CDbl(val) < sql_server_min_int_value OrElse CDbl(val) > sql_server_max_int_value OrElse CDec(val) <> Math.Truncate(CDec(val)) Then
                     'not a valid int
                     'this will be reported to the user to let them know the data is invalid (too large an integer, decimal in the data, etc)
                     'and will be filtered at display and import
@@ -197,7 +197,7 @@ Partial Public Class DataIntegrationProcessor
         ' Field count, book type and missing code reports are written only in analyze-only mode.
         ' The last two also need their field mapped and at least one flagged instrument.
         If _wizardData.Step2Choice = DataIntegrationWizardStep2Choice.AnalyzeInstrumentImport Then
-            If results.LinesWithMissingFields.Any() Then
+            If results.LinesWithMissingFields.Any() OrElse results.LinesWithExtraFields.Any() Then
                 _WriteAnalyzeImportInstrumentsIncorrectFieldCountResults(args, results)
             End If
             If _wizardData.MappedFieldSettings.MappedFields.Where(Function(item) item.MappedMelriBexField IsNot Nothing AndAlso item.MappedMelriBexField.Field = DataIntegrationWizardMelriBexFields.BookTypeID).Any AndAlso results.Instruments.Any(Function(s) s.HasNonExistentBookTypeId) Then
