@@ -33,12 +33,12 @@ Partial Public Class DataIntegrationProcessor
             If _wizardData.Step2Choice = DataIntegrationWizardStep2Choice.AnalyzeInstrumentImport Then
                 ' StartTime is shared by every report from one run, so all files get the same
                 ' suffix and differ only by their prefix.
-                outputFileName = $"{"instrument_import_validate_instruments_found"}_{StartTime.ToString("yyyyMMddhhmmss")}.txt"
+                outputFileName = $"{"instrument_import_validate_instruments_found"}_{StartTime.ToString("yyyyMMddHHmmss")}.txt"
             ElseIf _wizardData.Step2Choice = DataIntegrationWizardStep2Choice.CreateInstruments Then
                 ' Validation and real creation runs write different file names, so a validate pass
                 ' does not take the name of a create report.
                 outputFileName =
-                    $"{If(args.IsValidating, "instrument_import_create_validate_instruments_not_created", "instruments_import_create_instruments_not_created")}_{StartTime.ToString("yyyyMMddhhmmss")}.txt"
+                    $"{If(args.IsValidating, "instrument_import_create_validate_instruments_not_created", "instruments_import_create_instruments_not_created")}_{StartTime.ToString("yyyyMMddHHmmss")}.txt"
             End If
             Dim outputFile = Path.Combine(_wizardData.SharedSettingsPage1.OutputFileFolder, outputFileName)
 
@@ -135,7 +135,7 @@ Partial Public Class DataIntegrationProcessor
             Exit Sub
         End If
 
-        Dim outputFileName = $"{"instrument_import_analyze_missing_instrument_code"}_{StartTime.ToString("yyyyMMddhhmmss")}.txt"
+        Dim outputFileName = $"{"instrument_import_analyze_missing_instrument_code"}_{StartTime.ToString("yyyyMMddHHmmss")}.txt"
 
         Dim outputFile = Path.Combine(_wizardData.SharedSettingsPage1.OutputFileFolder, outputFileName)
 
@@ -162,7 +162,7 @@ Partial Public Class DataIntegrationProcessor
             Exit Sub
         End If
 
-        Dim outputFileName = $"{"instrument_import_analyze_book_types_that_dont_exist"}_{StartTime.ToString("yyyyMMddhhmmss")}.txt"
+        Dim outputFileName = $"{"instrument_import_analyze_book_types_that_dont_exist"}_{StartTime.ToString("yyyyMMddHHmmss")}.txt"
 
         Dim outputFile = Path.Combine(_wizardData.SharedSettingsPage1.OutputFileFolder, outputFileName)
 
