@@ -50,12 +50,12 @@ Partial Public Class DataIntegrationProcessor
                     Try
                         ' CLng throws on text that is not numeric or is beyond the Long range;
                         ' the Catch below records both cases as invalid. A decimal string such
-                        ' as "12.5" is rounded rather than rejected.
+                        ' as "12.5" is reported as invalid too.
                         Dim intValue As Long = CLng(fieldValue)
 
                         ' A value that fits in a Long but not in an int, e.g. 3000000000, is
                         ' still reported as invalid.
-                        If intValue < sql_server_min_int_value OrElse intValue > sql_server_max_int_value Then
+                        If intValue < sql_server_min_int_value OrElse intValue > sql_server_max_int_value OrElse CDec(fieldValue) <> intValue Then
                             results.InvalidFields.Add(New DataIntegrationWizardInvalidField With {
                                     .MelriBexField = mappedField.MappedMelriBexField.Field,
                                     .Identifier = subdivisionName,
@@ -71,6 +71,15 @@ Partial Public Class DataIntegrationProcessor
                                     .DataType = mappedField.MappedMelriBexField.DataType
                                 })
                     End Try
+                ElseIf mappedField.MappedMelriBexField.DataType.ToLower.Contains("date") Then
+                    If Not IsDate(fieldValue) OrElse CDate(fieldValue) < SqlTypes.SqlDateTime.MinValue.Value OrElse CDate(fieldValue) > SqlTypes.SqlDateTime.MaxValue.Value Then
+                        results.InvalidFields.Add(New DataIntegrationWizardInvalidField With {
+                                    .MelriBexField = mappedField.MappedMelriBexField.Field,
+                                    .Identifier = subdivisionName,
+                                    .FieldValue = fieldValue,
+                                    .DataType = mappedField.MappedMelriBexField.DataType
+                                })
+                    End If
                 End If
 
 
@@ -103,7 +112,7 @@ Partial Public Class DataIntegrationProcessor
                    mappedField.MappedMelriBexField.DataType IsNot Nothing AndAlso
                    mappedField.MappedMelriBexField.DataType.Equals("int", StringComparison.OrdinalIgnoreCase) Then
                 'check to make sure value is within range of int value
-                If (Not IsNumeric(fieldValue) OrElse CType(fieldValue, Long) < sql_server_min_int_value) OrElse CType(fieldValue, Long) > sql_server_max_int_value Then
+                If (Not IsNumeric(fieldValue) OrElse CDbl(fieldValue) < sql_server_min_int_value) OrElse CDbl(fieldValue) > sql_server_max_int_value OrElse CDec(fieldValue) <> Math.Truncate(CDec(fieldValue)) Then
                     'skip the entire record if the int value is out of range
                     foundSubdivisionEntityMatch = True
                     Exit For
@@ -151,9 +160,8 @@ Partial Public Class DataIntegrationProcessor
         _WriteImportSubdivisionsNotFoundSubdivisionsResults(args, results)
 
         If _wizardData.Step2Choice = DataIntegrationWizardStep2Choice.AnalyzeCityData Then
-            ' The field count file is written only when some line has missing fields; lines
-            ' with only extra fields do not by themselves produce it.
-            If results.LinesWithMissingFields.Any Then
+            ' The field count file is written only when some line has missing or extra fields.
+            If results.LinesWithMissingFields.Any OrElse results.LinesWithExtraFields.Any Then
                 _WriteAnalyzeImportSubdivisionsIncorrectFieldCountResults(args, results)
             End If
 
@@ -179,7 +187,7 @@ Partial Public Class DataIntegrationProcessor
         If _wizardData IsNot Nothing AndAlso results IsNot Nothing Then
             ' The stamp comes from StartTime, so every report from one run shares the same
             ' suffix.
-            Dim fileName As String = String.Format("{0}_{1}.txt", "subdivision_import_analyze_cities_that_dont_exist", StartTime.ToString("yyyyMMddhhmmss"))
+            Dim fileName As String = String.Format("{0}_{1}.txt", "subdivision_import_analyze_cities_that_dont_exist", StartTime.ToString("yyyyMMddHHmmss"))
             Dim outputPath As String = Path.Combine(_wizardData.SharedSettingsPage1.OutputFileFolder, fileName)
 
             Dim sb As New StringBuilder
@@ -214,12 +222,12 @@ Partial Public Class DataIntegrationProcessor
                 ' The file name depends on the mode, and on whether a Create run is only
                 ' validating, so analyze, validate and create runs do not share a file.
                 If _wizardData.Step2Choice = DataIntegrationWizardStep2Choice.AnalyzeCityData Then
-                    fileName = String.Format("subdivision_import_analyze_invalid_data_{0}.txt", StartTime.ToString("yyyyMMddhhmmss"))
+                    fileName = String.Format("subdivision_import_analyze_invalid_data_{0}.txt", StartTime.ToString("yyyyMMddHHmmss"))
                 ElseIf _wizardData.Step2Choice = DataIntegrationWizardStep2Choice.ImportCityData Then
                     If args.IsValidating Then
-                        fileName = String.Format("subdivision_import_create_validate_invalid_data_{0}.txt", StartTime.ToString("yyyyMMddhhmmss"))
+                        fileName = String.Format("subdivision_import_create_validate_invalid_data_{0}.txt", StartTime.ToString("yyyyMMddHHmmss"))
                     Else
-                        fileName = String.Format("subdivision_import_create_invalid_data_{0}.txt", StartTime.ToString("yyyyMMddhhmmss"))
+                        fileName = String.Format("subdivision_import_create_invalid_data_{0}.txt", StartTime.ToString("yyyyMMddHHmmss"))
                     End If
                 End If
 
@@ -264,12 +272,12 @@ Partial Public Class DataIntegrationProcessor
                 Dim fileName As String
 
                 If _wizardData.Step2Choice = DataIntegrationWizardStep2Choice.AnalyzeCityData Then
-                    fileName = String.Format("subdivision_import_analyze_truncated_fields_{0}.txt", StartTime.ToString("yyyyMMddhhmmss"))
+                    fileName = String.Format("subdivision_import_analyze_truncated_fields_{0}.txt", StartTime.ToString("yyyyMMddHHmmss"))
                 ElseIf _wizardData.Step2Choice = DataIntegrationWizardStep2Choice.ImportCityData Then
                     If args.IsValidating Then
-                        fileName = String.Format("subdivision_import_create_validate_truncated_fields_{0}.txt", StartTime.ToString("yyyyMMddhhmmss"))
+                        fileName = String.Format("subdivision_import_create_validate_truncated_fields_{0}.txt", StartTime.ToString("yyyyMMddHHmmss"))
                     Else
-                        fileName = String.Format("subdivision_import_create_truncated_fields_{0}.txt", StartTime.ToString("yyyyMMddhhmmss"))
+                        fileName = String.Format("subdivision_import_create_truncated_fields_{0}.txt", StartTime.ToString("yyyyMMddHHmmss"))
                     End If
                 End If
 
@@ -317,7 +325,7 @@ Partial Public Class DataIntegrationProcessor
                     End If
                 End If
 
-                Dim fileName As String = String.Format("{0}_{1}.txt", actionStringName, StartTime.ToString("yyyyMMddhhmmss"))
+                Dim fileName As String = String.Format("{0}_{1}.txt", actionStringName, StartTime.ToString("yyyyMMddHHmmss"))
                 Dim outputPath As String = Path.Combine(_wizardData.SharedSettingsPage1.OutputFileFolder, fileName)
 
                 Dim sb As New StringBuilder
@@ -342,7 +350,7 @@ Partial Public Class DataIntegrationProcessor
 
     Private Sub _WriteAnalyzeImportSubdivisionsIncorrectFieldCountResults(ByVal args As DataIntegrationWizardDataArgs, ByVal results As DataIntegrationWorkerImportSubdivisionResults)
         If _wizardData IsNot Nothing AndAlso results IsNot Nothing Then
-            Dim fileName As String = String.Format("{0}_{1}.txt", "subdivision_import_analyze_lines_with_incorrect_field_count", StartTime.ToString("yyyyMMddhhmmss"))
+            Dim fileName As String = String.Format("{0}_{1}.txt", "subdivision_import_analyze_lines_with_incorrect_field_count", StartTime.ToString("yyyyMMddHHmmss"))
             Dim outputPath As String = Path.Combine(_wizardData.SharedSettingsPage1.OutputFileFolder, fileName)
 
             Dim sb As New StringBuilder
