@@ -42,9 +42,9 @@ Partial Public Class DataIntegrationProcessor
                 If _wizardData.Step2Choice = DataIntegrationWizardStep2Choice.AnalyzeCityData Then
                     ' StartTime is shared by every report of one run, so their file names carry
                     ' the same timestamp suffix, such as "..._not_found_<stamp>.txt".
-                    fileName = String.Format("{0}_{1}.txt", "subdivision_import_analyze_subdivisions_not_found", StartTime.ToString("yyyyMMddhhmmss"))
+                    fileName = String.Format("{0}_{1}.txt", "subdivision_import_analyze_subdivisions_not_found", StartTime.ToString("yyyyMMddHHmmss"))
                 ElseIf _wizardData.Step2Choice = DataIntegrationWizardStep2Choice.ImportCityData Then
-                    fileName = String.Format("{0}_{1}.txt", If(args.IsValidating, "subdivision_import_create_validate_subdivisions_created", "subdivision_import_create_subdivisions_created"), StartTime.ToString("yyyyMMddhhmmss"))
+                    fileName = String.Format("{0}_{1}.txt", If(args.IsValidating, "subdivision_import_create_validate_subdivisions_created", "subdivision_import_create_subdivisions_created"), StartTime.ToString("yyyyMMddHHmmss"))
                 End If
                 Dim fileAndPath = Path.Combine(_wizardData.SharedSettingsPage1.OutputFileFolder, fileName)
                 Dim builder As New StringBuilder
@@ -87,9 +87,9 @@ Partial Public Class DataIntegrationProcessor
                                         End Function) Then
                 Dim fileName = String.Empty
                 If _wizardData.Step2Choice = DataIntegrationWizardStep2Choice.AnalyzeCityData Then
-                    fileName = String.Format("{0}_{1}.txt", "subdivision_import_validate_subdivisions_found", StartTime.ToString("yyyyMMddhhmmss"))
+                    fileName = String.Format("{0}_{1}.txt", "subdivision_import_validate_subdivisions_found", StartTime.ToString("yyyyMMddHHmmss"))
                 ElseIf _wizardData.Step2Choice = DataIntegrationWizardStep2Choice.ImportCityData Then
-                    fileName = String.Format("{0}_{1}.txt", If(args.IsValidating, "subdivision_import_create_validate_subdivisions_not_created", "subdivisions_import_create_subdivisions_not_created"), StartTime.ToString("yyyyMMddhhmmss"))
+                    fileName = String.Format("{0}_{1}.txt", If(args.IsValidating, "subdivision_import_create_validate_subdivisions_not_created", "subdivisions_import_create_subdivisions_not_created"), StartTime.ToString("yyyyMMddHHmmss"))
                 End If
                 Dim fileAndPath = Path.Combine(_wizardData.SharedSettingsPage1.OutputFileFolder, fileName)
                 Dim builder As New StringBuilder
