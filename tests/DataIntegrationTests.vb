@@ -333,6 +333,18 @@ Public Class DataIntegrationTests
     End Sub
 
     <Fact>
+    Public Sub ATRSImportCreatesARepeatedTownshipAndSectionOnce()
+        Dim run = NewImport(DataIntegrationWizardStep1Choice.TRSImport, DataIntegrationWizardStep2Choice.CreateTownship, {DataIntegrationWizardMelriBexFields.CITYID, DataIntegrationWizardMelriBexFields.SECTION},
+                            "TWP,SEC", "6,12", "6,12", "7,36")
+
+        Call New DataIntegrationService(run.ConnectionString, run.WizardData).ProcessTRSImportFile(ImportArgs(run))
+
+        Using context As New BrateNoDataContext(run.ConnectionString)
+            Assert.Equal({"6|12", "7|36"}, context.TownshipRangeSectionEntities.OrderBy(Function(t) t.TownshipRangeSectionID).ToList().Select(Function(t) t.Township & "|" & t.Section).ToArray())
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub AnInstrumentImportAddsOnlyTheInstrumentsNotYetKnown()
         Dim run = NewImport(DataIntegrationWizardStep1Choice.InstrumentImport, DataIntegrationWizardStep2Choice.CreateInstruments, {DataIntegrationWizardMelriBexFields.InstrumentName, DataIntegrationWizardMelriBexFields.InstrumentCode},
                             "NAME,CODE", "LIEN,LN", "DEED,DEED")

@@ -14,6 +14,9 @@ Partial Public Class DataIntegrationProcessor
 
 #Region "TRS Import methods"
 
+    Private _trsFieldCountResults As DataIntegrationWorkerImportTRSResults
+    Private _trsExpectedFieldCount As Integer
+
     Private Function _ProcessTRSAndDataFromDataFile(currentLine As String, results As DataIntegrationWorkerImportTRSResults, isValidating As Boolean) As String
 
         Dim finalIdentifier As String = String.Empty
@@ -21,6 +24,7 @@ Partial Public Class DataIntegrationProcessor
         Dim identifierId As Integer?
         Dim lineParts As String()
         Dim minIndex As Integer
+        Dim isNewTRSRecord As Boolean
 
         ' Blank lines are not checked for duplicates.
         If Not String.IsNullOrWhiteSpace(currentLine) Then _CheckForDuplicateLine(results.Lines, results.DuplicateLines, currentLine)
@@ -28,6 +32,16 @@ Partial Public Class DataIntegrationProcessor
         ' A delimiter setting of "vbtab", in any letter case, means a tab character.
         lineParts = currentLine.Split(If(_wizardData.SharedSettingsPage1.DataFileDelimiter.Equals("vbtab", StringComparison.OrdinalIgnoreCase), ControlChars.Tab, _wizardData.SharedSettingsPage1.DataFileDelimiter))
 
+        If _wizardData.MappedFieldSettings.MappedFields.Any(Function(item) item.MappedMelriBexField IsNot Nothing AndAlso item.MappedMelriBexField.Field <> DataIntegrationWizardMelriBexFields.NONE AndAlso item.FieldIndex >= lineParts.Length) Then
+            results.LinesWithMissingFields.Add(currentLine)
+            Return finalIdentifier
+        End If
+
+        If _trsFieldCountResults IsNot results Then
+            _trsFieldCountResults = results
+            _trsExpectedFieldCount = lineParts.Length
+        End If
+        minIndex = _trsExpectedFieldCount
         If minIndex = 0 Then minIndex = lineParts.Length
 
         Dim provIDMap As DataIntegrationWizardMappedField = Nothing
@@ -51,8 +65,8 @@ Partial Public Class DataIntegrationProcessor
         Dim rangeDirField As DataIntegrationWizardMappedField = _wizardData.MappedFieldSettings.MappedFields.SingleOrDefault(Function(item) item.MappedMelriBexField IsNot Nothing AndAlso item.MappedMelriBexField.Field = DataIntegrationWizardMelriBexFields.PROVIDDIR)
         Dim sectionField As DataIntegrationWizardMappedField = _wizardData.MappedFieldSettings.MappedFields.SingleOrDefault(Function(item) item.MappedMelriBexField IsNot Nothing AndAlso item.MappedMelriBexField.Field = DataIntegrationWizardMelriBexFields.SECTION)
 
-        ' Each mapped FieldIndex must lie within lineParts, or indexing throws. A short line fails
-        ' here, before the field-count check further down.
+        ' Each mapped FieldIndex lies within lineParts here, since a line missing a mapped field
+        ' was recorded and returned above.
         If cityIdentifier IsNot Nothing Then cityValue = lineParts(cityIdentifier.FieldIndex).Trim()
         If identifierDirField IsNot Nothing Then identifierDir = lineParts(identifierDirField.FieldIndex).Trim()
         If provtyField IsNot Nothing Then provtyValue = lineParts(provtyField.FieldIndex).Trim()
@@ -106,6 +120,7 @@ Partial Public Class DataIntegrationProcessor
                 createIdentifier.Section = identifierValue
 
                 results.TRSRecords.Add(createIdentifier)
+                isNewTRSRecord = True
             End If
 
         End If
@@ -158,7 +173,7 @@ Partial Public Class DataIntegrationProcessor
                 If hasInvalidData Then
                     ' Do nothing further than the validation process.
                 Else
-                    If currentTRS.WasOrWillBeAdded Then
+                    If currentTRS.WasOrWillBeAdded AndAlso isNewTRSRecord Then
                         _legalsDal.Value.AddTRSEntity(currentTRSEntity, useProvIdColumn)
 
                         ' Log event
@@ -241,10 +256,10 @@ Partial Public Class DataIntegrationProcessor
                     ElseIf Not String.IsNullOrWhiteSpace(propValue) AndAlso field.MappedMelriBexField.DataType.Equals("int", StringComparison.OrdinalIgnoreCase) Then
                         Try
                             ' CLng throws on text that is not a number, and the Catch records that
-                            ' as an invalid field too. Text such as "3.6" converts to 4 and
-                            ' passes.
+                            ' as an invalid field too. Text such as "3.6" is recorded as invalid
+                            ' as well.
                             Dim fieldEvaluation As Long = CLng(propValue)
-                            If fieldEvaluation < sql_server_min_int_value OrElse fieldEvaluation > sql_server_max_int_value Then
+                            If fieldEvaluation < sql_server_min_int_value OrElse fieldEvaluation > sql_server_max_int_value OrElse CDec(propValue) <> fieldEvaluation Then
                                 results.InvalidFields.Add(New DataIntegrationWizardInvalidField() With {
                                                             .MelriBexField = field.MappedMelriBexField.Field,
                                                             .Identifier = townshipName,
@@ -287,8 +302,8 @@ Partial Public Class DataIntegrationProcessor
                 End If
             ElseIf Not String.IsNullOrWhiteSpace(propValue) AndAlso field.MappedMelriBexField.DataType IsNot Nothing AndAlso field.MappedMelriBexField.DataType.Equals("int", StringComparison.OrdinalIgnoreCase) Then
                 ' A value is invalid when it is not numeric, below the minimum or above the
-                ' maximum. OrElse stops before CLng when the text is not numeric.
-                If Not (IsNumeric(propValue) AndAlso CLng(propValue) >= sql_server_min_int_value) OrElse CLng(propValue) > sql_server_max_int_value Then
+                ' maximum, or not whole. OrElse stops before CDbl when the text is not numeric.
+                If Not (IsNumeric(propValue) AndAlso CDbl(propValue) >= sql_server_min_int_value) OrElse CDbl(propValue) > sql_server_max_int_value OrElse CDec(propValue) <> Math.Truncate(CDec(propValue)) Then
                     ' OK Invalid data type. Note it for system user's review
                     hasInvalidData = True
                     Exit For
@@ -336,8 +351,8 @@ Partial Public Class DataIntegrationProcessor
         If _wizardData.Step2Choice = DataIntegrationWizardStep2Choice.AnalyzeImportFile Then
 
             ' Only write the file if lines were found to be incorrect.
-            If results.LinesWithMissingFields.Any() Then
-                ' Lines with only extra fields do not produce this file.
+            If results.LinesWithMissingFields.Any() OrElse results.LinesWithExtraFields.Any() Then
+                ' Lines with missing or extra fields produce this file.
                 _WriteAnalyzeImportTRSIncorrectFieldCountResults(args, results)
             End If
 
@@ -367,12 +382,12 @@ Partial Public Class DataIntegrationProcessor
             Dim fileName As String = Nothing
             ' Any other Step2Choice leaves fileName Nothing.
             If _wizardData.Step2Choice = DataIntegrationWizardStep2Choice.AnalyzeImportFile Then
-                fileName = $"trs_import_analyze_invalid_data_{StartTime.ToString("yyyyMMddhhmmss")}.txt"
+                fileName = $"trs_import_analyze_invalid_data_{StartTime.ToString("yyyyMMddHHmmss")}.txt"
             ElseIf _wizardData.Step2Choice = DataIntegrationWizardStep2Choice.CreateTownship Then
                 If args.IsValidating Then
-                    fileName = $"trs_import_create_validate_invalid_data_{StartTime.ToString("yyyyMMddhhmmss")}.txt"
+                    fileName = $"trs_import_create_validate_invalid_data_{StartTime.ToString("yyyyMMddHHmmss")}.txt"
                 Else
-                    fileName = $"trs_import_create_invalid_data_{StartTime.ToString("yyyyMMddhhmmss")}.txt"
+                    fileName = $"trs_import_create_invalid_data_{StartTime.ToString("yyyyMMddHHmmss")}.txt"
                 End If
             End If
 
