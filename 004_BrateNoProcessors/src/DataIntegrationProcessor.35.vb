@@ -29,12 +29,12 @@ Partial Public Class DataIntegrationProcessor
 			If _wizardData.Step2Choice = DataIntegrationWizardStep2Choice.AnalyzeImportFile Then
 				' Every report in a run is stamped with the same StartTime, so the files from
 				' one run share one timestamp suffix.
-				fileName = $"trs_import_analyze_truncated_fields_{StartTime.ToString("yyyyMMddhhmmss")}.txt"
+				fileName = $"trs_import_analyze_truncated_fields_{StartTime.ToString("yyyyMMddHHmmss")}.txt"
 			ElseIf _wizardData.Step2Choice = DataIntegrationWizardStep2Choice.CreateTownship Then
 				If args.IsValidating Then
-					fileName = $"trs_import_create_validate_truncated_fields_{StartTime.ToString("yyyyMMddhhmmss")}.txt"
+					fileName = $"trs_import_create_validate_truncated_fields_{StartTime.ToString("yyyyMMddHHmmss")}.txt"
 				Else
-					fileName = $"trs_import_create_truncated_fields_{StartTime.ToString("yyyyMMddhhmmss")}.txt"
+					fileName = $"trs_import_create_truncated_fields_{StartTime.ToString("yyyyMMddHHmmss")}.txt"
 				End If
 			End If
 			Dim fullPath As String = Path.Combine(_wizardData.SharedSettingsPage1.OutputFileFolder, fileName)
@@ -83,7 +83,7 @@ Partial Public Class DataIntegrationProcessor
 			End If
 			' The timestamp and extension are added after the branch, so each branch sets only
 			' the base name.
-			fileName = $"{fileName}_{StartTime.ToString("yyyyMMddhhmmss")}.txt"
+			fileName = $"{fileName}_{StartTime.ToString("yyyyMMddHHmmss")}.txt"
 			Dim fullPath As String = Path.Combine(_wizardData.SharedSettingsPage1.OutputFileFolder, fileName)
 			Dim sb As New Text.StringBuilder
 			Dim reviewText As String = Regex.Replace(GetFormattedReviewText(args.BaseTitle, args.SecondaryTitle, args.ConnectionText, True), "<.*?>", String.Empty)
@@ -109,7 +109,7 @@ Partial Public Class DataIntegrationProcessor
 	Private Sub _WriteAnalyzeImportTRSIncorrectFieldCountResults(args As Arguments.DataIntegrationWizardDataArgs,
 	                results As DataIntegrationWorkerImportTRSResults)
 		If _wizardData Is Nothing OrElse results Is Nothing Then Return
-		Dim fileName As String = $"{"trs_import_analyze_lines_with_incorrect_field_count"}_{StartTime.ToString("yyyyMMddhhmmss")}.txt"
+		Dim fileName As String = $"{"trs_import_analyze_lines_with_incorrect_field_count"}_{StartTime.ToString("yyyyMMddHHmmss")}.txt"
 		Dim fullPath As String = Path.Combine(_wizardData.SharedSettingsPage1.OutputFileFolder, fileName)
 		Dim sb As New Text.StringBuilder
 		Dim reviewText As String = Regex.Replace(GetFormattedReviewText(args.BaseTitle, args.SecondaryTitle, args.ConnectionText, True), "<.*?>", String.Empty)
@@ -157,10 +157,10 @@ Partial Public Class DataIntegrationProcessor
 			Dim fileName As String = String.Empty
 			If _wizardData.Step2Choice = DataIntegrationWizardStep2Choice.AnalyzeImportFile Then
 				fileName =
-					$"{"trs_import_analyze_trs_records_not_found"}_{StartTime.ToString("yyyyMMddhhmmss")}.txt"
+					$"{"trs_import_analyze_trs_records_not_found"}_{StartTime.ToString("yyyyMMddHHmmss")}.txt"
 			ElseIf _wizardData.Step2Choice = DataIntegrationWizardStep2Choice.CreateTownship Then
 				fileName =
-					$"{If(args.IsValidating, "trs_import_create_validate_trs_records_created", "trs_import_create_trs_records_created")}_{StartTime.ToString("yyyyMMddhhmmss")}.txt"
+					$"{If(args.IsValidating, "trs_import_create_validate_trs_records_created", "trs_import_create_trs_records_created")}_{StartTime.ToString("yyyyMMddHHmmss")}.txt"
 			End If
 
 			Dim fullPath As String = Path.Combine(_wizardData.SharedSettingsPage1.OutputFileFolder, fileName)
@@ -213,10 +213,10 @@ Partial Public Class DataIntegrationProcessor
 			Dim fileName As String = String.Empty
 			If _wizardData.Step2Choice = DataIntegrationWizardStep2Choice.AnalyzeImportFile Then
 				fileName =
-					$"{"trs_import_validate_cities_found"}_{StartTime.ToString("yyyyMMddhhmmss")}.txt"
+					$"{"trs_import_validate_cities_found"}_{StartTime.ToString("yyyyMMddHHmmss")}.txt"
 			ElseIf _wizardData.Step2Choice = DataIntegrationWizardStep2Choice.CreateTownship Then
 				fileName =
-					$"{If(args.IsValidating, "trs_import_create_validate_trs_records_not_created", "trs_import_create_trs_records_not_created")}_{StartTime.ToString("yyyyMMddhhmmss")}.txt"
+					$"{If(args.IsValidating, "trs_import_create_validate_trs_records_not_created", "trs_import_create_trs_records_not_created")}_{StartTime.ToString("yyyyMMddHHmmss")}.txt"
 			End If
 
 			Dim fullPath As String = Path.Combine(_wizardData.SharedSettingsPage1.OutputFileFolder, fileName)
