@@ -40,11 +40,11 @@ Partial Public Class DataIntegrationProcessor
         If results Is Nothing OrElse _wizardData Is Nothing Then Return
         Dim path As String = String.Empty
         If _wizardData.Step2Choice = DataIntegrationWizardStep2Choice.AnalyzeImportFile Then
-            path = $"trs_import_analyze_{StartTime.ToString("yyyyMMddhhmmss")}.txt"
+            path = $"trs_import_analyze_{StartTime.ToString("yyyyMMddHHmmss")}.txt"
         ElseIf _wizardData.Step2Choice = DataIntegrationWizardStep2Choice.CreateTownship Then
             ' The validate_ infix keeps validation-run summaries apart from real create
             ' summaries with the same timestamp.
-            path = $"trs_import_create_{If(args.IsValidating, "validate_", String.Empty)}summary_{StartTime.ToString("yyyyMMddhhmmss")}.txt"
+            path = $"trs_import_create_{If(args.IsValidating, "validate_", String.Empty)}summary_{StartTime.ToString("yyyyMMddHHmmss")}.txt"
         End If
         Dim filePath As String = IO.Path.Combine(_wizardData.SharedSettingsPage1.OutputFileFolder, path)
         Dim strBuilder As New Text.StringBuilder
