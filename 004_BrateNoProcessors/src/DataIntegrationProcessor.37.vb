@@ -110,7 +110,7 @@ Partial Class DataIntegrationProcessor
 
             drIterateMappedFieldArgs.Document.DocumentId = _documentDal.Value.GetDocumentIdForDataIntegrationWizard(args)
 
-            If drIterateMappedFieldArgs.Document.DocumentId > 0 Then
+            If document IsNot Nothing AndAlso drIterateMappedFieldArgs.Document.DocumentId > 0 Then
                 document.WasFoundInSystemOrSource = True
                 document.IsAssociatedWithPrintQueue = _documentDal.Value.IsDocumentInPublicPrintQueue(drIterateMappedFieldArgs.Document.DocumentId)
                 document.IsAssociatedWithReceipt = _documentDal.Value.IsDocumentAssociatedWithReceipt(drIterateMappedFieldArgs.Document.DocumentId)
@@ -137,7 +137,9 @@ Partial Class DataIntegrationProcessor
         ' The order of these branches matters: an unmapped instrument with the skip option wins
         ' over the Step 2 rules. When no branch matches, the flags keep whatever earlier
         ' processing set.
-        If drIterateMappedFieldArgs.DocInstrument.InstrumentId = 0 AndAlso Not document.HasValidInstrument AndAlso
+        If document Is Nothing Then
+            ' No wizard document matched this row, so there are no flags to set.
+        ElseIf drIterateMappedFieldArgs.DocInstrument.InstrumentId = 0 AndAlso Not document.HasValidInstrument AndAlso
            _wizardData.SharedSettingsPage2.InvalidMappedInstrumentOption = DataIntegrationWizardInvalidInstrumentOptions.SkipInsertDocumentType Then
             document.WasOrWillBeAdded = False
             document.WasOrWillBeUpdated = False
@@ -156,8 +158,8 @@ Partial Class DataIntegrationProcessor
         End If
 
         If _wizardData.Step2Choice <> DataIntegrationWizardStep2Choice.OnlyAttachImageToExistingAddUnfound AndAlso
-           Not String.IsNullOrWhiteSpace(document.MappedImagePath) AndAlso
-           document IsNot Nothing Then
+           document IsNot Nothing AndAlso
+           Not String.IsNullOrWhiteSpace(document.MappedImagePath) Then
 
             ' Images are loaded only when an ImagePath field is mapped, but HasMappedImages is set
             ' whenever the row gave a mapped image path.
@@ -268,7 +270,7 @@ Partial Class DataIntegrationProcessor
 
         ' Book and Page are copied only when at least one is non-blank, so a row with both blank
         ' keeps the document's earlier values.
-        If drIterateMappedFieldArgs.DocInstrument IsNot Nothing AndAlso
+        If document IsNot Nothing AndAlso drIterateMappedFieldArgs.DocInstrument IsNot Nothing AndAlso
             (Not String.IsNullOrWhiteSpace(drIterateMappedFieldArgs.DocInstrument.Book) OrElse
              Not String.IsNullOrWhiteSpace(drIterateMappedFieldArgs.DocInstrument.Page)) Then
 
