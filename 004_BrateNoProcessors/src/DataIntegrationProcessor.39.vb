@@ -52,9 +52,9 @@ Partial Public Class DataIntegrationProcessor
                 End If
             ElseIf Not String.IsNullOrWhiteSpace(item) AndAlso mappedField.MappedMelriBexField.DataType IsNot Nothing AndAlso
                mappedField.MappedMelriBexField.DataType.Equals("int", StringComparison.OrdinalIgnoreCase) Then
-                ' The value is compared as Long so that numbers just outside the SQL Server
+                ' The value is compared as a rounded Double so that numbers outside the SQL Server
                 ' int range can be converted and then caught by the range check.
-                If Not IsNumeric(item) OrElse CLng(item) < sql_server_min_int_value OrElse CLng(item) > sql_server_max_int_value Then
+                If Not IsNumeric(item) OrElse Math.Round(CDbl(item)) < sql_server_min_int_value OrElse Math.Round(CDbl(item)) > sql_server_max_int_value Then
                     invalidChoice = True
                     Exit For
                 End If
@@ -63,7 +63,7 @@ Partial Public Class DataIntegrationProcessor
                 ' SqlDateTime only accepts values from 1753-01-01 through 9999-12-31. Values
                 ' outside that range are marked invalid here rather than failing later when
                 ' saved.
-                If Not IsDate(item) OrElse CDate(item) < SqlTypes.SqlDateTime.MinValue.Value OrElse CDate(item) > SqlTypes.SqlDateTime.MaxValue.Value Then
+                If (Not IsDate(item) AndAlso mappedField.MappedMelriBexField.Field <> 601) OrElse (IsDate(item) AndAlso (CDate(item) < SqlTypes.SqlDateTime.MinValue.Value OrElse CDate(item) > SqlTypes.SqlDateTime.MaxValue.Value)) Then
                     invalidChoice = True
                     Exit For
                 End If
@@ -170,7 +170,7 @@ Partial Public Class DataIntegrationProcessor
         If _wizardData.Step2Choice = DataIntegrationWizardStep2Choice.AnalyzeReceiptData Then
             ' The incorrect field count report is written only in Analyze mode, and only when
             ' such lines exist.
-            If results.LinesWithMissingFields.Any() Then
+            If results.LinesWithMissingFields.Any() OrElse results.LinesWithExtraFields.Any() Then
                 _WriteAnalyzeCreateReceiptsIncorrectFieldCountResults(args, results)
             End If
         End If
@@ -202,7 +202,7 @@ Partial Public Class DataIntegrationProcessor
 
             ' The suffix comes from StartTime, so every report from the same run shares one
             ' timestamp.
-            Dim fileName = $"{choiceText}_{StartTime.ToString("yyyyMMddhhmmss")}.txt"
+            Dim fileName = $"{Path.GetFileNameWithoutExtension(choiceText)}_{StartTime.ToString("yyyyMMddHHmmss")}.txt"
             Dim filepath = Path.Combine(_wizardData.SharedSettingsPage1.OutputFileFolder, fileName)
 
             Dim sb = New StringBuilder()
@@ -241,7 +241,7 @@ Partial Public Class DataIntegrationProcessor
                 End If
             End If
 
-            Dim fileName = $"{choiceText}_{StartTime.ToString("yyyyMMddhhmmss")}.txt"
+            Dim fileName = $"{Path.GetFileNameWithoutExtension(choiceText)}_{StartTime.ToString("yyyyMMddHHmmss")}.txt"
             Dim filepath = Path.Combine(_wizardData.SharedSettingsPage1.OutputFileFolder, fileName)
 
             Dim sb = New StringBuilder()
