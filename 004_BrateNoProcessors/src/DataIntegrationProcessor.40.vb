@@ -34,14 +34,14 @@ Partial Public Class DataIntegrationProcessor
             If _wizardData.Step2Choice = DataIntegrationWizardStep2Choice.AnalyzeReceiptData _
         Then
                 filename = String.Format("create_receipts_analyze_{0}.txt",
-                                     StartTime.ToString("yyyyMMddhhmmss"))
+                                     StartTime.ToString("yyyyMMddHHmmss"))
             ElseIf _wizardData.Step2Choice = DataIntegrationWizardStep2Choice.CreateReceiptData _
         Then
                 ' With IsValidating the name becomes "create_receipts_create_validate_summary_"
                 ' plus the time stamp. Otherwise the "validate_" part is left out.
                 filename = String.Format("create_receipts_create_{0}summary_{1}.txt",
                                      If(args.IsValidating, "validate_", String.Empty),
-                                     StartTime.ToString("yyyyMMddhhmmss"))
+                                     StartTime.ToString("yyyyMMddHHmmss"))
             End If
 
             Dim filePath As String = Path.Combine(_wizardData.SharedSettingsPage1.OutputFileFolder, filename)
@@ -87,10 +87,9 @@ Partial Public Class DataIntegrationProcessor
                 sb.AppendLine(String.Format("Number of date fields with future dates: {0}", results.FutureDateFields.Count.ToString("N0")))
                 sb.AppendLine(String.Format("Number of receipts with no customer provided: {0}", results.Receipts.Where(Function(item) item.CustomerNotProvided).Count.ToString("N0")))
                 sb.AppendLine(String.Format("Number of receipts with an instrument ID that does not exist in MelriBex: {0}", results.Receipts.Where(Function(item) item.InstrumentNotFoundInMelriBex).Count.ToString("N0")))
-                ' The created total adds the DuplicateDocuments count to the receipts flagged
-                ' WasOrWillBeAdded. With 10 flagged receipts and 2 duplicate-document lines it
-                ' reports 12.
-                sb.AppendLine(String.Format("Number of receipts {0}created: {1}", If(args.IsValidating, "that would be ", ""), (results.Receipts.Where(Function(item) item.WasOrWillBeAdded).Count + results.DuplicateDocuments.Count).ToString("N0")))
+                ' The created total counts the receipts flagged WasOrWillBeAdded. With 10 flagged
+                ' receipts and 2 duplicate-document lines it reports 10.
+                sb.AppendLine(String.Format("Number of receipts {0}created: {1}", If(args.IsValidating, "that would be ", ""), results.Receipts.Where(Function(item) item.WasOrWillBeAdded).Count.ToString("N0")))
                 ' The indented counts below each filter Receipts by a single flag on their own, so
                 ' they are not computed from this not-created total.
                 sb.AppendLine(String.Format("Number of receipts {0}created: {1}", If(args.IsValidating, "that would not be ", "not "), results.Receipts.Where(Function(item) item.WasOrWillBeAdded = False).Count.ToString("N0")))
@@ -123,7 +122,7 @@ Partial Public Class DataIntegrationProcessor
         Then
                     filename = String.Format("{0}_{1}.txt",
                                         "create_receipts_analyze_receipts_created",
-                                        StartTime.ToString("yyyyMMddhhmmss"))
+                                        StartTime.ToString("yyyyMMddHHmmss"))
                 ElseIf _wizardData.Step2Choice = DataIntegrationWizardStep2Choice.CreateReceiptData _
         Then
                     ' Validation runs get "create_receipts_validate_receipts_created_" and
@@ -131,7 +130,7 @@ Partial Public Class DataIntegrationProcessor
                     ' time stamp.
                     filename = String.Format("{0}_{1}.txt",
                                         If(args.IsValidating, "create_receipts_validate_receipts_created", "create_receipts_receipts_created"),
-                                        StartTime.ToString("yyyyMMddhhmmss"))
+                                        StartTime.ToString("yyyyMMddHHmmss"))
                 End If
 
                 Dim filePath As String = Path.Combine(_wizardData.SharedSettingsPage1.OutputFileFolder, filename)
