@@ -30,18 +30,18 @@ Partial Public Class DataIntegrationProcessor
             ' The images-only choice is checked first, so its "data_analyze_" name is used whether
             ' or not this is a validation run.
             If _wizardData.Step2Choice = DataIntegrationWizardStep2Choice.IMAGES_ONLY_CREATE_NEW Then
-                outputFileName = $"data_analyze_duplicate_image_files_{StartTime.ToString("yyyyMMddhhmmss")}.txt"
+                outputFileName = $"data_analyze_duplicate_image_files_{StartTime.ToString("yyyyMMddHHmmss")}.txt"
             ElseIf args.IsValidating Then
                 If _wizardData.Step2Choice = DataIntegrationWizardStep2Choice.IMAGES_AND_DATA_CREATE_NEW Then
-                    outputFileName = $"data_create_validate_duplicate_image_files_{StartTime.ToString("yyyyMMddhhmmss")}.txt"
+                    outputFileName = $"data_create_validate_duplicate_image_files_{StartTime.ToString("yyyyMMddHHmmss")}.txt"
                 Else
-                    outputFileName = $"data_update_validate_duplicate_image_files_{StartTime.ToString("yyyyMMddhhmmss")}.txt"
+                    outputFileName = $"data_update_validate_duplicate_image_files_{StartTime.ToString("yyyyMMddHHmmss")}.txt"
                 End If
             Else
                 If _wizardData.Step2Choice = DataIntegrationWizardStep2Choice.IMAGES_AND_DATA_CREATE_NEW Then
-                    outputFileName = $"data_create_duplicate_image_files_{StartTime.ToString("yyyyMMddhhmmss")}.txt"
+                    outputFileName = $"data_create_duplicate_image_files_{StartTime.ToString("yyyyMMddHHmmss")}.txt"
                 Else
-                    outputFileName = $"data_update_duplicate_image_files_{StartTime.ToString("yyyyMMddhhmmss")}.txt"
+                    outputFileName = $"data_update_duplicate_image_files_{StartTime.ToString("yyyyMMddHHmmss")}.txt"
                 End If
             End If
             Dim filePath As String = Path.Combine(_wizardData.SharedSettingsPage1.OutputFileFolder, outputFileName)
@@ -88,7 +88,7 @@ Partial Public Class DataIntegrationProcessor
 
         ' The "validate_" part keeps a validation report from overwriting a real report named with
         ' the same StartTime.
-        Dim outputFileName As String = $"images_create_{If(validationOnly, "validate_", String.Empty)}non_sequential_pages_{StartTime.ToString("yyyyMMddhhmmss")}.txt"
+        Dim outputFileName As String = $"images_create_{If(validationOnly, "validate_", String.Empty)}non_sequential_pages_{StartTime.ToString("yyyyMMddHHmmss")}.txt"
         Dim filePath As String = Path.Combine(_wizardData.SharedSettingsPage1.OutputFileFolder, outputFileName)
 
         Dim txt As New StringBuilder
@@ -146,7 +146,7 @@ Partial Public Class DataIntegrationProcessor
             Return
         End If
 
-        Dim outputFileName As String = $"images_create_{If(validationOnly, "validate_", String.Empty)}docs_added_{StartTime.ToString("yyyyMMddhhmmss")}.txt"
+        Dim outputFileName As String = $"images_create_{If(validationOnly, "validate_", String.Empty)}docs_added_{StartTime.ToString("yyyyMMddHHmmss")}.txt"
         Dim filePath As String = Path.Combine(_wizardData.SharedSettingsPage1.OutputFileFolder, outputFileName)
 
         Dim txt As New StringBuilder
