@@ -30,7 +30,7 @@ Partial Public Class DataIntegrationProcessor
             ' one run therefore sort together in the output folder.
             Dim fileName = String.Format("images_create_{0}docs_not_added_{1}.txt",
                                          If(validationOnly, "validate_", String.Empty),
-                                         StartTime.ToString("yyyyMMddhhmmss"))
+                                         StartTime.ToString("yyyyMMddHHmmss"))
 
             Dim outputFile = Path.Combine(_wizardData.SharedSettingsPage1.OutputFileFolder, fileName)
 
@@ -208,7 +208,7 @@ Partial Public Class DataIntegrationProcessor
 
             Dim fileName = String.Format("images_create_{0}summary_{1}.txt",
                                          If(validationOnly, "validate_", String.Empty),
-                                         StartTime.ToString("yyyyMMddhhmmss"))
+                                         StartTime.ToString("yyyyMMddHHmmss"))
 
             Dim outputFile = Path.Combine(_wizardData.SharedSettingsPage1.OutputFileFolder, fileName)
 
