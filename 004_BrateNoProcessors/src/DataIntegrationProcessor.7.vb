@@ -34,7 +34,7 @@ Partial Public Class DataIntegrationProcessor
         ' "images_remove_and_attach_validate_images_added_" followed by the StartTime stamp
         ' and ".txt". The other two reports build their names the same way, so files from one
         ' run share a prefix and a stamp.
-        Dim imagesAddedTxtFileName As String = $"images_{(If(_wizardData.Step2Choice = DataIntegrationWizardStep2Choice.ImagesOnlyAttachToExistingDocumentsRemoveFromSourceDirectory, "remove_and_attach_", "attach_"))}{(If(validationOnly, "validate_", String.Empty))}images_added_{StartTime.ToString("yyyyMMddhhmmss")}.txt"
+        Dim imagesAddedTxtFileName As String = $"images_{(If(_wizardData.Step2Choice = DataIntegrationWizardStep2Choice.ImagesOnlyAttachToExistingDocumentsRemoveFromSourceDirectory, "remove_and_attach_", "attach_"))}{(If(validationOnly, "validate_", String.Empty))}images_added_{StartTime.ToString("yyyyMMddHHmmss")}.txt"
         Dim imagesAddedTxtFilePath As String = Path.Combine(_wizardData.SharedSettingsPage1.OutputFileFolder, imagesAddedTxtFileName)
 
         Dim _sb As New StringBuilder
@@ -81,7 +81,7 @@ Partial Public Class DataIntegrationProcessor
             Exit Sub
         End If
 
-        Dim imagesNotDeletedDiskTxtFileName As String = $"images_{(If(_wizardData.Step2Choice = DataIntegrationWizardStep2Choice.ImagesOnlyAttachToExistingDocumentsRemoveFromSourceDirectory, "remove_and_attach_", "attach_"))}{(If(validationOnly, "validate_", String.Empty))}images_not_removed_from_disk_{StartTime.ToString("yyyyMMddhhmmss")}.txt"
+        Dim imagesNotDeletedDiskTxtFileName As String = $"images_{(If(_wizardData.Step2Choice = DataIntegrationWizardStep2Choice.ImagesOnlyAttachToExistingDocumentsRemoveFromSourceDirectory, "remove_and_attach_", "attach_"))}{(If(validationOnly, "validate_", String.Empty))}images_not_removed_from_disk_{StartTime.ToString("yyyyMMddHHmmss")}.txt"
         Dim imagesNotDeletedDiskTxtFilePath As String = Path.Combine(_wizardData.SharedSettingsPage1.OutputFileFolder, imagesNotDeletedDiskTxtFileName)
 
         Dim _sb As New StringBuilder
@@ -119,7 +119,7 @@ Partial Public Class DataIntegrationProcessor
             Exit Sub
         End If
 
-        Dim imagesDeletedTxtFileName As String = $"images_{(If(_wizardData.Step2Choice = DataIntegrationWizardStep2Choice.ImagesOnlyAttachToExistingDocumentsRemoveFromSourceDirectory, "remove_and_attach_", "attach_"))}{(If(validationOnly, "validate_", String.Empty))}images_removed_{StartTime.ToString("yyyyMMddhhmmss")}.txt"
+        Dim imagesDeletedTxtFileName As String = $"images_{(If(_wizardData.Step2Choice = DataIntegrationWizardStep2Choice.ImagesOnlyAttachToExistingDocumentsRemoveFromSourceDirectory, "remove_and_attach_", "attach_"))}{(If(validationOnly, "validate_", String.Empty))}images_removed_{StartTime.ToString("yyyyMMddHHmmss")}.txt"
         Dim imagesDeletedTxtFilePath As String = Path.Combine(_wizardData.SharedSettingsPage1.OutputFileFolder, imagesDeletedTxtFileName)
 
         Dim _sb As New StringBuilder
