@@ -31,7 +31,7 @@ Partial Public Class DataIntegrationProcessor
         ' validation run. For example, a validation run of a plain attach gives
         ' "images_attach_validate_images_not_added_" followed by the start-time stamp and
         ' ".txt".
-        Dim infoFile As String = $"images_{If(_wizardData.Step2Choice = DataIntegrationWizardStep2Choice.AttachOrReplaceExistingImagesOnly, "remove_and_attach_", "attach_")}{If(validationOnly, "validate_", String.Empty)}images_not_added_{StartTime.ToString("yyyyMMddhhmmss")}.txt"
+        Dim infoFile As String = $"images_{If(_wizardData.Step2Choice = DataIntegrationWizardStep2Choice.AttachOrReplaceExistingImagesOnly, "remove_and_attach_", "attach_")}{If(validationOnly, "validate_", String.Empty)}images_not_added_{StartTime.ToString("yyyyMMddHHmmss")}.txt"
         Dim infoFilePath As String = Path.Combine(_wizardData.SharedSettingsPage1.OutputFileFolder, infoFile)
         Dim sb As New StringBuilder
         ' The non-greedy pattern removes each tag on its own, so "<b>x</b>" becomes "x" and
