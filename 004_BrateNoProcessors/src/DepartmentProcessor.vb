@@ -300,6 +300,7 @@ Public Class DepartmentProcessor
         transaction.Commit()
       Catch ex As Exception
         transaction.Rollback()
+        Throw
       End Try
     End Using
 
