@@ -387,6 +387,7 @@ Public Class ERecordingProcessor
         Dim archiveFolder As String
         Dim errorText As StringBuilder = New StringBuilder()
 
+        Try
         Dim di = submissionDirectory.GetDirectories()
 
         ' Folders are handled oldest first by creation time, so earlier drops are submitted first.
@@ -439,6 +440,7 @@ Public Class ERecordingProcessor
                 ' Without a numeric starting number the folder is skipped and its files stay in
                 ' place for a later run.
                 If Not IsNumeric(uniquePackageNumber) Then
+                    sb.Clear()
                     sb.AppendLine($"{Now.ToString("hh:mm:ss")}: next_G2G_package_number option not set. Please update MelriBex to at least 2018.1.")
                     File.AppendAllText(Path.Combine(processingFolder, logWritePath), sb.ToString())
                     Continue For
@@ -468,6 +470,7 @@ Public Class ERecordingProcessor
 
                         errorText.AppendLine(errorMessage)
 
+                        sb.Clear()
                         sb.AppendLine(String.Format(errorMessage))
                         sb.AppendLine()
                         File.AppendAllText(Path.Combine(processingFolder, logWritePath), sb.ToString)
@@ -608,6 +611,7 @@ Public Class ERecordingProcessor
                 Next
             Else
                 'Log that the instrumentation code was not valid
+                sb.Clear()
                 If Not isInstrumentCodeValid Then
                     sb.AppendLine($"{Now.ToString("hh:mm:ss")} - Instrument ({instrumentCode}) does not exist or is not setup for eRecording.")
                     sb.AppendLine()
@@ -625,6 +629,11 @@ Public Class ERecordingProcessor
         ' The client is closed once, after all folders are done. It may be a replacement built
         ' after an earlier fault.
         client.Close()
+        Finally
+            If client.State <> CommunicationState.Closed Then
+                client.Abort()
+            End If
+        End Try
 
         ' Only PDF conversion failures are returned. Submission, response and validation problems
         ' go only to the daily log files.
@@ -1036,7 +1045,7 @@ Public Class ERecordingProcessor
             validationItems.Add(New ValidationItem("Password is required. Please enter a password.", ErrorSeverity.Normal))
         End If
 
-        If Not vendor.Password.Equals(vendor.RetypePassword) Then
+        If Not String.Equals(vendor.Password, vendor.RetypePassword) Then
             validationItems.Add(New ValidationItem("Passwords do not match.", ErrorSeverity.Normal))
         End If
 
