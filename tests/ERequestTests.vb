@@ -94,6 +94,9 @@ Public Class ERequestTests
                       "There are options that the ""Key"" field contains spaces. ""Key"" must not have spaces."},
                      service.SaveFieldValueOptionSet(badSet, True).Select(Function(v) v.Message))
         Assert.Empty(service.GetFieldValueOptionSetListing())
+        Assert.Equal({"""Key"" is required."},
+                     service.SaveFieldValueOptionSet(New ERequestFieldValueOptionSetEntity With {.Name = "Gender",
+                         .Options = New List(Of ERequestPDFFieldValueOptionEntity) From {New ERequestPDFFieldValueOptionEntity With {.Key = "F", .Value = "Female"}}}, True).Select(Function(v) v.Message))
 
         Dim goodSet As New ERequestFieldValueOptionSetEntity With {.Name = "Gender", .ERequestFieldValueOptionSetKey = "GENDER",
             .Options = New List(Of ERequestPDFFieldValueOptionEntity) From {

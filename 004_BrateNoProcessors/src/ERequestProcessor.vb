@@ -201,11 +201,11 @@ Public Class ERequestProcessor
             ' The file is copied only when the path is not already the target. Re-saving a form
             ' whose PDF is already in the folder skips the copy.
             If eRequestFormEntity.PDFPath <> newFilePath Then
-                ' PDFPath is changed before the copy. If the copy throws, the caller's entity
-                ' already points at the new location even though nothing was saved.
-                eRequestFormEntity.PDFPath = newFilePath
+                ' PDFPath is changed only after the copy succeeds. If the copy throws, the caller's
+                ' entity still points at the original file.
                 ' Overwrite is on, so any file of the same name already in the folder is replaced.
                 System.IO.File.Copy(oldFileInfo.FullName, newFilePath, True)
+                eRequestFormEntity.PDFPath = newFilePath
 
             End If
 
@@ -266,7 +266,7 @@ Public Class ERequestProcessor
         End If
 
         ' Only interior spaces are rejected, because the key is trimmed before the test.
-        If fieldValueOptionSetEntity.ERequestFieldValueOptionSetKey.Trim.Contains(" ") Then
+        If Not String.IsNullOrWhiteSpace(fieldValueOptionSetEntity.ERequestFieldValueOptionSetKey) AndAlso fieldValueOptionSetEntity.ERequestFieldValueOptionSetKey.Trim.Contains(" ") Then
             Dim item As New ValidationItem
             item.Message = "PDF Field Value Option Set ""Key"" cannot have spaces."
             item.Severity = ErrorSeverity.Hard
@@ -305,7 +305,7 @@ Public Class ERequestProcessor
         ' comparison is case-sensitive, so "a" and "A" do not. Every option in a duplicate group
         ' ends up in the list, but only one message is added.
         Dim duplicateKeys = (From o In fieldValueOptionSetEntity.Options
-                             Group By o.Key.Trim Into Group
+                             Group By TrimmedKey = If(o.Key, String.Empty).Trim Into Group
                              Where Group.Skip(1).Any
                              Select Group).SelectMany(Function(o) o.ToList) _
                               .ToList
@@ -318,7 +318,7 @@ Public Class ERequestProcessor
 
         'Duplicate Value
         Dim duplicateValues = (From o In fieldValueOptionSetEntity.Options
-                               Group By o.Value.Trim Into Group
+                               Group By TrimmedValue = If(o.Value, String.Empty).Trim Into Group
                                Where Group.Skip(1).Any
                                Select Group).SelectMany(Function(o) o.ToList) _
                               .ToList
@@ -481,7 +481,7 @@ Public Class ERequestProcessor
                     validationResults.Add(New ValidationItem(String.Format("Please select the corresponding PDF field for the {0} field", field.DisplayText), True))
                 End If
                 If String.IsNullOrWhiteSpace(field.DisplayText) Then
-                    validationResults.Add(New ValidationItem(String.Format("Please enter the Display Text for the {0} field", field.DisplayText), True))
+                    validationResults.Add(New ValidationItem(String.Format("Please enter the Display Text for the {0} field", field.FieldName), True))
                 End If
 
                 If field.AutoLookup AndAlso (field.MelriBexFieldId Is Nothing OrElse field.MelriBexFieldId = 0) Then
