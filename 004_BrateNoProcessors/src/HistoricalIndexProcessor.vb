@@ -430,6 +430,7 @@ Public Class HistoricalIndexProcessor
 
 		Dim criteria As New HistoricalIndexCriteria()
 		criteria.IncludeRestricted = args.IncludeRestricted
+		criteria.IncludeRemoved = args.IncludeRemoved
 
 		If args.HistoricalIndexId.HasValue Then
 
