@@ -56,7 +56,7 @@ Public Class ImageProcessor
 
   <ExcludeFromCodeCoverage(ExcludeFromCodeCoverageReasons.WebServiceCall)>
   Public Function ConvertPDFBase64ToTifBase64(pdfBase64String As String) As String
-    Dim randomGen As New Random()
+    Dim randomGen As New Random(Guid.NewGuid().GetHashCode())
     Dim randomNumber As String
     Dim pdfTempFileName As String
     Dim outputTiffFileName As String
@@ -81,21 +81,27 @@ Public Class ImageProcessor
 
     ' CreateNew throws IOException if a file of that name already exists, rather than
     ' overwriting it.
-    Using fs As New System.IO.FileStream(pdfSourceFilePath, System.IO.FileMode.CreateNew)
-      fs.Write(pdfBytes, 0, pdfBytes.Length)
-    End Using
-
-    Dim outputTiffFilePath As String = ConvertPDFToTiff(pdfSourceFilePath, pdfConvertDirectoryPath)
-    ' The whole TIFF is held in memory twice, once as bytes and once as Base64 text.
-    Dim tiffBytes As Byte() = IO.File.ReadAllBytes(outputTiffFilePath)
-    Dim tiffBase64 As String = Convert.ToBase64String(tiffBytes)
-
-    ' A failed delete is swallowed and does not affect the returned result.
+    Dim pdfWritten As Boolean = False
+    Dim outputTiffFilePath As String = Nothing
+    Dim tiffBase64 As String = Nothing
     Try
-      IO.File.Delete(pdfSourceFilePath)
-      IO.File.Delete(outputTiffFilePath)
-    Catch ex As Exception
-      ' If this fails, just proceed.
+      Using fs As New System.IO.FileStream(pdfSourceFilePath, System.IO.FileMode.CreateNew)
+        pdfWritten = True
+        fs.Write(pdfBytes, 0, pdfBytes.Length)
+      End Using
+
+      outputTiffFilePath = ConvertPDFToTiff(pdfSourceFilePath, pdfConvertDirectoryPath)
+      ' The whole TIFF is held in memory twice, once as bytes and once as Base64 text.
+      Dim tiffBytes As Byte() = IO.File.ReadAllBytes(outputTiffFilePath)
+      tiffBase64 = Convert.ToBase64String(tiffBytes)
+    Finally
+      ' A failed delete is swallowed and does not affect the returned result.
+      Try
+        If pdfWritten Then IO.File.Delete(pdfSourceFilePath)
+        If outputTiffFilePath IsNot Nothing Then IO.File.Delete(outputTiffFilePath)
+      Catch ex As Exception
+        ' If this fails, just proceed.
+      End Try
     End Try
 
     Return tiffBase64
@@ -206,15 +212,16 @@ Public Class ImageProcessor
           ' The flag is checked only between files, so a file already started runs to the end.
           ' The flag stays set for the life of the instance.
           If _annotationWriterIsCancelling Then Exit For
+          Dim anViewer As AnnotateViewer = Nothing
           Try
             ' A fresh viewer and layer list per file keep one file's layers and page count out
             ' of the next.
-            Dim anViewer As New AnnotateViewer
+            anViewer = New AnnotateViewer
             Dim tiffFile As New TiffFile
             Dim extractAnnotation As New Annotation
             Dim layerList As New List(Of LayerAnnotation)
 
-            Using reader As New IO.FileStream(imageFile.FullName, IO.FileMode.Open)
+            Using reader As New IO.FileStream(imageFile.FullName, IO.FileMode.Open, IO.FileAccess.Read, IO.FileShare.Read)
               tiffFile.Read(reader)
               Dim imageCount As Integer = tiffFile.Images.Count
               ' Every branch adds exactly one layer, so layer index matches frame index. The
@@ -327,7 +334,7 @@ Public Class ImageProcessor
                     Dim annotationLayer As LayerAnnotation = layerList.Item(j)
                     annotationViewer.Images.Add(atalaImage)
                     annotationViewer.Image = atalaImage
-                    annotationViewer.Annotations.Layers.Insert(j, annotationLayer)
+                    annotationViewer.Annotations.Layers.Add(annotationLayer)
                     annotationViewer.Annotations.CurrentLayer = annotationLayer
                     annotationViewer.Burn()
                   Next
@@ -347,13 +354,14 @@ Public Class ImageProcessor
             ' One progress event is published for every file attempted, failed ones included.
             ' Files skipped after a cancel publish none.
             AlbeTecModule.BrateNoEventAggregator.GetEvent(Of DataIntegrationWorkerBackgroundWorkerReportedProgress)().Publish(0)
+            If anViewer IsNot Nothing Then anViewer.Dispose()
           End Try
         Next
       End Using
     Catch ex As Exception
       Throw
     Finally
-      AlbeTecModule.BrateNoEventAggregator.GetEvent(Of DataIntegrationWorkerBackgroundWorkerReportedProgress)().Unsubscribe(AddressOf BackgroundWorker_Cancelled)
+      AlbeTecModule.BrateNoEventAggregator.GetEvent(Of DataIntegrationWorkerBackgroundWorkerCancelled)().Unsubscribe(AddressOf BackgroundWorker_Cancelled)
     End Try
   End Sub
 
