@@ -180,7 +180,7 @@ Partial Public Class MelriBexcessor
 		End If
 
 		For Each relatedFromDocument As RelatedFromDocument In relatedFromDocuments
-			Dim baseResult As DocumentExportResult = baseResults.SingleOrDefault(Function(item) item.DocumentId = relatedFromDocument.DocumentId)
+			Dim baseResult As DocumentExportResult = baseResults.SingleOrDefault(Function(item) item.DocumentId = relatedFromDocument.RelatedDocumentId)
 			If baseResult Is Nothing Then
 				Continue For
 			End If
