@@ -282,6 +282,10 @@ Public Class ProcessorsTests
         Dim notNumeric = documents.GetBookTypeAutoRollInfo("A", "99", 100, True, True, False, 100, 3, IncrementTypes.Pages, False, "", Nothing)
         Assert.False(notNumeric.BookNumberRolled)
         Assert.Equal(100, notNumeric.BookTypeNextAvailablePage)
+
+        Dim belowMax = documents.GetBookTypeAutoRollInfo("12", "40", 41, True, False, False, 100, 1, IncrementTypes.PerDocument, False, "", Nothing)
+        Assert.Equal({"12", "40", "12", "41"}, {belowMax.DocumentBookNumber, belowMax.DocumentPageNumber, belowMax.BookTypeNextBookNumber.ToString(), belowMax.BookTypeNextAvailablePage.ToString()})
+        Assert.False(belowMax.BookNumberRolled)
     End Sub
 
     <Fact>

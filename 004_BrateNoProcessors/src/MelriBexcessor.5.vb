@@ -367,7 +367,7 @@ Partial Public Class MelriBexcessor
                         info.BookTypeNextBookNumber += 1
                         info.BookTypeNextAvailablePage = 1
                     End If
-                Else
+                ElseIf meetsMaxLimit Then
                     info.BookTypeNextBookNumber = CInt(currentBookNumber) + 1
                     info.BookTypeNextAvailablePage = 1
 
