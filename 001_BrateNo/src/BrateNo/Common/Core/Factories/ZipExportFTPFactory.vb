@@ -51,7 +51,7 @@ Public Class ZipExportFTPFactory : Inherits AExternalFactory
         Try
             ' itemToSend must be a MemoryStream; its bytes are sent, its Position is left alone.
             Dim exportData = CType(DirectCast(itemToSend, Object), MemoryStream).ToArray()
-            Dim fileName = If(String.IsNullOrWhiteSpace(_remoteFileName), "BrateNo Export " & Format(Now(), "MM-dd-yyyy hhmmss") & ".zip", _remoteFileName)
+            Dim fileName = If(String.IsNullOrWhiteSpace(_remoteFileName), "BrateNo Export " & Format(Now(), "MM-dd-yyyy HHmmss") & ".zip", _remoteFileName)
             Dim address = _ftpCredentials.Address.Trim()
             If Not address.StartsWith("ftp://", StringComparison.OrdinalIgnoreCase) Then address = "ftp://" & address
             Dim target As New UriBuilder(address.TrimEnd("/"c) & "/" & fileName)
