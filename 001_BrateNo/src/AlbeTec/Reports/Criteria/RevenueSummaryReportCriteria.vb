@@ -51,10 +51,10 @@ Namespace AlbeTec.Reports.Criteria
                 expression = _AppendExpression(expression, rightSide, DEFAULT_SEARCH_OPERATOR)
             End If
 
-            ' A begin date without an end date matches only rows whose timestamp equals it
-            ' exactly, time included.
+            ' A begin date without an end date matches the receipts of that day.
             If BeginDate.HasValue AndAlso Not EndDate.HasValue Then
-                Dim rightSide As Expression(Of Func(Of RevenueSummaryReportItem, Boolean)) = Function(resultItem) resultItem.ReceiptDateTime = BeginDate.Value
+                Dim dayStart As Date = BeginDate.Value.Date
+                Dim rightSide As Expression(Of Func(Of RevenueSummaryReportItem, Boolean)) = Function(resultItem) resultItem.ReceiptDateTime >= dayStart AndAlso resultItem.ReceiptDateTime < dayStart.AddDays(1)
                 expression = _AppendExpression(expression, rightSide, DEFAULT_SEARCH_OPERATOR)
             End If
 
