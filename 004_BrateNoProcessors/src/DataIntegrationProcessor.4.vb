@@ -45,19 +45,19 @@ Partial Public Class DataIntegrationProcessor
                 ' validating analyze run still writes the analyze file. Any Step2Choice other
                 ' than AnalyzeImages or CreateDocuments falls into the update names.
                 If _wizardData.Step2Choice = DataIntegrationWizardStep2Choice.AnalyzeImages Then
-                    fileName = $"data_analyze_non_sequential_pages_{StartTime.ToString("yyyyMMddhhmmss")}.txt"
+                    fileName = $"data_analyze_non_sequential_pages_{StartTime.ToString("yyyyMMddHHmmss")}.txt"
                 Else
                     If args.IsValidating Then
                         If _wizardData.Step2Choice = DataIntegrationWizardStep2Choice.CreateDocuments Then
-                            fileName = $"data_create_validate_non_sequential_pages_{StartTime.ToString("yyyyMMddhhmmss")}.txt"
+                            fileName = $"data_create_validate_non_sequential_pages_{StartTime.ToString("yyyyMMddHHmmss")}.txt"
                         Else
-                            fileName = $"data_update_validate_non_sequential_pages_{StartTime.ToString("yyyyMMddhhmmss")}.txt"
+                            fileName = $"data_update_validate_non_sequential_pages_{StartTime.ToString("yyyyMMddHHmmss")}.txt"
                         End If
                     Else
                         If _wizardData.Step2Choice = DataIntegrationWizardStep2Choice.CreateDocuments Then
-                            fileName = $"data_create_non_sequential_pages_{StartTime.ToString("yyyyMMddhhmmss")}.txt"
+                            fileName = $"data_create_non_sequential_pages_{StartTime.ToString("yyyyMMddHHmmss")}.txt"
                         Else
-                            fileName = $"data_update_non_sequential_pages_{StartTime.ToString("yyyyMMddhhmmss")}.txt"
+                            fileName = $"data_update_non_sequential_pages_{StartTime.ToString("yyyyMMddHHmmss")}.txt"
                         End If
                     End If
                 End If
@@ -112,7 +112,7 @@ Partial Public Class DataIntegrationProcessor
                                                              results As ImageResults)
         If _wizardData IsNot Nothing AndAlso results IsNot Nothing Then
             If (results.NonSequentialPages.Any()) Then
-                Dim fileName As String = $"images_analyze_non_sequential_pages_{StartTime.ToString("yyyyMMddhhmmss")}.txt"
+                Dim fileName As String = $"images_analyze_non_sequential_pages_{StartTime.ToString("yyyyMMddHHmmss")}.txt"
                 ' Reports go to the output folder from the first settings page, and the file
                 ' name carries no sub-folder.
                 Dim outputFilePath As String = IO.Path.Combine(_wizardData.SharedSettingsPage1.OutputFileFolder, fileName)
@@ -165,7 +165,7 @@ Partial Public Class DataIntegrationProcessor
             ' documents missing from the data file. Any other Step1Choice writes nothing here.
             If _wizardData.Step1Choice = DataIntegrationWizardStep1Choice.CreateBatch AndAlso
                 results.DocumentsNotFoundInMelriBex.Any() Then
-                Dim fileName As String = $"images_analyze_docsnotfound_in_melribex_{StartTime.ToString("yyyyMMddhhmmss")}.txt"
+                Dim fileName As String = $"images_analyze_docsnotfound_in_melribex_{StartTime.ToString("yyyyMMddHHmmss")}.txt"
                 Dim outputFilePath As String = IO.Path.Combine(_wizardData.SharedSettingsPage1.OutputFileFolder, fileName)
 
                 Dim sb As New StringBuilder
@@ -208,7 +208,7 @@ Partial Public Class DataIntegrationProcessor
 
                 ' The prefix constants carry no stamp or extension; both are added here,
                 ' giving names of the form prefix_stamp.txt.
-                Dim fileName As String = $"{logFileNamePrefix}_{StartTime.ToString("yyyyMMddhhmmss")}.txt"
+                Dim fileName As String = $"{logFileNamePrefix}_{StartTime.ToString("yyyyMMddHHmmss")}.txt"
                 Dim outputFilePath As String = IO.Path.Combine(_wizardData.SharedSettingsPage1.OutputFileFolder, fileName)
 
                 Dim sb As New StringBuilder
@@ -251,7 +251,7 @@ Partial Public Class DataIntegrationProcessor
         _WriteAnalyzeImagesSourceDuplicateResults(args, results)
         _WriteAnalyzeImagesInvalidFileFormatResults(args, results)
 
-        Dim outputFileName As String = $"images_analyze_invalid_tif_files_{StartTime.ToString("yyyyMMddhhmmss")}.txt"
+        Dim outputFileName As String = $"images_analyze_invalid_tif_files_{StartTime.ToString("yyyyMMddHHmmss")}.txt"
         ' The invalid TIFF report gets its own stamped name here, and the trailing argument is
         ' passed as 0 explicitly.
         _WriteImagesInvalidTifFileResults(args.BaseTitle,
@@ -261,7 +261,7 @@ Partial Public Class DataIntegrationProcessor
                                           outputFileName,
                                           0)
 
-        outputFileName = $"images_analyze_multipage_tif_files_{StartTime.ToString("yyyyMMddhhmmss")}.txt"
+        outputFileName = $"images_analyze_multipage_tif_files_{StartTime.ToString("yyyyMMddHHmmss")}.txt"
         _WriteImagesMultipageTifFileResults(args.BaseTitle,
                                             args.SecondaryTitle,
                                             args.ConnectionText,
@@ -336,7 +336,7 @@ Partial Public Class DataIntegrationProcessor
                                                           results As ImageResults)
         If _wizardData IsNot Nothing AndAlso results IsNot Nothing Then
             If results.DuplicateSourceFiles.Any() Then
-                Dim fileName As String = $"images_analyze_duplicate_source_files_{StartTime.ToString("yyyyMMddhhmmss")}.txt"
+                Dim fileName As String = $"images_analyze_duplicate_source_files_{StartTime.ToString("yyyyMMddHHmmss")}.txt"
                 Dim outputFilePath As String = IO.Path.Combine(_wizardData.SharedSettingsPage1.OutputFileFolder, fileName)
 
                 Dim sb As New StringBuilder
