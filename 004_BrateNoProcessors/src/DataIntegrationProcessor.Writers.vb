@@ -70,9 +70,9 @@ Partial Public Class DataIntegrationProcessor
         If Not foundOrNotCreated Then Return
         Dim outputTxtFileName As String = String.Empty
         If _wizardData.Step2Choice = DataIntegrationWizardStep2Choice.AnalyzeCustomers Then
-            outputTxtFileName = $"customer_import_analyze_customers_found_{StartTime.ToString("yyyyMMddhhmmss")}.txt"
+            outputTxtFileName = $"customer_import_analyze_customers_found_{StartTime.ToString("yyyyMMddHHmmss")}.txt"
         ElseIf _wizardData.Step2Choice = DataIntegrationWizardStep2Choice.ImportCustomers Then
-            outputTxtFileName = $"{If(args.IsValidating, "customer_import_create_validate_customers_not_created", "customer_import_create_customers_not_created")}_{StartTime.ToString("yyyyMMddhhmmss")}.txt"
+            outputTxtFileName = $"{If(args.IsValidating, "customer_import_create_validate_customers_not_created", "customer_import_create_customers_not_created")}_{StartTime.ToString("yyyyMMddHHmmss")}.txt"
         End If
         Dim outputTxtFilePath As String = Path.Combine(_wizardData.SharedSettingsPage1.OutputFileFolder, outputTxtFileName)
         Dim sb As New StringBuilder
@@ -104,9 +104,9 @@ Partial Public Class DataIntegrationProcessor
         If Not notFoundOrToBeCreated Then Return
         Dim outputTxtFileName As String = String.Empty
         If _wizardData.Step2Choice = DataIntegrationWizardStep2Choice.AnalyzeCustomers Then
-            outputTxtFileName = $"customer_import_analyze_customers_not_found_{StartTime.ToString("yyyyMMddhhmmss")}.txt"
+            outputTxtFileName = $"customer_import_analyze_customers_not_found_{StartTime.ToString("yyyyMMddHHmmss")}.txt"
         ElseIf _wizardData.Step2Choice = DataIntegrationWizardStep2Choice.ImportCustomers Then
-            outputTxtFileName = $"{If(args.IsValidating, "customer_import_create_validate_customers_created", "customer_import_create_customers_created")}_{StartTime.ToString("yyyyMMddhhmmss")}.txt"
+            outputTxtFileName = $"{If(args.IsValidating, "customer_import_create_validate_customers_created", "customer_import_create_customers_created")}_{StartTime.ToString("yyyyMMddHHmmss")}.txt"
         End If
         Dim outputTxtFilePath As String = Path.Combine(_wizardData.SharedSettingsPage1.OutputFileFolder, outputTxtFileName)
         Dim sb As New StringBuilder
@@ -135,9 +135,9 @@ Partial Public Class DataIntegrationProcessor
         If results IsNot Nothing AndAlso _wizardData IsNot Nothing Then
             Dim fileName As String = String.Empty
             If _wizardData.Step2Choice = DataIntegrationWizardStep2Choice.AnalyzeInstrumentImport Then
-                fileName = $"instrument_import_analyze_{StartTime.ToString("yyyyMMddhhmmss")}.txt"
+                fileName = $"instrument_import_analyze_{StartTime.ToString("yyyyMMddHHmmss")}.txt"
             ElseIf _wizardData.Step2Choice = DataIntegrationWizardStep2Choice.CreateInstruments Then
-                fileName = $"instrument_import_create_{If(args.IsValidating, "validate_", String.Empty)}summary_{StartTime.ToString("yyyyMMddhhmmss")}.txt"
+                fileName = $"instrument_import_create_{If(args.IsValidating, "validate_", String.Empty)}summary_{StartTime.ToString("yyyyMMddHHmmss")}.txt"
             End If
 
             Dim outputFilePath As String = Path.Combine(_wizardData.SharedSettingsPage1.OutputFileFolder, fileName)
@@ -174,7 +174,7 @@ Partial Public Class DataIntegrationProcessor
             Exit Sub
         End If
 
-        Dim outputFileName = $"customer_import_analyze_missing_customer_name_{StartTime.ToString("yyyyMMddhhmmss")}.txt"
+        Dim outputFileName = $"customer_import_analyze_missing_customer_name_{StartTime.ToString("yyyyMMddHHmmss")}.txt"
 
         Dim outputFile = Path.Combine(_wizardData.SharedSettingsPage1.OutputFileFolder, outputFileName)
 
@@ -197,7 +197,7 @@ Partial Public Class DataIntegrationProcessor
     ''' </summary>
     Private Sub _WriteDataInvalidCitiesResults(args As DataIntegrationWizardDataArgs, results As DataIntegrationWorkerReadFileResults)
         If _wizardData IsNot Nothing AndAlso results IsNot Nothing Then
-            Dim fileName As String = $"{If(args.IsValidating, "data_validate_invalid_city_mappings", "data_invalid_city_mappings")}_{StartTime.ToString("yyyyMMddhhmmss")}.txt"
+            Dim fileName As String = $"{If(args.IsValidating, "data_validate_invalid_city_mappings", "data_invalid_city_mappings")}_{StartTime.ToString("yyyyMMddHHmmss")}.txt"
             Dim filePath As String = IO.Path.Combine(_wizardData.SharedSettingsPage1.OutputFileFolder, fileName)
             Dim stringBuilder As New Text.StringBuilder
             stringBuilder.AppendLine(Regex.Replace(GetFormattedReviewText(args.BaseTitle, args.SecondaryTitle, args.ConnectionText, True), "<.*?>", String.Empty))
@@ -239,7 +239,7 @@ Partial Public Class DataIntegrationProcessor
             Else
                 reportTitle = If(args.IsValidating, data_update_validate_duplicated_lines_file_name, data_update_duplicated_lines_file_name)
             End If
-            Dim reportOutputFilePath As String = IO.Path.Combine(_wizardData.SharedSettingsPage1.OutputFileFolder, $"{reportTitle}_{StartTime.ToString("yyyyMMddhhmmss")}.txt")
+            Dim reportOutputFilePath As String = IO.Path.Combine(_wizardData.SharedSettingsPage1.OutputFileFolder, $"{reportTitle}_{StartTime.ToString("yyyyMMddHHmmss")}.txt")
 
             Dim sb As New StringBuilder()
             sb.AppendLine(Regex.Replace(GetFormattedReviewText(args.BaseTitle, args.SecondaryTitle, args.ConnectionText, True), "<.*?>", String.Empty))
@@ -263,7 +263,7 @@ Partial Public Class DataIntegrationProcessor
             Dim reportTitle As String = If(_wizardData.Step2Choice = DataIntegrationWizardStep2Choice.AnalyzeData,
                                            "data_analyze_future_dates",
                                            If(args.IsValidating, "data_validate_future_dates", "data_future_dates"))
-            Dim reportOutputFilePath As String = IO.Path.Combine(_wizardData.SharedSettingsPage1.OutputFileFolder, $"{reportTitle}_{StartTime.ToString("yyyyMMddhhmmss")}.txt")
+            Dim reportOutputFilePath As String = IO.Path.Combine(_wizardData.SharedSettingsPage1.OutputFileFolder, $"{reportTitle}_{StartTime.ToString("yyyyMMddHHmmss")}.txt")
 
             Dim sb As New StringBuilder()
             sb.AppendLine(Regex.Replace(GetFormattedReviewText(args.BaseTitle, args.SecondaryTitle, args.ConnectionText, True), "<.*?>", String.Empty))
@@ -290,7 +290,7 @@ Partial Public Class DataIntegrationProcessor
             Dim reportTitle As String = If(_wizardData.Step2Choice = DataIntegrationWizardStep2Choice.AnalyzeData,
                                            "data_analyze_missing_related_documents",
                                            If(args.IsValidating, "data_validate_missing_related_documents", "data_missing_related_documents"))
-            Dim reportOutputFilePath As String = IO.Path.Combine(_wizardData.SharedSettingsPage1.OutputFileFolder, $"{reportTitle}_{StartTime.ToString("yyyyMMddhhmmss")}.txt")
+            Dim reportOutputFilePath As String = IO.Path.Combine(_wizardData.SharedSettingsPage1.OutputFileFolder, $"{reportTitle}_{StartTime.ToString("yyyyMMddHHmmss")}.txt")
 
             Dim sb As New StringBuilder()
             sb.AppendLine(Regex.Replace(GetFormattedReviewText(args.BaseTitle, args.SecondaryTitle, args.ConnectionText, True), "<.*?>", String.Empty))
@@ -318,7 +318,7 @@ Partial Public Class DataIntegrationProcessor
             Dim reportTitle As String = If(_wizardData.Step2Choice = DataIntegrationWizardStep2Choice.AnalyzeData,
                                            "data_analyze_truncated_fields",
                                            If(args.IsValidating, "data_validate_truncated_fields", "data_truncated_fields"))
-            Dim reportOutputFilePath As String = IO.Path.Combine(_wizardData.SharedSettingsPage1.OutputFileFolder, $"{reportTitle}_{StartTime.ToString("yyyyMMddhhmmss")}.txt")
+            Dim reportOutputFilePath As String = IO.Path.Combine(_wizardData.SharedSettingsPage1.OutputFileFolder, $"{reportTitle}_{StartTime.ToString("yyyyMMddHHmmss")}.txt")
 
             Dim sb As New StringBuilder()
             sb.AppendLine(Regex.Replace(GetFormattedReviewText(args.BaseTitle, args.SecondaryTitle, args.ConnectionText, True), "<.*?>", String.Empty))
@@ -347,7 +347,7 @@ Partial Public Class DataIntegrationProcessor
             Dim reportTitle As String = If(_wizardData.Step2Choice = DataIntegrationWizardStep2Choice.AnalyzeData,
                                            "data_analyze_invalid_data",
                                            If(args.IsValidating, "data_validate_invalid_data", "data_invalid_data"))
-            Dim reportOutputFilePath As String = IO.Path.Combine(_wizardData.SharedSettingsPage1.OutputFileFolder, $"{reportTitle}_{StartTime.ToString("yyyyMMddhhmmss")}.txt")
+            Dim reportOutputFilePath As String = IO.Path.Combine(_wizardData.SharedSettingsPage1.OutputFileFolder, $"{reportTitle}_{StartTime.ToString("yyyyMMddHHmmss")}.txt")
 
             Dim sb As New StringBuilder()
             sb.AppendLine(Regex.Replace(GetFormattedReviewText(args.BaseTitle, args.SecondaryTitle, args.ConnectionText, True), "<.*?>", String.Empty))
@@ -417,7 +417,7 @@ Partial Public Class DataIntegrationProcessor
             Return
         End If
 
-        Dim outputFilePath As String = IO.Path.Combine(_wizardData.SharedSettingsPage1.OutputFileFolder, $"{fileNamePrefix}_{StartTime.ToString("yyyyMMddhhmmss")}.txt")
+        Dim outputFilePath As String = IO.Path.Combine(_wizardData.SharedSettingsPage1.OutputFileFolder, $"{fileNamePrefix}_{StartTime.ToString("yyyyMMddHHmmss")}.txt")
         Dim sb As New StringBuilder
         sb.AppendLine(Regex.Replace(GetFormattedReviewText(args.BaseTitle, args.SecondaryTitle, args.ConnectionText, True), "<.*?>", String.Empty))
         sb.AppendLine(countLine)
@@ -431,7 +431,7 @@ Partial Public Class DataIntegrationProcessor
     ''' </summary>
     Private Sub _WriteAnalyzeImagesInvalidFileFormatResults(args As DataIntegrationWizardDataArgs, results As ImageResults)
         If _wizardData IsNot Nothing AndAlso results IsNot Nothing AndAlso results.ImagesWithInvalidFileNameFormats.Any() Then
-            Dim fileName As String = $"images_analyze_invalid_file_name_formats_{StartTime.ToString("yyyyMMddhhmmss")}.txt"
+            Dim fileName As String = $"images_analyze_invalid_file_name_formats_{StartTime.ToString("yyyyMMddHHmmss")}.txt"
             Dim outputFilePath As String = IO.Path.Combine(_wizardData.SharedSettingsPage1.OutputFileFolder, fileName)
 
             Dim sb As New StringBuilder
@@ -460,11 +460,11 @@ Partial Public Class DataIntegrationProcessor
         If results.Documents.Any(Function(doc) doc.ImagesWithInvalidFileNameFormats.Any()) Then
             Dim outputFileName As String
             If _wizardData.Step2Choice = DataIntegrationWizardStep2Choice.IMAGES_ONLY_CREATE_NEW Then
-                outputFileName = $"data_analyze_invalid_image_file_name_formats_{StartTime.ToString("yyyyMMddhhmmss")}.txt"
+                outputFileName = $"data_analyze_invalid_image_file_name_formats_{StartTime.ToString("yyyyMMddHHmmss")}.txt"
             ElseIf _wizardData.Step2Choice = DataIntegrationWizardStep2Choice.IMAGES_AND_DATA_CREATE_NEW Then
-                outputFileName = $"data_create_{If(args.IsValidating, "validate_", String.Empty)}invalid_image_file_name_formats_{StartTime.ToString("yyyyMMddhhmmss")}.txt"
+                outputFileName = $"data_create_{If(args.IsValidating, "validate_", String.Empty)}invalid_image_file_name_formats_{StartTime.ToString("yyyyMMddHHmmss")}.txt"
             Else
-                outputFileName = $"data_update_{If(args.IsValidating, "validate_", String.Empty)}invalid_image_file_name_formats_{StartTime.ToString("yyyyMMddhhmmss")}.txt"
+                outputFileName = $"data_update_{If(args.IsValidating, "validate_", String.Empty)}invalid_image_file_name_formats_{StartTime.ToString("yyyyMMddHHmmss")}.txt"
             End If
             Dim filePath As String = Path.Combine(_wizardData.SharedSettingsPage1.OutputFileFolder, outputFileName)
 
@@ -500,7 +500,7 @@ Partial Public Class DataIntegrationProcessor
         Else
             reportTitle = If(args.IsValidating, data_update_validate_missing_legal_indexing, data_update_missing_legal_indexing)
         End If
-        Dim filePath As String = IO.Path.Combine(_wizardData.SharedSettingsPage1.OutputFileFolder, $"{reportTitle}_{StartTime.ToString("yyyyMMddhhmmss")}.txt")
+        Dim filePath As String = IO.Path.Combine(_wizardData.SharedSettingsPage1.OutputFileFolder, $"{reportTitle}_{StartTime.ToString("yyyyMMddHHmmss")}.txt")
 
         Dim documents = results.Documents.Where(Function(doc) doc.LegalsWithMissingSubdivisions > 0 OrElse doc.LegalsWithMissingCities > 0).OrderBy(Function(doc) doc.DocumentNumber).ToList()
 
@@ -606,7 +606,7 @@ Partial Public Class DataIntegrationProcessor
         Dim notFound = results.Documents.Where(Function(item) Not item.WasFoundInSystemOrSource).OrderBy(Function(item) item.DocumentNumber).ToList()
         If Not notFound.Any() Then Exit Sub
 
-        Dim filePath As String = Path.Combine(_wizardData.SharedSettingsPage1.OutputFileFolder, $"{data_analyze_docsnotfound_file_name}_{StartTime.ToString("yyyyMMddhhmmss")}.txt")
+        Dim filePath As String = Path.Combine(_wizardData.SharedSettingsPage1.OutputFileFolder, $"{data_analyze_docsnotfound_file_name}_{StartTime.ToString("yyyyMMddHHmmss")}.txt")
         Dim sb As New StringBuilder
         sb.AppendLine(Regex.Replace(GetFormattedReviewText(args.BaseTitle, args.SecondaryTitle, args.ConnectionText, True), "<.*?>", String.Empty))
         sb.AppendLine($"Number of documents not found in MelriBex (Doc # + Department): {notFound.Count.ToString("N0")}")
@@ -630,7 +630,7 @@ Partial Public Class DataIntegrationProcessor
         If Not Directory.Exists(_wizardData.SharedSettingsPage1.OutputFileFolder) Then
             Directory.CreateDirectory(_wizardData.SharedSettingsPage1.OutputFileFolder)
         End If
-        Dim filePath As String = Path.Combine(_wizardData.SharedSettingsPage1.OutputFileFolder, $"images_analyze_{StartTime.ToString("yyyyMMddhhmmss")}.txt")
+        Dim filePath As String = Path.Combine(_wizardData.SharedSettingsPage1.OutputFileFolder, $"images_analyze_{StartTime.ToString("yyyyMMddHHmmss")}.txt")
 
         Dim sb As New StringBuilder
         sb.AppendLine(Regex.Replace(GetFormattedReviewText(args.BaseTitle, args.SecondaryTitle, args.ConnectionText, True), "<.*?>", String.Empty))
@@ -662,7 +662,7 @@ Partial Public Class DataIntegrationProcessor
         If Not Directory.Exists(_wizardData.SharedSettingsPage1.OutputFileFolder) Then
             Directory.CreateDirectory(_wizardData.SharedSettingsPage1.OutputFileFolder)
         End If
-        Dim fileName As String = $"images_{If(_wizardData.Step2Choice = DataIntegrationWizardStep2Choice.ImagesOnlyAttachToExistingDocumentsRemoveFromSourceDirectory, "remove_and_attach_", "attach_")}{If(args.IsValidating, "validate_", String.Empty)}summary_{StartTime.ToString("yyyyMMddhhmmss")}.txt"
+        Dim fileName As String = $"images_{If(_wizardData.Step2Choice = DataIntegrationWizardStep2Choice.ImagesOnlyAttachToExistingDocumentsRemoveFromSourceDirectory, "remove_and_attach_", "attach_")}{If(args.IsValidating, "validate_", String.Empty)}summary_{StartTime.ToString("yyyyMMddHHmmss")}.txt"
         Dim filePath As String = Path.Combine(_wizardData.SharedSettingsPage1.OutputFileFolder, fileName)
         Dim documents = _imagesOnlyAttachToExistingResults.DocumentsFromImages
 
