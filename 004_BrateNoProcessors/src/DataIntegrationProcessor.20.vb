@@ -26,15 +26,15 @@ Partial Public Class DataIntegrationProcessor
             If _wizardData.Step2Choice = Common.Enums.DataIntegrationWizardStep2Choice.EnterDocsFoundCreateDocsNotFound Then
                 ' This choice always uses the validate file name, whether or not the run is
                 ' validating.
-                fileName = String.Format("{0}_{1}.txt", data_validate_docs_found_file_name, StartTime.ToString("yyyyMMddhhmmss"))
+                fileName = String.Format("{0}_{1}.txt", data_validate_docs_found_file_name, StartTime.ToString("yyyyMMddHHmmss"))
             ElseIf _wizardData.Step2Choice = Common.Enums.DataIntegrationWizardStep2Choice.EnterDocsFoundIgnoreDocsNotFound Then
-                fileName = String.Format("{0}_{1}.txt", If(args.IsValidating, data_validate_docs_not_created_file_name, data_docs_not_created_file_name), StartTime.ToString("yyyyMMddhhmmss"))
+                fileName = String.Format("{0}_{1}.txt", If(args.IsValidating, data_validate_docs_not_created_file_name, data_docs_not_created_file_name), StartTime.ToString("yyyyMMddHHmmss"))
 
             ElseIf _wizardData.Step2Choice = Common.Enums.DataIntegrationWizardStep2Choice.ReplaceValuesWithData OrElse _wizardData.Step2Choice = Common.Enums.DataIntegrationWizardStep2Choice.MergeValuesWithData Then
-                fileName = String.Format("{0}_{1}.txt", If(args.IsValidating, data_validate_docs_updated_file_name, data_docs_updated_file_name), StartTime.ToString("yyyyMMddhhmmss"))
+                fileName = String.Format("{0}_{1}.txt", If(args.IsValidating, data_validate_docs_updated_file_name, data_docs_updated_file_name), StartTime.ToString("yyyyMMddHHmmss"))
 
             ElseIf _wizardData.Step2Choice = Common.Enums.DataIntegrationWizardStep2Choice.ReplaceFoundDocsDeleteDocsNotFound Then
-                fileName = String.Format("{0}_{1}.txt", If(args.IsValidating, data_validate_docs_deleted_file_name, data_docs_deleted_file_name), StartTime.ToString("yyyyMMddhhmmss"))
+                fileName = String.Format("{0}_{1}.txt", If(args.IsValidating, data_validate_docs_deleted_file_name, data_docs_deleted_file_name), StartTime.ToString("yyyyMMddHHmmss"))
             End If
 
             Dim filePath = IO.Path.Combine(_wizardData.SharedSettingsPage1.OutputFileFolder, fileName)
