@@ -46,22 +46,22 @@ Partial Public Class DataIntegrationProcessor
                 Case DataIntegrationWizardStep2Choice.OnlyAnalyzeFile, DataIntegrationWizardStep2Choice.AnalyzeData
                     ' The analyze summary never gets a "validate_" part, because its name does
                     ' not depend on args.IsValidating.
-                    outputFileName = String.Format("data_analyze_{0}.txt", StartTime.ToString("yyyyMMddhhmmss"))
+                    outputFileName = String.Format("data_analyze_{0}.txt", StartTime.ToString("yyyyMMddHHmmss"))
 
                 Case DataIntegrationWizardStep2Choice.CreateProfiles, DataIntegrationWizardStep2Choice.Create
                     ' Validation only inserts "validate_" before "summary", giving names such
                     ' as "data_create_validate_summary_<stamp>.txt" beside
                     ' "data_create_summary_<stamp>.txt" for a real run.
-                    outputFileName = String.Format("data_create_{0}summary_{1}.txt", If(args.IsValidating, "validate_", String.Empty), StartTime.ToString("yyyyMMddhhmmss"))
+                    outputFileName = String.Format("data_create_{0}summary_{1}.txt", If(args.IsValidating, "validate_", String.Empty), StartTime.ToString("yyyyMMddHHmmss"))
 
                 ' Both update choices share one file name prefix and, further down, one
                 ' section of the summary.
                 Case DataIntegrationWizardStep2Choice.UpdateExistingProfiles, DataIntegrationWizardStep2Choice.UpdateOrCreateProfiles,
                      DataIntegrationWizardStep2Choice.updateDataOnly, DataIntegrationWizardStep2Choice.UpdateDocumentAndData, DataIntegrationWizardStep2Choice.UpdateDataOnlyIfExists
-                    outputFileName = String.Format("data_update_{0}summary_{1}.txt", If(args.IsValidating, "validate_", String.Empty), StartTime.ToString("yyyyMMddhhmmss"))
+                    outputFileName = String.Format("data_update_{0}summary_{1}.txt", If(args.IsValidating, "validate_", String.Empty), StartTime.ToString("yyyyMMddHHmmss"))
 
                 Case DataIntegrationWizardStep2Choice.DeleteProfiles
-                    outputFileName = String.Format("data_delete_{0}summary_{1}.txt", If(args.IsValidating, "validate_", String.Empty), StartTime.ToString("yyyyMMddhhmmss"))
+                    outputFileName = String.Format("data_delete_{0}summary_{1}.txt", If(args.IsValidating, "validate_", String.Empty), StartTime.ToString("yyyyMMddHHmmss"))
             End Select
 
             Dim outputFilePath = IOPath.Combine(_wizardData.SharedSettingsPage1.OutputFileFolder, outputFileName)
