@@ -21,6 +21,7 @@ Imports BrateNo.Common.Events
 Partial Public Class DataIntegrationProcessor
 #Region " Private Members "
 
+	Private _instrumentImportFieldCount As Integer
 
 #End Region
 
@@ -36,7 +37,7 @@ Partial Public Class DataIntegrationProcessor
 		If _wizardData IsNot Nothing AndAlso results IsNot Nothing Then
 			' Every report from one run shares StartTime in its name, so files from the same run
 			' sort together.
-			Dim summaryFileName As String = String.Format("{0}_{1}.txt", "customer_import_analyze_lines_with_incorrect_field_count", Me.StartTime.ToString("yyyyMMddhhmmss"))
+			Dim summaryFileName As String = String.Format("{0}_{1}.txt", "customer_import_analyze_lines_with_incorrect_field_count", Me.StartTime.ToString("yyyyMMddHHmmss"))
 			Dim summaryOutputFilePath As String = IO.Path.Combine(_wizardData.SharedSettingsPage1.OutputFileFolder, summaryFileName)
 
 			Dim sb As New Text.StringBuilder()
@@ -89,7 +90,7 @@ Partial Public Class DataIntegrationProcessor
 					End If
 				End If
 
-				Dim reportFileName As String = String.Format("{0}_{1}.txt", reportTitle, Me.StartTime.ToString("yyyyMMddhhmmss"))
+				Dim reportFileName As String = String.Format("{0}_{1}.txt", reportTitle, Me.StartTime.ToString("yyyyMMddHHmmss"))
 				Dim reportOutputFilePath As String = IO.Path.Combine(_wizardData.SharedSettingsPage1.OutputFileFolder, reportFileName)
 
 				Dim sb As New Text.StringBuilder()
@@ -120,12 +121,12 @@ Partial Public Class DataIntegrationProcessor
 			If results.TruncatedFields.Any Then
 				Dim reportFileName As String
 				If _wizardData.Step2Choice = DataIntegrationWizardStep2Choice.AnalyzeCustomers Then
-					reportFileName = String.Format("customer_import_analyze_truncated_fields_{0}.txt", Me.StartTime.ToString("yyyyMMddhhmmss"))
+					reportFileName = String.Format("customer_import_analyze_truncated_fields_{0}.txt", Me.StartTime.ToString("yyyyMMddHHmmss"))
 				ElseIf _wizardData.Step2Choice = DataIntegrationWizardStep2Choice.ImportCustomers Then
 					If args.IsValidating Then
-						reportFileName = String.Format("customer_import_create_validate_truncated_fields_{0}.txt", Me.StartTime.ToString("yyyyMMddhhmmss"))
+						reportFileName = String.Format("customer_import_create_validate_truncated_fields_{0}.txt", Me.StartTime.ToString("yyyyMMddHHmmss"))
 					Else
-						reportFileName = String.Format("customer_import_create_truncated_fields_{0}.txt", Me.StartTime.ToString("yyyyMMddhhmmss"))
+						reportFileName = String.Format("customer_import_create_truncated_fields_{0}.txt", Me.StartTime.ToString("yyyyMMddHHmmss"))
 					End If
 				End If
 
@@ -164,12 +165,12 @@ Partial Public Class DataIntegrationProcessor
 			If results.InvalidFields.Any Then
 				Dim reportFileName As String
 				If _wizardData.Step2Choice = DataIntegrationWizardStep2Choice.AnalyzeCustomers Then
-					reportFileName = String.Format("customer_import_analyze_invalid_data_{0}.txt", Me.StartTime.ToString("yyyyMMddhhmmss"))
+					reportFileName = String.Format("customer_import_analyze_invalid_data_{0}.txt", Me.StartTime.ToString("yyyyMMddHHmmss"))
 				ElseIf _wizardData.Step2Choice = DataIntegrationWizardStep2Choice.ImportCustomers Then
 					If args.IsValidating Then
-						reportFileName = String.Format("customer_import_create_validate_invalid_data_{0}.txt", Me.StartTime.ToString("yyyyMMddhhmmss"))
+						reportFileName = String.Format("customer_import_create_validate_invalid_data_{0}.txt", Me.StartTime.ToString("yyyyMMddHHmmss"))
 					Else
-						reportFileName = String.Format("customer_import_create_invalid_data_{0}.txt", Me.StartTime.ToString("yyyyMMddhhmmss"))
+						reportFileName = String.Format("customer_import_create_invalid_data_{0}.txt", Me.StartTime.ToString("yyyyMMddHHmmss"))
 					End If
 				End If
 
@@ -218,6 +219,7 @@ Partial Public Class DataIntegrationProcessor
 		Dim results As New DataIntegrationWizard.DataIntegrationWorkerImportInstrumentResults()
 
 		Dim counter As Integer
+		_instrumentImportFieldCount = 0
 		' ReadLines streams the file one line at a time. On cancellation the loop stops and the
 		' results gathered so far are returned.
 		For Each line In System.IO.File.ReadLines(_wizardData.SharedSettingsPage1.DataFile)
@@ -262,8 +264,8 @@ Partial Public Class DataIntegrationProcessor
 																				vbTab,
 																				_wizardData.SharedSettingsPage1.DataFileDelimiter)))
 
-		Dim fieldCount As Integer 'get the field count from the header or the first row as a template to compare against
-		If fieldCount = 0 Then fieldCount = fields.Length
+		If _instrumentImportFieldCount = 0 Then _instrumentImportFieldCount = fields.Length
+		Dim fieldCount As Integer = _instrumentImportFieldCount 'the first row's field count, kept for the run as a template to compare against
 
 		Dim instrumentIdentifierField As DataIntegrationWizardMappedField
 		' SingleOrDefault gives Nothing when no column is mapped to the field and throws when more
