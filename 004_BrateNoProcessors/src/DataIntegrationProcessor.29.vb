@@ -44,11 +44,11 @@ Partial Public Class DataIntegrationProcessor
         If _wizardData.Step2Choice = DataIntegrationWizardStep2Choice.AnalyzeInstrumentImport Then
             ' Every report in a run uses the same StartTime suffix, which groups the files of
             ' one run together in the output folder.
-            outputTxtFileName = $"{"instrument_import_analyze_instruments_not_found"}_{StartTime.ToString("yyyyMMddhhmmss")}.txt"
+            outputTxtFileName = $"{"instrument_import_analyze_instruments_not_found"}_{StartTime.ToString("yyyyMMddHHmmss")}.txt"
         ElseIf _wizardData.Step2Choice = DataIntegrationWizardStep2Choice.CreateInstruments Then
             ' Validate and real runs get different prefixes, so both reports can sit in the
             ' same folder without sharing a name.
-            outputTxtFileName = $"{If(args.IsValidating, "instrument_import_create_validate_instruments_created", "instrument_import_create_instruments_created")}_{StartTime.ToString("yyyyMMddhhmmss")}.txt"
+            outputTxtFileName = $"{If(args.IsValidating, "instrument_import_create_validate_instruments_created", "instrument_import_create_instruments_created")}_{StartTime.ToString("yyyyMMddHHmmss")}.txt"
         End If
         Dim outputTxtFilePath As String = Path.Combine(_wizardData.SharedSettingsPage1.OutputFileFolder, outputTxtFileName)
         Dim sb As New StringBuilder
@@ -82,7 +82,7 @@ Partial Public Class DataIntegrationProcessor
     ''' </summary>
     Private Sub _WriteAnalyzeImportInstrumentsIncorrectFieldCountResults(args As DataIntegrationWizardDataArgs, results As DataIntegrationWorkerImportInstrumentResults)
         If _wizardData Is Nothing OrElse results Is Nothing Then Return
-        Dim outputTxtFileName = $"{"instrument_import_analyze_lines_with_incorrect_field_count"}_{StartTime.ToString("yyyyMMddhhmmss")}.txt"
+        Dim outputTxtFileName = $"{"instrument_import_analyze_lines_with_incorrect_field_count"}_{StartTime.ToString("yyyyMMddHHmmss")}.txt"
         Dim outputTxtFilePath As String = Path.Combine(_wizardData.SharedSettingsPage1.OutputFileFolder, outputTxtFileName)
         Dim sb As New StringBuilder
         Dim review_output As String =
@@ -118,7 +118,7 @@ Partial Public Class DataIntegrationProcessor
             ' stay apart.
             outputtxtFileName = If(args.IsValidating, "instrument_import_create_validate_duplicated_lines", "instrument_import_create_duplicated_lines_file_name")
         End If
-        outputtxtFileName = $"{outputtxtFileName}_{StartTime.ToString("yyyyMMddhhmmss")}.txt"
+        outputtxtFileName = $"{outputtxtFileName}_{StartTime.ToString("yyyyMMddHHmmss")}.txt"
         Dim outputTxtFilePath As String = Path.Combine(_wizardData.SharedSettingsPage1.OutputFileFolder, outputtxtFileName)
         Dim sb As New StringBuilder
         Dim review_output As String =
@@ -139,9 +139,9 @@ Partial Public Class DataIntegrationProcessor
         If Not results.TruncatedFields.Any Then Return
         Dim outputTxtFileName As String = Nothing
         If _wizardData.Step2Choice = DataIntegrationWizardStep2Choice.AnalyzeInstrumentImport Then
-            outputTxtFileName = $"instrument_import_analyze_truncated_fields_{StartTime.ToString("yyyyMMddhhmmss")}.txt"
+            outputTxtFileName = $"instrument_import_analyze_truncated_fields_{StartTime.ToString("yyyyMMddHHmmss")}.txt"
         ElseIf _wizardData.Step2Choice = DataIntegrationWizardStep2Choice.CreateInstruments Then
-            outputTxtFileName = If(args.IsValidating, $"instrument_import_create_validate_truncated_fields_{StartTime.ToString("yyyyMMddhhmmss")}.txt", $"instrument_import_create_truncated_fields_{StartTime.ToString("yyyyMMddhhmmss")}.txt")
+            outputTxtFileName = If(args.IsValidating, $"instrument_import_create_validate_truncated_fields_{StartTime.ToString("yyyyMMddHHmmss")}.txt", $"instrument_import_create_truncated_fields_{StartTime.ToString("yyyyMMddHHmmss")}.txt")
         End If
         Dim outputTxtFilePath As String = Path.Combine(_wizardData.SharedSettingsPage1.OutputFileFolder, outputTxtFileName)
         Dim sb As New StringBuilder
@@ -169,9 +169,9 @@ Partial Public Class DataIntegrationProcessor
         If Not results.InvalidFields.Any Then Return
         Dim outputTxtFileName As String = Nothing
         If _wizardData.Step2Choice = DataIntegrationWizardStep2Choice.AnalyzeInstrumentImport Then
-            outputTxtFileName = $"instrument_import_analyze_invalid_data_{StartTime.ToString("yyyyMMddhhmmss")}.txt"
+            outputTxtFileName = $"instrument_import_analyze_invalid_data_{StartTime.ToString("yyyyMMddHHmmss")}.txt"
         ElseIf _wizardData.Step2Choice = DataIntegrationWizardStep2Choice.CreateInstruments Then
-            outputTxtFileName = If(args.IsValidating, $"instrument_import_create_validate_invalid_data_{StartTime.ToString("yyyyMMddhhmmss")}.txt", $"instrument_import_create_invalid_data_{StartTime.ToString("yyyyMMddhhmmss")}.txt")
+            outputTxtFileName = If(args.IsValidating, $"instrument_import_create_validate_invalid_data_{StartTime.ToString("yyyyMMddHHmmss")}.txt", $"instrument_import_create_invalid_data_{StartTime.ToString("yyyyMMddHHmmss")}.txt")
         End If
         Dim outputTxtFilePath As String = Path.Combine(_wizardData.SharedSettingsPage1.OutputFileFolder, outputTxtFileName)
         Dim sb As New StringBuilder
@@ -203,9 +203,9 @@ Partial Public Class DataIntegrationProcessor
         If Not results.ModifiedFields.Any Then Return
         Dim outputTxtFileName As String = Nothing
         If _wizardData.Step2Choice = DataIntegrationWizardStep2Choice.AnalyzeInstrumentImport Then
-            outputTxtFileName = $"instrument_import_analyze_modified_fields_{StartTime.ToString("yyyyMMddhhmmss")}.txt"
+            outputTxtFileName = $"instrument_import_analyze_modified_fields_{StartTime.ToString("yyyyMMddHHmmss")}.txt"
         ElseIf _wizardData.Step2Choice = DataIntegrationWizardStep2Choice.CreateInstruments Then
-            outputTxtFileName = If(args.IsValidating, $"instrument_import_create_validate_modified_fields_{StartTime.ToString("yyyyMMddhhmmss")}.txt", $"instrument_import_create_modified_fields_{StartTime.ToString("yyyyMMddhhmmss")}.txt")
+            outputTxtFileName = If(args.IsValidating, $"instrument_import_create_validate_modified_fields_{StartTime.ToString("yyyyMMddHHmmss")}.txt", $"instrument_import_create_modified_fields_{StartTime.ToString("yyyyMMddHHmmss")}.txt")
         End If
         Dim outputTxtFilePath As String = Path.Combine(_wizardData.SharedSettingsPage1.OutputFileFolder, outputTxtFileName)
         Dim sb As New StringBuilder
