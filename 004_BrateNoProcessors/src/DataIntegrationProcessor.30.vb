@@ -38,11 +38,11 @@ Partial Public Class DataIntegrationProcessor
         End If
         Dim resultsFileName As String = String.Empty
         If _wizardData.Step2Choice = DataIntegrationWizardStep2Choice.AnalyzeCityData Then
-            resultsFileName = String.Format("city_import_analyze_{0}.txt", Me.StartTime.ToString("yyyyMMddhhmmss"))
+            resultsFileName = String.Format("city_import_analyze_{0}.txt", Me.StartTime.ToString("yyyyMMddHHmmss"))
         ElseIf _wizardData.Step2Choice = DataIntegrationWizardStep2Choice.ImportCityData Then
             ' A validation run inserts "validate_" into the name, e.g.
             ' "city_import_create_validate_summary_<timestamp>.txt".
-            resultsFileName = String.Format("city_import_create_{0}summary_{1}.txt", If(args.IsValidating, "validate_", String.Empty), Me.StartTime.ToString("yyyyMMddhhmmss"))
+            resultsFileName = String.Format("city_import_create_{0}summary_{1}.txt", If(args.IsValidating, "validate_", String.Empty), Me.StartTime.ToString("yyyyMMddHHmmss"))
         End If
         Dim resultsFilePath As String = Path.Combine(_wizardData.SharedSettingsPage1.OutputFileFolder, resultsFileName)
         Dim resultsText As New StringBuilder
@@ -75,10 +75,13 @@ Partial Public Class DataIntegrationProcessor
         _WriteAllTextToFile(resultsText.ToString, resultsFilePath)
     End Sub
 
+    Private _subdivisionImportFieldCount As Integer
+
     <ExcludeFromCodeCoverage(ExcludeFromCodeCoverageReasons.ProbablyNotTestable)>
     Private Function _ReadSubdivisionImportFile(ByVal isValidating As Boolean) As DataIntegrationWorkerImportSubdivisionResults
         Dim results As New DataIntegrationWorkerImportSubdivisionResults
         Dim lineIndex As Integer
+        _subdivisionImportFieldCount = 0
         ' File.ReadLines streams the file one line at a time. Cancelling stops at the next
         ' line and returns the partial results gathered so far.
         For Each currentLine In File.ReadLines(_wizardData.SharedSettingsPage1.DataFile)
@@ -114,10 +117,10 @@ Partial Public Class DataIntegrationProcessor
         ' first character alone.
         Dim lineParts() As String = currentLine.Split(CChar(If(_wizardData.SharedSettingsPage1.DataFileDelimiter.Equals("vbtab", StringComparison.OrdinalIgnoreCase),
                                                           vbTab, _wizardData.SharedSettingsPage1.DataFileDelimiter)))
-        Dim expectedNumberOfFields As Integer
-        If expectedNumberOfFields = 0 Then
-            expectedNumberOfFields = lineParts.Length
+        If _subdivisionImportFieldCount = 0 Then
+            _subdivisionImportFieldCount = lineParts.Length
         End If
+        Dim expectedNumberOfFields As Integer = _subdivisionImportFieldCount
         Dim subdivisionIdProvided As Boolean
         ' SingleOrDefault throws if a field is mapped more than once, so each MelriBex
         ' field may be mapped at most once.
