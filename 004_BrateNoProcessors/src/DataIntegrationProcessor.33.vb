@@ -32,9 +32,9 @@ Partial Public Class DataIntegrationProcessor
 
         Dim filename As String = String.Empty
         If _wizardData.Step2Choice = DataIntegrationWizardStep2Choice.AnalyzeCityData Then
-            filename = $"subdivision_import_analyze_summary{StartTime.ToString("yyyyMMddhhmmss")}.txt"
+            filename = $"subdivision_import_analyze_summary{StartTime.ToString("yyyyMMddHHmmss")}.txt"
         ElseIf _wizardData.Step2Choice = DataIntegrationWizardStep2Choice.ImportCityData Then
-            filename = $"subdivision_import_create_{If(args.IsValidating, "validate_", String.Empty)}summary_{StartTime.ToString("yyyyMMddhhmmss")}.txt"
+            filename = $"subdivision_import_create_{If(args.IsValidating, "validate_", String.Empty)}summary_{StartTime.ToString("yyyyMMddHHmmss")}.txt"
         End If
 
         Dim outputFile = Path.Combine(_wizardData.SharedSettingsPage1.OutputFileFolder, filename)
