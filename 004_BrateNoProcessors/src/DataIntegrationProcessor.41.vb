@@ -24,9 +24,9 @@ Partial Public Class DataIntegrationProcessor
                 If _wizardData.Step2Choice = DataIntegrationWizardStep2Choice.AnalyzeReceiptData Then
                     ' The timestamp comes from StartTime, not the current clock, so every
                     ' report from one run shares the same suffix.
-                    workingFileName = $"create_receipts_analyze_receipts_not_created_{StartTime.ToString("yyyyMMddhhmmss")}.txt"
+                    workingFileName = $"create_receipts_analyze_receipts_not_created_{StartTime.ToString("yyyyMMddHHmmss")}.txt"
                 ElseIf _wizardData.Step2Choice = DataIntegrationWizardStep2Choice.CreateReceiptData Then
-                    workingFileName = $"create_receipts_{If(args.IsValidating, "validate_receipts_not_created", "receipts_not_created")}_{StartTime.ToString("yyyyMMddhhmmss")}.txt"
+                    workingFileName = $"create_receipts_{If(args.IsValidating, "validate_receipts_not_created", "receipts_not_created")}_{StartTime.ToString("yyyyMMddHHmmss")}.txt"
                 End If
 
 
@@ -98,7 +98,7 @@ Partial Public Class DataIntegrationProcessor
         If _wizardData IsNot Nothing AndAlso results IsNot Nothing Then
             ' Unlike the other reports, this file is written even when both lists are empty.
             ' In that case it holds only the title and zero counts.
-            Dim workingFileName = $"create_receipts_analyze_lines_with_incorrect_field_count_{StartTime.ToString("yyyyMMddhhmmss")}.txt"
+            Dim workingFileName = $"create_receipts_analyze_lines_with_incorrect_field_count_{StartTime.ToString("yyyyMMddHHmmss")}.txt"
 
             Dim filePath = IO.Path.Combine(_wizardData.SharedSettingsPage1.OutputFileFolder, workingFileName)
             Dim sb As New System.Text.StringBuilder
@@ -145,7 +145,7 @@ Partial Public Class DataIntegrationProcessor
                 End If
                 ' The shared timestamp and extension are added after the base name is chosen,
                 ' so every branch gets the same suffix.
-                workingFileName = $"{workingFileName}_{StartTime.ToString("yyyyMMddhhmmss")}.txt"
+                workingFileName = $"{workingFileName}_{StartTime.ToString("yyyyMMddHHmmss")}.txt"
                 Dim filePath = IO.Path.Combine(_wizardData.SharedSettingsPage1.OutputFileFolder, workingFileName)
                 Dim sb As New System.Text.StringBuilder
                 Dim plainTitle = System.Text.RegularExpressions.Regex.Replace(GetFormattedReviewText(args.BaseTitle, args.SecondaryTitle, args.ConnectionText, True), "<.*?>", String.Empty)
