@@ -42,12 +42,12 @@ Partial Public Class DataIntegrationProcessor
                 If _wizardData.Step2Choice = DataIntegrationWizardStep2Choice.AnalyzeReceiptData Then
                     ' The name is built from the run's StartTime, so reports from the same run
                     ' share a suffix.
-                    fileName = $"create_receipts_analyze_truncated_fields_{StartTime.ToString("yyyyMMddhhmmss")}.txt"
+                    fileName = $"create_receipts_analyze_truncated_fields_{StartTime.ToString("yyyyMMddHHmmss")}.txt"
                 ElseIf _wizardData.Step2Choice = DataIntegrationWizardStep2Choice.CreateReceiptData Then
                     If args.IsValidating Then
-                        fileName = $"create_receipts_create_validate_truncated_fields_{StartTime.ToString("yyyyMMddhhmmss")}.txt"
+                        fileName = $"create_receipts_create_validate_truncated_fields_{StartTime.ToString("yyyyMMddHHmmss")}.txt"
                     Else
-                        fileName = $"create_receipts_create_truncated_fields_{StartTime.ToString("yyyyMMddhhmmss")}.txt"
+                        fileName = $"create_receipts_create_truncated_fields_{StartTime.ToString("yyyyMMddHHmmss")}.txt"
                     End If
                 End If
                 Dim filePathAndName As String = Path.Combine(_wizardData.SharedSettingsPage1.OutputFileFolder,
@@ -95,12 +95,12 @@ Partial Public Class DataIntegrationProcessor
                 '-- Analyze Industry of Data (Step 2)
                 Dim fileName As String = Nothing
                 If _wizardData.Step2Choice = DataIntegrationWizardStep2Choice.AnalyzeReceiptData Then
-                    fileName = $"create_receipts_analyze_invalid_data_{StartTime.ToString("yyyyMMddhhmmss")}.txt"
+                    fileName = $"create_receipts_analyze_invalid_data_{StartTime.ToString("yyyyMMddHHmmss")}.txt"
                 ElseIf _wizardData.Step2Choice = DataIntegrationWizardStep2Choice.CreateReceiptData Then
                     If args.IsValidating Then
-                        fileName = $"create_receipts_create_validate_invalid_data_{StartTime.ToString("yyyyMMddhhmmss")}.txt"
+                        fileName = $"create_receipts_create_validate_invalid_data_{StartTime.ToString("yyyyMMddHHmmss")}.txt"
                     Else
-                        fileName = $"create_receipts_create_invalid_data_{StartTime.ToString("yyyyMMddhhmmss")}.txt"
+                        fileName = $"create_receipts_create_invalid_data_{StartTime.ToString("yyyyMMddHHmmss")}.txt"
                     End If
                 End If
                 Dim filePathAndName As String = Path.Combine(_wizardData.SharedSettingsPage1.OutputFileFolder,
