@@ -195,11 +195,7 @@ Public Class DashboardDal
         Dim dashboardId = currentUserDashboardWidgets.First.DashboardId
         Using db As New BrateNoDataContext(_connectionString)
             Using transaction = db.Database.BeginTransaction()
-                Dim existingWidgets As List(Of UserDashboardWidgetEntity) = (From userDashboardWidgets In db.UserDashboardWidgetEntities
-                                                                             Where userDashboardWidgets.DashboardId = dashboardId).ToList()
-
-                db.UserDashboardWidgetEntities.RemoveRange(existingWidgets)
-                db.SaveChanges()
+                _RemoveDashboardWidgets(db, dashboardId)
 
                 For Each widget In currentUserDashboardWidgets
                     db.UserDashboardWidgetEntities.Add(widget)
@@ -242,12 +238,16 @@ Public Class DashboardDal
     <ExcludeFromCodeCoverage(ExcludeFromCodeCoverageReasons.NotNeeded)>
     Public Sub RemoveDashboardWidgets(dashboardId As Long)
         Using db As New BrateNoDataContext(_connectionString)
-            Dim widgets As List(Of UserDashboardWidgetEntity) = (From userDashboardWidgets In db.UserDashboardWidgetEntities
-                                                                 Where userDashboardWidgets.DashboardId = dashboardId).ToList()
-
-            db.UserDashboardWidgetEntities.RemoveRange(widgets)
-            db.SaveChanges()
+            _RemoveDashboardWidgets(db, dashboardId)
         End Using
+    End Sub
+
+    Private Sub _RemoveDashboardWidgets(db As BrateNoDataContext, dashboardId As Long)
+        Dim widgets As List(Of UserDashboardWidgetEntity) = (From userDashboardWidgets In db.UserDashboardWidgetEntities
+                                                             Where userDashboardWidgets.DashboardId = dashboardId).ToList()
+
+        db.UserDashboardWidgetEntities.RemoveRange(widgets)
+        db.SaveChanges()
     End Sub
 
     Public Function GetDashboardWidgets(ByVal dashboardId As Long) As List(Of UserDashboardLoader)
