@@ -33,17 +33,7 @@ Namespace DAL
                     entity.DepartmentId = criteria.DepartmentId.Value
                 End If
 
-                ' Encrypted values are UTF-8 bytes turned into Base64 and then encrypted, so
-                ' reading one back means decrypting and then decoding Base64. A blank key stores
-                ' the value as plain text.
-                If Not String.IsNullOrWhiteSpace(criteria.EncryptionKey) Then
-                    Dim tempStream() As Byte = System.Text.Encoding.UTF8.GetBytes(criteria.OptionValue)
-                    Dim tempString As String = Convert.ToBase64String(tempStream)
-                    Dim security As New BrateNoSecUtil.Security()
-                    entity.OptionValue = security.Encrypt(tempString, criteria.EncryptionKey)
-                Else
-                    entity.OptionValue = criteria.OptionValue
-                End If
+                entity.OptionValue = _StoredOptionValue(criteria)
 
                 entity.OptionKey = criteria.OptionKey
                 DbContext.OptionEntities.Add(entity)
@@ -147,6 +137,20 @@ Namespace DAL
             End If
         End Sub
 
+        ''' <summary>
+        ''' Encrypted values are UTF-8 bytes turned into Base64 and then encrypted, so reading one
+        ''' back means decrypting and then decoding Base64. A blank key stores the value as plain text.
+        ''' </summary>
+        Private Shared Function _StoredOptionValue(criteria As OptionCriteria) As String
+            If Not String.IsNullOrWhiteSpace(criteria.EncryptionKey) Then
+                Dim tempStream() As Byte = System.Text.Encoding.UTF8.GetBytes(criteria.OptionValue)
+                Dim tempString As String = Convert.ToBase64String(tempStream)
+                Dim security As New BrateNoSecUtil.Security()
+                Return security.Encrypt(tempString, criteria.EncryptionKey)
+            End If
+            Return criteria.OptionValue
+        End Function
+
         Private Sub _SetOption(dbContext As BrateNoDataContext, criteria As OptionCriteria)
             Dim foundOptions As IQueryable(Of OptionEntity) = (From optionEntity In dbContext.OptionEntities
                                                                Where optionEntity.OptionKey = criteria.OptionKey
@@ -165,14 +169,7 @@ Namespace DAL
             Dim foundOption = foundOptions.SingleOrDefault()
             If foundOption IsNot Nothing Then
                 ' The value is encrypted as in AddOption when a key is given, else stored as given.
-                If Not String.IsNullOrWhiteSpace(criteria.EncryptionKey) Then
-                    Dim tempStream() As Byte = System.Text.Encoding.UTF8.GetBytes(criteria.OptionValue)
-                    Dim tempString As String = Convert.ToBase64String(tempStream)
-                    Dim security As New BrateNoSecUtil.Security()
-                    foundOption.OptionValue = security.Encrypt(tempString, criteria.EncryptionKey)
-                Else
-                    foundOption.OptionValue = criteria.OptionValue
-                End If
+                foundOption.OptionValue = _StoredOptionValue(criteria)
                 ' SaveChanges on a caller's context also commits any other changes that context is
                 ' tracking.
                 dbContext.SaveChanges()
