@@ -402,12 +402,7 @@ Partial Public Class DataIntegrationProcessor
                         If _wizardData.MappedFieldSettings.MappedFields.Any(Function(f) f.MappedMelriBexField IsNot Nothing AndAlso f.MappedMelriBexField.Field = 602) = False Then
                             args.Document.DateRecorded = New Date(args.Document.DateRecorded.Value.Year, args.Document.DateRecorded.Value.Month, args.Document.DateRecorded.Value.Day, _wizardData.SharedSettingsPage1.DefaultRecordTime.Hour, _wizardData.SharedSettingsPage1.DefaultRecordTime.Minute, _wizardData.SharedSettingsPage1.DefaultRecordTime.Second, _wizardData.SharedSettingsPage1.DefaultRecordTime.Millisecond)
                         ElseIf pendingRecordTime IsNot Nothing Then
-                            Dim pendingTimeValue As DateTime
-                            If DateTime.TryParse(pendingRecordTime, pendingTimeValue) Then
-                                args.Document.DateRecorded = New DateTime(args.Document.DateRecorded.Value.Year, args.Document.DateRecorded.Value.Month, args.Document.DateRecorded.Value.Day, pendingTimeValue.Hour, pendingTimeValue.Minute, pendingTimeValue.Second, pendingTimeValue.Millisecond)
-                            Else
-                                args.Document.DateRecorded = New DateTime(args.Document.DateRecorded.Value.Year, args.Document.DateRecorded.Value.Month, args.Document.DateRecorded.Value.Day, _wizardData.SharedSettingsPage1.DefaultRecordTime.Hour, _wizardData.SharedSettingsPage1.DefaultRecordTime.Minute, _wizardData.SharedSettingsPage1.DefaultRecordTime.Second, _wizardData.SharedSettingsPage1.DefaultRecordTime.Millisecond)
-                            End If
+                            _SetRecordTime(args.Document, pendingRecordTime)
                         End If
                     End If
                 ElseIf field.MappedMelriBexField.Field = 602 Then
@@ -415,15 +410,7 @@ Partial Public Class DataIntegrationProcessor
                     ' held for a 601 column that comes later to apply.
                     pendingRecordTime = fieldValue
                     If args.Document IsNot Nothing AndAlso args.Document.DateRecorded.HasValue Then
-                        Dim dateRecordedTimeValue As DateTime
-                        Dim isDateValid = DateTime.TryParse(fieldValue, dateRecordedTimeValue)
-
-                        If isDateValid Then
-                            args.Document.DateRecorded = New DateTime(args.Document.DateRecorded.Value.Year, args.Document.DateRecorded.Value.Month, args.Document.DateRecorded.Value.Day, dateRecordedTimeValue.Hour, dateRecordedTimeValue.Minute, dateRecordedTimeValue.Second, dateRecordedTimeValue.Millisecond)
-                        Else
-                            args.Document.DateRecorded = New DateTime(args.Document.DateRecorded.Value.Year, args.Document.DateRecorded.Value.Month, args.Document.DateRecorded.Value.Day, _wizardData.SharedSettingsPage1.DefaultRecordTime.Hour, _wizardData.SharedSettingsPage1.DefaultRecordTime.Minute, _wizardData.SharedSettingsPage1.DefaultRecordTime.Second, _wizardData.SharedSettingsPage1.DefaultRecordTime.Millisecond)
-                        End If
-
+                        _SetRecordTime(args.Document, fieldValue)
                     End If
                 Else
                     _SetPropertyValue(args, field, fieldValue, fieldType, results, document, isValidating, hasCityNameField, hasSubdivisionNameField, hasSubdivisionCodeField)
@@ -501,5 +488,15 @@ Partial Public Class DataIntegrationProcessor
 
         Return result
     End Function
+
+    ''' <summary>
+    ''' Keeps the date of DateRecorded and sets its time from the text, or from the default record
+    ''' time when the text is not a time.
+    ''' </summary>
+    Private Sub _SetRecordTime(document As DocumentEntity, timeText As String)
+        Dim timeValue As DateTime
+        If Not DateTime.TryParse(timeText, timeValue) Then timeValue = _wizardData.SharedSettingsPage1.DefaultRecordTime
+        document.DateRecorded = New DateTime(document.DateRecorded.Value.Year, document.DateRecorded.Value.Month, document.DateRecorded.Value.Day, timeValue.Hour, timeValue.Minute, timeValue.Second, timeValue.Millisecond)
+    End Sub
 
 End Class
