@@ -16,8 +16,6 @@ Partial Public Class DataIntegrationProcessor
 
 #Region "Properties and Variables"
 
-    Private _customerImportExpectedPartsCount As Integer
-
 #End Region
 
 #Region "Private Methods"
@@ -126,7 +124,7 @@ Partial Public Class DataIntegrationProcessor
         Dim results As DataIntegrationWorkerImportCustomerResults = New DataIntegrationWorkerImportCustomerResults()
         Dim lineNumber As Integer
 
-        _customerImportExpectedPartsCount = 0
+        _expectedFieldCount = 0
 
         ' File.ReadLines streams the file one line at a time instead of loading it whole.
         For Each line In File.ReadLines(_wizardData.SharedSettingsPage1.DataFile)
@@ -170,11 +168,11 @@ Partial Public Class DataIntegrationProcessor
         ' used as given.
         lineParts = currentLine.Split(If(_wizardData.SharedSettingsPage1.DataFileDelimiter.Equals("vbtab", StringComparison.OrdinalIgnoreCase), vbTab, _wizardData.SharedSettingsPage1.DataFileDelimiter))
 
-        If _customerImportExpectedPartsCount = 0 Then
-            _customerImportExpectedPartsCount = lineParts.Length
+        If _expectedFieldCount = 0 Then
+            _expectedFieldCount = lineParts.Length
         End If
 
-        expectedPartsCount = _customerImportExpectedPartsCount
+        expectedPartsCount = _expectedFieldCount
 
         ' SingleOrDefault throws if the same MelriBex field is mapped to more than one column.
         customerNameField = _wizardData.MappedFieldSettings.MappedFields.SingleOrDefault(Function(item) Not item.MappedMelriBexField Is Nothing AndAlso item.MappedMelriBexField.Field = DataIntegrationWizardMelriBexFields.CustomerName)

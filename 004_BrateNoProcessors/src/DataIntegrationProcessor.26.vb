@@ -21,7 +21,6 @@ Imports BrateNo.Common.Events
 Partial Public Class DataIntegrationProcessor
 #Region " Private Members "
 
-	Private _instrumentImportFieldCount As Integer
 
 #End Region
 
@@ -219,7 +218,7 @@ Partial Public Class DataIntegrationProcessor
 		Dim results As New DataIntegrationWizard.DataIntegrationWorkerImportInstrumentResults()
 
 		Dim counter As Integer
-		_instrumentImportFieldCount = 0
+		_expectedFieldCount = 0
 		' ReadLines streams the file one line at a time. On cancellation the loop stops and the
 		' results gathered so far are returned.
 		For Each line In System.IO.File.ReadLines(_wizardData.SharedSettingsPage1.DataFile)
@@ -264,8 +263,8 @@ Partial Public Class DataIntegrationProcessor
 																				vbTab,
 																				_wizardData.SharedSettingsPage1.DataFileDelimiter)))
 
-		If _instrumentImportFieldCount = 0 Then _instrumentImportFieldCount = fields.Length
-		Dim fieldCount As Integer = _instrumentImportFieldCount 'the first row's field count, kept for the run as a template to compare against
+		If _expectedFieldCount = 0 Then _expectedFieldCount = fields.Length
+		Dim fieldCount As Integer = _expectedFieldCount 'the first row's field count, kept for the run as a template to compare against
 
 		Dim instrumentIdentifierField As DataIntegrationWizardMappedField
 		' SingleOrDefault gives Nothing when no column is mapped to the field and throws when more

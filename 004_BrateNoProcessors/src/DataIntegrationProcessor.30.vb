@@ -75,13 +75,11 @@ Partial Public Class DataIntegrationProcessor
         _WriteAllTextToFile(resultsText.ToString, resultsFilePath)
     End Sub
 
-    Private _subdivisionImportFieldCount As Integer
-
     <ExcludeFromCodeCoverage(ExcludeFromCodeCoverageReasons.ProbablyNotTestable)>
     Private Function _ReadSubdivisionImportFile(ByVal isValidating As Boolean) As DataIntegrationWorkerImportSubdivisionResults
         Dim results As New DataIntegrationWorkerImportSubdivisionResults
         Dim lineIndex As Integer
-        _subdivisionImportFieldCount = 0
+        _expectedFieldCount = 0
         ' File.ReadLines streams the file one line at a time. Cancelling stops at the next
         ' line and returns the partial results gathered so far.
         For Each currentLine In File.ReadLines(_wizardData.SharedSettingsPage1.DataFile)
@@ -117,10 +115,10 @@ Partial Public Class DataIntegrationProcessor
         ' first character alone.
         Dim lineParts() As String = currentLine.Split(CChar(If(_wizardData.SharedSettingsPage1.DataFileDelimiter.Equals("vbtab", StringComparison.OrdinalIgnoreCase),
                                                           vbTab, _wizardData.SharedSettingsPage1.DataFileDelimiter)))
-        If _subdivisionImportFieldCount = 0 Then
-            _subdivisionImportFieldCount = lineParts.Length
+        If _expectedFieldCount = 0 Then
+            _expectedFieldCount = lineParts.Length
         End If
-        Dim expectedNumberOfFields As Integer = _subdivisionImportFieldCount
+        Dim expectedNumberOfFields As Integer = _expectedFieldCount
         Dim subdivisionIdProvided As Boolean
         ' SingleOrDefault throws if a field is mapped more than once, so each MelriBex
         ' field may be mapped at most once.

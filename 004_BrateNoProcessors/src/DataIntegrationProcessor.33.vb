@@ -90,6 +90,7 @@ Partial Public Class DataIntegrationProcessor
     Private Function _ReadTRSImportFile(isValidating As Boolean) As DataIntegrationWorkerImportTRSResults
         Dim results As New DataIntegrationWorkerImportTRSResults
         Dim lineNumber As Integer
+        _expectedFieldCount = 0
         For Each line As String In File.ReadLines(_wizardData.SharedSettingsPage1.DataFile)
             ' Cancelling leaves the loop at once and returns the partial counts gathered so far.
             If IsCancelling Then

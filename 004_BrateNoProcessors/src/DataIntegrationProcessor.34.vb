@@ -14,9 +14,6 @@ Partial Public Class DataIntegrationProcessor
 
 #Region "TRS Import methods"
 
-    Private _trsFieldCountResults As DataIntegrationWorkerImportTRSResults
-    Private _trsExpectedFieldCount As Integer
-
     Private Function _ProcessTRSAndDataFromDataFile(currentLine As String, results As DataIntegrationWorkerImportTRSResults, isValidating As Boolean) As String
 
         Dim finalIdentifier As String = String.Empty
@@ -37,12 +34,8 @@ Partial Public Class DataIntegrationProcessor
             Return finalIdentifier
         End If
 
-        If _trsFieldCountResults IsNot results Then
-            _trsFieldCountResults = results
-            _trsExpectedFieldCount = lineParts.Length
-        End If
-        minIndex = _trsExpectedFieldCount
-        If minIndex = 0 Then minIndex = lineParts.Length
+        If _expectedFieldCount = 0 Then _expectedFieldCount = lineParts.Length
+        minIndex = _expectedFieldCount
 
         Dim provIDMap As DataIntegrationWizardMappedField = Nothing
 

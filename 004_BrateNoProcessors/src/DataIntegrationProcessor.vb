@@ -138,6 +138,11 @@ Partial Public Class DataIntegrationProcessor
     ''' contents therefore carry across every run made on the same processor.
     ''' </summary>
     Private _documentsPartiesWereDeleted As List(Of Integer) = New List(Of Integer)
+    ''' <summary>
+    ''' The field count of an import file's first data line, the template the other lines are
+    ''' checked against. Each import's read loop sets it back to 0 before its first line.
+    ''' </summary>
+    Private _expectedFieldCount As Integer
 
     Private ReadOnly _wizardData As DataIntegrationWizardData
     Private ReadOnly _connectionString As String
