@@ -434,11 +434,9 @@ Partial Public Class DataIntegrationProcessor
                     currentValue = currentValue.Substring(0, CInt(field.MappedMelriBexField.MaxLength))
                 End If
             ElseIf Not String.IsNullOrWhiteSpace(currentValue) AndAlso field.MappedMelriBexField.DataType IsNot Nothing AndAlso field.MappedMelriBexField.DataType.Equals("int", StringComparison.OrdinalIgnoreCase) Then
-                ' Operator precedence makes this Not (numeric And at least the minimum) OrElse
-                ' above the maximum. A non-numeric value makes the first part True, so OrElse
-                ' stops before CDbl is reached. Example: "3000000000" is numeric but above
-                ' 2147483647, so it is invalid, and so is a decimal such as "12.5".
-                If Not (IsNumeric(currentValue) AndAlso CDbl(currentValue) >= DataIntegrationProcessor.sql_server_min_int_value) OrElse CDbl(currentValue) > DataIntegrationProcessor.sql_server_max_int_value OrElse CDec(currentValue) <> Math.Truncate(CDec(currentValue)) Then
+                ' Example: "3000000000" is numeric but above 2147483647, so it is invalid, and so
+                ' is a decimal such as "12.5".
+                If Not _IsSqlServerInt(currentValue) Then
                     hasInvalidDataType = True
 
                     ' Stops at the first invalid field, so later fields are neither checked nor

@@ -146,7 +146,7 @@ Partial Public Class DataIntegrationProcessor
                 End If
             ElseIf Not String.IsNullOrWhiteSpace(val) AndAlso mappedField.MappedMelriBexField.DataType IsNot Nothing AndAlso mappedField.MappedMelriBexField.DataType.Equals("int", StringComparison.OrdinalIgnoreCase) Then
                 'these are the sql_server int/Integer max sizes
-                If Not IsNumeric(val) OrElse CDbl(val) < sql_server_min_int_value OrElse CDbl(val) > sql_server_max_int_value OrElse CDec(val) <> Math.Truncate(CDec(val)) Then
+                If Not _IsSqlServerInt(val) Then
                     'not a valid int
                     'this will be reported to the user to let them know the data is invalid (too large an integer, decimal in the data, etc)
                     'and will be filtered at display and import

@@ -112,7 +112,7 @@ Partial Public Class DataIntegrationProcessor
                    mappedField.MappedMelriBexField.DataType IsNot Nothing AndAlso
                    mappedField.MappedMelriBexField.DataType.Equals("int", StringComparison.OrdinalIgnoreCase) Then
                 'check to make sure value is within range of int value
-                If (Not IsNumeric(fieldValue) OrElse CDbl(fieldValue) < sql_server_min_int_value) OrElse CDbl(fieldValue) > sql_server_max_int_value OrElse CDec(fieldValue) <> Math.Truncate(CDec(fieldValue)) Then
+                If Not _IsSqlServerInt(fieldValue) Then
                     'skip the entire record if the int value is out of range
                     foundSubdivisionEntityMatch = True
                     Exit For

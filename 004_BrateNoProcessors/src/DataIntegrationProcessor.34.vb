@@ -295,8 +295,8 @@ Partial Public Class DataIntegrationProcessor
                 End If
             ElseIf Not String.IsNullOrWhiteSpace(propValue) AndAlso field.MappedMelriBexField.DataType IsNot Nothing AndAlso field.MappedMelriBexField.DataType.Equals("int", StringComparison.OrdinalIgnoreCase) Then
                 ' A value is invalid when it is not numeric, below the minimum or above the
-                ' maximum, or not whole. OrElse stops before CDbl when the text is not numeric.
-                If Not (IsNumeric(propValue) AndAlso CDbl(propValue) >= sql_server_min_int_value) OrElse CDbl(propValue) > sql_server_max_int_value OrElse CDec(propValue) <> Math.Truncate(CDec(propValue)) Then
+                ' maximum, or not whole.
+                If Not _IsSqlServerInt(propValue) Then
                     ' OK Invalid data type. Note it for system user's review
                     hasInvalidData = True
                     Exit For

@@ -478,6 +478,15 @@ Partial Public Class DataIntegrationProcessor
         End Try
     End Sub
 
+    ''' <summary>
+    ''' True for a whole number within the SQL Server int range. "3000000000" is above
+    ''' 2147483647 and "12.5" is not whole, so both are False. AndAlso stops before CDbl when the
+    ''' text is not numeric, and before CDec when it is out of range.
+    ''' </summary>
+    Private Shared Function _IsSqlServerInt(value As String) As Boolean
+        Return IsNumeric(value) AndAlso CDbl(value) >= sql_server_min_int_value AndAlso CDbl(value) <= sql_server_max_int_value AndAlso CDec(value) = Math.Truncate(CDec(value))
+    End Function
+
 #End Region
 
 End Class
