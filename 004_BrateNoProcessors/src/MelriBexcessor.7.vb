@@ -116,7 +116,7 @@ Partial Public Class MelriBexcessor
         End If
         ' The name comparison ignores case, so changing only the letter case does not count as
         ' a rename and raises no warning.
-        If Not source.SourceName.Equals(originalSourceName, StringComparison.OrdinalIgnoreCase) Then
+        If Not String.Equals(source.SourceName, originalSourceName, StringComparison.OrdinalIgnoreCase) Then
             Dim customerDal As New DataAccess.DAL.CustomerDal(_connectionString)
             Dim numUsingSource As Integer = customerDal.GetNumberOfCustomersUsingSourceAsDefault(source.SourceID)
             If numUsingSource > 0 Then
@@ -147,7 +147,7 @@ Partial Public Class MelriBexcessor
         If isNameInUse Then
             validations.Add(New Common.Core.ValidationItem("There is already a Return Method with the name entered, please enter a different name.", Common.Enums.ErrorSeverity.Error, 0))
         End If
-        If Not returnMethod.ReturnMethodName.Equals(originalReturnMethodName, StringComparison.OrdinalIgnoreCase) Then
+        If Not String.Equals(returnMethod.ReturnMethodName, originalReturnMethodName, StringComparison.OrdinalIgnoreCase) Then
             Dim customerDal As New DataAccess.DAL.CustomerDal(_connectionString)
             Dim numUsingReturnMethod As Integer = customerDal.GetNumberOfCustomersUsingReturnMethodAsDefault(returnMethod.ReturnMethodID)
             If numUsingReturnMethod > 0 Then
