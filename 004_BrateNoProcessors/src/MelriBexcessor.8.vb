@@ -147,6 +147,8 @@ Partial Public Class MelriBexcessor
             ' The export path is prefixed, with an extra Export folder when ShouldAppendExport is
             ' set.
             PgStr = args.ExportPath & If(args.ShouldAppendExport, "\Export\", "\") & PgStr
+            ' A given export path is the folder itself: the recycle callers create one for each
+            ' document and keep the path of the XML written into it.
             If String.IsNullOrWhiteSpace(args.ExportPath) = False Then PgStr = args.ExportPath
             ' CreateDirectory also builds any missing parent folders, and the folder must exist
             ' before images are copied and the XML is saved into it.
@@ -286,6 +288,7 @@ Partial Public Class MelriBexcessor
 
                 fileName = documentImage.FileName
                 newModifiedTime = False
+                modifiedTime = Nothing
                 If documentImage.LastModifiedDate.HasValue Then
                     modifiedTime = documentImage.LastModifiedDate.Value
                 End If
@@ -297,9 +300,9 @@ Partial Public Class MelriBexcessor
                 End If
                 If args.UseBookAndPageForDocumentNumber Then
                     ' The new name keeps everything from the last hyphen of the stored file name
-                    ' onward and prefixes the document number, so "ABC-0003.tif" under number
-                    ' "12-345" becomes "12-345-0003.tif".
-                    newFileId = fileName.Substring(fileName.LastIndexOf("-", StringComparison.OrdinalIgnoreCase), fileName.Length - fileName.LastIndexOf("-", StringComparison.InvariantCultureIgnoreCase))
+                    ' onward (or the whole name when it has no hyphen) and prefixes the document
+                    ' number, so "ABC-0003.tif" under number "12-345" becomes "12-345-0003.tif".
+                    newFileId = fileName.Substring(Math.Max(fileName.LastIndexOf("-", StringComparison.OrdinalIgnoreCase), 0), fileName.Length - Math.Max(fileName.LastIndexOf("-", StringComparison.InvariantCultureIgnoreCase), 0))
                     newFileId = String.Format("{0}{1}", document.DocumentNumber, newFileId)
                 End If
                 ' Leading slashes are trimmed because Path.Combine drops every earlier segment
