@@ -81,7 +81,9 @@ Partial Public Class MelriBexcessor
         ' With no XMP packet the loaded image is returned as is, without the 32-bit copy or the
         ' bitonal step.
         If Not String.IsNullOrWhiteSpace(xmp) Then
-            bmp = _BurnAnnotations(bmp:=bmp, xmp:=xmp)
+            Using loadedImage As Image = bmp
+                bmp = _BurnAnnotations(bmp:=loadedImage, xmp:=xmp)
+            End Using
         End If
         Return bmp
     End Function
@@ -92,11 +94,11 @@ Partial Public Class MelriBexcessor
         ' Graphics.FromImage cannot draw on indexed pixel formats such as 1-bit TIFF, so the page
         ' is copied into a 32-bit premultiplied ARGB bitmap of the same size and the redactions
         ' are painted there.
-        Dim burnedBitmap As New Bitmap(bmp.Width, bmp.Height, Imaging.PixelFormat.Format32bppPArgb)
+        Using burnedBitmap As New Bitmap(bmp.Width, bmp.Height, Imaging.PixelFormat.Format32bppPArgb)
         ' DrawImageUnscaled keeps the source's physical size, so matching the DPI makes the copy
         ' land pixel for pixel; otherwise redaction coordinates would drift.
         burnedBitmap.SetResolution(bmp.HorizontalResolution, bmp.VerticalResolution)
-        Dim g = Graphics.FromImage(burnedBitmap)
+        Using g = Graphics.FromImage(burnedBitmap)
         g.DrawImageUnscaled(bmp, 0, 0)
 
         por.LoadXml(xmp)
@@ -121,8 +123,9 @@ Partial Public Class MelriBexcessor
         End If
         _BurnRedactions(graphics:=g, xmpXmlDocument:=por, redactionRootNode:=redactionRootNode, locationNode:=locationNode, sizeNode:=sizeNode, rotationNode:=rotationNode)
         ' The Graphics is released before the conversion so every fill has reached the bitmap.
-        g.Dispose()
+        End Using
         Return burnedBitmap.ToBitonal
+        End Using
     End Function
 
     <ExcludeFromCodeCoverage(ExcludeFromCodeCoverageReasons.NeedsRefactoring)>
@@ -236,7 +239,7 @@ Partial Public Class MelriBexcessor
                 Select Case rangeFilterName
                     Case "RECORDINGDATE"
                         Dim pDate As Date
-                        If IsDate(endDateValue) AndAlso IsDate(beginDateValue) AndAlso beginDateValue <= endDateValue Then
+                        If IsDate(endDateValue) AndAlso IsDate(beginDateValue) AndAlso CDate(beginDateValue) <= CDate(endDateValue) Then
                             pDate = CDate(endDateValue)
                             ' Any time on the end value is dropped and 23:59:59 is put in its
                             ' place. ToShortDateString and CDate both use the current culture, so
@@ -460,10 +463,11 @@ Partial Public Class MelriBexcessor
                             Dim fullPathToImage As String = Path.Combine(imageBasePath, "images", imageFile.RelativePath, imageFile.Filename)
                             'handle missing image files here
                             If (File.Exists(fullPathToImage)) Then
-                                Dim tiffBitmap = CType(_BurnAnnotationData(fullPathToImage), Bitmap)
-                                Dim bytes = tiffBitmap.ToMemoryStream().ToArray()
-                                'put them into the data file here
-                                image.Value = Convert.ToBase64String(bytes)
+                                Using tiffBitmap = CType(_BurnAnnotationData(fullPathToImage), Bitmap)
+                                    Dim bytes = tiffBitmap.ToMemoryStream().ToArray()
+                                    'put them into the data file here
+                                    image.Value = Convert.ToBase64String(bytes)
+                                End Using
                             Else
                                 ' A missing file puts this message in Value instead of Base64
                                 ' data, so consumers must not assume Value always decodes.
