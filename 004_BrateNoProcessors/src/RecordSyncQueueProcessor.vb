@@ -133,6 +133,7 @@ Public Class RecordSyncQueueProcessor
                 Next
             Catch ex As Exception
                 WriteEventLog(String.Format("Error populating documents to sync queue: {0}", ex.Message), EventLogEntryType.Error, iDocExportCriteria.EnableLogging)
+                results.Errors.Add(String.Format("{0}: Unable to export: Encountered the following error populating documents to sync queue: {1}", CurrentDateTime.ToString(), ex.Message))
             End Try
         End If
         ' Inserts go in slices of 1,000. For example, 2,350 items are saved as 1,000, 1,000
@@ -210,6 +211,7 @@ Public Class RecordSyncQueueProcessor
                 Next
             Catch ex As Exception
                 WriteEventLog(String.Format("Error populating historical index items to sync queue: {0}", ex.Message), EventLogEntryType.Error, iDocExportCriteria.EnableLogging)
+                results.Errors.Add(String.Format("{0}: Unable to export: Encountered the following error populating historical index items to sync queue: {1}", CurrentDateTime.ToString(), ex.Message))
             End Try
         End If
         Dim itemsToAddCount As Integer = addToQueue.Count
