@@ -272,7 +272,7 @@ Public Class TitlesProcessor
           End Using
 
         Catch ex As Exception
-
+          validationErrors.Add($"Unable to export file to FTP Host {criteria.Server}: {ex.Message}")
         End Try
       End Using
     End Using
