@@ -266,6 +266,20 @@ Public Class ProcessorsTests
     End Sub
 
     <Fact>
+    Public Sub ATorrensNumberAlreadyUsedUnderTheDefaultFormatMovesTheCounterOn()
+        Dim connectionString = TestDatabase.Create()
+        Dim year = Date.Now.Year.ToString()
+        Using context As New BrateNoDataContext(connectionString)
+            context.OptionEntities.Add(New OptionEntity With {.OptionKey = "torrens_format", .OptionValue = "", .Workstation = ""})
+            context.OptionEntities.Add(New OptionEntity With {.OptionKey = "torrens_nextnumber", .OptionValue = "5", .Workstation = ""})
+            context.TorrensCertificateEntities.Add(New TorrensCertificateEntity With {.CertificateNumber = "005" & year, .CertificateDate = Now})
+            context.SaveChanges()
+        End Using
+
+        Assert.Equal("006" & year, New TorrensCertificateProcessor(connectionString).GetRealTimeTorrensNumber())
+    End Sub
+
+    <Fact>
     Public Sub AnAutoRollKeepsTheDocumentInItsBookWithOverageSpansBooksOrElseMovesItToTheNextBook()
         Dim documents As New MelriBexcessor(TestDatabase.Create())
 

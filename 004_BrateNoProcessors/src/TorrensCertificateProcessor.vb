@@ -170,12 +170,16 @@ Public Class TorrensCertificateProcessor
         ' Increment the next number until the generated number is not in use
         While IsCertificateNumberUsed(_GetRealTimeTorrensNumber())
 
+            If Not Regex.IsMatch(GetFormatForNumber(), "\[inc(:+\d+)?\]") Then
+                Throw New Exception("The generated Torrens number is already in use and the number format has no increment tag.")
+            End If
+
             nextNumber = optionsProcessor.GetOptionValue(New OptionCriteria("torrens_nextnumber"))
             ' A non-numeric counter is treated as 0, so the next write stores 1.
             nextNumberItemsIncrement = If(IsNumeric(nextNumber), CType(nextNumber, Integer), 0)
             nextNumberItemsIncrement += 1
 
-            optionsProcessor.SetOption(New OptionCriteria("torrens_nextnumber", nextNumberItemsIncrement), Nothing)
+            optionsProcessor.SetOption(New OptionCriteria("torrens_nextnumber", nextNumberItemsIncrement.ToString()), Nothing)
 
         End While
 
@@ -206,6 +210,10 @@ Public Class TorrensCertificateProcessor
 
         ' Increment the next number until the generated number is not in use
         While IsCertificateNumberUsed(_GetRealTimeTorrensNumber())
+
+            If Not Regex.IsMatch(GetFormatForNumber(), "\[inc(:+\d+)?\]") Then
+                Throw New Exception("The generated Torrens number is already in use and the number format has no increment tag.")
+            End If
 
             nextNumber = optionsProcessor.GetOptionValue(New OptionCriteria("torrens_nextnumber"))
             nextNumberItemsIncrement = If(IsNumeric(nextNumber), CType(nextNumber, Integer), 0)
@@ -244,8 +252,8 @@ Public Class TorrensCertificateProcessor
         Dim strFormat = String.Empty
 
         If String.IsNullOrWhiteSpace(format) Then
-            ' This default applies only here. _GetRealTimeTorrensNumber uses the stored format as
-            ' it is.
+            ' _GetRealTimeTorrensNumber also takes its format from here, so it uses the same
+            ' default.
             strFormat = "[inc:3][year]"
         Else
             strFormat = format
@@ -306,7 +314,7 @@ Public Class TorrensCertificateProcessor
         Dim generatedDocTorrensNumber As String = String.Empty
         Dim optionsProcessor As New UtilitiesProcessor(_connectionString)
         Dim torrensNbr As String = optionsProcessor.GetOption(New OptionCriteria("torrens_nextnumber"))
-        Dim numberFormat As String = optionsProcessor.GetOption(New OptionCriteria("torrens_format"))
+        Dim numberFormat As String = GetFormatForNumber()
 
         If IsNumeric(torrensNbr) Then
             generatedDocTorrensNumber = _FormatTorrensNumber(CInt(torrensNbr), numberFormat)
