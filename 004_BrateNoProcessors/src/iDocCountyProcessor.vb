@@ -281,7 +281,6 @@ Public Class iDocCountyProcessor
         Dim imageEntities As List(Of HistoricalIndexImageEntity) = iDocCountyDal.Value.GeHistoricalIndextImages(hiEntity.HistoricalIndexId)
 
         For Each imageEntity As HistoricalIndexImageEntity In imageEntities
-            Dim filePath As String = Path.Combine(countyImagePath, imageEntity.RelativePath, imageEntity.Filename)
             Dim retryCount As Integer = 0
             Dim success As Boolean = False
             Dim hadFileSystemLock As Integer = 500
@@ -289,6 +288,7 @@ Public Class iDocCountyProcessor
             Dim image As HistoricalIndexImage = Nothing
             Dim imageRelativePath As String = If(String.IsNullOrWhiteSpace(imageEntity.RelativePath), String.Empty, imageEntity.RelativePath)
             Dim imageFilename As String = If(String.IsNullOrWhiteSpace(imageEntity.Filename), String.Empty, imageEntity.Filename)
+            Dim filePath As String = Path.Combine(countyImagePath, imageRelativePath, imageFilename)
             ' A source id of zero or less counts as no id, and matching falls back to path,
             ' filename and page.
             If imageEntity.MelriBexImageId > 0 Then
