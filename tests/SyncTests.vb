@@ -174,7 +174,7 @@ Public Class SyncTests
 
         Assert.Equal(2, service.PerformInitialExportValidation("everything", "").Errors.Count)
         Assert.Empty(service.PerformInitialExportValidation("Archive", "C:\export").Errors)
-        Assert.Single(service.PerformInitialExportValidation("VALIDATED", "C:\export").Errors)
+        Assert.Empty(service.PerformInitialExportValidation("VALIDATED", "C:\export").Errors)
     End Sub
 
 End Class

@@ -118,13 +118,13 @@ Public Class iDocExportProcessor
     If Not exportResult.Errors.Any() Then
 
       Try
+        ' Each read of CurrentDateTime makes a new time-server query. The time is read once,
+        ' before the document IDs, and both syncDateTime and LastSyncTime come from that read.
+        syncDateTime = CurrentDateTime
         WriteToDebugLog("Getting document IDs to Export", criteria.DebugMode)
         documentIds = _iDocSyncDal.Value.GetNewAndChangedDocumentIdsForiDocExport(criteria)
         WriteToDebugLog("Done Getting document IDs to Export", criteria.DebugMode)
-        ' Each read of CurrentDateTime makes a new time-server query. syncDateTime and
-        ' LastSyncTime therefore come from two separate reads and can differ slightly.
-        syncDateTime = CurrentDateTime
-        exportResult.LastSyncTime = CurrentDateTime.ToString("M/d/yyyy h:mm:ss tt")
+        exportResult.LastSyncTime = syncDateTime.ToString("M/d/yyyy h:mm:ss tt")
       Catch ex As Exception
         WriteToDebugLog($"Error: {ex.ToString()}", criteria.DebugMode)
         exportResult.Errors.Add($"{CurrentDateTime.ToString()}: Unable to export: Encountered an error retrieving document data.")
@@ -194,10 +194,11 @@ Public Class iDocExportProcessor
 
         End If
 
-        ' The four writers run in a fixed order. Each one only adds to Errors, so a failure in
-        ' one does not stop the others from running.
+        ' The four writers run in a fixed order. A file write failure only adds to Errors and does
+        ' not stop the others; an exception from a data read ends this step and is recorded.
         If Not exportResult.Errors.Any() Then
 
+          Try
           WriteToDebugLog("Writing Stats", criteria.DebugMode)
           _WriteStats(syncDateTime, criteria.BaseExportFolder, exportResult)
           WriteToDebugLog("Done Writing Stats", criteria.DebugMode)
@@ -213,6 +214,11 @@ Public Class iDocExportProcessor
           WriteToDebugLog("Writing Removals", criteria.DebugMode)
           _WriteRemovals(criteria.BaseExportFolder, criteria.LastSyncDateTime, exportResult)
           WriteToDebugLog("Done Writing Removals", criteria.DebugMode)
+          Catch ex As Exception
+            WriteToDebugLog($"Error: {ex.ToString()}", criteria.DebugMode)
+            exportResult.Errors.Add($"{CurrentDateTime.ToString()}: Unable to export: Encountered an error writing reference data: {ex.Message}")
+            _WriteErrorsToLogs(exportResult)
+          End Try
 
         Else
           WriteToDebugLog("Writing Errors To Logs", criteria.DebugMode)
@@ -332,12 +338,11 @@ Public Class iDocExportProcessor
 
     Dim result As New iDocExportResults
 
-    ' "none" and "archive" are compared ignoring case. "validated" uses the default Equals,
-    ' which is an ordinal, case-sensitive comparison.
+    ' "none", "archive" and "validated" are all compared ignoring case.
     If String.IsNullOrWhiteSpace(filter) OrElse
           (Not filter.Equals("none", StringComparison.OrdinalIgnoreCase) AndAlso
           Not filter.Equals("archive", StringComparison.OrdinalIgnoreCase) AndAlso
-          Not filter.Equals("validated")) Then
+          Not filter.Equals("validated", StringComparison.OrdinalIgnoreCase)) Then
 
       result.Errors.Add("Unable to Export: The 'Filter' parameter is not set to one of the valid options of ""none"", ""validated"" or ""archive"".")
 
@@ -395,8 +400,11 @@ Public Class iDocExportProcessor
         File.AppendAllText(fileName, sbMessage.ToString)
       End If
     Catch ex As Exception
-      ' Failures here go to the event log with logging forced on, whatever the criteria say.
-      WriteEventLog($"Error: {ex.ToString()}", EventLogEntryType.Error, True)
+      ' Failures here are written straight to the event log, whatever the criteria say.
+      Try
+        EventLog.WriteEntry("iDoc Export Plugin", $"Error: {ex.ToString()}", EventLogEntryType.Error)
+      Catch
+      End Try
     End Try
   End Sub
 
@@ -692,8 +700,8 @@ Public Class iDocExportProcessor
                   Dim sendResult As AExportResult = factory.Send(Of MemoryStream)(memoryStream,
                                                                                   ExternalFactoryConversionType.ComputerToComputer,
                                                                                   FTPMode.Passive)
-                  ' success is overwritten for each file sent. After the For Each it holds only
-                  ' the outcome of the last file.
+                  ' success holds the outcome of the file just sent. A failed file ends the
+                  ' For Each, so success is True afterwards only when every file was sent.
                   success = sendResult.Successful
 
                   ' A reply is treated as a failure when Successful is False, and also when the
@@ -728,6 +736,7 @@ Public Class iDocExportProcessor
                         _WriteToCurrentExportLog(message, exportResults)
                       Next
                     End If
+                    Exit For
                   Else
                     Dim message As String = $"{CurrentDateTime.ToString()}: Upload of {resultFile.Name} succeeded"
                     WriteToDebugLog(message, criteria.DebugMode)
@@ -943,13 +952,13 @@ Public Class iDocExportProcessor
 
 
     ' The root is <stats> with an ExportDateTime attribute taken from syncDateTime, which is the
-    ' time read right after the document IDs were fetched.
+    ' time read right before the document IDs were fetched.
     Dim xStats As XElement = New XElement(XName.Get("stats", ""), New XAttribute(XName.Get("ExportDateTime", ""), syncDateTime.ToString("M/d/yyyy h:mm:ss tt")), "")
     Dim stats As XElement = xStats
 
     If Not String.IsNullOrWhiteSpace(iDocDates) Then
       ' iDoc_dates must hold one well-formed XML element. XElement.Parse is outside the Try, so
-      ' an XmlException from it is not caught here.
+      ' an XmlException from it reaches DoExport, which records it in Errors.
       stats.Add(XElement.Parse(iDocDates))
     End If
 
@@ -1060,7 +1069,8 @@ Public Class iDocExportProcessor
     Dim twpDigits As Integer = If(IsNumeric(maxTwpDigits), CInt(maxTwpDigits), 0)
     Dim rgeDigits As Integer = If(IsNumeric(maxRgeDigits), CInt(maxRgeDigits), 0)
 
-    ' This DAL call is outside the Try, so a failure here is not turned into an entry in Errors.
+    ' This DAL call is outside the Try, so a failure here reaches DoExport, which records it in
+    ' Errors.
     Dim govLots As GovernmentLots = _iDocSyncDal.Value.GetGovernmentLotsForExport(twpDigits, useTRSPrefix, useTRSSuffix,
                                                                             rgeDigits)
     Try
