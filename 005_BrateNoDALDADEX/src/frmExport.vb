@@ -87,6 +87,7 @@ Friend Class frmExport
         If btnExport.Text = "Export" Then
             If ValidateForm() Then
                 Me.Cursor = Cursors.WaitCursor
+                Dim bLinkEnabled As Boolean = linkAdvanced.Enabled
                 btnExport.Enabled = False
                 btnCancel.Enabled = False
                 btnBrowse.Enabled = False
@@ -103,7 +104,27 @@ Friend Class frmExport
                 chkBurnAnnotations.Enabled = False
                 chkZipExport.Enabled = False
                 pbMain.Visible = True
-                Me.ExportToDALDADEX()
+                Try
+                    Me.ExportToDALDADEX()
+                Catch
+                    btnExport.Enabled = True
+                    btnCancel.Enabled = True
+                    btnBrowse.Enabled = True
+                    txtPath.Enabled = True
+                    linkAdvanced.Enabled = bLinkEnabled
+                    radSinceLastExport.Enabled = bHasExported
+                    radEntireDB.Enabled = True
+                    radRange.Enabled = True
+                    FromDatePicker.Enabled = True
+                    ToDatePicker.Enabled = True
+                    ValidatedDatePicker.Enabled = True
+                    chkIncludeDocNotes.Enabled = True
+                    chkPublish.Enabled = True
+                    chkBurnAnnotations.Enabled = True
+                    chkZipExport.Enabled = True
+                    Me.Cursor = Cursors.Default
+                    Throw
+                End Try
                 btnCancel.Text = "Close"
                 btnCancel.Enabled = True
                 btnExport.Text = "Report..."
