@@ -237,6 +237,7 @@ Public Class CustomerService
         ' the list screen.
         initializationInfo.GroupSelections = _customerProcessor.Value.GetGroupsForSelection(False, "")
         initializationInfo.StateSelections = _utilitiesProcessor.Value.GetStatesForSelection(True)
+        initializationInfo.Sources = _melriBexcessor.Value.GetSourcesForSelection(True)
 
         Return initializationInfo
     End Function
