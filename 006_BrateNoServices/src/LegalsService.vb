@@ -201,7 +201,7 @@ Public Class LegalsService
     End Function
     <ExcludeFromCodeCoverage(ExcludeFromCodeCoverageReasons.PassThrough)>
     Public Function GetTownshipsForDropdown(includeInitialBlankEntry As Boolean, rangeFilter As String) As List(Of StandardComboBoxItem)
-        Return _legalsProcessor.Value.GetTownshipsForDropdown(True, rangeFilter)
+        Return _legalsProcessor.Value.GetTownshipsForDropdown(includeInitialBlankEntry, rangeFilter)
     End Function
     <ExcludeFromCodeCoverage(ExcludeFromCodeCoverageReasons.PassThrough)>
     Public Function GetTRSGridItems(criteria As TRSCriteria) As List(Of TRSGridItem)
