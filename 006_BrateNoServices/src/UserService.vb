@@ -102,7 +102,7 @@ Public Class UserService
 
     <ExcludeFromCodeCoverage(ExcludeFromCodeCoverageReasons.PassThrough)>
     Public Sub SaveUserRole(userId As Integer, roleId As Integer, hasRole As Boolean)
-        Argument.IsNumericAndGreaterThanZero(roleId, NameOf(userId))
+        Argument.IsNumericAndGreaterThanZero(userId, NameOf(userId))
         Argument.IsNumericAndGreaterThanZero(roleId, NameOf(roleId))
         _userProcessor.Value.SaveUserRole(userId, roleId, hasRole)
     End Sub
