@@ -142,7 +142,7 @@ Public Class iDocCountyService
     Public Function UpdateHistoricalListing(ByVal hiEntity As HistoricalIndexEntity, ByVal images As List(Of HistoricalIndexImage), ByVal countyImagePath As String) As UpdateIDMParentObjectResponse
         Dim response As New UpdateIDMParentObjectResponse
 
-        iDocCountyProcessor.Value.UpdateHistoricalListing(hiEntity, images, countyImagePath)
+        response = iDocCountyProcessor.Value.UpdateHistoricalListing(hiEntity, images, countyImagePath)
 
         Return response
     End Function
