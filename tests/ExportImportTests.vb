@@ -287,6 +287,45 @@ Public Class ExportImportTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub TitleSearchImportTakesABlankDateA24HourTimeAndALotNamedWithAHyphen()
+        Dim folder = _NewFolder()
+        Dim connectionString = TestDatabase.Create()
+        SelectDatabase(connectionString)
+        Execute("INSERT INTO Instruments (InstrumentID, Name, Active, IsDocumentType) VALUES (1, 'Warranty Deed', 1, 1)",
+                "INSERT INTO Documents (DocID, DocNumber, DepartmentID) VALUES (201, '1998-000201', 1)",
+                "INSERT INTO DocInstruments (DocID, InstrumentID, IsPrimary) VALUES (201, 1, 1)")
+        Dim fields(81) As String
+        fields(1) = "1998-000201" : fields(6) = "1430" : fields(8) = "Warranty Deed" : fields(21) = "A-B"
+        Dim missing = CType(fields.Clone(), String()) : missing(1) = "1998-000299"
+        File.WriteAllLines(Path.Combine(folder, "titles.txt"), {String.Join("|", fields), String.Join("|", missing)})
+
+        Dim importer As New BrateNo.Import.Importer(connectionString, folder)
+        importer.TitleSearchImport(folder & Path.DirectorySeparatorChar, "titles.txt")
+
+        Assert.Equal({"1998-000201"}, importer.dtImported.Rows.Cast(Of DataRow).Select(Function(r) CStr(r("DocNumber"))).ToArray())
+        Assert.Equal(#1/1/1900 2:30:00 PM#, CDate(_Rows(connectionString, "SELECT CAST(RecordDateTime AS TEXT) FROM Documents WHERE DocID = 201").Single()))
+        Assert.Equal({"A-B"}, _Rows(connectionString, "SELECT Lot FROM Legals WHERE DocID = 201"))
+    End Sub
+
+    <Fact>
+    Public Sub ImportingANewDocumentLeavesOtherDocumentsUnresolvedRelationsAndLooseImagesAlone()
+        Dim folder = _NewFolder()
+        Dim dayFolder = Path.Combine(folder, "Export", "Recorder", "2024", "Mar", "07")
+        Directory.CreateDirectory(dayFolder)
+        Call <Document Number="2024-000102" RecordDateTime="3/7/2024 10:20:00 AM" Type="Mortgage" Pages="2" Department="Recorder" Book="12" Page="346"/>.Save(Path.Combine(dayFolder, "2024-000102.xml"))
+        Dim connectionString = TestDatabase.Create()
+        SelectDatabase(connectionString)
+        Execute("INSERT INTO Documents (DocID, DocNumber, DepartmentID) VALUES (301, '1990-000301', 1)",
+                "INSERT INTO RelatedDocs (DocID, RelatedDocID, RelatedDocNumber) VALUES (301, 0, '1950-000001')",
+                "INSERT INTO Images (DocID, RelativePath, Filename, PageNumber) VALUES (0, 'Scans', 'loose.tif', 1)")
+
+        Call New BrateNo.Import.Importer(connectionString, Path.Combine(folder, "Export")) With {.UserID = 1, .ImportImages = False}.Import()
+
+        Assert.Equal({"0"}, _Rows(connectionString, "SELECT RelatedDocID FROM RelatedDocs WHERE DocID = 301"))
+        Assert.Equal({"0"}, _Rows(connectionString, "SELECT DocID FROM Images WHERE Filename = 'loose.tif'"))
+    End Sub
+
     ''' <summary>
     ''' Makes modMain's database a fresh one (as the program's start does) with two recorded
     ''' documents in the Recorder department: a warranty deed with a grantor's address, a grantee,

@@ -289,7 +289,7 @@ Public Class Importer
                         End Try
 
                         'update Grantors
-                        idCmd.CommandText = "SELECT DISTINCT Grantor FROM " & fileName & " WHERE DocNumber = '" & SQLSafe(docNum) & "' AND (Grantor <> '' OR Grantor IS NOT NULL)"
+                        idCmd.CommandText = "SELECT DISTINCT Grantor FROM " & fileName & " WHERE DocNumber = '" & SQLSafe(docNum) & "' AND (Grantor <> '' AND Grantor IS NOT NULL)"
                         da.SelectCommand = idCmd
                         da.Fill(dt)
                         If dt.Rows.Count > 0 Then
@@ -310,7 +310,7 @@ Public Class Importer
                         End If
 
                         'update Grantees
-                        idCmd.CommandText = "SELECT DISTINCT Grantee FROM " & fileName & " WHERE DocNumber = '" & SQLSafe(docNum) & "' AND (Grantee <> '' OR Grantee IS NOT NULL)"
+                        idCmd.CommandText = "SELECT DISTINCT Grantee FROM " & fileName & " WHERE DocNumber = '" & SQLSafe(docNum) & "' AND (Grantee <> '' AND Grantee IS NOT NULL)"
                         da.SelectCommand = idCmd
                         da.Fill(dt)
                         If dt.Rows.Count > 0 Then
@@ -406,6 +406,18 @@ Public Class Importer
                                             otherCmd.ExecuteNonQuery()
                                             count += 1
                                         Next
+                                    Else
+                                        If lot.Length > 5 Then
+                                            lot = Trim(lot.Substring(0, 5))
+                                            WriteLogEntry(docNum & "> Truncating lot.")
+                                        End If
+                                        count += 1
+                                        otherCmd.CommandText = "INSERT INTO Legals (DocID, SubdivisionID, Block, Lot, Twp, Rge, Sec, Legal, Notes, Sort ) VALUES (" & _
+                                                              docID & ", " & subdivID & ", '" & SQLSafe(block) & "', '" & SQLSafe(lot) & "', '" & _
+                                                              SQLSafe(twp) & "', '" & SQLSafe(rge) & "', '" & _
+                                                              SQLSafe(sec) & "', '" & SQLSafe(sect) & "', '" & _
+                                                              SQLSafe(legal) & "', " & count & ")"
+                                        otherCmd.ExecuteNonQuery()
                                     End If
                                 Else
                                     For Each tmpLot In lot.Split(",")
@@ -459,14 +471,15 @@ Public Class Importer
                             dtRelated.Clear()
                         End If
 
+                        newRw = dtImported.NewRow
+                        newRw.Item("DocNumber") = docNum & String.Empty
+                        newRw.Item("RecordDateTime") = recDate & String.Empty
+                        newRw.Item("Instrument") = inst & String.Empty
+                        newRw.Item("Comment") = "Document updated."
+                        dtImported.Rows.Add(newRw)
+                    Else
+                        WriteLogEntry(docNum & "> Document not found in target database.")
                     End If
-
-                    newRw = dtImported.NewRow
-                    newRw.Item("DocNumber") = docNum & String.Empty
-                    newRw.Item("RecordDateTime") = recDate & String.Empty
-                    newRw.Item("Instrument") = inst & String.Empty
-                    newRw.Item("Comment") = "Document updated."
-                    dtImported.Rows.Add(newRw)
 
                 Else
                     WriteLogEntry(docNum & "> Indexing data already exists for this document.")
@@ -493,6 +506,8 @@ Public Class Importer
         cmd.Dispose()
         idCmd.Dispose()
         otherCmd.Dispose()
+        con.Close()
+        outCon.Close()
     End Sub
 
     Public Sub Import()
@@ -838,9 +853,11 @@ Public Class Importer
             cmd.ExecuteNonQuery()
         Next
 
-        queryString = "UPDATE RelatedDocs SET RelatedDocID = " & docID & " WHERE RelatedDocID = " & deletedDocID
-        cmd.CommandText = queryString
-        cmd.ExecuteNonQuery()
+        If deletedDocID > 0 Then
+            queryString = "UPDATE RelatedDocs SET RelatedDocID = " & docID & " WHERE RelatedDocID = " & deletedDocID
+            cmd.CommandText = queryString
+            cmd.ExecuteNonQuery()
+        End If
 
         ' ASSESSOR NUMBERS
         For Each node In reader.GetElementsByTagName("Assessor")
@@ -948,7 +965,7 @@ Public Class Importer
             End If
         Next
 
-        If Not mImportImages Then
+        If Not mImportImages AndAlso deletedDocID > 0 Then
             queryString = "UPDATE Images SET DocID = " & docID & " WHERE DocID = " & deletedDocID
             cmd.CommandText = queryString
             cmd.ExecuteNonQuery()
@@ -1305,6 +1322,7 @@ Public Class Importer
 
         'EXPECTED STRING FORMAT = MMDDYYYY
 
+        If str.Length < 6 Then Exit Function
         Dim sYY As String = Right(str, 4)
         str = str.Substring(0, str.Length - 4)
         Dim sDD As String = Right(str, 2)
@@ -1328,7 +1346,7 @@ Public Class Importer
                 strAP = "P"
             End If
 
-            FormatTimeString = sHH & ":" & sSS & ":00 " & strAP & "M"
+            FormatTimeString = sHH & ":" & sSS & ":00" & IIf(strAP = "", "", " " & strAP & "M")
         Else
             FormatTimeString = "12:00:00 AM"
         End If
