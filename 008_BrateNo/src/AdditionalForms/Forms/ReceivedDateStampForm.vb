@@ -17,6 +17,7 @@ Public Class ReceivedDateStampForm
             UpdateDateLabel()
         Else
             CustomEntryGroupBox.Enabled = False
+            PrintStampButton.Enabled = True
         End If
     End Sub
 
@@ -53,6 +54,8 @@ Public Class ReceivedDateStampForm
     End Sub
 
     Private Sub ReceivedDateStampForm_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
+        _timer.Stop()
+        _timer.Dispose()
         Dispose()
     End Sub
 
@@ -84,7 +87,7 @@ Public Class ReceivedDateStampForm
     Private Sub PrintStamp()
         ' The stamp uses the time as displayed, parsed back from the label text that
         ' UpdateDateLabel writes, not _currentDate itself.
-        Dim stampDate As DateTime = DateTime.Parse(ClockLabel.Text)
+        Dim stampDate As DateTime = DateTime.Parse(ClockLabel.Text, Globalization.CultureInfo.CreateSpecificCulture("en-US"))
         ' The designer sets the minimum count to 1, so at least one stamp is sent.
         For stampCounter As Integer = 1 To Convert.ToInt32(CountNumericUpDown.Value)
             ' A failure on one stamp shows its own message and the loop goes on to the next, so
@@ -111,7 +114,9 @@ Public Class ReceivedDateStampForm
     End Sub
 
     Private Sub StopClockCheckBox_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles StopClockCheckBox.KeyDown
-        StopClockCheckBox.Checked = Not StopClockCheckBox.Checked
+        If e.KeyCode = Keys.Enter Then
+            StopClockCheckBox.Checked = Not StopClockCheckBox.Checked
+        End If
     End Sub
 End Class
 End Namespace
