@@ -36,7 +36,7 @@ Namespace BrateNo.AppUpdates.Versions
 
                 'only keep the actual file name and get rid of the path children
                 While fileName.Contains("\")
-                    fileName = fileName.Replace("\", String.Empty)
+                    fileName = fileName.Substring(fileName.LastIndexOf("\") + 1)
                 End While
 
                 label.FileName = fileName
