@@ -172,7 +172,7 @@ Public Class AssignToBatchForm
                     totalCheckedout
 
                 If documents.Count = 0 Then
-                    MessageBox.Show("There are no documents that match the given document number" & If(NumberToTextBox.Text.Trim <> ".", "s.", ""), "No Matches.",
+                    MessageBox.Show("There are no documents that match the given document number" & If(NumberToTextBox.Text.Trim <> "", "s.", "."), "No Matches.",
                                     MessageBoxButtons.OK, MessageBoxIcon.Asterisk)
                 ElseIf MessageBox.Show(confirmationMessage, "Proceed?",
                                     MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button1) = DialogResult.Yes Then
