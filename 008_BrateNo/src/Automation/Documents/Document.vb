@@ -358,6 +358,7 @@ Namespace BrateNo.Automation.Documents
             Dim imagePath As String
 
             cn.ConnectionString = DBConStr
+            Try
             cn.Open()
             ' All deletes share this transaction; if any statement throws, Commit is never
             ' reached. Only child rows go; the Documents row for docId stays.
@@ -401,11 +402,13 @@ Namespace BrateNo.Automation.Documents
             cmd.CommandText = sql
             cmd.ExecuteNonQuery()
 
-            cmd.Dispose()
             transaction.Commit()
-            transaction.Dispose()
+            Finally
+            cmd.Dispose()
+            If transaction IsNot Nothing Then transaction.Dispose()
             cn.Close()
             cn.Dispose()
+            End Try
 
         End Sub
     End Class
