@@ -180,8 +180,8 @@ Public Class FeeInput
         Me.Code = info.GetString("Code")
         Me.Type = info.GetString("Type")
         Me.InternalType = info.GetString("InternalType")
-        Me.SortOrder = info.GetInt32("SortOrder")
-        Me.MaxLength = info.GetInt32("MaxLength")
+        Me.SortOrder = CType(info.GetValue("SortOrder", GetType(Object)), Integer?)
+        Me.MaxLength = CType(info.GetValue("MaxLength", GetType(Object)), Integer?)
         ' Value was saved in its typed form and comes back as a string. The getter parses it again
         ' by Type.
         Me.Value = info.GetString("Value")
