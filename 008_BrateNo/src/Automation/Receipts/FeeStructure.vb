@@ -114,11 +114,16 @@ Namespace BrateNo.Automation.Receipts
         ID = info.GetInt32("ID")
         Items = info.GetValue("Items", GetType(List(Of FeeItem)))
         Name = info.GetString("Name")
+        For Each entry As SerializationEntry In info
+            If entry.Name = "Inputs" Then
+                Inputs = CType(entry.Value, List(Of FeeInput))
+            End If
+        Next
 
     End Sub
 
     ''' <summary>
-    ''' Inputs are not written, so a copy made through serialization has an empty Inputs list. Items
+    ''' Inputs are written, so a copy made through serialization keeps its Inputs list. Items
     ''' goes through its getter, so only active items are written.
     ''' </summary>
     Public Sub GetObjectData(ByVal info As System.Runtime.Serialization.SerializationInfo, ByVal context As System.Runtime.Serialization.StreamingContext) Implements System.Runtime.Serialization.ISerializable.GetObjectData
@@ -126,6 +131,7 @@ Namespace BrateNo.Automation.Receipts
         info.AddValue("ID", ID)
         info.AddValue("Items", Items)
         info.AddValue("Name", Name)
+        info.AddValue("Inputs", Inputs)
     End Sub
 
 End Class
