@@ -118,7 +118,7 @@ Public Class ReportToDocument
         'If the datacontext wasn't able to delete all of the images then return false - otherwise return true
         Dim isInUse As Boolean = False
         ' Images are touched only when the document is not open and CanSaveDoc allows it.
-        ' Otherwise nothing is deleted, isInUse stays False, and the function returns True.
+        ' Otherwise nothing is deleted, isInUse is set to True, and the function returns False.
         If Not DocumentsModule.IsDocumentOpen(docID) _
             AndAlso modMain.CanSaveDoc(docID) Then
 
@@ -135,13 +135,16 @@ Public Class ReportToDocument
             For Each i In imgToDel
                 Dim fileName As String = String.Format("{0}\{1}\{2}", baseImagePath, i.RelativePath, i.Filename)
                 Dim backupFileName As String = fileName.Replace(".tif", ".old")
+                Dim copied As Boolean = False
                 Try
                     ' Copy comes before Delete so the .tif survives a failed copy. Any exception
                     ' ends the loop and triggers rollback of the files already moved.
                     System.IO.File.Copy(fileName, backupFileName)
+                    copied = True
                     System.IO.File.Delete(fileName)
                     backups.Add(backupFileName)
                 Catch IoException As Exception
+                    If copied Then deleteBackups(New List(Of String) From {backupFileName})
                     isInUse = True
                     Exit For
                 End Try
@@ -159,6 +162,8 @@ Public Class ReportToDocument
                 'Delete the backup files
                 deleteBackups(backups)
             End If
+        Else
+            isInUse = True
         End If
 
         Return Not isInUse
