@@ -68,9 +68,11 @@ Public Class BatchLabel
         ' must already have been written.
         If Me.PageImages.Count <= index Then Return Nothing
         Using mem As New IO.MemoryStream(If(type = BatchLabel.ImageType.Main, Me.PageImages(index).MainImageBytes, Me.PageImages(index).ShadowImageBytes))
-            Dim bmp As New Bitmap(mem)
-            Dim img As New Atalasoft.Annotate.AnnotationImage(bmp)
-            Return img
+            Using src As New Bitmap(mem)
+                Dim bmp As New Bitmap(src)
+                Dim img As New Atalasoft.Annotate.AnnotationImage(bmp)
+                Return img
+            End Using
         End Using
     End Function
 
