@@ -132,6 +132,21 @@ Public Class GlobalOptionsTests
         Assert.Equal("1", modMain.AppOptions.GetOption("public_printing_department"))
     End Sub
 
+    <Fact>
+    Public Sub TheBirthAndDeathPageOpensWhenItsStoredDepartmentsAreNoLongerActive()
+        SelectOptionsDatabase()
+        TestDatabase.Execute("INSERT INTO Departments (DeptID, DeptName, Active) VALUES (7, 'Vital Records', 0)")
+        modMain.AppOptions.SetOption("birthdeath_birthdepartment", "7")
+        modMain.AppOptions.SetOption("birthdeath_deathdepartment", "7")
+        Using options As New BrateNo.frmOptions
+            options.Show()
+            BatchScanTests.Member(Of Object)(options, "Navigator").SelectedItem = BatchScanTests.Member(Of Object)(options, "navBirthDeath")
+            Dim page = BatchScanTests.Member(Of Control)(options, "BirthAndDeathOptionControl1")
+            Assert.Equal("", OptionsTests.Find(Of ComboBox)(page, "BirthDepartmentComboBox").Text)
+            Assert.Equal("", OptionsTests.Find(Of ComboBox)(page, "DeathDepartmentComboBox").Text)
+        End Using
+    End Sub
+
     ''' <summary>Presses OK and answers the list of warnings the window shows, if any; their texts.</summary>
     Private Shared Function PressOK(options As BrateNo.frmOptions, goOn As Boolean) As String()
         Dim warnings As String() = {}

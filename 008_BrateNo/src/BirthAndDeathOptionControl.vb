@@ -94,7 +94,7 @@ Public Class BirthAndDeathOptionControl
         If Not String.IsNullOrEmpty(value) Then
             ' Val gives 0 for non-numeric text, which selects the blank department.
             Dim query = _departments.Where(Function(i) (i.DeptID = Val(value)))
-            BirthDepartmentComboBox.Text = query.FirstOrDefault.DeptName
+            BirthDepartmentComboBox.Text = If(query.Select(Function(d) d.DeptName).FirstOrDefault(), "")
         Else
             LoadBirthInstruments(0)
         End If
@@ -102,7 +102,7 @@ Public Class BirthAndDeathOptionControl
         value = AppOptions.GetOption(Tyler.BirthAndDeath.Options.Keys.DeathDepartment)
         If Not String.IsNullOrEmpty(value) Then
             Dim query = _departments.Where(Function(i) (i.DeptID = Val(value)))
-            DeathDepartmentComboBox.Text = query.FirstOrDefault.DeptName
+            DeathDepartmentComboBox.Text = If(query.Select(Function(d) d.DeptName).FirstOrDefault(), "")
         Else
             LoadDeathInstruments(0)
         End If
