@@ -23,7 +23,7 @@ Public Class BirthCopiesReportForm
         Me.DoReport()
         Me.Cursor = Cursors.Default
         Application.DoEvents()
-        Me.Hide()
+        If Me._previewOpen Then Me.Hide()
     End Sub
 
     Private Sub DoReport()
