@@ -116,6 +116,7 @@ Public Class BirthDeathSearchControl
         If searcher.IsBusy Then
             Exit Sub
         End If
+        SearchButton.Enabled = False
 
         ClearResults()
         RaiseEvent SearchStarted()
@@ -242,8 +243,11 @@ Public Class BirthDeathSearchControl
         ' Re-enabling the button is what lets Enter start another search.
         SearchButton.Enabled = True
         ' This sends whatever BirthDeathCriteria holds now, not the object given to the worker. A
-        ' ClearForm during the search changes it. If DoWork threw, reading e.Result rethrows that
-        ' error.
+        ' ClearForm during the search changes it. If DoWork threw, the error is shown instead.
+        If e.Error IsNot Nothing Then
+            System.Windows.Forms.MessageBox.Show("The search could not be completed: " & e.Error.Message)
+            Exit Sub
+        End If
         RaiseEvent FoundBirthDeath(e.Result, BirthDeathCriteria)
     End Sub
 
