@@ -96,7 +96,7 @@ Partial Class BirthPrintForm
         Me.AcceptButton = Me.OkButton
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
-        Me.CancelButton = Me.CancelButton
+        MyBase.CancelButton = Me.CancelButton
         Me.ClientSize = New System.Drawing.Size(312, 141)
         Me.ControlBox = False
         Me.Controls.Add(Me.RelationshipTextBox)
