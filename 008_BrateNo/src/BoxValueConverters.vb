@@ -95,9 +95,9 @@ Public Class EmptySetVisibilityConverter
     Implements IValueConverter
 
     Public Function Convert(value As Object, targetType As Type, parameter As Object, culture As System.Globalization.CultureInfo) As Object Implements IValueConverter.Convert
-        Dim curSet As ICollection = CType(value, ICollection)
+        Dim curSet As ICollection = TryCast(value, ICollection)
 
-        If curSet.Count > 0 Then
+        If curSet IsNot Nothing AndAlso curSet.Count > 0 Then
             Return Visibility.Visible
         Else
             Return Visibility.Collapsed
