@@ -9,6 +9,8 @@ Public Class BusinessCardUserControl
 
     Public Event OwnerAdded(ByRef owner As BusinessRegistrationOwner)
 
+    Private _loadingOwner As Boolean
+
 #End Region
 
 #Region "Load"
@@ -21,6 +23,7 @@ Public Class BusinessCardUserControl
     End Sub
 
     Public Sub LoadOwner()
+        _loadingOwner = True
         If CurrentOwner Is Nothing Then
             FirstNameTextBox.Text = ""
             LastNameTextBox.Text = ""
@@ -41,6 +44,7 @@ Public Class BusinessCardUserControl
             ZipTextBox.Text = CurrentOwner.OwnerZip
             OwnerID = CurrentOwner.BusinessRegistrationOwnerID
         End If
+        _loadingOwner = False
     End Sub
 
     Public Sub ClearControl()
@@ -52,7 +56,7 @@ Public Class BusinessCardUserControl
 
         ' Returns Nothing only when every field is blank and OwnerID is 0, so a loaded owner whose
         ' fields were all cleared is still returned.
-        If FirstNameTextBox.Text = "" And LastNameTextBox.Text = "" And PhoneTextBox.Text = "(___) ___-____" And AddressTextBox.Text = "" And _
+        If FirstNameTextBox.Text = "" And LastNameTextBox.Text = "" And PhoneTextBox.Text = "(   )    -" And AddressTextBox.Text = "" And _
                             CityTextBox.Text = "" And StateComboBox.Text = "" And ZipTextBox.Text = "" And _
                             OwnerID = 0 Then
 
@@ -105,7 +109,7 @@ Public Class BusinessCardUserControl
     Private Sub TextBox_TextChanged(sender As Object, e As EventArgs) Handles LastNameTextBox.TextChanged, FirstNameTextBox.TextChanged, AddressTextBox.TextChanged, CityTextBox.TextChanged, PhoneTextBox.TextChanged, StateComboBox.TextChanged
 
         ' OwnerAdded fires once, on the first edit with no owner loaded.
-        If CurrentOwner Is Nothing Then
+        If CurrentOwner Is Nothing AndAlso Not _loadingOwner Then
             CurrentOwner = New BusinessRegistrationOwner
             RaiseEvent OwnerAdded(CurrentOwner)
         End If
