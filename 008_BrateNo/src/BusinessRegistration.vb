@@ -424,7 +424,7 @@ Public Class BusinessRegistration
         End Set
     End Property
 
-    <Association(Name:="BusinessRegistration_BusinessRegistrationOwner", Storage:="_BusinessRegistrationOwners", ThisKey:="BusinessRegistrationID", OtherKey:="BusinessRegistrationOwnerID")> _
+    <Association(Name:="BusinessRegistration_BusinessRegistrationOwner", Storage:="_BusinessRegistrationOwners", ThisKey:="BusinessRegistrationID", OtherKey:="BusinessRegistrationID")> _
     Public Property BusinessRegistrationOwners As EntitySet(Of BusinessRegistrationOwner)
         Get
             Return Me._BusinessRegistrationOwners
