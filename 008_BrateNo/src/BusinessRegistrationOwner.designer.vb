@@ -188,7 +188,7 @@ Public Class BusinessRegistrationOwner
         End Set
     End Property
     
-    <Global.System.Data.Linq.Mapping.AssociationAttribute(Name:="BusinessRegistration_BusinessRegistrationOwner", Storage:="_BusinessRegistration", ThisKey:="BusinessRegistrationOwnerID", OtherKey:="BusinessRegistrationID", IsForeignKey:=true)>  _
+    <Global.System.Data.Linq.Mapping.AssociationAttribute(Name:="BusinessRegistration_BusinessRegistrationOwner", Storage:="_BusinessRegistration", ThisKey:="BusinessRegistrationID", OtherKey:="BusinessRegistrationID", IsForeignKey:=true)>  _
     Public Property BusinessRegistration() As BusinessRegistration
         Get
             Return Me._BusinessRegistration.Entity
@@ -207,9 +207,9 @@ Public Class BusinessRegistrationOwner
                 If ((Not (value) Is Nothing) _
                             = true) Then
                     value.BusinessRegistrationOwners.Add(Me)
-                    Me._BusinessRegistrationOwnerID = value.BusinessRegistrationID
+                    Me._BusinessRegistrationID = value.BusinessRegistrationID
                 Else
-                    Me._BusinessRegistrationOwnerID = Nothing
+                    Me._BusinessRegistrationID = Nothing
                 End If
                 Me.SendPropertyChanged("BusinessRegistration")
             End If
