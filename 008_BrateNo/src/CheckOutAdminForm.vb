@@ -56,7 +56,7 @@ Public Class CheckOutAdminForm
                                                         .EventDateTime = Now,
                                                         .Details = "Document was checked-in by admin.",
                                                         .ItemType = 2,
-                                                        .ItemID = dco.DocID,
+                                                        .ItemID = bmf.ItemID,
                                                         .Workstation = GetMachineName,
                                                         .EntryDateTime = Now
                 }
