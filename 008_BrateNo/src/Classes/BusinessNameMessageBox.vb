@@ -109,12 +109,17 @@ Public NotInheritable Class BusinessNameMessageBox
 
         'Add the main panel to the form and then show the form
         _form.Controls.Add(mainPanel)
-        Return _form.ShowDialog()
+        Dim dialog As Form = _form
+        Try
+            Return dialog.ShowDialog()
+        Finally
+            dialog.Dispose()
+        End Try
     End Function
 
     Private Shared Sub _SetupLinkLabels(matchingRegistrations As List(Of BusinessRegistrationNameValidationResult), mainPanel As Panel)
-        ' The first row sits at y 60, below the header, and each next row is 15 pixels lower. For
-        ' example, the fourth row is at y 105.
+        ' The first row sits at y 60, below the header, and each next row is at least 15 pixels
+        ' lower, or lower still when the info label wraps. For example, the fourth row is at y 105.
         Dim currentYCoordinate As Integer = 60
         For Each registration As BusinessRegistrationNameValidationResult In matchingRegistrations
             'Create the document number link label
@@ -153,8 +158,14 @@ Public NotInheritable Class BusinessNameMessageBox
             mainPanel.Controls.Add(infoLabel)
 
             'Increment the Y coordinate for the next links
-            currentYCoordinate += Y_COORDINATE_INCREMENT_VALUE
+            currentYCoordinate += Math.Max(Y_COORDINATE_INCREMENT_VALUE, infoLabel.PreferredSize.Height)
         Next
+
+        Dim overflow As Integer = currentYCoordinate + Y_COORDINATE_INCREMENT_VALUE - MAIN_PANEL_HEIGHT
+        If overflow > 0 Then
+            mainPanel.Height += overflow
+            _form.Height += overflow
+        End If
     End Sub
 
     Private Shared Sub _OpenDocument(sender As Object, e As EventArgs)
