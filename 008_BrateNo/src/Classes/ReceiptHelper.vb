@@ -215,6 +215,7 @@ Namespace BrateNo.Classes
             tbl.Columns.Add("Fees")
 
             ' open db connection
+            Try
             oleDbCon.ConnectionString = DBConStr
             oleDbCon.Open()
             oleDbCmd.Connection = oleDbCon
@@ -325,9 +326,12 @@ Namespace BrateNo.Classes
             ' Later renders of this receipt will show the "Reprint" stamp.
             oleDbCmd.CommandText = SQLCompat(strSql)
             oleDbCmd.ExecuteNonQuery()
-            oleDbCmd.Dispose()
-            oleDbCon.Close()
-            oleDbCon.Dispose()
+            Finally
+                If dr IsNot Nothing Then dr.Close()
+                oleDbCmd.Dispose()
+                oleDbCon.Close()
+                oleDbCon.Dispose()
+            End Try
 
             ' databind document
             re.DataSource = tbl
