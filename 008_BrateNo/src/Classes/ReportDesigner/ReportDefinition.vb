@@ -150,20 +150,22 @@ Public Class ReportDefinition
 	Public Function Open(ByVal name As String, ByVal type As BrateNo.ReportDesigner.ReportTypeEnum) As Boolean
 		Dim def As BrateNo.ReportDefinition
 		Using data As New ServerDataDC
-			def = data.ReportDefinitions.Where(Function(d) d.Name = name And d.ReportType = type).First
+			def = data.ReportDefinitions.Where(Function(d) d.Name = name And d.ReportType = type).FirstOrDefault
 			If def IsNot Nothing Then
 				LoadDefinition(def)
 			End If
 		End Using
+		Return def IsNot Nothing
 	End Function
 	Public Function Open(ByVal id As Integer, ByVal type As BrateNo.ReportDesigner.ReportTypeEnum) As Boolean
 		Dim def As BrateNo.ReportDefinition
 		Using data As New ServerDataDC
-			def = data.ReportDefinitions.Where(Function(d) d.ReportDefinitionID = id And d.ReportType = type).First
+			def = data.ReportDefinitions.Where(Function(d) d.ReportDefinitionID = id And d.ReportType = type).FirstOrDefault
 			If def IsNot Nothing Then
 				LoadDefinition(def)
 			End If
 		End Using
+		Return def IsNot Nothing
 	End Function
 
 	Public Function Save() As Boolean
@@ -179,10 +181,12 @@ Public Class ReportDefinition
 
 			' A DefinitionId of 0 means this definition has not been saved yet.
 			If DefinitionId <> 0 Then
-				Dim def = data.ReportDefinitions.Where(Function(d) d.ReportDefinitionID = Me.DefinitionId).First
+				Dim def = data.ReportDefinitions.Where(Function(d) d.ReportDefinitionID = Me.DefinitionId).FirstOrDefault
 
 				If def IsNot Nothing Then
 					_newDef = def
+				Else
+					Return False
 				End If
 			Else
 				' A new report whose name and type match an existing row takes over that row on
@@ -236,6 +240,7 @@ Public Class ReportDefinition
 
 		End Using
 
+		Return True
 	End Function
 	Private Function ValidLayout() As Boolean
 		Using data As New ServerDataDC
