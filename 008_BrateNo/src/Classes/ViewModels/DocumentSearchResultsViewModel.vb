@@ -226,12 +226,13 @@ Namespace BrateNo.Classes.ViewModels
                 If Not result.Errors.Any Then
                     anyContainPrivateImages = docService.DoDocumentsContainAnyPrivateImages(allItemsExcludingBirthDepartment)
                     anySelectedContainPrivateImages = docService.DoDocumentsContainAnyPrivateImages(selectedItemsExcludingBirthDepartment)
-                    ' ElseIf adds at most one of these two warnings, so the selected-documents
-                    ' warning is dropped when the search-results warning applies.
+                    ' Each of these two warnings is added on its own, so both can appear
+                    ' together.
                     If anyContainPrivateImages AndAlso Not allContainPrivateImages Then
 
                         result.Warnings.Add("The search results contain private images that will be omitted from the email attachments. This is only applicable if you select the ""All Documents"" option on the email form.")
-                    ElseIf anySelectedContainPrivateImages AndAlso Not selectedDoNotContainPrivateImages Then
+                    End If
+                    If anySelectedContainPrivateImages AndAlso Not selectedDoNotContainPrivateImages Then
 
                         result.Warnings.Add("The selected documents contain private images that will be omitted from the email attachments form due to tracking with birth documents. This is only applicable if you select the ""Selected Documents"" option on the email form.")
                     End If
