@@ -14,6 +14,7 @@ Public Class CompactLegalConverter
         Dim output As String = String.Empty
 
         Dim obj As Legal = CType(value, Legal)
+        If obj Is Nothing Then Return output
         If obj.City IsNot Nothing Then AddChunk(obj.City.CityName, output)
         If obj.Subdivision IsNot Nothing Then AddChunk(obj.Subdivision.SubdivisionName, output)
         AddChunk(obj.Block, output, "Block ")
