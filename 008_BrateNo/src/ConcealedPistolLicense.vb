@@ -104,9 +104,9 @@ Public Class ConcealedPistolLicense
                 Dim obj As New BrateNoSecUtil.Security()
                 Me.SSN = obj.Encrypt(value, "<ENCRYPTION_KEY>")
             Else
-                ' Writing the field directly skips SendPropertyChanging and SendPropertyChanged,
-                ' so no listener is told of this change.
-                Me._SSN = ""
+                ' Writing through SSN raises SendPropertyChanging and SendPropertyChanged,
+                ' so listeners are told of this change.
+                Me.SSN = ""
             End If
         End Set
     End Property
