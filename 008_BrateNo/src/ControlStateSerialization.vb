@@ -65,11 +65,10 @@ Friend Class ControlStateSerialization
         End If
         Dim splt() As String = SerializedText.Split("|")
         For Each Stateinfo As String In splt
-            If Stateinfo = "" Then Continue For
-            ' Every non-empty entry must contain "=". Without one, IndexOf returns -1 and
-            ' Substring throws.
+            If Stateinfo = "" OrElse Stateinfo.IndexOf("=") < 0 Then Continue For
+            ' An entry without "=", such as the remainder of a value split at "|", is skipped.
             Dim CntrlId As String = Stateinfo.Substring(0, Stateinfo.IndexOf("="))
-            Dim ChckdState As String = Stateinfo.Replace(CntrlId & "=", "")
+            Dim ChckdState As String = Stateinfo.Substring(Stateinfo.IndexOf("=") + 1)
             ' Every registered control with this name receives the value. Names with no matching
             ' control are ignored.
             For Each c As System.Windows.Forms.Control In col
