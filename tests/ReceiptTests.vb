@@ -446,8 +446,18 @@ Public Class ReceiptTests
         Assert.Equal("Check 1234 returned", TestDatabase.Scalar("SELECT Memo FROM Receipts WHERE ReceiptID = " & receiptId))
         Assert.Equal(-15D, CDec(TestDatabase.Scalar("SELECT SUM(Amount) FROM Transactions WHERE AccountID = 4 AND ReceiptID = " & receiptId)))
 
-        ' The void the adjustment window makes: the receipt and each of its transactions.
+        ' Opened again from the receipts grid, it shows the amount with the sign it was saved with.
         Dim service As New BrateNo.Services.ReceiptService(modMain.SqlConnectionString)
+        Using saved As New BrateNo.Forms.ReceiptingAndPayments.AdjustmentReceiptForm(service.GetAdjustmentReceipt(receiptId), False)
+            saved.Show()
+            waited.Restart()
+            While Control(Of ComboBox)(saved, "ComboBoxAdjustmentTypes").Items.Count = 0 AndAlso waited.Elapsed.TotalSeconds < 20
+                Application.DoEvents()
+            End While
+            Assert.Equal(-15D, CDec(Control(Of Control)(saved, "TextBoxAmount").Text))
+        End Using
+
+        ' The void the adjustment window makes: the receipt and each of its transactions.
         service.VoidAdjustmentAndRelatedTransactions(New BrateNo.Common.Arguments.VoidAdjustmentArgs With {
             .ReceiptId = receiptId, .UserId = modMain.CurrentUser.UserID, .VoidReason = "Entered twice", .Workstation = "REC-01",
             .TransactionIds = service.GetReceiptTransactionsInfo(receiptId).Select(Function(t) t.TransactionId).ToList()})

@@ -29,8 +29,8 @@ Namespace BrateNo.Controls.Core
 				curAmount = intAmount
 			End If
 
-			' The typed sign is dropped; only the flags decide the sign.
-			curAmount = Math.Abs(curAmount)
+			' The typed sign is dropped when a sign flag is set; the flag then decides the sign.
+			If Me.AmountIsAlwaysNegative OrElse Me.AmountIsAlwaysPositive Then curAmount = Math.Abs(curAmount)
 			Me.Text = FormatCurrency(curAmount, , , TriState.UseDefault)
 			If Me.AmountIsAlwaysNegative Then
 				' Zero never gets a minus sign and keeps its current colour.
