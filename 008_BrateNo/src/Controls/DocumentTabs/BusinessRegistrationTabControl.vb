@@ -55,6 +55,10 @@ Partial Public Class BusinessRegistrationTabControl
     End Sub
 
     Private Sub BusinessNameValidationComplete(sender As Object, e As RunWorkerCompletedEventArgs)
+        ' A failed check shows no dialog.
+        If e.Error IsNot Nothing Then
+            Return
+        End If
         ' Result stays Nothing when the name was blank, and that case shows no dialog.
         _matchingRegistrations = CType(e.Result, List(Of BusinessRegistrationNameValidationResult))
         ' Only one warning dialog is open at a time. A new check while one is still showing is
@@ -200,6 +204,7 @@ Partial Public Class BusinessRegistrationTabControl
 
         ' Every load starts on the first owner.
         _currentOwnerIndex = 0
+        _deletedOwnerIds.Clear()
 
         If CurrentBusinessRegistration Is Nothing Then
             CurrentBusinessRegistration = New BusinessRegistration
@@ -442,7 +447,7 @@ Partial Public Class BusinessRegistrationTabControl
                 If currentOwner.BusinessRegistrationOwnerID = 0 Then
                     queryString = "INSERT INTO BusinessRegistrationOwners" _
                                     & " (OwnerFirstName, OwnerLastName, OwnerAddress, OwnerCity, OwnerState, OwnerZip, OwnerPhone, BusinessRegistrationID, Sort)" _
-                                    & " VALUES (?, ?, ?, ?, ?, ?, ?, ?, ?)"
+                                    & " VALUES (?, ?, ?, ?, ?, ?, ?, ?, ?); SELECT @@IDENTITY"
                     AddOwnerParameters(command, currentOwner, sort)
                 Else
                     queryString = "UPDATE BusinessRegistrationOwners" _
@@ -460,7 +465,11 @@ Partial Public Class BusinessRegistrationTabControl
                     command.Parameters.AddWithValue("?", currentOwner.BusinessRegistrationOwnerID)
                 End If
                 command.CommandText = queryString
-                command.ExecuteNonQuery()
+                If currentOwner.BusinessRegistrationOwnerID = 0 Then
+                    currentOwner.BusinessRegistrationOwnerID = CInt(command.ExecuteScalar)
+                Else
+                    command.ExecuteNonQuery()
+                End If
 
                 sort += 1
             End If
