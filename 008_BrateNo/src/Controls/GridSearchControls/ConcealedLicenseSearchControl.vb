@@ -205,8 +205,8 @@ Public Class ConcealedLicenseSearchControl
         ' only later is the form-built criteria put in its place.
         ConcealedLicenseCriteria = criteria
 
-        _ClearResults()
         SearchButton.Enabled = False
+        _ClearResults()
         
         RaiseEvent SearchStarted()
 
@@ -309,8 +309,11 @@ Public Class ConcealedLicenseSearchControl
     Private Sub searcher_RunWorkerCompleted(ByVal sender As Object, ByVal e As RunWorkerCompletedEventArgs) Handles _searcher.RunWorkerCompleted
         SearchButton.Enabled = True
 
-        ' If SearchLicenses threw, reading e.Result rethrows that error here on the UI thread. The
-        ' button is re-enabled first so it is not left disabled.
+        ' If SearchLicenses threw, the error is shown instead. The button is re-enabled first.
+        If e.Error IsNot Nothing Then
+            System.Windows.Forms.MessageBox.Show("The search could not be completed: " & e.Error.Message)
+            Exit Sub
+        End If
         _searchResults = CType(e.Result, List(Of ConcealedPistolLicense))
 
         RaiseEvent FoundConcealedLicenses(_searchResults, ConcealedLicenseCriteria)
