@@ -36,15 +36,20 @@ Public Class PublicPrintingOptionsControl
             Dim info = service.GetPublicPrintingOptionsInitializationInfo(CurrentUser.UserID)
             e.Result = info
         Catch ex As Exception
-            ' On failure both handlers are detached, so the completion handler does not run and
-            ' the combos stay empty.
+            ' On failure the work handler is detached and the error is passed on to the completion
+            ' handler, which reports it.
             RemoveHandler _publicPrintingControlWorker.DoWork, AddressOf _PublicPrintingControlWorker_DoWork
-            RemoveHandler _publicPrintingControlWorker.RunWorkerCompleted, AddressOf _PublicPrintingControlWorker_RunWorkerCompleted
             _isLoading = False
+            Throw
         End Try
     End Sub
 
     Private Sub _PublicPrintingControlWorker_RunWorkerCompleted(sender As Object, e As RunWorkerCompletedEventArgs)
+        If e.Error IsNot Nothing Then
+            RemoveHandler _publicPrintingControlWorker.RunWorkerCompleted, AddressOf _PublicPrintingControlWorker_RunWorkerCompleted
+            MessageBox.Show(e.Error.Message)
+            Return
+        End If
         Dim info = TryCast(e.Result, PublicPrintingOptionsInitializationInfo)
         If info IsNot Nothing Then
             ComboBoxDepartments.DataSource = info.Departments
@@ -55,7 +60,11 @@ Public Class PublicPrintingOptionsControl
         ' The flag is cleared before choosing the saved department, so that selection loads its
         ' instruments before the saved item is selected below.
         _isLoading = False
+        Dim previousIndex As Integer = ComboBoxDepartments.SelectedIndex
         ComboBoxDepartments.SelectedValue = info.PublicPrintingDepartment
+        If ComboBoxDepartments.SelectedIndex = previousIndex Then
+            DepartmentComboBox_SelectedIndexChanged(ComboBoxDepartments, EventArgs.Empty)
+        End If
 
         ' Zero means no receipt item was saved.
         If info.PublicPrintingInstrument > 0 Then
@@ -90,6 +99,8 @@ Public Class PublicPrintingOptionsControl
 #Region "Methods"
 
     Public Sub Save()
+        ' Nothing is stored while the options have not been loaded.
+        If ComboBoxDepartments.DataSource Is Nothing Then Return
         Dim service As New PublicPrintingService(SqlConnectionString)
         ' An empty selection is saved as 0, the same value that load treats as nothing chosen.
         Dim departmentId As Integer = If(ComboBoxDepartments.SelectedValue Is Nothing, 0, ComboBoxDepartments.SelectedValue)
