@@ -141,6 +141,7 @@ Public Class DocumentsRecordedWidget
             _serializationFilterValue, _
             _serializationFilterType, _
             _serializationDateRange As Integer
+    Private _countPending As Boolean
 #End Region
 
 #Region "Constructor"
@@ -361,13 +362,19 @@ Public Class DocumentsRecordedWidget
 
     Private Sub _Worker_WorkerCompleted(sender As System.Object, e As System.ComponentModel.RunWorkerCompletedEventArgs)
         ' Without a numeric result the label keeps its previous count.
-        If e.Result IsNot Nothing AndAlso IsNumeric(e.Result) Then
+        If e.Error Is Nothing AndAlso e.Result IsNot Nothing AndAlso IsNumeric(e.Result) Then
             Me._UpdateLabel(CInt(e.Result))
         End If
 
         ' Cleared after every completion, with or without a result, so the next timer tick can
         ' start a count.
         Me.IsUpdating = False
+
+        ' A filter change made while this count ran is counted now with the current filters.
+        If Me._countPending Then
+            Me._countPending = False
+            Me.Worker.RunWorkerAsync(Me._BuildCriteria)
+        End If
     End Sub
 
     Private Sub _Worker_DoWork(sender As System.Object, e As System.ComponentModel.DoWorkEventArgs)
@@ -479,11 +486,13 @@ Public Class DocumentsRecordedWidget
         ' running, and no layout restore is in progress.
         If Me.ComboboxesLoading = False AndAlso Me.IsUpdating = False _
                     AndAlso Me.SettingFromSerialization = False Then
-            ' RunWorkerAsync throws while the worker is still busy. That exception is swallowed,
-            ' so a change made during a running count starts no new count but is still saved.
+            ' RunWorkerAsync throws while the worker is still busy. That exception is caught, and
+            ' a change made during a running count is counted when that count completes. It is
+            ' still saved now.
             Try
                 Me.Worker.RunWorkerAsync(Me._BuildCriteria)
             Catch ex As Exception
+                If Me.Worker.IsBusy Then Me._countPending = True
             End Try
 
             Me._SaveDashboard()
