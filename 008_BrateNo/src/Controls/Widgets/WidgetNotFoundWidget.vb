@@ -9,6 +9,7 @@ Public Class WidgetNotFoundWidget
     ''' Visual Basic implicitly calls the parameterless AWidget constructor before this body.
     ''' </summary>
     Public Sub New(ByVal loadData As Boolean)
+        InitializeComponent()
 
 
     End Sub
