@@ -37,8 +37,7 @@ Public Class CurrencyConverter : Implements IValueConverter
         If value IsNot Nothing Then
             ' Val reads only the leading numeric part. So "12.5abc" gives 12.5, and text that is
             ' not numeric gives 0, which formats as a zero amount instead of failing.
-            strValue = Val(value)
-            strValue = String.Format("{0:C2}", Val(strValue))
+            strValue = String.Format("{0:C2}", Val(value))
         End If
         Return strValue
     End Function
@@ -212,7 +211,7 @@ Public Class PluralConverter : Implements IValueConverter
         Dim nounName As String = DirectCast(parameter, String)
         If count = 1 Then Return nounName
 
-        Dim pluralizer = System.Data.Entity.Design.PluralizationServices.PluralizationService.CreateService(Globalization.CultureInfo.CurrentCulture)
+        Dim pluralizer = System.Data.Entity.Design.PluralizationServices.PluralizationService.CreateService(Globalization.CultureInfo.GetCultureInfo("en-US"))
 
         If count = 1 Then
             Return nounName
