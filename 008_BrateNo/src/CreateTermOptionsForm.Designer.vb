@@ -183,7 +183,7 @@ Partial Class CreateTermOptionsForm
         Me.AcceptButton = Me.OKButton
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
-        Me.CancelButton = Me.CancelButton
+        MyBase.CancelButton = Me.CancelButton
         Me.ClientSize = New System.Drawing.Size(323, 294)
         Me.ControlBox = False
         Me.Controls.Add(Me.CancelButton)
