@@ -46,7 +46,7 @@ Public Class CreateTermOptionsForm
         If AttachTermRadioButton.Checked Then
             If DocNumberTextBox.Text = "" Then
                 MessageBox.Show("Please enter the document number of the termination document.", "No Document", MessageBoxButtons.OK, MessageBoxIcon.Warning)
-                _valid = False
+                DialogResult = Windows.Forms.DialogResult.None
                 DocNumberTextBox.Focus()
                 Exit Sub
             End If
@@ -57,7 +57,7 @@ Public Class CreateTermOptionsForm
                 Dim d = (From doc In dm.Documents Where doc.DocNumber = DocNumberTextBox.Text).FirstOrDefault
                 If d Is Nothing Then
                     MessageBox.Show("The document #" & DocNumberTextBox.Text & " could not be found.  Please check the document number and try again.", "No Document", MessageBoxButtons.OK, MessageBoxIcon.Warning)
-                    _valid = False
+                    DialogResult = Windows.Forms.DialogResult.None
                     DocNumberTextBox.SelectAll()
                     Exit Sub
                 Else
@@ -85,7 +85,7 @@ Public Class CreateTermOptionsForm
 
 
     Private Sub CreateTermOptionsForm_FormClosing(sender As Object, e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
-        ' A failed OK leaves _valid False, so the next close is cancelled once. The flag is then
+        ' While _valid is False, the next close is cancelled once. The flag is then
         ' reset so that later closes go through.
         If Not _valid Then
             e.Cancel = True
