@@ -102,6 +102,7 @@ Public Class CustomDatePicker
             If e.KeyCode = Keys.Space Then
                 ' The popup exists only after Load has run, so this key has no popup to open
                 ' before then.
+                e.SuppressKeyPress = True
                 _popup.Show()
                 _showingPopup = True
             End If
