@@ -193,6 +193,7 @@ Public Class ReceiptLayout
         Dim ds As New DataSet
         Dim sql As String
 
+        Try
         cn.ConnectionString = DBConStr
         cn.Open()
         cm.Connection = cn
@@ -205,6 +206,8 @@ Public Class ReceiptLayout
         ' GetItemsDataSource reads the flag later to decide whether to add [paid].
         If cm.ExecuteScalar & "" = "POA" Then
             _isPOA = True
+        Else
+            _isPOA = False
         End If
 
         'load the basic receipt data
@@ -413,10 +416,12 @@ Public Class ReceiptLayout
         da.Fill(dt)
         ds.Tables.Add(dt)
 
+        Finally
         da.Dispose()
         cm.Dispose()
         cn.Close()
         cn.Dispose()
+        End Try
 
         Return ds
     End Function
@@ -555,7 +560,7 @@ Public Class ReceiptLayout
             dr.Add("[receiptnum_detail]", dataRow("ReceiptNumber") & "")
 
             If _isPOA Then
-                dr.Add("[paid]", Format(Convert.ToDecimal(dataRow("Paid") & ""), "Currency"))
+                dr.Add("[paid]", Format(Val(dataRow("Paid") & ""), "Currency"))
             End If
 
             dt.Add(dr)
@@ -591,6 +596,7 @@ Public Class ReceiptLayout
         Dim value As String
         Dim [type] As String
 
+        Try
         cn.ConnectionString = DBConStr
         cn.Open()
         cm.Connection = cn
@@ -622,10 +628,12 @@ Public Class ReceiptLayout
             coll.Add(nvp)
         End While
 
-        rd.Close()
+        Finally
+        If rd IsNot Nothing Then rd.Close()
         cm.Dispose()
         cn.Close()
         cn.Dispose()
+        End Try
 
         Return coll
     End Function
