@@ -60,11 +60,11 @@ Public Class CustomListViewItemComparer
         For Each item In _columns
             If returnVal = 0 Then
                 Dim sTextX As String = CType(x, ListViewItem).SubItems(item.Key).Text.Trim
-                ' Zero-padding to 30 characters makes text comparison follow numeric length, so
-                ' "9" becomes ...0009 and sorts before ...0010 instead of after "10".
+                ' Numeric text is compared by value with currency symbols and thousands separators
+                ' removed, so "9" sorts before "10".
                 If ((sTextX.Length > 0 And sTextX.Length < 5 AndAlso IsNumeric(sTextX.Chars(0))) Or IsNumeric(sTextX.Replace("$", "").Replace(".", "").Replace("-", "").Replace(",", ""))) Then
                     ' Compare the two items as a number.
-                    returnVal = String.Compare(CType(x, ListViewItem).SubItems(item.Key).Text.Trim.PadLeft(30, "0"c), CType(y, ListViewItem).SubItems(item.Key).Text.Trim.PadLeft(30, "0"c))
+                    returnVal = CompareNumbers(sTextX, CType(y, ListViewItem).SubItems(item.Key).Text.Trim)
                 Else
                     returnVal = String.Compare(CType(x, ListViewItem).SubItems(item.Key).Text.Trim, CType(y, ListViewItem).SubItems(item.Key).Text.Trim)
                 End If
@@ -77,6 +77,16 @@ Public Class CustomListViewItemComparer
 
         Next
         Return returnVal
+    End Function
+
+    ''' <summary>
+    ''' Two numbers compare by value; text such as "2024-000101" that is no number keeps the
+    ''' zero-padded text order.
+    ''' </summary>
+    Friend Shared Function CompareNumbers(ByVal textX As String, ByVal textY As String) As Integer
+        Dim numberX As String = textX.Replace("$", "").Replace(",", ""), numberY As String = textY.Replace("$", "").Replace(",", "")
+        If IsNumeric(numberX) AndAlso IsNumeric(numberY) Then Return Val(numberX).CompareTo(Val(numberY))
+        Return String.Compare(textX.PadLeft(30, "0"c), textY.PadLeft(30, "0"c))
     End Function
 End Class
 
@@ -92,7 +102,7 @@ Public Class ListViewItemComparerDesc
     End Sub
     Public Function Compare(ByVal x As Object, ByVal y As Object) As Integer Implements IComparer.Compare
         ' Swapping x and y gives descending order without negating the result.
-        Return String.Compare(CType(y, ListViewItem).SubItems(col).Text.Trim.PadLeft(30, "0"c), CType(x, ListViewItem).SubItems(col).Text.Trim.PadLeft(30, "0"c))
+        Return CustomListViewItemComparer.CompareNumbers(CType(y, ListViewItem).SubItems(col).Text.Trim, CType(x, ListViewItem).SubItems(col).Text.Trim)
     End Function
 End Class
 Public Class ListViewItemComparerText
@@ -105,7 +115,7 @@ Public Class ListViewItemComparerText
         col = column
     End Sub
     Public Function Compare(ByVal x As Object, ByVal y As Object) As Integer Implements IComparer.Compare
-        Return String.Compare(CType(x, ListViewItem).SubItems(col).Text.PadLeft(30, "0"c), CType(y, ListViewItem).SubItems(col).Text.Trim.PadLeft(30, "0"c))
+        Return String.Compare(CType(x, ListViewItem).SubItems(col).Text.Trim, CType(y, ListViewItem).SubItems(col).Text.Trim)
     End Function
 End Class
 Public Class ListViewItemComparerTextDesc
@@ -118,7 +128,7 @@ Public Class ListViewItemComparerTextDesc
         col = column
     End Sub
     Public Function Compare(ByVal x As Object, ByVal y As Object) As Integer Implements IComparer.Compare
-        Return String.Compare(CType(y, ListViewItem).SubItems(col).Text.PadLeft(30, "0"c), CType(x, ListViewItem).SubItems(col).Text.Trim.PadLeft(30, "0"c))
+        Return String.Compare(CType(y, ListViewItem).SubItems(col).Text.Trim, CType(x, ListViewItem).SubItems(col).Text.Trim)
     End Function
 End Class
 
@@ -134,7 +144,7 @@ Public Class ListViewItemComparerInt
     Public Function Compare(ByVal x As Object, ByVal y As Object) As Integer Implements IComparer.Compare
         ' Val reads the leading number, so padding zeros leave the value unchanged and non-numeric
         ' text counts as 0.
-        Return CType(Val(CType(x, ListViewItem).SubItems(col).Text.Trim.PadLeft(30, "0"c)) - Val(CType(y, ListViewItem).SubItems(col).Text.Trim.PadLeft(30, "0"c)), Integer)
+        Return Val(CType(x, ListViewItem).SubItems(col).Text.Trim.PadLeft(30, "0"c)).CompareTo(Val(CType(y, ListViewItem).SubItems(col).Text.Trim.PadLeft(30, "0"c)))
     End Function
 End Class
 Public Class ListViewItemComparerIntDesc
@@ -147,7 +157,7 @@ Public Class ListViewItemComparerIntDesc
         col = column
     End Sub
     Public Function Compare(ByVal x As Object, ByVal y As Object) As Integer Implements IComparer.Compare
-        Return CType(Val(CType(y, ListViewItem).SubItems(col).Text.Trim.PadLeft(30, "0"c)) - Val(CType(x, ListViewItem).SubItems(col).Text.Trim.PadLeft(30, "0"c)), Integer)
+        Return Val(CType(y, ListViewItem).SubItems(col).Text.Trim.PadLeft(30, "0"c)).CompareTo(Val(CType(x, ListViewItem).SubItems(col).Text.Trim.PadLeft(30, "0"c)))
     End Function
 End Class
 
