@@ -202,7 +202,7 @@ Partial Public Class DatabaseVersion
                         "LEFT(LTRIM(RTRIM(Name)), 10), LTRIM(RTRIM(Name)), COALESCE(SortOrder, AccountID)  " &
                          "FROM Accounts WHERE AccountType = " & CInt(AccountType.Cash) & "; " &
                          "UPDATE Accounts SET GroupID = AG.ID FROM Accounts A INNER JOIN " &
-                         "AccountGroups AG ON AG.Description = A.Name; END"
+                         "AccountGroups AG ON AG.Description = LTRIM(RTRIM(A.Name)) WHERE A.AccountType = " & CInt(AccountType.Cash) & "; END"
             .SQL = SQLCompat(.SQL)
             .Version = 8
             .isPatch = True
