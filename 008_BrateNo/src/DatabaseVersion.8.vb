@@ -71,7 +71,7 @@ Partial Public Class DatabaseVersion
         Return "UPDATE States SET Entry = 'ALABAMA', Code = 1 Where Abbreviation = 'AL'; " _
                 & "UPDATE States SET Entry = 'ALASKA', Code = 2 Where Abbreviation = 'AK'; " _
                 & "UPDATE States SET Entry = 'ARIZONA', Code = 3 Where Abbreviation = 'AZ'; " _
-                & "UPDATE States SET Entry = 'ARKANAS', Code = 4 Where Abbreviation = 'AR'; " _
+                & "UPDATE States SET Entry = 'ARKANSA', Code = 4 Where Abbreviation = 'AR'; " _
                 & "UPDATE States SET Entry = 'CALIFOR', Code = 5 Where Abbreviation = 'CA'; " _
                 & "UPDATE States SET Entry = 'COLORAD', Code = 6 Where Abbreviation = 'CO'; " _
                 & "UPDATE States SET Entry = 'CONNECT', Code = 7 Where Abbreviation = 'CT'; " _
