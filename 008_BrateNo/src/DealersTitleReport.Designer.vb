@@ -400,6 +400,7 @@ Partial Public Class DealersTitleReport
     Me.TextBox7.Left = 6.874001!
     Me.TextBox7.Name = "TextBox7"
     Me.TextBox7.Style = "font-family: Tahoma; font-size: 8.25pt; font-weight: normal; text-align: right"
+    Me.TextBox7.SummaryFunc = GrapeCity.ActiveReports.SectionReportModel.SummaryFunc.Count
     Me.TextBox7.SummaryType = GrapeCity.ActiveReports.SectionReportModel.SummaryType.GrandTotal
     Me.TextBox7.Text = Nothing
     Me.TextBox7.Top = 0.0!
