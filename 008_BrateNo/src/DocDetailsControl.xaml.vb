@@ -59,7 +59,7 @@ Partial Public Class DocDetailsControl
                 Dim docId As Integer = Val(properties.FirstOrDefault)
 
                 If docId > 0 Then
-                    Dim context As New ServerDataDC
+                    Using context As New ServerDataDC
                     ' Only the primary instrument supplies the party headings and file-number
                     ' label.
                     Dim instruments = From i In context.DocInstruments
@@ -74,6 +74,7 @@ Partial Public Class DocDetailsControl
                             Debug.WriteLine("Found " & fileNumLabel & " label")
                         End If
                     End If
+                    End Using
                 End If
             End If
         End If
@@ -107,12 +108,12 @@ Partial Public Class DocDetailsControl
     Private Sub DoExpandCollapse(expand As Boolean)
         If expand Then
             ContentPanel.Visibility = Windows.Visibility.Visible
-            Me.Width = _expandedWidth
+            If Not _expanded Then Me.Width = _expandedWidth
             _expanded = True
             RaiseEvent SidebarExpanded()
         Else
             ' Save the width before shrinking so that expanding can restore it.
-            _expandedWidth = Me.Width
+            If _expanded Then _expandedWidth = Me.Width
             ContentPanel.Visibility = Windows.Visibility.Collapsed
             ' Shrink to the grip's width so that only the grip stays visible to reopen the panel.
             Me.Width = Grip.Width
