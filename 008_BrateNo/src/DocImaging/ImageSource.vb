@@ -88,7 +88,9 @@ Namespace BrateNo.DocImaging
 
             Select Case mode
                 Case ImageSourceModes.CacheToDisk
-                    CacheToDisk(New Bitmap(image))
+                    Using copy As New Bitmap(image)
+                        CacheToDisk(copy)
+                    End Using
                 Case ImageSourceModes.KeepInMemory
                     _image = New Bitmap(image)
                 Case ImageSourceModes.LinkToSourceFile
