@@ -56,6 +56,7 @@ Namespace BrateNo.DocImaging
                 ' Load single frame image
                 _images.Add(New Bitmap(img))
             End If
+            img.Dispose()
             'Set page/frame to first page
             _currentFrame = 0
         End Sub
