@@ -131,8 +131,13 @@ Partial Public Class ERecordingController
     End Function
 
     Private Sub FinishedProcessing(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs)
-        ' Always reports not cancelled and no error, whatever e holds, with this controller as the
-        ' result. Failures show up only in Errors.
+        ' An exception thrown by the worker is added to Errors and reported through ProcessFailed.
+        ' Otherwise reports not cancelled and no error, with this controller as the result.
+        If e.Error IsNot Nothing Then
+            _errorMessages.Add(e.Error.Message)
+            RaiseEvent ProcessFailed(sender, e)
+            Return
+        End If
         RaiseEvent ProcessComplete(sender, New System.ComponentModel.RunWorkerCompletedEventArgs(Me, Nothing, False))
     End Sub
 
