@@ -77,6 +77,7 @@ Public Class ERecordingResetController
             erController.SendStatusCallback = AddressOf SendNotification
             Try
                 TargetQueue = erController.Reset(requestPackage)
+                result = True
             Catch ex As Exception
                 _errorMessages.Add(ex.Message)
             End Try
@@ -89,6 +90,9 @@ Public Class ERecordingResetController
     End Function
 
     Private Sub FinishedProcessing(sender As Object, e As System.ComponentModel.RunWorkerCompletedEventArgs)
+        If e.Error IsNot Nothing Then
+            _errorMessages.Add(e.Error.Message)
+        End If
         ' Raised on every completion with no error and not cancelled, so callers must check Errors
         ' to learn whether the reset worked.
         RaiseEvent ProcessComplete(sender, New System.ComponentModel.RunWorkerCompletedEventArgs(Me, Nothing, False))
