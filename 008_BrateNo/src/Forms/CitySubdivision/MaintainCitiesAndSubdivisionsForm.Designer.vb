@@ -22,8 +22,9 @@ Partial Class MaintainCitiesAndSubdivisionsForm
 	<System.Diagnostics.DebuggerStepThrough()> _
 	Private Sub InitializeComponent()
 		Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(MaintainCitiesAndSubdivisionsForm))
+		Me.components = New System.ComponentModel.Container()
 		Me.TreeViewCitiesAndSubdivisions = New System.Windows.Forms.TreeView()
-		Me.imlIcons = New System.Windows.Forms.ImageList()
+		Me.imlIcons = New System.Windows.Forms.ImageList(Me.components)
 		Me.btnAddCity = New System.Windows.Forms.Button()
 		Me.btnAddSubdiv = New System.Windows.Forms.Button()
 		Me.btnOK = New System.Windows.Forms.Button()
