@@ -386,16 +386,30 @@ Public Class SetupTests
             RegistrationsTests.WaitFor(Function() tree.Nodes.Count > 0)
             tree.SelectedNode = tree.Nodes.Cast(Of TreeNode).Single(Function(n) n.Text = "Fargo")
 
-            WhenShown(Of BrateNo.Forms.CitySubdivision.MaintainSubdivisionDetailsForm)(
-                Sub(details)
-                    Find(Of TextBox)(details, "txtSubName").Text = "Oak Park"
-                    Find(Of Button)(details, "btnOK").PerformClick()
-                End Sub)
-            Find(Of Button)(cities, "btnAddSubdiv").PerformClick()
+            Dim addOakPark = Sub()
+                                 WhenShown(Of BrateNo.Forms.CitySubdivision.MaintainSubdivisionDetailsForm)(
+                                     Sub(details)
+                                         Find(Of TextBox)(details, "txtSubName").Text = "Oak Park"
+                                         Find(Of Button)(details, "btnOK").PerformClick()
+                                     End Sub)
+                                 Find(Of Button)(cities, "btnAddSubdiv").PerformClick()
+                             End Sub
+            addOakPark()
+
+            ' A new city whose label is left as it is (Enter ends the edit with no new label), and a
+            ' subdivision of it renamed in the tree before the save, as the tree ends such an edit.
+            Find(Of Button)(cities, "btnAddCity").PerformClick()
+            Dim city = tree.SelectedNode
+            city.EndEdit(False)
+            addOakPark()
+            Dim subdivision = city.Nodes.Cast(Of TreeNode).Single()
+            DocumentIndexTests.Raise(tree, "OnAfterLabelEdit", New NodeLabelEditEventArgs(subdivision, "Elm Park"))
+            subdivision.Text = "Elm Park"
             Find(Of Button)(cities, "btnOK").PerformClick()
         End Using
 
         Assert.Equal("Oak Park", TestDatabase.Scalar("SELECT SubdivisionName FROM Subdivisions WHERE CityID = 2"))
+        Assert.Equal("Elm Park", TestDatabase.Scalar("SELECT S.SubdivisionName FROM Subdivisions S JOIN Cities C ON C.CityID = S.CityID WHERE C.CityName = 'New City 1'"))
     End Sub
 
     ''' <summary>Clicks the middle of the grid's cell as the user does (mouse down, up, click).</summary>

@@ -40,7 +40,7 @@ Partial Public Class MaintainCitiesAndSubdivisionsForm
 	''' list, the tree stays empty.
 	''' </summary>
 	Private Sub _formInitializationBackgroundWorker_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs)
-		Dim result = TryCast(e.Result, List(Of CityEntity))
+		Dim result = If(e.Error Is Nothing AndAlso Not e.Cancelled, TryCast(e.Result, List(Of CityEntity)), Nothing)
 		If result IsNot Nothing Then
 			_LoadCitiesAndSubdivisions(result)
 		End If
@@ -216,6 +216,7 @@ Partial Public Class MaintainCitiesAndSubdivisionsForm
 		Dim thisCmd As New OleDbCommand()
 		Dim strSQL As String
 		Dim cityID, subID As Integer
+		Try
 		With thisCn
 			.ConnectionString = DBConStr
 			.Open()
@@ -246,6 +247,7 @@ Partial Public Class MaintainCitiesAndSubdivisionsForm
 					strSQL = "SELECT cityID FROM Cities WHERE CityName = ?"
 					_SetCommand(thisCmd, strSQL, If(cityName, String.Empty))
 					cityID = Val(thisCmd.ExecuteScalar & "")
+					myCity.CityId = cityID
 				Else
 					'update
 					If _cityUpdates.ContainsKey(cityID) Then
@@ -269,6 +271,7 @@ Partial Public Class MaintainCitiesAndSubdivisionsForm
 						' cityID, which is the new id if its city was inserted just above.
 						If subID = 0 Then
 							'insert
+							mySub.Name = subName
 
 							'JurisdictionID may be null or zero, but we only want to update it if it is non-zero.  
 							If mySub.JurisdictionId <> 0 Then
@@ -284,6 +287,8 @@ Partial Public Class MaintainCitiesAndSubdivisionsForm
 							thisCmd.ExecuteNonQuery()
 							strSQL = "SELECT SubdivisionID FROM Subdivisions WHERE cityID = ? AND SubdivisionName = ?"
 							_SetCommand(thisCmd, strSQL, cityID, If(subName, String.Empty))
+							mySub.SubdivisionId = Val(thisCmd.ExecuteScalar & "")
+							mySub.CityId = cityID
 						End If
 					End If
 				Next
@@ -362,13 +367,18 @@ Partial Public Class MaintainCitiesAndSubdivisionsForm
 				thisCmd.ExecuteNonQuery()
 			End If
 		Next
-		' Clearing the list stops a second save in the same session, such as from the units path,
-		' from repeating these deletes.
+		' Clearing the lists stops a second save in the same session, such as from the units path,
+		' from repeating these deletes, updates and event logs.
 		_itemsToDelete.Clear()
+		_cityUpdates.Clear()
+		_subdivisionUpdates.Clear()
+		_subdivisionNameChanges.Clear()
 
+		Finally
 		thisCmd.Dispose()
 		thisCn.Close()
 		thisCn.Dispose()
+		End Try
 
 		' Subscribers are notified only after every write above has run.
 		AlbeTecModule.BrateNoEventAggregator.GetEvent(Of SubdivisionsSaved)().Publish(-1)
@@ -418,9 +428,9 @@ Partial Public Class MaintainCitiesAndSubdivisionsForm
 						If Not mySub.Name.Equals(subName, StringComparison.OrdinalIgnoreCase) Or _
 														If(Not mySub.Code Is Nothing AndAlso mySub.Code.Equals(subCode, StringComparison.OrdinalIgnoreCase), 0, 1) Or _
 														If((mySub.Condo.HasValue AndAlso mySub.Condo.Value = subCondo), 0, 1) Or _
-														Not mySub.Twp.Equals(subTwp, StringComparison.OrdinalIgnoreCase) Or _
-														Not mySub.Rge.Equals(subRge, StringComparison.OrdinalIgnoreCase) Or _
-														Not mySub.Sec.Equals(subSec, StringComparison.OrdinalIgnoreCase) Or _
+														Not String.Equals(mySub.Twp, subTwp, StringComparison.OrdinalIgnoreCase) Or _
+														Not String.Equals(mySub.Rge, subRge, StringComparison.OrdinalIgnoreCase) Or _
+														Not String.Equals(mySub.Sec, subSec, StringComparison.OrdinalIgnoreCase) Or _
 														(mySub.JurisdictionId Is Nothing OrElse mySub.JurisdictionId.Value <> subJurisdictionCodeInt) Then
 							' Any changed field puts the id here, and the save then rewrites the
 							' whole row from the tree's entity. The value is the latest name.
@@ -520,7 +530,7 @@ Partial Public Class MaintainCitiesAndSubdivisionsForm
 					Dim parent = TryCast(parentNode.Tag, CityEntity)
 					' For a city not yet saved this is 0. The save uses the enclosing city node's
 					' id instead.
-					mySub.CityId = parent.CityId
+					mySub.CityId = If(parent IsNot Nothing, parent.CityId, 0)
 					mySub.Code = subCode
 					mySub.Twp = subTwp
 					mySub.Rge = subRge
@@ -596,6 +606,7 @@ Partial Public Class MaintainCitiesAndSubdivisionsForm
 			_LoadCitiesAndSubdivisions(Nothing)
 
 		End If
+		myFrm.Dispose()
 		'ir-54, if the screen was canceled we would still do OK_Click.
 		'we'd rather add the [if] statement here, rather than change OK_clicked to avoid any unintended side-effects
 	End Sub
@@ -632,6 +643,7 @@ Partial Public Class MaintainCitiesAndSubdivisionsForm
 		frmAlias.SubNameTextBox.Text = subdivisionName
 		frmAlias.BindAliases()
 		frmAlias.ShowDialog()
+		frmAlias.Dispose()
 	End Sub
 
 	Private Sub ButtonSubdivisionUnits_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonSubdivisionUnits.Click
@@ -665,6 +677,7 @@ Partial Public Class MaintainCitiesAndSubdivisionsForm
 
 			frmUnits.txtSubName.Text = subdivisionName
 			frmUnits.ShowDialog()
+			frmUnits.Dispose()
 		End If
 	End Sub
 
@@ -693,10 +706,14 @@ Partial Public Class MaintainCitiesAndSubdivisionsForm
 		' During AfterLabelEdit, e.Node.Text still holds the previous text, and the new text is
 		' only in e.Label.
 		Dim cityId As Integer = 0
+		Dim cityUpdatesBefore As New Dictionary(Of Integer, String)(_cityUpdates)
+		Dim subdivisionUpdatesBefore As New Dictionary(Of Integer, String)(_subdivisionUpdates)
+		Dim subdivisionNameChangesBefore As New Dictionary(Of Integer, String)(_subdivisionNameChanges)
 		' e.Label is Nothing when the edit is cancelled or the text is unchanged. In VB, Nothing =
 		' "" is True, so that case is cancelled here too.
 		If e.Label = "" Then
 			e.CancelEdit = True
+			If e.Node.Level = 0 AndAlso e.Node.Tag Is Nothing Then e.Node.Tag = New CityEntity With {.CityName = e.Node.Text}
 		ElseIf e.Node.Level = 0 Then
 			'City
 			If e.Node.Tag Is Nothing Then
@@ -799,6 +816,7 @@ Partial Public Class MaintainCitiesAndSubdivisionsForm
 					If result = MsgBoxResult.No Then
 						'do not update the label (introduce duplicate) here if the user cancels.
 						e.CancelEdit = True
+						_cityUpdates = cityUpdatesBefore
 					End If
 				End If
 			Else
@@ -810,6 +828,8 @@ Partial Public Class MaintainCitiesAndSubdivisionsForm
 					If result = MsgBoxResult.No Then
 						'do not update the label (introduce duplicate) here if the user cancels.
 						e.CancelEdit = True
+						_subdivisionUpdates = subdivisionUpdatesBefore
+						_subdivisionNameChanges = subdivisionNameChangesBefore
 					End If
 				End If
 			End If
