@@ -152,9 +152,11 @@ Partial Public Class AccountGroupsList
 
                 If validationErrors.Any Then
 
-                    Dim errorForm As New DisplayValidationResultsForm(validationErrors)
+                    Using errorForm As New DisplayValidationResultsForm(validationErrors)
 
-                    errorForm.ShowDialog(Me)
+                        errorForm.ShowDialog(Me)
+
+                    End Using
 
                 Else
 
