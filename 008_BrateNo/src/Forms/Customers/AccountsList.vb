@@ -108,8 +108,9 @@ Public Class AccountsList
                 ' A non-empty result means the delete was refused. The row stays and the reasons
                 ' are shown.
                 If deleteValidationResults.Any() Then
-                    Dim errorForm = New DisplayValidationResultsForm(deleteValidationResults)
-                    errorForm.ShowDialog(Me)
+                    Using errorForm = New DisplayValidationResultsForm(deleteValidationResults)
+                        errorForm.ShowDialog(Me)
+                    End Using
                 Else
                     ' Only the grid row is dropped; the list is not reloaded.
                     Me.GridViewAccounts.DeleteRow(rowHandle)
@@ -158,8 +159,9 @@ Public Class AccountsList
 
     Private Sub ButtonManageGroups_Click(sender As Object, e As EventArgs) Handles ButtonManageGroups.Click
 
-        Dim updateGroups = New AccountGroupsList
-        updateGroups.ShowDialog(Me)
+        Using updateGroups = New AccountGroupsList
+            updateGroups.ShowDialog(Me)
+        End Using
 
         ' The list is reloaded whatever the dialog returns, since rows show group names.
         _LoadGrid()
