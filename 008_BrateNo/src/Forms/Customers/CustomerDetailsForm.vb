@@ -183,9 +183,9 @@ Public Class CustomerDetailsForm
                 cboState.Text = CustomerState
                 txtZip.Text = CustomerZip
                 txtEmail.Text = CustomerEmail
-
-                _PopulateGroups(0)
             End If
+
+            _PopulateGroups(0)
             ' New customers default to printing return labels.
             chkPrintReturn.Checked = True
         End If
@@ -251,7 +251,7 @@ Public Class CustomerDetailsForm
 
     Private Function _IsValidEmail(address As String) As Boolean
 
-        Dim RE As New Regex("^(['_a-z0-9-]+)(\.['_a-z0-9-]+)*@([a-z0-9-]+)(\.[a-z0-9-]+)*(\.[a-z]{2,5})$", RegexOptions.IgnoreCase)
+        Dim RE As New Regex("^(['_a-z0-9+-]+)(\.['_a-z0-9+-]+)*@([a-z0-9-]+)(\.[a-z0-9-]+)*(\.[a-z]{2,})$", RegexOptions.IgnoreCase)
         Return RE.IsMatch(address & "")
 
     End Function
@@ -455,6 +455,7 @@ Public Class CustomerDetailsForm
 
         typeName = txtName.Text & ""
 
+        Try
         'open connection
         dbCon.ConnectionString = DBConStr
         dbCon.Open()
@@ -527,9 +528,11 @@ Public Class CustomerDetailsForm
         ' go through SharedConnection, not dbCon.
         _HandleGroupChanges(CustomerId)
 
+        Finally
         dbCmd.Dispose()
         dbCon.Close()
         dbCon.Dispose()
+        End Try
 
     End Sub
 
