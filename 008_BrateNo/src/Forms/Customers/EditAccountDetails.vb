@@ -49,6 +49,7 @@ Public Class EditAccountDetails
         _originalAccount.RevenueAccountType = _account.RevenueAccountType
         _originalAccount.SortOrder = _account.SortOrder
         _originalAccount.AccountGroupId = _account.AccountGroupId
+        _originalAccount.AccountGroupName = _account.AccountGroupName
         _isNew = isNew
         If isNew Then
             Text = "Add Account"
@@ -129,6 +130,7 @@ Public Class EditAccountDetails
         _account.RevenueAccountType = _originalAccount.RevenueAccountType
         _account.SortOrder = _originalAccount.SortOrder
         _account.AccountGroupId = _originalAccount.AccountGroupId
+        _account.AccountGroupName = _originalAccount.AccountGroupName
     End Sub
 
     ''' <summary>
