@@ -217,6 +217,24 @@ Public Class SetupTests
     End Sub
 
     <Fact>
+    Public Sub DebitCustomerWhoseChargeLimitIsClearedIsSavedWithNoLimit()
+        SelectFreshDatabase()
+        modMain.CurrentUser = BrateNo.CurrentUserInfo.Login("admin", "admin")
+        TestDatabase.Execute("INSERT INTO Customers (CustomerID, Name, SelectionName, Active, Credit, Debit, [Limit]) VALUES (9, 'SMITH JOHN', 'SMITH JOHN', 1, 0, 1, 500)")
+        Dim service As New BrateNo.Services.CustomerService(modMain.SqlConnectionString)
+        Dim listInfo = service.GetCustomerListInitializationInfo(modMain.CurrentUser.UserID)
+        Dim info = listInfo.EditCustomerInitializationInfo
+        info.IsNew = False
+        info.Customer = listInfo.Customers.Single(Function(c) c.CustomerId = 9)
+
+        Using editor As New BrateNo.Forms.Customers.EditCustomer(info)
+            SaveThrough(editor, "ButtonOk", "TextBoxChargeLimit", "")
+        End Using
+
+        Assert.Equal(0, service.GetCustomers(New BrateNo.Common.Criteria.CustomerCriteria()).Single(Function(c) c.CustomerId = 9).Limit)
+    End Sub
+
+    <Fact>
     Public Sub SubdivisionsMergedIntoOneTakeTheirLegalsAliasesAndUnitsWithThem()
         SelectFreshDatabase()
         For Each statement In {"INSERT INTO Cities (CityID, CityName) VALUES (2, 'Fargo')",

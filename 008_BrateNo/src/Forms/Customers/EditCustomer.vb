@@ -250,7 +250,7 @@ Public Class EditCustomer
         _customer.EmailReceipts = CheckBoxEmailReceipts.Checked
         _customer.Fax = TextBoxFax.Text
         _customer.IsActive = CheckBoxActive.Checked
-        _customer.Limit = CInt(TextBoxChargeLimit.Text)
+        _customer.Limit = If(String.IsNullOrWhiteSpace(TextBoxChargeLimit.Text), 0, CInt(TextBoxChargeLimit.Text))
         _customer.Name = TextBoxName.Text
         _customer.Notes = TextBoxNotes.Text
         _customer.Phone = TextBoxPhone.Text
