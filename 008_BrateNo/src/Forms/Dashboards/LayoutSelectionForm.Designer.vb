@@ -128,6 +128,7 @@ Partial Class LayoutSelectionForm
         'LayoutSelectionForm
         '
         Me.AcceptButton = Me.OkButton
+        MyBase.CancelButton = Me.CancelButton
         Me.ClientSize = New System.Drawing.Size(704, 190)
         Me.ControlBox = False
         Me.Controls.Add(Me.RadioButtonThreeColumn)
