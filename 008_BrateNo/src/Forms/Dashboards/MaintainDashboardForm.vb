@@ -58,8 +58,10 @@ Public Class MaintainDashboardForm
         Else
             ' Keeps the form open if the user does not confirm the validation results.
             Me.DialogResult = Windows.Forms.DialogResult.None
-            Dim displayValidationsForm As New BrateNo.Forms.MiscellaneousDialogs.DisplayValidationResultsForm(validations)
-            Dim validationsResult = displayValidationsForm.ShowDialog(Me)
+            Dim validationsResult As DialogResult
+            Using displayValidationsForm As New BrateNo.Forms.MiscellaneousDialogs.DisplayValidationResultsForm(validations)
+                validationsResult = displayValidationsForm.ShowDialog(Me)
+            End Using
             ' OK from the results dialog counts as accepting the validations.
             If validationsResult = Windows.Forms.DialogResult.OK Then success = True
         End If
