@@ -149,7 +149,7 @@ Public Class EditBookTypeForm
         RadioButtonPagePerDocument.Text = String.Format("1 {0} per document", _pageLabel.ToLower())
         RadioButtonPageForEachDocumentPage.Text = String.Format("1 {0} for each document page", _pageLabel.ToLower())
 
-        InstrumentBookTypeNameLabel.Text = String.Format("{0} Type Name:", _bookLabel)
+        InstrumentBookTypeNameLabel.Text = String.Format("{0} Type Name: {1}", _bookLabel, _bookType.TypeName)
     End Sub
 
 
@@ -218,8 +218,9 @@ Public Class EditBookTypeForm
         Dim result As DialogResult = DialogResult.OK
 
         If validationItems.Any() Then
-            Dim validationResultsForm As New DisplayValidationResultsForm(validationItems)
-            result = validationResultsForm.ShowDialog(Me)
+            Using validationResultsForm As New DisplayValidationResultsForm(validationItems)
+                result = validationResultsForm.ShowDialog(Me)
+            End Using
             If result = DialogResult.OK Then documentService.SaveBookType(_bookType, False)
         End If
 
