@@ -180,6 +180,18 @@ Public Class SetupTests
     End Sub
 
     <Fact>
+    Public Sub CustomFieldWithAMaxLengthBeyondTheIntegerRangeIsRefused()
+        SelectFreshDatabase()
+        Using editor As New BrateNo.Forms.Documents.EditExtendedFieldForm(New BrateNo.Common.POCO.CustomField, New List(Of String), New List(Of Integer), True),
+              refused = WhenShown(Of BrateNo.Forms.MiscellaneousDialogs.DisplayValidationResultsForm)(Sub(list) list.Close())
+            editor.Show()
+            Find(Of ComboBox)(editor, "ComboBoxFieldType").SelectedValue = BrateNo.Common.Enums.DataTypes.Text.ToString
+            SaveThrough(editor, "ButtonOk", "TextBoxFieldName", "Parcel", "TextBoxMaxLength", "99999999999", "TextBoxSortOrder", "1")
+            Assert.NotEqual(DialogResult.OK, editor.DialogResult)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub CustomerEditedThroughItsEditorKeepsItsChangesAndGroupAndShowsItsBalance()
         SelectFreshDatabase()
         modMain.CurrentUser = BrateNo.CurrentUserInfo.Login("admin", "admin")

@@ -145,6 +145,7 @@ Public Class EditExtendedFieldForm
         _LoadDataTypes()
         ' Must run after _LoadDataTypes, because SelectedValue can only match items already bound.
         _LoadFields()
+        _isDirty = isNew
     End Sub
 
 #End Region
@@ -193,6 +194,8 @@ Public Class EditExtendedFieldForm
         If ComboBoxFieldType.SelectedValue.ToString = DataTypes.Text.ToString Then
             TextBoxMaxLength.Enabled = True
             Label2.Enabled = True
+            TextBoxListValues.Enabled = False
+            Label4.Enabled = False
         Else
             TextBoxMaxLength.Enabled = False
             Label2.Enabled = False
@@ -216,11 +219,19 @@ Public Class EditExtendedFieldForm
         _extendedField.FieldType = String.Empty
 
         If IsNumeric(TextBoxMaxLength.Text) Then
-            _extendedField.MaxLength = TextBoxMaxLength.Text
+            Try
+                _extendedField.MaxLength = TextBoxMaxLength.Text
+            Catch ex As OverflowException
+                ' Numbers outside the integer range leave the value Nothing.
+            End Try
         End If
 
         If IsNumeric(TextBoxSortOrder.Text) Then
-            _extendedField.SortOrder = TextBoxSortOrder.Text
+            Try
+                _extendedField.SortOrder = TextBoxSortOrder.Text
+            Catch ex As OverflowException
+                ' Numbers outside the integer range leave the value Nothing.
+            End Try
         End If
 
         If Not String.IsNullOrWhiteSpace(ComboBoxFieldType.SelectedValue) Then
