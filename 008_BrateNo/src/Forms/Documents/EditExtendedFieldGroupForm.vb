@@ -213,8 +213,9 @@ Public Class EditExtendedFieldGroupForm
 
         Dim answer As DialogResult = DialogResult.OK
         If validationItems.Any() Then
-            Dim dvrf As New BrateNo.Forms.MiscellaneousDialogs.DisplayValidationResultsForm(validationItems)
-            answer = dvrf.ShowDialog(Me)
+            Using dvrf As New BrateNo.Forms.MiscellaneousDialogs.DisplayValidationResultsForm(validationItems)
+                answer = dvrf.ShowDialog(Me)
+            End Using
             If answer = Windows.Forms.DialogResult.OK Then
                 customFieldsService.SaveCustomFieldGroup(_fieldGroup, False)
             End If
