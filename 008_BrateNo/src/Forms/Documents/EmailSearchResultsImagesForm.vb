@@ -117,6 +117,7 @@ Public Class EmailSearchResultsImagesForm
                 annotateViewer.Images.Clear()
             End If
         Next
+        annotateViewer.Dispose()
     End Sub
     ''' <summary>
     ''' Runs on the loading worker. It keeps the caller's document lists and options and takes
@@ -204,6 +205,11 @@ Public Class EmailSearchResultsImagesForm
         Return unparsedAddresses.Split(";"c).Where(Function(address) address.Length > 0 AndAlso emailService.IsEmailAddressValid(address.Trim())).Select(Function(address) address.Trim()).ToList()
     End Function
     Private Sub _InitializeForm(ByVal sender As System.Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs)
+        If e.Error IsNot Nothing Then
+            MessageBox.Show(e.Error.Message, "Email Images", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            ButtonSend.Enabled = False
+            Return
+        End If
         RadioButtonSendFromAllDocuments.Enabled = _initializationInfo.AllowAllDocumentsOption
         RadioButtonSendFromSelectedDocuments.Enabled = _initializationInfo.AllowSelectedDocumentsOption
         ' When "Selected" is unavailable, "All" becomes the checked option.
@@ -273,8 +279,8 @@ Public Class EmailSearchResultsImagesForm
             _smtpClient.Credentials = New Net.NetworkCredential(_initializationInfo.EmailUsername, decryptedPassword)
         End If
         _smtpClient.EnableSsl = _initializationInfo.EmailUsingSSL
-        ' Failures in _SendConfirmation are caught below too, so the result is False even though
-        ' the main message went out.
+        ' A failure in _SendConfirmation is reported on its own, so the message still counts as
+        ' sent.
         For Each imageGroup In _imageGroups
             Dim mailMessage As New MailMessage
             If _imageGroups.Count() > 1 Then
@@ -286,13 +292,13 @@ Public Class EmailSearchResultsImagesForm
                 mailMessage.Subject = messageInfo.Subject
                 _sendEmailWorker.ReportProgress(50, "Sending message...")
             End If
-            For Each address In _GetValidEmailAddresses(TextBoxTo.Text)
+            For Each address In _GetValidEmailAddresses(messageInfo.ToRecipientsString)
                 mailMessage.To.Add(address)
             Next
-            For Each address In _GetValidEmailAddresses(TextBoxCCRecipients.Text)
+            For Each address In _GetValidEmailAddresses(messageInfo.CCRecipientsString)
                 mailMessage.CC.Add(address)
             Next
-            For Each address In _GetValidEmailAddresses(TextBoxBCCRecipients.Text)
+            For Each address In _GetValidEmailAddresses(messageInfo.BCCRecipientsString)
                 mailMessage.Bcc.Add(address)
             Next
             mailMessage.From = New MailAddress(messageInfo.FromAddress, messageInfo.FromName)
@@ -302,7 +308,7 @@ Public Class EmailSearchResultsImagesForm
                 If CheckboxSendAsSinglePdf.Checked Then
                     attachmentName = String.Format("{0}_Images.pdf", image.DocumentNumber)
                     mailMessage.Attachments.Add(New Attachment(image.PDFImage, attachmentName))
-                Else
+                ElseIf image.TiffImageStream IsNot Nothing Then
                     ' Page numbers are zero-padded to four digits, e.g. document 12345 page 7
                     ' becomes "12345-0007.tif".
                     attachmentName = String.Format("{0}-{1}.tif", image.DocumentNumber, image.PageNumber.ToString("0000.##"))
@@ -317,7 +323,11 @@ Public Class EmailSearchResultsImagesForm
             Try
                 _smtpClient.Send(mailMessage)
                 If _initializationInfo.SendEmailConfirmations Then
-                    _SendConfirmation(mailMessage)
+                    Try
+                        _SendConfirmation(mailMessage)
+                    Catch confirmationEx As Exception
+                        MessageBox.Show(confirmationEx.Message, "Email Images", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                    End Try
                 End If
             Catch ex As SmtpException When ex.ToString().Contains("Exceeded storage allocation.")
                 MessageBox.Show("The attachment (or one of the attachments) has been rejected by your mail server as being too large. Try unchecking the send all images from each document as single pdf checkbox to allow the attachment to be split.",
@@ -404,6 +414,8 @@ Public Class EmailSearchResultsImagesForm
             Try
                 If _pagesToInclude Is Nothing Then
                     _pagesToInclude = New List(Of Integer)
+                Else
+                    _pagesToInclude.Clear()
                 End If
                 ' Spaces are removed in the text box itself, not only in the parsed copy.
                 PageRangeTextBox.Text = PageRangeTextBox.Text.Replace(" ", "")
@@ -536,12 +548,14 @@ Public Class EmailSearchResultsImagesForm
         StatusLabel.Text = e.UserState.ToString()
     End Sub
     Private Sub _sendEmailWorker_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles _sendEmailWorker.RunWorkerCompleted
-        ' Reading e.Result rethrows if DoWork raised an exception. Settings are saved only after a
-        ' fully successful send.
-        If CBool(e.Result) Then
+        ' Settings are saved only after a fully successful send.
+        If e.Error Is Nothing AndAlso CBool(e.Result) Then
             _SaveFormSettings()
             Me.Close()
         Else
+            If e.Error IsNot Nothing Then
+                MessageBox.Show(e.Error.Message, "Email Images", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            End If
             _SetControlState(True)
             Me.Cursor = Cursors.Default
             ProgressBarSendProgress.Visible = False
