@@ -130,8 +130,12 @@ Public Class frmReturnDocuments
     End Sub
 
     Private Sub _formLoadingbackgroundWorker_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs)
+        If e.Error IsNot Nothing Then
+            MessageBox.Show(Me, e.Error.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Me.Close()
+            Return
+        End If
         Me.SuspendLayout()
-        ' If DoWork threw, reading e.Result rethrows that error here, on the UI thread.
         Dim returnDocumentFormInitializationInfo As BrateNo.Common.POCO.InitializationInfo.ReturnDocumentsFormInitializationInfo = CType(e.Result, BrateNo.Common.POCO.InitializationInfo.ReturnDocumentsFormInitializationInfo)
 
         'process assessor related information
@@ -419,6 +423,7 @@ Public Class frmReturnDocuments
         If Not _ValidateForm Then
             warnForm.ShowDialog(Me)
         End If
+        warnForm.Dispose()
     End Function
 
 End Class
