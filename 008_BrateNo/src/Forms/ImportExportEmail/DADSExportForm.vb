@@ -134,6 +134,12 @@ Public Class DADSExportForm
 #Region " Private Methods "
 
     Private Sub _handle_DataFormatWorker_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs)
+        If e.Error IsNot Nothing Then
+            Me.PictureBoxLoading.Visible = False
+            Me.ButtonExport.Enabled = False
+            MessageBox.Show(Me, String.Format("Unable to load the export records: {0}", e.Error.Message), "DADS Export", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Return
+        End If
         ' grid gets data on load
         If VetNameSource = DADSExportVetNameSources.Grantee Then
             RadioButtonGrantee.Checked = True
