@@ -105,6 +105,7 @@ Public Class EmailSearchResultsImagesForm
                 redactedViewer.Images.Clear()
             End If
         Next
+        redactedViewer.Dispose()
     End Sub
     ''' <summary>
     ''' Runs on the loading worker thread. The database copy lacks the document lists and option
@@ -218,6 +219,11 @@ Public Class EmailSearchResultsImagesForm
     ''' replaced.
     ''' </summary>
     Private Sub _InitializeForm(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs)
+        If e.Error IsNot Nothing Then
+            MessageBox.Show(e.Error.Message, "Email Images", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Me.ButtonSend.Enabled = False
+            Return
+        End If
         ' Are splitting options allowed?  If not, then hide those options on the screen.
         Me.RadioButtonSendFromAllDocuments.Enabled = _initializationInfo.AllowAllDocumentsOption
         Me.RadioButtonSendFromSelectedDocuments.Enabled = _initializationInfo.AllowSelectedDocumentsOption
@@ -334,13 +340,13 @@ Public Class EmailSearchResultsImagesForm
             End If
 
             ' Set Recipients
-            For Each toAddress In _GetValidEmailAddresses(Me.TextBoxTo.Text)
+            For Each toAddress In _GetValidEmailAddresses(messageInfo.ToRecipientsString)
                 mailMessage.To.Add(toAddress)
             Next
-            For Each cCAddress In _GetValidEmailAddresses(Me.TextBoxCCRecipients.Text)
+            For Each cCAddress In _GetValidEmailAddresses(messageInfo.CCRecipientsString)
                 mailMessage.CC.Add(cCAddress)
             Next
-            For Each bCCAddress In _GetValidEmailAddresses(Me.TextBoxBCCRecipients.Text)
+            For Each bCCAddress In _GetValidEmailAddresses(messageInfo.BCCRecipientsString)
                 mailMessage.Bcc.Add(bCCAddress)
             Next
 
@@ -360,7 +366,7 @@ Public Class EmailSearchResultsImagesForm
                     ' The page number is zero-padded to four digits. For example, page 7 of
                     ' document ABC gives "ABC-0007.tif".
                     attachmentName = String.Format("{0}-{1}.tif", imageInfo.DocumentNumber, imageInfo.PageNumber.ToString("0000.##"))
-                    mailMessage.Attachments.Add(New Net.Mail.Attachment(imageInfo.TiffImageStream, attachmentName))
+                    If imageInfo.TiffImageStream IsNot Nothing Then mailMessage.Attachments.Add(New Net.Mail.Attachment(imageInfo.TiffImageStream, attachmentName))
                 End If
             Next
 
@@ -373,13 +379,17 @@ Public Class EmailSearchResultsImagesForm
 
             ' Send the message
             Try
-                ' A failure while sending the confirmation lands in the same handlers, so the
-                ' message is reported as failed even though it was already sent.
+                ' A failure while sending the confirmation is reported on its own, so the
+                ' message still counts as sent.
                 _smtpClient.Send(mailMessage)
 
                 ' Send a confirmation back to our from address
                 If _initializationInfo.SendEmailConfirmations Then
-                    _SendConfirmation(mailMessage)
+                    Try
+                        _SendConfirmation(mailMessage)
+                    Catch confirmationEx As Exception
+                        MessageBox.Show(confirmationEx.Message, "Email Images", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                    End Try
                 End If
             Catch ex As Net.Mail.SmtpException When ex.ToString.Contains("Exceeded storage allocation.")
                 MessageBox.Show("The attachment (or one of the attachments) has been rejected by your mail server as being too large. Try unchecking the send all images from each document as single pdf checkbox to allow the attachment to be split.", "Send Email", MessageBoxButtons.OK, MessageBoxIcon.Error)
@@ -474,7 +484,7 @@ Public Class EmailSearchResultsImagesForm
             isValid = True
         ElseIf Me.RadioButtonPageRange.Checked Then
             Try
-                If _pagesToInclude Is Nothing Then _pagesToInclude = New List(Of Integer)
+                _pagesToInclude = New List(Of Integer)
                 ' Spaces are removed in the text box itself, so the user sees the normalised
                 ' input.
                 PageRangeTextBox.Text = PageRangeTextBox.Text.Replace(" ", "")
@@ -697,12 +707,15 @@ Public Class EmailSearchResultsImagesForm
     Private Sub _sendEmailWorker_RunWorkerCompleted(sender As Object, e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles _sendEmailWorker.RunWorkerCompleted
         ' e.Result stays Nothing when no images were found, and that converts to False. The form
         ' then stays open with its controls re-enabled.
-        If CType(e.Result, Boolean) Then
+        If e.Error Is Nothing AndAlso CType(e.Result, Boolean) Then
             'close
             _UpdateUserEmailAddressList()
             _SaveFormSettings()
             Me.Close()
         Else
+            If e.Error IsNot Nothing Then
+                MessageBox.Show(e.Error.Message, "Email Images", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            End If
             ' Enable controls, hide progress label.
             _SetControlState(True)
             Me.Cursor = Cursors.Default
