@@ -37,7 +37,7 @@ Public Class SaveExportProfileAsForm
         Dim result As DialogResult = DialogResult.OK
         ' Keeping the starting name, in any letter case ("Daily" vs "daily"), skips the required
         ' and already-exists checks and reports OK.
-        If Not Me.TextBoxProfileName.Text.Equals(Me._startingProfileName, StringComparison.OrdinalIgnoreCase) Then
+        If Not Me.TextBoxProfileName.Text.Trim().Equals(Me._startingProfileName, StringComparison.OrdinalIgnoreCase) Then
             result = Me._validateNewProfile()
         End If
         Dim args = New SaveExportProfileAsEventArgs()
@@ -62,14 +62,15 @@ Public Class SaveExportProfileAsForm
             validationItems.Add(New ValidationItem("New profile name is required", ErrorSeverity.Must, 0))
         Else
             Dim utilitiesSvc = New UtilitiesService(SqlConnectionString)
-            Dim profileExistsForWorkstation = utilitiesSvc.DoesExportProfileExistForWorkstation(Me.TextBoxProfileName.Text, GetMachineName())
+            Dim profileExistsForWorkstation = utilitiesSvc.DoesExportProfileExistForWorkstation(Me.TextBoxProfileName.Text.Trim(), GetMachineName())
             If profileExistsForWorkstation Then
                 validationItems.Add(New ValidationItem("Profile name already exists for workstation.", ErrorSeverity.Must, 0))
             End If
         End If
         If validationItems.Any Then
-            Dim validationSummaryForm = New DisplayValidationResultsForm(validationItems)
-            result = validationSummaryForm.ShowDialog()
+            Using validationSummaryForm = New DisplayValidationResultsForm(validationItems)
+                result = validationSummaryForm.ShowDialog()
+            End Using
         End If
         Return result
     End Function
