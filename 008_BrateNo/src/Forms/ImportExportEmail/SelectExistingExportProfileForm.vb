@@ -53,7 +53,6 @@ Public Class SelectExistingExportProfileForm
         If dr = System.Windows.Forms.DialogResult.OK Then
             Dim utilitiesSvc = New UtilitiesService(SqlConnectionString)
             Dim copyExportProfileArgs = New CopyExportProfileArgs()
-            ' With nothing selected SelectedValue is Nothing and CInt yields 0.
             copyExportProfileArgs.ProfileIdToCopy = CInt(Me.ComboBoxProfiles.SelectedValue)
             copyExportProfileArgs.UserId = CInt(CurrentUser.UserID)
             copyExportProfileArgs.WorkstationName = GetMachineName()
@@ -66,7 +65,7 @@ Public Class SelectExistingExportProfileForm
     End Sub
     Private Sub _formLoadingBackgroundWorker_RunWorkerCompleted(sender As Object, e As RunWorkerCompletedEventArgs)
         ' Any other result, including Nothing, leaves the combo box unbound.
-        If TypeOf e.Result Is List(Of StandardComboBoxItem) Then
+        If e.Error Is Nothing AndAlso TypeOf e.Result Is List(Of StandardComboBoxItem) Then
             Dim items = DirectCast(e.Result, List(Of StandardComboBoxItem))
             Me.ComboBoxProfiles.DataSource = items
             ' Property names on StandardComboBoxItem resolved at run time; renaming them breaks
@@ -96,18 +95,23 @@ Public Class SelectExistingExportProfileForm
         Dim validationItems = New List(Of ValidationItem)
         Dim result = DialogResult.OK
 
+        If Me.ComboBoxProfiles.SelectedValue Is Nothing Then
+            validationItems.Add(New ValidationItem("A profile to copy is required", ErrorSeverity.Must, 0))
+        End If
+
         If String.IsNullOrWhiteSpace(Me.TextBoxProfileName.Text) Then
             validationItems.Add(New ValidationItem("New profile name is required", ErrorSeverity.Must, 0))
         Else
             Dim utilitiesSvc = New UtilitiesService(SqlConnectionString)
-            Dim profileExistsForWorkstation = utilitiesSvc.DoesExportProfileExistForWorkstation(Me.TextBoxProfileName.Text, GetMachineName())
+            Dim profileExistsForWorkstation = utilitiesSvc.DoesExportProfileExistForWorkstation(Me.TextBoxProfileName.Text.Trim(), GetMachineName())
             If profileExistsForWorkstation Then
                 validationItems.Add(New ValidationItem("Profile name already exists for workstation.", ErrorSeverity.Must, 0))
             End If
         End If
         If validationItems.Any Then
-            Dim validationSummaryForm = New DisplayValidationResultsForm(validationItems)
-            result = validationSummaryForm.ShowDialog()
+            Using validationSummaryForm = New DisplayValidationResultsForm(validationItems)
+                result = validationSummaryForm.ShowDialog()
+            End Using
         End If
         Return result
     End Function
