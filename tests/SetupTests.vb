@@ -498,6 +498,23 @@ Public Class SetupTests
         Assert.Equal("WD", TestDatabase.Scalar("SELECT Code FROM Instruments WHERE Name = 'Warranty Deed'"))
     End Sub
 
+    ''' <summary>A new type named with a trailing space: its department is linked under its own ID.</summary>
+    <Fact>
+    Public Sub InstrumentTypeNamedWithATrailingSpaceIsLinkedToItsDepartment()
+        Using main = ReportWindowsTests.OpenMain()
+            TestDatabase.Execute("INSERT INTO FeeStructures (FeeStructureID, Name, Active) VALUES (7, 'Deed Fees', 1)")
+            Using editor As New BrateNo.Forms.Instruments.InstrumentTypeOptionsForm With {.InstrumentTypeId = 0}
+                editor.Show()
+                Find(Of TextBox)(editor, "txtInstName").Text = "Quit Claim "
+                Dim row = Find(Of DataGridView)(editor, "gridDepts").Rows(0)
+                row.Cells("CheckBoxes").Value = True
+                row.Cells("comboFees").Value = 7
+                Find(Of Button)(editor, "btnOK").PerformClick()
+            End Using
+        End Using
+        Assert.Equal(CLng(TestDatabase.Scalar("SELECT InstrumentID FROM Instruments WHERE Name = 'Quit Claim'")), CLng(TestDatabase.Scalar("SELECT InstrumentID FROM DeptInstruments WHERE FeeStructureID = 7")))
+    End Sub
+
     <Fact>
     Public Sub SetupListsOpenedFromTheMenuCloseWithTheirCloseButtons()
         Using main = ReportWindowsTests.OpenMain()

@@ -1064,7 +1064,7 @@ Public Class InstrumentTypeOptionsForm
             ' saves.
             sql = "SELECT InstrumentID FROM Instruments WHERE [Name] = ?"
             cmd.CommandText = sql
-            cmd.Parameters.AddWithValue("@Name", txtInstName.Text)
+            cmd.Parameters.AddWithValue("@Name", txtInstName.Text.Trim)
             InstrumentTypeId = Val(cmd.ExecuteScalar())
             cmd.Parameters.Clear()
 
@@ -1120,8 +1120,8 @@ Public Class InstrumentTypeOptionsForm
 
             If Not _originalInstrumentName = txtInstName.Text Then
                 'Primary instrument changed, log it for line items
-                sql = "SELECT DocID FROM DocInstruments WHERE InstrumentID = " & InstrumentTypeId & " AND IsPrimary = 1"
-                cmd.CommandText = sql
+                sql = "SELECT DocID FROM DocInstruments WHERE InstrumentID = " & InstrumentTypeId & " AND IsPrimary = <TRUE />"
+                cmd.CommandText = SQLCompat(sql)
                 ' The reader must be closed before cmd runs the DELETE below, because a connection
                 ' cannot run another command while a reader is open on it.
                 rs = cmd.ExecuteReader
@@ -1174,11 +1174,11 @@ Public Class InstrumentTypeOptionsForm
 
         'Update instrument report settings
         reportService = New InstrumentService(SqlConnectionString)
-        ' When a panel is not visible, Nothing is passed and CType turns it into a null Integer?
+        ' When a panel's box is not checked, Nothing is passed and CType turns it into a null Integer?
         ' rather than 0.
-        reportService.UpdateInstrumentTypeReportDefinition(InstrumentTypeId, ReportTypes.CPLRenewal, CType(If(PanelCPLRenewal.Visible, ComboBoxCPLRenewalFormat.SelectedValue, Nothing), Integer?))
-        reportService.UpdateInstrumentTypeReportDefinition(InstrumentTypeId, ReportTypes.BusinessRegistration, CType(If(PanelBusinessRegistrationForms.Visible, ComboBoxBusinessRegistrationFormFormat.SelectedValue, Nothing), Integer?))
-        reportService.UpdateInstrumentTypeReportDefinition(InstrumentTypeId, ReportTypes.BusinessRegistrationRenewal, CType(If(PanelBusinessRegistrationForms.Visible, ComboBoxBusinessRegistrationRenewalFormat.SelectedValue, Nothing), Integer?))
+        reportService.UpdateInstrumentTypeReportDefinition(InstrumentTypeId, ReportTypes.CPLRenewal, CType(If(CheckboxShowCPLTab.Checked, ComboBoxCPLRenewalFormat.SelectedValue, Nothing), Integer?))
+        reportService.UpdateInstrumentTypeReportDefinition(InstrumentTypeId, ReportTypes.BusinessRegistration, CType(If(CheckboxShowBusinessRegistration.Checked, ComboBoxBusinessRegistrationFormFormat.SelectedValue, Nothing), Integer?))
+        reportService.UpdateInstrumentTypeReportDefinition(InstrumentTypeId, ReportTypes.BusinessRegistrationRenewal, CType(If(CheckboxShowBusinessRegistration.Checked, ComboBoxBusinessRegistrationRenewalFormat.SelectedValue, Nothing), Integer?))
 
         'Update any open document forms so depts new doc type will be available via MDI open doc form
         For Each applicableForm In MainForm.MdiChildren
@@ -1204,7 +1204,7 @@ Public Class InstrumentTypeOptionsForm
     Private Sub _RefreshReceipt()
         ' Only the active MDI child is refreshed, and only if it is a receipt form. Other open
         ' receipt forms are not reloaded.
-        If MainForm.ActiveMdiChild.GetType Is GetType(BrateNo.frmReceipt) Then
+        If MainForm.ActiveMdiChild IsNot Nothing AndAlso MainForm.ActiveMdiChild.GetType Is GetType(BrateNo.frmReceipt) Then
 
             Dim receiptForm As BrateNo.frmReceipt = MainForm.ActiveMdiChild
             receiptForm.LoadInstruments()
