@@ -496,6 +496,7 @@ Public Class DepartmentOptionsForm
             wlDocSearch.ShowDialog(Me)
         End If
         cmd.Dispose()
+        wlDocSearch.Dispose()
 
         Return bValid
     End Function
