@@ -36,12 +36,16 @@ Public Class DepartmentsList
     End Sub
 
     Private Sub _FormLoadingBackgroundWorker_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs)
-        ' TryCast binds nothing when the result is not a List(Of DepartmentListItem), such as
-        ' Nothing.
-        Dim candidate = TryCast(e.Result, List(Of DepartmentListItem))
-        If candidate IsNot Nothing Then
-            GridControlDepartments.DataSource = candidate
-            GridViewDepartments.BestFitColumns()
+        If e.Error IsNot Nothing Then
+            MessageBox.Show(e.Error.Message, "Departments", MessageBoxButtons.OK, MessageBoxIcon.Error)
+        Else
+            ' TryCast binds nothing when the result is not a List(Of DepartmentListItem), such as
+            ' Nothing.
+            Dim candidate = TryCast(e.Result, List(Of DepartmentListItem))
+            If candidate IsNot Nothing Then
+                GridControlDepartments.DataSource = candidate
+                GridViewDepartments.BestFitColumns()
+            End If
         End If
 
         ' The worker loads once, so both handlers are detached after the first run.
@@ -54,10 +58,9 @@ Public Class DepartmentsList
             Dim departments = _departmentService.GetDepartmentsList()
             e.Result = departments
         Catch ex As Exception
-            ' Detaching here means the completed handler never runs after a failed load, so the
-            ' grid is left with no data source and the exception goes no further.
-            RemoveHandler _formLoadingBackgroundWorker.DoWork, AddressOf _FormLoadingBackgroundWorker_DoWork
-            RemoveHandler _formLoadingBackgroundWorker.RunWorkerCompleted, AddressOf _FormLoadingBackgroundWorker_RunWorkerCompleted
+            ' Rethrowing passes the exception to the completed handler through e.Error, which
+            ' reports it and detaches both handlers.
+            Throw
         End Try
     End Sub
 
@@ -86,8 +89,9 @@ Public Class DepartmentsList
             ' Any returned validation item means the delete is reported instead of done, and the
             ' row stays in the grid.
             If validationItems.Any() Then
-                Dim errorDialog As New DisplayValidationResultsForm(validationItems)
-                errorDialog.ShowDialog(Me)
+                Using errorDialog As New DisplayValidationResultsForm(validationItems)
+                    errorDialog.ShowDialog(Me)
+                End Using
             Else
                 ' Remove the row from the target view/collection.
                 GridViewDepartments.DeleteRow(rowHandle)
@@ -157,6 +161,9 @@ Public Class DepartmentsList
             Dim result As DialogResult = frm.ShowDialog(Me)
             If result = DialogResult.OK Then
                 Dim departmentsVar As List(Of DepartmentListItem) = CType(GridViewDepartments.DataSource, List(Of DepartmentListItem))
+                If departmentsVar Is Nothing Then
+                    departmentsVar = New List(Of DepartmentListItem)
+                End If
                 dept.DepartmentId = frm.Model.DepartmentId
                 dept.Code = frm.Model.Code
                 dept.ExportToDALDADEX = frm.Model.ExportToDALDADEX
@@ -164,6 +171,9 @@ Public Class DepartmentsList
                 dept.Format = frm.Model.AutoDocumentNumberingFormat
                 dept.Name = frm.Model.Name
                 dept.NextIncremental = frm.Model.NextIncremental
+                dept.UseAutoNumber = frm.Model.UseAutoNumbering
+                dept.UseAutoNumberForDirectIndexing = frm.Model.UseAutoNumberingForDirectIndexing
+                dept.ResetIncrementalAtStartOfYear = frm.Model.ResetIncrementalAtStartOfYear
                 departmentsVar.Add(dept)
                 ' Rebinding to a new list sorted by name places the added item in order, so its
                 ' row handle has to be found again afterwards.
