@@ -410,7 +410,8 @@ Friend Class WorkstationSettingsForm
             t = cboReceiptSize.Text
             If Not t = "" Then
                 If Not t = "Continuous" _
-                And Not t = "Letter" Then
+                And Not t = "Letter" _
+                And _receipts.Contains(t) Then
                     val = CType(_receipts(t), NameValuePair)
                     t = val.Value
                 End If
@@ -420,7 +421,8 @@ Friend Class WorkstationSettingsForm
             t = EmailReceiptTypeComboBox.Text
             If Not t = "" Then
                 If Not t = "Continuous" _
-                And Not t = "Letter" Then
+                And Not t = "Letter" _
+                And _receipts.Contains(t) Then
                     val = CType(_receipts(t), NameValuePair)
                     t = val.Value
                 End If
@@ -430,7 +432,8 @@ Friend Class WorkstationSettingsForm
             t = cboSuspendedReceiptSize.Text
             If Not t = "" Then
                 If Not t = "Continuous" _
-                And Not t = "Letter" Then
+                And Not t = "Letter" _
+                And _receipts.Contains(t) Then
                     val = CType(_receipts(t), NameValuePair)
                     t = val.Value
                 End If
@@ -439,15 +442,19 @@ Friend Class WorkstationSettingsForm
 
             t = cboPOAType.Text
             If Not t = "" Then
-                val = CType(_receipts(t), NameValuePair)
-                t = val.Value
+                If _receipts.Contains(t) Then
+                    val = CType(_receipts(t), NameValuePair)
+                    t = val.Value
+                End If
                 AppOptions.SetOptionByWorkstation("poa_type", t)
             End If
 
             t = POAEmailFormatCombobox.Text
             If Not t = "" Then
-                val = CType(_receipts(t), NameValuePair)
-                t = val.Value
+                If _receipts.Contains(t) Then
+                    val = CType(_receipts(t), NameValuePair)
+                    t = val.Value
+                End If
                 AppOptions.SetOptionByWorkstation("poa_email_format", t)
             End If
 
