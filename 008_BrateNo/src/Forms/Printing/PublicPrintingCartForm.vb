@@ -122,9 +122,9 @@ Public Class PublicPrintingCartForm
                 PrintQueueGridView.RefreshData()
                 _SetValues()
             End If
-            DelayTimer.Enabled = True
-            _showingDialog = False
         End If
+        DelayTimer.Enabled = True
+        _showingDialog = False
     End Sub
 #End Region
 
@@ -242,7 +242,9 @@ Public Class PublicPrintingCartForm
 
     Private Function GetRowHeight(ByVal view As DevExpress.XtraGrid.Views.Grid.GridView, ByVal rowHandle As Integer) As Integer
         Dim viewInfo As DevExpress.XtraGrid.Views.Grid.ViewInfo.GridViewInfo = GetViewInfo(view)
-        Return viewInfo.CalcRowHeight(Me.CreateGraphics(), rowHandle, 0)
+        Using g As Global.System.Drawing.Graphics = Me.CreateGraphics()
+            Return viewInfo.CalcRowHeight(g, rowHandle, 0)
+        End Using
     End Function
 
 #End Region
