@@ -100,7 +100,7 @@ Public Class PublicPrintingPrintDocumentForm
         Dim documentsSelectedForPrinting = _GetDocumentsToPrintBasedOnFormOptions()
         ' The largest page count among the selected documents bounds the range that the parser
         ' accepts.
-        Dim highestNumberOfPages As Integer = documentsSelectedForPrinting.Max(Function(item) item.Pages.Count)
+        Dim highestNumberOfPages As Integer = documentsSelectedForPrinting.Select(Function(item) item.Pages.Count).DefaultIfEmpty(0).Max()
 
         Dim result As ParsePrintRangeResults = utilitiesService.ParsePrintRangeStringIntoPagesToPrint(TextBoxPageRange.Text, highestNumberOfPages)
         'If validated Calculate fee based on value as well and display on the panel on the form
