@@ -34,10 +34,10 @@ Public Class AdjustmentReceiptForm
         ' same after Save & New.
         _isNew = (Not _model.ReceiptId.HasValue OrElse _model.ReceiptId.Value = 0)
 
-        If _isNew Then
-            ' Remembered so Save & New can start the next receipt in the same cash drawer.
-            _defaultCashDrawerId = _model.CashDrawerId
+        ' Remembered so Save & New can start the next receipt in the same cash drawer.
+        _defaultCashDrawerId = _model.CashDrawerId
 
+        If _isNew Then
             LabelRevenueAccount.Text = String.Empty
             LabelPositiveNegativeMessage.Text = String.Empty
             LabelAffectsCashMessage.Text = String.Empty
@@ -53,7 +53,7 @@ Public Class AdjustmentReceiptForm
         Me.TextBoxAmount.DisplayNegativeAmountInRed = True
 
         ' Runs before the worker, so _useLongTimeFormat is still False here and an existing
-        ' receipt's time shows in short format.
+        ' receipt's time shows in short format until the worker completes.
         _SetNonLookupFieldValues()
 
         AddHandler _formInitializationBackgroundWorker.DoWork, AddressOf _FormInitializationBackgroundWorker_DoWork
@@ -84,7 +84,7 @@ Public Class AdjustmentReceiptForm
             If _isNew AndAlso
                 (ComboBoxAdjustmentTypes.SelectedIndex <> 0 OrElse
                 ComboBoxPaymentTypes.SelectedIndex <> 0 OrElse
-                CDbl(TextBoxAmount.Text) <> 0 OrElse
+                (Not String.IsNullOrWhiteSpace(TextBoxAmount.Text) AndAlso CDbl(TextBoxAmount.Text) <> 0) OrElse
                 Not String.IsNullOrWhiteSpace(TextBoxReferenceNumber.Text) OrElse
                 Not String.IsNullOrWhiteSpace(TextBoxNotes.Text)) Then
 
@@ -248,6 +248,8 @@ Public Class AdjustmentReceiptForm
 
                 _SetNewReceiptDateTime()
 
+            ElseIf _useLongTimeFormat Then
+                Me.TextBoxTime.Text = _model.ReceiptDate.Value.ToLongTimeString()
             End If
 
             BarButtonItemVoidAdjustment.Enabled = Not _isNew AndAlso Not _model.IsVoided
@@ -372,7 +374,7 @@ Public Class AdjustmentReceiptForm
         If _model IsNot Nothing Then
 
             ' New receipts get their date and time from _SetNewReceiptDateTime instead.
-            If _isNew = False Then
+            If _isNew = False AndAlso _model.ReceiptDate.HasValue Then
                 TextBoxReceiptNumber.Text = _model.ReceiptNumber
                 Me.DatePickerAdjustmentDate.Date = _model.ReceiptDate
 
@@ -463,7 +465,7 @@ Public Class AdjustmentReceiptForm
     Private Function _ValidateAndSaveReceiptAdjustment() As DialogResult
         ' Replaces "<-auto->" with server time before validation, so the date and time checks see
         ' real values.
-        If _initializationInfo.SetReceiptDateTimeOnSave Then
+        If _initializationInfo.SetReceiptDateTimeOnSave AndAlso (Not _model.ReceiptId.HasValue OrElse _model.ReceiptId.Value = 0) Then
             _LoadNewReceiptDateTimeValues(True)
         End If
 
@@ -472,8 +474,9 @@ Public Class AdjustmentReceiptForm
 
         ' The dialog's result decides whether saving goes on. Only OK proceeds.
         If validationResults.Any Then
-            Dim displayValidationResultsForm = New DisplayValidationResultsForm(validationResults)
-            result = displayValidationResultsForm.ShowDialog(Me)
+            Using displayValidationResultsForm = New DisplayValidationResultsForm(validationResults)
+                result = displayValidationResultsForm.ShowDialog(Me)
+            End Using
         End If
 
         If result = Windows.Forms.DialogResult.OK Then
@@ -485,8 +488,9 @@ Public Class AdjustmentReceiptForm
             validationResults = service.SaveReceiptAdjustment(_model, CInt(CurrentUser.UserID), GetMachineName())
 
             If validationResults.Any Then
-                Dim saveResultsForm = New DisplayValidationResultsForm(validationResults)
-                result = saveResultsForm.ShowDialog(Me)
+                Using saveResultsForm = New DisplayValidationResultsForm(validationResults)
+                    result = saveResultsForm.ShowDialog(Me)
+                End Using
             End If
         End If
 
