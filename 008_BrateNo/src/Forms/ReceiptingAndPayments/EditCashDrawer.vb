@@ -49,8 +49,9 @@ Public Class EditCashDrawer
     Dim items = receiptService.SaveCashDrawer(_cashDrawer, True)
     Dim result = DialogResult.OK
     If items.Any() Then
-      Dim item = New BrateNo.Forms.MiscellaneousDialogs.DisplayValidationResultsForm(items)
-      result = item.ShowDialog(Me)
+      Using item = New BrateNo.Forms.MiscellaneousDialogs.DisplayValidationResultsForm(items)
+        result = item.ShowDialog(Me)
+      End Using
 
       If result = DialogResult.OK Then
         receiptService.SaveCashDrawer(_cashDrawer, False)
