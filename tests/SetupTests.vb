@@ -39,6 +39,15 @@ Public Class SetupTests
         Return wait
     End Function
 
+    ''' <summary>The list once the dialog's background load has bound it (20 seconds at most).</summary>
+    Private Shared Function Loaded(ByVal list As ComboBox) As ComboBox
+        Dim waited = Stopwatch.StartNew()
+        While list.DataSource Is Nothing AndAlso waited.Elapsed.TotalSeconds < 20
+            Application.DoEvents()
+        End While
+        Return list
+    End Function
+
     Friend Shared Function MenuItem(ByVal main As BrateNo.frmMain, ByVal text As String) As ToolStripMenuItem
         Return main.MainMenuStrip.Items.OfType(Of ToolStripMenuItem)().SelectMany(Function(m) m.DropDownItems.OfType(Of ToolStripMenuItem)()).Single(Function(i) i.Text = text)
     End Function
@@ -113,11 +122,7 @@ Public Class SetupTests
 
         Using editor As New BrateNo.Forms.ReceiptingAndPayments.EditAdjustmentType(True, New BrateNo.Common.POCO.ReceiptAdjustmentType())
             editor.Show()
-            Dim accounts = Find(Of ComboBox)(editor, "ComboBoxRevenueAccounts")
-            Dim waited = Stopwatch.StartNew()
-            While accounts.DataSource Is Nothing AndAlso waited.Elapsed.TotalSeconds < 20
-                Application.DoEvents()
-            End While
+            Dim accounts = Loaded(Find(Of ComboBox)(editor, "ComboBoxRevenueAccounts"))
             accounts.SelectedValue = accountId
             Find(Of RadioButton)(editor, "RadioButtonNegative").Checked = True
             Find(Of RadioButton)(editor, "RadioButtonAffectsCashFalse").Checked = True
@@ -358,6 +363,30 @@ Public Class SetupTests
             Assert.Equal({"Recording", "[pages] * 5"}, {storedItem.Name, storedItem.Formula})
             Assert.Equal(6, storedItem.AccountId)
         End Using
+    End Sub
+
+    <Fact>
+    Public Sub InstrumentTickedUnderOneDepartmentIsLinkedInThatDepartmentAfterAnotherIsPicked()
+        SelectFreshDatabase()
+        TestDatabase.Execute("INSERT INTO Departments (DeptID, DeptName, Active) VALUES (2, 'Vitals', 1)",
+                "INSERT INTO UserDept (UserID, DeptID) VALUES (1, 2)",
+                "INSERT INTO Instruments (InstrumentID, Name) VALUES (5, 'Warranty Deed')",
+                "INSERT INTO DeptInstruments (DeptID, InstrumentID) VALUES (1, 5)",
+                "INSERT INTO DeptInstruments (DeptID, InstrumentID) VALUES (2, 5)",
+                "INSERT INTO FeeStructures (FeeStructureID, Name, Active) VALUES (3, 'Deeds', 1)",
+                "INSERT INTO FeeItems (FeeItemID, FeeStructureID, AccountID, Name, Formula, Active) VALUES (7, 3, 6, 'Recording', '10', 1)")
+        Dim feeStructure = New BrateNo.Services.ReceiptService(modMain.SqlConnectionString).GetFeeStructures().Single()
+
+        ' Ticked under Recording, then Vitals picked before OK.
+        Using editor As New BrateNo.Forms.ReceiptingAndPayments.EditFeeStructure(False, feeStructure)
+            editor.Show()
+            Dim departments = Loaded(Find(Of ComboBox)(editor, "ComboBoxDepartments"))
+            departments.SelectedValue = 1
+            Find(Of ListView)(editor, "ListViewInstrumentTypes").Items.Cast(Of ListViewItem).Single().Checked = True
+            departments.SelectedValue = 2
+            Find(Of Button)(editor, "ButtonOk").PerformClick()
+        End Using
+        Assert.Equal("1:3,2:", TestDatabase.Scalar("SELECT group_concat(DeptID || ':' || IFNULL(FeeStructureID, ''), ',') FROM (SELECT * FROM DeptInstruments ORDER BY DeptID)"))
     End Sub
 
     <Fact>

@@ -87,12 +87,14 @@ Public Class EditFeeStructure
     End Sub
 
     Private Sub _FormLoadingBackgroundWorker_RunWorkerCompleted(ByVal sender As Object, ByVal e As RunWorkerCompletedEventArgs)
-        ' Result is Nothing when DoWork caught an exception, and the department combo then stays
-        ' empty.
+        ' Result is the exception when DoWork caught one; it is shown here, on the UI thread, and
+        ' the department combo then stays empty.
         Dim departments As List(Of StandardComboBoxItem) = TryCast(e.Result, List(Of StandardComboBoxItem))
 
         If (departments IsNot Nothing) Then
             _LoadInstrumentTypeFields(departments)
+        ElseIf TypeOf e.Result Is Exception Then
+            MessageBox.Show("The departments could not be loaded." & Environment.NewLine & CType(e.Result, Exception).Message)
         End If
 
         RemoveHandler _formLoadingBackgroundWorker.DoWork, AddressOf _FormLoadingBackgroundWorker_DoWork
@@ -109,8 +111,7 @@ Public Class EditFeeStructure
             Dim departments = departmentService.GetDepartmentsForSelection(departmentCriteria)
             e.Result = departments
         Catch ex As Exception
-            RemoveHandler _formLoadingBackgroundWorker.DoWork, AddressOf _FormLoadingBackgroundWorker_DoWork
-            RemoveHandler _formLoadingBackgroundWorker.RunWorkerCompleted, AddressOf _FormLoadingBackgroundWorker_RunWorkerCompleted
+            e.Result = ex
         End Try
     End Sub
 
@@ -121,6 +122,7 @@ Public Class EditFeeStructure
         addFeeItem.IsActive = True
         Dim editFeeItemForm = New EditFeeItem(True, addFeeItem, _GetFeeItemNamesForValidation(String.Empty))
         Dim result = editFeeItemForm.ShowDialog(Me)
+        editFeeItemForm.Dispose()
 
         If (result = DialogResult.OK) Then
             Dim listItem As New ListViewItem()
@@ -202,6 +204,7 @@ Public Class EditFeeStructure
             saveSucceded = False
             Dim validationDisplay As New DisplayValidationResultsForm(validationItems)
             result = validationDisplay.ShowDialog(Me)
+            validationDisplay.Dispose()
 
             If (result = DialogResult.OK) Then
                 receiptService.SaveFeeStructure(_feeStructure, False)
@@ -337,6 +340,7 @@ Public Class EditFeeStructure
             ' as a duplicate.
             Dim editFeeItemForm = New EditFeeItem(False, feeItem, _GetFeeItemNamesForValidation(feeItem.Name))
             Dim result = editFeeItemForm.ShowDialog(Me)
+            editFeeItemForm.Dispose()
 
             If (result = DialogResult.OK) Then
                 listItem.Text = feeItem.Name
@@ -367,18 +371,17 @@ Public Class EditFeeStructure
     Private Sub _SaveRelatedInstrumentTypes()
         'Update all selected instrument types as associated with this fee structure
         Dim instrumentService As New InstrumentService(SqlConnectionString)
-        ' One department id, taken from the current selection, is used for every instrument,
-        ' including ones checked under another department.
-        Dim departmentId As Integer = CInt(ComboBoxDepartments.SelectedValue)
+        ' Each instrument is written under its own department id, including ones checked under
+        ' another department.
 
         For Each selectedInstrumentType As DepartmentInstrument In _feeStructure.DepartmentInstruments
-            instrumentService.UpdateDepartmentInstrumentFeeStructureId(departmentId, selectedInstrumentType.InstrumentId, _feeStructure.FeeStructureId)
+            instrumentService.UpdateDepartmentInstrumentFeeStructureId(selectedInstrumentType.DepartmentId, selectedInstrumentType.InstrumentId, _feeStructure.FeeStructureId)
         Next
 
         'Update all unselected instrument types as no longer associated with this fee structure
         For Each unselectedInstrumentType As DepartmentInstrument In _departmentInstrumentsToClearFeeStructureOn
             ' 0 removes the instrument's fee structure assignment.
-            instrumentService.UpdateDepartmentInstrumentFeeStructureId(departmentId, unselectedInstrumentType.InstrumentId, 0)
+            instrumentService.UpdateDepartmentInstrumentFeeStructureId(unselectedInstrumentType.DepartmentId, unselectedInstrumentType.InstrumentId, 0)
         Next
 
         _feeStructure.DepartmentInstruments = _feeStructure.DepartmentInstruments.OrderBy(
