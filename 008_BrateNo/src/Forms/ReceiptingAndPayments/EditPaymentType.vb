@@ -86,7 +86,7 @@ Public Class EditPaymentType
             Dim result = DialogResult.OK
 
             If validationItems.Any() Then
-                Dim validationForm =
+                Using validationForm =
                 New MiscellaneousDialogs.
                 DisplayValidationResultsForm(validationItems)
                 ' ReSharper disable once SuspiciousTypeConversion.Global
@@ -94,6 +94,7 @@ Public Class EditPaymentType
                 If result = DialogResult.OK Then
                     .SavePaymentType(_paymentType, False)
                 End If
+                End Using
             End If
 
             ' Saved, the dialog closes with OK; declined warnings keep it open for corrections.
