@@ -66,6 +66,12 @@ Public Class FeeStructuresList
             Me.GridViewFeeInputs.BestFitColumns()
             _feeInputInitializationInfo = feeStructureListInitializationInfo.FeeInputInputInitializationInfo
         End If
+        Dim loadException As Exception = TryCast(e.Result, Exception)
+        If loadException IsNot Nothing Then
+            MessageBox.Show(String.Format("Exception Occurred: {0}", loadException.ToString()), "Fee Structures", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Me.ButtonAddFeeStructure.Enabled = False
+            Me.ButtonAddFeeInput.Enabled = False
+        End If
 
         ' The worker runs only once, so its handlers are detached after the single load.
         RemoveHandler _formLoadingBackgroundWorker.DoWork, AddressOf _FormLoadingBackgroundWorker_DoWork
@@ -73,8 +79,8 @@ Public Class FeeStructuresList
     End Sub
 
     ''' <summary>
-    ''' Runs on a worker thread. On failure the exception is swallowed and both handlers are
-    ''' detached here, so RunWorkerCompleted never runs, the grids stay unbound and
+    ''' Runs on a worker thread. On failure the exception is passed on as the result, so
+    ''' RunWorkerCompleted reports it, the grids stay unbound and
     ''' _feeInputInitializationInfo stays Nothing.
     ''' </summary>
     Private Sub _FormLoadingBackgroundWorker_DoWork(ByVal sender As Object, ByVal e As DoWorkEventArgs)
@@ -85,7 +91,7 @@ Public Class FeeStructuresList
 
             'Failed to load info - gracefully fail and keep app running
             RemoveHandler _formLoadingBackgroundWorker.DoWork, AddressOf _FormLoadingBackgroundWorker_DoWork
-            RemoveHandler _formLoadingBackgroundWorker.RunWorkerCompleted, AddressOf _FormLoadingBackgroundWorker_RunWorkerCompleted
+            e.Result = ex
         End Try
     End Sub
 
@@ -326,6 +332,7 @@ Public Class FeeStructuresList
 
     Private Sub ButtonImportFeeStructures_Click(sender As Object, e As EventArgs) Handles ButtonImportFeeStructures.Click
         Dim openFileDialog As New OpenFileDialog()
+        openFileDialog.RestoreDirectory = True
         openFileDialog.Filter = XML_FILE_FILTER
         openFileDialog.DefaultExt = "xml"
         If openFileDialog.ShowDialog() = DialogResult.OK Then
