@@ -101,7 +101,7 @@ Namespace BrateNo.Forms.ReceiptingAndPayments
             Dim custInfo As EnumsAndStructs.CustomerInfo
             Dim con As New OleDbConnection
             Dim cmd As New OleDbCommand
-            Dim poaReader As OleDbDataReader
+            Dim poaReader As OleDbDataReader = Nothing
             Dim SQL As String
 
             ' These lists only hold payments added or removed after this entry was opened, so they
@@ -118,6 +118,7 @@ Namespace BrateNo.Forms.ReceiptingAndPayments
             ' mode.
             _InitTables()
 
+            Try
             con.ConnectionString = DBConStr
             con.Open()
 
@@ -287,10 +288,12 @@ Namespace BrateNo.Forms.ReceiptingAndPayments
             _SetLockedState(True)
 
             Me._SetFormCaption(True)
-            poaReader.Close()
+            Finally
+            If poaReader IsNot Nothing Then poaReader.Close()
             cmd.Dispose()
             con.Close()
             con.Dispose()
+            End Try
 
             ' The unlock button only appears once a saved entry has been opened.
             tbbUnlock.Visibility = DevExpress.XtraBars.BarItemVisibility.Always
@@ -328,7 +331,7 @@ Namespace BrateNo.Forms.ReceiptingAndPayments
             End If
 
             SaveListViewSettings(lvwCharges, "POACharges")
-            _CheckIn(False)
+            If Not e.Cancel Then _CheckIn(False)
 
         End Sub
 
