@@ -496,6 +496,7 @@ Partial Public Class POAForm
         cm.Connection = SharedConnection
         cm.CommandText = strSQL
         dr = cm.ExecuteReader
+        Try
         If dr.Read Then
             ' A customer that is inactive, or has neither Debit nor Credit set, cannot be used.
             ' The form is reset and the list reloaded without them.
@@ -517,14 +518,16 @@ Partial Public Class POAForm
                 tbbEmailPOA.Enabled = Not String.IsNullOrWhiteSpace(txtEmail.Text) AndAlso ReceiptId > 0
                 If checkForNameChange Then
                     ' Only replace the combo text when the trimmed names differ.
-                    If String.Compare(dr("Name").Trim(), cboCustomer.Text.Trim(), StringComparison.CurrentCulture) <> 0 Then
-                        cboCustomer.Text = dr("Name")
+                    If String.Compare((dr("Name") & "").Trim(), cboCustomer.Text.Trim(), StringComparison.CurrentCulture) <> 0 Then
+                        cboCustomer.Text = dr("Name") & ""
                     End If
                 End If
             End If
         End If
+        Finally
         dr.Close()
         cm.Dispose()
+        End Try
         ' This reset runs only after the reader is closed and the command disposed.
         ' SharedConnection itself stays open.
         If fieldsChangedNotEmail Then
