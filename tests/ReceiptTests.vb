@@ -649,6 +649,11 @@ Public Class ReceiptTests
             customers.SelectedIndex = customers.FindStringExact("TITLE CO")
             Control(Of Button)(form, "btnSelect").PerformClick()
             Dim paymentTypes = Control(Of ComboBox)(form, "cboPaymentType")
+            ' More than the balance of 120, typed with a thousands separator, is refused.
+            DocumentFormTests.AnswerMessageBox("OK")
+            paymentTypes.SelectedIndex = paymentTypes.FindStringExact("Cash")
+            Control(Of TextBox)(form, "txtAmount").Text = "1,000"
+            Control(Of Button)(form, "btnAdd").PerformClick()
             paymentTypes.SelectedIndex = paymentTypes.FindStringExact("Cash")
             Control(Of TextBox)(form, "txtAmount").Text = "50"
             Control(Of Button)(form, "btnAdd").PerformClick()

@@ -71,7 +71,7 @@ Partial Public Class POAForm
         ' with the open reader.
         Dim Itemconnection As New OleDbConnection
         Dim Itemcommand As New OleDbCommand
-        Dim reader As OleDbDataReader
+        Dim reader As OleDbDataReader = Nothing
         Dim dataRow As DataRow
         Dim newItem As ListViewItem
         Dim sqlString As String
@@ -83,6 +83,7 @@ Partial Public Class POAForm
         lvwCharges.Items.Clear()
         _chargesDataTable.Rows.Clear()
 
+        Try
         ' CONNECT TO THE DATABASE.
         connection.ConnectionString = DBConStr
         connection.Open()
@@ -119,7 +120,8 @@ Partial Public Class POAForm
                         & "GROUP BY Transactions.ReceiptItemID"
 
             Itemcommand.CommandText = SQLCompat(sqlString)
-            charges = Itemcommand.ExecuteScalar & ""
+            Dim chargeResult As Object = Itemcommand.ExecuteScalar
+            charges = If(chargeResult Is Nothing OrElse IsDBNull(chargeResult), 0, CDbl(chargeResult))
 
             ' SET UP THE NEW ROW.
             dataRow = _chargesDataTable.NewRow
@@ -194,13 +196,16 @@ Partial Public Class POAForm
             newItem.Tag = dataRow("ItemID")
         Next
 
+        Finally
         ' CLEAN UP.
+        If reader IsNot Nothing Then reader.Close()
         Itemcommand.Dispose()
         command.Dispose()
         Itemconnection.Close()
         Itemconnection.Dispose()
         connection.Close()
         connection.Dispose()
+        End Try
     End Sub
 
     Private Sub _CalcTotalPayments()
@@ -304,7 +309,7 @@ Partial Public Class POAForm
         End If
 
         ' Don't let the user refund more than the account balance.
-        If _refundMode And Val(txtAmount.Text) > accountBalance Then
+        If _refundMode And CDec(txtAmount.Text) > accountBalance Then
             MessageBox.Show("You cannot refund more than the account balance.", "Refund Amount", MessageBoxButtons.OK, MessageBoxIcon.Warning)
             txtAmount.SelectAll()
             txtAmount.Select()
