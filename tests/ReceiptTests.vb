@@ -603,6 +603,41 @@ Public Class ReceiptTests
     End Sub
 
     <Fact>
+    Public Sub SavedPOAEditedKeepsTheChargeItPaidFromAnEarlierPrepayment()
+        Using main = ReportWindowsTests.OpenMain()
+            ' An earlier prepayment of 100, and 30 still owing on receipt 70.
+            TestDatabase.Execute("INSERT INTO Customers (CustomerID, Name, SelectionName, Active, Credit, Debit) VALUES (9, 'TITLE CO', 'TITLE CO', 1, 0, 1)",
+                    "INSERT INTO PaymentTypes (PaymentTypeID, Name, Reference, OnAccount, RefRequired, ChargeDefault, NonChargeDefault, Refund, DefaultRefund) VALUES (1, 'Cash', '', 0, 0, 1, 1, 1, 1)",
+                    "INSERT INTO CashDrawers (CashDrawerID, Name, Workstation, Active) VALUES (4, 'Drawer 1', 'REC-01', 1)",
+                    "INSERT INTO Receipts (ReceiptID, ReceiptNumber, CustomerID, Type, Void, ReceiptDateTime) VALUES (60, '60', 9, 'POA', 0, '2020-01-02 00:00:00')",
+                    "INSERT INTO Transactions (ReceiptID, Amount, TransactionType, PaymentType, POAReceiptID, Void) VALUES (60, 100, 'POA', 'Cash', 60, 0)",
+                    "INSERT INTO Receipts (ReceiptID, ReceiptNumber, CustomerID, Type, Void, ReceiptDateTime) VALUES (70, '70', 9, 'Receipt', 0, '2020-01-03 00:00:00')",
+                    "INSERT INTO ReceiptItems (ReceiptItemID, ReceiptID, ChargeTotal) VALUES (700, 70, 30)",
+                    "INSERT INTO Transactions (ReceiptID, ReceiptItemID, AccountID, Amount, TransactionType, PaymentType, POAReceiptID, Void) VALUES (70, 700, 6, -30, 'Copies', 'Charge', 0, 0)")
+            ' A POA of 10 saved (the charge is paid from the earlier prepayment), reopened, unlocked and saved again.
+            SetupTests.MenuItem(main, "New POA").PerformClick()
+            Dim form = main.MdiChildren.OfType(Of BrateNo.Forms.ReceiptingAndPayments.POAForm)().Single()
+            Dim customers = Control(Of ComboBox)(form, "cboCustomer")
+            customers.SelectedIndex = customers.FindStringExact("TITLE CO")
+            Control(Of Button)(form, "btnSelect").PerformClick()
+            Control(Of ComboBox)(form, "cboPaymentType").SelectedIndex = Control(Of ComboBox)(form, "cboPaymentType").FindStringExact("Cash")
+            Control(Of TextBox)(form, "txtAmount").Text = "10"
+            Control(Of Button)(form, "btnAdd").PerformClick()
+            Control(Of Button)(form, "btnSave").PerformClick()
+            Dim receiptId As Integer = CInt(TestDatabase.Scalar("SELECT MAX(ReceiptID) FROM Receipts WHERE Type = 'POA'"))
+            form = New BrateNo.Forms.ReceiptingAndPayments.POAForm With {.MdiParent = main}
+            form.OpenPOA(receiptId)
+            form.Show()
+            BatchScanTests.Member(Of DevExpress.XtraBars.BarItem)(form, "tbbUnlock").PerformClick()
+            Control(Of Button)(form, "btnSave").PerformClick()
+            Assert.True(form.IsDisposed)
+            modMain.MainForm = Nothing
+        End Using
+
+        Assert.Equal("30,60", TestDatabase.Scalar("SELECT SUM(Amount) || ',' || MIN(POAReceiptID) FROM Transactions WHERE PaymentType = 'On Account' AND ReceiptItemID = 700"))
+    End Sub
+
+    <Fact>
     Public Sub FeeFormulasTakeTheirInputValuesAndAnUnreadableFormulaChargesNothing()
         SelectFreshDatabase()
         TestDatabase.Execute("INSERT INTO Instruments (InstrumentID, Name) VALUES (5, 'Mortgage')",

@@ -161,9 +161,9 @@ Partial Public Class POAForm
 
             'Retrieve the receiptId from the Receipt record
             If Not _editMode Then
-                ' Runs inside the insert's transaction and takes the highest ReceiptID as the new
-                ' receipt's ID.
-                SelectCommand = "SELECT TOP 1 ReceiptID FROM Receipts ORDER BY ReceiptID DESC"
+                ' Runs inside the insert's transaction and takes the identity generated on this
+                ' connection as the new receipt's ID.
+                SelectCommand = "SELECT @@IDENTITY"
                 objCmd.CommandText = SelectCommand
                 rID = objCmd.ExecuteScalar
                 ReceiptId = rID
@@ -176,10 +176,10 @@ Partial Public Class POAForm
 
         ' Save transactions if not already done
         If Not _transactionsReceipted Then
-            ' Every Transactions row with this ReceiptID is deleted, so the inserts below do not
+            ' Every POA payment row with this ReceiptID is deleted, so the inserts below do not
             ' duplicate earlier rows.
-            If _editMode Then 'Remove charges/payments/documents before re-saving
-                SelectCommand = "DELETE FROM Transactions WHERE ReceiptID = " & ReceiptId
+            If _editMode Then 'Remove payments before re-saving
+                SelectCommand = "DELETE FROM Transactions WHERE ReceiptID = " & ReceiptId & " AND TransactionType = 'POA'"
                 objCmd.CommandText = SelectCommand
                 objCmd.ExecuteNonQuery()
             End If
@@ -219,6 +219,7 @@ Partial Public Class POAForm
                 "WHERE Receipts.CustomerID = " & ID & " " & _
                 "AND Receipts.Void = <FALSE /> " & _
                 "AND Transactions.POAReceiptID <> 0 " & _
+                "AND Transactions.POAReceiptID <> " & rID & " " & _
                 "GROUP BY Transactions.POAReceiptID " & _
                 "HAVING Sum(CASE WHEN Transactions.TransactionType = 'POA' " & _
                 "THEN Transactions.Amount ELSE -(Transactions.Amount) END) > 0"
