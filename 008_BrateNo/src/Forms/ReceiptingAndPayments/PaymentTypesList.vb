@@ -26,8 +26,9 @@ Public Class PaymentTypesList
 
     Private Sub _EditRecord(selectedPaymentType As Common.POCO.PaymentType)
 
-        Dim editPaymentTypeForm As New EditPaymentType(False, selectedPaymentType)
-        editPaymentTypeForm.ShowDialog(Me)
+        Using editPaymentTypeForm As New EditPaymentType(False, selectedPaymentType)
+            editPaymentTypeForm.ShowDialog(Me)
+        End Using
     End Sub
 
     Private Function _FindRowHandleByRowObject(row As Common.POCO.PaymentType) As Integer
