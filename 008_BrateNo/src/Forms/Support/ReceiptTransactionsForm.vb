@@ -56,18 +56,21 @@ Public Class ReceiptTransactionsForm
 
             e.Result = supportReceiptDetails
         Catch ex As Exception
-            ' A failed load is swallowed here. The completed handler is detached before it can
-            ' run, so the grids stay empty and the count labels keep their designer text.
+            ' A failed load is passed on, so the completed handler receives it in e.Error and
+            ' reports it to the user.
             RemoveHandler _formLoadingBackgroundWorker.DoWork, AddressOf _FormLoadingBackgroundWorker_DoWork
-            RemoveHandler _formLoadingBackgroundWorker.RunWorkerCompleted, AddressOf _FormLoadingBackgroundWorker_RunWorkerCompleted
+            Throw
         End Try
 
     End Sub
 
     Private Sub _FormLoadingBackgroundWorker_RunWorkerCompleted(ByVal sender As Object, ByVal e As RunWorkerCompletedEventArgs)
-        ' This is Nothing when the load failed or returned no result; then only the handlers are
-        ' detached.
-        Dim supportReceiptDetails = TryCast(e.Result, SupportReceiptDetails)
+        ' This is Nothing when the load failed or returned no result; a failure is shown to the
+        ' user, and then the handlers are detached.
+        If e.Error IsNot Nothing Then
+            System.Windows.Forms.MessageBox.Show(e.Error.Message, Text, System.Windows.Forms.MessageBoxButtons.OK, System.Windows.Forms.MessageBoxIcon.Error)
+        End If
+        Dim supportReceiptDetails = If(e.Error Is Nothing, TryCast(e.Result, SupportReceiptDetails), Nothing)
 
         If supportReceiptDetails IsNot Nothing Then
             ' ReceiptDetails must hold at least one row, because the caption takes its receipt
