@@ -464,10 +464,10 @@ Partial Public Class TitleForm
 
     Private Sub PagesText_KeyPress(sender As Object, e As KeyPressEventArgs) Handles PagesText.KeyPress
         ' Only digits and the listed editing keys are let through as typed characters.
-        e.Handled = Not (Char.IsDigit(e.KeyChar) Or e.KeyChar = Convert.ToChar(Keys.Back) Or e.KeyChar = Convert.ToChar(Keys.Delete))
+        e.Handled = Not (Char.IsDigit(e.KeyChar) Or e.KeyChar = Convert.ToChar(Keys.Back) Or e.KeyChar = ChrW(127))
     End Sub
     Private Sub LienPagesTextBox_KeyPress(sender As Object, e As KeyPressEventArgs) Handles LienPagesTextBox.KeyPress
-        e.Handled = Not (Char.IsDigit(e.KeyChar) Or e.KeyChar = Convert.ToChar(Keys.Back) Or e.KeyChar = Convert.ToChar(Keys.Delete))
+        e.Handled = Not (Char.IsDigit(e.KeyChar) Or e.KeyChar = Convert.ToChar(Keys.Back) Or e.KeyChar = ChrW(127))
     End Sub
 
 #End Region

@@ -234,11 +234,11 @@ Partial Public Class TitleForm
     End Sub
 
     Private Sub NumberOfTitlesTextBox_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles NumberOfTitlesTextBox.KeyPress
-        ' Only digits, Backspace and the character for Keys.Delete get through when typed. All
-        ' other keystrokes are swallowed.
+        ' Only digits, Backspace and the Delete character get through when typed. All other
+        ' keystrokes are swallowed.
         e.Handled = Not (Char.IsDigit(e.KeyChar) Or
                          e.KeyChar = Convert.ToChar(Keys.Back) Or
-                         e.KeyChar = Convert.ToChar(Keys.Delete))
+                         e.KeyChar = ChrW(127))
     End Sub
 
     Private Sub OwnerInfo_Leave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles _
