@@ -123,7 +123,7 @@ Partial Public Class TitleForm
         e.DataRepeaterItem.Controls(LienNotesTextBox.Name).Left = 444
         ' The notes box fills the space up to 20 px before the right column. With Left 444 and
         ' width 800: 644 - 444 - 20 = 180.
-        e.DataRepeaterItem.Controls(LienNotesTextBox.Name).Width = repeaterwidth - LienRepeater.CurrentItem.Controls(LienNotesTextBox.Name).Left - 20
+        e.DataRepeaterItem.Controls(LienNotesTextBox.Name).Width = repeaterwidth - e.DataRepeaterItem.Controls(LienNotesTextBox.Name).Left - 20
         e.DataRepeaterItem.Controls(LienCommentLabel.Name).Left = 444
         e.DataRepeaterItem.Controls(ViewLienDocumentLinkLabel.Name).Left = repeaterwidth
         e.DataRepeaterItem.Controls(ViewTermDocumentLinkLabel.Name).Left = repeaterwidth
@@ -205,8 +205,9 @@ Partial Public Class TitleForm
 
     Private Sub CreateNewLienCheckBox_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CreateNewLienCheckBox.CheckedChanged
         If CType(sender, System.Windows.Forms.CheckBox).Checked = True Then
-            ' This acts on CurrentItemIndex, so the checkbox's own item must be the current one
-            ' when it changes.
+            ' This acts on CurrentItemIndex, so it runs only when the checkbox's own item is the
+            ' current one.
+            If LienRepeater.CurrentItem IsNot Nothing AndAlso LienRepeater.CurrentItem.Controls(CreateNewLienCheckBox.Name) Is sender Then
             _title.TitleLiens(LienRepeater.CurrentItemIndex).RecreateDocument = True
             LienRepeater.CurrentItem.Controls(RecreateLienLabel.Name).Visible = True
 
@@ -222,6 +223,7 @@ Partial Public Class TitleForm
             _title.TitleLiens(LienRepeater.CurrentItemIndex).Line2 = If(line2format = "", _title.TitleLiens(LienRepeater.CurrentItemIndex).Line2, line2format)
             _title.TitleLiens(LienRepeater.CurrentItemIndex).Line3 = If(line3format = "", _title.TitleLiens(LienRepeater.CurrentItemIndex).Line3, line3format)
             _title.TitleLiens(LienRepeater.CurrentItemIndex).Line4 = If(line4format = "", _title.TitleLiens(LienRepeater.CurrentItemIndex).Line4, line4format)
+            End If
         Else
             ' CheckedChanged can fire with no current item, for example while items are being
             ' drawn, so the reset runs only when an item exists.
