@@ -427,6 +427,27 @@ Public Class TitlesTests
     End Sub
 
     <Fact>
+    Public Sub StoredTitleSavesWhileTheNextNumberIsTaken()
+        Using main = StartTitlesOffice()
+            ' T-0001, the next number, is this stored title's own: its save takes no new number.
+            Call New CSA.Titles.Data.Repository().Titles.Save(New BrateNo.Title With {.TitleType = TitleTypes.Regular, .Number = "T-0001", .VIN = "VIN901", .OwnerName = "BO PARK", .State = "IA", .IssueDate = Today, .IssuedBy = 1, .ReceiptID = 77, .BrandCode = 0})
+
+            FindTitle(main, "T-0001")
+            Dim form = main.MdiChildren.OfType(Of BrateNo.Forms.Titles.TitleForm)().Single()
+            BatchScanTests.Member(Of DevExpress.XtraBars.BarButtonItem)(form, "UnlockTool").PerformClick()
+            TypeInto(form, "OwnerTextBox", "ANN LEE")
+            Dim warnings As New List(Of String)
+            Using DocumentFormTests.CancelWarningLists(warnings)
+                BatchScanTests.Member(Of DevExpress.XtraBars.BarButtonItem)(form, "SaveTool").PerformClick()
+            End Using
+            Assert.Empty(warnings)
+            Assert.Equal("ANN LEE", TestDatabase.Scalar("SELECT OwnerName FROM Titles WHERE Number = 'T-0001'"))
+            form.Close()
+            modMain.MainForm = Nothing
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub StoredTitleReceiptsOnlyItsNewLiensAndTerminatesEachLienReleasedToItsHolder()
         Using main = StartTitlesOffice()
             modMain.AppOptions.SetOption(CSA.Titles.Options.Keys.CreateTerminationOnRelease, "yes")

@@ -107,7 +107,7 @@ Partial Public Class TitleForm
 		Dim nextTitleNumber As String = tsvc.GetNextTitleNumber(True)
 
 		' Guards against the numbering sequence handing out a number that is already stored.
-		If tsvc.DoesTitleNumberExist(nextTitleNumber, 0) Then
+		If (uisNew Or uisTransfer) AndAlso tsvc.DoesTitleNumberExist(nextTitleNumber, 0) Then
 			details.Add(New ValidationError("Next available Title number has already been used.", True))
 		End If
 
@@ -197,7 +197,7 @@ Partial Public Class TitleForm
 
 					If prevLien IsNot Nothing Then cfu.CopiedLien = prevLien.CopiedLien
 
-					If cfu.HasTermDoc And Not cfu.Released.Value Then
+					If cfu.HasTermDoc AndAlso Not cfu.Released.GetValueOrDefault() Then
 						' Keeps the termination document id from before the release is removed, so
 						' the document can still be opened.
 						Dim x As Integer = cfu.TermDocID
@@ -209,7 +209,7 @@ Partial Public Class TitleForm
 					End If
 					' Resets the original release values to what was just saved, so the next save
 					' compares against this state.
-					cfu.OriginalReleased = cfu.Released
+					cfu.OriginalReleased = cfu.Released.GetValueOrDefault()
 					cfu.OriginalReleaseDate = cfu.ReleaseDateTime
 				Next
 
