@@ -53,6 +53,8 @@ Public Class GridViewManager
 					readLayout = converter.GetConvertedDefault(ViewTypeEnum.CityView)
 				Case "rural"
 					readLayout = converter.GetConvertedDefault(ViewTypeEnum.RuralView)
+				Case Else
+					Return False
 			End Select
 			provider.SetGridLayout(grid, readLayout)
 			Return True
@@ -68,6 +70,8 @@ Public Class GridViewManager
 				defaultLayout = converter.GetConvertedDefault(ViewTypeEnum.CityView)
 			Case "rural"
 				defaultLayout = converter.GetConvertedDefault(ViewTypeEnum.RuralView)
+			Case Else
+				Exit Function
 		End Select
 		Dim provider As New TelerikGridViewProvider
 		provider.SetGridLayout(grid, defaultLayout)
