@@ -425,7 +425,7 @@ Public Class HistoricalIndexForm
     Private Function HasChildren(ByVal listingId As Integer) As Boolean
         Using sdc As New ServerDataDC
             ' A null ParentID compares as null, and If turns that into False.
-            Return (From bv As BookVault In sdc.BookVaults Where If(bv.ParentID = listingId, False)).Any
+            Return (From hil As HistoricalIndexListing In sdc.HistoricalIndexListings Where If(hil.ParentID = listingId, False)).Any
         End Using
     End Function
 
