@@ -48,7 +48,7 @@ Namespace BrateNo
         ''' </summary>
         Private _loaded As Boolean = False
         ''' <summary>
-        ''' True from the start of DoWork until RunWorkerCompleted finishes.
+        ''' True from when a load is started until RunWorkerCompleted finishes.
         ''' </summary>
         Private _pageLoading As Boolean
 
@@ -63,12 +63,13 @@ Namespace BrateNo
         End Sub
 
         ''' <summary>
-        ''' Polls every 500 ms until a running background load clears _pageLoading, so the page is
+        ''' Lets queued dispatcher work run until a running background load clears _pageLoading, so the page is
         ''' not removed from the image set while DoWork is reading it.
         ''' </summary>
         Private Sub HandleERecordingPackageRemoved(pageNumber As Integer)
             Do While _pageLoading
-                System.Threading.Thread.Sleep(500)
+                Dispatcher.Invoke(System.Windows.Threading.DispatcherPriority.Background, New Action(Sub()
+                                                                                                      End Sub))
             Loop
 
             Dim imageSet As DocImaging.TiffImageList = CurrentImageSet
@@ -189,6 +190,7 @@ Namespace BrateNo
         ''' </summary>
         Private Sub LoadCurrentPage()
             If Not _loader.IsBusy Then
+                _pageLoading = True
                 _loader.RunWorkerAsync(_currentPage)
             End If
         End Sub
@@ -483,7 +485,7 @@ Namespace BrateNo
         End Sub
 
         Private Sub Hand_Click(sender As Object, e As System.Windows.RoutedEventArgs) Handles Hand.Click
-            ShowHandTool()
+            EditorTool = DocImaging.EditorToolEnum.Hand
         End Sub
 
         Private Sub ToggleGrid_Click(sender As Object, e As System.Windows.RoutedEventArgs) Handles ToggleGrid.Click
@@ -491,11 +493,10 @@ Namespace BrateNo
         End Sub
 
         ''' <summary>
-        ''' Runs on a worker thread and marks loading before touching the image set. If GoToPage
+        ''' Runs on a worker thread; loading is marked before the work is queued. If GoToPage
         ''' fails, Result stays Nothing and the completed handler shows nothing.
         ''' </summary>
         Private Sub _loader_DoWork(sender As Object, e As System.ComponentModel.DoWorkEventArgs) Handles _loader.DoWork
-            _pageLoading = True
             Dim page = CType(e.Argument, Integer)
 
             If CurrentImageSet.GoToPage(page) Then
@@ -509,7 +510,7 @@ Namespace BrateNo
         ''' page shown has changed.
         ''' </summary>
         Private Sub _loader_RunWorkerCompleted(sender As Object, e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles _loader.RunWorkerCompleted
-            If Not e.Result Is Nothing Then
+            If e.Error Is Nothing AndAlso Not e.Result Is Nothing Then
                 Me.ShowImage(CType(e.Result, Atalasoft.Imaging.AtalaImage))
                 Dim doc = CType(DataContext, DocumentBinding)
                 DirectCast(doc.DeletePageCommand, Microsoft.Practices.Prism.Commands.DelegateCommandBase).RaiseCanExecuteChanged()
@@ -761,7 +762,13 @@ Namespace BrateNo
             End Using
 
             Dim img As System.Windows.Controls.Image = New System.Windows.Controls.Image()
-            img.Source = System.Windows.Interop.Imaging.CreateBitmapSourceFromHBitmap(bitmap.GetHbitmap, IntPtr.Zero, Windows.Int32Rect.Empty, System.Windows.Media.Imaging.BitmapSizeOptions.FromEmptyOptions())
+            ' The bitmap goes through a PNG in memory, so no native bitmap handle is made to leak.
+            Using ms As New IO.MemoryStream
+                bitmap.Save(ms, Drawing.Imaging.ImageFormat.Png)
+                ms.Position = 0
+                img.Source = System.Windows.Media.Imaging.BitmapFrame.Create(ms, System.Windows.Media.Imaging.BitmapCreateOptions.None, System.Windows.Media.Imaging.BitmapCacheOption.OnLoad)
+            End Using
+            bitmap.Dispose()
             ' The preview is capped at 200 x 100 units whatever the label size or resolution.
             img.MaxWidth = 200
             img.MaxHeight = 100
