@@ -137,22 +137,26 @@ Public Class ImportTRSForm
             ' FileMode.Create overwrites an existing gis.zip.
             TargetFile = New FileStream(FileStreamDest, FileMode.Create)
 
-            Socket = Client.OpenRead(urlString)
-            Me.pbDownload.Maximum = 100
-            Do
-                BytesRead = Socket.Read(Buffer, 0, Buffer.Length)
-                TotalBytesRead += BytesRead
-                If BytesRead > 0 Then TargetFile.Write(Buffer, 0, CInt(BytesRead))
-                ' Percent of the file received; 512 KB of 2048 KB gives 25.
-                Me.pbDownload.Value = CInt((TotalBytesRead / DownloadFileLen) * 100)
-                Me.lblDownloadStatus.Text = "Downloading...  received " & Int(TotalBytesRead / 1024) & " of " & Int(DownloadFileLen / 1024) & " KB."
-                ' Lets the form repaint while this loop holds the UI thread.
-                Application.DoEvents()
-            Loop While BytesRead > 0
+            Try
+                Socket = Client.OpenRead(urlString)
+                Me.pbDownload.Maximum = 100
+                Do
+                    BytesRead = Socket.Read(Buffer, 0, Buffer.Length)
+                    TotalBytesRead += BytesRead
+                    If BytesRead > 0 Then TargetFile.Write(Buffer, 0, CInt(BytesRead))
+                    ' Percent of the file received; 512 KB of 2048 KB gives 25.
+                    Me.pbDownload.Value = CInt((TotalBytesRead / DownloadFileLen) * 100)
+                    Me.lblDownloadStatus.Text = "Downloading...  received " & Int(TotalBytesRead / 1024) & " of " & Int(DownloadFileLen / 1024) & " KB."
+                    ' Lets the form repaint while this loop holds the UI thread.
+                    Application.DoEvents()
+                Loop While BytesRead > 0
 
-            Me.lblDownloadStatus.Text = "Download complete."
-            TargetFile.Flush()
-            TargetFile.Close()
+                Me.lblDownloadStatus.Text = "Download complete."
+                TargetFile.Flush()
+            Finally
+                If Socket IsNot Nothing Then Socket.Close()
+                TargetFile.Close()
+            End Try
         End If
         Client.Dispose()
     End Sub
