@@ -42,9 +42,9 @@ Public Class LabelContract
                 ' This test must occur for files that were
                 ' saved prior to version .90
                 If tempFileName.Contains("\") Then
-                    ' Removes every backslash, not just a leading one, so "a\b.xml" becomes
-                    ' "ab.xml".
-                    tempFileName = tempFileName.Replace("\", String.Empty)
+                    ' Keeps only the text after the last backslash, so "a\b.xml" becomes
+                    ' "b.xml".
+                    tempFileName = tempFileName.Substring(tempFileName.LastIndexOf("\") + 1)
                 End If
                 Return String.Format("\{0}", tempFileName)
             Else
