@@ -39,10 +39,10 @@ Public Class LabelContractControl
                     printerName = "Return Label"
                 End If
 
-                cmbPrinterSelection.SelectedText = printerName
-                ' _contract must be assigned before the text boxes and check box are set, because
-                ' their change handlers write through it.
+                ' _contract must be assigned before the printer box, text boxes and check box are
+                ' set, because their change handlers write through it.
                 _contract = c
+                cmbPrinterSelection.Text = printerName
                 txtDisplayName.Text = _contract.Name
                 txtConditional.Text = _contract.Condition.Expression
                 BatchScanningCheckBox.Checked = _contract.BatchScanningLabel
