@@ -4,6 +4,7 @@ Namespace BrateNo
 Public Class LabelContractsControl
     Private _definitionControls As New List(Of LabelContractControl)
     Private _definitions As New List(Of LabelContract)
+    Private _nextTemproraryIdOffset As Integer = 0
 
 #Region " Public Methods "
     Public Sub LoadDefinitionsIntoControls()
@@ -18,6 +19,9 @@ Public Class LabelContractsControl
 
         ' The panel is emptied before the new controls are added, so a reload replaces the shown
         ' definitions instead of appending to them.
+        While DefinitionsLayoutPanel.Controls.Count > 0
+            DefinitionsLayoutPanel.Controls(0).Dispose()
+        End While
         DefinitionsLayoutPanel.Controls.Clear()
 
         For Each definitionControl As LabelContractControl In definitionControls
@@ -28,9 +32,10 @@ Public Class LabelContractsControl
     Public Sub AddDefinitions(ByVal definition As LabelContractControl)
         AddHandler definition.SelectingPrinter, New EventHandler(Of TypeEventArgs(Of String))(AddressOf fireSelectingPrinter)
         AddHandler definition.RemovingControl, New EventHandler(AddressOf RemoveControl)
-        ' The panel count is read before the control is added, so the first control gets an offset
-        ' of 0, the second 1, and so on.
-        Dim controlCount As Integer = DefinitionsLayoutPanel.Controls.Count
+        ' A running offset is used, so the first control gets an offset of 0, the second 1, and so
+        ' on, and an offset is never reused after a removal.
+        Dim controlCount As Integer = _nextTemproraryIdOffset
+        _nextTemproraryIdOffset += 1
         ' use the control count to create a unique temproray id to tie the control with the layout location
         definition.TemproraryId += controlCount
         DefinitionsLayoutPanel.Controls.Add(definition)
