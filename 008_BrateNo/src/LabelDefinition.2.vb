@@ -303,10 +303,10 @@ Public Class LabelItem
         mText = HandleForceReplace(mText)
 
         ' There are three alternatives. The first is the shortest "[...]" span. The second runs
-        ' from "num{" greedily to the last "}" on the line, and the third from "calc(" to the last
-        ' ")". "A [x] B [y]" gives "A XXXX B XXXX", while "num{a} and num{b}" becomes a single
-        ' "XXXX".
-        Dim regexObj As New Regex("\[.*?\]|(num\{)+.*\}+|(calc\()+.*\)+")
+        ' from "num{" to the nearest "}", and the third from "calc(" greedily to the last
+        ' ")". "A [x] B [y]" gives "A XXXX B XXXX", and "num{a} and num{b}" gives
+        ' "XXXX and XXXX".
+        Dim regexObj As New Regex("\[.*?\]|(num\{)+.*?\}+|(calc\()+.*\)+")
         Dim [String] As String = mText
         For Each match As Match In regexObj.Matches(mText)
             ' String.Replace swaps every occurrence of the matched text, not only this match. A
