@@ -286,4 +286,10 @@ Public Class DocumentToolsTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub LabelTextFormatsEachAmountOnALine()
+        D.SelectFreshDatabase()
+        Assert.Equal("Fee 1,234.50 paid 20.00", New BrateNo.LabelDefinition().FormatFields("Fee num{1234.5} paid num{20}"))
+    End Sub
+
 End Class

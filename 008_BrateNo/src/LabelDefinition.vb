@@ -180,7 +180,7 @@ Partial Public Class LabelDefinition
     ''' type keeps the file's value.
     ''' </summary>
     Public Function Open(ByVal labelContract As LabelContract) As Boolean
-        Open(labelContract.AbsoluteFilePath)
+        If Not Open(labelContract.AbsoluteFilePath) Then Return False
 
         If labelContract.PrinterType = LabelPrinterType.Primary Then
             Me._labelType = LabelTypeEnum.DocumentLabel
@@ -189,12 +189,13 @@ Partial Public Class LabelDefinition
         ElseIf labelContract.PrinterType = LabelPrinterType.Return Then
             Me._labelType = LabelTypeEnum.ReturnLabel
         End If
+        Return True
 
     End Function
 
     Public Function Open(ByVal Filename As String) As Boolean
         Dim reader As XmlSerializer = New XmlSerializer([GetType])
-        Dim file As IO.FileStream
+        Dim file As IO.FileStream = Nothing
         Dim xObj As LabelDefinition
         Try
             file = New IO.FileStream(Filename, IO.FileMode.Open, IO.FileAccess.Read)
@@ -215,7 +216,9 @@ Partial Public Class LabelDefinition
             mPageRange = False
             _filename = Filename
             _fieldsLoaded = False
+            Return True
         Catch ex As Exception
+            If file IsNot Nothing Then file.Close()
             Dim msg As String = String.Format("An error occurred while trying to retrieve a Label file. Label file name: {0}", Filename)
             MessageBox.Show(msg, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
             Exit Function
@@ -255,10 +258,13 @@ Partial Public Class LabelDefinition
         ' The empty prefix mapping keeps the xsi/xsd namespace declarations out of the saved XML.
         xmlns.Add("", "")
 
-        ser.Serialize(writer, Me, xmlns)
-        writer.Flush()
-        writer.Close()
-        writer.Dispose()
+        Try
+            ser.Serialize(writer, Me, xmlns)
+            writer.Flush()
+        Finally
+            writer.Close()
+            writer.Dispose()
+        End Try
         Return True
     End Function
 
@@ -380,10 +386,14 @@ Partial Public Class LabelDefinition
                     Else
                         g.DrawString(item.Text, theFont, textBrush, drawingRect, sf)
                     End If
+                    sf.Dispose()
+                    theFont.Dispose()
+                    textBrush.Dispose()
                 Case LabelItem.LabelItemType.Box
                     p = New Pen(Color.Black, 2)
                     drawingRect = New Rectangle((item.Left * g.DpiX), (item.Top * g.DpiY), item.Width * g.DpiX, item.Height * g.DpiY)
                     g.DrawRectangle(p, drawingRect)
+                    p.Dispose()
                 Case LabelItem.LabelItemType.Image
 
                     If Not String.IsNullOrEmpty(item.ImageFile) Then
@@ -404,7 +414,7 @@ Partial Public Class LabelDefinition
 
     Public Sub PrintDocLabels(ByVal DocID As Integer, ByRef messageShown As Boolean, Optional ByVal Preview As Boolean = False, Optional ByVal PageSetup As Boolean = False, Optional ByVal printerDefinition As PrinterDefinition = Nothing)
         ' The upper bound is capped to the document's page count in LoadFields. The range flag
-        ' stays set on this instance until Open or OpenXML clears it.
+        ' is cleared once the print call returns.
         If (_onePerPage And _skipFirstPage) Then
             mPageRangeMin = 2
             mPageRangeMax = 10000
@@ -412,6 +422,7 @@ Partial Public Class LabelDefinition
         End If
 
         PrintCompleteDocLabels(DocID, messageShown, Preview, PageSetup, printerDefinition)
+        mPageRange = False
     End Sub
 
     Public Function PrintCompleteDocLabels(ByVal DocID As Integer, ByRef messageShown As Boolean, Optional ByVal Preview As Boolean = False, Optional ByVal PageSetup As Boolean = False, Optional ByVal printerDefinition As PrinterDefinition = Nothing) As Boolean
@@ -448,7 +459,12 @@ Partial Public Class LabelDefinition
 
         Try
             printDocument.DefaultPageSettings.PrinterSettings.PrinterName = printer.PrinterName
-            printDocument.DefaultPageSettings.PaperSource.SourceName = printer.PaperSource
+            For Each ps As PaperSource In printDocument.PrinterSettings.PaperSources
+                If ps.SourceName = printer.PaperSource Then
+                    printDocument.DefaultPageSettings.PaperSource = ps
+                    Exit For
+                End If
+            Next
         Catch excPrinter As Printing.InvalidPrinterException
             Dim msg As String = "The current printer settings for " & printer.PrinterName & " are invalid.  Please check the printer and try again."
             MessageBox.Show(msg, "Invalid Printer", MessageBoxButtons.OK, MessageBoxIcon.Error)
@@ -470,6 +486,7 @@ Partial Public Class LabelDefinition
                 Dim ppd As New PrintPreviewDialog
                 ppd.Document = printDocument
                 ppd.ShowDialog()
+                ppd.Dispose()
             Else
                 If PageSetup Then
                     Dim dlgPrint As New PrintDialog
@@ -479,6 +496,7 @@ Partial Public Class LabelDefinition
                     If dlgPrint.ShowDialog() = DialogResult.OK Then
                         printDocument.Print()
                     End If
+                    dlgPrint.Dispose()
                 Else
                     printDocument.Print()
                 End If
@@ -489,6 +507,7 @@ Partial Public Class LabelDefinition
         ' Print and the modal preview return only after pages are rendered, so the flag is cleared
         ' after drawing ends.
         mIsPrinting = False
+        printDocument.Dispose()
         Return True
     End Function
 
@@ -505,6 +524,7 @@ Partial Public Class LabelDefinition
         Else
             PrintCompleteDocLabels(DocID, messageShown)
         End If
+        mPageRange = False
 
 
     End Sub
@@ -624,10 +644,13 @@ Partial Public Class LabelDefinition
         ' are Nothing when the document has no receipt.
         If docFees.Any Then
             With docFees.FirstOrDefault
-                ' The early exit leaves _fields, the page collection and _fieldsLoaded as they
-                ' were before this call.
+                ' The early exit empties the page collection and marks fields as not loaded, so
+                ' nothing from an earlier document is printed.
                 If .Pages Is Nothing OrElse .Pages = 0 Then
                     MessageBox.Show("Document #" & .DocNumber & " does not have any pages to print.", "Nothing to Print", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                    Me._pages = 0
+                    mPageCollection = New Collection
+                    _fieldsLoaded = False
                     Exit Sub
                 End If
 
@@ -907,7 +930,7 @@ Partial Public Class LabelDefinition
     ''' string.
     ''' </summary>
     Public Function FormatFields(ByVal ItemText As String) As String
-        Dim numRE As New System.Text.RegularExpressions.Regex("num\{.*\}")
+        Dim numRE As New System.Text.RegularExpressions.Regex("num\{.*?\}")
         If ItemText Is Nothing Then Return ""
         For Each match As System.Text.RegularExpressions.Match In numRE.Matches(ItemText)
             Dim numFormat As String = match.Value
