@@ -17,7 +17,13 @@ Namespace BrateNo
         '''' <returns></returns>
         '''' <remarks></remarks>
         Public Function ToDataTable(source As IList) As DataTable
-            Dim properties = TypeDescriptor.GetProperties(source)
+            Dim itemType As Type = source.GetType().GetInterfaces().
+                Where(Function(i) i.IsGenericType AndAlso i.GetGenericTypeDefinition() Is GetType(IList(Of ))).
+                Select(Function(i) i.GetGenericArguments()(0)).FirstOrDefault()
+            If itemType Is Nothing Then
+                itemType = If(source.OfType(Of Object)().FirstOrDefault()?.GetType(), GetType(Object))
+            End If
+            Dim properties = TypeDescriptor.GetProperties(itemType)
 
             Dim result As New DataTable
 
