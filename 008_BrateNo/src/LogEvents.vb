@@ -15,16 +15,17 @@ Module LogEvents
         con.Open()
         Dim trans As System.Data.OleDb.OleDbTransaction
         trans = con.BeginTransaction
-
-        For Each l In messages
-            LogEvent(l.Title, l.Message, l.EventType, l.ItemID, con, trans)
-        Next
-        trans.Commit()
-
-        trans.Dispose()
-        trans = Nothing
-        con.Close()
-        con.Dispose()
+        Try
+            For Each l In messages
+                LogEvent(l.Title, l.Message, l.EventType, l.ItemID, con, trans)
+            Next
+            trans.Commit()
+        Finally
+            trans.Dispose()
+            trans = Nothing
+            con.Close()
+            con.Dispose()
+        End Try
 
         messages = New List(Of LoggingMessage)()
     End Sub
@@ -44,13 +45,15 @@ Module LogEvents
         con.Open()
         Dim trans As System.Data.OleDb.OleDbTransaction
         trans = con.BeginTransaction
-        LogEvent(Title, Details, ItemType, ItemID, con, trans)
-        trans.Commit()
-
-        trans.Dispose()
-        trans = Nothing
-        con.Close()
-        con.Dispose()
+        Try
+            LogEvent(Title, Details, ItemType, ItemID, con, trans)
+            trans.Commit()
+        Finally
+            trans.Dispose()
+            trans = Nothing
+            con.Close()
+            con.Dispose()
+        End Try
 
     End Sub
 
