@@ -30,7 +30,7 @@ Public Class MangeProtectedVinsForm
     End Sub
 
     Private Sub btnAdd_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnAdd.Click
-        Dim pvEdit As New ProtectedVinEditForm()
+        Using pvEdit As New ProtectedVinEditForm()
 
         pvEdit.CurrentMode = ProtectedVinEditForm.FormMode.[New]
         pvEdit.MyRepo = repo
@@ -40,6 +40,7 @@ Public Class MangeProtectedVinsForm
             LoadData()
             Return
         End If
+        End Using
     End Sub
 
     Private Sub btnClose_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnClose.Click
@@ -57,7 +58,7 @@ Public Class MangeProtectedVinsForm
             Return
         End If
 
-        Dim pvEdit As New ProtectedVinEditForm()
+        Using pvEdit As New ProtectedVinEditForm()
 
 
         ' Tag must hold a ProtectedVin, or DirectCast throws. With several rows selected, only the
@@ -72,6 +73,7 @@ Public Class MangeProtectedVinsForm
         If pvEdit.DialogResult = DialogResult.OK Then
             LoadData()
         End If
+        End Using
     End Sub
 
     Private Sub ProtectedVinListView_ColumnClick(ByVal sender As Object, ByVal e As System.Windows.Forms.ColumnClickEventArgs) Handles ProtectedVinListView.ColumnClick
