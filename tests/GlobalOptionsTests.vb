@@ -199,4 +199,19 @@ Public Class GlobalOptionsTests
         Assert.Equal("0", modMain.AppOptions.GetOption("max_twp_digits"))
     End Sub
 
+    <Fact>
+    Public Sub MortgageNamesTypedThatMatchNoEntryAreSavedEmptyWithTheOtherOptions()
+        SelectOptionsDatabase()
+        Using options As New BrateNo.frmOptions
+            options.Show()
+            BatchScanTests.Member(Of Object)(options, "Navigator").SelectedItem = BatchScanTests.Member(Of Object)(options, "navMortgageRegistration")
+            Dim page = BatchScanTests.Member(Of Control)(options, "MortgageRegistrationsOptionControl1")
+            OptionsTests.Find(Of ComboBox)(page, "cboMortgageRegInst").Text = "NO SUCH INSTRUMENT"
+            OptionsTests.Find(Of ComboBox)(page, "cboMortgageFeeInput").Text = "No such input"
+            OptionsTests.Find(Of TextBox)(page, "txtMortgageDisclaimer").Text = "Not a title opinion."
+            OptionsTests.Find(Of Button)(options, "btnOK").PerformClick()
+        End Using
+        Assert.Equal({"", "", "Not a title opinion."}, {"mortgage_reg_fee_inst", "mortgage_fee_input", "mortgage_disclaimer"}.Select(Function(o) modMain.AppOptions.GetOption(o)))
+    End Sub
+
 End Class

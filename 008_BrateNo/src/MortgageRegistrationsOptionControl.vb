@@ -135,15 +135,14 @@ Public Class MortgageRegistrationsOptionControl
     Sub Save()
 
         Dim regInst As String = cboMortgageRegInst.Text
-        If regInst <> "" Then
-            ' The combo text must match a loaded name, or the collection lookup throws.
+        If regInst <> "" AndAlso RegInstruments.Contains(regInst) Then
             AppOptions.SetOption("mortgage_reg_fee_inst", CType(RegInstruments(regInst), NameValuePair).Value)
         Else
             AppOptions.SetOption("mortgage_reg_fee_inst", "")
         End If
 
         Dim feeOpt As String = cboMortgageFeeInput.Text
-        If feeOpt <> "" Then
+        If feeOpt <> "" AndAlso RegFeeInputs.Contains(feeOpt) Then
             AppOptions.SetOption("mortgage_fee_input", CType(RegFeeInputs(feeOpt), NameValuePair).Value)
         Else
             AppOptions.SetOption("mortgage_fee_input", "")
