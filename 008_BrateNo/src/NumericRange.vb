@@ -27,6 +27,8 @@ Public Class NumericRange
     Public Property [End] As Integer
 
     Public Sub New(start As Integer, [end] As Integer)
+        Me.Start = start
+        Me.[End] = [end]
         Range = FindRange(start, [end])
     End Sub
 End Class
