@@ -126,7 +126,11 @@ Public Class PageMismatchesReport
         StatDataCommand.CommandText = statSQLString
         ' Fetch the data using the command we setup and the type of statistics to compile
         StatDataAdapter.SelectCommand = StatDataCommand
-        StatDataAdapter.Fill(StatDataTable)
+        Try
+            StatDataAdapter.Fill(StatDataTable)
+        Finally
+            StatDataConnection.Dispose()
+        End Try
         Return StatDataTable
     End Function
     ''' <summary>Builds the SQL where clause</summary>
