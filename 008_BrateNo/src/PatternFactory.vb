@@ -76,6 +76,27 @@ Public Class PatternFactory
             Next
         End If
 
+        ' Each part ranges on its own: "A1A" to "B2B" gives 2 x 2 x 2 = 8 values, in the order
+        ' A1A, A1B, A2A and so on.
+        If revealer.StartRangePattern = PatternType.LetterNumberLetter Then
+            Dim startAlpha As RangeItem(Of String) = CType(startResults.Dequeue(), RangeItem(Of String))
+            Dim endAlpha As RangeItem(Of String) = CType(endResults.Dequeue(), RangeItem(Of String))
+            Dim letters As IRangeType(Of String) = New AlphabeticRange(startAlpha.Value, endAlpha.Value)
+            Dim startNum As RangeItem(Of Integer) = CType(startResults.Dequeue(), RangeItem(Of Integer))
+            Dim endNum As RangeItem(Of Integer) = CType(endResults.Dequeue(), RangeItem(Of Integer))
+            Dim digits As IRangeType(Of Integer) = New NumericRange(startNum.Value, endNum.Value)
+            Dim startAlpha2 As RangeItem(Of String) = CType(startResults.Dequeue(), RangeItem(Of String))
+            Dim endAlpha2 As RangeItem(Of String) = CType(endResults.Dequeue(), RangeItem(Of String))
+            Dim letters2 As IRangeType(Of String) = New AlphabeticRange(startAlpha2.Value, endAlpha2.Value)
+            For Each letter As String In letters.Range
+                For Each digit As Integer In digits.Range
+                    For Each letter2 As String In letters2.Range
+                        SearchValues.Add(String.Concat(letter, digit.ToString(), letter2))
+                    Next
+                Next
+            Next
+        End If
+
         ' Plain numbers: "12" to "14" gives 12, 13, 14.
         If revealer.StartRangePattern = PatternType.Number Then
             Dim startRange As RangeItem(Of Integer) = CType(startResults.Dequeue(), RangeItem(Of Integer))
