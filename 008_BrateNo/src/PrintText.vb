@@ -116,7 +116,7 @@ Public Class PrintText
         Me.NextLetterIndex += chars_fitted
 
         ' See if there's more to print.
-        If Me.NextLetterIndex < Me.PrintedText.Length - 1 Then
+        If Me.NextLetterIndex < Me.PrintedText.Length Then
             ' There's more to print.
             e.HasMorePages = True
         Else
