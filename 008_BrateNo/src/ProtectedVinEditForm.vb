@@ -79,7 +79,9 @@ Public Class ProtectedVinEditForm
         Else
             ' Any problem shows the warning list, and the save goes ahead only if the user answers
             ' OK there.
-            Return errList.ShowDialog(Me) = Windows.Forms.DialogResult.OK
+            Using errList
+                Return errList.ShowDialog(Me) = Windows.Forms.DialogResult.OK
+            End Using
 
         End If
 
@@ -159,8 +161,8 @@ Public Class ProtectedVinEditForm
             ' m is 0 to 10, so only 10 changes; e.g. sum 351 gives 351 mod 11 = 10, "X".
             Dim strM As String = m.ToString.Replace("10", "X")
 
-            ' The check character is compared as typed, without upper-casing.
-            result = CStr(VIN(8)) = strM
+            ' The check character is upper-cased before it is compared.
+            result = CStr(VIN(8)).ToUpper() = strM
         End If
 
         Return result
