@@ -62,7 +62,7 @@ Public Class ReceiptSearchResults
     ''' </summary>
     Public ReadOnly Property SortDate As Date?
         Get
-            If Me.Date Is Nothing And Me.Time Is Nothing Then Return Nothing
+            If Not _receiptDateTime.HasValue Then Return Nothing
             Return CDate(Me.Date & " " & Me.Time)
         End Get
     End Property
@@ -72,10 +72,9 @@ Public Class ReceiptSearchResults
             If Not _receiptDateTime.HasValue Then
                 Return Nothing
             Else
-                ' Reading writes the trimmed value back to the field, so in short form the seconds
-                ' are lost after the first read.
-                _receiptDateTime = GetFormattedDateTime(_receiptDateTime)
-                Return _receiptDateTime
+                ' Reading returns the trimmed value and leaves the field as it is, so the stored
+                ' seconds are kept.
+                Return GetFormattedDateTime(_receiptDateTime.Value)
             End If
         End Get
         Set(ByVal value As Date?)
