@@ -30,7 +30,11 @@ Public Class ReceiptSubQueryBuilder
 
 		' Appended after all operator conditions, so suspended receipts are excluded whatever
 		' operators were added.
-		sqlStatement.Append (" AND Receipts.Type <> 'Suspended'")
+		If _operators.Count = 0 Then
+			sqlStatement.Append (" WHERE Receipts.Type <> 'Suspended'")
+		Else
+			sqlStatement.Append (" AND Receipts.Type <> 'Suspended'")
+		End If
 
 		Return sqlStatement.ToString()
 
