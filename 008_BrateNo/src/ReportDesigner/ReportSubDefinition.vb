@@ -75,12 +75,12 @@ Public Class ReportSubDefinition
     End Sub
 
     Public Function Open(ByVal id As Integer) As Boolean
-        Dim dc As New ServerDataDC
-        Dim d As BrateNo.ReportSubDefinition = (From i In dc.ReportSubDefinitions Where i.ReportSubDefinitionID = id).First()
-        If d IsNot Nothing Then
+        Using dc As New ServerDataDC
+            Dim d As BrateNo.ReportSubDefinition = (From i In dc.ReportSubDefinitions Where i.ReportSubDefinitionID = id).FirstOrDefault()
+            If d Is Nothing Then Return False
 
             LoadDefinition(d)
-        End If
+        End Using
 
         Return True
     End Function
@@ -89,16 +89,17 @@ Public Class ReportSubDefinition
 
         Using db As New ServerDataDC
 
-            ' Any layout text already held is saved as it is; Report is serialized only when no
-            ' text is held.
-            If Me._LayoutData = "" Then FromReport(Me._Report)
+            ' The current Report is serialized before saving; the held layout text is saved as it
+            ' is only when no Report is assigned.
+            If Me._Report IsNot Nothing Then FromReport(Me._Report)
 
             Dim o As BrateNo.ReportSubDefinition
             ' A zero id means the definition has never been saved, so a new row is inserted;
             ' otherwise the existing row is updated.
             If Me.SubDefinitionId <> 0 Then
                 Dim ol = (From i In db.ReportSubDefinitions Where i.ReportSubDefinitionID = Me.SubDefinitionId).FirstOrDefault
-                If ol IsNot Nothing Then o = ol
+                If ol Is Nothing Then Return False
+                o = ol
             Else
                 o = New BrateNo.ReportSubDefinition
                 db.ReportSubDefinitions.InsertOnSubmit(o)
