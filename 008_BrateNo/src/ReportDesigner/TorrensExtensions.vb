@@ -513,10 +513,10 @@ Public Class TorrensReport
             result = listOfConvertibles.ToArray()
         End If
 
-        ' Only the last certificate becomes a report; an empty input gives an empty list.
-        If result.Any() Then
-			retVal.Add(New TorrensReport(result.Last))
-        End If
+        ' Each certificate becomes a report; an empty input gives an empty list.
+        For Each cert In result
+			retVal.Add(New TorrensReport(cert))
+        Next
 
 
         Return retVal
