@@ -56,7 +56,7 @@ Partial Public Class FeeAndReceptionReportLegalSize
 
         ' Rows are read by position through _reportRow, not through bound fields. Each Format call
         ' uses exactly one item, so the counter must advance once per call.
-        If Not _noResults AndAlso CType(DataSource, List(Of FeeAndReceptionReportItem)).Count > _reportRow - 1 Then
+        If Not _noResults AndAlso CType(DataSource, List(Of FeeAndReceptionReportItem)).Count > _reportRow Then
             currentFees = CType(DataSource, List(Of FeeAndReceptionReportItem))(_reportRow)
             _documentCount += 1
             ' Val reads leading digits and returns 0 for empty or non-numeric text, so "3" adds 3
