@@ -520,7 +520,7 @@ Partial Public Class RevenueSummaryByDayReport
         'TextBoxGroup4Total
         '
         Me.TextBoxGroup4Total.CurrencyCulture = New System.Globalization.CultureInfo("en-US")
-        Me.TextBoxGroup4Total.DataField = "Group3Total"
+        Me.TextBoxGroup4Total.DataField = "Group4Total"
         Me.TextBoxGroup4Total.Height = 0.15!
         Me.TextBoxGroup4Total.Left = 4.072502!
         Me.TextBoxGroup4Total.Name = "TextBoxGroup4Total"
