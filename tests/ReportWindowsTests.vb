@@ -273,6 +273,25 @@ Public Class ReportWindowsTests
     End Sub
 
     <Fact>
+    Public Sub RevenueSummaryOfADayWithoutReceiptsShowsByDayAndMonthWithThirteenAccountGroups()
+        Using main = OpenMain()
+            TestDatabase.Execute("INSERT INTO AccountGroups (ID, ReportName, Sort) VALUES " & String.Join(", ", Enumerable.Range(1, 13).Select(Function(i) String.Format("({0}, 'Group {0}', {0})", i))))
+            modMain.AppOptions.SetOption("rpt_rev_summary_certification", "yes")
+            For Each byMonth In {False, True}
+                Dim dialog = OpenFromMenu(Of BrateNo.Forms.ReportDialogs.ReceiptReportsForm)(main, MenuItems.ReceiptReports)
+                OptionsTests.Find(Of BrateNo.CustomDatePicker)(dialog, "BeginDate").Text = "3/4/2024"
+                OptionsTests.Find(Of BrateNo.CustomDatePicker)(dialog, "EndDate").Text = "3/4/2024"
+                OptionsTests.Find(Of RadioButton)(dialog, If(byMonth, "rbByMonth", "rbByDay")).Checked = True
+                OptionsTests.Find(Of Button)(dialog, "btnPreview").PerformClick()
+                RegistrationsTests.WaitFor(Function() PreviewTexts(main, "Revenue Summary").Count > 0)
+                Assert.Contains("Group 12", PreviewTexts(main, "Revenue Summary"))
+                main.MdiChildren.OfType(Of BrateNo.frmPreview)().Single().Close()
+            Next
+            modMain.MainForm = Nothing
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub ReceiptAdjustmentsListTheAdjustmentsOfTheRangeAndTotalThoseNotAffectingCash()
         Using main = OpenMain()
             TestDatabase.Execute("INSERT INTO ReceiptAdjustmentTypes (Name, AffectsCash) VALUES ('Write Off', 0)",

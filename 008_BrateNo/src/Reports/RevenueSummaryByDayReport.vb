@@ -111,17 +111,20 @@ Public Class RevenueSummaryByDayReport
             ' them by name.
             Fields.Add(fieldName)
             ' Column numbers follow the order of AccountGroups, and FetchData and _SetReportTotals
-            ' use the same order. Only twelve sets of column controls exist.
+            ' use the same order. Only twelve sets of column controls exist; a later group's
+            ' columns are skipped.
             Dim label As GrapeCity.ActiveReports.SectionReportModel.Label = GetControlFromStringName(String.Format("LabelGroup{0}Name", groupNumber))
             Dim total As GrapeCity.ActiveReports.SectionReportModel.TextBox = GetControlFromStringName(String.Format("TextBoxGroup{0}Total", groupNumber))
             Dim reportTotal As GrapeCity.ActiveReports.SectionReportModel.TextBox = GetControlFromStringName(String.Format("TextBoxGroup{0}ReportTotal", groupNumber))
 
+            If label IsNot Nothing Then
             label.Visible = True
             label.Text = accountGroup.ReportName
             total.Visible = True
             ' This binding replaces the DataField set in the designer for every shown column.
             total.DataField = fieldName
             reportTotal.Visible = True
+            End If
 
             groupNumber += 1
         Next
@@ -144,7 +147,7 @@ Public Class RevenueSummaryByDayReport
         Dim doCertification As Boolean = os.GetBooleanOption(New OptionCriteria("rpt_rev_summary_certification"))
 
         If doSubtotals Or doCertification Then
-            If String.IsNullOrWhiteSpace(ReportArgs.AsOfDate) Then
+            If String.IsNullOrWhiteSpace(ReportArgs.AsOfDate) AndAlso ReportData.Count > 0 Then
                 ' When no date is supplied, the latest receipt day is used. Max needs at least one
                 ' item in ReportData.
                 ReportArgs.AsOfDate = ReportData.Max(Function(item) item.ReceiptDateTime).ToString("M/d/yyyy")
@@ -326,7 +329,7 @@ Public Class RevenueSummaryByDayReport
             Dim groupTotal As Decimal = (From item In ReportData
                                          Where item.AccountGroupId = accountGroup.Id
                                          Select item.ReceiptTotal).Sum()
-            total.Text = FormatCurrency(groupTotal, 2)
+            If total IsNot Nothing Then total.Text = FormatCurrency(groupTotal, 2)
             groupNo += 1
         Next
 
