@@ -522,7 +522,7 @@ Namespace BrateNo.Reports
             'TextBoxGroup4Total
             '
             Me.TextBoxGroup4Total.CurrencyCulture = New System.Globalization.CultureInfo("en-US")
-            Me.TextBoxGroup4Total.DataField = "Group3Total"
+            Me.TextBoxGroup4Total.DataField = "Group4Total"
             Me.TextBoxGroup4Total.Height = 0.2!
             Me.TextBoxGroup4Total.Left = 4.042502!
             Me.TextBoxGroup4Total.Name = "TextBoxGroup4Total"
