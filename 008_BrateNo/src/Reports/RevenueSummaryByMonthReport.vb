@@ -31,19 +31,23 @@ Namespace BrateNo.Reports
                 ' built there.
                 Me.Fields.Add(totalFieldName)
                 ' Only twelve column sets exist. For a thirteenth account group the lookup returns
-                ' Nothing, and setting Visible on it below throws.
+                ' Nothing, and that group's columns are skipped below.
                 Dim labelGroup As GrapeCity.ActiveReports.SectionReportModel.Label = Me.GetControlFromStringName(String.Format("LabelGroup{0}Name", counter))
                 Dim textBoxGroupTotal As GrapeCity.ActiveReports.SectionReportModel.TextBox = Me.GetControlFromStringName(String.Format("TextBoxGroup{0}Total", counter))
 
                 Dim textBoxGroupReportTotal As GrapeCity.ActiveReports.SectionReportModel.TextBox = Me.GetControlFromStringName(String.Format("TextBoxGroup{0}ReportTotal", counter))
 
-                labelGroup.Visible = True
-                labelGroup.Text = accountGroup.ReportName
+                If labelGroup IsNot Nothing Then
+                    labelGroup.Visible = True
+                    labelGroup.Text = accountGroup.ReportName
+                End If
 
-                textBoxGroupTotal.Visible = True
-                textBoxGroupTotal.DataField = totalFieldName
+                If textBoxGroupTotal IsNot Nothing Then
+                    textBoxGroupTotal.Visible = True
+                    textBoxGroupTotal.DataField = totalFieldName
+                End If
 
-                textBoxGroupReportTotal.Visible = True
+                If textBoxGroupReportTotal IsNot Nothing Then textBoxGroupReportTotal.Visible = True
 
                 counter += 1
             Next
@@ -109,7 +113,7 @@ Namespace BrateNo.Reports
                 ' fields.
                 Dim groupTotal As Decimal = Me.ReportData.Where(Function(reportItem) reportItem.AccountGroupId = accountGroup.Id) _
                             .Sum(Function(reportItem) reportItem.ReceiptTotal)
-                textBoxGroupReportTotal.Text = FormatCurrency(groupTotal)
+                If textBoxGroupReportTotal IsNot Nothing Then textBoxGroupReportTotal.Text = FormatCurrency(groupTotal)
 
                 counter += 1
             Next
