@@ -15,8 +15,7 @@ Namespace BrateNo
 
 
         ''' <summary>
-        ''' Every read and write of this list happens under sync; only GetEnumerator hands it out
-        ''' without taking the lock.
+        ''' Every read and write of this list happens under sync.
         ''' </summary>
         Private _collection As New List(Of T)
         Private _dispatcher As Dispatcher
@@ -45,14 +44,13 @@ Namespace BrateNo
             If System.Threading.Thread.CurrentThread Is _dispatcher.Thread Then
                 doAdd(item)
             Else
-                ' Any exception from the invoke is swallowed, so the caller is not told whether
-                ' the item was added.
+                ' Any exception from the invoke is passed on to the caller.
                 Try
-                    Dispatcher.CurrentDispatcher.Invoke(Sub()
-                                                            doAdd(item)
-                                                        End Sub)
+                    _dispatcher.Invoke(Sub()
+                                           doAdd(item)
+                                       End Sub)
                 Catch ex As Exception
-
+                    Throw
                 End Try
             End If
         End Sub
@@ -65,11 +63,11 @@ Namespace BrateNo
                 doClear()
             Else
                 Try
-                    Dispatcher.CurrentDispatcher.Invoke(Sub()
-                                                            doClear()
-                                                        End Sub)
+                    _dispatcher.Invoke(Sub()
+                                           doClear()
+                                       End Sub)
                 Catch ex As Exception
-
+                    Throw
                 End Try
 
             End If
@@ -121,18 +119,21 @@ Namespace BrateNo
             If System.Threading.Thread.CurrentThread Is _dispatcher.Thread Then
                 isRemoved = doRemove(item)
             Else
-                ' If the invoke throws, the exception is swallowed and the call returns False.
+                ' If the invoke throws, the exception is passed on to the caller.
                 Try
-                    isRemoved = CBool(Dispatcher.CurrentDispatcher.Invoke(New Func(Of T, Boolean)(AddressOf doRemove), item))
+                    isRemoved = CBool(_dispatcher.Invoke(New Func(Of T, Boolean)(AddressOf doRemove), item))
                 Catch ex As Exception
-
+                    Throw
                 End Try
             End If
             Return isRemoved
         End Function
 
         Public Overloads Function GetEnumerator() As IEnumerator(Of T) Implements System.Collections.Generic.IEnumerable(Of T).GetEnumerator
-            Return _collection.GetEnumerator()
+            Me.sync.AcquireReaderLock(-1)
+            Dim snapshot = New List(Of T)(_collection)
+            Me.sync.ReleaseReaderLock()
+            Return snapshot.GetEnumerator()
         End Function
 
         Public Overloads Function IndexOf(item As T) As Integer Implements IList(Of T).IndexOf
@@ -149,11 +150,11 @@ Namespace BrateNo
                 doInsert(index, item)
             Else
                 Try
-                    Dispatcher.CurrentDispatcher.Invoke(Sub()
-                                                            doInsert(index, item)
-                                                        End Sub)
+                    _dispatcher.Invoke(Sub()
+                                           doInsert(index, item)
+                                       End Sub)
                 Catch ex As Exception
-
+                    Throw
                 End Try
             End If
         End Sub
@@ -187,11 +188,11 @@ Namespace BrateNo
                 doRemoveAt(index)
             Else
                 Try
-                    Dispatcher.CurrentDispatcher.Invoke(Sub()
-                                                            doRemoveAt(index)
-                                                        End Sub)
+                    _dispatcher.Invoke(Sub()
+                                           doRemoveAt(index)
+                                       End Sub)
                 Catch ex As Exception
-
+                    Throw
                 End Try
             End If
 
@@ -200,7 +201,7 @@ Namespace BrateNo
 
 
         Public Overloads Function GetEnumerator1() As IEnumerator Implements System.Collections.IEnumerable.GetEnumerator
-            Return _collection.GetEnumerator()
+            Return GetEnumerator()
         End Function
 
 
@@ -227,8 +228,11 @@ Namespace BrateNo
 
             ' Raised while the writer lock is held. A handler on this thread can still read,
             ' because ReaderWriterLock lets the writer thread take a reader lock.
-            RaiseEvent CollectionChanged(Me, New NotifyCollectionChangedEventArgs(NotifyCollectionChangedAction.Reset))
-            Me.sync.ReleaseWriterLock()
+            Try
+                RaiseEvent CollectionChanged(Me, New NotifyCollectionChangedEventArgs(NotifyCollectionChangedAction.Reset))
+            Finally
+                Me.sync.ReleaseWriterLock()
+            End Try
         End Sub
 
         Private Function doRemove(item As T) As Boolean
@@ -243,18 +247,24 @@ Namespace BrateNo
             End If
 
             Dim removeStatus = _collection.Remove(item)
-            If removeStatus Then
-                RaiseEvent CollectionChanged(Me, New NotifyCollectionChangedEventArgs(NotifyCollectionChangedAction.Remove))
-            End If
-            Me.sync.ReleaseWriterLock()
+            Try
+                If removeStatus Then
+                    RaiseEvent CollectionChanged(Me, New NotifyCollectionChangedEventArgs(NotifyCollectionChangedAction.Remove, item, index))
+                End If
+            Finally
+                Me.sync.ReleaseWriterLock()
+            End Try
             Return removeStatus
         End Function
 
         Private Sub doInsert(index As Integer, item As T)
             Me.sync.AcquireWriterLock(-1)
-            _collection.Insert(index, item)
-            RaiseEvent CollectionChanged(Me, New NotifyCollectionChangedEventArgs(NotifyCollectionChangedAction.Add, item, index))
-            Me.sync.ReleaseWriterLock()
+            Try
+                _collection.Insert(index, item)
+                RaiseEvent CollectionChanged(Me, New NotifyCollectionChangedEventArgs(NotifyCollectionChangedAction.Add, item, index))
+            Finally
+                Me.sync.ReleaseWriterLock()
+            End Try
         End Sub
 
         Private Sub doRemoveAt(index As Integer)
@@ -269,8 +279,11 @@ Namespace BrateNo
             End If
 
             ' Listeners get Reset rather than Remove, so they must reread the whole list.
-            RaiseEvent CollectionChanged(Me, New NotifyCollectionChangedEventArgs(NotifyCollectionChangedAction.Reset))
-            Me.sync.ReleaseWriterLock()
+            Try
+                RaiseEvent CollectionChanged(Me, New NotifyCollectionChangedEventArgs(NotifyCollectionChangedAction.Reset))
+            Finally
+                Me.sync.ReleaseWriterLock()
+            End Try
         End Sub
 
 #End Region
