@@ -87,5 +87,9 @@ Public Class ScrollingHeadline
         _currentX -= 2
         Me.Invalidate()
     End Sub
+    Private Sub ScrollingHeadline_Disposed(sender As Object, e As EventArgs) Handles MyBase.Disposed
+        _timer.Stop()
+        _timer.Dispose()
+    End Sub
 End Class
 End Namespace
