@@ -32,7 +32,7 @@ Public Class SimplePageBinding
 
         For i As Integer = 1 To totalHelperPages
             Dim tempSinglePage As New SinglePage
-            If i = 1 Then
+            If i = 1 AndAlso totalDocPages < 1 Then
                 tempSinglePage.SetChecked = True
             End If
             tempSinglePage.PageNumber = i
