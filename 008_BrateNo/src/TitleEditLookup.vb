@@ -235,7 +235,7 @@ Public Class TitleEditLookup
     End Sub
 
     Private Sub btnAdd_Click(sender As Object, e As EventArgs) Handles btnAdd.Click
-        Dim frm As New TitleSingleLookup
+        Using frm As New TitleSingleLookup
         
         Select Case _lookup
         Case CSA.Titles.Domain.LookupType.TitleBodies
@@ -275,6 +275,7 @@ Public Class TitleEditLookup
             LoadData()
             UpdateTitlesLookups(_lookup)
         End If
+        End Using
         
     End Sub
 
@@ -335,7 +336,7 @@ Public Class TitleEditLookup
     
     Sub OpenSelectedLookup()
         
-        Dim frm As New TitleSingleLookup
+        Using frm As New TitleSingleLookup
         
         Select Case _lookup
         Case CSA.Titles.Domain.LookupType.TitleBodies
@@ -466,6 +467,7 @@ Public Class TitleEditLookup
             End If
             
         End Select
+        End Using
         
     End Sub
 
