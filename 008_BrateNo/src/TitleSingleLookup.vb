@@ -138,10 +138,10 @@ Public Class TitleSingleLookup
                         Dim UpdateBrand As CSA.Titles.Domain.TitleBrand
                         UpdateBrand = _obj
                         With UpdateBrand
-                            ' Unlike insert, CInt raises an exception here for empty or
-                            ' non-numeric text, for example after the numeric warning was
-                            ' overridden.
-                            .Code = CInt(txtCode.Text)
+                            ' Numeric text converts as it is; as on insert, other text gives
+                            ' its leading digits or 0, for example after the numeric warning
+                            ' was overridden.
+                            .Code = CInt(If(IsNumeric(txtCode.Text), txtCode.Text, Val(txtCode.Text & String.Empty)))
                             .Name = txtName.Text
                             .Alpha = txtAlpha.Text
                             .Active = chkActive.Checked
@@ -439,6 +439,8 @@ Public Class TitleSingleLookup
             End If
         End If
 
+
+        frmWL.Dispose()
 
         'return function value
         Return _isValid
