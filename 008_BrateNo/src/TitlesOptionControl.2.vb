@@ -81,7 +81,7 @@ Partial Public Class TitlesOptionControl
 
 
     Private Sub LoadStates()
-        Dim dataDB As New ServerDataDC
+        Using dataDB As New ServerDataDC
 
         'states
         Dim stateAbbreviations As List(Of String) = (From s In dataDB.States Where s.StateID <= 52 Order By s.Abbreviation Select s.Abbreviation).ToList
@@ -90,6 +90,7 @@ Partial Public Class TitlesOptionControl
         stateAbbreviations.Add("US")
 
         TitlesPriorStateComboBox.DataSource = stateAbbreviations
+        End Using
 
     End Sub
 
