@@ -148,12 +148,15 @@ Partial Public Class TitlesOptionControl
         Try
             Dim conn As New FTPClientProxy.FTPConnection()
             conn.Open(server, username, password)
-            ' With no directory, only the login is tested. With a directory, a path the server
-            ' rejects makes the test fail.
-            If Not String.IsNullOrWhiteSpace(directory) Then
-                conn.SetCurrentDirectory(directory)
-            End If
-            conn.Close()
+            Try
+                ' With no directory, only the login is tested. With a directory, a path the server
+                ' rejects makes the test fail.
+                If Not String.IsNullOrWhiteSpace(directory) Then
+                    conn.SetCurrentDirectory(directory)
+                End If
+            Finally
+                conn.Close()
+            End Try
 
             MessageBox.Show("Connection successful.", "Test Connection", MessageBoxButtons.OK, MessageBoxIcon.Information)
         Catch ex As Exception
