@@ -33,7 +33,7 @@ Public Class UserReferenceAnnotationDetails
         Select Case e.Key
             Case Input.Key.Enter
                 OKButton.Focus()
-                RaiseEvent OKClicked()
+                If OKButton.IsEnabled Then RaiseEvent OKClicked()
 
         End Select
     End Sub
@@ -84,7 +84,7 @@ Public Class UserReferenceAnnotationDetails
         If StampTypeComboBox.SelectedValue = "Book" Or StampTypeComboBox.SelectedValue = "Page" Then
             Dim Service As New Services.InstrumentService(modMain.SqlConnectionString)
             Dim DocBinding As DocumentBinding = DocumentSequenceComboBox.SelectedItem
-            If Service.DoesInstrumentUseAutoBook(DocBinding.InstrumentID) = False Then
+            If DocBinding Is Nothing OrElse Service.DoesInstrumentUseAutoBook(DocBinding.InstrumentID) = False Then
                 BookPageInvalidLabel.Visibility = Windows.Visibility.Visible
                 OKButton.IsEnabled = False
                 Exit Sub
