@@ -46,7 +46,11 @@ Partial Public Class VROOSL
 
     Public Shared CurrentLegalProperty As DependencyProperty = _
 DependencyProperty.Register("CurrentLegal", _
- GetType(String), GetType(VROOSL))
+ GetType(String), GetType(VROOSL), New PropertyMetadata(Nothing, AddressOf OnCurrentLegalChanged))
+
+    Private Shared Sub OnCurrentLegalChanged(d As DependencyObject, e As DependencyPropertyChangedEventArgs)
+        DirectCast(d, VROOSL).CurrentLegal = DirectCast(e.NewValue, String)
+    End Sub
 
     Private _CurrentLegal As String
 
@@ -57,6 +61,7 @@ DependencyProperty.Register("CurrentLegal", _
         Set(ByVal value As Boolean)
             _useSixtyFourthsSections = value
             initGrid()
+            UpdateDisplay()
         End Set
     End Property
 
@@ -82,6 +87,9 @@ DependencyProperty.Register("CurrentLegal", _
 
         ' Only the cells of the current grid go into _Sections, so UpdateDisplay recolors cells
         ' and the selector shapes never change color.
+        For Each old As Rectangle In LayoutRoot.Children.OfType(Of Rectangle)().Where(Function(x) TypeOf x.Tag Is Pattern).ToList()
+            LayoutRoot.Children.Remove(old)
+        Next
         _Sections.Clear()
 
         If _useSixtyFourthsSections Then
