@@ -89,6 +89,9 @@ Public Class NotificationServiceLogViewModel
             sb.AppendLine("")
         Next
         ' An empty log gives an empty string, which Clipboard.SetText rejects with an exception.
+        If sb.Length = 0 Then
+            Return
+        End If
         System.Windows.Forms.Clipboard.SetText(sb.ToString)
     End Sub
 End Class
