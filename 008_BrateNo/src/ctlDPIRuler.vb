@@ -41,6 +41,7 @@ Public Class ctlDPIRuler
         Dim AFormat As New Drawing.StringFormat
         Dim myFont As New Drawing.Font(System.Drawing.FontFamily.GenericSansSerif, 8, System.Drawing.FontStyle.Regular, Drawing.GraphicsUnit.Point)
 
+        myFont.Dispose()
         myFont = New System.Drawing.Font("Arial", 10)
 
         pointAP.X = lLeftPad
@@ -93,6 +94,8 @@ Public Class ctlDPIRuler
         Next lIndex
         myFont.Dispose()
         ABrush.Dispose()
+        myPen.Dispose()
+        AFormat.Dispose()
     End Sub
 
     Private Sub ctlDPIRuler_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Resize
