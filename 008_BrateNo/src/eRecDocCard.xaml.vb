@@ -37,6 +37,7 @@ Partial Public Class eRecDocCard
     End Sub
 
     Private Sub eRecDocCard_Clicked(sender As Object, e As RoutedEventArgs) Handles Me.Clicked
+        If e.Source Is Me Then Return
         ' Raised with this card's ClickedEvent as the routed event, so it bubbles up from this
         ' card.
         RaiseEvent Clicked(Me, New RoutedEventArgs(ClickedEvent))
