@@ -170,8 +170,9 @@ Namespace BrateNo.eRecording.UI
         Public Function AddStamp(stamp As LabelStamp) As Atalasoft.Annotate.Wpf.WpfEmbeddedImageAnnotation
             Dim newLabel As Atalasoft.Annotate.Wpf.WpfEmbeddedImageAnnotation
 
-            ' The result must not be Nothing here, so the label file must exist.
+            ' The result is Nothing when the label file does not exist, and then no stamp is added.
             newLabel = GetRenderedLabel(stamp, DPI, StampRenderStyle.Current)
+            If newLabel Is Nothing Then Return Nothing
             newLabel.SetValue(System.Windows.FrameworkElement.TagProperty, stamp)
             ' Each stamp added here records the current user's name.
             newLabel.UserName = CurrentUser.UserName
@@ -250,6 +251,7 @@ Namespace BrateNo.eRecording.UI
             Dim g As Drawing.Graphics = Drawing.Graphics.FromImage(tmpImg)
             Dim labelFont As New Drawing.Font("Arial", 9, Drawing.FontStyle.Regular, Drawing.GraphicsUnit.Point)
             Dim sf As Drawing.SizeF = g.MeasureString(tempText, labelFont)
+            labelFont.Dispose()
 
             tmpImg.Dispose()
             g.Dispose()
@@ -270,6 +272,9 @@ Namespace BrateNo.eRecording.UI
 
                 gfx.Clear(Drawing.Color.FromArgb(64, 0, 0, 200))
                 gfx.DrawString(tempText, font, textBrush, rect, stringFmt)
+                font.Dispose()
+                textBrush.Dispose()
+                stringFmt.Dispose()
 
             End Using
             Dim labelData As Atalasoft.Annotate.AnnotationImage
@@ -315,6 +320,7 @@ Namespace BrateNo.eRecording.UI
             Dim g As Drawing.Graphics = Drawing.Graphics.FromImage(tmpImg)
             Dim labelFont As New Drawing.Font("Arial", 9, Drawing.FontStyle.Regular, Drawing.GraphicsUnit.Point)
             Dim sf As Drawing.SizeF = g.MeasureString(stampText, labelFont)
+            labelFont.Dispose()
 
             tmpImg.Dispose()
             g.Dispose()
@@ -338,6 +344,9 @@ Namespace BrateNo.eRecording.UI
                 ' previews.
                 gfx.Clear(Drawing.Color.White)
                 gfx.DrawString(stampText, font, textBrush, rect, stringFmt)
+                font.Dispose()
+                textBrush.Dispose()
+                stringFmt.Dispose()
 
             End Using
 
@@ -357,8 +366,7 @@ Namespace BrateNo.eRecording.UI
 
             Dim newLabel As Atalasoft.Annotate.Wpf.WpfEmbeddedImageAnnotation
             Dim oLabel As New LabelDefinition
-            ' A missing label file yields Nothing. LoadStampSet checks for this, but AddStamp uses
-            ' the result directly.
+            ' A missing label file yields Nothing. LoadStampSet and AddStamp check for this.
             If Not IO.File.Exists(stamp.LabelFilename) Then Return newLabel
             oLabel.Open(stamp.LabelFilename)
 
