@@ -46,7 +46,7 @@ Public Class eRecordingLookupEditorControl
   Sub LoadRejectionReasons()
     Dim con As OleDb.OleDbConnection
     Dim cmd As OleDb.OleDbCommand
-    Dim rs As OleDb.OleDbDataReader
+    Dim rs As OleDb.OleDbDataReader = Nothing
 
     Dim SQL As String
     Dim li As ListViewItem
@@ -54,6 +54,7 @@ Public Class eRecordingLookupEditorControl
     con = New OleDb.OleDbConnection
     cmd = New OleDb.OleDbCommand
 
+    Try
     con.ConnectionString = DBConStr
     con.Open()
     cmd.Connection = con
@@ -79,9 +80,11 @@ Public Class eRecordingLookupEditorControl
       End If
       lvwLookupValues.Items.Add(li)
     End While
-    rs.Close()
-    cmd.Dispose()
-    con.Dispose()
+    Finally
+      If rs IsNot Nothing Then rs.Close()
+      cmd.Dispose()
+      con.Dispose()
+    End Try
   End Sub
 
   Private Sub updateEnabledState()
@@ -112,13 +115,14 @@ Public Class eRecordingLookupEditorControl
   End Sub
 
   Private Sub btnAdd_Click(sender As Object, e As System.EventArgs) Handles btnAdd.Click
-    Dim frm As frmERecordingSingleLookup = New frmERecordingSingleLookup
+    Using frm As frmERecordingSingleLookup = New frmERecordingSingleLookup
 
     frm.AddMode = True
     ' The list is reloaded only when the dialog returns OK.
     If frm.ShowDialog = Windows.Forms.DialogResult.OK Then
       LoadRejectionReasons()
     End If
+    End Using
   End Sub
 
   Private Sub btnDisable_Click(sender As Object, e As System.EventArgs) Handles btnDisable.Click
@@ -137,6 +141,7 @@ Public Class eRecordingLookupEditorControl
     con = New OleDb.OleDbConnection
     cmd = New OleDb.OleDbCommand
 
+    Try
     con.ConnectionString = DBConStr
     con.Open()
     cmd.Connection = con
@@ -183,9 +188,11 @@ Public Class eRecordingLookupEditorControl
       cmd.ExecuteNonQuery()
     End If
 
-    cmd.Dispose()
-    con.Close()
-    con.Dispose()
+    Finally
+      cmd.Dispose()
+      con.Close()
+      con.Dispose()
+    End Try
 
     ' Reloading clears the list and its selection, so updateEnabledState then leaves the button
     ' disabled until a row is picked again.
