@@ -85,6 +85,7 @@ Public Class eRecordingManageVendorsForm
             Dim context = New ServerDataDC()
             Dim vendor = CType(VendorListView.SelectedItems(0).Tag, eVendor)
             Dim vendorForm = New eRecordingVendorEditorForm(vendor)
+            Try
             If vendorForm.ShowDialog() = Windows.Forms.DialogResult.OK Then
                 ' The Tag object came from a context that is already disposed, so the row is
                 ' fetched again by ID in this context and the edited values are copied onto it.
@@ -100,21 +101,26 @@ Public Class eRecordingManageVendorsForm
                 context.SubmitChanges()
                 LoadVendors()
             End If
+            Finally
             vendorForm.Close()
             vendorForm.Dispose()
             context.Dispose()
+            End Try
         End If
     End Sub
 
     Private Sub DeleteButton_Click(ByVal sender As Object, ByVal e As EventArgs) Handles DeleteButton.Click
         Dim context = New ServerDataDC()
+        Try
         Dim vendor = CType(VendorListView.SelectedItems(0).Tag, eVendor)
         ' The row is fetched again by ID because the Tag object belongs to a disposed context.
         ' First throws if the row no longer exists.
         Dim selectedVendor = context.eVendors.Where(Function(v) v.eVendorID = vendor.eVendorID).First
         context.eVendors.DeleteOnSubmit(selectedVendor)
         context.SubmitChanges()
+        Finally
         context.Dispose()
+        End Try
         LoadVendors()
     End Sub
 
