@@ -20,6 +20,7 @@ Partial Class eRecordingManagementForm
         ItemTreeView.BeginUpdate()
         TaskUsersListView.BeginUpdate()
         UserNode.Nodes.Clear()
+        TaskUsersListView.Items.Clear()
 
         Using dc As New ServerDataDC
 
