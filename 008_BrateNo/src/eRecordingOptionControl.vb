@@ -268,7 +268,8 @@ Public Class eRecordingOptionControl
 	End Sub
 
 	Private Sub eRecordingDepartmentRemoveButton_Click(sender As System.Object, e As System.EventArgs) Handles eRecordingDepartmentRemoveButton.Click
-		With New ServerDataDC()
+		Using dc As New ServerDataDC()
+		With dc
 			If eRecordingDepartmentLookupListView.SelectedItems.Count > 0 Then
 				' The item text came from CStr of PriaTranslationValue, so it parses back to the
 				' stored number.
@@ -287,6 +288,7 @@ Public Class eRecordingOptionControl
 				eRecordingDepartmentRemoveButton.Enabled = False
 			End If
 		End With
+		End Using
 	End Sub
 
 	''' <summary>
@@ -303,7 +305,8 @@ Public Class eRecordingOptionControl
 			MessageBox.Show("You must select both a value and a department.", "Missing Value", MessageBoxButtons.OK, MessageBoxIcon.Error)
 		Else
 
-			With New ServerDataDC()
+			Using dc As New ServerDataDC()
+			With dc
 
 				' Any department already holding this value is cleared first, so a value maps to
 				' one department at a time.
@@ -328,6 +331,7 @@ Public Class eRecordingOptionControl
 				LoadPackageDepartments()
 
 			End With
+			End Using
 
 		End If
 
@@ -335,25 +339,29 @@ Public Class eRecordingOptionControl
 	End Sub
 
 	Private Sub LoadPackageDepartments()
-		With New ServerDataDC
+		Using dc As New ServerDataDC
+		With dc
 			Dim departments = (From d In .Departments
 							   Where d.PriaTranslationValue IsNot Nothing
 							   Order By d.PriaTranslationValue
 							   Select d).ToList
 
 			eRecordingDepartmentLookupListView.Items.Clear()
+			Dim available = Me.Departments.ToList()
 
 			For Each d In departments
 				eRecordingDepartmentLookupListView.Items.Add(New ListViewItem({CStr(d.PriaTranslationValue), d.DeptName}))
 
 				' remove department from add popup.
-				eRecordingAddDepartmentComboBox.Items.Remove(eRecordingAddDepartmentComboBox.FindString(d.DeptName))
+				available.RemoveAll(Function(x) x.DeptID = d.DeptID)
 			Next
+			eRecordingAddDepartmentComboBox.DataSource = available
 
 			' The rebuilt list starts with nothing selected, so Remove is disabled to match.
 			eRecordingDepartmentLookupListView.SelectedIndices.Clear()
 			eRecordingDepartmentRemoveButton.Enabled = False
 		End With
+		End Using
 	End Sub
 
 	Private Sub eRecordingAddDepartmentValueTextBox_KeyPress(sender As Object, e As System.Windows.Forms.KeyPressEventArgs) Handles eRecordingAddDepartmentValueTextBox.KeyPress
