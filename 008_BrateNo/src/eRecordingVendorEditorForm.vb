@@ -30,6 +30,7 @@ Public Class eRecordingVendorEditorForm
 
     Public Sub LoadData()
         Dim dc As New ServerDataDC
+        Try
 
         Dim paymentTypesList As List(Of String) = (From pt In dc.PaymentTypes Where pt.Name <> "On Account" Select pt.Name).ToList
         For Each pt As String In paymentTypesList
@@ -113,7 +114,9 @@ Public Class eRecordingVendorEditorForm
 
         End If
 
-        dc.Dispose()
+        Finally
+            dc.Dispose()
+        End Try
 
     End Sub
 
@@ -305,8 +308,9 @@ Public Class eRecordingVendorEditorForm
 
     Private Sub ManageCustomerButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ManageCustomerButton.Click
         Dim name As String = CustomerNameComboBox.Text
-        Dim CustomersForm As New CustomersList
-        CustomersForm.ShowDialog()
+        Using CustomersForm As New CustomersList
+            CustomersForm.ShowDialog()
+        End Using
         LoadCustomers()
         For Each item As Infragistics.Win.ValueListItem In Me.CustomerNameComboBox.Items
             If item.DisplayText = name Then
