@@ -115,9 +115,13 @@ Partial Public Class eRecDocCardExpanded : Inherits System.Windows.Controls.User
 
     Private Sub eRecDocCardExpanded_DataContextChanged(sender As Object, e As DependencyPropertyChangedEventArgs) Handles Me.DataContextChanged
 
-        ' Set on every DataContext change and cleared only by Loaded, so Checked events between
-        ' the two are ignored.
+        ' Set on every DataContext change and cleared by Loaded (or, for an already loaded card,
+        ' once pending binding work has run), so Checked events between the two are ignored.
         _loadingData = True
+
+        If IsLoaded Then
+            Dispatcher.BeginInvoke(System.Windows.Threading.DispatcherPriority.Loaded, New Action(Sub() _loadingData = False))
+        End If
 
     End Sub
 
