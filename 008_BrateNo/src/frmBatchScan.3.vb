@@ -42,13 +42,14 @@ Partial Public Class frmBatchScan
         ' Create command object
         Dim dbCommand As OleDb.OleDbCommand = New OleDb.OleDbCommand
         ' Create reader
-        Dim dbReader As OleDb.OleDbDataReader
+        Dim dbReader As OleDb.OleDbDataReader = Nothing
         ' Build SQL query string
         Dim sSQLQueryString As String
         ' Document date
         Dim dtDate As Date
         ' Connection string
         dbConnection.ConnectionString = DBConStr
+        Try
         ' Open connection
         dbConnection.Open()
         ' Set the command connection
@@ -102,14 +103,16 @@ Partial Public Class frmBatchScan
             ' Return false
             _GetDocInfo = False
         End If
+        Finally
         ' close reader
-        dbReader.Close()
+        If dbReader IsNot Nothing Then dbReader.Close()
         ' close command object
         dbCommand.Dispose()
         ' close connection
         dbConnection.Close()
         ' Dispose of conn object
         dbConnection.Dispose()
+        End Try
     End Function
 
 
@@ -724,7 +727,7 @@ Partial Public Class frmBatchScan
         End If
 
         If viewer.Annotations.CurrentLayer Is Nothing Then
-            viewer.Annotations.CurrentLayer = imgMain.Annotations.Layers(0)
+            viewer.Annotations.CurrentLayer = viewer.Annotations.Layers(0)
         End If
 
 
