@@ -114,7 +114,7 @@ Partial Public Class frmBatchScan
             If TypeOf (ann) Is EmbeddedImageAnnotation Then
                 Dim eIa As EmbeddedImageAnnotation = DirectCast(ann, EmbeddedImageAnnotation)
                 Dim img As AnnotationImage = eIa.Image
-                img.Dispose()
+                If img IsNot Nothing Then img.Dispose()
                 eIa.Image = Nothing
             End If
         Next
