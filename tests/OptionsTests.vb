@@ -190,4 +190,19 @@ Public Class OptionsTests
         Assert.Equal(0, versions.RequiredUpdateCount())
     End Sub
 
+    <Fact>
+    Public Sub DatabaseUpdateRunsNoLaterVersionAfterAFailedOne()
+        SelectFreshDatabase()
+        Dim commands As New Collection
+        commands.Add(New BrateNo.DatabaseVersion.DataCommand With {.Version = 1, .Description = "Fails", .SQL = "UPDATE NoSuchTable SET Missing = 1"})
+        commands.Add(New BrateNo.DatabaseVersion.DataCommand With {.Version = 2, .Description = "Later", .SQL = "UPDATE Options SET OptionValue = OptionValue", .NoTransaction = True})
+        Using dialog As New BrateNo.frmDBUpdate
+            GetType(BrateNo.frmDBUpdate).GetField("colCommands", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).SetValue(dialog, commands)
+            dialog.Show()
+            Assert.False(dialog.DoUpdate())
+            ' The later version's command stays untouched ("db"), not run ("ok").
+            Assert.Equal({"error", "db"}, Find(Of ListView)(dialog, "lvwCommands").Items.Cast(Of ListViewItem).Select(Function(i) i.ImageKey))
+        End Using
+    End Sub
+
 End Class

@@ -112,6 +112,7 @@ Public Class frmDBUpdate
 
                 End If
             Next
+            If Not blnRet Then Exit For
         Next
 
 
@@ -174,11 +175,13 @@ Public Class frmDBUpdate
 
                     End If
                 Next
+                If Not blnRet Then Exit For
             Next
         End If
 
 
         If blnRet = True Then
+            Try
 
             If NewDBVer <> 0 Then
                 ' The new version is written inside the same transaction, so it commits or rolls
@@ -194,6 +197,17 @@ Public Class frmDBUpdate
             End If
 
             dbtn.Commit()
+            Catch
+                Try
+                    dbtn.Rollback()
+                Catch
+                End Try
+                dbtn.Dispose()
+                dbcmd.Dispose()
+                dbcon.Close()
+                dbcon.Dispose()
+                Throw
+            End Try
         Else
             ' This rollback undoes only the commands run through dbtn; NoTransaction commands that
             ' already succeeded stay applied.
