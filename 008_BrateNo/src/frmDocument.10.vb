@@ -133,7 +133,7 @@ Partial Public Class frmDocument
 
             ' IgnoreDups is passed as True when updating, since the item being edited would
             ' otherwise match itself.
-            If Not IgnoreDups And CollateralExists() Then
+            If Not IgnoreDups AndAlso CollateralExists() Then
                 frm.AddWarning("Collateral already exists", True, -1)
                 blnValid = False
             End If
@@ -604,6 +604,7 @@ Partial Public Class frmDocument
         ' Val.
         If _birthDeath IsNot Nothing Then deptid = Val(AppOptions.GetOption(If(_birthDeath.Type = Tyler.BirthAndDeath.Enums.Types.Birth, Tyler.BirthAndDeath.Options.Keys.BirthDepartment, Tyler.BirthAndDeath.Options.Keys.DeathDepartment)))
         cn.ConnectionString = DBConStr
+        Try
         cn.Open()
         Dim strSQL As String = "SELECT UseAutoNumberDirectIndex FROM Departments WHERE DeptID = " & deptid
         cmd.Connection = cn
@@ -616,9 +617,11 @@ Partial Public Class frmDocument
         Else
             BlnResult = False
         End If
+        Finally
         cmd.Dispose()
         cn.Close()
         cn.Dispose()
+        End Try
         Return BlnResult
     End Function
 End Class
