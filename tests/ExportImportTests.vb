@@ -423,6 +423,20 @@ Public Class ExportImportTests
         Assert.Equal({"2024-000101-0001.tif"}, _Rows(freshDatabase, "SELECT Filename FROM Images"))
     End Sub
 
+    <Fact>
+    Public Sub BookAndPageNamingKeepsAPageFileNameThatHasNoHyphen()
+        Dim folder = _NewFolder()
+        Dim imageFolder = Path.Combine(_RecordTwoDocuments(folder), "Images", "Recorder", "2024", "Mar", "07")
+        File.Move(Path.Combine(imageFolder, "2024-000101-0001.tif"), Path.Combine(imageFolder, "page1.tif"))
+        Execute("UPDATE Images SET Filename = 'page1.tif'")
+        Dim exportRoot = Path.Combine(folder, "out")
+        Dim exporter As New BrateNo.Export.Exporter(modMain.DBConStr, modMain.SqlConnectionString, exportRoot) With {.UseBookPageForDocNumber = True}
+
+        exporter.ExportDoc(101, modMain.SharedConnection, "", Nothing, True)
+
+        Assert.True(File.Exists(Path.Combine(exportRoot, "Export", "Recorder", "2024", "Mar", "07", "12-345page1.tif")))
+    End Sub
+
     ''' <summary>
     ''' The Fidlar layout: DOC.txt's record of a document with notes and no book has the header's
     ''' ten quoted fields, the notes last as the memo.

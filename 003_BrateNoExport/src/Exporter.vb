@@ -587,9 +587,8 @@ Public Class Exporter
             If UseBookPageForDocNumber Then
                 ' This keeps the image file name from its last "-" onward and puts the book-page
                 ' number in front of it. Example: "12-345" and "00012345-0001.tif" give
-                ' "12-345-0001.tif". The stored file name must contain a hyphen, because
-                ' LastIndexOf returns -1 otherwise and Substring throws.
-                instrument = path4.Substring(path4.LastIndexOf("-"), path4.Length - path4.LastIndexOf("-"))
+                ' "12-345-0001.tif". A file name with no hyphen is kept whole after the number.
+                instrument = path4.Substring(Math.Max(path4.LastIndexOf("-"), 0), path4.Length - Math.Max(path4.LastIndexOf("-"), 0))
                 instrument = docNumber + instrument
             End If
 
@@ -866,9 +865,8 @@ Public Class Exporter
             End If
 
             ' Image data
-            Dim lastModDate As Date? = Nothing
-
             For Each i In currentResult.Images
+                Dim lastModDate As Date? = Nothing
                 path2 = i.FileName
                 Dim shouldCopyImage = False
 
@@ -882,7 +880,7 @@ Public Class Exporter
                 End If
 
                 If UseBookPageForDocNumber Then
-                    instrument = path2.Substring(path2.LastIndexOf("-", StringComparison.OrdinalIgnoreCase), path2.Length - path2.LastIndexOf("-", StringComparison.InvariantCultureIgnoreCase))
+                    instrument = path2.Substring(Math.Max(path2.LastIndexOf("-", StringComparison.OrdinalIgnoreCase), 0), path2.Length - Math.Max(path2.LastIndexOf("-", StringComparison.InvariantCultureIgnoreCase), 0))
                     instrument = String.Format("{0}{1}", docNumber, instrument)
                 End If
 
