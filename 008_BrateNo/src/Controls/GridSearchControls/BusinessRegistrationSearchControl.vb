@@ -134,8 +134,8 @@ Namespace BrateNo.Controls.GridSearchControls
             'assing a new criteria
             BusinessRegistrationCriteria = criteria
 
-            _ClearResults()
             SearchButton.Enabled = False
+            _ClearResults()
             RaiseEvent SearchStarted()
             If criteria Is Nothing Then
                 ' Read the form only when no criteria are passed in. Passed-in criteria are
@@ -200,8 +200,11 @@ Namespace BrateNo.Controls.GridSearchControls
 
         Private Sub searcher_RunWorkerCompleted(sender As Object, e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles _resultSearcher.RunWorkerCompleted
             SearchButton.Enabled = True
-            ' Reading e.Result rethrows any exception from DoWork. SearchButton is re-enabled
-            ' first, so it is not left disabled when that happens.
+            ' If DoWork threw, the error is shown instead. SearchButton is re-enabled first.
+            If e.Error IsNot Nothing Then
+                System.Windows.Forms.MessageBox.Show("The search could not be completed: " & e.Error.Message)
+                Exit Sub
+            End If
             _searchResults = CType(e.Result, List(Of BusinessRegistration))
             RaiseEvent FoundBusinessRegistrations(CType(_searchResults, BusinessRegistrationBindings), Me.BusinessRegistrationCriteria)
         End Sub
