@@ -124,7 +124,7 @@ Public Module modMain
     ''' An address of the form name@domain.tld, as the customer form checks it.
     ''' </summary>
     Public Function IsValidEmail(ByVal address As String) As Boolean
-        Return Text.RegularExpressions.Regex.IsMatch(address & "", "^(['_a-z0-9-]+)(\.['_a-z0-9-]+)*@([a-z0-9-]+)(\.[a-z0-9-]+)*(\.[a-z]{2,5})$", Text.RegularExpressions.RegexOptions.IgnoreCase)
+        Return Text.RegularExpressions.Regex.IsMatch(address & "", "^(['_a-z0-9+-]+)(\.['_a-z0-9+-]+)*@([a-z0-9-]+)(\.[a-z0-9-]+)*(\.[a-z]{2,})$", Text.RegularExpressions.RegexOptions.IgnoreCase)
     End Function
 
     ''' <summary>
