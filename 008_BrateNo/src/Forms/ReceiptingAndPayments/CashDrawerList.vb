@@ -26,8 +26,9 @@ Public Class CashDrawerList
     End Sub
 
     Private Sub _EditRecord(ByVal selectedCashDrawer As POCO.CashDrawer)
-        Dim editCashDrawer As New EditCashDrawer(False, selectedCashDrawer)
-        editCashDrawer.ShowDialog(Me)
+        Using editCashDrawer As New EditCashDrawer(False, selectedCashDrawer)
+            editCashDrawer.ShowDialog(Me)
+        End Using
     End Sub
 
     ''' <summary>
