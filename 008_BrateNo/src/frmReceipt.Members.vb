@@ -281,7 +281,7 @@ Partial Public Class frmReceipt
             cmd.Parameters.Clear()
 
             If bNew Then
-                cmd.CommandText = "SELECT TOP 1 ReceiptID FROM Receipts ORDER BY ReceiptID DESC"
+                cmd.CommandText = "SELECT @@IDENTITY"
                 iReceiptID = CInt(cmd.ExecuteScalar())
             Else
                 ' The edit is logged as ReceiptProcessor.SaveReceipt logs one: Modified, each entry added and
