@@ -395,23 +395,13 @@ Partial Public Class DataIntegrationProcessor
                                 .FieldValue = currentValue,
                                 .MaxLength = CInt(field.MappedMelriBexField.MaxLength)})
                     End If
-                ElseIf Not String.IsNullOrWhiteSpace(currentValue) AndAlso field.MappedMelriBexField.DataType.Equals("int", StringComparison.OrdinalIgnoreCase) Then
-                    Try
-                        ' Non-numeric text makes CLng throw, and the Catch reports it as invalid.
-                        Dim intValue = CLng(currentValue)
-
-                        If intValue < sql_server_min_int_value OrElse intValue > sql_server_max_int_value OrElse CDec(currentValue) <> intValue Then
-                            results.InvalidFields.Add(New DataIntegrationWizardInvalidField With {.MelriBexField = field.MappedMelriBexField.Field,
-                                .Identifier = customerName,
-                                .FieldValue = currentValue,
-                                .DataType = field.MappedMelriBexField.DataType})
-                        End If
-                    Catch ex As Exception
-                        results.InvalidFields.Add(New DataIntegrationWizardInvalidField With {.MelriBexField = field.MappedMelriBexField.Field,
-                                .Identifier = customerName,
-                                .FieldValue = currentValue,
-                                .DataType = field.MappedMelriBexField.DataType})
-                    End Try
+                ElseIf Not String.IsNullOrWhiteSpace(currentValue) AndAlso field.MappedMelriBexField.DataType.Equals("int", StringComparison.OrdinalIgnoreCase) AndAlso Not _IsSqlServerInt(currentValue) Then
+                    ' Non-numeric text, a number outside the SQL Server int range or a decimal is
+                    ' reported as invalid.
+                    results.InvalidFields.Add(New DataIntegrationWizardInvalidField With {.MelriBexField = field.MappedMelriBexField.Field,
+                        .Identifier = customerName,
+                        .FieldValue = currentValue,
+                        .DataType = field.MappedMelriBexField.DataType})
                 End If
             End If
         Next

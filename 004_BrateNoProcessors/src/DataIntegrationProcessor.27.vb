@@ -92,31 +92,16 @@ Partial Public Class DataIntegrationProcessor
                             .MaxLength = CInt(mappedField.MappedMelriBexField.MaxLength)
                         })
                     End If
-                ElseIf Not String.IsNullOrWhiteSpace(val) AndAlso mappedField.MappedMelriBexField.DataType.Equals("int", StringComparison.OrdinalIgnoreCase) Then
-                    'these are the sql_server int/Integer max sizes
-                    Try
-                        ' Text that is not a number, or a number too big for Long, throws and is
-                        ' caught below as invalid. "3000000000" converts, but it is above
-                        ' 2147483647, so the range check flags it.
-                        Dim convertedNumber As Long = CLng(val)
-                        If convertedNumber < sql_server_min_int_value OrElse convertedNumber > sql_server_max_int_value OrElse CDec(val) <> convertedNumber Then
-                            results.InvalidFields.Add(
-                            New DataIntegrationWizardInvalidField() With {
-                                .MelriBexField = mappedField.MappedMelriBexField.Field,
-                                .Identifier = instrumentName,
-                                .FieldValue = val,
-                                .DataType = mappedField.MappedMelriBexField.DataType
-                            })
-                        End If
-                    Catch ex As Exception
-                        results.InvalidFields.Add(
-                            New DataIntegrationWizardInvalidField() With {
-                                .MelriBexField = mappedField.MappedMelriBexField.Field,
-                                .Identifier = instrumentName,
-                                .FieldValue = val,
-                                .DataType = mappedField.MappedMelriBexField.DataType
-                            })
-                    End Try
+                ElseIf Not String.IsNullOrWhiteSpace(val) AndAlso mappedField.MappedMelriBexField.DataType.Equals("int", StringComparison.OrdinalIgnoreCase) AndAlso Not _IsSqlServerInt(val) Then
+                    'these are the sql_server int/Integer max sizes: text that is not a number,
+                    '"3000000000" (above 2147483647) and a decimal are reported as invalid
+                    results.InvalidFields.Add(
+                        New DataIntegrationWizardInvalidField() With {
+                            .MelriBexField = mappedField.MappedMelriBexField.Field,
+                            .Identifier = instrumentName,
+                            .FieldValue = val,
+                            .DataType = mappedField.MappedMelriBexField.DataType
+                        })
                 End If
             End If
         Next

@@ -46,40 +46,18 @@ Partial Public Class DataIntegrationProcessor
                             .MaxLength = CInt(mappedField.MappedMelriBexField.MaxLength)
                         })
                     End If
-                ElseIf Not String.IsNullOrWhiteSpace(fieldValue) AndAlso mappedField.MappedMelriBexField.DataType.Equals("int", StringComparison.OrdinalIgnoreCase) Then
-                    Try
-                        ' CLng throws on text that is not numeric or is beyond the Long range;
-                        ' the Catch below records both cases as invalid. A decimal string such
-                        ' as "12.5" is reported as invalid too.
-                        Dim intValue As Long = CLng(fieldValue)
-
-                        ' A value that fits in a Long but not in an int, e.g. 3000000000, is
-                        ' still reported as invalid.
-                        If intValue < sql_server_min_int_value OrElse intValue > sql_server_max_int_value OrElse CDec(fieldValue) <> intValue Then
-                            results.InvalidFields.Add(New DataIntegrationWizardInvalidField With {
-                                    .MelriBexField = mappedField.MappedMelriBexField.Field,
-                                    .Identifier = subdivisionName,
-                                    .FieldValue = fieldValue,
-                                    .DataType = mappedField.MappedMelriBexField.DataType
-                                })
-                        End If
-                    Catch ex As Exception
-                        results.InvalidFields.Add(New DataIntegrationWizardInvalidField With {
-                                    .MelriBexField = mappedField.MappedMelriBexField.Field,
-                                    .Identifier = subdivisionName,
-                                    .FieldValue = fieldValue,
-                                    .DataType = mappedField.MappedMelriBexField.DataType
-                                })
-                    End Try
-                ElseIf mappedField.MappedMelriBexField.DataType.ToLower.Contains("date") Then
-                    If Not IsDate(fieldValue) OrElse CDate(fieldValue) < SqlTypes.SqlDateTime.MinValue.Value OrElse CDate(fieldValue) > SqlTypes.SqlDateTime.MaxValue.Value Then
-                        results.InvalidFields.Add(New DataIntegrationWizardInvalidField With {
-                                    .MelriBexField = mappedField.MappedMelriBexField.Field,
-                                    .Identifier = subdivisionName,
-                                    .FieldValue = fieldValue,
-                                    .DataType = mappedField.MappedMelriBexField.DataType
-                                })
-                    End If
+                ElseIf (Not String.IsNullOrWhiteSpace(fieldValue) AndAlso mappedField.MappedMelriBexField.DataType.Equals("int", StringComparison.OrdinalIgnoreCase) AndAlso Not _IsSqlServerInt(fieldValue)) OrElse
+                        (mappedField.MappedMelriBexField.DataType.ToLower.Contains("date") AndAlso
+                         (Not IsDate(fieldValue) OrElse CDate(fieldValue) < SqlTypes.SqlDateTime.MinValue.Value OrElse CDate(fieldValue) > SqlTypes.SqlDateTime.MaxValue.Value)) Then
+                    ' An int that is not a whole number within the SQL Server int range, e.g.
+                    ' 3000000000 or "12.5", or a date outside the SqlDateTime range, is reported as
+                    ' invalid.
+                    results.InvalidFields.Add(New DataIntegrationWizardInvalidField With {
+                                .MelriBexField = mappedField.MappedMelriBexField.Field,
+                                .Identifier = subdivisionName,
+                                .FieldValue = fieldValue,
+                                .DataType = mappedField.MappedMelriBexField.DataType
+                            })
                 End If
 
 

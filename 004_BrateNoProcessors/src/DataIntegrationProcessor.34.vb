@@ -246,28 +246,15 @@ Partial Public Class DataIntegrationProcessor
                                                 .MaxLength = CInt(field.MappedMelriBexField.MaxLength)
                                                 })
                         End If
-                    ElseIf Not String.IsNullOrWhiteSpace(propValue) AndAlso field.MappedMelriBexField.DataType.Equals("int", StringComparison.OrdinalIgnoreCase) Then
-                        Try
-                            ' CLng throws on text that is not a number, and the Catch records that
-                            ' as an invalid field too. Text such as "3.6" is recorded as invalid
-                            ' as well.
-                            Dim fieldEvaluation As Long = CLng(propValue)
-                            If fieldEvaluation < sql_server_min_int_value OrElse fieldEvaluation > sql_server_max_int_value OrElse CDec(propValue) <> fieldEvaluation Then
-                                results.InvalidFields.Add(New DataIntegrationWizardInvalidField() With {
-                                                            .MelriBexField = field.MappedMelriBexField.Field,
-                                                            .Identifier = townshipName,
-                                                            .FieldValue = propValue,
-                                                            .DataType = field.MappedMelriBexField.DataType
-                                                            })
-                            End If
-                        Catch ex As Exception
-                            results.InvalidFields.Add(New DataIntegrationWizardInvalidField() With {
-                                                        .MelriBexField = field.MappedMelriBexField.Field,
-                                                        .Identifier = townshipName,
-                                                        .FieldValue = propValue,
-                                                        .DataType = field.MappedMelriBexField.DataType
-                                                        })
-                        End Try
+                    ElseIf Not String.IsNullOrWhiteSpace(propValue) AndAlso field.MappedMelriBexField.DataType.Equals("int", StringComparison.OrdinalIgnoreCase) AndAlso Not _IsSqlServerInt(propValue) Then
+                        ' Text that is not a number, a number outside the SQL Server int range and
+                        ' text such as "3.6" are recorded as invalid.
+                        results.InvalidFields.Add(New DataIntegrationWizardInvalidField() With {
+                                                    .MelriBexField = field.MappedMelriBexField.Field,
+                                                    .Identifier = townshipName,
+                                                    .FieldValue = propValue,
+                                                    .DataType = field.MappedMelriBexField.DataType
+                                                    })
                     End If
 
                 End If
