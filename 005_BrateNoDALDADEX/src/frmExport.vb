@@ -87,41 +87,20 @@ Friend Class frmExport
         If btnExport.Text = "Export" Then
             If ValidateForm() Then
                 Me.Cursor = Cursors.WaitCursor
-                Dim bLinkEnabled As Boolean = linkAdvanced.Enabled
-                btnExport.Enabled = False
-                btnCancel.Enabled = False
-                btnBrowse.Enabled = False
-                txtPath.Enabled = False
-                linkAdvanced.Enabled = False
-                radSinceLastExport.Enabled = False
-                radEntireDB.Enabled = False
-                radRange.Enabled = False
-                FromDatePicker.Enabled = False
-                ToDatePicker.Enabled = False
-                ValidatedDatePicker.Enabled = False
-                chkIncludeDocNotes.Enabled = False
-                chkPublish.Enabled = False
-                chkBurnAnnotations.Enabled = False
-                chkZipExport.Enabled = False
+                ' Every setting is locked during the export; a failed export gives each its state back.
+                Dim locked As Control() = {btnExport, btnCancel, btnBrowse, txtPath, linkAdvanced, radSinceLastExport, radEntireDB, radRange,
+                                           FromDatePicker, ToDatePicker, ValidatedDatePicker, chkIncludeDocNotes, chkPublish, chkBurnAnnotations, chkZipExport}
+                Dim wasEnabled = locked.Select(Function(c) c.Enabled).ToList()
+                For Each c In locked
+                    c.Enabled = False
+                Next
                 pbMain.Visible = True
                 Try
                     Me.ExportToDALDADEX()
                 Catch
-                    btnExport.Enabled = True
-                    btnCancel.Enabled = True
-                    btnBrowse.Enabled = True
-                    txtPath.Enabled = True
-                    linkAdvanced.Enabled = bLinkEnabled
-                    radSinceLastExport.Enabled = bHasExported
-                    radEntireDB.Enabled = True
-                    radRange.Enabled = True
-                    FromDatePicker.Enabled = True
-                    ToDatePicker.Enabled = True
-                    ValidatedDatePicker.Enabled = True
-                    chkIncludeDocNotes.Enabled = True
-                    chkPublish.Enabled = True
-                    chkBurnAnnotations.Enabled = True
-                    chkZipExport.Enabled = True
+                    For i = 0 To locked.Length - 1
+                        locked(i).Enabled = wasEnabled(i)
+                    Next
                     Me.Cursor = Cursors.Default
                     Throw
                 End Try
