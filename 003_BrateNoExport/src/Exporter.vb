@@ -588,7 +588,7 @@ Public Class Exporter
                 ' This keeps the image file name from its last "-" onward and puts the book-page
                 ' number in front of it. Example: "12-345" and "00012345-0001.tif" give
                 ' "12-345-0001.tif". A file name with no hyphen is kept whole after the number.
-                instrument = path4.Substring(Math.Max(path4.LastIndexOf("-"), 0), path4.Length - Math.Max(path4.LastIndexOf("-"), 0))
+                instrument = path4.Substring(Math.Max(path4.LastIndexOf("-"), 0))
                 instrument = docNumber + instrument
             End If
 
@@ -880,7 +880,7 @@ Public Class Exporter
                 End If
 
                 If UseBookPageForDocNumber Then
-                    instrument = path2.Substring(Math.Max(path2.LastIndexOf("-", StringComparison.OrdinalIgnoreCase), 0), path2.Length - Math.Max(path2.LastIndexOf("-", StringComparison.InvariantCultureIgnoreCase), 0))
+                    instrument = path2.Substring(Math.Max(path2.LastIndexOf("-", StringComparison.OrdinalIgnoreCase), 0))
                     instrument = String.Format("{0}{1}", docNumber, instrument)
                 End If
 

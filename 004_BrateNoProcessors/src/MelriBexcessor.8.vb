@@ -302,7 +302,7 @@ Partial Public Class MelriBexcessor
                     ' The new name keeps everything from the last hyphen of the stored file name
                     ' onward (or the whole name when it has no hyphen) and prefixes the document
                     ' number, so "ABC-0003.tif" under number "12-345" becomes "12-345-0003.tif".
-                    newFileId = fileName.Substring(Math.Max(fileName.LastIndexOf("-", StringComparison.OrdinalIgnoreCase), 0), fileName.Length - Math.Max(fileName.LastIndexOf("-", StringComparison.InvariantCultureIgnoreCase), 0))
+                    newFileId = fileName.Substring(Math.Max(fileName.LastIndexOf("-", StringComparison.OrdinalIgnoreCase), 0))
                     newFileId = String.Format("{0}{1}", document.DocumentNumber, newFileId)
                 End If
                 ' Leading slashes are trimmed because Path.Combine drops every earlier segment
