@@ -18,8 +18,9 @@ Partial Public Class frmDocument
         If File.Exists(Filename) Then
             Dim fs As New FileStream(Filename, FileMode.Open, FileAccess.Read, FileShare.ReadWrite)
             Dim b As New Bitmap(fs)
-            fs.Close()
             SafeLoadImageOld = Atalasoft.Imaging.AtalaImage.FromBitmap(b)
+            b.Dispose()
+            fs.Close()
         End If
     End Function
 
@@ -303,8 +304,9 @@ Partial Public Class frmDocument
             & "LEFT JOIN DocInstruments ON DocInstruments.DocID = RelatedDocs.RelatedDocID) " _
             & "LEFT JOIN Instruments ON Instruments.InstrumentID = DocInstruments.InstrumentID " _
             & "WHERE RelatedDocs.DocID = " & Me.lDocID _
-            & " AND (DocInstruments.IsPrimary = " & SQL_TRUE & " OR DocInstruments.IsPrimary is null)" _
-            & " ORDER BY SortOrder"
+            & " AND (DocInstruments.IsPrimary = " & SQL_TRUE & " OR DocInstruments.IsPrimary is null) " _
+            & IncludeRestrictedStr _
+            & "ORDER BY SortOrder"
 
         cmd.Connection = SharedConnection
         cmd.CommandText = sSQL
