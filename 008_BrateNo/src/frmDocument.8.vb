@@ -243,7 +243,7 @@ Partial Public Class frmDocument
                 lvwItem.SubItems(4).Text = frm.InstrumentName
                 lvwItem.SubItems(5).Text = frm.iSort
                 lvwItem.Tag = drDoc
-                If drDoc.FullRelease Then lvwItem.ImageIndex = 0
+                If drDoc.FullRelease Then lvwItem.ImageIndex = 0 Else lvwItem.ImageIndex = -1
 
                 If frm.CopyLegalsCheckBox.Checked = True Then
                     bLegalAddMode = True
