@@ -260,6 +260,7 @@ Partial Class frmDocument
         '
         'btnEditAssessor
         '
+        Me.btnEditAssessor.Anchor = CType((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
         Me.btnEditAssessor.Location = New System.Drawing.Point(319, 18)
         Me.btnEditAssessor.Name = "btnEditAssessor"
         Me.btnEditAssessor.Size = New System.Drawing.Size(54, 23)
@@ -728,7 +729,7 @@ Partial Class frmDocument
         Me.BarManager1.Form = Me
         Me.BarManager1.Items.AddRange(New DevExpress.XtraBars.BarItem() {Me.mnuDocument, Me.tbbUnlock, Me.tbbSave, Me.tbbSaveAndNew, Me.tbbCancel, Me.tbbChangeDepartment, Me.tbbCopyFields, Me.tbbDeleteDoc, Me.tbbScanMenu, Me.tbbViewDetails, Me.tbbPrint, Me.tbbEmail, Me.tbbLabels, Me.tbbScan, Me.mnuDirectIndexing, Me.tbbShowAnnotations, Me.tbbDIIncrementDocNum, Me.tbbDIRememberRecDate, Me.tbbThumbnails, Me.tbbSaveAndNext, Me.tbbNavFirst, Me.tbbNavPrev, Me.cboNavType, Me.tbbNavNext, Me.tbbNavLast, Me.mnuReports, Me.tbbPT55Report, Me.blLabels, Me.tbbDetachViewer, Me.FlagForDeletionBarButton, Me.RestartIDocSyncBarButton, Me.PreviewIntegrationBarButton, Me.BarButtonItemActions, Me.mnuView, Me.tbbSetDefaultZoom})
         Me.BarManager1.MainMenu = Me.Bar1
-        Me.BarManager1.MaxItemId = 39
+        Me.BarManager1.MaxItemId = 40
         Me.BarManager1.RepositoryItems.AddRange(New DevExpress.XtraEditors.Repository.RepositoryItem() {Me.RepositoryItemComboBox1, Me.RepositoryItemTextEdit1})
         '
         'Bar1
@@ -963,7 +964,7 @@ Partial Class frmDocument
         Me.BarButtonItemActions.Caption = "Actions"
         Me.BarButtonItemActions.DropDownControl = Me.PopupMenuActions
         Me.BarButtonItemActions.Glyph = My.Resources.Resources.menu_blue_16x16
-        Me.BarButtonItemActions.Id = 37
+        Me.BarButtonItemActions.Id = 39
     End Sub
 
 End Class
