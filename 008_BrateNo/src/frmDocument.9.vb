@@ -104,6 +104,7 @@ Partial Public Class frmDocument
         Dim patProv As New BrateNo.LegalUtil.PatternProvider(BrateNo.LegalUtil.ResolutionModes.Numeric)
 
         selLegal.Block = sBlock
+        selLegal.Lot = lotlist(0)
         selLegal.Legal = txtLegal.Text
         Dim pattern As LegalUtil.Pattern = patProv.GetPattern(txtLegal.Text)
         selLegal.LegalCompare = pattern.ToInt64()
