@@ -200,11 +200,13 @@ Partial Public Class frmExport
                         exporter.ExportText(docIds, exportConnection, True)
                     Catch ex As Exception
                         ' An access error shows its message, resets the form and is rethrown.
-                        ' Other exceptions end this format's export without a message.
+                        ' Other exceptions end this format's export and show their message.
                         If TypeOf (ex) Is UnauthorizedAccessException Then
                             MessageBox.Show(ex.Message)
                             ResetFormState()
                             Throw ex
+                        Else
+                            MessageBox.Show(ex.Message)
                         End If
                     End Try
                 ElseIf cboFormat.SelectedValue = Common.Enums.ExportFormats.SVQTextFile Then
@@ -215,6 +217,8 @@ Partial Public Class frmExport
                             MessageBox.Show(ex.Message)
                             ResetFormState()
                             Throw ex
+                        Else
+                            MessageBox.Show(ex.Message)
                         End If
                     End Try
                 ElseIf cboFormat.SelectedValue = Common.Enums.ExportFormats.LoneTreeEnergy Then
@@ -225,6 +229,8 @@ Partial Public Class frmExport
                             MessageBox.Show(ex.Message)
                             ResetFormState()
                             Throw ex
+                        Else
+                            MessageBox.Show(ex.Message)
                         End If
                     End Try
                 ElseIf cboFormat.SelectedValue = Common.Enums.ExportFormats.TextFiles Then
@@ -235,6 +241,8 @@ Partial Public Class frmExport
                             MessageBox.Show(ex.Message)
                             ResetFormState()
                             Throw ex
+                        Else
+                            MessageBox.Show(ex.Message)
                         End If
                     End Try
                 ElseIf cboFormat.SelectedValue = Common.Enums.ExportFormats.GrantorGranteeCSV Then
@@ -251,6 +259,8 @@ Partial Public Class frmExport
                             MessageBox.Show(ex.Message)
                             ResetFormState()
                             Throw ex
+                        Else
+                            MessageBox.Show(ex.Message)
                         End If
                     End Try
                 End If
@@ -278,6 +288,8 @@ Partial Public Class frmExport
                             MessageBox.Show(ex.Message)
                             ResetFormState()
                             Throw ex
+                        Else
+                            MessageBox.Show(ex.Message)
                         End If
                     End Try
 
@@ -289,6 +301,8 @@ Partial Public Class frmExport
                             MessageBox.Show(ex.Message)
                             ResetFormState()
                             Throw ex
+                        Else
+                            MessageBox.Show(ex.Message)
                         End If
                     End Try
                 ElseIf radBookFileStructure.Checked Then
@@ -302,6 +316,8 @@ Partial Public Class frmExport
                             MessageBox.Show(ex.Message)
                             ResetFormState()
                             Throw ex
+                        Else
+                            MessageBox.Show(ex.Message)
                         End If
                     End Try
                 End If
