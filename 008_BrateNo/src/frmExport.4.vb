@@ -276,6 +276,9 @@ Partial Public Class frmExport
                     File.Move(tempFileLocation + "\" + zipFile, exportPath + "\" + zipFile)
                     Success = True
                     [zipPath] = exportPath
+                Else
+                    File.Delete(tempFileLocation + "\" + zipFile)
+                    Return "The export file was not saved."
                 End If
             Else
                 If Not Directory.Exists(exportPath) Then
@@ -300,7 +303,7 @@ Partial Public Class frmExport
         cnData.Open()
         cmdData.Connection = cnData
 
-        Dim SQL As String = "SELECT Documents.DocID FROM Documents " & _
+        Dim SQL As String = "SELECT DISTINCT Documents.DocID FROM Documents " & _
             "INNER JOIN DocInstruments ON Documents.DocID = DocInstruments.DocID AND " & _
             "DocInstruments.IsPrimary = <TRUE /> " & _
             "INNER JOIN Instruments ON DocInstruments.InstrumentID = Instruments.InstrumentID " & _
@@ -452,24 +455,17 @@ Partial Public Class frmExport
     Public Sub SaveProfile(ProfileName As String)
         Dim cnBrateNo As New OleDb.OleDbConnection
         Dim cmdBrateNo As New OleDb.OleDbCommand
-        Dim LastExportDate As String
         Dim sSQL As String
         Dim sName As String = ProfileName
         Dim ControlState As String = css.GetState
         Dim DeptFilter As String = DeptFilterList
         Dim ClassFilter As String = ClassFilterList
 
-        If IsDate(LastExport) Then
-            LastExportDate = "'" & Date.Parse(LastExport) & "'"
-        Else
-            LastExportDate = "NULL"
-        End If
-
         cnBrateNo.ConnectionString = DBConStr
         cnBrateNo.Open()
         cmdBrateNo.Connection = cnBrateNo
 
-        sSQL = "UPDATE ExportProfiles SET LastExport = " & LastExportDate & ", " & _
+        sSQL = "UPDATE ExportProfiles SET LastExport = ?, " & _
             "ControlState = ?, " & _
             "ClassFilterList = ?, " & _
             "DeptFilterList = ? ," & _
@@ -478,6 +474,7 @@ Partial Public Class frmExport
             "WHERE [Name] = ? AND Workstation = ?"
 
         cmdBrateNo.CommandText = sSQL
+        cmdBrateNo.Parameters.AddWithValue("@LastExport", If(IsDate(LastExport), CObj(Date.Parse(LastExport)), DBNull.Value))
         cmdBrateNo.Parameters.AddWithValue("@ControlState", If(ControlState, ""))
         cmdBrateNo.Parameters.AddWithValue("@ClassFilterList", If(ClassFilter, ""))
         cmdBrateNo.Parameters.AddWithValue("@DeptFilterList", If(DeptFilter, ""))
