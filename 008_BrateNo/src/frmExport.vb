@@ -162,10 +162,10 @@ Partial Public Class frmExport
     Public Function GetDocsSince(ByVal LastExport As Date) As Collection
         Dim cn As New OleDb.OleDbConnection, cmd As New OleDb.OleDbCommand(), DR As OleDb.OleDbDataReader
         Dim ColDocs As New Collection
-        ' Both bounds are sent as text built with ToString, so the database must read them in the
-        ' same format this process writes them.
-        Dim strLastExportDate As String = LastExport.ToString
-        Dim strNow As String = Now.ToString
+        ' Both bounds are sent as typed date parameters, so no text format is involved.
+        Dim strLastExportDate As Date = LastExport
+        Dim strNow As Date = Now
+        Try
         cn.ConnectionString = DBConStr : cn.Open()
         cmd.Connection = cn
         ' BETWEEN includes both ends, so a change stamped exactly at the last export time is
@@ -177,16 +177,19 @@ Partial Public Class frmExport
         cmd.CommandText = strSQL
         ' OLE DB binds "?" markers by position, not name, so these four must stay in query order:
         ' the Documents range first, then the EventLog range.
-        cmd.Parameters.AddWithValue("?", strLastExportDate)
-        cmd.Parameters.AddWithValue("?", strNow)
-        cmd.Parameters.AddWithValue("?", strLastExportDate)
-        cmd.Parameters.AddWithValue("?", strNow)
+        cmd.Parameters.Add("?", OleDb.OleDbType.Date).Value = strLastExportDate
+        cmd.Parameters.Add("?", OleDb.OleDbType.Date).Value = strNow
+        cmd.Parameters.Add("?", OleDb.OleDbType.Date).Value = strLastExportDate
+        cmd.Parameters.Add("?", OleDb.OleDbType.Date).Value = strNow
         DR = cmd.ExecuteReader
         While DR.Read
             ' Appending "" turns a null DocID into an empty string instead of failing the Add.
             ColDocs.Add(DR.Item("DocID") & "")
         End While
-        DR.Close() : cmd.Dispose() : cn.Close() : cn.Dispose()
+        Finally
+            If DR IsNot Nothing Then DR.Close()
+            cmd.Dispose() : cn.Close() : cn.Dispose()
+        End Try
         Return ColDocs
     End Function
 
