@@ -363,12 +363,12 @@ Public Class frmLog
         Dim grid As DataGridView = DirectCast(sender, DataGridView)
         ' Row numbers are 1-based and are drawn right-aligned inside the 45-pixel row header.
         Dim rowIndex As String = (e.RowIndex + 1).ToString
-        Dim font As New Font("Tahoma", 8, FontStyle.Regular, GraphicsUnit.Point, 0)
-        Dim centerFormat As New StringFormat()
+        Using font As New Font("Tahoma", 8, FontStyle.Regular, GraphicsUnit.Point, 0), centerFormat As New StringFormat()
         centerFormat.Alignment = StringAlignment.Far
         centerFormat.LineAlignment = StringAlignment.Center
         Dim rec As New Rectangle(e.RowBounds.Left, e.RowBounds.Top, grid.RowHeadersWidth, e.RowBounds.Height)
         e.Graphics.DrawString(rowIndex, font, SystemBrushes.ControlText, rec, centerFormat)
+        End Using
     End Sub
 
     Private Sub gridLog_SelectionChanged(sender As Object, e As EventArgs) Handles gridLog.SelectionChanged
