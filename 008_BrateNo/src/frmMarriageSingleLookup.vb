@@ -30,6 +30,7 @@ Public Class frmMarriageSingleLookup
                 warningList.AddWarning(warning, True, -1)
             Next
             warningList.ShowDialog(Me)
+            warningList.Dispose()
         End If
     End Sub
 
