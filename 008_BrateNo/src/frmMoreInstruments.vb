@@ -52,6 +52,7 @@ Public Class frmMoreInstruments
         Dim fpopf As New frmMoreInstrumentDetail
 
         fpopf.ShowDialog(Me)
+        fpopf.Dispose()
     End Sub
 
     Private Sub btnOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOK.Click
