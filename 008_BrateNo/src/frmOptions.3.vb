@@ -5,7 +5,7 @@ Partial Public Class frmOptions
     Inherits BratenoFormTemplate
 
     Private Sub frmOptions_FormClosed(ByVal sender As Object, ByVal e As FormClosedEventArgs) Handles Me.FormClosed
-        ShowingDialog = True
+        ShowingDialog = False
     End Sub
     Private Sub frmOptions_Load(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Load
 
