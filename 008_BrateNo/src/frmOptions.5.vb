@@ -194,9 +194,10 @@ Partial Public Class frmOptions
     Sub LoadClasses()
         Dim DBConnection As New OleDbConnection
         Dim cmd As New OleDbCommand
-        Dim rs As OleDbDataReader
+        Dim rs As OleDbDataReader = Nothing
         Dim Sql As String
 
+        Try
         DBConnection.ConnectionString = DBConStr
         DBConnection.Open()
         cmd.Connection = DBConnection
@@ -265,16 +266,20 @@ Partial Public Class frmOptions
         cboScheduleBmh.DisplayMember = "Name"
         cboScheduleBmh.ValueMember = "Value"
 
+        Finally
+        If rs IsNot Nothing Then rs.Close()
         cmd.Dispose()
         DBConnection.Dispose()
+        End Try
     End Sub
 
     Sub LoadInstruments()
         Dim DBConnection As New OleDbConnection
         Dim cmd As New OleDbCommand
-        Dim rs As OleDbDataReader
+        Dim rs As OleDbDataReader = Nothing
         Dim Sql As String
 
+        Try
         DBConnection.ConnectionString = DBConStr
         DBConnection.Open()
         cmd.Connection = DBConnection
@@ -302,8 +307,11 @@ Partial Public Class frmOptions
         cboInstrumentType.DisplayMember = "Name"
         cboInstrumentType.ValueMember = "Value"
 
+        Finally
+        If rs IsNot Nothing Then rs.Close()
         cmd.Dispose()
         DBConnection.Dispose()
+        End Try
 
     End Sub
 
