@@ -467,7 +467,7 @@ Partial Class frmOptions
         Me.Label68.TabIndex = 5
         Me.Label68.Text = "[long_date]"
         Me.Label71.AutoSize = True
-        Me.Label71.Location = New System.Drawing.Point(14, 41)
+        Me.Label71.Location = New System.Drawing.Point(14, 20)
         Me.Label71.Name = "Label71"
         Me.Label71.Size = New System.Drawing.Size(61, 13)
         Me.Label71.TabIndex = 0
