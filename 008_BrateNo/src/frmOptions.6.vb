@@ -32,21 +32,23 @@ Partial Public Class frmOptions
         cmMain.CommandText = SQLCompat(strSQL)
         rsMain = cmMain.ExecuteReader()
 
-        Me.cboPayOrderInstrument.Items.Clear()
-        ' The blank first entry lets staff choose no instrument. UpdatePayOrderKey then falls back
-        ' to "Pay Order".
-        Me.cboPayOrderInstrument.Items.Add("")
-        Do While rsMain.Read
-            Me.cboPayOrderInstrument.Items.Add(New NameValuePair(CStr(rsMain("Name")), CStr(rsMain("InstrumentID") & "")))
-            colPayOrderInstruments.Add(New NameValuePair(CStr(rsMain("Name")), CStr(rsMain("InstrumentID"))), CStr(rsMain("Name")))
-        Loop
-        rsMain.Close()
+        Try
+            Me.cboPayOrderInstrument.Items.Clear()
+            ' The blank first entry lets staff choose no instrument. UpdatePayOrderKey then falls back
+            ' to "Pay Order".
+            Me.cboPayOrderInstrument.Items.Add("")
+            Do While rsMain.Read
+                Me.cboPayOrderInstrument.Items.Add(New NameValuePair(CStr(rsMain("Name")), CStr(rsMain("InstrumentID") & "")))
+                colPayOrderInstruments.Add(New NameValuePair(CStr(rsMain("Name")), CStr(rsMain("InstrumentID"))), CStr(rsMain("Name")))
+            Loop
+        Finally
+            rsMain.Close()
+            cmMain.Dispose()
+            cnMain.Dispose()
+        End Try
 
         Me.cboPayOrderInstrument.DisplayMember = "Name"
         Me.cboPayOrderInstrument.ValueMember = "Value"
-
-        cmMain.Dispose()
-        cnMain.Dispose()
     End Sub
     ''' <summary>
     ''' Renames the pay-order report key from the combo's displayed text, not its ID. "Deed" gives
