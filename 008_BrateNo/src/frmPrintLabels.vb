@@ -69,14 +69,11 @@ Public Class frmPrintLabels
 
         ' With no labels, the combo box stays unbound.
         If label_list.Count = 0 Then
+            chkOverrideLabel.Enabled = False
         Else
             cboLabels.DataSource = label_list
             cboLabels.DisplayMember = "Name"
             cboLabels.ValueMember = "Value"
-
-            If label_list.Count = 0 Then
-                chkOverrideLabel.Enabled = False
-            End If
         End If
     End Sub
 
@@ -157,7 +154,7 @@ Public Class frmPrintLabels
         txtDocTo.Enabled = True
         ' The override box is re-enabled only when there are labels to choose from.
         chkOverrideLabel.Enabled = cboLabels.Items.Count > 0
-        cboLabels.Enabled = True
+        cboLabels.Enabled = chkOverrideLabel.Checked
         txtPageFrom.Enabled = radPageRange.Checked
         txtPageTo.Enabled = radPageRange.Checked
         radAllPages.Enabled = True
@@ -196,6 +193,7 @@ Public Class frmPrintLabels
             warnList.ShowDialog(Me)
         End If
 
+        warnList.Dispose()
         Return isValid
     End Function
 
