@@ -72,6 +72,8 @@ Public Class frmPrinter
         For Each aPs In aPrintSet.PaperSizes
             cboPaperSizes.Items.Add(aPs.PaperName)
         Next
+        ' Default to the first size so a printer that has sizes never saves an empty one.
+        If cboPaperSizes.Items.Count > 0 Then cboPaperSizes.SelectedIndex = 0
 
     End Sub
 
