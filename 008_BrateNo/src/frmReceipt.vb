@@ -138,12 +138,13 @@ Partial Public Class frmReceipt
                         "" & "0, " & _
                         "" & "" & drP("POAReceiptID") & ", " & _
                         "" & "0, " & _
-                        "'" & Now & "')"
+                        "?)"
                         cmd.CommandText = sSQL
-                        ' OleDb binds "?" by position, so the one parameter fills TransactionType.
-                        ' Clearing drops the previous row's value.
+                        ' OleDb binds "?" by position, so the parameters fill TransactionType and then CreatedDateStamp.
+                        ' Clearing drops the previous row's values.
                         cmd.Parameters.Clear()
                         cmd.Parameters.AddWithValue("@TransactionType", sTransType)
+                        cmd.Parameters.Add("@CreatedDateStamp", OleDb.OleDbType.Date).Value = Now
                         cmd.ExecuteNonQuery()
                         dCurBalance -= dAmount
                         dAmount = 0
@@ -159,10 +160,11 @@ Partial Public Class frmReceipt
                         "'" & "On Account" & "', " & _
                         "" & "0, " & _
                         "" & "" & drP("POAReceiptID") & ", " & _
-                        "'" & Now & "')"
+                        "?)"
                         cmd.CommandText = sSQL
                         cmd.Parameters.Clear()
                         cmd.Parameters.AddWithValue("@TransactionType", sTransType)
+                        cmd.Parameters.Add("@CreatedDateStamp", OleDb.OleDbType.Date).Value = Now
                         cmd.ExecuteNonQuery()
                         dAmount -= dCurBalance
                         dCurBalance = 0
