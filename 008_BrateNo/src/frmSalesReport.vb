@@ -91,7 +91,7 @@ Public Class frmSalesReport
                "LEFT JOIN Parties AS Grantors ON Documents.DocID = Grantors.DocID AND Grantors.PartyType = 1 AND Grantors.SortOrder = 1 " & _
                "LEFT JOIN Parties AS Grantees ON Documents.DocID = Grantees.DocID AND Grantees.PartyType = 2 AND Grantees.SortOrder = 1 " & _
                "LEFT JOIN Legals ON Documents.DocID = Legals.DocID AND Legals.Sort = 1 " & _
-               "LEFT JOIN (SELECT Legals.Twp, Legals.Rge, Legals.Sec, Legals.DocID FROM Legals WHERE Legals.Sort = 2) AS Legals1 ON Documents.DocID = Legals1.DocID " & _
+               "LEFT JOIN (SELECT Legals.Twp, Legals.Rge, Legals.Sec, Legals.DocID FROM Legals WHERE Legals.Sort = 1) AS Legals1 ON Documents.DocID = Legals1.DocID " & _
                "LEFT JOIN Subdivisions ON Legals.SubdivisionID = Subdivisions.SubdivisionID " & _
                "LEFT JOIN Jurisdictions ON Subdivisions.JurisdictionID = Jurisdictions.JurisdictionID " & _
                "LEFT JOIN Instruments ON DocInstruments.InstrumentID = Instruments.InstrumentID " & _
@@ -104,7 +104,7 @@ Public Class frmSalesReport
         ' The statement holds <TRUE /> and <DT> markers, so it runs only after modMain.SQLCompat;
         ' the per-row queries below carry none and are set as written. It keeps the primary
         ' instrument, the first grantor and grantee (SortOrder = 1) and Lot/Block from the Sort =
-        ' 1 legal, while Twp, Rge and Sec come from the Sort = 2 legal row.
+        ' 1 legal, and Twp, Rge and Sec from that same Sort = 1 legal row.
         cmdSales.CommandText = modMain.SQLCompat(sSQL)
         Debug.WriteLine(modMain.SQLCompat(sSQL))
         'Set the adapter object
@@ -114,6 +114,8 @@ Public Class frmSalesReport
         ' DoReport reads bSales to choose between the preview and the no-records message.
         If tblResults.Rows.Count > 0 Then
             bSales = True
+        Else
+            bSales = False
         End If
         System.Windows.Forms.Application.DoEvents()
         ' These columns are filled per row below with display text for the report.
@@ -261,13 +263,14 @@ Public Class frmSalesReport
         'Most of our results are actually in the Legals master table
         sSQL = "SELECT Documents.DocNumber, Documents.DocID, Documents.Consideration, " & _
                 "Grantors.PartyName AS Grantor, Grantees.PartyName AS Grantee, Grantees.PartyID AS GranteeID, " & _
-                "Legals.Lot, Legals.Block, Legals.Twp, Legals.Rge, Legals.Sec, Legals.Legal, Legals.Notes, " & _
+                "Legals.Lot, Legals.Block, Legals.Twp, Legals.Rge, Legals.Sec, Legals.Legal, Legals.Notes, Subdivisions.SubdivisionName, " & _
                 "DocInstruments.Book, DocInstruments.Page, RIGHT('000000000000000000000000000000' + DocInstruments.Book, 30) AS BookOrder, RIGHT('0000000000' + DocInstruments.Page, 10) AS PageOrder " & _
                 "FROM Documents " & _
                 "INNER JOIN DocInstruments ON Documents.DocID = DocInstruments.DocID AND DocInstruments.IsPrimary = <TRUE /> " & _
                 "LEFT JOIN Parties AS Grantors ON Documents.DocID = Grantors.DocID AND Grantors.PartyType = 1 AND Grantors.SortOrder = 1 " & _
                 "LEFT JOIN Parties AS Grantees ON Documents.DocID = Grantees.DocID AND Grantees.PartyType = 2 AND Grantees.SortOrder = 1 " & _
                 "LEFT JOIN Legals ON Documents.DocID = Legals.DocID AND Legals.Sort = 1 " & _
+                "LEFT JOIN Subdivisions ON Legals.SubdivisionID = Subdivisions.SubdivisionID " & _
                 "LEFT JOIN Instruments ON DocInstruments.InstrumentID = Instruments.InstrumentID " & _
                 "WHERE " & pDocNumbers & " " & _
                 "ORDER BY BookOrder, PageOrder"
@@ -300,6 +303,7 @@ Public Class frmSalesReport
             Grantor = w("Grantor") & ""
             Grantee = w("Grantee") & ""
             GranteeID = Val(w("GranteeID") & "")
+            Subdivision = w("SubdivisionName") & ""
             sLot = w("Lot") & ""
             sBlock = w("Block") & ""
             sTown = w("Twp") & ""
@@ -518,7 +522,7 @@ Public Class frmSalesReport
             ' uses "<". The label is built first so it shows the picked end date, not the day
             ' after.
             EndDate = DateAdd(DateInterval.Day, 1, EndDate)
-            sWHERE = "Documents.RecordDateTime >= <DT>" & StartDate.ToString & "</DT> AND Documents.RecordDateTime < <DT>" & EndDate.ToString & "</DT> "
+            sWHERE = "Documents.RecordDateTime >= <DT>" & StartDate.ToString & "</DT> AND Documents.RecordDateTime < <DT>" & EndDate.ToString & "</DT> AND "
         End If
 
         sFrom &= "INNER JOIN DocInstruments ON Documents.DocID = DocInstruments.DocID AND DocInstruments.IsPrimary = <TRUE /> "
@@ -526,7 +530,7 @@ Public Class frmSalesReport
 
         sSQL = "SELECT Documents.DocID " & _
                "FROM Documents " & sFrom & _
-               "WHERE " & sWHERE & " AND Instruments.SalesReport = <TRUE />"
+               "WHERE " & sWHERE & "Instruments.SalesReport = <TRUE />"
         Debug.WriteLine(modMain.SQLCompat(sSQL))
         sc.ConnectionString = DBConStr
         sc.Open()
