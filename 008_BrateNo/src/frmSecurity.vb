@@ -33,6 +33,7 @@ Public Class frmSecurity
 
         cmdReader = cmdToExecute.ExecuteReader()
 
+        Try
         ListViewUsers.BeginUpdate()
         ListViewUsers.Items.Clear()
 
@@ -58,8 +59,10 @@ Public Class frmSecurity
             ListViewUsers.Items.Add(lvwItem)
         Loop
 
+        Finally
         ListViewUsers.EndUpdate()
         cmdReader.Close()
+        End Try
 
         ' The rebuilt list has no selection, so these buttons are disabled to match.
         ' ListViewUsers_SelectedIndexChanged enables them again.
@@ -196,6 +199,7 @@ Public Class frmSecurity
         Dim strTempSQL As String
 
         trnTemp = cnnOBJConn.BeginTransaction
+        Try
 
         cmdToExecute.Connection = cnnOBJConn
         cmdToExecute.Transaction = trnTemp
@@ -218,11 +222,16 @@ Public Class frmSecurity
         cmdToExecute.ExecuteNonQuery()
 
         trnTemp.Commit()
+        Catch
+            trnTemp.Rollback()
+            Throw
+        Finally
         trnTemp.Dispose()
 
         cmdToExecute.Dispose()
         cnnOBJConn.Close()
         cnnOBJConn.Dispose()
+        End Try
     End Sub
 
     Function IsUserAssociated(ByVal UserID As Integer) As Boolean
@@ -237,6 +246,7 @@ Public Class frmSecurity
         cnnOBJConn.ConnectionString = DBConStr
         cnnOBJConn.Open()
 
+        Try
         cmdToExecute.Connection = cnnOBJConn
 
         Dim strTempSQL As String
@@ -265,9 +275,11 @@ Public Class frmSecurity
 
         intRecCount = intRecCount + intDocCount
 
+        Finally
         cmdToExecute.Dispose()
         cnnOBJConn.Close()
         cnnOBJConn.Dispose()
+        End Try
 
         ' A single reference in any of the three tables blocks deletion.
         If intRecCount > 0 Then
@@ -331,6 +343,7 @@ Public Class frmSecurity
         Dim strTempSQL As String
 
         trnTemp = cnnOBJConn.BeginTransaction
+        Try
 
         cmdToExecute.Connection = cnnOBJConn
         cmdToExecute.Transaction = trnTemp
@@ -349,11 +362,16 @@ Public Class frmSecurity
 
         'Time to commit these changes
         trnTemp.Commit()
+        Catch
+            trnTemp.Rollback()
+            Throw
+        Finally
         trnTemp.Dispose()
 
         cmdToExecute.Dispose()
         cnnOBJConn.Close()
         cnnOBJConn.Dispose()
+        End Try
     End Sub
 
     Function IsRoleAssociated(ByVal RoleID As Integer) As Boolean
