@@ -189,9 +189,9 @@ Public Class frmSlideshow
 
             ' The stream is closed right after decoding so the file is not held open.
             ' SaveWithAnnotations later overwrites this same path.
-            Dim imgStream As New IO.FileStream(sFile, IO.FileMode.Open, IO.FileAccess.Read, IO.FileShare.Read)
-            imgMain.Image = New Atalasoft.Imaging.AtalaImage(imgStream)
-            imgStream.Close()
+            Using imgStream As New IO.FileStream(sFile, IO.FileMode.Open, IO.FileAccess.Read, IO.FileShare.Read)
+                imgMain.Image = New Atalasoft.Imaging.AtalaImage(imgStream)
+            End Using
 
             txtPage.Text = Images.Item(Page - 1).Caption & " (" & Page & "/" & Images.Count & ")"
 
@@ -218,6 +218,10 @@ Public Class frmSlideshow
 
         If Not annotationData Is Nothing Then
             imgMain.Annotations.Load(annotationData, Atalasoft.Annotate.AnnotationDataFormat.Xmp)
+        End If
+
+        If imgMain.Annotations.Layers.Count = 0 Then
+            imgMain.Annotations.Layers.Add(New Atalasoft.Annotate.UI.LayerAnnotation)
         End If
 
         SetRedactionViewMode(True)
@@ -354,7 +358,7 @@ Public Class frmSlideshow
     End Sub
 
     Private Sub btnPlayPause_Click(sender As System.Object, e As System.EventArgs) Handles btnPlayPause.Click
-        _hardStop = Not _hardStop
+        _hardStop = _isPlaying
         Call TogglePlay()
     End Sub
 
@@ -769,14 +773,14 @@ Public Class frmSlideshow
         If _isPlaying Then
             Call TogglePlay()
         End If
-        SetImageMode(ImageMode.Erode)
+        SetImageMode(ImageMode.ErosionRegion)
     End Sub
 
     Private Sub DarkenButton_Click(sender As Object, e As EventArgs) Handles DarkenButton.Click
         If _isPlaying Then
             Call TogglePlay()
         End If
-        SetImageMode(ImageMode.Dilate)
+        SetImageMode(ImageMode.DilationRegion)
     End Sub
 
     Private Sub RegionRectangleSelector_Changed(sender As Object, e As Atalasoft.Imaging.WinControls.RubberbandEventArgs)
