@@ -530,6 +530,8 @@ Public Class frmSubdivisionUnits
             ' OK saves and Cancel discards. The form closes either way.
             If ans = Windows.Forms.DialogResult.OK Then
                 SaveSubUnits()
+            Else
+                bGridChanged = False
             End If
         End If
 
