@@ -101,8 +101,8 @@ Public Class frmTimeCheckReport
     End Sub
 
     Private Sub btnPreview_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnPreview.Click
-        ' Only an empty box is caught here, so text that is not a date still goes on to the query.
-        If Me.RecordDateStart.Text = "" Then
+        ' An empty box or text that is not a date is caught here, before the query runs.
+        If Me.RecordDateStart.Text = "" OrElse Not IsDate(Me.RecordDateStart.Text) Then
             MessageBox.Show("Please enter a date")
             Me.RecordDateStart.Focus()
             Exit Sub
