@@ -238,7 +238,10 @@ Public Class frmTurnAroundTimeReport
 
         ' append department criteria to where string
         If strDepartmentCriteria <> "" Then
-            strWhere = strWhere & " AND (" & strDepartmentCriteria & ")"
+            If strWhere <> "" Then
+                strWhere = strWhere & " AND"
+            End If
+            strWhere = strWhere & " (" & strDepartmentCriteria & ")"
         End If
 
         ' open database and build query
@@ -369,7 +372,15 @@ Public Class frmTurnAroundTimeReport
         Debug.WriteLine(SQLCompat(strSQL))
         adLocal.SelectCommand = cmdLocal
 
-        adLocal.Fill(tbl)
+        Try
+            adLocal.Fill(tbl)
+        Catch
+            adLocal.Dispose()
+            cmdLocal.Dispose()
+            cnLocal.Close()
+            cnLocal.Dispose()
+            Throw
+        End Try
         System.Windows.Forms.Application.DoEvents()
 
         ' add total days
@@ -492,7 +503,15 @@ Public Class frmTurnAroundTimeReport
         Debug.WriteLine(SQLCompat(strSQL))
         adLocal.SelectCommand = cmdLocal
 
-        adLocal.Fill(tbl)
+        Try
+            adLocal.Fill(tbl)
+        Catch
+            adLocal.Dispose()
+            cmdLocal.Dispose()
+            cnLocal.Close()
+            cnLocal.Dispose()
+            Throw
+        End Try
         System.Windows.Forms.Application.DoEvents()
 
         ' add total days
@@ -594,11 +613,21 @@ Public Class frmTurnAroundTimeReport
         Debug.WriteLine(SQLCompat(strSQL))
         adLocal.SelectCommand = cmdLocal
 
-        adLocal.Fill(tbl)
+        Try
+            adLocal.Fill(tbl)
+        Catch
+            adLocal.Dispose()
+            cmdLocal.Dispose()
+            cnLocal.Close()
+            cnLocal.Dispose()
+            Throw
+        End Try
         System.Windows.Forms.Application.DoEvents()
         tbl.Columns.Add("SummaryMonth")
         tbl.Columns.Add("TotalDays")
 
+        iTotalDocs = 0
+        iTotalDays = 0
         For Each rw In tbl.Rows
             dtRecDate = DateValue(rw("RecordDateTime"))
             dtRetDate = DateValue(rw("DateReturned"))
@@ -715,7 +744,15 @@ Public Class frmTurnAroundTimeReport
         Debug.WriteLine(SQLCompat(strSQL))
         adLocal.SelectCommand = cmdLocal
 
-        adLocal.Fill(tbl)
+        Try
+            adLocal.Fill(tbl)
+        Catch
+            adLocal.Dispose()
+            cmdLocal.Dispose()
+            cnLocal.Close()
+            cnLocal.Dispose()
+            Throw
+        End Try
         System.Windows.Forms.Application.DoEvents()
         tbl.Columns.Add("SummaryMonth")
         tbl.Columns.Add("TotalDocs")
@@ -789,7 +826,7 @@ Public Class frmTurnAroundTimeReport
                 MessageBox.Show("No records found")
             End If
         Catch ex As Exception
-            MessageBox.Show("The filter options selected return too many records. Please use a shorter date range or add department options and try again.", "Too many records", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            MessageBox.Show("The report could not be created: " & ex.Message & vbCrLf & vbCrLf & "If the filter options selected return too many records, please use a shorter date range or add department options and try again.", "Report Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
 
@@ -840,7 +877,7 @@ Public Class frmTurnAroundTimeReport
                 MessageBox.Show("No records found")
             End If
         Catch ex As Exception
-            MessageBox.Show("The filter options selected return too many records. Please use a shorter date range or add department options and try again.", "Too many records", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            MessageBox.Show("The report could not be created: " & ex.Message & vbCrLf & vbCrLf & "If the filter options selected return too many records, please use a shorter date range or add department options and try again.", "Report Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
 
     End Sub
