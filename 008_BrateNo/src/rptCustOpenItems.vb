@@ -337,7 +337,7 @@ Public Class rptCustOpenItems
     Public Sub LoadData(ByVal CustomerID As Integer, ByVal EffectiveDate As Date, ByVal SortBy As String)
         Dim dbCon As New OleDbConnection
         Dim dbCmd, dbCmd2 As New OleDbCommand
-        Dim rsData As OleDbDataReader
+        Dim rsData As OleDbDataReader = Nothing
         Dim dblAmount, dblTotal As Decimal
         Dim dtbClosed As New DataTable
         Dim dtbOpenPOA As New DataTable
@@ -349,7 +349,7 @@ Public Class rptCustOpenItems
         Dim TMP_ROATotal As Decimal
         Dim TMP_Unposted As Decimal
         Dim TMP_ROATotal2 As Object
-        Dim dbCmd3 As OleDbCommand
+        Dim dbCmd3 As OleDbCommand = Nothing
         Dim TMP_SQL As Object
         Dim NewDate As Date
         Dim SortByString As String
@@ -389,6 +389,7 @@ Public Class rptCustOpenItems
         dtbOpenPOA.Columns.Add("Refunded")
 
         dbCon.ConnectionString = DBConStr
+        Try
         dbCon.Open()
         dbCmd.Connection = dbCon
         dbCmd2.Connection = dbCon
@@ -505,7 +506,7 @@ Public Class rptCustOpenItems
 
             SQL = "SELECT Description FROM  ReceiptItems WHERE ReceiptItemID = " & rsData("ReceiptItemID")
             dbCmd2.CommandText = SQL
-            sItemDesc = dbCmd2.ExecuteScalar
+            sItemDesc = dbCmd2.ExecuteScalar & ""
             drNew = dtbClosed.NewRow
             drNew.Item("ReceiptNumber") = rsData("ReceiptNumber") & ""
             drNew.Item("DocNumber") = rsData("DocNumber") & ""
@@ -636,11 +637,15 @@ Public Class rptCustOpenItems
 
         lblDate.Text = Now.ToLongDateString & " " & Now.ToShortTimeString
 
-        rsData.Close()
-        dbCmd.Dispose()
+        Finally
+            If rsData IsNot Nothing Then rsData.Close()
+            dbCmd.Dispose()
+            dbCmd2.Dispose()
+            If dbCmd3 IsNot Nothing Then dbCmd3.Dispose()
 
-        dbCon.Close()
-        dbCon.Dispose()
+            dbCon.Close()
+            dbCon.Dispose()
+        End Try
     End Sub
 
     Private Sub rptCustOpenItems_ReportStart(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.ReportStart
