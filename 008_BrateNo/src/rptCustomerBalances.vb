@@ -37,7 +37,7 @@ Public Class rptCustomerBalances
         Dim Cmd As New OleDb.OleDbCommand()
         Dim CmdTemp As New OleDb.OleDbCommand()
         Dim da As New OleDb.OleDbDataAdapter()
-        Dim dr As OleDb.OleDbDataReader
+        Dim dr As OleDb.OleDbDataReader = Nothing
         Dim ds As New DataSet()
         Dim dt As New DataTable()
         Dim csData As New EnumsAndStructs.CustomerInfo
@@ -47,6 +47,7 @@ Public Class rptCustomerBalances
         Dim bRetVal As Boolean
 
         Cnn.ConnectionString = DBConStr
+        Try
         Cnn.Open()
         Cmd.Connection = Cnn
         CmdTemp.Connection = Cnn
@@ -91,12 +92,14 @@ Public Class rptCustomerBalances
             Me.Detail1.BackColor = Color.White
         End If
 
-        dr.Close()
-        da.Dispose()
-        Cmd.Dispose()
-        CmdTemp.Dispose()
-        Cnn.Close()
-        Cnn.Dispose()
+        Finally
+            If dr IsNot Nothing Then dr.Close()
+            da.Dispose()
+            Cmd.Dispose()
+            CmdTemp.Dispose()
+            Cnn.Close()
+            Cnn.Dispose()
+        End Try
 
     End Sub
 
