@@ -582,6 +582,7 @@ Public Class rptCustomerStatement
         ' setup connection
 
         dConn.ConnectionString = DBConStr
+        Try
         dConn.Open()
         dCmd.Connection = dConn
         dCmd1.Connection = dConn
@@ -781,7 +782,7 @@ Public Class rptCustomerStatement
             dCmd1.CommandText = sSQL
 
             ' This holds the item's Description and is used only when the row has no DocNumber.
-            sDocNumber = dCmd1.ExecuteScalar()
+            sDocNumber = dCmd1.ExecuteScalar() & ""
 
             drow = tblReceipted.NewRow
             drow("ReceiptID") = dReader("ReceiptID") & ""
@@ -1064,13 +1065,15 @@ Public Class rptCustomerStatement
         txtStatementMemo.Text = AppOptions.GetOption("cust_statement_memo")
         lblDate.Text = Now.ToLongDateString & " " & Now.ToShortTimeString
 
+        Finally
         'close readers and adapters
-        dReader.Close()
+        If dReader IsNot Nothing Then dReader.Close()
         dAdapter.Dispose()
         dCmd.Dispose()
         dCmd1.Dispose()
         dConn.Close()
         dConn.Dispose()
+        End Try
 
     End Sub
 
