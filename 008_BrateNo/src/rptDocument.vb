@@ -69,9 +69,9 @@ Public Class rptDocument
             ' skipped.
             If oDR("AssessorNumber") & "" <> "" Then
                 If sStr = "" Then
-                    sStr = SQLSafe(oDR("AssessorNumber"), False)
+                    sStr = oDR("AssessorNumber") & ""
                 Else
-                    sStr = sStr & ", " & SQLSafe(oDR("AssessorNumber"), False)
+                    sStr = sStr & ", " & oDR("AssessorNumber")
                 End If
             End If
         End While
@@ -87,25 +87,25 @@ Public Class rptDocument
         While oDR.Read()
 
             If oDR("Year") & "" <> "" Then
-                sYear = SQLSafe(oDR("Year"), False) & " "
+                sYear = oDR("Year") & " "
             Else
                 sYear = ""
             End If
 
             If oDR("Make") & "" <> "" Then
-                sMake = SQLSafe(oDR("Make"), False) & " "
+                sMake = oDR("Make") & " "
             Else
                 sMake = ""
             End If
 
             If oDR("VIN") & "" <> "" Then
-                sVIN = SQLSafe(oDR("VIN"), False) & " "
+                sVIN = oDR("VIN") & " "
             Else
                 sVIN = ""
             End If
 
             If oDR("Notes") & "" <> "" Then
-                sNotes = SQLSafe(oDR("Notes"), False) & " "
+                sNotes = oDR("Notes") & " "
             Else
                 sNotes = ""
             End If
@@ -140,7 +140,7 @@ Public Class rptDocument
         While oDR.Read()
 
             If oDR("FieldValue") & "" <> "" Then
-                sExtStr = sExtStr & "\b " & oDR("FieldName") & ":\b0 " & " " & oDR("FieldValue")
+                sExtStr = sExtStr & "\b " & RTFEscape(oDR("FieldName") & "") & ":\b0 " & " " & RTFEscape(oDR("FieldValue") & "")
                 sExtended = sExtended & sExtStr
 
 
@@ -180,7 +180,7 @@ Public Class rptDocument
         'Load up main document table
         sSQL = "SELECT Documents.*, DocInstruments.Book, DocInstruments.Page, DocInstruments.VolCert, Instruments.Name AS Instrument, Instruments.Party1 AS Party1, Instruments.Party2 AS Party2, '" & SQLSafe(sStr, False) & _
             "' As AssessorNumbers, '" & SQLSafe(sCollateralStr, False) & "' AS CollateralInfo, '" & SQLSafe(sRTFStr, False) & _
-            "' AS Extended " & "FROM (Documents LEFT JOIN DocInstruments ON Documents.DocID = DocInstruments.DocID AND DocInstruments.IsPrimary = <TRUE />) INNER JOIN Instruments ON DocInstruments.InstrumentID = Instruments.InstrumentID" & _
+            "' AS Extended " & "FROM (Documents LEFT JOIN DocInstruments ON Documents.DocID = DocInstruments.DocID AND DocInstruments.IsPrimary = <TRUE />) LEFT JOIN Instruments ON DocInstruments.InstrumentID = Instruments.InstrumentID" & _
             " WHERE Documents.DocID = " & DocID
 
 
@@ -340,7 +340,7 @@ Public Class rptDocument
              " FROM ((RelatedDocs" & _
              " INNER JOIN Documents ON RelatedDocs.RelatedDocID = Documents.DocID)" & _
              " LEFT JOIN DocInstruments ON Documents.DocID = DocInstruments.DocID AND DocInstruments.IsPrimary = <TRUE />)" & _
-             " INNER JOIN Instruments ON DocInstruments.InstrumentID = Instruments.InstrumentID" & _
+             " LEFT JOIN Instruments ON DocInstruments.InstrumentID = Instruments.InstrumentID" & _
              " WHERE RelatedDocs.DocID = " & DocID & sOrderRelatedTo
             oCmd.CommandText = SQLCompat(sSQL)
 
@@ -379,7 +379,7 @@ Public Class rptDocument
             "RIGHT('000000000000000000000000000000' + RelatedDocs.RelatedBook, 30) AS BookOrder, " & _
             "RIGHT('0000000000' + RelatedDocs.RelatedPage, 10) AS PageOrder " & _
             "FROM ((RelatedDocs INNER JOIN Documents ON RelatedDocs.DocID = Documents.DocID) LEFT JOIN DocInstruments ON Documents.DocID = DocInstruments.DocID AND DocInstruments.IsPrimary = <TRUE />)" & _
-            " INNER JOIN Instruments ON DocInstruments.InstrumentID = Instruments.InstrumentID" & _
+            " LEFT JOIN Instruments ON DocInstruments.InstrumentID = Instruments.InstrumentID" & _
             " WHERE RelatedDocs.RelatedDocID = " & DocID & sRelatedSortOrder
 
             oCmd.CommandText = SQLCompat(sSQL)
@@ -480,6 +480,10 @@ Public Class rptDocument
             .Right = 0.5
         End With
     End Sub
+
+    Private Function RTFEscape(ByVal sText As String) As String
+        Return sText.Replace("\", "\\").Replace("{", "\{").Replace("}", "\}")
+    End Function
 
     Private Sub PageFooter_BeforePrint(ByVal sender As Object, ByVal e As System.EventArgs) Handles PageFooter.BeforePrint
         ' txtPage runs PageCount over All and so gives the current page, while txtPageCount gives
