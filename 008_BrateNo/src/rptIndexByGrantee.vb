@@ -1012,7 +1012,7 @@ Public Class rptIndexByGrantee
             cd.Connection = cn
             ' Leaves out the party this row is indexed under, so only the other parties of the
             ' same type are listed beneath it.
-            cd.CommandText = "Select DocID, PartyName From Parties Where DocID = " & lDocID & " And PartyType = 2 AND PartyID <> " & lPartyID & "Order by SortOrder"
+            cd.CommandText = "Select DocID, PartyName From Parties Where DocID = " & lDocID & " And PartyType = 2 AND PartyID <> " & lPartyID & " Order by SortOrder"
 
             da.SelectCommand = cd
             da.Fill(dtSubGrantors)
@@ -1125,7 +1125,7 @@ Public Class rptIndexByGrantee
             ' has mRow = 1 and prints white, the second has mRow = 2 and prints grey.
             mRow += 1
         End If
-        If ShowCollateralInfo And row("Collateral") & "" <> "" Then
+        If ShowCollateralInfo AndAlso Not row Is Nothing AndAlso row("Collateral") & "" <> "" Then
             txtCollateral.Visible = True
             lblCollateral.Visible = True
         Else
@@ -1200,7 +1200,7 @@ Public Class rptIndexByGrantee
         Label15.Visible = Not Hide
         Line2.Visible = Not Hide
         txtLetter.Visible = Not Hide
-        lblVol.Visible = Not Hide
+        lblVol.Visible = (Not Hide) AndAlso ShowVolCert
     End Sub
 
     Private Sub PageFooter_BeforePrint(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PageFooter.BeforePrint
