@@ -144,7 +144,7 @@ Public Class rptIndexByGranteeLglSize
             dbConnection.Open()
             dbCommand.Connection = dbConnection
             ' The grantee being indexed is excluded, because it already prints in txtGrantee.
-            dbCommand.CommandText = "Select DocID, PartyName From Parties Where DocID = " & lDocID & " And PartyType = 2 AND PartyID <> " & lPartyID & "Order by SortOrder"
+            dbCommand.CommandText = "Select DocID, PartyName From Parties Where DocID = " & lDocID & " And PartyType = 2 AND PartyID <> " & lPartyID & " Order by SortOrder"
             dbDataAdapter.SelectCommand = dbCommand
             dbDataAdapter.Fill(dtGrantees)
 
@@ -336,7 +336,7 @@ Public Class rptIndexByGranteeLglSize
         Me.Line2.Visible = Not Hide
         Me.txtLetter.Visible = Not Hide
 
-        Me.lblVol.Visible = (Not Hide)
+        Me.lblVol.Visible = (Not Hide) AndAlso modMain.ShowVolCert
     End Sub
 
     Private Sub PageFooter1_BeforePrint(ByVal sender As Object, ByVal e As System.EventArgs) Handles PageFooter1.BeforePrint
