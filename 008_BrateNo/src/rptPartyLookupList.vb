@@ -26,7 +26,7 @@ Partial Public Class rptPartyLookupList
         Dim lConx As New System.Data.OleDb.OleDbConnection
         Dim lCmd As New System.Data.OleDb.OleDbCommand
         Const lSQL As String = "SELECT * FROM PartyLookup ORDER BY PartyName"
-        Dim lor As System.Data.OleDb.OleDbDataReader
+        Dim lor As System.Data.OleDb.OleDbDataReader = Nothing
         Dim lTable As New DataTable
         Dim lRow As DataRow
         With lTable.Columns
@@ -34,6 +34,7 @@ Partial Public Class rptPartyLookupList
             .Add("PartyCode")
         End With
         lConx.ConnectionString = DBConStr
+        Try
         lConx.Open()
         lCmd.Connection = lConx
         lCmd.CommandText = SQLCompat(lSQL)
@@ -45,10 +46,12 @@ Partial Public Class rptPartyLookupList
             lRow("PartyCode") = lor("PartyCode") & ""
             lTable.Rows.Add(lRow)
         Loop
-        lor.Close()
+        Finally
+        If lor IsNot Nothing Then lor.Close()
         lCmd.Dispose()
         lConx.Close()
         lConx.Dispose()
+        End Try
         Me.DataSource = lTable
 
         Me.lblCountyName.Text = AppOptions.GetOption("county_name")
