@@ -552,7 +552,7 @@ Public Class rptReceiptLetter
         Dim cn As New OleDb.OleDbConnection
         Dim cm As New OleDb.OleDbCommand
         Dim sql As String
-        Dim rd As OleDb.OleDbDataReader
+        Dim rd As OleDb.OleDbDataReader = Nothing
         Dim dblReceiptTotal As Double
         Dim dblTransTotal As Double
         Dim dblProvisionalTotal As Double
@@ -571,6 +571,7 @@ Public Class rptReceiptLetter
         dt2.Columns.Add("PaymentType")
         dt2.Columns.Add("Total")
         cn.ConnectionString = DBConStr
+        Try
         cn.Open()
         cm.Connection = cn
         sql = "SELECT Receipts.ReceiptNumber, Receipts.CustomerName, Receipts.CustomerAdd1," _
@@ -745,9 +746,6 @@ Public Class rptReceiptLetter
             dr("Total") = rd("Total") & ""
             dt2.Rows.Add(dr)
         End While
-        cm.Dispose
-        cn.Close
-        cn.Dispose
         Dim feeItems As New List(Of ReceiptFeeItemBreakdown)
         ' Without the option the breakdown list passed to the fees subreport stays empty.
         If showFeeItemDetailBuiltin Then
@@ -759,6 +757,12 @@ Public Class rptReceiptLetter
 
         Me.subPayments.Report = New rptSubReceiptPayments
         Me.subPayments.Report.DataSource = dt2
+        Finally
+            If rd IsNot Nothing Then rd.Close()
+            cm.Dispose()
+            cn.Close()
+            cn.Dispose()
+        End Try
 
     End Sub
 
