@@ -19,7 +19,7 @@ Partial Public Class rptScheduleBmh
 
         Dim cnSQL As New System.Data.OleDb.OleDbConnection
         Dim cmdSQL As New System.Data.OleDb.OleDbCommand
-        Dim rsSQL As OleDbDataReader
+        Dim rsSQL As OleDbDataReader = Nothing
 
         Dim dt As String
 
@@ -72,6 +72,7 @@ Partial Public Class rptScheduleBmh
         ' Open a connection to our datasource
 
         cnSQL.ConnectionString = DBConStr
+        Try
         cnSQL.Open()
 
         cmdSQL.Connection = cnSQL
@@ -253,7 +254,7 @@ Partial Public Class rptScheduleBmh
                     If tempVal1.Length >= 61 Then
                         CurrentStr = tempVal1.Substring(0, 61)
                         tempVal2 = tempVal1.Substring(CurrentStr.Length, tempVal1.Length - CurrentStr.Length)
-                        tempVal3 = CurrentStr.Substring(0, CurrentStr.LastIndexOf(" "))
+                        tempVal3 = CurrentStr.Substring(0, If(CurrentStr.LastIndexOf(" ") >= 0, CurrentStr.LastIndexOf(" "), CurrentStr.Length))
                         CurrentStr = Trim(CurrentStr.Substring(tempVal3.Length, CurrentStr.Length - tempVal3.Length)) + tempVal2
                         tempVal1 = CurrentStr
                         ' Padding every line to exactly 61 keeps Printstring.Length a multiple of
@@ -269,8 +270,9 @@ Partial Public Class rptScheduleBmh
             Else
                 ' A first legal longer than the whole block is cut 10 short of 305, backed up to a
                 ' word boundary and marked with "...", and the see-attached notice is turned on.
+                intLenLeg1 = 0
                 strLeg3 = strLegal1.Substring(0, lenOfLine - 10)
-                strLeg3 = strLeg3.Substring(0, strLeg3.LastIndexOf(" ")) + "..."
+                strLeg3 = strLeg3.Substring(0, If(strLeg3.LastIndexOf(" ") >= 0, strLeg3.LastIndexOf(" "), strLeg3.Length)) + "..."
                 Printstring += strLeg3
                 blnSeeAttached = True
             End If
@@ -288,7 +290,7 @@ Partial Public Class rptScheduleBmh
                         If (tempVal1.Length >= 61) Then
                             CurrentStr = tempVal1.Substring(0, 61)
                             tempVal2 = tempVal1.Substring(CurrentStr.Length, tempVal1.Length - CurrentStr.Length)
-                            tempVal3 = CurrentStr.Substring(0, CurrentStr.LastIndexOf(" "))
+                            tempVal3 = CurrentStr.Substring(0, If(CurrentStr.LastIndexOf(" ") >= 0, CurrentStr.LastIndexOf(" "), CurrentStr.Length))
                             CurrentStr = Trim(CurrentStr.Substring(tempVal3.Length, CurrentStr.Length - tempVal3.Length)) + tempVal2
                             tempVal1 = CurrentStr
                             tempVal3 = tempVal3.PadRight(61, " ")
@@ -302,8 +304,9 @@ Partial Public Class rptScheduleBmh
                 Else
                     ' The cut is sized to the room left after the earlier legals, less 6 for the
                     ' "..." and spacing.
+                    intLenLeg1 = 0
                     strLeg3 = strLegal2.Substring(0, lenOfLine - 6)
-                    strLeg3 = strLeg3.Substring(0, strLeg3.LastIndexOf(" ")) + "..."
+                    strLeg3 = strLeg3.Substring(0, If(strLeg3.LastIndexOf(" ") >= 0, strLeg3.LastIndexOf(" "), strLeg3.Length)) + "..."
                     Printstring += strLeg3
                     blnSeeAttached = True
                 End If
@@ -325,7 +328,7 @@ Partial Public Class rptScheduleBmh
                         If (tempVal1.Length >= 61) Then
                             CurrentStr = tempVal1.Substring(0, 61)
                             tempVal2 = tempVal1.Substring(CurrentStr.Length, tempVal1.Length - CurrentStr.Length)
-                            tempVal3 = CurrentStr.Substring(0, CurrentStr.LastIndexOf(" "))
+                            tempVal3 = CurrentStr.Substring(0, If(CurrentStr.LastIndexOf(" ") >= 0, CurrentStr.LastIndexOf(" "), CurrentStr.Length))
                             CurrentStr = Trim(CurrentStr.Substring(tempVal3.Length, CurrentStr.Length - tempVal3.Length)) + tempVal2
                             tempVal1 = CurrentStr
                             tempVal3 = tempVal3.PadRight(61, " ")
@@ -337,8 +340,9 @@ Partial Public Class rptScheduleBmh
                         End If
                     Loop
                 Else
+                    intLenLeg1 = 0
                     strLeg3 = strLegal3.Substring(0, lenOfLine - 6)
-                    strLeg3 = strLeg3.Substring(0, strLeg3.LastIndexOf(" ")) + "..."
+                    strLeg3 = strLeg3.Substring(0, If(strLeg3.LastIndexOf(" ") >= 0, strLeg3.LastIndexOf(" "), strLeg3.Length)) + "..."
                     Printstring += strLeg3
                     blnSeeAttached = True
                 End If
@@ -352,7 +356,7 @@ Partial Public Class rptScheduleBmh
         ' still unwritten. The tail is trimmed back to a space and ends with "...".
         If intLenLeg1 > 0 Then
             strLeg3 = Printstring.Substring(0, Printstring.Length - 6)
-            strLeg3 = strLeg3.Substring(0, strLeg3.LastIndexOf(" ")) + "..."
+            strLeg3 = strLeg3.Substring(0, If(strLeg3.LastIndexOf(" ") >= 0, strLeg3.LastIndexOf(" "), strLeg3.Length)) + "..."
             Printstring = strLeg3
             blnSeeAttached = True
         End If
@@ -452,10 +456,13 @@ Partial Public Class rptScheduleBmh
 
         ' The command, and the parameter added to it, are only used within this call, so they are
         ' disposed before the connection is closed.
-        cmdSQL.Dispose()
+        Finally
+            If rsSQL IsNot Nothing AndAlso Not rsSQL.IsClosed Then rsSQL.Close()
+            cmdSQL.Dispose()
 
-        cnSQL.Close()
-        cnSQL.Dispose()
+            cnSQL.Close()
+            cnSQL.Dispose()
+        End Try
 
     End Sub
 
