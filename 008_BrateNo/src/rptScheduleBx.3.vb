@@ -8,7 +8,7 @@ Partial Public Class rptScheduleBx
     Private Sub Detail1_Format(ByVal sender As Object, ByVal e As System.EventArgs) Handles Detail1.Format
         Dim cn As New OleDb.OleDbConnection
         Dim cmd As New OleDb.OleDbCommand
-        Dim dr As OleDb.OleDbDataReader
+        Dim dr As OleDb.OleDbDataReader = Nothing
         Dim dtRecord As Date
         Dim bMoreLegals, bMoreAssessors, bExtraSort4 As Boolean
         Dim aLegals(,) As String
@@ -64,6 +64,7 @@ Partial Public Class rptScheduleBx
         DeedClass = AppOptions.GetOption("deed_class_bx")
        
         cn.ConnectionString = DBConStr
+        Try
         cn.Open()
         cmd.Connection = cn
 
@@ -245,7 +246,7 @@ CheckForWords:
                 If sAssessorCols.Length >= 61 Then
                     wLegal = sAssessorCols.Substring(0, 61)
                     wLegal2 = sAssessorCols.Substring(wLegal.Length, sAssessorCols.Length - wLegal.Length)
-                    sLegal1_1 = wLegal.Substring(0, wLegal.LastIndexOf(" "))
+                    sLegal1_1 = CutToWord(wLegal)
                     wLegal = Trim(wLegal.Substring(sLegal1_1.Length, wLegal.Length - sLegal1_1.Length)) + wLegal2
                     sAssessorCols = wLegal
                     sLegal1_1 = sLegal1_1.PadRight(61, " ")
@@ -266,9 +267,10 @@ doneAdding:
                 ' back to the last space, and ended with "...". This leaves room for the ellipsis.
                 ' It also raises the attached note.
                 sLegal1_1 = sLegal1.Substring(0, (iMaxLines - 6))
-                sLegal1_1 = sLegal1_1.Substring(0, sLegal1_1.LastIndexOf(" ")) & "..."
+                sLegal1_1 = CutToWord(sLegal1_1) & "..."
                 sTextToAdd = sTextToAdd + sLegal1_1
                 bTooManyLegals = True
+                iCurBytes = 0
             End If
 
         End If
@@ -278,8 +280,8 @@ doneAdding:
         iCurLines = sTextToAdd.Length
         iMaxLines = 305 - iCurLines
 
-        ' With less than one 61-character row left, nothing more is printed. A third legal then
-        ' only raises the attached note.
+        ' With less than one 61-character row left, nothing more is printed. A second or third legal
+        ' then only raises the attached note.
         If iMaxLines >= 61 Then
             If Not String.IsNullOrEmpty(lLegal) Then
 
@@ -291,7 +293,7 @@ CheckForWords1:
                     If sAssessorCols.Length >= 61 Then
                         wLegal = sAssessorCols.Substring(0, 61)
                         wLegal2 = sAssessorCols.Substring(wLegal.Length, sAssessorCols.Length - wLegal.Length)
-                        sLegal1_1 = wLegal.Substring(0, wLegal.LastIndexOf(" "))
+                        sLegal1_1 = CutToWord(wLegal)
                         wLegal = Trim(wLegal.Substring(sLegal1_1.Length, wLegal.Length - sLegal1_1.Length)) + wLegal2
                         sAssessorCols = wLegal
                         sLegal1_1 = sLegal1_1.PadRight(61, " ")
@@ -308,13 +310,14 @@ doneAdding1:
 
                 Else
                     sLegal1_1 = lLegal.Substring(0, (iMaxLines - 6))
-                    sLegal1_1 = sLegal1_1.Substring(0, sLegal1_1.LastIndexOf(" ")) & "..."
+                    sLegal1_1 = CutToWord(sLegal1_1) & "..."
                     sTextToAdd = sTextToAdd + sLegal1_1
                     bTooManyLegals = True
+                    iCurBytes = 0
                 End If
             End If
         Else
-            If Not String.IsNullOrEmpty(lSort3) Then
+            If Not String.IsNullOrEmpty(lLegal) Or Not String.IsNullOrEmpty(lSort3) Then
                 bTooManyLegals = True
             End If
         End If
@@ -335,7 +338,7 @@ CheckForWords2:
                     If sAssessorCols.Length >= 61 Then
                         wLegal = sAssessorCols.Substring(0, 61)
                         wLegal2 = sAssessorCols.Substring(wLegal.Length, sAssessorCols.Length - wLegal.Length)
-                        sLegal1_1 = wLegal.Substring(0, wLegal.LastIndexOf(" "))
+                        sLegal1_1 = CutToWord(wLegal)
                         wLegal = Trim(wLegal.Substring(sLegal1_1.Length, wLegal.Length - sLegal1_1.Length)) + wLegal2
                         sAssessorCols = wLegal
                         sLegal1_1 = sLegal1_1.PadRight(61, " ")
@@ -352,10 +355,15 @@ doneAdding2:
 
                 Else
                     sLegal1_1 = lSort3.Substring(0, (iMaxLines - 6))
-                    sLegal1_1 = sLegal1_1.Substring(0, sLegal1_1.LastIndexOf(" ")) & "..."
+                    sLegal1_1 = CutToWord(sLegal1_1) & "..."
                     sTextToAdd = sTextToAdd + sLegal1_1
                     bTooManyLegals = True
+                    iCurBytes = 0
                 End If
+            End If
+        Else
+            If Not String.IsNullOrEmpty(lSort3) Then
+                bTooManyLegals = True
             End If
         End If
 
@@ -364,7 +372,7 @@ doneAdding2:
         ' still unplaced. The end is cut back to a word and marked with "...".
         If iCurBytes > 0 Then
             sLegal1_1 = sTextToAdd.Substring(0, sTextToAdd.Length - 6)
-            sLegal1_1 = sLegal1_1.Substring(0, sLegal1_1.LastIndexOf(" ")) & "..."
+            sLegal1_1 = CutToWord(sLegal1_1) & "..."
             sTextToAdd = sLegal1_1
             bTooManyLegals = True
         End If
@@ -470,11 +478,20 @@ doneAdding2:
         End If
 
 
-        cmd.Dispose()
-        cn.Close()
-        cn.Dispose()
+        Finally
+            If dr IsNot Nothing AndAlso Not dr.IsClosed Then dr.Close()
+            cmd.Dispose()
+            cn.Close()
+            cn.Dispose()
+        End Try
 
     End Sub
+
+    Private Function CutToWord(ByVal sText As String) As String
+        Dim iSpace As Integer = sText.LastIndexOf(" ")
+        If iSpace >= 0 Then Return sText.Substring(0, iSpace)
+        Return sText
+    End Function
 
     Private Sub PageHeader1_Format(ByVal sender As Object, ByVal e As System.EventArgs) Handles PageHeader1.Format
   
