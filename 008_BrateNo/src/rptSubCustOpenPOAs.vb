@@ -552,7 +552,7 @@ Public Class rptSubCustOpenPOAs
                     ' subPayments.Report is only set in ReportStart when ShowPayments is True, so
                     ' this must stay inside that check.
                     subPayments.Report.DataSource = dr1.GetChildRows("POAPayments")
-                    If ShowMemo And dr1("Memo") <> "" Then
+                    If ShowMemo AndAlso dr1("Memo").ToString() <> "" Then
                         lblMemo.Visible = True
                         txtMemo.Visible = True
                     Else
@@ -564,7 +564,7 @@ Public Class rptSubCustOpenPOAs
         Else
             If CType(DataSource, DataSet).Tables("Unapplied").Rows.Count > mRow Then
                 Dim dr1 As DataRow = CType(DataSource, DataSet).Tables("Unapplied").Rows(mRow)
-                If ShowMemo And dr1("Memo") <> "" Then
+                If ShowMemo AndAlso dr1("Memo").ToString() <> "" Then
                     lblMemo.Visible = True
                     txtMemo.Visible = True
                 Else
