@@ -390,9 +390,9 @@ Public Class rptSubIRLegalsMetes
         Else
             Me.Label2.Visible = True
             Me.TextBox.Visible = True
-            Me.Label3.Left = 2.938
-            Me.TextBox1.Left = 2.938
-            Me.TextBox1.Width = 2.625
+            Me.Label3.Left = 2.511
+            Me.TextBox1.Left = 2.511
+            Me.TextBox1.Width = 2.125
         End If
     End Sub
 
