@@ -23,6 +23,8 @@ Public Class rptSubLegalsMetes
                 txtCustom3.Visible = False
                 lblNotes.Visible = False
                 txtNotes.Visible = False
+                lblLegal.Visible = (mRec("Legal") & "" <> "")
+                txtLegal.Visible = lblLegal.Visible
             Else
 
                 ' The option must be exactly "yes"; any other value hides the field even when it
