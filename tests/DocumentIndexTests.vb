@@ -348,6 +348,41 @@ Public Class DocumentIndexTests
         End Using
     End Sub
 
+    ''' <summary>A user without the view_res right is not shown a related document of a restricted instrument; one not in the system stays listed.</summary>
+    <Fact>
+    Public Sub RelatedDocumentOfARestrictedInstrumentIsHiddenWithoutTheRight()
+        SelectIndexingDatabase()
+        TestDatabase.Execute("INSERT INTO Instruments (InstrumentID, Name, Code, Active, Restricted) VALUES (6, 'Sealed Order', 'SO', 1, 1)",
+                             "INSERT INTO Documents (DocID, DocNumber, DepartmentID) VALUES (1, 'D-1', 1), (2, 'D-2', 1)",
+                             "INSERT INTO DocInstruments (DocID, InstrumentID, IsPrimary) VALUES (1, 6, 1), (2, 5, 1)",
+                             "INSERT INTO RelatedDocs (DocID, RelatedDocID, RelatedDocNumber, SortOrder, PartialRelease, FullRelease, Released) VALUES (2, 1, 'D-1', 1, 0, 0, 0), (2, 0, 'OLD-1', 2, 0, 0, 0)",
+                             "DELETE FROM RoleKeys WHERE KeyID = 'view_res'")
+        modMain.CurrentUser = BrateNo.CurrentUserInfo.Login("admin", "admin")
+        Using form As New BrateNo.frmDocument
+            form.OpenDoc(2)
+            form.Show()
+            Assert.Equal({"OLD-1"}, F(Of ListView)(form, "lvwRelateTo").Items.Cast(Of ListViewItem).Select(Function(i) i.Text))
+        End Using
+    End Sub
+
+    ''' <summary>A legal of a lot alone is added without a warning.</summary>
+    <Fact>
+    Public Sub LegalOfALotAloneIsAdded()
+        SelectIndexingDatabase()
+        Dim warnings As New List(Of String)
+        Dim cancelWarnings = DocumentFormTests.CancelWarningLists(warnings)
+        Using form As New BrateNo.frmDocument
+            form.Show()
+            ShowPage(form, "tabLegal")
+            F(Of SimpleButton)(form, "btnLegalNew").PerformClick()
+            F(Of TextBox)(form, "txtLot").Text = "5"
+            PressEnter(F(Of TextBox)(form, "txtLegal"))
+            Assert.Equal({"5"}, F(Of ListView)(form, "lvwLegals").Items.Cast(Of ListViewItem).Select(Function(i) DirectCast(i.Tag, BrateNo.EnumsAndStructs.LegalInfo).Lot))
+        End Using
+        cancelWarnings.Stop()
+        Assert.Empty(warnings)
+    End Sub
+
     ''' <summary>
     ''' Next from a document with a date, amounts, description and expiry shows the next one's own
     ''' (amounts and description none); saved again it keeps none. Save &amp; New starts the new
