@@ -531,6 +531,31 @@ Public Class ExportImportTests
     End Sub
 
     ''' <summary>
+    ''' The profile's class filter: a grid document in two of its classes is exported once, one in
+    ''' none of them not at all.
+    ''' </summary>
+    <Fact>
+    Public Sub ClassFilterExportsADocumentInTwoOfItsClassesOnce()
+        Dim folder = _NewFolder()
+        _RecordTwoDocuments(folder)
+        TestDatabase.Execute(
+            "INSERT INTO Classes (ClassID, ClassName) VALUES (1, 'Deeds'), (2, 'Land')",
+            "INSERT INTO DocClasses (DocID, ClassID) VALUES (101, 1), (101, 2)",
+            "INSERT INTO ExportProfiles (Name, Workstation, ClassFilterList) VALUES ('Default', '" & Environment.MachineName & "', '1,2')")
+
+        Using form As New BrateNo.frmExport
+            GetType(BrateNo.frmExport).GetField("Docs", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).SetValue(form, New Collection From {"101", "102"})
+            form.Show()
+            _Control(Of System.Windows.Forms.RadioButton)(form, "radGridContents").Checked = True
+            _Control(Of System.Windows.Forms.TextBox)(form, "txtPath").Text = Path.Combine(folder, "dest")
+            _Control(Of System.Windows.Forms.CheckBox)(form, "chkBurnRedact").Checked = False
+            _Control(Of System.Windows.Forms.Button)(form, "btnExport").PerformClick()
+            Dim summary = CType(GetType(BrateNo.frmExport).GetField("dtExport", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(form), DataTable)
+            Assert.Equal("1", summary.Rows(0)("Docs"))
+        End Using
+    End Sub
+
+    ''' <summary>
     ''' A mail server on this machine for one session: it takes one message and keeps its text.
     ''' </summary>
     Friend NotInheritable Class LocalSmtpServer
