@@ -241,4 +241,34 @@ Public Class BatchScanTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub RegionDarkenedInTheSlideshowIsSavedWithItsPage()
+        SelectFreshDatabase()
+        Dim file As String
+        Using main As New BrateNo.frmMain
+            modMain.MainForm = main
+            main.Show()
+            Dim form = ScanTwoPages(main)
+            Member(Of ToolStripButton)(form, "tbbSlideshow").PerformClick()
+            Dim show = Application.OpenForms.OfType(Of BrateNo.frmSlideshow)().Single()
+            Application.DoEvents()
+            ' Darken, then a drag over the start of page 1's barcode (its first bar at x 100, y 100 to 160).
+            Member(Of Button)(show, "DarkenButton").PerformClick()
+            Dim viewer = Member(Of Atalasoft.Annotate.UI.AnnotateViewer)(show, "imgMain")
+            Dim r = viewer.ImageRectangle, scale = r.Width / 850
+            For Each mouse In {"OnMouseDown", "OnMouseMove", "OnMouseUp"}
+                Dim p = If(mouse = "OnMouseDown", 80, 140)
+                DocumentIndexTests.Raise(viewer, mouse, New MouseEventArgs(MouseButtons.Left, 1, CInt(r.X + p * scale), CInt(r.Y + p * scale), 0))
+            Next
+            file = show.Images(0).ImageFilename
+            show.Close()
+            modMain.MainForm = Nothing
+        End Using
+
+        ' The bar grows by a pixel on each side.
+        Using page As New Bitmap(file)
+            Assert.Equal(Color.Black.ToArgb(), page.GetPixel(99, 130).ToArgb())
+        End Using
+    End Sub
+
 End Class

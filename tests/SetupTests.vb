@@ -286,6 +286,29 @@ Public Class SetupTests
     End Sub
 
     <Fact>
+    Public Sub SubdivisionUnitDeletedAndDiscardedAtCancelStaysStored()
+        SelectFreshDatabase()
+        TestDatabase.Execute("INSERT INTO SubdivisionUnits (SubdivisionID, Block, Lot, Status) VALUES (10, '2', '5', 1)")
+        ' Cancel asks whether to save the change: Cancel discards it; a question after that is answered Yes.
+        Dim asked = 0
+        Dim answer As New Timer With {.Interval = 50}
+        AddHandler answer.Tick, Sub()
+                                    Dim box = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(f) f.Visible AndAlso f.Text = "List Updated")
+                                    If box Is Nothing Then Return
+                                    asked += 1
+                                    box.Controls.OfType(Of Button)().First(Function(b) b.Text.Replace("&", "") = If(asked = 1, "Cancel", "Yes")).PerformClick()
+                                End Sub
+        answer.Start()
+        Using units As New BrateNo.frmSubdivisionUnits With {.SubdivisionID = 10}
+            units.Show()
+            Find(Of Button)(units, "btnDelete").PerformClick()
+            Find(Of Button)(units, "btnCancel").PerformClick()
+        End Using
+        answer.Dispose()
+        Assert.Equal(1L, CLng(TestDatabase.Scalar("SELECT COUNT(*) FROM SubdivisionUnits")))
+    End Sub
+
+    <Fact>
     Public Sub CustomerAddedThroughTheDetailsWindowIsSavedWithWhatWasTypedAndItsGroup()
         SelectFreshDatabase()
         modMain.CurrentUser = BrateNo.CurrentUserInfo.Login("admin", "admin")
