@@ -287,6 +287,26 @@ Public Class DocumentToolsTests
     End Sub
 
     <Fact>
+    Public Sub PrinterChosenForLabelsKeepsAPaperSize()
+        Using chooser As New BrateNo.frmPrinter
+            chooser.Show()
+            OptionsTests.Find(Of ComboBox)(chooser, "cboPrinters").SelectedIndex = 0
+            OptionsTests.Find(Of Button)(chooser, "btnOK").PerformClick()
+            Assert.NotEqual("", chooser.PrinterDef.PaperSize)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub LabelListStaysOffAfterAPrintWithoutOverride()
+        D.SelectFreshDatabase()
+        Using form As New BrateNo.frmPrintLabels, refused = SetupTests.WhenShown(Of BrateNo.frmWarnList)(Sub(warnings) warnings.Close())
+            form.Show()
+            OptionsTests.Find(Of Button)(form, "btnPrint").PerformClick()
+            Assert.False(OptionsTests.Find(Of ComboBox)(form, "cboLabels").Enabled)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub LabelTextFormatsEachAmountOnALine()
         D.SelectFreshDatabase()
         Assert.Equal("Fee 1,234.50 paid 20.00", New BrateNo.LabelDefinition().FormatFields("Fee num{1234.5} paid num{20}"))
