@@ -181,6 +181,30 @@ Public Class ReportWindowsTests
     End Sub
 
     <Fact>
+    Public Sub CustomerStatementAndOpenItemsListAReceiptItemWithoutADescription()
+        Using main = OpenMain()
+            TestDatabase.Execute("INSERT INTO Customers (CustomerID, Name, Credit, Debit, Active) VALUES (7, 'ACME TITLE', 1, 0, 1)",
+                                 "INSERT INTO Receipts (ReceiptID, ReceiptNumber, Type, ReceiptDateTime, CustomerID, Void) VALUES (1, 'R-1001', 'Receipt', '2024-03-04 09:00:00', 7, 0)",
+                                 "INSERT INTO ReceiptItems (ReceiptItemID, ReceiptID, ChargeTotal) VALUES (1, 1, 25)",
+                                 "INSERT INTO Transactions (ReceiptID, ReceiptItemID, Amount, TransactionType, PaymentType, Void) VALUES (1, 1, -25, 'Fee', '', 0), (1, 1, 10, 'Payment', 'Cash', 0)")
+            Dim dialog = OpenFromMenu(Of BrateNo.Forms.ReportDialogs.CustomerStatementReportForm)(main, MenuItems.CustomerStatementsReport)
+            OptionsTests.Find(Of ComboBox)(dialog, "cboCustomer").SelectedValue = 7
+            OptionsTests.Find(Of BrateNo.CustomDatePicker)(dialog, "StartDate").Text = "3/1/2024"
+            OptionsTests.Find(Of BrateNo.CustomDatePicker)(dialog, "EndDate").Text = "3/31/2024"
+            OptionsTests.Find(Of Button)(dialog, "btnPreview").PerformClick()
+            Assert.Contains("R-1001", PreviewTexts(main, "Customer Statement"))
+
+            Dim balances = OpenFromMenu(Of BrateNo.Forms.ReportDialogs.AccountBalancesReportForm)(main, MenuItems.AccountBalancesReport)
+            OptionsTests.Find(Of ComboBox)(balances, "cboCustomer").SelectedValue = 7
+            OptionsTests.Find(Of RadioButton)(balances, "rbOpenItems").Checked = True
+            OptionsTests.Find(Of BrateNo.CustomDatePicker)(balances, "EffectiveDate").Text = "3/31/2024"
+            OptionsTests.Find(Of Button)(balances, "btnPreview").PerformClick()
+            Assert.Contains("R-1001", PreviewTexts(main, "Account Balances"))
+            modMain.MainForm = Nothing
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub DocumentStatisticsReportListsTheDocumentsWhosePagesAndImagesDiffer()
         Using main = OpenMain()
             TestDatabase.Execute("INSERT INTO Instruments (InstrumentID, Name, Restricted) VALUES (5, 'WARRANTY DEED', 0)",
