@@ -1034,7 +1034,7 @@ Public Class rptIndexByGrantee
                 "FROM RelatedDocs " & _
                 "INNER JOIN Documents ON RelatedDocs.RelatedDocID = Documents.DocID " & _
                 "LEFT JOIN DocInstruments ON Documents.DocID = DocInstruments.DocID AND DocInstruments.IsPrimary = <TRUE /> " & _
-                "INNER JOIN Instruments ON DocInstruments.InstrumentID = Instruments.InstrumentID " & _
+                "LEFT JOIN Instruments ON DocInstruments.InstrumentID = Instruments.InstrumentID " & _
                 "WHERE RelatedDocs.DocID = " & lDocID
 
             ' This query carries the <TRUE /> token and goes through SQLCompat. The legals query
@@ -1051,7 +1051,7 @@ Public Class rptIndexByGrantee
                 "FROM RelatedDocs " & _
                 "INNER JOIN Documents ON RelatedDocs.DocID = Documents.DocID " & _
                 "LEFT JOIN DocInstruments ON Documents.DocID = DocInstruments.DocID AND DocInstruments.IsPrimary = <TRUE /> " & _
-                "INNER JOIN Instruments ON DocInstruments.InstrumentID = Instruments.InstrumentID " & _
+                "LEFT JOIN Instruments ON DocInstruments.InstrumentID = Instruments.InstrumentID " & _
                 "WHERE RelatedDocs.RelatedDocID IN (" & lDocID & ") " & _
                 "ORDER BY Documents.RecordDateTime, DocOrder, RelatedDocOrder, BookOrder, PageOrder"
 
