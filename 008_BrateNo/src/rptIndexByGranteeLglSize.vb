@@ -165,7 +165,7 @@ Public Class rptIndexByGranteeLglSize
                 & "Instruments.Name AS InstrumentName, PrimaryID " _
                 & "FROM RelatedDocs INNER JOIN Documents " _
                 & "ON RelatedDocs.RelatedDocID = Documents.DocID LEFT JOIN DocInstruments " _
-                & "ON Documents.DocID = DocInstruments.DocID AND DocInstruments.IsPrimary = <TRUE /> INNER JOIN Instruments " _
+                & "ON Documents.DocID = DocInstruments.DocID AND DocInstruments.IsPrimary = <TRUE /> LEFT JOIN Instruments " _
                 & "ON DocInstruments.InstrumentID = Instruments.InstrumentID " _
                 & "WHERE RelatedDocs.DocID = " & lDocID
 
@@ -183,7 +183,7 @@ Public Class rptIndexByGranteeLglSize
                 & "RIGHT('0000000000' + RelatedDocs.RelatedPage, 10) AS PageOrder " _
                 & "FROM RelatedDocs INNER JOIN Documents " _
                 & "ON RelatedDocs.DocID = Documents.DocID LEFT JOIN DocInstruments " _
-                & "ON Documents.DocID = DocInstruments.DocID AND DocInstruments.IsPrimary = <TRUE /> INNER JOIN Instruments " _
+                & "ON Documents.DocID = DocInstruments.DocID AND DocInstruments.IsPrimary = <TRUE /> LEFT JOIN Instruments " _
                 & "ON DocInstruments.InstrumentID = Instruments.InstrumentID " _
                 & "WHERE RelatedDocs.RelatedDocID IN (" & lDocID & ") " _
                 & "ORDER BY Documents.RecordDateTime, DocOrder, RelatedDocOrder, BookOrder, PageOrder"
