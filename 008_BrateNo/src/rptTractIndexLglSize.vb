@@ -75,7 +75,7 @@ Public Class rptTractIndexLglSize
                 Cmd.Connection = Cnn
                 ' Rows with RelatedDocID <= 0 take the typed-in number, book and page. The other
                 ' rows are joined to the stored document.
-                s = "Select RelatedDocs.DocID, RelatedDocs.RelatedDocNumber AS DocumentNumber, RelatedDocs.RelatedBook AS Book, RelatedDocs.RelatedPage AS Page, '' AS InstrumentName, PrimaryID FROM RelatedDocs WHERE RelatedDocs.DocID = ? AND RelatedDocs.RelatedDocID <= 0 UNION SELECT RelatedDocs.DocID, Documents.DocNumber, DocInstruments.Book, DocInstruments.Page, Instruments.Name AS InstrumentName, PrimaryID FROM RelatedDocs INNER JOIN Documents ON RelatedDocs.RelatedDocID = Documents.DocID LEFT JOIN DocInstruments ON Documents.DocID = DocInstruments.DocID AND DocInstruments.IsPrimary = <TRUE /> INNER JOIN Instruments ON DocInstruments.InstrumentID = Instruments.InstrumentID WHERE RelatedDocs.DocID = ? ORDER BY PrimaryID"
+                s = "Select RelatedDocs.DocID, RelatedDocs.RelatedDocNumber AS DocumentNumber, RelatedDocs.RelatedBook AS Book, RelatedDocs.RelatedPage AS Page, '' AS InstrumentName, PrimaryID FROM RelatedDocs WHERE RelatedDocs.DocID = ? AND RelatedDocs.RelatedDocID <= 0 UNION SELECT RelatedDocs.DocID, Documents.DocNumber, DocInstruments.Book, DocInstruments.Page, Instruments.Name AS InstrumentName, PrimaryID FROM RelatedDocs INNER JOIN Documents ON RelatedDocs.RelatedDocID = Documents.DocID LEFT JOIN DocInstruments ON Documents.DocID = DocInstruments.DocID AND DocInstruments.IsPrimary = <TRUE /> LEFT JOIN Instruments ON DocInstruments.InstrumentID = Instruments.InstrumentID WHERE RelatedDocs.DocID = ? ORDER BY PrimaryID"
                 Cmd.CommandText = SQLCompat(s)
                 ' OleDb binds ? placeholders by position, so the same DocID is added once for each
                 ' ? in the UNION.
@@ -91,7 +91,7 @@ Public Class rptTractIndexLglSize
 
                 ' This second query finds documents that list the current one as related. That is
                 ' the reverse of the first query.
-                s = "SELECT RelatedDocs.RelatedDocID AS DocID, Documents.DocNumber AS DocumentNumber, DocInstruments.Book, DocInstruments.Page, Instruments.Name as InstrumentName, PrimaryID FROM RelatedDocs INNER JOIN Documents ON RelatedDocs.DocID = Documents.DocID LEFT JOIN DocInstruments ON Documents.DocID = DocInstruments.DocID AND DocInstruments.IsPrimary = <TRUE /> INNER JOIN Instruments ON DocInstruments.InstrumentID = Instruments.InstrumentID WHERE RelatedDocs.RelatedDocID IN (?) ORDER BY PrimaryID"
+                s = "SELECT RelatedDocs.RelatedDocID AS DocID, Documents.DocNumber AS DocumentNumber, DocInstruments.Book, DocInstruments.Page, Instruments.Name as InstrumentName, PrimaryID FROM RelatedDocs INNER JOIN Documents ON RelatedDocs.DocID = Documents.DocID LEFT JOIN DocInstruments ON Documents.DocID = DocInstruments.DocID AND DocInstruments.IsPrimary = <TRUE /> LEFT JOIN Instruments ON DocInstruments.InstrumentID = Instruments.InstrumentID WHERE RelatedDocs.RelatedDocID IN (?) ORDER BY PrimaryID"
                 Cmd.CommandText = SQLCompat(s)
                 ' The command is reused, so the two parameters from the first query must be
                 ' cleared before binding this one.
