@@ -211,4 +211,39 @@ Public Class ReportsTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub TheDocumentReportShowsADocumentWithNoInstrumentAndItsCollateralAsTyped()
+        SelectFreshDatabase()
+        TestDatabase.Execute("INSERT INTO Documents (DocID, DocNumber, DepartmentID, RecordDateTime) VALUES (60, '2024-000060', 1, '2024-03-04')",
+                             "INSERT INTO Collateral (DocID, Year, Make, Notes) VALUES (60, '2019', 'FORD', 'O''BRIEN TRAILER')")
+        Dim report As New BrateNo.rptDocument
+
+        report.PrepareReport(60)
+
+        Dim detail = report.Sections("Detail")
+        Assert.Equal("2024-000060", TextOf(detail, "lblDocNum"))
+        Assert.Equal("2019 FORD O'BRIEN TRAILER", DirectCast(detail.Controls("txtCollateral"), TextBox).Text.Trim())
+    End Sub
+
+    <Fact>
+    Public Sub ScheduleBWrapsALegalWithNoSpaceInALineAtTheLineEnd()
+        SelectFreshDatabase()
+        modMain.AppOptions.SetOption("deed_class_bx", "1")
+        modMain.AppOptions.SetOption("bxLegalFormat", "[legal]")
+        Dim legal = "PT-NE1/4-SW1/4-SEC12-T45N-R3W-COMM-AT-SW-COR-TH-N-200FT-TH-E-300FT TO BEG"
+        TestDatabase.Execute("INSERT INTO Documents (DocID, DocNumber, DepartmentID, RecordDateTime) VALUES (70, '2024-000070', 1, '2024-03-04')",
+                             "INSERT INTO Legals (DocID, Legal, Sort) VALUES (70, '" & legal & "', 1)")
+        Dim documents As New DataTable
+        documents.Columns.Add("DocID", GetType(Integer))
+        documents.Rows.Add(70)
+        Dim report As New BrateNo.rptScheduleBx With {.DataSource = documents, .dtRecordDate = #3/4/2024#}
+        Dim detail = report.Sections("Detail1")
+        Dim printed As String = Nothing
+        AddHandler detail.BeforePrint, Sub() printed = DirectCast(detail.Controls("txtLegalsAll"), TextBox).Text
+
+        report.Run()
+
+        Assert.Equal(legal.Substring(0, 61) & "300FT TO BEG".PadRight(61), printed)
+    End Sub
+
 End Class
