@@ -368,7 +368,7 @@ Partial Public Class frmReceipt
                     ' Change comes back from the payment dialog as a negative row, kept as a refund in the
                     ' refund type chosen there.
                     cmd.CommandText = "INSERT INTO Transactions ([ReceiptID], [ReceiptItemID], [DocumentID], [AccountID], [Amount], [TransactionType], [PaymentType], [PaymentReference], [Void], [ReceiptVoid], CreatedDateStamp) VALUES (" & _
-                        iReceiptID & ", ?, ?, ?, ?, '" & If(part < 0, "Refund", If(item Is Nothing, "Payment", "Document")) & "', ?, ?, 0, 0, '" & Now & "')"
+                        iReceiptID & ", ?, ?, ?, ?, '" & If(part < 0, "Refund", If(item Is Nothing, "Payment", "Document")) & "', ?, ?, 0, 0, ?)"
                     cmd.Parameters.Clear()
                     cmd.Parameters.AddWithValue("@ReceiptItemID", If(item Is Nothing, DBNull.Value, item(0)))
                     cmd.Parameters.AddWithValue("@DocumentID", If(item Is Nothing, DBNull.Value, item(1)))
@@ -376,6 +376,7 @@ Partial Public Class frmReceipt
                     cmd.Parameters.AddWithValue("@Amount", part)
                     cmd.Parameters.AddWithValue("@PaymentType", dr("PaymentType") & "")
                     cmd.Parameters.AddWithValue("@PaymentReference", dr("Reference") & "")
+                    cmd.Parameters.AddWithValue("@CreatedDateStamp", Now)
                     cmd.ExecuteNonQuery()
                     cmd.Parameters.Clear()
                     If item IsNot Nothing Then item(3) = CDec(item(3)) - part
