@@ -195,7 +195,7 @@ Partial Public Class POAForm
                         "?, " & _
                         "?, " & _
                         "" & rID & ", " & _
-                        "'" & Now & "')"
+                        "?)"
 
                 objCmd.CommandText = SelectCommand
                 ' OleDb binds ? placeholders by position, not name, so these AddWithValue calls
@@ -204,6 +204,7 @@ Partial Public Class POAForm
                 ' Appending "" turns DBNull into an empty string.
                 objCmd.Parameters.AddWithValue("@PaymentType", dr("PaymentType") & "")
                 objCmd.Parameters.AddWithValue("@PaymentReference", dr("Reference") & "")
+                objCmd.Parameters.AddWithValue("@CreatedDateStamp", Now)
                 objCmd.ExecuteNonQuery()
                 ' Clearing here keeps stale parameters off later commands that have no
                 ' placeholders.
@@ -303,10 +304,11 @@ Partial Public Class POAForm
                                     "'" & "On Account" & "', " & _
                                     "" & "0, " & _
                                     "" & r("POAReceiptID") & ", " & _
-                                    "'" & Now & "')"
+                                    "?)"
                                 objCmd.CommandText = SelectCommand
                                 objCmd.Parameters.Clear()
                                 objCmd.Parameters.AddWithValue("@TransactionType", strCharge)
+                                objCmd.Parameters.AddWithValue("@CreatedDateStamp", Now)
                                 objCmd.ExecuteNonQuery()
                                 objCmd.Parameters.Clear()
                                 ' With >= an exact match leaves on_acct at 0, so the next charge
@@ -328,10 +330,11 @@ Partial Public Class POAForm
                                     "'" & "On Account" & "', " & _
                                     "" & "0, " & _
                                     "" & r("POAReceiptID") & ", " & _
-                                    "'" & Now & "')"
+                                    "?)"
                                 objCmd.CommandText = SelectCommand
                                 objCmd.Parameters.Clear()
                                 objCmd.Parameters.AddWithValue("@TransactionType", strCharge)
+                                objCmd.Parameters.AddWithValue("@CreatedDateStamp", Now)
                                 objCmd.ExecuteNonQuery()
                                 objCmd.Parameters.Clear()
                                 ' Only the part covered by this balance is written. The loop then
