@@ -189,6 +189,8 @@ Partial Public Class POAForm
         'record refund amount
         poaDataRow = _paymentsDataTable.Rows(0)
         refundAmount = CDec(poaDataRow("Amount"))
+        ' Each refund row below takes this time for its CreatedDateStamp (its one ? mark).
+        cmd.Parameters.AddWithValue("@CreatedDateStamp", Now)
 
         ' Spreads the refund over open POAs in the order returned. Example: refund 50 against
         ' balances 30 and 40 writes 30 to the first and 20 to the second. Any excess over the
@@ -202,7 +204,7 @@ Partial Public Class POAForm
                 amountToBeReceipted = refundAmount
 
                 strSql = "INSERT INTO Transactions ([ReceiptID], [Amount], [TransactionType], [PaymentType], [PaymentReference], [POAReceiptID], CreatedDateStamp) " & "VALUES (" & newReceiptId & ", " & _
-                    "" & amountToBeReceipted & ", " & "'ROA', " & "'" & SQLSafe(poaDataRow("PaymentType").ToString, False) & "', " & "'" & SQLSafe(poaDataRow("Reference").ToString, False) & "', " & "" & balanceDataRow("ReceiptID") & ", " & "'" & Now & "')"
+                    "" & amountToBeReceipted & ", " & "'ROA', " & "'" & SQLSafe(poaDataRow("PaymentType").ToString, False) & "', " & "'" & SQLSafe(poaDataRow("Reference").ToString, False) & "', " & "" & balanceDataRow("ReceiptID") & ", " & "?)"
                 cmd.CommandText = strSql
                 cmd.ExecuteNonQuery()
                 Exit For
@@ -214,7 +216,7 @@ Partial Public Class POAForm
             amountToBeReceipted = remainingBalance
 
             strSql = "INSERT INTO Transactions ([ReceiptID], [Amount], [TransactionType], [PaymentType], [PaymentReference], [POAReceiptID], CreatedDateStamp) " & "VALUES (" & newReceiptId & ", " & _
-                "" & amountToBeReceipted & ", " & "'ROA', " & "'" & SQLSafe(poaDataRow("PaymentType").ToString, False) & "', " & "'" & SQLSafe(poaDataRow("Reference").ToString, False) & "', " & "" & balanceDataRow("ReceiptID") & ", " & "'" & Now & "')"
+                "" & amountToBeReceipted & ", " & "'ROA', " & "'" & SQLSafe(poaDataRow("PaymentType").ToString, False) & "', " & "'" & SQLSafe(poaDataRow("Reference").ToString, False) & "', " & "" & balanceDataRow("ReceiptID") & ", " & "?)"
             cmd.CommandText = strSql
             cmd.ExecuteNonQuery()
 
