@@ -60,6 +60,26 @@ Public Class ReportWindowsTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub SalesReportShowsTheTownshipRangeAndSectionOfADocumentsOnlyLegal()
+        Using main = OpenMain()
+            TestDatabase.Execute("INSERT INTO Instruments (InstrumentID, Name, SalesReport) VALUES (5, 'WARRANTY DEED', 1)",
+                                 "INSERT INTO Documents (DocID, DocNumber, RecordDateTime) VALUES (1, '2024-000101', '2024-03-05 09:15:00')",
+                                 "INSERT INTO DocInstruments (DocID, InstrumentID, IsPrimary) VALUES (1, 5, 1)",
+                                 "INSERT INTO Legals (DocID, Sort, Twp, Rge, Sec) VALUES (1, 1, '6N', '10W', '12')")
+            Dim dialog = OpenFromMenu(Of BrateNo.frmSalesReport)(main, MenuItems.SalesReport)
+            OptionsTests.Find(Of BrateNo.CustomDatePicker)(dialog, "StartDatePicker").Text = "3/5/2024"
+            OptionsTests.Find(Of RadioButton)(dialog, "radJurisdiction").Checked = True
+            OptionsTests.Find(Of Button)(dialog, "btnPreview").PerformClick()
+
+            Dim texts = PreviewTexts(main, "Sales Report")
+            Assert.Contains("2024-000101", texts)
+            Assert.Contains("6N", texts)
+            Assert.Contains("10W", texts)
+            modMain.MainForm = Nothing
+        End Using
+    End Sub
+
     ''' <summary>A dBase table of the fields named (all character fields of the widths given) with its rows.</summary>
     Private Shared Sub WriteDbf(ByVal path As String, ByVal fields As (Name As String, Width As Integer)(), ParamArray rows As String()())
         Dim recordLength = 1 + fields.Sum(Function(f) f.Width)
