@@ -128,6 +128,16 @@ Public Module modMain
     End Function
 
     ''' <summary>
+    ''' The text up to its last space, or the whole text when it has none, as the schedule reports cut a
+    ''' legal back to a word.
+    ''' </summary>
+    Public Function CutToWord(ByVal sText As String) As String
+        Dim iSpace As Integer = sText.LastIndexOf(" ")
+        If iSpace >= 0 Then Return sText.Substring(0, iSpace)
+        Return sText
+    End Function
+
+    ''' <summary>
     ''' The support view of a receipt's transactions, in the main window.
     ''' </summary>
     Public Sub ShowSupportReceiptDetails(ByVal receiptId As Long, ByVal receiptType As Global.BrateNo.Common.Enums.ReceiptTypes)

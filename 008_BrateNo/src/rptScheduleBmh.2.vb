@@ -254,7 +254,7 @@ Partial Public Class rptScheduleBmh
                     If tempVal1.Length >= 61 Then
                         CurrentStr = tempVal1.Substring(0, 61)
                         tempVal2 = tempVal1.Substring(CurrentStr.Length, tempVal1.Length - CurrentStr.Length)
-                        tempVal3 = CurrentStr.Substring(0, If(CurrentStr.LastIndexOf(" ") >= 0, CurrentStr.LastIndexOf(" "), CurrentStr.Length))
+                        tempVal3 = CutToWord(CurrentStr)
                         CurrentStr = Trim(CurrentStr.Substring(tempVal3.Length, CurrentStr.Length - tempVal3.Length)) + tempVal2
                         tempVal1 = CurrentStr
                         ' Padding every line to exactly 61 keeps Printstring.Length a multiple of
@@ -272,7 +272,7 @@ Partial Public Class rptScheduleBmh
                 ' word boundary and marked with "...", and the see-attached notice is turned on.
                 intLenLeg1 = 0
                 strLeg3 = strLegal1.Substring(0, lenOfLine - 10)
-                strLeg3 = strLeg3.Substring(0, If(strLeg3.LastIndexOf(" ") >= 0, strLeg3.LastIndexOf(" "), strLeg3.Length)) + "..."
+                strLeg3 = CutToWord(strLeg3) + "..."
                 Printstring += strLeg3
                 blnSeeAttached = True
             End If
@@ -290,7 +290,7 @@ Partial Public Class rptScheduleBmh
                         If (tempVal1.Length >= 61) Then
                             CurrentStr = tempVal1.Substring(0, 61)
                             tempVal2 = tempVal1.Substring(CurrentStr.Length, tempVal1.Length - CurrentStr.Length)
-                            tempVal3 = CurrentStr.Substring(0, If(CurrentStr.LastIndexOf(" ") >= 0, CurrentStr.LastIndexOf(" "), CurrentStr.Length))
+                            tempVal3 = CutToWord(CurrentStr)
                             CurrentStr = Trim(CurrentStr.Substring(tempVal3.Length, CurrentStr.Length - tempVal3.Length)) + tempVal2
                             tempVal1 = CurrentStr
                             tempVal3 = tempVal3.PadRight(61, " ")
@@ -306,7 +306,7 @@ Partial Public Class rptScheduleBmh
                     ' "..." and spacing.
                     intLenLeg1 = 0
                     strLeg3 = strLegal2.Substring(0, lenOfLine - 6)
-                    strLeg3 = strLeg3.Substring(0, If(strLeg3.LastIndexOf(" ") >= 0, strLeg3.LastIndexOf(" "), strLeg3.Length)) + "..."
+                    strLeg3 = CutToWord(strLeg3) + "..."
                     Printstring += strLeg3
                     blnSeeAttached = True
                 End If
@@ -328,7 +328,7 @@ Partial Public Class rptScheduleBmh
                         If (tempVal1.Length >= 61) Then
                             CurrentStr = tempVal1.Substring(0, 61)
                             tempVal2 = tempVal1.Substring(CurrentStr.Length, tempVal1.Length - CurrentStr.Length)
-                            tempVal3 = CurrentStr.Substring(0, If(CurrentStr.LastIndexOf(" ") >= 0, CurrentStr.LastIndexOf(" "), CurrentStr.Length))
+                            tempVal3 = CutToWord(CurrentStr)
                             CurrentStr = Trim(CurrentStr.Substring(tempVal3.Length, CurrentStr.Length - tempVal3.Length)) + tempVal2
                             tempVal1 = CurrentStr
                             tempVal3 = tempVal3.PadRight(61, " ")
@@ -342,7 +342,7 @@ Partial Public Class rptScheduleBmh
                 Else
                     intLenLeg1 = 0
                     strLeg3 = strLegal3.Substring(0, lenOfLine - 6)
-                    strLeg3 = strLeg3.Substring(0, If(strLeg3.LastIndexOf(" ") >= 0, strLeg3.LastIndexOf(" "), strLeg3.Length)) + "..."
+                    strLeg3 = CutToWord(strLeg3) + "..."
                     Printstring += strLeg3
                     blnSeeAttached = True
                 End If
@@ -356,7 +356,7 @@ Partial Public Class rptScheduleBmh
         ' still unwritten. The tail is trimmed back to a space and ends with "...".
         If intLenLeg1 > 0 Then
             strLeg3 = Printstring.Substring(0, Printstring.Length - 6)
-            strLeg3 = strLeg3.Substring(0, If(strLeg3.LastIndexOf(" ") >= 0, strLeg3.LastIndexOf(" "), strLeg3.Length)) + "..."
+            strLeg3 = CutToWord(strLeg3) + "..."
             Printstring = strLeg3
             blnSeeAttached = True
         End If

@@ -487,12 +487,6 @@ doneAdding2:
 
     End Sub
 
-    Private Function CutToWord(ByVal sText As String) As String
-        Dim iSpace As Integer = sText.LastIndexOf(" ")
-        If iSpace >= 0 Then Return sText.Substring(0, iSpace)
-        Return sText
-    End Function
-
     Private Sub PageHeader1_Format(ByVal sender As Object, ByVal e As System.EventArgs) Handles PageHeader1.Format
   
     End Sub
