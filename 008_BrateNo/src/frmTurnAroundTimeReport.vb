@@ -374,12 +374,11 @@ Public Class frmTurnAroundTimeReport
 
         Try
             adLocal.Fill(tbl)
-        Catch
+        Finally
             adLocal.Dispose()
             cmdLocal.Dispose()
             cnLocal.Close()
             cnLocal.Dispose()
-            Throw
         End Try
         System.Windows.Forms.Application.DoEvents()
 
@@ -401,11 +400,6 @@ Public Class frmTurnAroundTimeReport
 
         tbl.TableName = "Documents"
         data.Tables.Add(tbl)
-
-        adLocal.Dispose()
-        cmdLocal.Dispose()
-        cnLocal.Close()
-        cnLocal.Dispose()
 
         Return data
 
@@ -505,12 +499,11 @@ Public Class frmTurnAroundTimeReport
 
         Try
             adLocal.Fill(tbl)
-        Catch
+        Finally
             adLocal.Dispose()
             cmdLocal.Dispose()
             cnLocal.Close()
             cnLocal.Dispose()
-            Throw
         End Try
         System.Windows.Forms.Application.DoEvents()
 
@@ -519,11 +512,6 @@ Public Class frmTurnAroundTimeReport
         tbl.TableName = "Documents"
 
         data.Tables.Add(tbl)
-
-        adLocal.Dispose()
-        cmdLocal.Dispose()
-        cnLocal.Close()
-        cnLocal.Dispose()
 
         Return data
 
@@ -615,12 +603,11 @@ Public Class frmTurnAroundTimeReport
 
         Try
             adLocal.Fill(tbl)
-        Catch
+        Finally
             adLocal.Dispose()
             cmdLocal.Dispose()
             cnLocal.Close()
             cnLocal.Dispose()
-            Throw
         End Try
         System.Windows.Forms.Application.DoEvents()
         tbl.Columns.Add("SummaryMonth")
@@ -650,11 +637,6 @@ Public Class frmTurnAroundTimeReport
         tbl.TableName = "Documents"
 
         data.Tables.Add(tbl)
-
-        adLocal.Dispose()
-        cmdLocal.Dispose()
-        cnLocal.Close()
-        cnLocal.Dispose()
 
         Return data
 
@@ -746,12 +728,11 @@ Public Class frmTurnAroundTimeReport
 
         Try
             adLocal.Fill(tbl)
-        Catch
+        Finally
             adLocal.Dispose()
             cmdLocal.Dispose()
             cnLocal.Close()
             cnLocal.Dispose()
-            Throw
         End Try
         System.Windows.Forms.Application.DoEvents()
         tbl.Columns.Add("SummaryMonth")
@@ -769,11 +750,6 @@ Public Class frmTurnAroundTimeReport
         tbl.TableName = "Documents"
 
         data.Tables.Add(tbl)
-
-        adLocal.Dispose()
-        cmdLocal.Dispose()
-        cnLocal.Close()
-        cnLocal.Dispose()
 
         Return data
 
