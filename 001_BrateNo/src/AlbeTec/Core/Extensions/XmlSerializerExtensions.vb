@@ -150,19 +150,13 @@ Public Module XmlSerializerExtensions
         ' The key is the type handle, so each runtime type gets one shared serializer.
         Dim serializer As XmlSerializer = Nothing
 
+        ' The lookup and the add share one lock, so no thread reads the dictionary while another
+        ' adds to it, and two threads that both miss cannot add the same key.
         SyncLock XmlSerializerExtensions.MsSerializers
-        If Not XmlSerializerExtensions.MsSerializers.TryGetValue(type.TypeHandle, serializer) Then
-
-            SyncLock XmlSerializerExtensions.MsSerializers
-
-                ' The second lookup inside the lock stops two threads that both missed from adding
-                ' the same key, which Dictionary.Add would reject.
-                If Not XmlSerializerExtensions.MsSerializers.TryGetValue(type.TypeHandle, serializer) Then
-                    serializer = New XmlSerializer(type)
-                    XmlSerializerExtensions.MsSerializers.Add(type.TypeHandle, serializer)
-                End If
-            End SyncLock
-        End If
+            If Not XmlSerializerExtensions.MsSerializers.TryGetValue(type.TypeHandle, serializer) Then
+                serializer = New XmlSerializer(type)
+                XmlSerializerExtensions.MsSerializers.Add(type.TypeHandle, serializer)
+            End If
         End SyncLock
 
         Return serializer
