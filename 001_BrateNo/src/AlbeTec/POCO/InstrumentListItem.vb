@@ -136,7 +136,8 @@ Namespace AlbeTec.POCO
             Dim hash17 = AllowInERecording.GetHashCode
             Dim hash18 = If(String.IsNullOrEmpty(ERecordingSchema), 0, ERecordingSchema.GetHashCode)
             Dim hash19 = MortgageRegistrationReport.GetHashCode
-            ' InstrumentID and InstrumentGroupIds are not part of Equals, so they stay out of the hash.
+            ' InstrumentID, InstrumentGroupIds and ShowBusinessRegistrationTab are not part of Equals, so
+            ' they stay out of the hash.
             Dim hash20 = PT55Report.GetHashCode
             Dim hash21 = ShowMainTab.GetHashCode
             Dim hash22 = ShowFeesTab.GetHashCode
@@ -148,7 +149,6 @@ Namespace AlbeTec.POCO
             Dim hash28 = ShowBirthTab.GetHashCode
             Dim hash29 = ShowDeathTab.GetHashCode
             Dim hash30 = ShowConcealedPistolLicenseTab.GetHashCode
-            Dim hash31 = 0
             Dim hash32 = LienSearchReport.GetHashCode
             Dim hash33 = SalesReport.GetHashCode
             Dim hash34 = SalesReport.GetHashCode
@@ -167,7 +167,7 @@ Namespace AlbeTec.POCO
                    hash21 Xor hash22 Xor hash23 Xor
                    hash24 Xor hash25 Xor hash26 Xor
                    hash27 Xor hash28 Xor hash29 Xor
-                   hash30 Xor hash31 Xor hash32 Xor
+                   hash30 Xor hash32 Xor
                    hash33 Xor hash34 Xor hash35 Xor
                    hash36 Xor hash37 Xor hash38
 

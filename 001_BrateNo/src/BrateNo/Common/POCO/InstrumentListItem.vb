@@ -183,9 +183,8 @@ Public Class InstrumentListItem
         Dim hExportToIDoc As Integer = ExportToIDoc.GetHashCode()
         Dim hAllowInERecording As Integer = AllowInERecording.GetHashCode()
         Dim hERecordingSchemaID As Integer = If(String.IsNullOrEmpty(ERecordingSchema), 0, ERecordingSchema.GetHashCode())
-        Dim hInstrumentID As Integer = 0
-        ' Equals ignores the group Ids, so they contribute 0.
-        Dim hInstrumentGroupIds As Integer = 0
+        ' InstrumentID, InstrumentGroupIds and ShowBusinessRegistrationTab are not part of Equals, so
+        ' they stay out of the hash.
         Dim hShowMainTab As Integer = ShowMainTab.GetHashCode()
         Dim hShowFeesTab As Integer = ShowFeesTab.GetHashCode()
         Dim hShowRelatingTab As Integer = ShowRelatingTab.GetHashCode()
@@ -196,7 +195,6 @@ Public Class InstrumentListItem
         Dim hShowBirthTab As Integer = ShowBirthTab.GetHashCode()
         Dim hShowDeathTab As Integer = ShowDeathTab.GetHashCode
         Dim hShowConcealedPistolLicenseTab As Integer = ShowConcealedPistolLicenseTab.GetHashCode()
-        Dim hShowBusinessRegistrationTab As Integer = 0
         Dim hLienSearchReport As Integer = LienSearchReport.GetHashCode()
         Dim hSalesReport As Integer = SalesReport.GetHashCode()
         Dim hMortgageRegReport As Integer = SalesReport.GetHashCode()
@@ -212,10 +210,10 @@ Public Class InstrumentListItem
         Return hInstrumentName Xor hActive Xor hBookType Xor hIsDocumentType Xor hReceiptItemOnly Xor hInstrumentCode _
             Xor hGrantorLabel Xor hGranteeLabel Xor hUseInstrumentsLabelDefinitions Xor
             hPrimaryDocumentLabel Xor hSecondaryDocumentLabel Xor hCustomFieldGroupId Xor hWorkflowSchemaID Xor
-            hCanRelease Xor hRestrictFromPublic Xor hExportToIDoc Xor hAllowInERecording Xor hERecordingSchemaID Xor hInstrumentID Xor hInstrumentGroupIds Xor hShowMainTab Xor hShowFeesTab Xor
+            hCanRelease Xor hRestrictFromPublic Xor hExportToIDoc Xor hAllowInERecording Xor hERecordingSchemaID Xor hShowMainTab Xor hShowFeesTab Xor
             hShowRelatingTab Xor
             hShowLegalsTab Xor hShowExtendedTab Xor hShowAssessorNumbersTab Xor hShowCollateralTab Xor
-            hShowBirthTab Xor hShowDeathTab Xor hShowConcealedPistolLicenseTab Xor hShowBusinessRegistrationTab Xor
+            hShowBirthTab Xor hShowDeathTab Xor hShowConcealedPistolLicenseTab Xor
             hLienSearchReport Xor hSalesReport Xor hMortgageRegReport Xor hPT55Report Xor hPT55StateDeedTypeId Xor haBusinessRegistrationFormFormatId Xor haBusinessRegistrationRenewalFormFormatId Xor haConcealedPistolLicenseRenewalFormatId
     End Function
 
