@@ -130,7 +130,6 @@ Public Module AWSHelper
                     Loop
                 End If
             End Using
-            httpClient.Dispose()
             Return responseMessage
         End Using
         End Using
