@@ -87,14 +87,14 @@ Public Class EditFeeStructure
     End Sub
 
     Private Sub _FormLoadingBackgroundWorker_RunWorkerCompleted(ByVal sender As Object, ByVal e As RunWorkerCompletedEventArgs)
-        ' Result is the exception when DoWork caught one; it is shown here, on the UI thread, and
-        ' the department combo then stays empty.
-        Dim departments As List(Of StandardComboBoxItem) = TryCast(e.Result, List(Of StandardComboBoxItem))
+        ' A failed load arrives in e.Error; it is shown here, on the UI thread, and the department
+        ' combo then stays empty.
+        Dim departments As List(Of StandardComboBoxItem) = If(e.Error Is Nothing, TryCast(e.Result, List(Of StandardComboBoxItem)), Nothing)
 
         If (departments IsNot Nothing) Then
             _LoadInstrumentTypeFields(departments)
-        ElseIf TypeOf e.Result Is Exception Then
-            MessageBox.Show("The departments could not be loaded." & Environment.NewLine & CType(e.Result, Exception).Message)
+        ElseIf e.Error IsNot Nothing Then
+            MessageBox.Show("The departments could not be loaded." & Environment.NewLine & e.Error.Message)
         End If
 
         RemoveHandler _formLoadingBackgroundWorker.DoWork, AddressOf _FormLoadingBackgroundWorker_DoWork
@@ -102,17 +102,13 @@ Public Class EditFeeStructure
     End Sub
 
     Private Sub _FormLoadingBackgroundWorker_DoWork(ByVal sender As Object, ByVal e As DoWorkEventArgs)
-        Try
-            Dim departmentService As New DepartmentService(SqlConnectionString)
-            Dim departmentCriteria = New DepartmentCriteria()
-            departmentCriteria.UserId = CurrentUser.UserID()
-            departmentCriteria.IncludeAdditionalItemFirst = True
-            departmentCriteria.AdditionalFirstItemText = String.Empty
-            Dim departments = departmentService.GetDepartmentsForSelection(departmentCriteria)
-            e.Result = departments
-        Catch ex As Exception
-            e.Result = ex
-        End Try
+        Dim departmentService As New DepartmentService(SqlConnectionString)
+        Dim departmentCriteria = New DepartmentCriteria()
+        departmentCriteria.UserId = CurrentUser.UserID()
+        departmentCriteria.IncludeAdditionalItemFirst = True
+        departmentCriteria.AdditionalFirstItemText = String.Empty
+        Dim departments = departmentService.GetDepartmentsForSelection(departmentCriteria)
+        e.Result = departments
     End Sub
 
     Private Sub ButtonAddFee_Click(ByVal sender As Object, ByVal e As EventArgs) Handles ButtonAddFee.Click

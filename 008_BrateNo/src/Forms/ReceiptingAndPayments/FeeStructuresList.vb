@@ -58,7 +58,7 @@ Public Class FeeStructuresList
 #Region "Background Worker Operations"
 
     Private Sub _FormLoadingBackgroundWorker_RunWorkerCompleted(ByVal sender As Object, ByVal e As RunWorkerCompletedEventArgs)
-        Dim feeStructureListInitializationInfo As FeeStructuresListInitializationInfo = TryCast(e.Result, FeeStructuresListInitializationInfo)
+        Dim feeStructureListInitializationInfo As FeeStructuresListInitializationInfo = If(e.Error Is Nothing, TryCast(e.Result, FeeStructuresListInitializationInfo), Nothing)
         If feeStructureListInitializationInfo IsNot Nothing Then
             Me.GridControlFeeStructures.DataSource = feeStructureListInitializationInfo.FeeStructures
             Me.GridViewFeeStructures.BestFitColumns()
@@ -66,9 +66,8 @@ Public Class FeeStructuresList
             Me.GridViewFeeInputs.BestFitColumns()
             _feeInputInitializationInfo = feeStructureListInitializationInfo.FeeInputInputInitializationInfo
         End If
-        Dim loadException As Exception = TryCast(e.Result, Exception)
-        If loadException IsNot Nothing Then
-            MessageBox.Show(String.Format("Exception Occurred: {0}", loadException.ToString()), "Fee Structures", MessageBoxButtons.OK, MessageBoxIcon.Error)
+        If e.Error IsNot Nothing Then
+            MessageBox.Show(String.Format("Exception Occurred: {0}", e.Error.ToString()), "Fee Structures", MessageBoxButtons.OK, MessageBoxIcon.Error)
             Me.ButtonAddFeeStructure.Enabled = False
             Me.ButtonAddFeeInput.Enabled = False
         End If
@@ -79,8 +78,8 @@ Public Class FeeStructuresList
     End Sub
 
     ''' <summary>
-    ''' Runs on a worker thread. On failure the exception is passed on as the result, so
-    ''' RunWorkerCompleted reports it, the grids stay unbound and
+    ''' Runs on a worker thread. On failure the exception is passed on to RunWorkerCompleted in
+    ''' e.Error, which reports it, the grids stay unbound and
     ''' _feeInputInitializationInfo stays Nothing.
     ''' </summary>
     Private Sub _FormLoadingBackgroundWorker_DoWork(ByVal sender As Object, ByVal e As DoWorkEventArgs)
@@ -91,7 +90,7 @@ Public Class FeeStructuresList
 
             'Failed to load info - gracefully fail and keep app running
             RemoveHandler _formLoadingBackgroundWorker.DoWork, AddressOf _FormLoadingBackgroundWorker_DoWork
-            e.Result = ex
+            Throw
         End Try
     End Sub
 
