@@ -79,8 +79,7 @@ Public Module XmlSerializerExtensions
         ms.Position = 0
 
         ' StreamReader detects the encoding from the bytes written above.
-        Dim reader As StreamReader = New StreamReader(ms)
-        Return reader.ReadToEnd()
+        Return New StreamReader(ms).ReadToEnd()
     End Function
 
     ''' <summary>

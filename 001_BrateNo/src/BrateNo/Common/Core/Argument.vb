@@ -10,16 +10,14 @@ Public Module Argument
     <Extension()>
     Public Sub IsNotNull(objectToCheck As Object, objectName As String)
         If IsNothing(objectToCheck) Then
-            Dim message = String.Format("{0} cannot be empty.", objectName)
-            Throw New ArgumentException(message)
+            Throw New ArgumentException(String.Format("{0} cannot be empty.", objectName))
         End If
     End Sub
 
     <Extension()>
     Public Sub IsNotNullOrWhiteSpace(stringToCheck As String, fieldName As String)
         If String.IsNullOrWhiteSpace(stringToCheck) Then
-            Dim message = String.Format("{0} cannot be empty.", fieldName)
-            Throw New ArgumentException(message)
+            Throw New ArgumentException(String.Format("{0} cannot be empty.", fieldName))
         End If
     End Sub
 
@@ -27,8 +25,7 @@ Public Module Argument
         ' IsNumeric(Nothing) is False, so a null value throws here. OrElse skips the comparison
         ' that would otherwise yield Nothing.
         If Not IsNumeric(numberToCheck) OrElse numberToCheck <= 0 Then
-            Dim message = String.Format("{0} must not be null and must be greater than zero.", fieldName)
-            Throw New ArgumentException(message)
+            Throw New ArgumentException(String.Format("{0} must not be null and must be greater than zero.", fieldName))
         End If
     End Sub
 
@@ -36,8 +33,7 @@ Public Module Argument
         ' CInt rounds to even, so "0.4" and "0.5" fail while "0.6" passes as 1. Text beyond the
         ' Integer range throws OverflowException instead of ArgumentException.
         If IsNothing(numberToCheck) OrElse Not IsNumeric(numberToCheck) OrElse CInt(numberToCheck) <= 0 Then
-            Dim message = String.Format("{0} must not be null, must be a number and must be greater than zero.", fieldName)
-            Throw New ArgumentException(message)
+            Throw New ArgumentException(String.Format("{0} must not be null, must be a number and must be greater than zero.", fieldName))
         End If
     End Sub
 

@@ -116,13 +116,13 @@ Namespace BrateNo.Common.ReportCriteriaForms
 
             ' Whitespace-only document numbers count as unset.
             If Not String.IsNullOrWhiteSpace(Me.DocumentNumberFrom) AndAlso Not String.IsNullOrWhiteSpace(Me.DocumentNumberTo) Then
-                listing &= delimiter & "Document number between " & CStr(Me.DocumentNumberFrom) & " and " & CStr(Me.DocumentNumberTo)
+                listing &= delimiter & "Document number between " & Me.DocumentNumberFrom & " and " & Me.DocumentNumberTo
                 delimiter = "; "
             ElseIf Not String.IsNullOrWhiteSpace(Me.DocumentNumberFrom) Then
-                listing &= delimiter & "Document number after " & CStr(Me.DocumentNumberFrom)
+                listing &= delimiter & "Document number after " & Me.DocumentNumberFrom
                 delimiter = "; "
             ElseIf Not String.IsNullOrWhiteSpace(Me.DocumentNumberTo) Then
-                listing &= delimiter & "Document number before " & CStr(Me.DocumentNumberTo)
+                listing &= delimiter & "Document number before " & Me.DocumentNumberTo
                 delimiter = "; "
             End If
 
