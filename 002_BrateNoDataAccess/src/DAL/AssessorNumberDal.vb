@@ -140,8 +140,7 @@ Public Class AssessorNumberDal
 
     Private Function _GetAssessorEntity(assessorNumberId As Integer, dbContext As BrateNoDataContext) As AssessorNumberEntity
         ' Returns Nothing when no row has this ID.
-        Dim an = dbContext.AssessorNumberEntities.SingleOrDefault(Function(a) a.AssessorId = assessorNumberId)
-        Return an
+        Return dbContext.AssessorNumberEntities.SingleOrDefault(Function(a) a.AssessorId = assessorNumberId)
     End Function
 
 End Class

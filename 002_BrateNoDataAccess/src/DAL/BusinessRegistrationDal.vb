@@ -46,13 +46,13 @@ Public Class BusinessRegistrationDal
     ''' GetBusinessRegistrationIdByDocumentId
     ''' </summary>
     Public Function GetBusinessRegistrationIdByDocumentId(ByVal documentId As Integer) As Integer
-        Dim xVar As Integer
+        Dim businessRegistrationId As Integer
         Using dbContext As New BrateNoDataContext(_connectionString)
             ' SingleOrDefault gives 0 when no registration has this document id, and throws when
             ' more than one does.
-            xVar = dbContext.BusinessRegistrationEntities.Where(Function(busRegEntity) busRegEntity.DocumentID = documentId).Select(Function(busRegEntity) busRegEntity.BusinessRegistrationID).SingleOrDefault()
+            businessRegistrationId = dbContext.BusinessRegistrationEntities.Where(Function(busRegEntity) busRegEntity.DocumentID = documentId).Select(Function(busRegEntity) busRegEntity.BusinessRegistrationID).SingleOrDefault()
         End Using
-        Return xVar
+        Return businessRegistrationId
     End Function
 
     Private Sub _AddRegistration(ByVal newRegistration As BusinessRegistrationEntity, ByVal dbContext As BrateNoDataContext)

@@ -154,8 +154,7 @@ Namespace DAL
 
         Public Function GetCustomFieldsForGroup(fieldGroupId As Integer) As List(Of CustomFieldEntity)
             Using uow As New BrateNoDataContext(_connectionString)
-                Dim results = (From cf In uow.CustomFieldEntities Where cf.FieldGroupId = fieldGroupId Select cf).ToList()
-                Return results
+                Return (From cf In uow.CustomFieldEntities Where cf.FieldGroupId = fieldGroupId Select cf).ToList()
             End Using
         End Function
         Public Function GetCustomFieldsGroupList() As List(Of CustomFieldGroup)

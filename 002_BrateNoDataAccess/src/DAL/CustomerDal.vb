@@ -153,8 +153,7 @@ Namespace DAL
                         .POAReceiptId = grouping.Key.PoaReceiptId
                     })
 
-                Dim openPoas = poaGroups.Where(Function(r) r.Balance <> 0).ToList
-                Return openPoas
+                Return poaGroups.Where(Function(r) r.Balance <> 0).ToList
             End Using
 
         End Function
@@ -183,9 +182,7 @@ Namespace DAL
 
                 Dim outstandingTransactions = (From r In transactionAmountResults
                                                Where r.Amount < 0)
-                Dim outstandingTransactionSum = outstandingTransactions.Sum(Function(r) r.Amount)
-
-                Return outstandingTransactionSum
+                Return outstandingTransactions.Sum(Function(r) r.Amount)
             End Using
         End Function
 
@@ -303,15 +300,12 @@ Namespace DAL
         Public Function IsDebitCustomer(ByVal customerId As Integer, Optional ByVal outsideContext As Data.BrateNoDataContext = Nothing) As Boolean
             If outsideContext Is Nothing Then
                 Using db = New Data.BrateNoDataContext(_connectionString)
-                    Dim isDebit = db.CustomerEntities.Any(Function(c) c.CustomerId = customerId AndAlso
+                    Return db.CustomerEntities.Any(Function(c) c.CustomerId = customerId AndAlso
                                  c.Debit.HasValue AndAlso c.Debit.Value)
-
-                    Return isDebit
                 End Using
             Else
-                Dim isDebit = outsideContext.CustomerEntities.Any(Function(c) c.CustomerId = customerId AndAlso
+                Return outsideContext.CustomerEntities.Any(Function(c) c.CustomerId = customerId AndAlso
                                  c.Debit.HasValue AndAlso c.Debit.Value)
-                Return isDebit
             End If
 
         End Function
@@ -390,8 +384,7 @@ Namespace DAL
                                       Select New POCO.CustomerLookup() With {.EmailAddress = userEmails.EmailAddress, .LastUsedDate = userEmails.LastUsedDateTime, .Name = ""}
 
                 Dim availableCustomerEmails = customerEmails.Union(otherUserEmails).OrderBy(Function(customer) customer.EmailAddress)
-                Dim results = availableCustomerEmails.ToList()
-                Return results
+                Return availableCustomerEmails.ToList()
             End Using
         End Function
         <ExcludeFromCodeCoverage(ExcludeFromCodeCoverageReasons.Integration)>

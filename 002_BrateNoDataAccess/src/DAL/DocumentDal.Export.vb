@@ -69,8 +69,8 @@ Partial Public Class DocumentDal
                 .DocumentId = document.DocumentId,
                 .DocumentNumber = document.DocumentNumber,
                 .RecordDate = document.DateRecorded,
-                .FirstGrantor = parties.Where(Function(party) party.PartyType = 1).Select(Function(party) party.PartyName).FirstOrDefault(),
-                .FirstGrantee = parties.Where(Function(party) party.PartyType = 2).Select(Function(party) party.PartyName).FirstOrDefault(),
+                .FirstGrantor = parties.Where(Function(party) party.PartyType = PartyTypes.Grantor).Select(Function(party) party.PartyName).FirstOrDefault(),
+                .FirstGrantee = parties.Where(Function(party) party.PartyType = PartyTypes.Grantee).Select(Function(party) party.PartyName).FirstOrDefault(),
                 .NumberOfImages = context.ImageEntities.Count(Function(image) image.DocumentId = documentId),
                 .DepartmentName = context.DepartmentEntities.Where(Function(department) department.DepartmentId = document.DepartmentId).Select(Function(department) department.DepartmentName).FirstOrDefault()
             }
@@ -278,8 +278,8 @@ Partial Public Class DocumentDal
             Dim parties = context.PartyEntities.Where(Function(party) documentIds.Contains(party.DocumentId)).OrderBy(Function(party) party.SortOrder).ToList()
             For Each result In results
                 Dim documentId = result.DocumentId
-                result.FirstGrantor = parties.Where(Function(party) party.DocumentId = documentId AndAlso party.PartyType = 1).Select(Function(party) party.PartyName).FirstOrDefault()
-                result.FirstGrantee = parties.Where(Function(party) party.DocumentId = documentId AndAlso party.PartyType = 2).Select(Function(party) party.PartyName).FirstOrDefault()
+                result.FirstGrantor = parties.Where(Function(party) party.DocumentId = documentId AndAlso party.PartyType = PartyTypes.Grantor).Select(Function(party) party.PartyName).FirstOrDefault()
+                result.FirstGrantee = parties.Where(Function(party) party.DocumentId = documentId AndAlso party.PartyType = PartyTypes.Grantee).Select(Function(party) party.PartyName).FirstOrDefault()
             Next
             Return results
         End Using

@@ -278,7 +278,7 @@ Namespace DAL
                             eventLogEntity.Details = ex.Message
                             ' Same ItemType and ItemId as the EventLog update near the end, so
                             ' these rows are also touched there.
-                            eventLogEntity.ItemType = 2
+                            eventLogEntity.ItemType = EventItemTypes.Document
                             eventLogEntity.ItemId = documentId
                             eventLogEntity.UserId = currentUserId
                             eventLogEntity.Workstation = machineName

@@ -14,7 +14,7 @@ Namespace DAL
                     Return 0
                 End If
                 Return (From task In context.WorkflowTaskEntities
-                        Where task.Type = 2
+                        Where task.Type = Common.Enums.WorkflowTaskTypes.eQueues
                         Order By task.ReportSort
                         Select task.TaskId).FirstOrDefault()
             End Using

@@ -50,7 +50,7 @@ Public Class EventLogDal
 
         Using dbContext = New BrateNoDataContext(_connectionString)
             Dim eventLogEntries = (From eventLogentity In dbContext.EventLogEntities Where
-                                  eventLogentity.ItemId = itemId And eventLogentity.ItemType = 5 And
+                                  eventLogentity.ItemId = itemId And eventLogentity.ItemType = EventItemTypes.MarriageLicense And
                                   eventLogentity.Title.Contains("License Exported") Order By eventLogentity.EntryId Descending Select eventLogEntity).FirstOrDefault
             If eventLogEntries IsNot Nothing Then
                 entryDateTime = eventLogEntries.EventDateTime
@@ -112,7 +112,7 @@ Public Class EventLogDal
             If eventLogUnderFirstItemTypeOfDocument IsNot Nothing Then
                 ' Only an ItemType 2 anchor is reset, but later ItemType 2 entries are removed
                 ' whatever the anchor's type.
-                If eventLogUnderFirstItemTypeOfDocument.ItemType = 2 Then
+                If eventLogUnderFirstItemTypeOfDocument.ItemType = EventItemTypes.Document Then
                     eventLogUnderFirstItemTypeOfDocument.EventDateTime = Nothing
                     eventLogUnderFirstItemTypeOfDocument.Workstation = Nothing
                     eventLogUnderFirstItemTypeOfDocument.WorkflowTaskId = workflowTaskAssignedFrom
@@ -120,7 +120,7 @@ Public Class EventLogDal
                 End If
                 Dim list =
                     (From eventLogEntity In dbContext.EventLogEntities _
-                     Where eventLogEntity.ItemId = documentId And eventLogEntity.ItemType = 2 And eventLogEntity.EntryId > lastEventLogId Select eventLogEntity).ToList
+                     Where eventLogEntity.ItemId = documentId And eventLogEntity.ItemType = EventItemTypes.Document And eventLogEntity.EntryId > lastEventLogId Select eventLogEntity).ToList
                 If list.Any Then
                     dbContext.EventLogEntities.RemoveRange(list)
                     dbContext.SaveChanges()
@@ -133,7 +133,7 @@ Public Class EventLogDal
         Using dbContext = New BrateNoDataContext(_connectionString)
             ' The newest entry for the task is the one rewound to. Entries of other item types are
             ' left untouched.
-            Dim logEntryForTask = (From eventLogEntity In dbContext.EventLogEntities Where eventLogEntity.ItemId = itemId And eventLogEntity.ItemType = 2 And eventLogEntity.WorkflowTaskId.Value = taskId.Value
+            Dim logEntryForTask = (From eventLogEntity In dbContext.EventLogEntities Where eventLogEntity.ItemId = itemId And eventLogEntity.ItemType = EventItemTypes.Document And eventLogEntity.WorkflowTaskId.Value = taskId.Value
                                    Order By eventLogEntity.EntryId Descending Select eventLogEntity).FirstOrDefault
             If logEntryForTask IsNot Nothing Then
                 logEntryForTask.EventDateTime = Nothing
@@ -144,7 +144,7 @@ Public Class EventLogDal
                 ' Everything of ItemType 2 logged after the rewound entry is deleted, so the task
                 ' can be done again.
                 Dim list =
-                        (From eventLogEntity In dbContext.EventLogEntities Where eventLogEntity.ItemId = itemId And eventLogEntity.ItemType = 2 And eventLogEntity.EntryId > logEntryForTask.EntryId Select eventLogEntity).ToList
+                        (From eventLogEntity In dbContext.EventLogEntities Where eventLogEntity.ItemId = itemId And eventLogEntity.ItemType = EventItemTypes.Document And eventLogEntity.EntryId > logEntryForTask.EntryId Select eventLogEntity).ToList
                 If list.Any Then
                     dbContext.EventLogEntities.RemoveRange(list)
                     dbContext.SaveChanges()

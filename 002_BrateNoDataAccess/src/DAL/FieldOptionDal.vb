@@ -21,15 +21,13 @@ Namespace DAL
 			Using dbContext As New BrateNoDataContext(_connectionString)
 				' Filtering and ordering run in the database. A form with no options yields an
 				' empty list.
-				Dim fieldOptions = dbContext.FieldOptionEntities.
+				Return dbContext.FieldOptionEntities.
 				Where(Function(fieldOptionEntity) fieldOptionEntity.FormID = formID).OrderBy(Function(fieldOptionEntity) fieldOptionEntity.SortOrder).
 				Select(Function(fieldOptionEntity) New Common.POCO.FieldOption() With {
 					.FieldID = fieldOptionEntity.FieldID,
 					.FormID = fieldOptionEntity.FormID,
 					.FieldName = fieldOptionEntity.FieldName,
 					.TabStop = fieldOptionEntity.TabStop}).ToList
-
-				Return fieldOptions
 			End Using
 		End Function
 

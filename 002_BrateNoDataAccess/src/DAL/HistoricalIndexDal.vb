@@ -88,9 +88,7 @@ Namespace DAL
     result = Nothing
 
     ' Returns Nothing when no listing has this id.
-    Dim query = (From hie In context.HistoricalIndexListingEntities Where hie.HistoricalIndexListingId = historicalIndexId Select hie.Name).SingleOrDefault()
-
-    result = query
+    result = (From hie In context.HistoricalIndexListingEntities Where hie.HistoricalIndexListingId = historicalIndexId Select hie.Name).SingleOrDefault()
    End Using
 
    Return result
@@ -99,9 +97,7 @@ Namespace DAL
   <ExcludeFromCodeCoverage(ExcludeFromCodeCoverageReasons.LogicUseless)>
   Public Function GetImageEntity(ByVal imageID As Integer) As HistoricalIndexImageEntity
    Using context = New BrateNoDataContext(_connectionString)
-    Dim query = (From ie In context.HistoricalIndexImageEntities Where imageID = ie.HistoricalIndexImageId Select ie).SingleOrDefault()
-
-    Return query
+    Return (From ie In context.HistoricalIndexImageEntities Where imageID = ie.HistoricalIndexImageId Select ie).SingleOrDefault()
    End Using
   End Function
 
@@ -120,9 +116,7 @@ Namespace DAL
   ''' </summary>
   Public Function GetParentId(ByVal historicalIndexId As Integer) As Integer?
    Using context = New BrateNoDataContext(_connectionString)
-    Dim query = (From historicalIndexListingEntity In context.HistoricalIndexListingEntities Where historicalIndexListingEntity.HistoricalIndexListingId = historicalIndexId Select historicalIndexListingEntity.ParentId).SingleOrDefault()
-
-    Return query
+    Return (From historicalIndexListingEntity In context.HistoricalIndexListingEntities Where historicalIndexListingEntity.HistoricalIndexListingId = historicalIndexId Select historicalIndexListingEntity.ParentId).SingleOrDefault()
    End Using
   End Function
 
@@ -149,13 +143,13 @@ Namespace DAL
   <ExcludeFromCodeCoverage(ExcludeFromCodeCoverageReasons.LogicUseless)>
   Public Sub UpdateRemovedFlag(ByVal historicalIndexId As Integer, ByVal removed As Boolean)
    Using context = New BrateNoDataContext(_connectionString)
-    Dim query = (From historicalIndexListingEntity In context.HistoricalIndexListingEntities Where historicalIndexListingEntity.HistoricalIndexListingId = historicalIndexId Select historicalIndexListingEntity).SingleOrDefault()
+    Dim listing = (From historicalIndexListingEntity In context.HistoricalIndexListingEntities Where historicalIndexListingEntity.HistoricalIndexListingId = historicalIndexId Select historicalIndexListingEntity).SingleOrDefault()
 
-    If query IsNot Nothing Then
+    If listing IsNot Nothing Then
      ' Removed only flags the row, and the row stays in the table. GetHistoricalIndexEntities
      ' hides it unless IncludeRemoved is set.
-     query.Removed = removed
-     query.LastModifiedDateTime = Now
+     listing.Removed = removed
+     listing.LastModifiedDateTime = Now
 
      context.SaveChanges()
     End If
@@ -165,13 +159,13 @@ Namespace DAL
   <ExcludeFromCodeCoverage(ExcludeFromCodeCoverageReasons.LogicUseless)>
   Public Sub UpdateRestrictedFlag(historicalIndexId As Integer, isPrivate As Boolean)
    Using context = New BrateNoDataContext(_connectionString)
-    Dim query = (From historicalIndexListingEntity In context.HistoricalIndexListingEntities Where historicalIndexListingEntity.HistoricalIndexListingId = historicalIndexId Select historicalIndexListingEntity).SingleOrDefault()
+    Dim listing = (From historicalIndexListingEntity In context.HistoricalIndexListingEntities Where historicalIndexListingEntity.HistoricalIndexListingId = historicalIndexId Select historicalIndexListingEntity).SingleOrDefault()
 
-    If query IsNot Nothing Then
+    If listing IsNot Nothing Then
      ' After this call Restricted is never Null for the row, so it no longer falls under the
      ' Null-means-unrestricted rule.
-     query.Restricted = isPrivate
-     query.LastModifiedDateTime = Now
+     listing.Restricted = isPrivate
+     listing.LastModifiedDateTime = Now
 
      context.SaveChanges()
     End If
@@ -181,11 +175,11 @@ Namespace DAL
   <ExcludeFromCodeCoverage(ExcludeFromCodeCoverageReasons.LogicUseless)>
   Public Sub UpdateHistoricalIndexItemName(historicalIndexId As Integer, name As String)
    Using context = New BrateNoDataContext(_connectionString)
-    Dim query = (From historicalIndexListingEntity In context.HistoricalIndexListingEntities Where historicalIndexListingEntity.HistoricalIndexListingId = historicalIndexId Select historicalIndexListingEntity).SingleOrDefault()
+    Dim listing = (From historicalIndexListingEntity In context.HistoricalIndexListingEntities Where historicalIndexListingEntity.HistoricalIndexListingId = historicalIndexId Select historicalIndexListingEntity).SingleOrDefault()
 
-    If query IsNot Nothing Then
-     query.Name = name
-     query.LastModifiedDateTime = Now
+    If listing IsNot Nothing Then
+     listing.Name = name
+     listing.LastModifiedDateTime = Now
 
      context.SaveChanges()
     End If
@@ -198,10 +192,10 @@ Namespace DAL
   ''' </summary>
   Public Sub UpdateHistoricalIndexLastModified(historicalIndexId As Integer)
    Using context = New BrateNoDataContext(_connectionString)
-    Dim query = (From historicalIndexListingEntity In context.HistoricalIndexListingEntities Where historicalIndexListingEntity.HistoricalIndexListingId = historicalIndexId Select historicalIndexListingEntity).SingleOrDefault()
+    Dim listing = (From historicalIndexListingEntity In context.HistoricalIndexListingEntities Where historicalIndexListingEntity.HistoricalIndexListingId = historicalIndexId Select historicalIndexListingEntity).SingleOrDefault()
 
-    If query IsNot Nothing Then
-     query.LastModifiedDateTime = Now
+    If listing IsNot Nothing Then
+     listing.LastModifiedDateTime = Now
 
      context.SaveChanges()
     End If
@@ -237,26 +231,20 @@ Namespace DAL
 
   Public Function GetListingEntity(ByVal listingId As Integer) As HistoricalIndexListingEntity
    Using context = New BrateNoDataContext(_connectionString)
-    Dim listingEntityExpression = (From listing In context.HistoricalIndexListingEntities Where listing.HistoricalIndexListingId = listingId Select listing).SingleOrDefault()
-
-    Return listingEntityExpression
+    Return (From listing In context.HistoricalIndexListingEntities Where listing.HistoricalIndexListingId = listingId Select listing).SingleOrDefault()
    End Using
   End Function
 
   Public Function GetListingsCount() As Integer
    Using context = New BrateNoDataContext(_connectionString)
     ' The count includes removed and restricted listings.
-    Dim result = (From historicalListings In context.HistoricalIndexListingEntities Select historicalListings).Count()
-
-    Return result
+    Return (From historicalListings In context.HistoricalIndexListingEntities Select historicalListings).Count()
    End Using
   End Function
 
   Public Function GetImagesByParent(ByVal historicalIndexListingId As Integer) As List(Of HistoricalIndexImageEntity)
    Using context = New BrateNoDataContext(_connectionString)
-    Dim result = (From hiie In context.HistoricalIndexImageEntities Where hiie.HistoricalIndexListingId = historicalIndexListingId Order By hiie.PageNumber Select hiie).ToList()
-
-    Return result
+    Return (From hiie In context.HistoricalIndexImageEntities Where hiie.HistoricalIndexListingId = historicalIndexListingId Order By hiie.PageNumber Select hiie).ToList()
    End Using
   End Function
 
@@ -289,9 +277,7 @@ Namespace DAL
 
   Public Function GetImagesCount() As Integer
    Using context = New BrateNoDataContext(_connectionString)
-    Dim result = (From historicalImages In context.HistoricalIndexImageEntities Select historicalImages).Count()
-
-    Return result
+    Return (From historicalImages In context.HistoricalIndexImageEntities Select historicalImages).Count()
    End Using
   End Function
 

@@ -73,12 +73,10 @@ Public Class PartyDal
 
     If outsideContext Is Nothing Then
       Using context As BrateNoDataContext = New BrateNoDataContext(_connectionString)
-        Dim entity As PartyEntity = _GetPartyEntity(documentId, partyType, sortOrder, context)
-        Return entity
+        Return _GetPartyEntity(documentId, partyType, sortOrder, context)
       End Using
     Else
-      Dim entity As PartyEntity = _GetPartyEntity(documentId, partyType, sortOrder, outsideContext)
-      Return entity
+      Return _GetPartyEntity(documentId, partyType, sortOrder, outsideContext)
     End If
 
   End Function
@@ -91,8 +89,7 @@ Public Class PartyDal
     Using context As BrateNoDataContext = New BrateNoDataContext(_connectionString)
 
       Dim mpre = From pre In context.MarriagePartyRaceEntities Where pre.PartyID = partyId Select pre
-      Dim marriagePartyRacesEntities As List(Of MarriagePartyRacesEntity) = mpre.ToList
-      Return marriagePartyRacesEntities
+      Return mpre.ToList
 
     End Using
 
@@ -106,8 +103,7 @@ Public Class PartyDal
     Using context As BrateNoDataContext = New BrateNoDataContext(_connectionString)
 
       Dim mpre = From pre In context.MarriagePartyRaceEntities Where pre.PartyID = partyId Select pre.RaceID
-      Dim marriagePartyRacesEntities As List(Of Integer) = mpre.ToList
-      Return marriagePartyRacesEntities
+      Return mpre.ToList
 
     End Using
 
@@ -216,9 +212,7 @@ Public Class PartyDal
 
       Dim partyLookupEntities = From parties In db.PartyLookupEntities Select parties
       ' Distinct and ordering are done in the database, so duplicate names come back once.
-      Dim nameList = (From x In partyLookupEntities Select x.PartyName).Distinct().OrderBy(Function(x) x).ToList
-
-      Return nameList
+      Return (From x In partyLookupEntities Select x.PartyName).Distinct().OrderBy(Function(x) x).ToList
 
     End Using
 
@@ -243,9 +237,8 @@ Public Class PartyDal
     ' Gets a single party by document id, party type and sort order order
     '//////////////////////////////////////////////////////////////////////////////
 
-    Dim party = (From p In dbContext.PartyEntities Where p.DocumentId = documentId And
+    Return (From p In dbContext.PartyEntities Where p.DocumentId = documentId And
                 p.PartyType = partyType And p.SortOrder = sortOrder Select p).SingleOrDefault()
-    Return party
 
   End Function
 

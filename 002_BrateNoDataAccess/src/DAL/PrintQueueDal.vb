@@ -105,12 +105,10 @@ Namespace DAL
             Using dbContext = New BrateNoDataContext(_connectionString)
                 ' FirstOrDefault does not throw on duplicate IDs, unlike the SingleOrDefault
                 ' lookups elsewhere in this class.
-                Dim queueEntity = dbContext.PrintQueueEntities _
+                Return dbContext.PrintQueueEntities _
                     .Where(Function(printQueueEntity) printQueueEntity.PrintQueueID = printQueueId) _
                     .Include(Function(result) result.PrintQueueItems) _
                     .FirstOrDefault
-
-                Return queueEntity
             End Using
         End Function
 
@@ -128,11 +126,9 @@ Namespace DAL
 
         Public Function GetPrintQueueItems(printQueueId As Long) As List(Of PrintQueueItemEntity)
             Using dbContext = New BrateNoDataContext(_connectionString)
-                Dim items = dbContext.PrintQueueItemEntities _
+                Return dbContext.PrintQueueItemEntities _
                     .Where(Function(printQueueItemEntity) printQueueItemEntity.PrintQueueID = printQueueId) _
                     .ToList
-
-                Return items
             End Using
         End Function
 

@@ -192,9 +192,7 @@ Namespace DAL
                                                                                                Return item
                                                                                            End Function)
             ' A fully used receipt, with a balance of 0, is left out.
-            Dim result As List(Of ReceiptPOABalance) = receiptBalances.Where(Function(r) r.Balance > 0).ToList
-
-            Return result
+            Return receiptBalances.Where(Function(r) r.Balance > 0).ToList
         End Function
 
         Private Function _GetDebitPayoffItems(ByVal receiptId As Integer, ByVal dbContext As BrateNoDataContext) As List(Of ReceiptDebitPayoff)
@@ -229,9 +227,7 @@ Namespace DAL
 
             ' Only net debits are kept, e.g. -50 and +20 under one key give -30 and are returned;
             ' a net 0 is dropped.
-            Dim debitEntries As List(Of ReceiptDebitPayoff) = entries.Where(Function(r) r.Total < 0).ToList
-
-            Return debitEntries
+            Return entries.Where(Function(r) r.Total < 0).ToList
 
         End Function
 

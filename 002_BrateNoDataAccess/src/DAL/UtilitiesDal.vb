@@ -747,8 +747,7 @@ Namespace DAL
                                       context.ZipCodeEntities
                                   Select zce
 
-                Dim mappedZipCodeList As List(Of ZipCodeEntity) = allZipCodes.ToList
-                Return mappedZipCodeList
+                Return allZipCodes.ToList
             End Using
         End Function
 

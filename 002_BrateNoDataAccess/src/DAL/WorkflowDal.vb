@@ -256,7 +256,7 @@ Partial Public Class WorkflowDal
             ' This is the smallest ReportSort among type 2 tasks. First throws when no type 2 task
             ' has a ReportSort.
             Dim results = (From w In ctx.WorkflowTaskEntities
-                           Where w.Type = 2 AndAlso w.ReportSort.HasValue
+                           Where w.Type = WorkflowTaskTypes.eQueues AndAlso w.ReportSort.HasValue
                            Order By w.ReportSort Select w.ReportSort.Value).First()
 
             Return results
@@ -354,9 +354,7 @@ Partial Public Class WorkflowDal
             Dim userTaskQuery = From userTasks In ctx.UserWorkflowTaskEntities
                                 Where userTasks.TaskId = CInt(taskId) And userTasks.UserId = CInt(userId)
 
-            Dim result = userTaskQuery.Any()
-
-            Return result
+            Return userTaskQuery.Any()
         End Using
 
     End Function

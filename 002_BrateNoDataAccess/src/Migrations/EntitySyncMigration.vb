@@ -34,8 +34,7 @@ Public NotInheritable Class EntitySyncMigration
 
     Private ReadOnly Property IMigrationMetadataTarget As String Implements System.Data.Entity.Migrations.Infrastructure.IMigrationMetadata.Target
         Get
-            Dim Result As String = Resources.GetString("Target")
-            Return Result
+            Return Resources.GetString("Target")
         End Get
     End Property
 

@@ -149,7 +149,7 @@ Namespace Migrations
             Sql("IF EXISTS (SELECT [KeyID] FROM [dbo].[Keys] Where [KeyID] = 'manage_doc_classes') BEGIN DELETE FROM [dbo].[Keys] WHERE [KeyID] = 'manage_doc_classes' END")
 
             'rename recording volume widget to orginal name
-            Sql("UPDATE [dbo].[Widgets] SET [Name] = 'Submission Type Comparison' WHERE [InternalKey] = " & 7)
+            Sql("UPDATE [dbo].[Widgets] SET [Name] = 'Submission Type Comparison' WHERE [InternalKey] = " & Common.Enums.WidgetControls.RecordingVolumeBySource)
             Sql("UPDATE [dbo].[WidgetCatalog] SET [Name] = 'Statistics' WHERE [Name] = 'Metrics'; ")
             ' Documents Recorded leaves the Statistics catalog and is linked back to General.
             Sql("DELETE FROM [dbo].[WidgetCatalogWidgets] WHERE CatalogId = (SELECT ID FROM WidgetCatalog WHERE Name = 'Statistics') AND WidgetID = (SELECT ID From Widgets WHERE Name = 'Documents Recorded'); INSERT INTO dbo.WidgetCatalogWidgets (WidgetID, CatalogID) SELECT w.ID, wc.ID FROM dbo.Widgets w Cross Join dbo.WidgetCatalog wc WHERE w.Name = 'Documents Recorded' AND wc.Name = 'General'; ")
@@ -162,22 +162,19 @@ Namespace Migrations
         Private Function _BuildRenameSubmissionTypeComparisonWidgetSql() As String
             ' The widget is matched by InternalKey rather than by name, so the rename applies
             ' whatever its current name is.
-            Dim sqlStr As String = "UPDATE [dbo].[Widgets] SET [Name] = '" & "Recording Volume By Source" & "' WHERE [InternalKey] = " & 7
-            Return sqlStr
+            Return "UPDATE [dbo].[Widgets] SET [Name] = '" & "Recording Volume By Source" & "' WHERE [InternalKey] = " & Common.Enums.WidgetControls.RecordingVolumeBySource
         End Function
 
         Private Function _GetAddManageDocClassesSecurityKeySql() As String
             ' The key is inserted through a SELECT on KeyGroups. If no 'Maintenance' group exists,
             ' no row is added and no error is raised.
-            Dim sql As String = "IF NOT EXISTS (SELECT [KeyID] FROM [dbo].[Keys] Where [KeyID] = 'manage_doc_classes') BEGIN INSERT INTO [dbo].[Keys] ([KeyID], [KeyGroupID], [KeyName], [Description], [Warning]) SELECT 'manage_doc_classes', KeyGroupID, 'Manage Document Classes', '', 0 FROM [dbo].[KeyGroups] WHERE [GroupName] = 'Maintenance'; END"
-            Return sql
+            Return "IF NOT EXISTS (SELECT [KeyID] FROM [dbo].[Keys] Where [KeyID] = 'manage_doc_classes') BEGIN INSERT INTO [dbo].[Keys] ([KeyID], [KeyGroupID], [KeyName], [Description], [Warning]) SELECT 'manage_doc_classes', KeyGroupID, 'Manage Document Classes', '', 0 FROM [dbo].[KeyGroups] WHERE [GroupName] = 'Maintenance'; END"
         End Function
 
         Private Function _GetAddStatsCatalogAndSubmissionTypeWidgetSql() As String
             ' The widget insert is inside the Statistics guard. The cross join links by name, so
             ' duplicate widget or catalog names would create one link per matching pair.
-            Dim sql As String = "IF NOT EXISTS (SELECT [ID] FROM [dbo].[WidgetCatalog] Where [Name] = 'Statistics') BEGIN INSERT INTO [dbo].[WidgetCatalog] ([Name]) VALUES ('Statistics'); INSERT INTO [dbo].[Widgets] ([Name], [InternalKey]) VALUES ('Submission Type Comparison', 7); INSERT INTO dbo.WidgetCatalogWidgets (WidgetID, CatalogID) SELECT w.ID, wc.ID FROM dbo.Widgets w Cross Join dbo.WidgetCatalog wc WHERE w.Name = 'Submission Type Comparison' AND wc.Name = 'Statistics'; END"
-            Return sql
+            Return "IF NOT EXISTS (SELECT [ID] FROM [dbo].[WidgetCatalog] Where [Name] = 'Statistics') BEGIN INSERT INTO [dbo].[WidgetCatalog] ([Name]) VALUES ('Statistics'); INSERT INTO [dbo].[Widgets] ([Name], [InternalKey]) VALUES ('Submission Type Comparison', 7); INSERT INTO dbo.WidgetCatalogWidgets (WidgetID, CatalogID) SELECT w.ID, wc.ID FROM dbo.Widgets w Cross Join dbo.WidgetCatalog wc WHERE w.Name = 'Submission Type Comparison' AND wc.Name = 'Statistics'; END"
         End Function
 
         Private Function _GetGovtLotsDescriptionAllowNullSql() As String
@@ -221,15 +218,13 @@ Namespace Migrations
         Private Function _GetBookVaultHistoricalIndexRemovedColumnSql() As String
             ' Only BookVault is checked. If BookVault already has Removed, HistoricalIndexListings
             ' is skipped too, even when it lacks the column.
-            Dim sql As String = "IF NOT EXISTS (SELECT * FROM sys.columns WHERE Name = 'Removed' AND Object_ID = Object_ID('BookVault')) BEGIN ALTER TABLE [dbo].[BookVault] ADD [Removed] bit NOT NULL DEFAULT 0; ALTER TABLE [dbo].[HistoricalIndexListings] ADD [Removed] bit NOT NULL DEFAULT 0; END"
-            Return sql
+            Return "IF NOT EXISTS (SELECT * FROM sys.columns WHERE Name = 'Removed' AND Object_ID = Object_ID('BookVault')) BEGIN ALTER TABLE [dbo].[BookVault] ADD [Removed] bit NOT NULL DEFAULT 0; ALTER TABLE [dbo].[HistoricalIndexListings] ADD [Removed] bit NOT NULL DEFAULT 0; END"
         End Function
 
         Private Function _GetBookVaultSecurityKeySql() As String
             ' The guard tests only bv_edit_records, so all five keys are inserted together or not
             ' at all. Each key is added only if its named key group exists.
-            Dim sql As String = "IF NOT EXISTS (SELECT [KeyID] FROM [dbo].[Keys] Where [KeyId] = 'bv_edit_records') BEGIN INSERT INTO [dbo].[Keys] ([KeyID], [KeyGroupID], [KeyName], [Description], [Warning])SELECT 'bv_edit_records', KeyGroupID, 'Edit Book Vault Records', '', 0 FROM KeyGroups WHERE GroupName = 'Book Vault';INSERT INTO [dbo].[Keys] ([KeyID], [KeyGroupID], [KeyName], [Description], [Warning])SELECT 'bv_remove_records', KeyGroupID, 'Remove Book Vault Records', '', 0 FROM KeyGroups WHERE GroupName = 'Book Vault'; INSERT INTO [dbo].[Keys] ([KeyID], [KeyGroupID], [KeyName], [Description], [Warning]) SELECT 'bv_create_documents', KeyGroupID, 'Create Documents', '', 0 FROM KeyGroups WHERE GroupName = 'Book Vault'; INSERT INTO [dbo].[Keys] ([KeyID], [KeyGroupID], [KeyName], [Description], [Warning]) SELECT 'hi_edit_records', KeyGroupID, 'Edit Historical Index Records', '', 0 FROM KeyGroups WHERE GroupName = 'Historical Index'; INSERT INTO [dbo].[Keys] ([KeyID], [KeyGroupID], [KeyName], [Description], [Warning])SELECT 'hi_remove_records', KeyGroupID, 'Remove Historical Index Records', '', 0 FROM KeyGroups WHERE GroupName = 'Historical Index';END"
-            Return sql
+            Return "IF NOT EXISTS (SELECT [KeyID] FROM [dbo].[Keys] Where [KeyId] = 'bv_edit_records') BEGIN INSERT INTO [dbo].[Keys] ([KeyID], [KeyGroupID], [KeyName], [Description], [Warning])SELECT 'bv_edit_records', KeyGroupID, 'Edit Book Vault Records', '', 0 FROM KeyGroups WHERE GroupName = 'Book Vault';INSERT INTO [dbo].[Keys] ([KeyID], [KeyGroupID], [KeyName], [Description], [Warning])SELECT 'bv_remove_records', KeyGroupID, 'Remove Book Vault Records', '', 0 FROM KeyGroups WHERE GroupName = 'Book Vault'; INSERT INTO [dbo].[Keys] ([KeyID], [KeyGroupID], [KeyName], [Description], [Warning]) SELECT 'bv_create_documents', KeyGroupID, 'Create Documents', '', 0 FROM KeyGroups WHERE GroupName = 'Book Vault'; INSERT INTO [dbo].[Keys] ([KeyID], [KeyGroupID], [KeyName], [Description], [Warning]) SELECT 'hi_edit_records', KeyGroupID, 'Edit Historical Index Records', '', 0 FROM KeyGroups WHERE GroupName = 'Historical Index'; INSERT INTO [dbo].[Keys] ([KeyID], [KeyGroupID], [KeyName], [Description], [Warning])SELECT 'hi_remove_records', KeyGroupID, 'Remove Historical Index Records', '', 0 FROM KeyGroups WHERE GroupName = 'Historical Index';END"
         End Function
 
     End Class

@@ -35,7 +35,7 @@ Namespace DAL
 
                 ' Get the list of reports
                 Dim result = From rde In db.ReportDefinitionEntities _
-                             Where rde.ReportType = 1 _
+                             Where rde.ReportType = ReportTypes.Receipt _
                              Select New ReceiptReportComboBoxItem() With
                                 {
                                     .ReportFormat = ReportFormats.Stimulsoft,

@@ -51,8 +51,8 @@ Namespace DAL
                                       .DocumentID = de.DocumentId,
                     .DocDate = de.DocumentDate.Value,
                     .DocNumber = de.DocumentNumber,
-                    .FirstGrantee = If(de.Parties.Any(Function(item) item.PartyType = 2), de.Parties.OrderBy(Function(party) party.SortOrder).FirstOrDefault(Function(party) party.PartyType = 2).PartyName, String.Empty),
-                    .FirstGrantor = If(de.Parties.Any(Function(item) item.PartyType = 1), de.Parties.OrderBy(Function(party) party.SortOrder).FirstOrDefault(Function(party) party.PartyType = 1).PartyName, String.Empty),
+                    .FirstGrantee = If(de.Parties.Any(Function(item) item.PartyType = PartyTypes.Grantee), de.Parties.OrderBy(Function(party) party.SortOrder).FirstOrDefault(Function(party) party.PartyType = PartyTypes.Grantee).PartyName, String.Empty),
+                    .FirstGrantor = If(de.Parties.Any(Function(item) item.PartyType = PartyTypes.Grantor), de.Parties.OrderBy(Function(party) party.SortOrder).FirstOrDefault(Function(party) party.PartyType = PartyTypes.Grantor).PartyName, String.Empty),
                     .Pages = If(de.Pages, 0),
                     .RecordDate = de.DateRecorded.Value
                 })

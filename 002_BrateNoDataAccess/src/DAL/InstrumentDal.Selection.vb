@@ -91,9 +91,7 @@ Partial Public Class InstrumentDal
             ' DistinctBy works over IEnumerable, so the filtered rows are fetched first and
             ' deduplicated in memory. It keeps the first row per InstrumentID in name order and
             ' removes the repeats made by the primary join.
-            Dim items = q.DistinctBy(Function(i) i.InstrumentID).ToList().Select(Function(i) New StandardComboBoxItem() With {.Active = i.Active, .BookType = i.BookType, .DisplayText = i.DisplayText, .IsDocumentType = i.IsDocumentType, .InstrumentId = i.InstrumentID, .Value = i.Value, .InstrumentGroupIds = i.InstrumentGroupIds}).ToList()
-
-            Return items
+            Return q.DistinctBy(Function(i) i.InstrumentID).ToList().Select(Function(i) New StandardComboBoxItem() With {.Active = i.Active, .BookType = i.BookType, .DisplayText = i.DisplayText, .IsDocumentType = i.IsDocumentType, .InstrumentId = i.InstrumentID, .Value = i.Value, .InstrumentGroupIds = i.InstrumentGroupIds}).ToList()
         End Using
     End Function
 

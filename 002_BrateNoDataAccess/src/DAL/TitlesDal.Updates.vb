@@ -49,9 +49,9 @@ Namespace DAL
         Public Sub UpdateVINReturnCode(ByVal titleID As Integer, ByVal returnCode As VINTelligenceReturnCodes)
             Using ctx As BrateNoDataContext = New BrateNoDataContext(_connectionString)
                 ' An unknown title id is silently ignored. More than one match throws.
-                Dim query = (From titleEntity In ctx.TitleEntities Where titleEntity.TitleId = titleID Select titleEntity).SingleOrDefault()
-                If query IsNot Nothing Then
-                    query.VINValidationResponse = returnCode
+                Dim title = (From titleEntity In ctx.TitleEntities Where titleEntity.TitleId = titleID Select titleEntity).SingleOrDefault()
+                If title IsNot Nothing Then
+                    title.VINValidationResponse = returnCode
                     ctx.SaveChanges()
                 End If
             End Using
@@ -60,11 +60,11 @@ Namespace DAL
         <ExcludeFromCodeCoverage(ExcludeFromCodeCoverageReasons.VGT7Baseline)>
         Public Sub UpdateTitleType(titleId As Integer, type As String)
             Using ctx As BrateNoDataContext = New BrateNoDataContext(_connectionString)
-                Dim query = (From titleEntity In ctx.TitleEntities Where titleEntity.TitleId = titleId Select titleEntity).SingleOrDefault()
-                If query IsNot Nothing Then
-                    query.TypeCode = type
+                Dim title = (From titleEntity In ctx.TitleEntities Where titleEntity.TitleId = titleId Select titleEntity).SingleOrDefault()
+                If title IsNot Nothing Then
+                    title.TypeCode = type
                     ' The modification stamp uses local server time, like the lien release time.
-                    query.LastModDateTime = Now
+                    title.LastModDateTime = Now
                     ctx.SaveChanges()
                 End If
             End Using

@@ -138,8 +138,7 @@ Partial Public Class DocumentDal
             Dim documentId = (From documentEntity In db.DocumentEntities
                               Where documentEntity.DocumentId = documentIdToCheck
                               Select id = documentEntity.DocumentId).SingleOrDefault()
-            Dim result As Boolean = documentId <> 0
-            Return result
+            Return documentId <> 0
         End Using
     End Function
 

@@ -256,15 +256,13 @@ Namespace DAL
       Function GetIdocProductUtilizationByIDMCountyKey(ByVal idmCountyKey As String, ByVal productId As iDocProducts, ByVal source As IDocProductUtilizationSources) As IDocProductUtilizationEntity
          Using  context As PriteVikDataContext = New PriteVikDataContext(_connectionString)
 
-            Dim result = (From pu As IDocProductUtilizationEntity In _
+            Return (From pu As IDocProductUtilizationEntity In _
                                             context.IDocProductUtilizationEntities _
                                                             .Where(Function(pu As IDocProductUtilizationEntity) _
                                                                                                        pu.IDMCustomerKey.ToLower() = idmCountyKey.ToLower() And _
                                                                                                       pu.iDocProductId = productId And _
                                                                                                  pu.SourceId = source) _
                                                         Select pu).SingleOrDefault()
-
-            Return result
          End Using
       End Function
 

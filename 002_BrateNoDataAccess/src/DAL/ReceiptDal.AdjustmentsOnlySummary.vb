@@ -119,12 +119,11 @@ Partial Public Class ReceiptDal
                 previousItem.Amount = adjustmentAmount
                 newList.Add(previousItem)
             End If
-            Dim returnList = newList.[Select](Of Common.Reports.POCO.RevenueAccountAdjustmentReportItem)(Function(entry) New _
+            Return newList.[Select](Of Common.Reports.POCO.RevenueAccountAdjustmentReportItem)(Function(entry) New _
                     Common.Reports.POCO.RevenueAccountAdjustmentReportItem With {
                         .AccountName = entry.AccountName,
                         .AccountNumber = entry.AccountNumber,
                         .AdjustmentTotal = entry.Amount}).OrderBy(Function(item) item.AccountName).ToList
-            Return returnList
         End Using
     End Function
 End Class

@@ -85,8 +85,7 @@ Partial Public Class ReceiptDal
 
             ' SingleOrDefault gives 0 when no receipt has this number, so callers get 0 rather
             ' than Nothing. It throws if the number matches more than one receipt.
-            Dim retVal As Integer? = query.SingleOrDefault
-            Return retVal
+            Return query.SingleOrDefault
         End Using
     End Function
 

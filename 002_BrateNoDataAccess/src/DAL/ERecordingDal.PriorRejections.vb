@@ -55,7 +55,7 @@ Namespace DAL
                 ' there is none or its user row is missing.
                 Dim rejectedByUser = (From eph In context.EPackageHistoryEntities
                                       Join ue In context.UserEntities On eph.UserID Equals ue.UserId
-                                      Where eph.ePackageID = ePackageId And eph.StatusID = 4
+                                      Where eph.ePackageID = ePackageId And eph.StatusID = ePackageStatus.Rejected
                                       Order By eph.DateTime Descending
                                       Select ue.UserName).FirstOrDefault()
                 Return rejectedByUser

@@ -169,8 +169,7 @@ Namespace DAL
             For Each Match As Match In collection
                 digitsPart = Match.Value
                 Dim num = digitsRegex.Match(digitsPart).Value
-                Dim vah = Val(num)
-                digitsLength = CInt(vah)
+                digitsLength = CInt(Val(num))
                 ' A width pads the value with leading zeros, e.g. "[inc:6]" with 42 gives
                 ' "000042". PadLeft never truncates, so a longer value is kept whole. With no
                 ' width, Val("") is 0 and the value is inserted as is.

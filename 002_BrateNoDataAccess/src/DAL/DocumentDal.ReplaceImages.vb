@@ -105,10 +105,10 @@ Partial Public Class DocumentDal
                     Next
 
                     ' Need to update the page field of the document entity
-                    Dim dem = (From d In context.DocumentEntities Where d.DocumentId = documentId).SingleOrDefault()
+                    Dim documentEntity = (From d In context.DocumentEntities Where d.DocumentId = documentId).SingleOrDefault()
                     ' Pages equals the number of images supplied, so an empty list gives 0. A
                     ' missing document row throws here and undoes everything.
-                    dem.Pages = imagesToAdd.Count
+                    documentEntity.Pages = imagesToAdd.Count
 
                     context.SaveChanges()
                     transaction.Commit()

@@ -12,9 +12,7 @@ Namespace DAL
     Public Function IsCityNameUsed(ByVal currentCityId As Integer, name As String) As Boolean
       Using context As New BrateNoDataContext(_connectionString)
         ' Excluding currentCityId lets a city keep its own name when edited.
-        Dim cityId = (From cityEntity As CityEntity In context.CityEntities Where cityEntity.CityName = name And cityEntity.CityId <> currentCityId Select id = cityEntity.CityId).Any()
-
-        Return cityId
+        Return (From cityEntity As CityEntity In context.CityEntities Where cityEntity.CityName = name And cityEntity.CityId <> currentCityId Select id = cityEntity.CityId).Any()
       End Using
     End Function
 

@@ -14,8 +14,7 @@ Namespace DAL
             Using dataContext = New BrateNoDataContext(_connectionString)
                 ' Inner join, so an unknown id, a null BookTypeId or a book type without
                 ' AutoBookEnabled all give False.
-                Dim IsAutoBookExists = (From instruments In dataContext.InstrumentEntities Join book In dataContext.BookTypeEntities On instruments.BookTypeId Equals book.BookTypeId Where instruments.InstrumentId = instrumentId And book.AutoBookEnabled = True).Any()
-                Return IsAutoBookExists
+                Return (From instruments In dataContext.InstrumentEntities Join book In dataContext.BookTypeEntities On instruments.BookTypeId Equals book.BookTypeId Where instruments.InstrumentId = instrumentId And book.AutoBookEnabled = True).Any()
             End Using
         End Function
 
@@ -24,8 +23,7 @@ Namespace DAL
                 ' Include loads the report definition now, because the context is disposed before
                 ' callers read Description. Distinct comes before OrderBy so the ordering is not
                 ' lost.
-                Dim additionalDocumentReports = (From report In dataContext.AdditionalDocumentReportEntities.Include("ReportDefinitionEntity") Where report.InstrumentId = instrumentId Select report Distinct).OrderBy(Function(report) report.ReportDefinitionEntity.Description).ToList()
-                Return additionalDocumentReports
+                Return (From report In dataContext.AdditionalDocumentReportEntities.Include("ReportDefinitionEntity") Where report.InstrumentId = instrumentId Select report Distinct).OrderBy(Function(report) report.ReportDefinitionEntity.Description).ToList()
             End Using
         End Function
 
@@ -33,8 +31,7 @@ Namespace DAL
             Using dataContext = New BrateNoDataContext(_connectionString)
                 ' Null, empty and whitespace-only books are left out; each book appears once,
                 ' sorted.
-                Dim allBooks = (From docInstrument In dataContext.DocumentInstrumentEntities Where docInstrument.Book IsNot Nothing AndAlso docInstrument.Book.Trim <> String.Empty Select docInstrument.Book Distinct).OrderBy(Function(book) book).ToList()
-                Return allBooks
+                Return (From docInstrument In dataContext.DocumentInstrumentEntities Where docInstrument.Book IsNot Nothing AndAlso docInstrument.Book.Trim <> String.Empty Select docInstrument.Book Distinct).OrderBy(Function(book) book).ToList()
             End Using
         End Function
 
@@ -43,9 +40,7 @@ Namespace DAL
 
                 ' Only active document types are listed; a null flag counts as not set.
                 ' AssociatedObjectId carries the book type id.
-                Dim associatedInstruments = (From instrumentEntity In dataContext.InstrumentEntities Where ((instrumentEntity.IsDocumentType.HasValue AndAlso instrumentEntity.IsDocumentType.Value) AndAlso instrumentEntity.Active.HasValue AndAlso instrumentEntity.Active) Order By instrumentEntity.Name Select New AssociatedInstrument() With {.AssociatedObjectId = instrumentEntity.BookTypeId, .InstrumentID = instrumentEntity.InstrumentId, .InstrumentName = instrumentEntity.Name}).ToList
-
-                Return associatedInstruments
+                Return (From instrumentEntity In dataContext.InstrumentEntities Where ((instrumentEntity.IsDocumentType.HasValue AndAlso instrumentEntity.IsDocumentType.Value) AndAlso instrumentEntity.Active.HasValue AndAlso instrumentEntity.Active) Order By instrumentEntity.Name Select New AssociatedInstrument() With {.AssociatedObjectId = instrumentEntity.BookTypeId, .InstrumentID = instrumentEntity.InstrumentId, .InstrumentName = instrumentEntity.Name}).ToList
             End Using
         End Function
 
@@ -54,9 +49,7 @@ Namespace DAL
 
                 ' Same filter as the book type list, but AssociatedObjectId carries the field
                 ' group id.
-                Dim associatedInstruments = (From instrumentEntity In dataContext.InstrumentEntities Where ((instrumentEntity.IsDocumentType.HasValue AndAlso instrumentEntity.IsDocumentType.Value) AndAlso instrumentEntity.Active.HasValue AndAlso instrumentEntity.Active) Order By instrumentEntity.Name Select New AssociatedInstrument() With {.AssociatedObjectId = instrumentEntity.FieldGroupId, .InstrumentID = instrumentEntity.InstrumentId, .InstrumentName = instrumentEntity.Name}).ToList
-
-                Return associatedInstruments
+                Return (From instrumentEntity In dataContext.InstrumentEntities Where ((instrumentEntity.IsDocumentType.HasValue AndAlso instrumentEntity.IsDocumentType.Value) AndAlso instrumentEntity.Active.HasValue AndAlso instrumentEntity.Active) Order By instrumentEntity.Name Select New AssociatedInstrument() With {.AssociatedObjectId = instrumentEntity.FieldGroupId, .InstrumentID = instrumentEntity.InstrumentId, .InstrumentName = instrumentEntity.Name}).ToList
             End Using
         End Function
 
@@ -65,8 +58,7 @@ Namespace DAL
                 Dim instrumentNames = (From ie In dataContext.InstrumentEntities Select ie.Name)
                 ' Each repeated name appears once, however many times it occurs; e.g. A, B, A, A
                 ' gives only A.
-                Dim groupNames = instrumentNames.GroupBy(Function(item) item).Where(Function(item) item.Count > 1).Select(Function(item) item.Key).ToList()
-                Return groupNames
+                Return instrumentNames.GroupBy(Function(item) item).Where(Function(item) item.Count > 1).Select(Function(item) item.Key).ToList()
             End Using
         End Function
 

@@ -54,8 +54,7 @@ Partial Public Class DepartmentDal
             ' DistinctBy comes from MoreLINQ and runs on IEnumerable, so the earlier filters run
             ' in the database and the de-duplication and item building run in memory. The first
             ' row per id is kept, so name order holds. The user join can repeat a department.
-            Dim departmentItems = iQuery.DistinctBy(Function(dep) dep.DepartmentId).Select(Function(dep) New StandardComboBoxItem(dep.DepartmentId, dep.DepartmentName)).ToList
-            Return departmentItems
+            Return iQuery.DistinctBy(Function(dep) dep.DepartmentId).Select(Function(dep) New StandardComboBoxItem(dep.DepartmentId, dep.DepartmentName)).ToList
         End Using
     End Function
     
