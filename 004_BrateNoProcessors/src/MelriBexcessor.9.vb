@@ -1,3 +1,0 @@
-Partial Public Class MelriBexcessor
-
-End Class
