@@ -140,8 +140,7 @@ Public Class AssignToWorkflowBatchProcessor
 
   Public Function GetBatchForPreview(args As WorkflowBatchAssignmentReversalPreviewArgs) As List(Of WorkflowBatchAssignmentReversalPreviewListing)
     Dim information = _assignToWorkflowBatchDal.GetBatchInformation(args.BatchId)
-    Dim batchListing = _assignToWorkflowBatchDal.GetBatchDocumentsForPreview(args.BatchId)
-    Return batchListing
+    Return _assignToWorkflowBatchDal.GetBatchDocumentsForPreview(args.BatchId)
   End Function
 #End Region
 

@@ -95,7 +95,7 @@ Partial Public Class ERecordingProcessor
             Dim charges = context.ReceiptItemEntities.Where(Function(ri) receiptIds.Contains(ri.ReceiptId)).Select(Function(ri) New With {ri.ReceiptId, ri.ChargeTotal}).ToList
             Return receipts.Select(Function(r) New POCO.EPackageGridReceipt With {
                                        .ReceiptId = r.ReceiptId, .ReceiptNumber = r.ReceiptNumber, .ReceiptDateTime = r.ReceiptDateTime, .CustomerName = r.CustomerName,
-                                       .ChargeTotal = charges.Where(Function(c) c.ReceiptId = r.ReceiptId).Sum(Function(c) CDec(If(c.ChargeTotal, 0D)))}).ToList
+                                       .ChargeTotal = charges.Where(Function(c) c.ReceiptId = r.ReceiptId).Sum(Function(c) If(c.ChargeTotal, 0D))}).ToList
         End Using
     End Function
 

@@ -490,8 +490,8 @@ Public Class ERequestProcessor
                 If field.DataTypeId = 0 Then
                     validationResults.Add(New ValidationItem(String.Format("Please select the Data Type for the {0} field", field.FieldName), True))
                 End If
-                ' Data type 4 requires an option set to be chosen.
-                If field.DataTypeId = 4 AndAlso (field.ERequestFieldValueOptionSetId Is Nothing OrElse field.ERequestFieldValueOptionSetId = 0) Then
+                ' The List data type requires an option set to be chosen.
+                If field.DataTypeId = ERequestDataTypes.List AndAlso (field.ERequestFieldValueOptionSetId Is Nothing OrElse field.ERequestFieldValueOptionSetId = 0) Then
                     validationResults.Add(New ValidationItem(String.Format("Please select the option set for the {0} field (required for lists & radio groups)", field.FieldName), True))
                 End If
             End If

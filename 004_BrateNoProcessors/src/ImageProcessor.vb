@@ -110,8 +110,7 @@ Public Class ImageProcessor
   <ExcludeFromCodeCoverage(ExcludeFromCodeCoverageReasons.WebServiceCall)>
   Public Function ConvertTifToG4(filePath As String) As String
     Dim utility As New IxroliaAtalasoft.IxroliaAtalasoft
-    Dim convertedFilePath As String = utility.ConvertTifToG4(filePath)
-    Return convertedFilePath
+    Return utility.ConvertTifToG4(filePath)
   End Function
 
   <ExcludeFromCodeCoverage(ExcludeFromCodeCoverageReasons.WebServiceCall)>
@@ -122,15 +121,13 @@ Public Class ImageProcessor
   <ExcludeFromCodeCoverage(ExcludeFromCodeCoverageReasons.WebServiceCall)>
   Public Function ChangeImageResolution(x As Integer, y As Integer, sourceImage As Atalasoft.Imaging.AtalaImage) As Atalasoft.Imaging.AtalaImage
     Dim utility As New IxroliaAtalasoft.IxroliaAtalasoft
-    Dim convertedImage As Atalasoft.Imaging.AtalaImage = utility.ChangeImageResolution(x, y, sourceImage)
-    Return convertedImage
+    Return utility.ChangeImageResolution(x, y, sourceImage)
   End Function
 
   <ExcludeFromCodeCoverage(ExcludeFromCodeCoverageReasons.WebServiceCall)>
   Public Function ConvertPDFToTiff(sourceFilePath As String, outputFileDirectory As String) As String
     Dim utility As New IxroliaAtalasoft.IxroliaAtalasoft
-    Dim outputFilePath As String = utility.ConvertPdfToTiff(sourceFilePath, outputFileDirectory)
-    Return outputFilePath
+    Return utility.ConvertPdfToTiff(sourceFilePath, outputFileDirectory)
   End Function
 
   <ExcludeFromCodeCoverage(ExcludeFromCodeCoverageReasons.DataAccess)>

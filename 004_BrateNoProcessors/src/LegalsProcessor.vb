@@ -322,9 +322,7 @@ Public Class LegalsProcessor
     Public Function ReturnTRSGridTownshipOrRangeSort(initialSortString As String) As String
         'Let's add a bunch of zeroes to the front and then strip off everything in front of the correct # of characters
         Dim workString As String = $"0000000{initialSortString}"
-        Dim returnString As String = workString.Substring(workString.Length - 7)
-
-        Return returnString
+        Return workString.Substring(workString.Length - 7)
     End Function
 
     ''' <summary>
@@ -334,9 +332,7 @@ Public Class LegalsProcessor
     Public Function ReturnTRSGridSectionSort(initialSortString As String) As String
         'Let's add a bunch of zeroes to the front and then strip off everything in front of the correct # of characters
         Dim workString As String = $"00{initialSortString}"
-        Dim returnString As String = workString.Substring(workString.Length - 2)
-
-        Return returnString
+        Return workString.Substring(workString.Length - 2)
     End Function
 
     Public Sub SaveTRS(townshipRangeSectionEntity As TownshipRangeSectionEntity)

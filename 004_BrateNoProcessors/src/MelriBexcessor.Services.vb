@@ -147,7 +147,7 @@ Partial Public Class MelriBexcessor
                                                           (d.CreateDateTime >= lowest AndAlso d.CreateDateTime <= highest)).Select(Function(d) d.DocumentId)
                 Dim logged = From ev In context.EventLogEntities
                              Join d In documents On ev.ItemId Equals d.DocumentId
-                             Where ev.ItemType = 2 AndAlso ev.EventDateTime >= lowest AndAlso ev.EventDateTime <= highest
+                             Where ev.ItemType = CInt(EventItemTypes.Document) AndAlso ev.EventDateTime >= lowest AndAlso ev.EventDateTime <= highest
                              Select d.DocumentId
                 result.DocumentIds = changed.Union(logged).OrderBy(Function(id) id).ToList
             Else

@@ -126,7 +126,7 @@ Partial Public Class ReceiptProcessor
     Using dbContext = _NewDataContext()
       Dim charges = dbContext.ReceiptItemEntities.Where(Function(ri) ri.DocumentId = documentId).Select(Function(ri) ri.ChargeTotal).ToList
       If charges.Count = 0 Then Return Nothing
-      Return charges.Sum(Function(c) CDec(If(c, 0D)))
+      Return charges.Sum(Function(c) If(c, 0D))
     End Using
   End Function
 

@@ -964,7 +964,7 @@ Public Class ReceiptProcessor
 
           End If
 
-          'Issue #667 - Handle debit custom with edits in doPayoff
+          'Handle debit custom with edits in doPayoff
           Dim cDal As New CustomerDal(_connectionString)
 
           ' VB And does not short-circuit, so IsDebitCustomer is called even when CustomerId is
@@ -2544,7 +2544,7 @@ Public Class ReceiptProcessor
     Dim instrumentDal = New InstrumentDal(_connectionString)
     Dim sfInstrument = instrumentDal.GetInstrumentEntity(documentInstrument.InstrumentId)
 
-    ' Issue #678 Change to add CPL and Business records
+    ' Add CPL and Business records
     If sfInstrument IsNot Nothing Then
 
       ' Blank CPL and business registration rows are added only when the instrument enables
@@ -2853,7 +2853,7 @@ Public Class ReceiptProcessor
       eventLog.Details = String.Format("SVQ {0} was created via Receipting.", svqDocument.DocumentNumber)
       eventLog.EntryDateTime = Now
       eventLog.ItemId = svqDocument.DocumentId
-      eventLog.ItemType = 2
+      eventLog.ItemType = EventItemTypes.Document
       eventLog.Title = "Created"
       eventLog.UserId = userId
       eventLog.Workstation = machineName

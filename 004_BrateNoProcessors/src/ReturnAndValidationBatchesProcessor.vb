@@ -127,7 +127,7 @@ Public Class ReturnAndValidationBatchesProcessor
                         eventLogEntity.EntryDateTime = Now
                         eventLogEntity.EventDateTime = Now
                         eventLogEntity.ItemId = document.DocumentId
-                        eventLogEntity.ItemType = 2
+                        eventLogEntity.ItemType = EventItemTypes.Document
                         eventLogEntity.UserId = args.UserID
                         eventLogEntity.Workstation = args.Workstation
                         eventLogEntity.Title = "Modified"
@@ -170,7 +170,7 @@ Public Class ReturnAndValidationBatchesProcessor
                             eventLogEntity.EntryDateTime = Now
                             eventLogEntity.EventDateTime = Now
                             eventLogEntity.ItemId = document.DocumentId
-                            eventLogEntity.ItemType = 2
+                            eventLogEntity.ItemType = EventItemTypes.Document
                             eventLogEntity.UserId = args.UserID
                             eventLogEntity.Workstation = args.Workstation
                             eventLogEntity.Title = "Modified"

@@ -298,9 +298,7 @@ Public Class TorrensCertificateProcessor
 
         ' A missing or non-numeric counter fails here, while the real-time methods treat it as 0.
         Try
-            Dim nextNumberOutput As Integer = CType(nextNumber, Integer)
-
-            Return nextNumberOutput
+            Return CType(nextNumber, Integer)
         Catch ex As Exception
             Throw New Exception(String.Format("Could not convert the value for key: {0} to an integer", "torrens_nextnumber"), ex)
         End Try

@@ -99,9 +99,7 @@ Partial Public Class MelriBexcessor
     <ExcludeFromCodeCoverage(ExcludeFromCodeCoverageReasons.DalPassThrough)>
     Public Function DeleteDocumentEntityWithRelatedEntities(documentId As Integer, currentUserId As Integer, machineName As String,
                                                             Optional deleteImageFiles As Boolean = False) As Boolean
-        Dim succeed = _documentDal.Value.DeleteDocumentEntityWithRelatedEntities(documentId, currentUserId, machineName, deleteImageFiles)
-
-        Return succeed
+        Return _documentDal.Value.DeleteDocumentEntityWithRelatedEntities(documentId, currentUserId, machineName, deleteImageFiles)
     End Function
 
     <ExcludeFromCodeCoverage(ExcludeFromCodeCoverageReasons.DalPassThrough)>

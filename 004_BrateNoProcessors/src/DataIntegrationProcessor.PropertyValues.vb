@@ -401,8 +401,8 @@ Partial Public Class DataIntegrationProcessor
             ' A time-only CreatedTime is checked by putting the SqlDateTime minimum date
             ' (1753-01-01) in front of it. For example, "14:30" becomes "1/1/1753 14:30" under
             ' en-US and must then parse as a date.
-            Dim date1900 As Date = CDate(SqlDateTime.MinValue)
-            Dim dateValue As String = String.Format("{0} {1}", date1900.ToShortDateString(), fieldValue)
+            Dim sqlMinimumDate As Date = CDate(SqlDateTime.MinValue)
+            Dim dateValue As String = String.Format("{0} {1}", sqlMinimumDate.ToShortDateString(), fieldValue)
             If Not IsDate(dateValue) Then
               Throw New Exception("Value is not a time.")
             End If
