@@ -29,8 +29,7 @@ Public Class DeathRecordsService
 
     <Common.Core.Attributes.ExcludeFromCodeCoverage(Common.Enums.ExcludeFromCodeCoverageReasons.VBFunctionWrapper)>
     Private Function _LoadDeathRecordsProcessor() As DeathRecordsProcessor
-        Dim processor As DeathRecordsProcessor = New DeathRecordsProcessor()
-        Return processor
+        Return New DeathRecordsProcessor()
     End Function
 
 

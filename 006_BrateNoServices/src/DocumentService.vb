@@ -967,14 +967,14 @@ Public Class DocumentService
             ' Looked up once and shared by every event in the batch.
             Dim _MachineName = _GetMachineName()
             For Each _Document In _Result.Documents
-                ' Each entry carries criteria.Reason as its details, the fixed ItemType 2 and
+                ' Each entry carries criteria.Reason as its details, the fixed ItemType Document and
                 ' UserId 1 rather than a caller's user, and local time from Now, taken separately
                 ' for each entry.
                 Dim _EventEntity As New EventLogEntity() With {
                     .Title = "Modified",
                     .Details = criteria.Reason,
                     .ItemId = _Document.DocumentId,
-                    .ItemType = 2,
+                    .ItemType = EventItemTypes.Document,
                     .EventDateTime = Now,
                     .UserId = 1,
                     .Workstation = _MachineName

@@ -72,8 +72,7 @@ Public Class PublicPrintingService
 		' AndAlso short-circuits, so CDbl runs only on strings that IsNumeric accepted. A
 		' missing, non-numeric, zero or negative value for either option gives False. For
 		' example, department "3" with instrument "0" gives False.
-		Dim setOptions As Boolean = IsNumeric(instrumentString) AndAlso IsNumeric(departmentString) AndAlso CDbl(instrumentString) > 0 AndAlso CDbl(departmentString) > 0
-		Return setOptions
+		Return IsNumeric(instrumentString) AndAlso IsNumeric(departmentString) AndAlso CDbl(instrumentString) > 0 AndAlso CDbl(departmentString) > 0
 	End Function
 
 	Public Function ArePublicPrintingOptionsSetForHistoricalIndex() As Boolean
@@ -81,8 +80,7 @@ Public Class PublicPrintingService
 		' This uses the same department option as ArePublicPrintingOptionsSet, and only the
 		' instrument key differs.
 		Dim instrumentString As String = _utilitiesProcessor.Value.GetOption(New OptionCriteria With {.OptionKey = "public_printing_hi_instrument"})
-		Dim setOptions As Boolean = IsNumeric(instrumentString) AndAlso IsNumeric(departmentString) AndAlso CDbl(instrumentString) > 0 AndAlso CDbl(departmentString) > 0
-		Return setOptions
+		Return IsNumeric(instrumentString) AndAlso IsNumeric(departmentString) AndAlso CDbl(instrumentString) > 0 AndAlso CDbl(departmentString) > 0
 	End Function
 
 	<ExcludeFromCodeCoverage(ExcludeFromCodeCoverageReasons.MethodAddsOnToPreviouslyStubbedMethods)>

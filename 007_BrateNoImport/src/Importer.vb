@@ -1291,11 +1291,11 @@ Public Class Importer
 
     Public Function GetDocID(ByVal con As OleDbConnection, ByVal DocNum As String) As Integer
         Dim objCmd As New OleDbCommand
-        Dim method As String
+        Dim sql As String
         Dim DocID As Integer
         objCmd.Connection = con
-        method = "SELECT DocID FROM Documents WHERE DocNumber = '" & SQLSafe(DocNum & "") & "'"
-        objCmd.CommandText = method
+        sql = "SELECT DocID FROM Documents WHERE DocNumber = '" & SQLSafe(DocNum & "") & "'"
+        objCmd.CommandText = sql
 
         DocID = Val(objCmd.ExecuteScalar & "")
         objCmd.Dispose()
@@ -1305,11 +1305,11 @@ Public Class Importer
 
     Public Function GetInstID(ByVal con As OleDbConnection, ByVal Inst As String) As Integer
         Dim objCmd As New OleDbCommand
-        Dim method As String
+        Dim sql As String
         Dim Instid As Integer
         objCmd.Connection = con
-        method = "SELECT InstrumentID FROM Instruments WHERE [Name] = '" & SQLSafe(Inst) & "'"
-        objCmd.CommandText = method
+        sql = "SELECT InstrumentID FROM Instruments WHERE [Name] = '" & SQLSafe(Inst) & "'"
+        objCmd.CommandText = sql
 
         InstID = Val(objCmd.ExecuteScalar & "")
         objCmd.Dispose()
@@ -1355,11 +1355,11 @@ Public Class Importer
 
     Public Function GetSubdivID(ByVal con As OleDbConnection, ByVal Subdiv As String) As Integer
         Dim objCmd As New OleDbCommand
-        Dim method As String
+        Dim sql As String
         Dim DocID As Integer
         objCmd.Connection = con
-        method = "SELECT SubdivisionID FROM Subdivisions WHERE SubdivisionName = '" & SQLSafe(Subdiv) & "'"
-        objCmd.CommandText = method
+        sql = "SELECT SubdivisionID FROM Subdivisions WHERE SubdivisionName = '" & SQLSafe(Subdiv) & "'"
+        objCmd.CommandText = sql
 
         DocID = Val(objCmd.ExecuteScalar & "")
         objCmd.Dispose()
@@ -1370,11 +1370,11 @@ Public Class Importer
 
     Public Function GetDocNumFromBookPage(ByVal con As OleDbConnection, ByVal Book As String, ByVal Page As String) As String
         Dim objCmd As New OleDbCommand
-        Dim method As String
+        Dim sql As String
         Dim strdocNum As String
         objCmd.Connection = con
-        method = "SELECT DocNumber FROM Documents INNER JOIN DocInstruments On Documents.DocID = DocInstruments.DocID WHERE DocInstruments.Book = '" & SQLSafe(Book & "") & "' AND DocInstruments.Page = '" & SQLSafe(Page & "") & "'"
-        objCmd.CommandText = method
+        sql = "SELECT DocNumber FROM Documents INNER JOIN DocInstruments On Documents.DocID = DocInstruments.DocID WHERE DocInstruments.Book = '" & SQLSafe(Book & "") & "' AND DocInstruments.Page = '" & SQLSafe(Page & "") & "'"
+        objCmd.CommandText = sql
 
         strdocNum = objCmd.ExecuteScalar & ""
         objCmd.Dispose()
