@@ -1,48 +1,17 @@
 Namespace BrateNo
 ''' <summary>
-''' Patterns used while looking for a specific patterns in the text.
+''' Used to filter the various search types
 ''' </summary>
 ''' <remarks></remarks>
-Public Enum PatternType
-  None
-  NumberLetterNumber
-  LetterNumberLetter
-  NumberLetter
-  LetterNumber
-  Number
-  Letter
-End Enum
-
-''' <summary>
-''' Starts at 1 with LeftNumber, so RightLetter is 6 and 0 has no name.
-''' </summary>
-Public Enum CharacterLocation
-  LeftNumber = 1
-  MiddleNumber
-  RightNumber
-  LeftLetter
-  MiddleLetter
-  RightLetter
-End Enum
-
-Public Enum AdditionalCharacterType
-  None
-  Dash
-  Percent
-End Enum
-
-''' <summary>
-''' Declared As Integer. Standard is 0, the value of an unset field.
-''' </summary>
-Public Enum SortTypeEnum As Integer
+Public Enum SearchType
+	Contains = 0
+	BeginsWith = 1
+	EndsWith = 2
+	Smart = 3
+	Equals = 4
   ''' <summary>
-  ''' Default sort order
+  ''' No explicit value, so this follows Equals and is 5.
   ''' </summary>
-  Standard = 0
-  ''' <summary>
-  ''' Numbers padded with the appropriate padding
-  ''' </summary>
-  Padded = 1
+  ContainsAllFromList
 End Enum
-
 End Namespace
