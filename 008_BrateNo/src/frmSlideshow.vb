@@ -339,7 +339,7 @@ Public Class frmSlideshow
     End Sub
 
     Public Sub FixPalette(ByRef Image As Atalasoft.Imaging.AtalaImage)
-        Dim bitonalPallete As Atalasoft.Imaging.ImagePixelFormat = 196865
+        Dim bitonalPallete As Atalasoft.Imaging.ImagePixelFormat = Atalasoft.Imaging.ImagePixelFormat.Pixel1bppIndexed
         If Image.PixelFormat = bitonalPallete Then
             ' Swapping the two entries and inverting the pixel bits together leaves the rendered
             ' page unchanged. Afterwards entry 0 holds the larger ARGB value.
@@ -461,7 +461,7 @@ Public Class frmSlideshow
 
         ' Rotate saves to disk, then the page is reloaded so the view and its annotations come
         ' from the saved file.
-        Call Rotate(CInt(90))
+        Call Rotate(90)
         Call LoadImage(_currentPage)
     End Sub
 
@@ -471,7 +471,7 @@ Public Class frmSlideshow
             Call UpdateWaitBar()
         End If
 
-        Call Rotate(CInt(270))
+        Call Rotate(270)
         Call LoadImage(_currentPage)
     End Sub
 

@@ -620,7 +620,7 @@ Public Class frmTurnAroundTimeReport
             dtRetDate = DateValue(rw("DateReturned"))
             iDuration = GetWorkingDays(dtRecDate, dtRetDate)
             ' The month label is the full month name followed by the four-digit year.
-            strMonth = (Format(dtRecDate, "MMMM yyyy")).ToString
+            strMonth = Format(dtRecDate, "MMMM yyyy")
 
             rw("SummaryMonth") = strMonth
             ' The time is stripped from the stored value so that the grouping step compares dates
@@ -739,7 +739,7 @@ Public Class frmTurnAroundTimeReport
         tbl.Columns.Add("TotalDocs")
         For Each rw In tbl.Rows
             dtRecDate = DateValue(rw("RecordDateTime"))
-            strMonth = (Format(dtRecDate, "MMMM yyyy")).ToString
+            strMonth = Format(dtRecDate, "MMMM yyyy")
 
             rw("SummaryMonth") = strMonth
             rw("RecordDateTime") = dtRecDate

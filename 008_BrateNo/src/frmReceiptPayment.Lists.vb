@@ -24,15 +24,13 @@ Partial Public Class frmReceiptPayment
     ''' </summary>
     Private Function _LookupCustomer(customerName As String, customerAddressLine1 As String, customerAddressLine2 As String, customerCity As String, customerState As String, customerZip As String) As Integer?
         Using DB As New ServerDataDC
-            Dim retVal As Integer?
-            retVal = (From customer In DB.Customers
-                      Where customer.Name = customerName AndAlso
-                            customer.Address1 = customerAddressLine1 AndAlso
-                            customer.Address2 = customerAddressLine2 AndAlso
-                            customer.City = customerCity AndAlso
-                            customer.State = customerState AndAlso
-                            customer.Zip = customerZip AndAlso customer.Active = True).Select(Function(customer) customer.CustomerID).SingleOrDefault()
-            Return retVal
+            Return (From customer In DB.Customers
+                    Where customer.Name = customerName AndAlso
+                          customer.Address1 = customerAddressLine1 AndAlso
+                          customer.Address2 = customerAddressLine2 AndAlso
+                          customer.City = customerCity AndAlso
+                          customer.State = customerState AndAlso
+                          customer.Zip = customerZip AndAlso customer.Active = True).Select(Function(customer) customer.CustomerID).SingleOrDefault()
         End Using
     End Function
 

@@ -171,23 +171,23 @@ Partial Public Class frmDocument
         End If
         If (bLegalAddMode Or bLegalEditMode) And VerifyLotBlock Then
             If selLegal.Subdivision <> "" Then
-                Dim err1 As Boolean = False
-                Dim err2 As Boolean = False
-                ' err1 and err2 make sure each warning is added at most once, however many lots
-                ' the range holds.
+                Dim notInSubdivisionWarned As Boolean = False
+                Dim inactiveLotWarned As Boolean = False
+                ' notInSubdivisionWarned and inactiveLotWarned make sure each warning is added at most
+                ' once, however many lots the range holds.
                 For Each lotname As String In lotlist
-                    If Not err1 Then
+                    If Not notInSubdivisionWarned Then
                         If Not SubBlockLotExists(selLegal.SubdivisionID, selLegal.Block, lotname) Then
                             WarnWindow.AddWarning("Block/Lot not part of this Subdivision", False, -1)
                             bWarnings = True
-                            err1 = True
+                            notInSubdivisionWarned = True
                         End If
                     End If
-                    If Not err2 Then
+                    If Not inactiveLotWarned Then
                         If Not _SubBlockLotActive(selLegal.SubdivisionID, selLegal.Block, lotname) Then
                             WarnWindow.AddWarning("Block/Lot is inactive for this Subdivision", False, -1)
                             bWarnings = True
-                            err2 = True
+                            inactiveLotWarned = True
                         End If
                     End If
                 Next
@@ -304,11 +304,10 @@ Partial Public Class frmDocument
             ' Edit mode needs a selected row.
             lvwItem = lvwLegals.SelectedItems(0)
             tmpLegal = CType(lvwItem.Tag, EnumsAndStructs.LegalInfo)
-            Dim sectionInt As Int64 = CType(tmpLegal.Sort, Long)
 
             ' Sort and LegalID are taken from the row being edited, so it keeps its position and
             ' identity.
-            selLegal.Sort = sectionInt 'get the sort number from the current legal that we're editing
+            selLegal.Sort = tmpLegal.Sort 'get the sort number from the current legal that we're editing
             selLegal.LegalID = tmpLegal.LegalID 'get the legalid from the current legal that we're editing
 
             'update the exiting row.
@@ -324,7 +323,7 @@ Partial Public Class frmDocument
                     Dim subdivisionid As Integer = If(cboSubdiv.SelectedValue <> -1, cboSubdiv.SelectedValue, 0)
                     Dim subdivision As String = cboSubdiv.Text
                     Dim cityid = CInt(cboCity.SelectedValue)
-                    Dim cityname = CStr(cboCity.Text)
+                    Dim cityname = cboCity.Text
                     Dim legalid As Integer = CType(lvwLegals.SelectedItems(0).Tag, EnumsAndStructs.LegalInfo).LegalID
                     Dim legalsUpdated As New List(Of Integer)()
                     ' A value over 100 characters is not offered as an alias. Its prompt is still

@@ -220,7 +220,7 @@ Partial Public Class frmDocument
 
     Public Sub ZoomImage(ByVal Zoom As String)
         ' PAGEWIDTH and WHOLEPAGE match in any letter case. Anything else is read as a percentage.
-        Select Case Zoom.ToString.ToUpper
+        Select Case Zoom.ToUpper
             Case Is = "PAGEWIDTH" 'Use Zoom to fit the width of the Image control space.
                 Me.ImageControl.imgMain.AutoZoom = Atalasoft.Imaging.WinControls.AutoZoomMode.FitToWidth
             Case Is = "WHOLEPAGE"

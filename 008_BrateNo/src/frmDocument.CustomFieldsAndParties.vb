@@ -66,9 +66,8 @@ Partial Public Class frmDocument
     ''' Returns an empty string when no image type has this ID.
     ''' </summary>
     Public Function GetImageTypeName(imageTypeID As Integer) As String
-        Dim iti As Integer = imageTypeID
         Dim db As New ServerDataDC
-        Dim qTypeName = From i In db.ImageTypes Where i.ImageTypeID = iti
+        Dim qTypeName = From i In db.ImageTypes Where i.ImageTypeID = imageTypeID
         If qTypeName.Any Then
             Return qTypeName.First.Name
         Else
@@ -295,8 +294,7 @@ Partial Public Class frmDocument
             If dr("FieldType") = "date" Then
                 If IsDate(sFieldValue) Then
                     ' Stored as a short date in the current culture's format.
-                    Dim d As Date = DateValue(sFieldValue)
-                    sFieldValue = d.ToShortDateString
+                    sFieldValue = DateValue(sFieldValue).ToShortDateString
                 End If
             ElseIf dr("FieldType") = "curr" Then
                 ' Only amounts above zero are formatted as currency; zero, negative or non-numeric

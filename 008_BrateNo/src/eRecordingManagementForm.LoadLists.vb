@@ -271,7 +271,7 @@ Partial Class eRecordingManagementForm
                 ' A queue referenced by any workflow schema cannot be deleted. The button stays
                 ' visible but disabled so the user can see why.
                 TaskDeleteButton.Enabled = Not (From wst In dc.WorkflowSchemaTasks
-                                                Where wst.TaskID = CInt(task.TaskID)).Any
+                                                Where wst.TaskID = task.TaskID).Any
             End Using
 
             ' A queue sorted at 99 that includes the "Create eRecording Receipt" step has its sort

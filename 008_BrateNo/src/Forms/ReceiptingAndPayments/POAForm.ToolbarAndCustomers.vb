@@ -237,9 +237,8 @@ Partial Public Class POAForm
     Private Sub _CheckForOtherCustomerRemovedFromDropDown(updatedCustomerId As Integer)
         Dim updatedCustomer As Customer = Nothing
         Using db As New ServerDataDC()
-            Dim cem As Integer = CInt(updatedCustomerId)
             Dim query = From c In db.Customers Where
-                         c.CustomerID = cem And
+                         c.CustomerID = updatedCustomerId And
                          ((Not c.Active.HasValue OrElse Not c.Active.Value) Or
                          (Not c.Debit.Value And Not c.Credit.Value))
                         Select c
@@ -249,7 +248,7 @@ Partial Public Class POAForm
         If updatedCustomer IsNot Nothing Then
             Dim checkItem As Infragistics.Win.ValueListItem
             For Each it As Infragistics.Win.ValueListItem In cboCustomer.Items
-                If it.DataValue = CInt(updatedCustomerId) Then
+                If it.DataValue = updatedCustomerId Then
                     checkItem = it
                     cboCustomer.Items.Remove(checkItem)
                     ' Leave the loop right after Remove so the enumeration does not continue over
@@ -383,9 +382,7 @@ Partial Public Class POAForm
         ' SQL.
         If comboGroups.SelectedValue Is Nothing = False And comboGroups.SelectedIndex > 0 Then
             Dim groupID As Integer = CInt(comboGroups.SelectedValue.ToString)
-            Dim groupSelection As String
-            groupSelection = " AND CustomerID in (SELECT Customers.CustomerID FROM Customers INNER JOIN CustomerGroups ON Customers.CustomerID = CustomerGroups.CustomerID INNER JOIN Groups ON CustomerGroups.GroupID = Groups.GroupID WHERE(CustomerGroups.GroupID = " & groupID.ToString() & "))"
-            Return groupSelection
+            Return " AND CustomerID in (SELECT Customers.CustomerID FROM Customers INNER JOIN CustomerGroups ON Customers.CustomerID = CustomerGroups.CustomerID INNER JOIN Groups ON CustomerGroups.GroupID = Groups.GroupID WHERE(CustomerGroups.GroupID = " & groupID.ToString() & "))"
         Else
             Return String.Empty
         End If

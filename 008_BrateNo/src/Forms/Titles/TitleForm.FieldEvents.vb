@@ -159,7 +159,7 @@ Partial Public Class TitleForm
             n = CType(LienRepeater.CurrentItem, Control).Controls(LienHolderComboBox.Name).Text
         End If
         _title.ReturnToName = n
-        _title.LongReturn = CStr(n)
+        _title.LongReturn = n
         ReturnToComboBox.Text = _title.LongReturn
         _SetComboValue(ReturnToComboBox, _title.LongReturn, False, True)
         ' Setting the flag and calling the handler directly forces the customer lookup. Assigning
@@ -184,7 +184,7 @@ Partial Public Class TitleForm
         ElseIf ReturnSameAsComboBox.Text = "First lien holder" Then
             ' With no lien rows there is nothing to copy.
             If LienRepeater.ItemCount <= 0 Then Exit Sub
-            CType(LienRepeater, Control).Update()
+            LienRepeater.Update()
             ' Selecting item 0 first is required. LienHolderComboBox_Leave only updates the
             ' return-to when the current index is 0.
             LienRepeater.CurrentItemIndex = 0

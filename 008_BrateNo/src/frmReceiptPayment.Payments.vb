@@ -553,8 +553,7 @@ Partial Public Class frmReceiptPayment
     End Sub
 
     Private Sub _UpdatePaymentButtons()
-        Dim enableTo As Boolean = ugPayments.Selected.Rows.Count > 0
-        btnDelete.Enabled = enableTo
+        btnDelete.Enabled = ugPayments.Selected.Rows.Count > 0
     End Sub
 
     Private Sub ugPayments_AfterSelectChange(sender As Object, e As Infragistics.Win.UltraWinGrid.AfterSelectChangeEventArgs) Handles ugPayments.AfterSelectChange

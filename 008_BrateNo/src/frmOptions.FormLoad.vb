@@ -78,8 +78,7 @@ Partial Public Class frmOptions
         lstInstrumentExceptions.ValueMember = "ID"
 
 
-        Dim storedExceptions = New List(Of InstrumentExceptionDef)()
-        storedExceptions = InstrumentExceptionDef.StoredExceptions
+        Dim storedExceptions = InstrumentExceptionDef.StoredExceptions
 
         ' An empty stored list leaves the exceptions box empty.
         If storedExceptions.Count > 0 Then

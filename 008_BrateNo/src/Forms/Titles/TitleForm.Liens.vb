@@ -14,18 +14,18 @@ Partial Public Class TitleForm
 
         LienRepeater.Enabled = True
 
-        Dim cfr As Integer? = _title.TitleLiens(e.DataRepeaterItem.ItemIndex).DocID
+        Dim lienDocId As Integer? = _title.TitleLiens(e.DataRepeaterItem.ItemIndex).DocID
 
         Dim hastermdoc As Boolean = _title.TitleLiens(e.DataRepeaterItem.ItemIndex).HasTermDoc()
         Dim copiedlien As Boolean = _title.TitleLiens(e.DataRepeaterItem.ItemIndex).CopiedLien()
         Dim createdonoldtitle As Boolean = _title.TitleLiens(e.DataRepeaterItem.ItemIndex).CreatedOnOldTitle()
-        Dim liendocid As Int32? = _title.TitleLiens(e.DataRepeaterItem.ItemIndex).ID
+        Dim lienId As Int32? = _title.TitleLiens(e.DataRepeaterItem.ItemIndex).ID
 
-        e.DataRepeaterItem.Controls(ViewLienDocumentLinkLabel.Name).Visible = cfr IsNot Nothing AndAlso cfr <> 0
+        e.DataRepeaterItem.Controls(ViewLienDocumentLinkLabel.Name).Visible = lienDocId IsNot Nothing AndAlso lienDocId <> 0
 
         ' Release controls appear only for liens whose ID is nonzero.
-        e.DataRepeaterItem.Controls(ReleasedCheckBox.Name).Visible = Val(liendocid) <> 0
-        e.DataRepeaterItem.Controls(LienReleasedDateText.Name).Visible = Val(liendocid) <> 0
+        e.DataRepeaterItem.Controls(ReleasedCheckBox.Name).Visible = Val(lienId) <> 0
+        e.DataRepeaterItem.Controls(LienReleasedDateText.Name).Visible = Val(lienId) <> 0
 
         ' The holder list is filled once per repeater item, and the "Populated" tag stops later
         ' redraws from adding the parties again. An unset (Nothing) tag also compares equal to ""
@@ -43,14 +43,14 @@ Partial Public Class TitleForm
             CType(e.DataRepeaterItem.Controls(LienHolderComboBox.Name), System.Windows.Forms.ComboBox).Tag = "Populated"
         End If
 
-        e.DataRepeaterItem.Controls(ExpirationDateLabel.Name).Visible = cfr IsNot Nothing AndAlso cfr <> 0
+        e.DataRepeaterItem.Controls(ExpirationDateLabel.Name).Visible = lienDocId IsNot Nothing AndAlso lienDocId <> 0
 
         ' This runs one query per drawn item. If no document row matches, or its expiration date
         ' is null, the label is hidden.
-        If cfr IsNot Nothing AndAlso cfr.Value <> 0 Then
+        If lienDocId IsNot Nothing AndAlso lienDocId.Value <> 0 Then
             Using dc As New ServerDataDC
                 Dim ExpDate As Date? = (From d In dc.Documents
-                    Where d.DocID = cfr
+                    Where d.DocID = lienDocId
                     Select d.ExpirationDate).FirstOrDefault
                 If Not ExpDate.HasValue Then e.DataRepeaterItem.Controls(ExpirationDateLabel.Name).Visible = False Else e.DataRepeaterItem.Controls(ExpirationDateLabel.Name).Text = "Expires: " & CType(ExpDate, Date).ToShortDateString
             End Using

@@ -113,7 +113,7 @@ Partial Public Class eRecordingManagementForm
     Private Sub ForceNumeric_KeyDown(sender As Object, e As KeyEventArgs) Handles TaskGroupTextBox.KeyDown, TaskSortTextBox.KeyDown, ActionItemSortTextBox.KeyDown
         ' Allows only top-row digits (48–57) and numeric-keypad digits (96–105), plus Backspace,
         ' Delete, Left and Right. Every other key is suppressed.
-        e.SuppressKeyPress = Not (((e.KeyValue >= 48 And e.KeyValue <= 57) Or (e.KeyValue >= 96 And e.KeyValue <= 105)) Or (e.KeyCode = Keys.Back Or e.KeyCode = Keys.Delete Or e.KeyCode = Keys.Left Or e.KeyCode = Keys.Right))
+        e.SuppressKeyPress = Not (((e.KeyValue >= Keys.D0 And e.KeyValue <= Keys.D9) Or (e.KeyValue >= Keys.NumPad0 And e.KeyValue <= Keys.NumPad9)) Or (e.KeyCode = Keys.Back Or e.KeyCode = Keys.Delete Or e.KeyCode = Keys.Left Or e.KeyCode = Keys.Right))
     End Sub
 
 #End Region

@@ -112,7 +112,7 @@ Partial Public Class eRecordingManagementForm
         End If
     End Sub
 
-    Private Sub SchemeTabControl_SelectedPageChanged(sender As System.Object, e As DevExpress.XtraTab.TabPageChangedEventArgs) Handles SchemaTabControl.SelectedPageChanged
+    Private Sub SchemaTabControl_SelectedPageChanged(sender As System.Object, e As DevExpress.XtraTab.TabPageChangedEventArgs) Handles SchemaTabControl.SelectedPageChanged
         'Instruments
         Dim isSelected As Boolean = SchemaTabControl.SelectedTabPage Is SchemaInstrumentsTabPage
 

@@ -70,7 +70,7 @@ Namespace BrateNo.Forms.ReceiptingAndPayments
             gbPayments.Text = "Refund"
             lblPaymentType.Text = "Refund Type:"
             lblNotes.Location = lblCharges.Location
-            lblNotes.Anchor = CType((System.Windows.Forms.AnchorStyles.Top Or AnchorStyles.Left), AnchorStyles)
+            lblNotes.Anchor = System.Windows.Forms.AnchorStyles.Top Or AnchorStyles.Left
             lblCharges.Visible = False
 
             Dim bounds As Rectangle = New Rectangle
@@ -80,7 +80,7 @@ Namespace BrateNo.Forms.ReceiptingAndPayments
             bounds.Height = txtNotes.Bottom - lvwCharges.Top
             txtNotes.Location = bounds.Location
             txtNotes.Size = bounds.Size
-            txtNotes.Anchor = CType((AnchorStyles.Top Or AnchorStyles.Left Or AnchorStyles.Bottom Or AnchorStyles.Right), AnchorStyles)
+            txtNotes.Anchor = AnchorStyles.Top Or AnchorStyles.Left Or AnchorStyles.Bottom Or AnchorStyles.Right
 
             lvwCharges.Visible = False
             linkAutoPay.Visible = False

@@ -141,8 +141,7 @@ Partial Public Class frmBatchScan
 
         bytes = encoding.GetBytes(fullString)
         ' Every zero byte is dropped from the text before it is passed to the annotation loader.
-        Dim enumerableResult As IEnumerable(Of Byte) = bytes.Where(Function(Pos) Pos > 0)
-        Return enumerableResult.ToArray()
+        Return bytes.Where(Function(Pos) Pos > 0).ToArray()
     End Function
     ''' <summary>
     ''' An empty DocNumber shows every scan in the batch; otherwise only that document's pages are

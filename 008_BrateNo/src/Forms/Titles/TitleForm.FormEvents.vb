@@ -456,7 +456,7 @@ Partial Public Class TitleForm
     Private Sub ViewDetailsBarButton_ItemClick(sender As Object, e As DevExpress.XtraBars.ItemClickEventArgs) Handles ViewDetailsBarButton.ItemClick
         Dim DocInfoView As New frmDocInfo(EventLogItemType.Title, _title.ID, Nothing)
         DocInfoView.StartPosition = FormStartPosition.CenterScreen
-        DocInfoView.Show(CType(Me, IWin32Window))
+        DocInfoView.Show(Me)
 
     End Sub
 
