@@ -52,10 +52,10 @@ Public Class CheckOutAdminForm
                 Dim dco = (From c In dc.DocumentCheckouts Where c.CheckoutID = bmf.CheckoutID).FirstOrDefault
                 If Not dco Is Nothing Then dc.DocumentCheckouts.DeleteOnSubmit(dco)
                 Dim el As EventLog = New EventLog With {.Title = "Admin Check-In",
-                                                        .UserID = CType(CurrentUser.UserID, Integer),
+                                                        .UserID = CurrentUser.UserID,
                                                         .EventDateTime = Now,
                                                         .Details = "Document was checked-in by admin.",
-                                                        .ItemType = 2,
+                                                        .ItemType = BrateNo.Common.Enums.EventItemTypes.Document,
                                                         .ItemID = bmf.ItemID,
                                                         .Workstation = GetMachineName,
                                                         .EntryDateTime = Now
@@ -65,7 +65,7 @@ Public Class CheckOutAdminForm
                 Dim svc As New CheckoutService(SqlConnectionString)
                 svc.DeleteCheckout(bmf.CheckoutID)
                 Dim el As EventLog = New EventLog With {.Title = "Admin Check-In",
-                                                        .UserID = CType(CurrentUser.UserID, Integer),
+                                                        .UserID = CurrentUser.UserID,
                                                         .EventDateTime = Now,
                                                         .Details = bmf.RecordType & " was checked-in by admin.",
                                                         .ItemType = bmf.RecordTypeId,

@@ -23,7 +23,7 @@ Partial Public Class ERecordingController
                 paymentType = vendor.PaymentType
                 Dim customer = (From c In dc.Customers Where c.CustomerID = vendor.CustomerID).FirstOrDefault()
                 For Each party In {receipt.Customer, receipt.ReturnTo}
-                    party.ID = CInt(If(vendor.CustomerID, 0))
+                    party.ID = If(vendor.CustomerID, 0)
                     party.Name = vendor.VendorName
                     If customer IsNot Nothing Then
                         party.Name = customer.Name
@@ -43,7 +43,7 @@ Partial Public Class ERecordingController
                              Order By pd.DocumentSequence
                              Select d.DocID, d.DepartmentID, d.Pages, di.InstrumentID).ToList()
             For Each document In documents
-                receipt.NewItem(If(document.DepartmentID, receipt.DepartmentID), CInt(document.InstrumentID), CInt(If(document.Pages, 0)), document.DocID, -1)
+                receipt.NewItem(If(document.DepartmentID, receipt.DepartmentID), document.InstrumentID, If(document.Pages, 0), document.DocID, -1)
             Next
         End Using
 

@@ -16,9 +16,7 @@ Public Class ERecordingQueueDatabaseUpdate
         sb.AppendLine(addEPackageImagesTable())
         sb.AppendLine(alterTables())
 
-        Dim result As String = sb.ToString()
-
-        Return result
+        Return sb.ToString()
     End Function
 
     Private Function addActionItemsTable() As String
@@ -35,9 +33,7 @@ Public Class ERecordingQueueDatabaseUpdate
         sb.Append(") WITH (PAD_INDEX  = OFF, IGNORE_DUP_KEY = OFF)) ON [PRIMARY];")
 
 
-        Dim result As String = sb.ToString
-
-        Return result
+        Return sb.ToString
 
     End Function
 
@@ -53,8 +49,7 @@ Public Class ERecordingQueueDatabaseUpdate
         sb.Append("([ID] Asc")
         sb.Append(")) ON [PRIMARY]; ")
 
-        Dim result As String = sb.ToString
-        Return result
+        Return sb.ToString
 
     End Function
 
@@ -71,8 +66,7 @@ Public Class ERecordingQueueDatabaseUpdate
         sb.Append("([ID] Asc")
         sb.Append(")) ON [PRIMARY]; ")
 
-        Dim result As String = sb.ToString
-        Return result
+        Return sb.ToString
     End Function
 
     Private Function alterTables() As String
@@ -84,8 +78,7 @@ Public Class ERecordingQueueDatabaseUpdate
         sb.Append("ALTER TABLE WorkflowTasks ADD [Type] int null; ")
         sb.Append("ALTER TABLE ePackage ADD [WorkflowTaskID] int null;")
 
-        Dim result As String = sb.ToString
-        Return result
+        Return sb.ToString
     End Function
 
     ''' <summary>
@@ -98,9 +91,7 @@ Public Class ERecordingQueueDatabaseUpdate
         sb.AppendLine(addERecSchemaIdToInstruments())
         sb.AppendLine(setWorkflowTypetoOne())
 
-        Dim result As String = sb.ToString()
-
-        Return result
+        Return sb.ToString()
     End Function
 
     Private Function addERecSchemaIdToInstruments() As String
@@ -133,9 +124,7 @@ Public Class ERecordingQueueDatabaseUpdate
         sb.AppendLine(createRecordingWorkflowStepsTable())
         sb.AppendLine(insertDefaultDataIntoWorkflowSteps())
 
-        Dim result As String = sb.ToString()
-
-        Return result
+        Return sb.ToString()
     End Function
 
     Private Function addTypeColumnToActionItems() As String
@@ -164,8 +153,7 @@ Public Class ERecordingQueueDatabaseUpdate
         sb.Append("([ID] Asc")
         sb.Append(") WITH (PAD_INDEX  = OFF, IGNORE_DUP_KEY = OFF)) ON [PRIMARY]; ")
 
-        Dim result As String = sb.ToString
-        Return result
+        Return sb.ToString
     End Function
 
     Private Function createRecordingWorkflowStepsTable() As String

@@ -63,8 +63,7 @@ Public Class FormStateManager
     Public Function GetFormStateOptions(ByVal ctrl As Control) As Boolean
         ' A control never flagged has no entry, and CBool of Nothing gives False, which matches
         ' the DefaultValue, so unflagged controls are not serialized.
-        Dim value As Boolean = CBool(formStateOptions.Item(ctrl))
-        Return value
+        Return CBool(formStateOptions.Item(ctrl))
     End Function
 
     Public Sub SetFormStateOptions(ByVal ctrl As Control, ByVal value As Boolean)

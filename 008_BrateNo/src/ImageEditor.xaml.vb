@@ -300,8 +300,7 @@ Namespace BrateNo
             pdata.Points.Add(New Drawing.PointF(w, 0))
             pdata.Points.Add(New Drawing.PointF(w, h))
             pdata.Points.Add(New Drawing.PointF(0, h))
-            Dim poly = New Atalasoft.Annotate.Wpf.WpfPolygonAnnotation(pdata)
-            Return poly
+            Return New Atalasoft.Annotate.Wpf.WpfPolygonAnnotation(pdata)
         End Function
 
         Public Sub PrintImages()
@@ -1036,7 +1035,7 @@ Namespace BrateNo
 
             Dim label = DirectCast(UserReferenceDialog.Tag, LabelDefinition)
 
-            Dim fields = DirectCast(UserReferenceDialog.TagList, List(Of TextStampTag))
+            Dim fields = UserReferenceDialog.TagList
 
             Dim stampTypeTag = fields.Where(Function(x) x.Caption = "Stamp Type").First()
             Dim docSequenceTag = fields.Where(Function(x) x.Caption = "Document Sequence").First()

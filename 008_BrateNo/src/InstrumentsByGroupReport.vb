@@ -398,7 +398,7 @@ Partial Public Class InstrumentsByGroupReport : Inherits SectionReport
     Private Sub PageFooter_BeforePrint(sender As Object, e As System.EventArgs) Handles PageFooter.BeforePrint
         ' txtPage (running page count) and txtPageCount (total) stay hidden; their values are
         ' copied here into the visible text, giving e.g. "Page 3 of 7".
-        txtPageOf.Text = String.Format("Page {0} of {1}", CType(txtPage.Text, String), CType(txtPageCount.Text, String))
+        txtPageOf.Text = String.Format("Page {0} of {1}", txtPage.Text, txtPageCount.Text)
     End Sub
 
    

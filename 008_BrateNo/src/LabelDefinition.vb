@@ -892,7 +892,7 @@ Partial Public Class LabelDefinition
             newText = ReplaceCalculatedFields(newText)
 
             For Each field As NameValuePair In Me._fields
-                newText = Replace(newText, CType(field, NameValuePair).Name, CType(field, NameValuePair).Value, , , CompareMethod.Text)
+                newText = Replace(newText, field.Name, field.Value, , , CompareMethod.Text)
             Next
             newText = FormatFields(newText)
             li.Value = newText

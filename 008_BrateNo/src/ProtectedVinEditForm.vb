@@ -32,7 +32,7 @@ Public Class ProtectedVinEditForm
                 _currentProtectedVin = New CSA.Titles.Domain.ProtectedVin
                 _currentProtectedVin.DateStamp = Now
                 _currentProtectedVin.StartDate = Now
-                _currentProtectedVin.UserID = CInt(CurrentUser.UserID)
+                _currentProtectedVin.UserID = CurrentUser.UserID
             End If
             _currentProtectedVin.VIN = VinTextBox.Text
             _currentProtectedVin.StartDate = StartDatePicker.Date

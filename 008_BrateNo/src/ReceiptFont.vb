@@ -84,13 +84,12 @@ Public Class ReceiptFont
     End Sub
 
     Friend Function ToFont() As Font
-        ' FontStyle flags are Bold 1, Italic 2, Underline 4 and Strikeout 8. Each is added at most
-        ' once, so the sum equals a bitwise Or. Bold plus underline gives 5.
-        Dim fStyle As FontStyle = 0
-        If mBold Then fStyle += 1
-        If mItalic Then fStyle += 2
-        If mStrikeout Then fStyle += 8
-        If mUnderline Then fStyle += 4
+        ' Each FontStyle flag is added at most once, so the sum equals a bitwise Or.
+        Dim fStyle As FontStyle = FontStyle.Regular
+        If mBold Then fStyle += FontStyle.Bold
+        If mItalic Then fStyle += FontStyle.Italic
+        If mStrikeout Then fStyle += FontStyle.Strikeout
+        If mUnderline Then fStyle += FontStyle.Underline
         Return New Font(mName, mSize, fStyle, GraphicsUnit.Point)
     End Function
 End Class

@@ -34,7 +34,7 @@ Namespace BrateNo
         End Sub
 
         Private Sub handleERecordingHearbeat(sender As Object, e As EventArgs) Handles _reminderAlert.HeartbeatReady
-            If ERecordingModule.Repository.Packages.UserHasUncheckedPackages(CInt(CurrentUser.UserID)) Then
+            If ERecordingModule.Repository.Packages.UserHasUncheckedPackages(CurrentUser.UserID) Then
                 RaiseSoundMessageReceived()
                 RaiseToastMessageReceived("There are unattended Packages in your queue(s).")
             End If

@@ -166,7 +166,7 @@ Module WorkflowModule
         If workflowSchemaID > 0 Then
             If taskKey = 1 Then
                 details2 = "Created"
-                userId = CInt(CurrentUser.UserID)
+                userId = CurrentUser.UserID
                 timeCreated = "'" & Now.ToString & "'"
                 workstation = GetMachineName()
 
@@ -192,7 +192,7 @@ Module WorkflowModule
                 cmd.CommandText = sql
                 cmd.ExecuteNonQuery()
             Else
-                userId = CInt(CurrentUser.UserID)
+                userId = CurrentUser.UserID
                 timeCreated = "'" & Now.ToString & "'"
                 workstation = GetMachineName()
                 eventDetails = ""
@@ -389,7 +389,7 @@ Module WorkflowModule
                 Dim el As New EventLog
                 With el
                     .Title = "Created"
-                    .UserID = CInt(CurrentUser.UserID)
+                    .UserID = CurrentUser.UserID
                     .EventDateTime = Now
                     .ItemType = CInt(EventItemTypes.Document)
                     .ItemID = docID
@@ -425,7 +425,7 @@ Module WorkflowModule
                     dc.EventLogs.InsertOnSubmit(ef)
                 End If
                 With ef
-                    .UserID = CInt(CurrentUser.UserID)
+                    .UserID = CurrentUser.UserID
                     .EventDateTime = Now
                     .Workstation = GetMachineName()
 
@@ -561,7 +561,7 @@ Module WorkflowModule
             Dim ef As New EventLog
             With ef
                 .Title = "Scanned"
-                .UserID = CInt(CurrentUser.UserID)
+                .UserID = CurrentUser.UserID
                 .EventDateTime = Now
                 .ItemType = CInt(EventItemTypes.Document)
                 .ItemID = DocID

@@ -30,7 +30,7 @@ Namespace BrateNo
             ' A null notification keeps the Broadcast type, so it passes the Erecording check
             ' below and nothing is raised.
             Dim msgType As NotifyType = NotifyType.Broadcast
-            Dim userId = CInt(CurrentUser.UserID)
+            Dim userId = CurrentUser.UserID
 
             If notification IsNot Nothing Then
                 msg = notification.Message

@@ -25,7 +25,7 @@ Partial Public Class eRecDocDetails
         Dim binding As DocumentBinding = Me.DataContext
         ' Tax boxes hold currency text, so the accounting form "($1,234.50)" becomes "-1234.50"
         ' before Val, and an empty box counts as 0. A missing expected total hides both warnings.
-        If (Not binding.ExpectedFeeTotal.HasValue) OrElse Math.Round(CDbl(binding.ExpectedFeeTotal.Value), 2) = Math.Round(CDbl(binding.ReceiptItem.Amount) + Val(MortgageTaxText.Text.Replace("$", "").Replace(")", "").Replace("(", "-").Replace(",", "")) + Val(DeedTaxText.Text.Replace("$", "").Replace(")", "").Replace("(", "-").Replace(",", "")) + CDbl(binding.Document.PublicTrustTaxAmount), 2) Then
+        If (Not binding.ExpectedFeeTotal.HasValue) OrElse Math.Round(binding.ExpectedFeeTotal.Value, 2) = Math.Round(CDbl(binding.ReceiptItem.Amount) + Val(MortgageTaxText.Text.Replace("$", "").Replace(")", "").Replace("(", "-").Replace(",", "")) + Val(DeedTaxText.Text.Replace("$", "").Replace(")", "").Replace("(", "-").Replace(",", "")) + CDbl(binding.Document.PublicTrustTaxAmount), 2) Then
             ExpectedFeeWarning.Visibility = Visibility.Collapsed
             ExpectedFeeWarningBelow.Visibility = Visibility.Collapsed
         Else

@@ -23,9 +23,7 @@ Public Class eRecordingDatabaseUpdate
         ' not create. Those tables must already exist.
         sb.AppendLine(alterTables())
 
-        Dim result As String = sb.ToString()
-
-        Return result
+        Return sb.ToString()
     End Function
 
     Private Function ePackageDocumentsTable() As String

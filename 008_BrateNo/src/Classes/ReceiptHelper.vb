@@ -149,10 +149,10 @@ Namespace BrateNo.Classes
                 Dim util As New UtilitiesService(SqlConnectionString)
                 ' The blind copy goes to the user's own email_address, and only when that address
                 ' is not blank.
-                Dim emailBackup As Boolean = util.GetBooleanOption(New BrateNo.Common.Criteria.OptionCriteria("email_bcc_default", CInt(CurrentUser.UserID)))
+                Dim emailBackup As Boolean = util.GetBooleanOption(New BrateNo.Common.Criteria.OptionCriteria("email_bcc_default", CurrentUser.UserID))
                 If emailBackup Then
-                    If Not String.IsNullOrWhiteSpace(util.GetOption(New BrateNo.Common.Criteria.OptionCriteria("email_address", CInt(CurrentUser.UserID)))) Then
-                        mailMessage.Bcc.Add(util.GetOption(New BrateNo.Common.Criteria.OptionCriteria("email_address", CInt(CurrentUser.UserID))))
+                    If Not String.IsNullOrWhiteSpace(util.GetOption(New BrateNo.Common.Criteria.OptionCriteria("email_address", CurrentUser.UserID))) Then
+                        mailMessage.Bcc.Add(util.GetOption(New BrateNo.Common.Criteria.OptionCriteria("email_address", CurrentUser.UserID)))
                     End If
                 End If
 

@@ -16,8 +16,7 @@ Public Class GridViewManager
 
 		' Union drops duplicate names, so a saved view named "Party" is listed once. Built-in
 		' names come first, then the user's sorted names. The comparison is case-sensitive.
-		Dim rtn = (defaultGrids).Union(result)
-		Return rtn
+		Return (defaultGrids).Union(result)
 	End Function
 	Public Function SaveGridView(grid As Telerik.Windows.Controls.RadGridView, viewType As GridViewTypeEnum, name As String) As Boolean
 		Try

@@ -49,7 +49,7 @@ Namespace ERecordingModule
                 Dim service As New BrateNo.Services.ERecordingService(modMain.SqlConnectionString)
                 service.PostEPackageHistoryEntity(New BrateNo.Common.Entities.EPackageHistoryEntity With {
                     .ePackageID = package.ePackageId, .StatusID = CInt(package.Status), .DateTime = Now,
-                    .UserID = CInt(modMain.CurrentUser.UserID), .Title = title, .Details = details,
+                    .UserID = modMain.CurrentUser.UserID, .Title = title, .Details = details,
                     .Workstation = Environment.MachineName})
             End Sub
 
@@ -91,7 +91,7 @@ Namespace ERecordingModule
                 Using dc As New BrateNo.ServerDataDC
                     Dim sort = (From t In dc.WorkflowTasks Where t.TaskID = queueId Select t.ReportSort).SingleOrDefault
                     Return (From t In dc.WorkflowTasks
-                            Where t.Type = 2 And t.ReportSort > sort
+                            Where t.Type = BrateNo.Common.Enums.WorkflowTaskTypes.eQueues And t.ReportSort > sort
                             Order By t.ReportSort
                             Select t.TaskID).FirstOrDefault
                 End Using

@@ -117,7 +117,7 @@ Namespace BrateNo.Reports
 
                 counter += 1
             Next
-            Me.TextBoxReportTotal.Text = FormatCurrency(CDec(Me.ReportData.Sum(Function(reportItem) reportItem.ReceiptTotal)))
+            Me.TextBoxReportTotal.Text = FormatCurrency(Me.ReportData.Sum(Function(reportItem) reportItem.ReceiptTotal))
         End Sub
 
         ''' <summary>

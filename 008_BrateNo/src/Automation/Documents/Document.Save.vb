@@ -20,12 +20,11 @@ Namespace BrateNo.Automation.Documents
                 .Consideration = _Consideration, .MortgageAmount = _MortgageAmount, .FileNumber = _FileNumber, .PrintReturnLabel = _PrintReturnLabel,
                 .eRecorded = _eRecorded, .CreateDateTime = Now, .CreatorID = CurrentUser.UserID, .LastModDateTime = Now, .LastModID = CurrentUser.UserID}
             row.DocInstruments.Add(New DocInstrument With {.InstrumentID = _InstrumentID, .IsPrimary = True, .Book = autoBook.Book, .Page = autoBook.Page, .VolCert = autoBook.VolCert})
-            ' Grantors are party type 1, grantees 2.
             For Each p In _Grantors
-                row.Parties.Add(New BrateNo.Party With {.PartyName = p.Name, .PartyType = 1, .SortOrder = p.Sort})
+                row.Parties.Add(New BrateNo.Party With {.PartyName = p.Name, .PartyType = BrateNo.Common.Enums.PartyTypes.Grantor, .SortOrder = p.Sort})
             Next
             For Each p In _Grantees
-                row.Parties.Add(New BrateNo.Party With {.PartyName = p.Name, .PartyType = 2, .SortOrder = p.Sort})
+                row.Parties.Add(New BrateNo.Party With {.PartyName = p.Name, .PartyType = BrateNo.Common.Enums.PartyTypes.Grantee, .SortOrder = p.Sort})
             Next
             For Each a In _AssessorNumbers
                 row.AssessorNumbers.Add(New BrateNo.AssessorNumber With {.AssessorNumber = a.AssessorNumber, .FromReceipt = a.FromReceipt, .Sort = row.AssessorNumbers.Count + 1})

@@ -111,8 +111,7 @@ Public Class FeeInput
                     End If
                     Return tdec
                 Case "tm"
-                    Dim ttm As String = AutoFormatTime(_Value, False)
-                    Return ttm
+                    Return AutoFormatTime(_Value, False)
                 Case "d"
                     Dim tdate As New Date
                     ' An unset value (Nothing) reads as the default Date.

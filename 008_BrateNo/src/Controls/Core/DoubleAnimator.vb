@@ -20,8 +20,7 @@ Namespace BrateNo.Controls.Core
 			Dim fixed_delta As Double = (size_delta * fixed_amount) / 65536
 
 			' Finally, add the scaled delta onto the start value.
-			Dim result As Double = size + fixed_delta
-			Return result
+			Return size + fixed_delta
 		End Function
 	End Class
 End Namespace

@@ -21,9 +21,7 @@ Namespace BrateNo.Controls.Core
             Dim fixed_delta As Integer = (size_delta * fixed_amount) >> 16
 
             ' Finally, add the scaled delta onto the start value.
-            Dim result As Integer = size + fixed_delta
-
-            Return result
+            Return size + fixed_delta
 
         End Function
     End Class

@@ -69,8 +69,8 @@ Namespace BrateNo.Controls.GridSearchControls
                            .DocID = d.DocumentId, .DocNumber = d.DocumentNumber, .Recorded = If(d.RecordedDate, Date.MinValue),
                            .DepartmentId = d.DepartmentId, .Book = d.Book, .Page = d.Page,
                            .Instrument = row?.InstrumentName, .Department = row?.DepartmentName, .Pages = row?.NumberOfPages, .DocumentDate = row?.DocumentDate,
-                           .Grantor = parties.Where(Function(p) p.PartyType = 1).Select(Function(p) p.PartyName).FirstOrDefault(),
-                           .Grantee = parties.Where(Function(p) p.PartyType = 2).Select(Function(p) p.PartyName).FirstOrDefault()}).ToList()
+                           .Grantor = parties.Where(Function(p) p.PartyType = BrateNo.Common.Enums.PartyTypes.Grantor).Select(Function(p) p.PartyName).FirstOrDefault(),
+                           .Grantee = parties.Where(Function(p) p.PartyType = BrateNo.Common.Enums.PartyTypes.Grantee).Select(Function(p) p.PartyName).FirstOrDefault()}).ToList()
             ResultsGrid.DataSource = Results
             ResultsLabel.Text = If(Results.Count = 0, "No documents were found.", Results.Count & " document(s) found")
             _resultsViewModel = New DocumentSearchResultsViewModel(New DocumentSearchResultsInitiializationInfo With {

@@ -461,9 +461,7 @@ Public Class DocumentsRecordedWidget
         ' With no criteria the function ends without Return, so it yields 0.
         If criteria IsNot Nothing Then
             Dim service = New DocumentService(SqlConnectionString)
-            Dim result = service.GetDocumentsRecordedCount(criteria)
-
-            Return result
+            Return service.GetDocumentsRecordedCount(criteria)
         End If
     End Function
 
@@ -536,7 +534,7 @@ Public Class DocumentsRecordedWidget
         Me.ComboboxesLoading = True
 
         Dim service = New DepartmentService(SqlConnectionString)
-        Dim filters = New DepartmentCriteria() With {.UserId = CInt(CurrentUser.UserID), .IncludeAdditionalItemFirst = True, .AdditionalFirstItemText = "Select Department"}
+        Dim filters = New DepartmentCriteria() With {.UserId = CurrentUser.UserID, .IncludeAdditionalItemFirst = True, .AdditionalFirstItemText = "Select Department"}
         Dim items = service.GetDepartmentsForSelection(filters)
 
         ComboBoxSelectedFilter.DisplayMember = "DisplayText"

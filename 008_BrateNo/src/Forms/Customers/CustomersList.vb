@@ -267,7 +267,7 @@ Public Class CustomersList
             ' changes made during the initial load do not start their own query.
             _isLoading = True
             Dim initializationInfo =
-                _customerService.GetCustomerListInitializationInfo(CInt(CurrentUser.UserID))
+                _customerService.GetCustomerListInitializationInfo(CurrentUser.UserID)
             e.Result = initializationInfo
         Catch ex As Exception
             ' The exception is not rethrown. _isLoading is cleared so the filter handlers are no

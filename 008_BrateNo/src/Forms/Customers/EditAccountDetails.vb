@@ -101,9 +101,9 @@ Public Class EditAccountDetails
         If Not _isNew Then
             TextEditSortOrder.EditValue = _account.SortOrder
         End If
-        If _account.RevenueAccountType = 1 Then
+        If _account.RevenueAccountType = BrateNo.Common.Enums.RevenueAccountTypes.Revenue Then
             ComboBoxAccountType.SelectedIndex = 0
-        ElseIf _account.RevenueAccountType = 2 Then
+        ElseIf _account.RevenueAccountType = BrateNo.Common.Enums.RevenueAccountTypes.Receivable Then
             ComboBoxAccountType.SelectedIndex = 1
         End If
 
@@ -149,12 +149,12 @@ Public Class EditAccountDetails
         _account.AccountGroupId = If(ComboBoxAccountGroup.SelectedIndex = 0, CType(Nothing, Integer?), ComboBoxAccountGroup.SelectedValue)
         _account.AccountGroupName = ComboBoxAccountGroup.Text
 
-        ' No type is selected when the account's RevenueAccountType was neither 1 nor 2. In that
-        ' case 0 is stored.
+        ' No type is selected when the account's RevenueAccountType was neither Revenue nor
+        ' Receivable. In that case None is stored.
         If ComboBoxAccountType.SelectedItem IsNot Nothing Then
             _account.RevenueAccountType = CType(CType(ComboBoxAccountType.SelectedItem, StandardComboBoxItem).Value, BrateNo.Common.Enums.RevenueAccountTypes)
         Else
-            _account.RevenueAccountType = CType(0, BrateNo.Common.Enums.RevenueAccountTypes)
+            _account.RevenueAccountType = BrateNo.Common.Enums.RevenueAccountTypes.None
         End If
         Dim accountServ As New AccountService(modMain.SqlConnectionString)
 

@@ -48,7 +48,7 @@ Public Class NewDashboardForm
         CreatedDashboard = New DashboardEntity()
         CreatedDashboard.Id = 0
         CreatedDashboard.Name = NameTextBox.Text.Trim
-        CreatedDashboard.UserId = CInt(CurrentUser.UserID)
+        CreatedDashboard.UserId = CurrentUser.UserID
         CreatedDashboard.IsShared = SharedCheckBox.Checked
         ' The layout is not copied onto the entity, so callers read SelectedLayout separately.
         Me.DialogResult = DialogResult.OK

@@ -17,7 +17,7 @@ Public Class CropOptionsDialogForm
         _args = cropArgs
 
         Dim utilsrv As New UtilitiesService(SqlConnectionString)
-        Dim use_default As String = utilsrv.GetOption(New BrateNo.Common.Criteria.OptionCriteria("user_default_crop_proportion", CInt(CurrentUser.UserID)))
+        Dim use_default As String = utilsrv.GetOption(New BrateNo.Common.Criteria.OptionCriteria("user_default_crop_proportion", CurrentUser.UserID))
         ' A blank or unrecognised saved value leaves Original checked, as the designer sets it.
         If Not String.IsNullOrWhiteSpace(use_default) Then
             ' Matched case-insensitively against the enum names, the same form ButtonOk_Click
@@ -56,7 +56,7 @@ Public Class CropOptionsDialogForm
 
         Dim utilssrv As New UtilitiesService(SqlConnectionString)
         ' Only the crop size becomes the user's default; the landscape choice is not remembered.
-        utilssrv.SetOption(New OptionCriteria("user_default_crop_proportion", CInt(CurrentUser.UserID)) With {.OptionValue = _args.CropOption.ToString})
+        utilssrv.SetOption(New OptionCriteria("user_default_crop_proportion", CurrentUser.UserID) With {.OptionValue = _args.CropOption.ToString})
         Close()
     End Sub
 

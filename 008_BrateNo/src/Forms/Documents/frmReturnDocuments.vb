@@ -220,7 +220,7 @@ Public Class frmReturnDocuments
         Dim documentService As Services.DocumentService = New Services.DocumentService(SqlConnectionString)
         ' This runs off the UI thread, so it must not touch controls. The result reaches the UI
         ' only through e.Result.
-        Dim result As BrateNo.Common.POCO.InitializationInfo.ReturnDocumentsFormInitializationInfo = documentService.GetReturnDocumentFormInitializationInfo(CInt(CurrentUser.UserID))
+        Dim result As BrateNo.Common.POCO.InitializationInfo.ReturnDocumentsFormInitializationInfo = documentService.GetReturnDocumentFormInitializationInfo(CurrentUser.UserID)
         e.Result = result
     End Sub
 
@@ -232,7 +232,7 @@ Public Class frmReturnDocuments
         eventLogArgs.ItemId = documentId
         eventLogArgs.ItemType = BrateNo.Common.Enums.EventItemTypes.Document
         eventLogArgs.Title = title
-        eventLogArgs.UserId = CInt(CurrentUser.UserID)
+        eventLogArgs.UserId = CurrentUser.UserID
         eventLogArgs.Workstation = GetMachineName()
         utilitiesService.AddEventLog(eventLogArgs)
     End Sub

@@ -54,7 +54,7 @@ Public Class SelectExistingExportProfileForm
             Dim utilitiesSvc = New UtilitiesService(SqlConnectionString)
             Dim copyExportProfileArgs = New CopyExportProfileArgs()
             copyExportProfileArgs.ProfileIdToCopy = CInt(Me.ComboBoxProfiles.SelectedValue)
-            copyExportProfileArgs.UserId = CInt(CurrentUser.UserID)
+            copyExportProfileArgs.UserId = CurrentUser.UserID
             copyExportProfileArgs.WorkstationName = GetMachineName()
             copyExportProfileArgs.NewProfileName = Me.TextBoxProfileName.Text.Trim()
             Dim newProfileId As Integer = utilitiesSvc.CopyExportProfile(copyExportProfileArgs)

@@ -385,7 +385,7 @@ Friend Class WorkstationSettingsForm
             Dim val As NameValuePair
             Dim t As String
 
-            AppOptions.SetOptionByWorkstation("display_dpi", CStr(CInt(tbDPI.Value)))
+            AppOptions.SetOptionByWorkstation("display_dpi", CStr(tbDPI.Value))
             AppOptions.SetOptionByWorkstation("default_zoom", cboDefaultZoom.Text)
 
             AppOptions.SetOptionByWorkstation("doc_label_printer", _documentLabelPrinter.GetValue)

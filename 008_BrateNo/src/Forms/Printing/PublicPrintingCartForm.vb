@@ -21,7 +21,7 @@ Public Class PublicPrintingCartForm
     Public Sub New(showWithTimer As Boolean)
         InitializeComponent()
         Dim printQSvc As New Services.PrintQueueService(SqlConnectionString)
-        _printQueue = printQSvc.GetOpenPrintQueueEntity(CInt(CurrentUser.UserID), GetMachineName())
+        _printQueue = printQSvc.GetOpenPrintQueueEntity(CurrentUser.UserID, GetMachineName())
         PrintQueueGridControl.DataSource = _printQueue.PrintQueueItems
         _SetValues()
 
@@ -187,7 +187,7 @@ Public Class PublicPrintingCartForm
 #Region "Method - Supporting Methods"
     Public Sub RefreshData()
         Dim printQSvc As New Services.PrintQueueService(SqlConnectionString)
-        _printQueue = printQSvc.GetOpenPrintQueueEntity(CInt(CurrentUser.UserID), GetMachineName())
+        _printQueue = printQSvc.GetOpenPrintQueueEntity(CurrentUser.UserID, GetMachineName())
         PrintQueueGridControl.DataSource = _printQueue.PrintQueueItems
         _SetValues()
     End Sub

@@ -113,7 +113,7 @@ Public Class PublicPrintingPrintDocumentForm
     Private Function _AddDocumentsToPrintQueue() As Boolean
         'This function ammends, or takes and existing print queue and adds documents to be printed
         Dim printService As New PrintQueueService(SqlConnectionString)
-        Dim printQueue = printService.GetOpenPrintQueueEntity(CInt(CurrentUser.UserID), GetMachineName())
+        Dim printQueue = printService.GetOpenPrintQueueEntity(CurrentUser.UserID, GetMachineName())
         Dim documentsAdded As Boolean = False
         Dim notAdded As Boolean = False
         ' This also refreshes PagesToPrintCount on each document, which the loop below relies on
@@ -123,7 +123,7 @@ Public Class PublicPrintingPrintDocumentForm
         ' workstation.
         If printQueue.PrintQueueID = 0 Then
             'First Print Job add User ID and Workstation
-            printQueue.UserID = CInt(CurrentUser.UserID)
+            printQueue.UserID = CurrentUser.UserID
             printQueue.Workstation = GetMachineName()
             printQueue.PrintQueueStatusID = 1
         End If

@@ -27,7 +27,7 @@ Public Class SubmitPrintQueueForm
         _printQueue.Notes = TextBoxNotes.Text
         _printQueue.PrintQueueStatusID = _submittedStatus
         _printQueue.SubmittedDate = Now
-        _printQueue.SubmittedByID = CInt(CurrentUser.UserID)
+        _printQueue.SubmittedByID = CurrentUser.UserID
         Dim service As New PrintQueueService(SqlConnectionString)
         service.SavePrintQueueEntity(_printQueue)
         AlbeTecModule.BrateNoEventAggregator.GetEvent(Of PublicPrintQueueUpdated).Publish(CInt(_printQueue.PrintQueueID))

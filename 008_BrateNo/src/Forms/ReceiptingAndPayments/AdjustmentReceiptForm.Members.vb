@@ -10,7 +10,7 @@ Partial Public Class AdjustmentReceiptForm
         If voidReason = "" Then Return False
 
         Dim service = New Services.ReceiptService(SqlConnectionString)
-        Dim transactionIds = service.GetReceiptTransactionsInfo(CInt(Me.ReceiptId.Value)).Select(Function(t) t.TransactionId).ToList()
+        Dim transactionIds = service.GetReceiptTransactionsInfo(Me.ReceiptId.Value).Select(Function(t) t.TransactionId).ToList()
         _VoidAdjustment(voidReason, transactionIds)
         Return True
     End Function

@@ -269,7 +269,7 @@ Public Class AdjustmentReceiptForm
         _isLoading = True
 
         Dim service = New Services.ReceiptService(SqlConnectionString)
-        Dim userSetup = service.GetReceiptAdjustmentInitializationInfo(CInt(CurrentUser.UserID))
+        Dim userSetup = service.GetReceiptAdjustmentInitializationInfo(CurrentUser.UserID)
 
         e.Result = userSetup
     End Sub
@@ -446,7 +446,7 @@ Public Class AdjustmentReceiptForm
     End Sub
 
     Private Sub _UpdateModel()
-        _model.UserId = CInt(CurrentUser.UserID)
+        _model.UserId = CurrentUser.UserID
         _model.Amount = CDec(TextBoxAmount.Text)
         _model.AdjustmentTypeId = CType(ComboBoxAdjustmentTypes.SelectedValue, Integer)
         _model.CashDrawerId = CType(ComboBoxCashDrawer.SelectedValue, Integer)
@@ -485,7 +485,7 @@ Public Class AdjustmentReceiptForm
             Dim service = New Services.ReceiptService(SqlConnectionString)
             ' Problems the service returns are shown the same way, and that dialog's result
             ' becomes the return value.
-            validationResults = service.SaveReceiptAdjustment(_model, CInt(CurrentUser.UserID), GetMachineName())
+            validationResults = service.SaveReceiptAdjustment(_model, CurrentUser.UserID, GetMachineName())
 
             If validationResults.Any Then
                 Using saveResultsForm = New DisplayValidationResultsForm(validationResults)
@@ -580,7 +580,7 @@ Public Class AdjustmentReceiptForm
         args.ReceiptId = Me.ReceiptId.Value
 
         args.TransactionIds = transactionIds
-        args.UserId = CInt(CurrentUser.UserID)
+        args.UserId = CurrentUser.UserID
         args.VoidReason = voidReason
         args.Workstation = GetMachineName()
 

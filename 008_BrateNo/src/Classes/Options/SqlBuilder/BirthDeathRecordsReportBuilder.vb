@@ -27,7 +27,7 @@ Namespace BrateNo.Classes.Options.SqlBuilder
             ' empty list.
             Dim dataset As New List(Of BirthDeathRecordsData)
             Try
-                RaiseEvent ProcessProgressed(Me, New System.ComponentModel.ProgressChangedEventArgs(0, "Processing Birth & Death Records Report " & CInt(1)))
+                RaiseEvent ProcessProgressed(Me, New System.ComponentModel.ProgressChangedEventArgs(0, "Processing Birth & Death Records Report " & 1))
 
                 Dim svc = New Services.ReportsService(SqlConnectionString)
 

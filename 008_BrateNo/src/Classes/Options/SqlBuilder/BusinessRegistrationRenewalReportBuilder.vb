@@ -27,7 +27,7 @@ Namespace BrateNo.Classes.Options.SqlBuilder
                 Dim stepNumber As Integer = 0
                 For Each instrumentGroup In _registrations.GroupBy(Function(registration) registration.InstrumentTypeId)
                     stepNumber += 1
-                    RaiseEvent ProcessProgressed(Me, New System.ComponentModel.ProgressChangedEventArgs(0, "Processing Business Registration Renewals " & CInt(stepNumber)))
+                    RaiseEvent ProcessProgressed(Me, New System.ComponentModel.ProgressChangedEventArgs(0, "Processing Business Registration Renewals " & stepNumber))
                     Dim reportDefinitionId As Integer = If(instrumentGroup.Key = 0, 0, instrumentService.GetReportDefinitionIdForInstrumentTypeAndReportType(instrumentGroup.Key, BrateNo.Common.Enums.ReportTypes.BusinessRegistrationRenewal))
                     If reportDefinitionId = 0 Then
                         withoutFormat.AddRange(instrumentGroup)

@@ -27,7 +27,7 @@ Namespace BrateNo.Classes.Options.SqlBuilder
                 Dim stepNumber As Integer = 0
                 For Each instrumentGroup In _licenses.GroupBy(Function(license) license.InstrumentTypeId)
                     stepNumber += 1
-                    RaiseEvent ProcessProgressed(Me, New System.ComponentModel.ProgressChangedEventArgs(0, "Processing Pistol License Renewals " & CInt(stepNumber)))
+                    RaiseEvent ProcessProgressed(Me, New System.ComponentModel.ProgressChangedEventArgs(0, "Processing Pistol License Renewals " & stepNumber))
                     Dim reportDefinitionId As Integer = If(instrumentGroup.Key = 0, 0, instrumentService.GetReportDefinitionIdForInstrumentTypeAndReportType(instrumentGroup.Key, BrateNo.Common.Enums.ReportTypes.ConcealedPistolLicenseRenewal))
                     If reportDefinitionId = 0 Then
                         withoutFormat.AddRange(instrumentGroup)
