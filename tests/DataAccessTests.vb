@@ -1,5 +1,6 @@
 Imports BrateNo.Common.Arguments
 Imports BrateNo.Common.Criteria
+Imports BrateNo.Common.Enums
 Imports BrateNo.Common.POCO
 Imports BrateNo.Common.Entities
 Imports BrateNo.DataAccess.DAL
@@ -85,9 +86,9 @@ Public Class DataAccessTests
         Dim documentId = AddDocument(connectionString, "2024-000001")
         Dim parties As New PartyDal(connectionString)
         For Each sort In {9, 2, 5}
-            parties.AddPartyEntity(New PartyEntity With {.DocumentId = documentId, .PartyType = 1, .PartyName = "GRANTOR " & sort, .SortOrder = sort})
+            parties.AddPartyEntity(New PartyEntity With {.DocumentId = documentId, .PartyType = PartyTypes.Grantor, .PartyName = "GRANTOR " & sort, .SortOrder = sort})
         Next
-        parties.AddPartyEntity(New PartyEntity With {.DocumentId = documentId, .PartyType = 2, .PartyName = "GRANTEE", .SortOrder = 7})
+        parties.AddPartyEntity(New PartyEntity With {.DocumentId = documentId, .PartyType = PartyTypes.Grantee, .PartyName = "GRANTEE", .SortOrder = 7})
 
         parties.CorrectPartySorts(documentId, 0)
 
@@ -132,13 +133,13 @@ Public Class DataAccessTests
         Dim connectionString = TestDatabase.Create()
         Dim documentId = AddDocument(connectionString, "2024-000001")
         Using context As New BrateNoDataContext(connectionString)
-            context.PartyEntities.Add(New PartyEntity With {.DocumentId = documentId, .PartyType = 1, .PartyName = "SMITH JOHN", .SortOrder = 1})
+            context.PartyEntities.Add(New PartyEntity With {.DocumentId = documentId, .PartyType = PartyTypes.Grantor, .PartyName = "SMITH JOHN", .SortOrder = 1})
             context.LegalEntities.Add(New LegalEntity With {.DocumentId = documentId, .Lot = "4", .Block = "2"})
             context.SaveChanges()
         End Using
         Dim document As New DocumentEntity With {.DocumentId = documentId, .DocumentNumber = "2024-000001", .DepartmentId = 1,
             .DocumentInstruments = New List(Of DocumentInstrumentEntity) From {New DocumentInstrumentEntity With {.InstrumentId = 3, .IsPrimary = True, .Book = "12", .Page = "34"}}}
-        Dim parties As New List(Of PartyWithAddressAndPt55Party) From {New PartyWithAddressAndPt55Party With {.Party = New PartyEntity With {.PartyType = 1, .PartyName = "JONES MARY", .SortOrder = 1}}}
+        Dim parties As New List(Of PartyWithAddressAndPt55Party) From {New PartyWithAddressAndPt55Party With {.Party = New PartyEntity With {.PartyType = PartyTypes.Grantor, .PartyName = "JONES MARY", .SortOrder = 1}}}
 
         Call New DocumentDal(connectionString).SaveDataIntegrationWizardDocumentAndChildRecords(document, parties, New List(Of LegalEntity), Nothing, Nothing, Nothing)
 
@@ -176,7 +177,7 @@ Public Class DataAccessTests
         Dim deleted = AddDocument(connectionString, "2024-000002")
         Using context As New BrateNoDataContext(connectionString)
             For Each documentId In {kept, deleted}
-                context.PartyEntities.Add(New PartyEntity With {.DocumentId = documentId, .PartyType = 1, .PartyName = "SMITH JOHN", .SortOrder = 1})
+                context.PartyEntities.Add(New PartyEntity With {.DocumentId = documentId, .PartyType = PartyTypes.Grantor, .PartyName = "SMITH JOHN", .SortOrder = 1})
                 context.LegalEntities.Add(New LegalEntity With {.DocumentId = documentId, .Lot = "4", .Block = "2"})
             Next
             context.SaveChanges()

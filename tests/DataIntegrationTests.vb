@@ -232,7 +232,7 @@ Public Class DataIntegrationTests
         Dim run = NewRun(DataIntegrationWizardStep2Choice.IMAGES_ONLY_CREATE_NEW)
         run.WizardData.Step1Choice = DataIntegrationWizardStep1Choice.ImagesOnly
         run.WizardData.SharedSettingsPage1.ImageNameFormat = EnumHelpers.GetEnumDescription(ImageFileNameFormat.DocNumberDotPageNumber)
-        run.WizardData.SharedSettingsPage1.ImageNameFormatId = 2
+        run.WizardData.SharedSettingsPage1.ImageNameFormatId = ImageFileNameFormat.DocNumberDotPageNumber
         Dim imagesFolder = Path.Combine(Path.GetDirectoryName(run.OutputFolder), "scans")
         run.WizardData.SharedSettingsPage1.ImagesFolder = imagesFolder
         Directory.CreateDirectory(imagesFolder)
@@ -264,7 +264,7 @@ Public Class DataIntegrationTests
         Dim run = NewRun(DataIntegrationWizardStep2Choice.ImagesOnlyAttachToExistingDocuments)
         run.WizardData.Step1Choice = DataIntegrationWizardStep1Choice.ImportImagesNewDocumentsAndImagesAttachedToExistingDocuments
         run.WizardData.SharedSettingsPage1.ImageNameFormat = EnumHelpers.GetEnumDescription(ImageFileNameFormat.DocNumberDotPageNumber)
-        run.WizardData.SharedSettingsPage1.ImageNameFormatId = 2
+        run.WizardData.SharedSettingsPage1.ImageNameFormatId = ImageFileNameFormat.DocNumberDotPageNumber
         Dim imagesFolder = Path.Combine(Path.GetDirectoryName(run.OutputFolder), "scans")
         run.WizardData.SharedSettingsPage1.ImagesFolder = imagesFolder
         Directory.CreateDirectory(imagesFolder)
@@ -364,7 +364,7 @@ Public Class DataIntegrationTests
         Dim run = NewRun(DataIntegrationWizardStep2Choice.Create, "500,SMITH JOHN,JONES MARY,DEED")
         run.WizardData.Step1Choice = DataIntegrationWizardStep1Choice.ImportImagesNewDocumentsAndImagesAttachedToExistingDocuments
         run.WizardData.SharedSettingsPage1.ImageNameFormat = EnumHelpers.GetEnumDescription(ImageFileNameFormat.DocNumberDotPageNumber)
-        run.WizardData.SharedSettingsPage1.ImageNameFormatId = 2
+        run.WizardData.SharedSettingsPage1.ImageNameFormatId = ImageFileNameFormat.DocNumberDotPageNumber
         Dim imagesFolder = Path.Combine(Path.GetDirectoryName(run.OutputFolder), "scans")
         run.WizardData.SharedSettingsPage1.ImagesFolder = imagesFolder
         Directory.CreateDirectory(imagesFolder)

@@ -11,7 +11,7 @@ Imports Xunit
 <Collection("modMain")>
 Public Class DocumentIndexTests
 
-    Private Shared Function F(Of T)(form As BrateNo.frmDocument, name As String) As T
+    Private Shared Function Field(Of T)(form As BrateNo.frmDocument, name As String) As T
         Return DocumentFormTests.Field(Of T)(form, name)
     End Function
 
@@ -36,7 +36,7 @@ Public Class DocumentIndexTests
 
     ''' <summary>Brings a section page forward, as its buttons only act while shown.</summary>
     Private Shared Sub ShowPage(form As BrateNo.frmDocument, page As String)
-        F(Of DevExpress.XtraTab.XtraTabControl)(form, "tabSections").SelectedTabPage = F(Of DevExpress.XtraTab.XtraTabPage)(form, page)
+        Field(Of DevExpress.XtraTab.XtraTabControl)(form, "tabSections").SelectedTabPage = Field(Of DevExpress.XtraTab.XtraTabPage)(form, page)
     End Sub
 
     Private Shared Sub PressEnter(control As Control)
@@ -46,15 +46,15 @@ Public Class DocumentIndexTests
     ''' <summary>A new legal typed into the legal tab's boxes and added with Enter.</summary>
     Private Shared Sub AddLegal(form As BrateNo.frmDocument, legal As String, Optional lot As String = "", Optional block As String = "", Optional twp As String = "", Optional rge As String = "", Optional sec As String = "")
         ShowPage(form, "tabLegal")
-        F(Of SimpleButton)(form, "btnLegalNew").PerformClick()
+        Field(Of SimpleButton)(form, "btnLegalNew").PerformClick()
         If lot <> "" Then
-            F(Of ComboBox)(form, "cboCity").SelectedValue = 1
-            F(Of ComboBox)(form, "cboSubdiv").SelectedValue = 7
+            Field(Of ComboBox)(form, "cboCity").SelectedValue = 1
+            Field(Of ComboBox)(form, "cboSubdiv").SelectedValue = 7
         End If
         For Each box In {Tuple.Create("txtLot", lot), Tuple.Create("txtBlock", block), Tuple.Create("txtTwp", twp), Tuple.Create("txtRge", rge), Tuple.Create("txtSec", sec), Tuple.Create("txtLegal", legal)}
-            F(Of TextBox)(form, box.Item1).Text = box.Item2
+            Field(Of TextBox)(form, box.Item1).Text = box.Item2
         Next
-        PressEnter(F(Of TextBox)(form, "txtLegal"))
+        PressEnter(Field(Of TextBox)(form, "txtLegal"))
     End Sub
 
     ''' <summary>A related document entered by number in the related document dialog; a release chosen from the list's menu.</summary>
@@ -64,29 +64,29 @@ Public Class DocumentIndexTests
                                                            dialog.Controls.OfType(Of Button)().Single(Function(b) b.Text = "OK").PerformClick()
                                                        End Sub)
         ShowPage(form, "tabRelating")
-        F(Of SimpleButton)(form, "btnRelatedNew").PerformClick()
-        Dim related = F(Of ListView)(form, "lvwRelateTo")
+        Field(Of SimpleButton)(form, "btnRelatedNew").PerformClick()
+        Dim related = Field(Of ListView)(form, "lvwRelateTo")
         related.SelectedItems.Clear()
         related.Items(related.Items.Count - 1).Selected = True
-        F(Of MenuItem)(form, releaseMenuItem).PerformClick()
+        Field(Of MenuItem)(form, releaseMenuItem).PerformClick()
     End Sub
 
     ''' <summary>Number, instrument, document date and amounts of a document, with a grantor and a grantee.</summary>
     Private Shared Sub TypeDocument(form As BrateNo.frmDocument, number As String, documentDate As Date, consideration As String, Optional mortgage As String = "", Optional description As String = "")
-        F(Of Control)(form, "txtDocID").Text = number
-        F(Of ComboBox)(form, "cboInstrument").SelectedValue = 5
-        F(Of Control)(form, "DocumentDatePicker").Text = documentDate.ToShortDateString
+        Field(Of Control)(form, "txtDocID").Text = number
+        Field(Of ComboBox)(form, "cboInstrument").SelectedValue = 5
+        Field(Of Control)(form, "DocumentDatePicker").Text = documentDate.ToShortDateString
         For Each amount In {Tuple.Create("txtConsideration", consideration), Tuple.Create("MortgageAmountTextBox", mortgage)}
-            F(Of TextBox)(form, amount.Item1).Text = amount.Item2
-            Raise(F(Of TextBox)(form, amount.Item1), "OnLeave", EventArgs.Empty)
+            Field(Of TextBox)(form, amount.Item1).Text = amount.Item2
+            Raise(Field(Of TextBox)(form, amount.Item1), "OnLeave", EventArgs.Empty)
         Next
-        F(Of TextBox)(form, "txtDescription").Text = description
-        CType(F(Of BrateNo.PartyListEdit)(form, "pleGrantors").DataSource, DataTable).Rows.Add(DBNull.Value, "SMITH " & number)
-        CType(F(Of BrateNo.PartyListEdit)(form, "pleGrantees").DataSource, DataTable).Rows.Add(DBNull.Value, "DOE " & number)
+        Field(Of TextBox)(form, "txtDescription").Text = description
+        CType(Field(Of BrateNo.PartyListEdit)(form, "pleGrantors").DataSource, DataTable).Rows.Add(DBNull.Value, "SMITH " & number)
+        CType(Field(Of BrateNo.PartyListEdit)(form, "pleGrantees").DataSource, DataTable).Rows.Add(DBNull.Value, "DOE " & number)
     End Sub
 
     Private Shared Sub Click(form As BrateNo.frmDocument, button As String)
-        F(Of DevExpress.XtraBars.BarButtonItem)(form, button).PerformClick()
+        Field(Of DevExpress.XtraBars.BarButtonItem)(form, button).PerformClick()
     End Sub
 
     ''' <summary>The index the documents hold in the database (null read as empty), less who changed them last and when.</summary>
@@ -126,8 +126,8 @@ Public Class DocumentIndexTests
             AddLegal(form, "LOT5BLOCK2OAKHILLS", lot:="5", block:="2")
             AddLegal(form, "32", twp:="12", rge:="34", sec:="5")
             AddRelated(form, "OLD-1", "miRelatedPartialRelease")
-            F(Of TextEdit)(form, "txtAssessorFrom").Text = "12-345-678"
-            PressEnter(F(Of TextEdit)(form, "txtAssessorFrom"))
+            Field(Of TextEdit)(form, "txtAssessorFrom").Text = "12-345-678"
+            PressEnter(Field(Of TextEdit)(form, "txtAssessorFrom"))
             Click(form, "tbbSaveAndNew")
             Dim first As Long = CLng(TestDatabase.Scalar("SELECT DocID FROM Documents WHERE DocNumber = 'D-1'"))
 
@@ -147,8 +147,8 @@ Public Class DocumentIndexTests
             Click(form, "tbbNavPrev")
             Assert.Equal(first, form.lDocID)
             Assert.Equal({New Date(2024, 12, 1).ToShortDateString, "150,000.00", "90,000.00", "FIRST LIEN", "D-2"},
-                         {"DocumentDatePicker", "txtConsideration", "MortgageAmountTextBox", "txtDescription", "txtReleasedBy"}.Select(Function(n) F(Of Control)(form, n).Text))
-            Assert.Equal(2, F(Of ListView)(form, "lvwLegals").Items.Count)
+                         {"DocumentDatePicker", "txtConsideration", "MortgageAmountTextBox", "txtDescription", "txtReleasedBy"}.Select(Function(n) Field(Of Control)(form, n).Text))
+            Assert.Equal(2, Field(Of ListView)(form, "lvwLegals").Items.Count)
             Click(form, "tbbUnlock")
             Click(form, "tbbSave")
             Assert.Equal(saved, StoredIndex())
@@ -169,8 +169,8 @@ Public Class DocumentIndexTests
             AddLegal(form, "LOT5BLOCK2OAKHILLS", lot:="5", block:="2")
             AddLegal(form, "32", twp:="12", rge:="34", sec:="5")
             AddRelated(form, "OLD-1", "miRelatedPartialRelease")
-            F(Of TextEdit)(form, "txtAssessorFrom").Text = "12-345-678"
-            PressEnter(F(Of TextEdit)(form, "txtAssessorFrom"))
+            Field(Of TextEdit)(form, "txtAssessorFrom").Text = "12-345-678"
+            PressEnter(Field(Of TextEdit)(form, "txtAssessorFrom"))
             Click(form, "tbbSave")
             SetupTests.WhenShown(Of BrateNo.PreviewIntegrationXmlForm)(Sub(preview)
                                                                            listing = preview.Controls.Find("XmlTextBox", True).Single().Text
@@ -229,28 +229,28 @@ Public Class DocumentIndexTests
         TestDatabase.Execute("INSERT INTO Options (OptionKey, OptionValue) VALUES ('lgl_verify_block_lot', 'yes')")
         Using form As New BrateNo.frmDocument
             form.Show()
-            Dim grid = F(Of BrateNo.ctlLegalGrid)(form, "lglGrid")
+            Dim grid = Field(Of BrateNo.ctlLegalGrid)(form, "lglGrid")
             ShowPage(form, "tabLegal")
-            F(Of SimpleButton)(form, "btnLegalNew").PerformClick()
-            F(Of TextBox)(form, "txtLegal").Text = "32"
+            Field(Of SimpleButton)(form, "btnLegalNew").PerformClick()
+            Field(Of TextBox)(form, "txtLegal").Text = "32"
             Assert.Equal(New BrateNo.LegalUtil.PatternProvider().GetPattern("NE4SW4").ToInt64(), grid.Value.ToInt64())
-            F(Of TextBox)(form, "txtLegal").Text = "LOT5BLOCK2OAKHILLS"
+            Field(Of TextBox)(form, "txtLegal").Text = "LOT5BLOCK2OAKHILLS"
             Assert.True(grid.Value.IsEmpty)
             Raise(grid, "OnMouseClick", New MouseEventArgs(MouseButtons.Left, 1, 2, 2, 0))
-            Assert.Equal("11", F(Of TextBox)(form, "txtLegal").Text)
+            Assert.Equal("11", Field(Of TextBox)(form, "txtLegal").Text)
 
-            F(Of ComboBox)(form, "cboCity").SelectedValue = 1
-            F(Of ComboBox)(form, "cboSubdiv").SelectedValue = 7
-            F(Of TextBox)(form, "txtBlock").Text = "2"
+            Field(Of ComboBox)(form, "cboCity").SelectedValue = 1
+            Field(Of ComboBox)(form, "cboSubdiv").SelectedValue = 7
+            Field(Of TextBox)(form, "txtBlock").Text = "2"
             For Each lot In {"9", "5"}
-                F(Of TextBox)(form, "txtLot").Text = lot
-                Raise(F(Of TextBox)(form, "txtLot"), "OnLeave", EventArgs.Empty)
-                Assert.Equal(If(lot = "9", Drawing.Color.OrangeRed, Drawing.Color.Black), F(Of TextBox)(form, "txtLot").ForeColor)
+                Field(Of TextBox)(form, "txtLot").Text = lot
+                Raise(Field(Of TextBox)(form, "txtLot"), "OnLeave", EventArgs.Empty)
+                Assert.Equal(If(lot = "9", Drawing.Color.OrangeRed, Drawing.Color.Black), Field(Of TextBox)(form, "txtLot").ForeColor)
             Next
             For Each lotEnd In {"2", "7"}
-                F(Of TextBox)(form, "txtLotEnd").Text = lotEnd
-                Raise(F(Of TextBox)(form, "txtLotEnd"), "OnLeave", EventArgs.Empty)
-                Assert.Equal(If(lotEnd = "2", Drawing.Color.OrangeRed, Drawing.Color.Black), F(Of TextBox)(form, "txtLotEnd").ForeColor)
+                Field(Of TextBox)(form, "txtLotEnd").Text = lotEnd
+                Raise(Field(Of TextBox)(form, "txtLotEnd"), "OnLeave", EventArgs.Empty)
+                Assert.Equal(If(lotEnd = "2", Drawing.Color.OrangeRed, Drawing.Color.Black), Field(Of TextBox)(form, "txtLotEnd").ForeColor)
             Next
         End Using
     End Sub
@@ -266,14 +266,14 @@ Public Class DocumentIndexTests
         Dim cancelWarnings = DocumentFormTests.CancelWarningLists(warnings)
         Using form As New BrateNo.frmDocument
             form.Show()
-            Dim twp = F(Of TextBox)(form, "txtTwp")
+            Dim twp = Field(Of TextBox)(form, "txtTwp")
             For Each township In {"123", "12"}
                 AddLegal(form, "", twp:=township, rge:="34", sec:="5")
                 Raise(twp, "OnLeave", EventArgs.Empty)
                 Assert.Equal(If(township = "123", Drawing.Color.OrangeRed, Drawing.Color.Black), twp.ForeColor)
-                If township = "123" Then F(Of SimpleButton)(form, "btnLegalCancel").PerformClick()
+                If township = "123" Then Field(Of SimpleButton)(form, "btnLegalCancel").PerformClick()
             Next
-            Assert.Equal({"12"}, F(Of ListView)(form, "lvwLegals").Items.Cast(Of ListViewItem).Select(Function(i) DirectCast(i.Tag, BrateNo.EnumsAndStructs.LegalInfo).Twp))
+            Assert.Equal({"12"}, Field(Of ListView)(form, "lvwLegals").Items.Cast(Of ListViewItem).Select(Function(i) DirectCast(i.Tag, BrateNo.EnumsAndStructs.LegalInfo).Twp))
         End Using
         cancelWarnings.Stop()
         Assert.Equal({"Length of Township 123 is greater than the maximum allowed."}, warnings)
@@ -288,24 +288,24 @@ Public Class DocumentIndexTests
         SelectIndexingDatabase()
         Using form As New BrateNo.frmDocument
             form.Show()
-            F(Of Control)(form, "txtDocID").Text = "L-1"
-            F(Of ComboBox)(form, "cboInstrument").SelectedValue = 5
+            Field(Of Control)(form, "txtDocID").Text = "L-1"
+            Field(Of ComboBox)(form, "cboInstrument").SelectedValue = 5
             For Each legal In {"A", "C", "D"}
                 AddLegal(form, legal)
             Next
-            Dim legals = F(Of ListView)(form, "lvwLegals")
+            Dim legals = Field(Of ListView)(form, "lvwLegals")
             Dim shown = Function() legals.Items.Cast(Of ListViewItem).Select(Function(i) i.SubItems(9).Text & i.SubItems(14).Text)
             legals.SelectedItems.Clear()
             legals.Items(1).Selected = True
-            F(Of MenuItem)(form, "LegalInsertBeforeMenuItem").PerformClick()
-            F(Of TextBox)(form, "txtLegal").Text = "B"
-            PressEnter(F(Of TextBox)(form, "txtLegal"))
+            Field(Of MenuItem)(form, "LegalInsertBeforeMenuItem").PerformClick()
+            Field(Of TextBox)(form, "txtLegal").Text = "B"
+            PressEnter(Field(Of TextBox)(form, "txtLegal"))
             Assert.Equal({"A1", "B2", "C3", "D4"}, shown())
 
             Raise(legals, "OnColumnClick", New ColumnClickEventArgs(9))
             Raise(legals, "OnColumnClick", New ColumnClickEventArgs(9))
             Assert.Equal({"D4", "C3", "B2", "A1"}, shown())
-            F(Of SimpleButton)(form, "SetLegalSortButton").PerformClick()
+            Field(Of SimpleButton)(form, "SetLegalSortButton").PerformClick()
             Click(form, "tbbSave")
             Assert.Equal({"D", "C", "B", "A"}, StoredLegals(form.lDocID).Select(Function(l) l.Split("|"c)(0)))
         End Using
@@ -326,9 +326,9 @@ Public Class DocumentIndexTests
                 If number = "D-2" Then
                     AddRelated(form, "D-1", "miRelatedFullRelease")
                     AddRelated(form, "OLD-1", "miRelatedFullRelease")
-                    Dim related = F(Of ListView)(form, "lvwRelateTo")
+                    Dim related = Field(Of ListView)(form, "lvwRelateTo")
                     Assert.Equal({0, 0}, related.Items.Cast(Of ListViewItem).Select(Function(i) i.ImageIndex))
-                    F(Of MenuItem)(form, "miRelatedPartialRelease").PerformClick()
+                    Field(Of MenuItem)(form, "miRelatedPartialRelease").PerformClick()
                     Assert.Equal({0, 1}, related.Items.Cast(Of ListViewItem).Select(Function(i) i.ImageIndex))
                 End If
                 Click(form, "tbbSave")
@@ -340,11 +340,11 @@ Public Class DocumentIndexTests
         Using form As New BrateNo.frmDocument
             form.OpenDoc(docIds(1))
             form.Show()
-            Assert.Equal({0, 1}, F(Of ListView)(form, "lvwRelateTo").Items.Cast(Of ListViewItem).Select(Function(i) i.ImageIndex))
+            Assert.Equal({0, 1}, Field(Of ListView)(form, "lvwRelateTo").Items.Cast(Of ListViewItem).Select(Function(i) i.ImageIndex))
             form.OpenDoc(docIds(0))
-            Assert.Equal("D-2", F(Of TextBox)(form, "txtReleasedBy").Text)
+            Assert.Equal("D-2", Field(Of TextBox)(form, "txtReleasedBy").Text)
             form.OpenDoc(docIds(1))
-            Assert.Equal("", F(Of TextBox)(form, "txtReleasedBy").Text)
+            Assert.Equal("", Field(Of TextBox)(form, "txtReleasedBy").Text)
         End Using
     End Sub
 
@@ -361,7 +361,7 @@ Public Class DocumentIndexTests
         Using form As New BrateNo.frmDocument
             form.OpenDoc(2)
             form.Show()
-            Assert.Equal({"OLD-1"}, F(Of ListView)(form, "lvwRelateTo").Items.Cast(Of ListViewItem).Select(Function(i) i.Text))
+            Assert.Equal({"OLD-1"}, Field(Of ListView)(form, "lvwRelateTo").Items.Cast(Of ListViewItem).Select(Function(i) i.Text))
         End Using
     End Sub
 
@@ -374,10 +374,10 @@ Public Class DocumentIndexTests
         Using form As New BrateNo.frmDocument
             form.Show()
             ShowPage(form, "tabLegal")
-            F(Of SimpleButton)(form, "btnLegalNew").PerformClick()
-            F(Of TextBox)(form, "txtLot").Text = "5"
-            PressEnter(F(Of TextBox)(form, "txtLegal"))
-            Assert.Equal({"5"}, F(Of ListView)(form, "lvwLegals").Items.Cast(Of ListViewItem).Select(Function(i) DirectCast(i.Tag, BrateNo.EnumsAndStructs.LegalInfo).Lot))
+            Field(Of SimpleButton)(form, "btnLegalNew").PerformClick()
+            Field(Of TextBox)(form, "txtLot").Text = "5"
+            PressEnter(Field(Of TextBox)(form, "txtLegal"))
+            Assert.Equal({"5"}, Field(Of ListView)(form, "lvwLegals").Items.Cast(Of ListViewItem).Select(Function(i) DirectCast(i.Tag, BrateNo.EnumsAndStructs.LegalInfo).Lot))
         End Using
         cancelWarnings.Stop()
         Assert.Empty(warnings)
@@ -391,11 +391,11 @@ Public Class DocumentIndexTests
     <Fact>
     Public Sub NextDocumentShowsItsOwnValuesNotThePreviousOnes()
         SelectIndexingDatabase()
-        Dim shown = Function(form As BrateNo.frmDocument) {"DocumentDatePicker", "txtConsideration", "MortgageAmountTextBox", "txtDescription", "ExpiratationDatePicker"}.Select(Function(n) F(Of Control)(form, n).Text)
+        Dim shown = Function(form As BrateNo.frmDocument) {"DocumentDatePicker", "txtConsideration", "MortgageAmountTextBox", "txtDescription", "ExpiratationDatePicker"}.Select(Function(n) Field(Of Control)(form, n).Text)
         Using form As New BrateNo.frmDocument
             form.Show()
             TypeDocument(form, "A", New Date(2024, 12, 1), "150000", "90000", "FIRST LIEN")
-            F(Of Control)(form, "ExpiratationDatePicker").Text = New Date(2029, 12, 1).ToShortDateString
+            Field(Of Control)(form, "ExpiratationDatePicker").Text = New Date(2029, 12, 1).ToShortDateString
             Click(form, "tbbSaveAndNew")
             Assert.Equal({"", "", "", "", ""}, shown(form))
             TypeDocument(form, "B", New Date(2024, 12, 5), "1000")
@@ -427,9 +427,9 @@ Public Class DocumentIndexTests
             Click(form, "tbbSave")
 
             Click(form, "tbbNavPrev")
-            Assert.Equal("5", F(Of TextBox)(form, "txtLot").Text)
+            Assert.Equal("5", Field(Of TextBox)(form, "txtLot").Text)
             Click(form, "tbbNavNext")
-            Assert.Equal("", F(Of TextBox)(form, "txtLot").Text)
+            Assert.Equal("", Field(Of TextBox)(form, "txtLot").Text)
         End Using
     End Sub
 

@@ -44,7 +44,7 @@ Public Class ERequestTests
             .SubmittedDate = New Date(2026, 3, 2), .OriginalXML = "<order number=""1001""/>", .StatusId = ERequestOrderStatuses.Received, .PaymentConfirmationNumber = "PAY-77"}
         service.SaveERequest(request)
         service.SaveERequestDocument(New ERequestDocumentEntity With {.ERequestId = request.ERequestID, .ERequestFormId = 3,
-            .ERequestDocumentStatusId = 1, .DocumentSourceId = 1, .DocumentData = "<child name=""Ana""/>", .RequestedByName = "Dana Reyes", .NumberOfCopies = 2,
+            .ERequestDocumentStatusId = ERequestOrderRequestStatuses.Received, .DocumentSourceId = 1, .DocumentData = "<child name=""Ana""/>", .RequestedByName = "Dana Reyes", .NumberOfCopies = 2,
             .VitalsOrderRequestId = "V-500", .ECertify = True})
 
         Dim row = service.GetERequestsForGrid(New ERequestsSearchCriteria With {.Status = ERequestOrderStatuses.Received, .CustomerName = "reyes"}).Single()
@@ -56,7 +56,7 @@ Public Class ERequestTests
         Dim dto = service.GetERequestDTO(request.ERequestID)
         Dim item = dto.Documents.Single()
         Assert.Equal({"Birth copy", "Birth Copy", "birth.pdf"}, {item.ERequestFormName, item.ReceiptingInstrumentName, item.FormPDFPath})
-        item.StatusId = 4
+        item.StatusId = ERequestOrderRequestStatuses.Rejected
         item.RejectionReasons.Add(New BrateNo.Common.Bindings.ERequests.RejectionBinding With {.Reason = "No record found", .IsChecked = True})
         item.RejectionReasons.Add(New BrateNo.Common.Bindings.ERequests.RejectionBinding With {.Reason = "Not entitled", .IsChecked = False})
         service.UpdateRequestDocumentFromUser(item)
@@ -110,7 +110,7 @@ Public Class ERequestTests
 
         Dim form = service.GetERequestFormWithFields(3)
         form.FormFields.Add(New ERequestPDFFieldEntity With {.FieldName = "Sex", .PDFFileDataType = "List", .DisplayText = "Sex",
-            .DataTypeId = 4, .ERequestFieldValueOptionSetId = listed.ERequestFieldValueOptionSetId})
+            .DataTypeId = ERequestDataTypes.List, .ERequestFieldValueOptionSetId = listed.ERequestFieldValueOptionSetId})
         Assert.Empty(service.SaveERequestForm(form))
         Assert.True(IO.File.Exists(IO.Path.Combine(resources, "eRequest Forms", "birth.pdf")))
         Assert.Equal("Cannot delete eRequest PDF Field Value Option Set with ID: " & listed.ERequestFieldValueOptionSetId & " because it is currently attached to an active eRequest PDF Form",

@@ -526,8 +526,8 @@ Public Class ProcessorsTests
             For Each id In context.DocumentEntities.Select(Function(document) document.DocumentId).ToList()
                 context.DocumentInstrumentEntities.Add(New DocumentInstrumentEntity With {.DocumentId = id, .InstrumentId = deed.InstrumentId, .IsPrimary = True, .Book = "12", .Page = "34"})
             Next
-            context.PartyEntities.Add(New PartyEntity With {.DocumentId = documentId, .PartyName = "SMITH JOHN", .PartyType = 1, .SortOrder = 1})
-            context.PartyEntities.Add(New PartyEntity With {.DocumentId = documentId, .PartyName = "JONES MARY", .PartyType = 2, .SortOrder = 1})
+            context.PartyEntities.Add(New PartyEntity With {.DocumentId = documentId, .PartyName = "SMITH JOHN", .PartyType = PartyTypes.Grantor, .SortOrder = 1})
+            context.PartyEntities.Add(New PartyEntity With {.DocumentId = documentId, .PartyName = "JONES MARY", .PartyType = PartyTypes.Grantee, .SortOrder = 1})
             context.SaveChanges()
         End Using
 

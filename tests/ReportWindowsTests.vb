@@ -4,7 +4,7 @@ Imports BrateNo.Common.Enums
 Imports Xunit
 
 ''' <summary>
-''' The windows and reports the main window's menus and start page open (issue 24): each opened as
+''' The windows and reports the main window's menus and start page open: each opened as
 ''' the user opens it, on data of its own, its figures read off the preview's pages.
 ''' </summary>
 <Collection("modMain")>

@@ -27,8 +27,8 @@ Public Class SyncTests
             context.DocumentEntities.Add(document)
             context.SaveChanges()
             context.DocumentInstrumentEntities.Add(New DocumentInstrumentEntity With {.DocumentId = document.DocumentId, .InstrumentId = instrument.InstrumentId, .IsPrimary = True, .Book = "12", .Page = "34"})
-            context.PartyEntities.Add(New PartyEntity With {.DocumentId = document.DocumentId, .PartyName = "SMITH, JOHN", .PartyType = 1, .SortOrder = 1})
-            context.ImageEntities.Add(New ImageEntity With {.DocumentId = document.DocumentId, .Filename = number & ".tif", .RelativePath = "Recording", .PageNumber = 1, .ImageTypeId = 1, .LastModified = imageModified})
+            context.PartyEntities.Add(New PartyEntity With {.DocumentId = document.DocumentId, .PartyName = "SMITH, JOHN", .PartyType = PartyTypes.Grantor, .SortOrder = 1})
+            context.ImageEntities.Add(New ImageEntity With {.DocumentId = document.DocumentId, .Filename = number & ".tif", .RelativePath = "Recording", .PageNumber = 1, .ImageTypeId = ImageTypes.Public, .LastModified = imageModified})
             context.SaveChanges()
             Return document.DocumentId
         End Using
@@ -41,7 +41,7 @@ Public Class SyncTests
         Dim unchanged = AddDocument(connectionString, "2024-000102", LastSync.AddDays(-5), LastSync.AddDays(-5))
         Dim notForiDoc = AddDocument(connectionString, "2024-000103", LastSync.AddDays(3), LastSync.AddDays(3), exportToiDoc:=False)
         Using context As New BrateNoDataContext(connectionString)
-            context.EventLogEntities.Add(New EventLogEntity With {.Title = "Document Deleted", .Details = "Deleted 2023-000777 dept: Recording", .ItemType = 2, .ItemId = 777, .EventDateTime = LastSync.AddDays(1)})
+            context.EventLogEntities.Add(New EventLogEntity With {.Title = "Document Deleted", .Details = "Deleted 2023-000777 dept: Recording", .ItemType = EventItemTypes.Document, .ItemId = 777, .EventDateTime = LastSync.AddDays(1)})
             context.SaveChanges()
         End Using
         Dim service As New RecordSyncQueueService(connectionString)

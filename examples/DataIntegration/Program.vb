@@ -26,7 +26,7 @@ Module Program
             .DataFileHasHeaders = True
             .ImagesFolder = args(1)
             .ImageNameFormat = EnumHelpers.GetEnumDescription(ImageFileNameFormat.DocNumberDotPageNumber)
-            .ImageNameFormatId = 2
+            .ImageNameFormatId = ImageFileNameFormat.DocNumberDotPageNumber
             .OutputFileFolder = args(2)
             .DepartmentId = department.DepartmentId
             .DepartmentName = department.DepartmentName

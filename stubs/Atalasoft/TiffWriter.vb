@@ -56,7 +56,7 @@ Namespace Atalasoft.Imaging.Codec
                 entries.Add({284, 3, 1, 1})
                 entries.Add({296, 3, 1, 2})
                 Dim ifdAt = Align(out)
-                Dim link = BitConverter.GetBytes(CInt(ifdAt))
+                Dim link = BitConverter.GetBytes(ifdAt)
                 For k = 0 To 3 : out(linkAt + k) = link(k) : Next
                 Put16(out, entries.Count)
                 For Each e In entries

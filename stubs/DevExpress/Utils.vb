@@ -160,8 +160,7 @@ Namespace DevExpress.Utils.Menu
         End Sub
 
         Friend Overridable Function CreateStripItem() As ToolStripItem
-            Dim item As New ToolStripMenuItem(Caption, Image, Sub(s, e) PerformClick()) With {.Enabled = Enabled, .Tag = Me}
-            Return item
+            Return New ToolStripMenuItem(Caption, Image, Sub(s, e) PerformClick()) With {.Enabled = Enabled, .Tag = Me}
         End Function
     End Class
 
