@@ -23,7 +23,7 @@ Partial Public Class DataIntegrationProcessor
         Dim currentImagePageCount As String = String.Empty
         Dim nonSequentialPagesDocumetOCR As New List(Of Integer)()
 
-        If (_wizardData.SharedSettingsPage1.ImageNameFormat = EnumHelpers.GetEnumDescription(ImageFileNameFormat.FormatA)) Then
+        If (_wizardData.SharedSettingsPage1.ImageNameFormat = EnumHelpers.GetEnumDescription(ImageFileNameFormat.DocNumberDashPageNumber)) Then
             'A- 10000007-2 Document Number-Pages #
             separator = "-"
         Else
@@ -105,7 +105,7 @@ Partial Public Class DataIntegrationProcessor
             Dim nonSequentialPagesDocumetOCR As New List(Of Integer)()
             Dim documentHasInvalidImageFileName As Boolean
 
-            If (_wizardData.SharedSettingsPage1.ImageNameFormat = EnumHelpers.GetEnumDescription(ImageFileNameFormat.FormatA)) Then
+            If (_wizardData.SharedSettingsPage1.ImageNameFormat = EnumHelpers.GetEnumDescription(ImageFileNameFormat.DocNumberDashPageNumber)) Then
                 'A- 10000007-2 Document Number-Pages #
                 separator = "-"
             Else

@@ -98,8 +98,8 @@ Partial Public Class DataIntegrationProcessor
     Private Sub _AddNewImageToDatabaseAndCopyFile(imageFile As FileInfo, ByVal documentNumber As String, ByVal documentId As Integer, ByVal pageNumber As Integer, ByVal recordDate As Date)
         Dim newImage As New ImageEntity
         Dim separator As String
-        ' ImageNameFormatId 1 selects a dash, and every other value selects a dot.
-        If _wizardData.SharedSettingsPage1.ImageNameFormatId = 1 Then
+        ' DocNumberDashPageNumber selects a dash, and every other value selects a dot.
+        If _wizardData.SharedSettingsPage1.ImageNameFormatId = ImageFileNameFormat.DocNumberDashPageNumber Then
             separator = "-"
         Else
             separator = "."

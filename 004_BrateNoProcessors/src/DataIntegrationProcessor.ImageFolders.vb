@@ -175,7 +175,7 @@ Partial Public Class DataIntegrationProcessor
 
                 ' With format 1 and document 12345 the pattern is "12345-*.tif", otherwise
                 ' "12345.*.tif".
-                Dim separator As String = If(_wizardData.SharedSettingsPage1.ImageNameFormatId = 1, "-", ".")
+                Dim separator As String = If(_wizardData.SharedSettingsPage1.ImageNameFormatId = ImageFileNameFormat.DocNumberDashPageNumber, "-", ".")
 
                 ' Collects every page file of this document in the folder, so the whole document
                 ' is handled when its first file is reached.

@@ -527,7 +527,7 @@ Partial Public Class DataIntegrationProcessor
     ''' the separator leaves the page empty.
     ''' </summary>
     Private Sub _SetDocumentNumberAndPageNumberOld(fileInfo As FileInfo, ByRef pageNumber As String, ByRef documentNumber As String)
-        Dim separator As String = If(_wizardData.SharedSettingsPage1.ImageNameFormat = EnumHelpers.GetEnumDescription(ImageFileNameFormat.FormatA), "-", ".")
+        Dim separator As String = If(_wizardData.SharedSettingsPage1.ImageNameFormat = EnumHelpers.GetEnumDescription(ImageFileNameFormat.DocNumberDashPageNumber), "-", ".")
         Dim name As String = Path.GetFileNameWithoutExtension(fileInfo.Name)
         Dim separatorIndex As Integer = name.LastIndexOf(separator, StringComparison.Ordinal)
 

@@ -9,6 +9,5 @@ Namespace BrateNo.Common.Enums
         <Description("")> None
         <Description("DocNumber-PageNumber.tif")> DocNumberDashPageNumber
         <Description("DocNumber.PageNumber.tif")> DocNumberDotPageNumber
-FormatA
     End Enum
 End Namespace
