@@ -44,14 +44,9 @@ Namespace BrateNo
             If System.Threading.Thread.CurrentThread Is _dispatcher.Thread Then
                 doAdd(item)
             Else
-                ' Any exception from the invoke is passed on to the caller.
-                Try
-                    _dispatcher.Invoke(Sub()
-                                           doAdd(item)
-                                       End Sub)
-                Catch ex As Exception
-                    Throw
-                End Try
+                _dispatcher.Invoke(Sub()
+                                       doAdd(item)
+                                   End Sub)
             End If
         End Sub
 
@@ -62,13 +57,9 @@ Namespace BrateNo
             If System.Threading.Thread.CurrentThread Is _dispatcher.Thread Then
                 doClear()
             Else
-                Try
-                    _dispatcher.Invoke(Sub()
-                                           doClear()
-                                       End Sub)
-                Catch ex As Exception
-                    Throw
-                End Try
+                _dispatcher.Invoke(Sub()
+                                       doClear()
+                                   End Sub)
 
             End If
 
@@ -119,12 +110,7 @@ Namespace BrateNo
             If System.Threading.Thread.CurrentThread Is _dispatcher.Thread Then
                 isRemoved = doRemove(item)
             Else
-                ' If the invoke throws, the exception is passed on to the caller.
-                Try
-                    isRemoved = CBool(_dispatcher.Invoke(New Func(Of T, Boolean)(AddressOf doRemove), item))
-                Catch ex As Exception
-                    Throw
-                End Try
+                isRemoved = CBool(_dispatcher.Invoke(New Func(Of T, Boolean)(AddressOf doRemove), item))
             End If
             Return isRemoved
         End Function
@@ -149,13 +135,9 @@ Namespace BrateNo
             If System.Threading.Thread.CurrentThread Is _dispatcher.Thread Then
                 doInsert(index, item)
             Else
-                Try
-                    _dispatcher.Invoke(Sub()
-                                           doInsert(index, item)
-                                       End Sub)
-                Catch ex As Exception
-                    Throw
-                End Try
+                _dispatcher.Invoke(Sub()
+                                       doInsert(index, item)
+                                   End Sub)
             End If
         End Sub
 
@@ -187,13 +169,9 @@ Namespace BrateNo
             If Thread.CurrentThread Is _dispatcher.Thread Then
                 doRemoveAt(index)
             Else
-                Try
-                    _dispatcher.Invoke(Sub()
-                                           doRemoveAt(index)
-                                       End Sub)
-                Catch ex As Exception
-                    Throw
-                End Try
+                _dispatcher.Invoke(Sub()
+                                       doRemoveAt(index)
+                                   End Sub)
             End If
 
         End Sub
