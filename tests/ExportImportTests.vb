@@ -438,6 +438,27 @@ Public Class ExportImportTests
     End Sub
 
     ''' <summary>
+    ''' A preloaded document's private page is neither copied nor listed unless private images
+    ''' are exported.
+    ''' </summary>
+    <Fact>
+    Public Sub PreloadedExportLeavesOutAPrivatePageUnlessPrivateImagesAreExported()
+        Dim folder = _NewFolder()
+        _RecordTwoDocuments(folder)
+        Dim result As New BrateNo.Common.POCO.DocumentExportResult With {.DocumentNumber = "2024-000101"}
+        result.Images.Add(New BrateNo.Common.POCO.DocumentImage With {.ImagePath = "Images\Recorder\2024\Mar\07\2024-000101-0001.tif", .FileName = "2024-000101-0001.tif", .PageNumber = 1, .IsPrivate = True})
+        For Each exportPrivate In {False, True}
+            Dim target = Path.Combine(folder, "out" & exportPrivate.ToString())
+            Dim exporter As New BrateNo.Export.Exporter(modMain.SqlConnectionString) With {.ExportPath = target, .ShouldExportPrivateImages = exportPrivate}
+
+            exporter.ExportDocNew(result, target)
+
+            Assert.Equal(exportPrivate, File.Exists(Path.Combine(target, "2024-000101-0001.tif")))
+            Assert.Equal(exportPrivate, File.ReadAllText(Path.Combine(target, "2024-000101.xml")).Contains("<Image "))
+        Next
+    End Sub
+
+    ''' <summary>
     ''' The Fidlar layout: DOC.txt's record of a document with notes and no book has the header's
     ''' ten quoted fields, the notes last as the memo.
     ''' </summary>

@@ -662,7 +662,6 @@ Public Class Exporter
         Dim path1 As String
         Dim path2 As String = String.Empty
         Dim path5 As String
-        Dim fileExists As Boolean = False
         Dim instrument As String = String.Empty
 
         ' Add xml declaration 
@@ -890,7 +889,7 @@ Public Class Exporter
                 If ShouldExportImages Then
                     ' Unlike ExportDoc, an Image element is written here only when the source file
                     ' exists.
-                    If (ShouldExportPrivateImages Or Not fileExists) AndAlso File.Exists(path5) Then
+                    If (ShouldExportPrivateImages Or Not i.IsPrivate) AndAlso File.Exists(path5) Then
                         If HandleImageCopy Then
                             If shouldCopyImage Then
                                 If UseBookPageForDocNumber Then
