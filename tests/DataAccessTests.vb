@@ -68,6 +68,20 @@ Public Class DataAccessTests
     End Sub
 
     <Fact>
+    Public Sub ASubdivisionAddedWithItsOwnIdKeepsAllItsFields()
+        Dim connectionString = TestDatabase.Create()
+
+        Call New LegalsDal(connectionString).AddSubdivisionEntity(New SubdivisionEntity With {.SubdivisionId = 7, .CityId = 1, .Name = "OAK HILLS", .Code = "OH",
+            .Twp = "12", .Rge = "34", .Sec = "5", .JurisdictionId = 3, .Description = "Phase 1", .Notes = "Platted 1998"}, insertIdentity:=True)
+
+        Using context As New BrateNoDataContext(connectionString)
+            Dim stored = context.SubdivisionEntities.Single(Function(s) s.SubdivisionId = 7)
+            Assert.Equal({"OAK HILLS", "OH", "12", "34", "5", "3", "Phase 1", "Platted 1998"},
+                         {stored.Name, stored.Code, stored.Twp, stored.Rge, stored.Sec, Convert.ToString(stored.JurisdictionId), stored.Description, stored.Notes})
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub SetOptionChangesAnOptionThatExistsAndAddsNone()
         Dim connectionString = TestDatabase.Create()
         Dim options As New OptionsDal(connectionString)

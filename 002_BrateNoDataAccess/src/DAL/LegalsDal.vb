@@ -107,7 +107,7 @@ Namespace DAL
                 If insertIdentity Then
                     ' Same batching rule as for Cities. Condo is written as 0 when it is null or
                     ' False and as 1 otherwise, so a null never reaches the column.
-                    db.Database.ExecuteSqlCommand("SET IDENTITY_INSERT [dbo].[Subdivisions] ON; INSERT INTO Subdivisions (SubdivisionId, CityId, SubdivisionName, Condo, Description) VALUES ({0}, {1}, {2}, {3}, {4});", subdivision.SubdivisionId, subdivision.CityId, subdivision.Name, If(Not subdivision.Condo.HasValue OrElse Not subdivision.Condo.Value, 0, 1), subdivision.Description)
+                    db.Database.ExecuteSqlCommand("SET IDENTITY_INSERT [dbo].[Subdivisions] ON; INSERT INTO Subdivisions (SubdivisionId, CityId, SubdivisionName, Condo, Description, SubCode, JurisdictionID, Twp, Rge, Sec, Notes) VALUES ({0}, {1}, {2}, {3}, {4}, {5}, {6}, {7}, {8}, {9}, {10});", subdivision.SubdivisionId, subdivision.CityId, subdivision.Name, If(Not subdivision.Condo.HasValue OrElse Not subdivision.Condo.Value, 0, 1), subdivision.Description, subdivision.Code, subdivision.JurisdictionId, subdivision.Twp, subdivision.Rge, subdivision.Sec, subdivision.Notes)
                     db.Database.ExecuteSqlCommand("SET IDENTITY_INSERT [dbo].[Subdivisions] OFF;")
                 Else
                     db.SubdivisionEntities.Add(subdivision)
