@@ -360,6 +360,52 @@ Public Class DataIntegrationTests
     End Sub
 
     <Fact>
+    Public Sub AnInstrumentImportAddsARepeatedInstrumentOnceAndSkipsABlankLine()
+        Dim run = NewImport(DataIntegrationWizardStep1Choice.InstrumentImport, DataIntegrationWizardStep2Choice.CreateInstruments, {DataIntegrationWizardMelriBexFields.InstrumentCode, DataIntegrationWizardMelriBexFields.InstrumentName},
+                            "CODE,NAME", "LN,LIEN", "LN,LIEN", "")
+
+        Call New DataIntegrationService(run.ConnectionString, run.WizardData).ProcessInstrumentImportFile(ImportArgs(run))
+
+        Using context As New BrateNoDataContext(run.ConnectionString)
+            Assert.Equal(1, context.InstrumentEntities.Count(Function(i) i.Name = "LIEN"))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub AnInstrumentImportWithNoBookTypeColumnLeavesTheBookTypeUnset()
+        Dim run = NewImport(DataIntegrationWizardStep1Choice.InstrumentImport, DataIntegrationWizardStep2Choice.CreateInstruments, {DataIntegrationWizardMelriBexFields.InstrumentName, DataIntegrationWizardMelriBexFields.InstrumentCode},
+                            "NAME,CODE", "LIEN,12")
+
+        Call New DataIntegrationService(run.ConnectionString, run.WizardData).ProcessInstrumentImportFile(ImportArgs(run))
+
+        Using context As New BrateNoDataContext(run.ConnectionString)
+            Assert.Equal(New Integer?(0), context.InstrumentEntities.Single(Function(i) i.Name = "LIEN").BookTypeId)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ASubdivisionImportAddsARepeatedSubdivisionOnceAndSkipsABlankLine()
+        Dim run = NewImport(DataIntegrationWizardStep1Choice.SubdivisionsImport, DataIntegrationWizardStep2Choice.ImportCityData, {DataIntegrationWizardMelriBexFields.Subdivision_Id, DataIntegrationWizardMelriBexFields.Subdivision_Name},
+                            "ID,NAME", "7,Oak Park", "7,Oak Park", "")
+
+        Call New DataIntegrationService(run.ConnectionString, run.WizardData).ProcessSubdivisionImportFile(ImportArgs(run))
+
+        Using context As New BrateNoDataContext(run.ConnectionString)
+            Assert.Equal(7, context.SubdivisionEntities.Single(Function(s) s.Name = "Oak Park").SubdivisionId)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub AReceiptAnalysisSkipsABlankLine()
+        Dim run = NewImport(DataIntegrationWizardStep1Choice.CreateReceipsFromDocuments, DataIntegrationWizardStep2Choice.AnalyzeReceiptData, {DataIntegrationWizardMelriBexFields.DocumentNumber, DataIntegrationWizardMelriBexFields.ChargeAmount},
+                            "DOCNO,CHARGE", "2024-000101,25.00", "")
+
+        Call New DataIntegrationService(run.ConnectionString, run.WizardData).ProcessCreateReceiptsFromDocuments(ImportArgs(run))
+
+        Assert.Contains("Number of records in source file: 1", OutputText(run, "create_receipts_analyze"))
+    End Sub
+
+    <Fact>
     Public Sub DataAndImagesCreateTheDocumentsAndAttachTheirPages()
         Dim run = NewRun(DataIntegrationWizardStep2Choice.Create, "500,SMITH JOHN,JONES MARY,DEED")
         run.WizardData.Step1Choice = DataIntegrationWizardStep1Choice.ImportImagesNewDocumentsAndImagesAttachedToExistingDocuments

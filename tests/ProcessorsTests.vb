@@ -189,6 +189,18 @@ Public Class ProcessorsTests
         Assert.True(email.AreAnyEmailAddressesInvalid(New List(Of String) From {"Clerk <clerk@county.example>"}))
     End Sub
 
+    <Fact>
+    Public Sub SavingAStoredZipCodeAgainKeepsItsChanges()
+        Dim utilities As New UtilitiesProcessor(TestDatabase.Create())
+        Dim zipCode As New ZipCodeEntity With {.Zip = "62701", .City = "SPRINGFELD", .State = "IL"}
+        utilities.SaveZipCode(zipCode)
+
+        zipCode.City = "SPRINGFIELD"
+        utilities.SaveZipCode(zipCode)
+
+        Assert.Equal("SPRINGFIELD", utilities.GetZipCodeEntity("62701").City)
+    End Sub
+
     Private Shared Function NewCashReceipt(documentNumber As String, ParamArray payments() As ReceiptPayment) As Common.Arguments.SaveReceiptArgs
         Dim args As New Common.Arguments.SaveReceiptArgs With {.UserId = 1, .MachineName = "FRONT-DESK", .ChangePaymentType = "Cash", .NextReceiptNumber = 1041,
                                                                .DetailReturnToItems = New List(Of Common.Arguments.EntryReturnTo)}

@@ -41,11 +41,11 @@ Partial Public Class DataIntegrationProcessor
         If chargeAmountMappedField IsNot Nothing Then
             Dim customerId As String = String.Empty
 
-            If lineParts.Length >= chargeAmountMappedField.FieldIndex Then
+            If lineParts.Length > chargeAmountMappedField.FieldIndex Then
                 documentNumber = lineParts(chargeAmountMappedField.FieldIndex).Trim()
             End If
 
-            If customerIdMappedField IsNot Nothing AndAlso lineParts.Length >= customerIdMappedField.FieldIndex Then
+            If customerIdMappedField IsNot Nothing AndAlso lineParts.Length > customerIdMappedField.FieldIndex Then
                 customerId = lineParts(customerIdMappedField.FieldIndex).Trim()
             End If
 
@@ -76,6 +76,8 @@ Partial Public Class DataIntegrationProcessor
             End If
 
             Dim documentReceiptThing = results.Receipts.SingleOrDefault(Function(item) item.ReceiptNumber = documentNumber)
+            ' A line with no document number has no receipt entry, and nothing more is done with it.
+            If documentReceiptThing Is Nothing Then Return documentNumber
 
             Dim documentEntity As New DocumentEntity
             Dim receiptEntity As New ReceiptEntity

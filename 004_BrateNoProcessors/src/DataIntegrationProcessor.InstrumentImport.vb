@@ -271,7 +271,7 @@ Partial Public Class DataIntegrationProcessor
 		' than one is.
 		Dim instrumentCodeField = _wizardData.MappedFieldSettings.MappedFields.SingleOrDefault(Function(item) item.MappedMelriBexField IsNot Nothing AndAlso item.MappedMelriBexField.Field = DataIntegrationWizardMelriBexFields.InstrumentCode)
 		Dim instrumentNameField = _wizardData.MappedFieldSettings.MappedFields.SingleOrDefault(Function(item) item.MappedMelriBexField IsNot Nothing AndAlso item.MappedMelriBexField.Field = DataIntegrationWizardMelriBexFields.InstrumentName)
-		Dim instrumentBookTypeField = _wizardData.MappedFieldSettings.MappedFields.SingleOrDefault(Function(item) item.MappedMelriBexField IsNot Nothing AndAlso item.MappedMelriBexField.Field = DataIntegrationWizardMelriBexFields.InstrumentCode)
+		Dim instrumentBookTypeField As DataIntegrationWizardMappedField = Nothing
 
 		Dim canCreateIdentifier As Boolean
 		' When CanCreateIdentifier is mapped, its column is the key and the supplied ID. Otherwise
@@ -300,10 +300,11 @@ Partial Public Class DataIntegrationProcessor
 			identifier = fields(instrumentCodeField.FieldIndex).Trim()
 		End If
 
+		Dim duplicateIdentifier As Boolean
 		If Not String.IsNullOrWhiteSpace(identifier) Then
 			' First occurrence wins. Later lines with the same identifier are not added to
 			' Instruments, but they are still validated and checked for truncation below.
-			Dim duplicateIdentifier As Boolean = results.Instruments.Any(Function(i) i.Identifier.Equals(identifier, StringComparison.OrdinalIgnoreCase))
+			duplicateIdentifier = results.Instruments.Any(Function(i) i.Identifier.Equals(identifier, StringComparison.OrdinalIgnoreCase))
 
 			If instrumentCodeField IsNot Nothing Then instrumentCodeText = fields(instrumentCodeField.FieldIndex).Trim()
 			If instrumentNameField IsNot Nothing Then instrumentNameText = fields(instrumentNameField.FieldIndex).Trim()
@@ -345,6 +346,8 @@ Partial Public Class DataIntegrationProcessor
 		' the first line with that identifier. That first line's values, not the current line's,
 		' fill the entity below.
 		Dim importedInstrument As DataIntegrationWizard.DataIntegrationWizardImportedInstrument = results.Instruments.SingleOrDefault(Function(i) i.Identifier.Equals(identifier, StringComparison.OrdinalIgnoreCase))
+		' A line with a blank identifier has no entry, and nothing more is done with it.
+		If importedInstrument Is Nothing Then Return identifier
 
 		'build and actual instrument entity
 		Dim instEntity As New InstrumentEntity()
@@ -392,7 +395,7 @@ Partial Public Class DataIntegrationProcessor
 
 			'Do Actual import
 			If Not hasTruncatedFields Then
-				If importedInstrument.WasOrWillBeAdded Then
+				If importedInstrument.WasOrWillBeAdded AndAlso Not duplicateIdentifier Then
 					'Only add an instrument if it was not a duplicate
 					'add the instrument
 					_instrumentDal.Value.AddInstrument(instEntity, canCreateIdentifier)

@@ -145,10 +145,11 @@ Partial Public Class DataIntegrationProcessor
         ElseIf subdivisionCode IsNot Nothing Then
             checkForUniqueness = String.Format("{0}|{1}", lineParts(subdivisionCode.FieldIndex).Trim(), lineParts(cityName.FieldIndex).Trim())
         End If
+        Dim isDuplicate As Boolean
         If Not String.IsNullOrWhiteSpace(checkForUniqueness) Then
             ' Only the first row with a given identifier is stored. Later rows reuse that
             ' stored item below, so its values, not the repeated row's, build the entity.
-            Dim isDuplicate As Boolean = results.Subdivisions.Any(Function(item) item.SubdivisionIdentifier = checkForUniqueness)
+            isDuplicate = results.Subdivisions.Any(Function(item) item.SubdivisionIdentifier = checkForUniqueness)
             Dim validatedSubdivisionFound As Boolean
             If cityId IsNot Nothing Then
                 cityIdValue = lineParts(cityId.FieldIndex).Trim()
@@ -190,6 +191,8 @@ Partial Public Class DataIntegrationProcessor
         End If
         ' This looks up by identifier so that repeated rows resolve to the single stored item.
         Dim currentSubdivision As DataIntegrationWizardImportedSubdivision = results.Subdivisions.SingleOrDefault(Function(item) item.SubdivisionIdentifier = checkForUniqueness)
+        ' A line with a blank identifier has no stored item, and nothing more is done with it.
+        If currentSubdivision Is Nothing Then Return checkForUniqueness
         Dim currentSubdivisionEntity As New SubdivisionEntity
         If IsNumeric(currentSubdivision.SubdivisionId) Then
             currentSubdivisionEntity.SubdivisionId = CInt(currentSubdivision.SubdivisionId)
@@ -222,9 +225,9 @@ Partial Public Class DataIntegrationProcessor
             _ValidateSubdivisionImportFieldValues(results, lineParts, cityNameValue)
             Dim hasDataTypeValidationError As Boolean = _AnalyzeOrValidateSubdivisionImportData(results, lineParts, checkForUniqueness)
             ' A row is written only when conversion succeeded, it is still marked for adding,
-            ' and this is not a validation run. A validation run performs every check but
-            ' writes nothing.
-            If Not hasDataTypeValidationError AndAlso currentSubdivision.WasOrWillBeAdded AndAlso Not isValidating Then
+            ' it is not a repeat of an earlier row, and this is not a validation run. A
+            ' validation run performs every check but writes nothing.
+            If Not hasDataTypeValidationError AndAlso currentSubdivision.WasOrWillBeAdded AndAlso Not isDuplicate AndAlso Not isValidating Then
                 ' write the subdivision to the database
                 _legalsDal.Value.AddSubdivisionEntity(currentSubdivisionEntity, subdivisionIdProvided)
 

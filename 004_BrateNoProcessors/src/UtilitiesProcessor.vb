@@ -370,7 +370,6 @@ Public Class UtilitiesProcessor
         'Time from the Server is Kept As Secords Since 1900.  Seed Time Object With 1900 So We Can Add Total ElapsedTime Later
         dDate = Date.Parse("1900-01-01 00:00:00")
         dDate = dDate.AddSeconds(td - 8)  'Does Not Take Into Account Leap Seconds.
-        dDate = dDate.AddHours(8) 'plus 8 Hours Perth Western Standard Time
       Catch ex As Exception
         Dim svUtcDate As Date = GetNetworkTime() 'recursive
       End Try
@@ -990,6 +989,7 @@ Public Class UtilitiesProcessor
     If zipCode.ZipCodeId = 0 Then
       _utilitiesDal.Value.AddZipCode(zipCode)
     Else
+      _utilitiesDal.Value.UpdateZipCode(zipCode)
     End If
   End Sub
 
