@@ -168,4 +168,24 @@ Public Class DashboardTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub WeatherWidgetSavedWithItsZipCodeUnchangedStillRefreshesOnItsTimer()
+        Using host As New System.Windows.Forms.Form, widget As New BrateNo.Controls.Widgets.WeatherWidget(False)
+            host.Controls.Add(widget)
+            host.Show()
+            Dim header = widget.Controls.Find("LabelHeader", True).Single()
+            widget.ZipCode = "49503"
+            ' The weather address can't be reached here.
+            Assert.True(PumpUntil(Function() header.Text = "Weather data currently unavailable."))
+
+            widget.ShowConfiguration()
+            CType(widget.Controls.Find("SimpleButtonSave", True).Single(), System.Windows.Forms.Button).PerformClick()
+            Dim timer = GetType(BrateNo.Controls.Widgets.WeatherWidget).GetField("_refreshTimer", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(widget)
+            GetType(System.Windows.Forms.Timer).GetMethod("OnTick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(timer, {EventArgs.Empty})
+
+            Assert.Equal("Retrieving Weather...", header.Text)
+            Assert.True(PumpUntil(Function() header.Text = "Weather data currently unavailable."))
+        End Using
+    End Sub
+
 End Class

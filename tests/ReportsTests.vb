@@ -246,4 +246,27 @@ Public Class ReportsTests
         Assert.Equal(legal.Substring(0, 61) & "300FT TO BEG".PadRight(61), printed)
     End Sub
 
+    <Fact>
+    Public Sub AReceiptLayoutsDetailLineIsDrawnWithinTheMarginsAsAnyOtherLineIs()
+        ' The same line at the Details section's top, either as a line of the layout or as the
+        ' section's line, on a white background drawn from the margins on; every section gets one record.
+        Dim pdf = Function(inDetails As Boolean)
+                      Dim layout As New BrateNo.CustomLayouts.ReceiptLayout With {.Height = 300, .LeftMargin = 100, .TopMargin = 100, .Background = New System.Drawing.Bitmap(200, 200)}
+                      Using g = System.Drawing.Graphics.FromImage(layout.Background)
+                          g.Clear(System.Drawing.Color.White)
+                      End Using
+                      Dim line As New BrateNo.CustomLayouts.CustomLayoutItem With {.Text = "RECEIPT", .Size = New System.Drawing.Size(200, 50)}
+                      If inDetails Then
+                          layout.SubSections(0).Items.Add(line)
+                      Else
+                          line.Location = New System.Drawing.Point(0, layout.SubSections(0).Top)
+                          layout.LayoutItems.Add(line)
+                      End If
+                      AddHandler layout.DataBinding, Sub(name As String, ByRef data As BrateNo.CustomLayouts.LayoutDataTable) data = New BrateNo.CustomLayouts.LayoutDataTable From {New BrateNo.CustomLayouts.LayoutDataRow}
+                      Return CType(layout.CreatePrintDocument("Receipt"), MemoryStream).ToArray()
+                  End Function
+
+        Assert.Equal(pdf(False), pdf(True))
+    End Sub
+
 End Class

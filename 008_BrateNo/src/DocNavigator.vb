@@ -64,6 +64,7 @@ Public Class DocNavigator
             ' keys.
             If sort = DocNavigationSort.BookPage AndAlso (String.IsNullOrEmpty(docQuery.Single.DocInstrument.Book) _
                                                           Or String.IsNullOrEmpty(docQuery.Single.DocInstrument.Page)) Then
+                cnn.Close()
                 Return -1
             End If
 
@@ -181,6 +182,8 @@ Public Class DocNavigator
 
             cnn.Close()
 
+        Else
+            cnn.Close()
         End If
 
         Return result

@@ -260,8 +260,10 @@ Module WorkflowModule
                       "WHERE EventDateTime IS NULL " & _
                       "AND ItemID = " & docID & " " & _
                       "AND WorkflowTaskID = " & nextWorkflowTaskID
+                cmd.CommandText = sql
                 eventLogEntryID = Val(cmd.ExecuteScalar & "")
-                If eventLogEntryID <> 0 Then
+                ' Completing the same step again does not queue the next task twice.
+                If eventLogEntryID = 0 Then
                     userId = 0
                     ' A pending entry has a NULL EventDateTime and UserID 0. The open-entry lookup
                     ' above treats it as the document's current task on the next call.

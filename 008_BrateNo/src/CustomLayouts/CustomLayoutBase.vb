@@ -138,8 +138,9 @@ Namespace BrateNo.CustomLayouts
                         read = reader.ReadElementContentAsBase64(buffer, 0, 1024)
                     End While
 
-                    If imageStream.Length > 0 Then _Background = New Bitmap(imageStream)
-                    imageStream.Close()
+                    ' A bitmap reads its stream for as long as it lives, so the stream is closed only
+                    ' when no bitmap was made of it.
+                    If imageStream.Length > 0 Then _Background = New Bitmap(imageStream) Else imageStream.Close()
                 End If
 
                 'Read the layoutitems that outside subsection
@@ -422,7 +423,7 @@ Namespace BrateNo.CustomLayouts
 
             'First, we figure out where all the variable sections are and how big they need to be
             For Each section As CustomLayoutSubSection In _subSections
-                section.Height = RenderSubSection(section, g, currentOffset)
+                section.Height = RenderSubSection(section, g, currentOffset, X, Y)
                 currentOffset += section.Height
 
                 'Store a list of subsections to compute the offsets of the layoutitems
@@ -490,7 +491,7 @@ Namespace BrateNo.CustomLayouts
 
             'First, we figure out where all the variable sections are and how big they need to be
             For Each section As CustomLayoutSubSection In _subSections
-                section.Height = RenderSubSection(section, myGraphics, currentOffset)
+                section.Height = RenderSubSection(section, myGraphics, currentOffset, X, Y)
                 currentOffset += section.Height
 
                 'Store a list of subsections to compute the offsets of the layoutitems
@@ -580,9 +581,9 @@ Namespace BrateNo.CustomLayouts
         ''' <summary>
         ''' Draws one row of the section's items per data row and returns the total height used, in
         ''' hundredths. sectionOffset is the summed height of the earlier sections, so the sections
-        ''' stack.
+        ''' stack. offsetX and offsetY are the device offsets (the margins) the top-level items take.
         ''' </summary>
-        Private Function RenderSubSection(ByVal section As CustomLayoutSubSection, ByVal g As Graphics, ByVal sectionOffset As Integer) As Integer
+        Private Function RenderSubSection(ByVal section As CustomLayoutSubSection, ByVal g As Graphics, ByVal sectionOffset As Integer, ByVal offsetX As Integer, ByVal offsetY As Integer) As Integer
             Dim SF As StringFormat = StringFormat.GenericTypographic
             Dim lineHeight As Integer = Nothing
             Dim curLine As CustomLayoutItem
@@ -617,8 +618,8 @@ Namespace BrateNo.CustomLayouts
                     ' at section.Top plus sectionOffset.
                     curY = (recNo - 1) * lineHeight
                     curY += section.Top + sectionOffset
-                    X = ToPointX(curLine.Location.X, g)
-                    Y = ToPointY(curLine.Location.Y + curY, g)
+                    X = ToPointX(curLine.Location.X, g) + offsetX
+                    Y = ToPointY(curLine.Location.Y + curY, g) + offsetY
                     Dim Width As Integer = ToPointX(curLine.Size.Width, g)
                     Height = ToPointY(curLine.Size.Height, g)
 

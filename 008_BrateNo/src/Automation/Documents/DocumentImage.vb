@@ -130,7 +130,9 @@ Public Class DocumentImage
                 If taimg.PixelFormat <> Atalasoft.Imaging.PixelFormat.Pixel1bppIndexed Then
                     ' Group 4 compression only handles bilevel images, so anything else is first
                     ' reduced to 1 bit per pixel.
-                    taimg = taimg.GetChangedPixelFormat(Atalasoft.Imaging.PixelFormat.Pixel1bppIndexed)
+                    Using original As Atalasoft.Imaging.AtalaImage = taimg
+                        taimg = original.GetChangedPixelFormat(Atalasoft.Imaging.PixelFormat.Pixel1bppIndexed)
+                    End Using
 
                     'Check Pallette - seen white as the 0th pallette on some images causing them come out white or black
                     'should be black

@@ -126,9 +126,11 @@ Partial Public Class WeatherWidget : Inherits Core.AWidget
       Return
     End If
     ' While set, timer ticks are ignored. It is cleared on every path that ends a load: the
-    ' failure catch in DoWork and both branches of the completion handler.
+    ' failure catch in DoWork and both branches of the completion handler; and here when no load
+    ' is running (an unchanged code starts none).
     LoadingManually = True
     _LoadWeatherData(False)
+    If Not _weatherLoader.IsBusy Then LoadingManually = False
     ShowUserView()
     ' Subscribers are notified only after the view has been restored and the load started.
     BrateNo.Common.Core.AlbeTecModule.BrateNoEventAggregator.GetEvent(Of BrateNo.Common.Events.WidgetSerializablePropertiesSaved)().Publish(0)
