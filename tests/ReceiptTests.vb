@@ -419,6 +419,27 @@ Public Class ReceiptTests
     End Sub
 
     <Fact>
+    Public Sub PaymentWindowRefusesMoreOnAccountThanTheChargesAsAProofNotZero()
+        SelectFreshDatabase()
+        TestDatabase.Execute("INSERT INTO Customers (CustomerID, Name, SelectionName, Active, Credit, Debit) VALUES (9, 'TITLE CO', 'TITLE CO', 1, 0, 1)",
+                "INSERT INTO PaymentTypes (PaymentTypeID, Name, Reference, OnAccount, RefRequired, ChargeDefault, NonChargeDefault, Refund, DefaultRefund) VALUES (3, 'On Account', '', 1, 0, 1, 0, 0, 0)")
+        Dim warnings As New List(Of String)
+
+        ' Shown with no owner, as the title window shows it; 30 on account of a charge customer for 25 charged.
+        Using payment As New BrateNo.frmReceiptPayment With {.ReceiptTotal = 25D}, refused = DocumentFormTests.CancelWarningLists(warnings)
+            payment.Show()
+            Dim names = Control(Of ComboBox)(payment, "cboName")
+            names.SelectedIndex = names.FindStringExact("TITLE CO")
+            GetType(ComboBox).GetMethod("OnSelectionChangeCommitted", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(names, {EventArgs.Empty})
+            Control(Of TextBox)(payment, "txtAmount").Text = "30"
+            Control(Of Button)(payment, "btnAdd").PerformClick()
+            Control(Of Button)(payment, "btnOK").PerformClick()
+        End Using
+
+        Assert.Contains("Payments should equal charges. Proof must be zero.", warnings)
+    End Sub
+
+    <Fact>
     Public Sub AdjustmentSavedThroughItsFormIsKeptAndVoidedWithItsTransactions()
         SelectFreshDatabase()
         TestDatabase.Execute("INSERT INTO Accounts (AccountID, Name, AccountNumber, Active, SortOrder, AccountType) VALUES (4, 'Returned Checks', '100-400', 1, 1, 3)",

@@ -80,6 +80,21 @@ Public Class ReportWindowsTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub PrintStatisticsWithOnlyItsFromDateAsksForTheRangeInsteadOfPreviewing()
+        Using main = OpenMain()
+            Dim dialog = OpenFromMenu(Of BrateNo.Forms.ReportDialogs.UserPrintsReportForm)(main, MenuItems.PrintStatisticsReport)
+            RegistrationsTests.WaitFor(Function() OptionsTests.Find(Of ComboBox)(dialog, "ComboBoxUsers").DataSource IsNot Nothing)
+            OptionsTests.Find(Of BrateNo.CustomDatePicker)(dialog, "PrintDateFromPicker").Text = "3/5/2024"
+            DocumentFormTests.AnswerMessageBox("OK")
+            OptionsTests.Find(Of Button)(dialog, "btnPreview").PerformClick()
+
+            Assert.True(dialog.Visible)
+            Assert.Empty(Application.OpenForms.OfType(Of BrateNo.frmPreview)())
+            modMain.MainForm = Nothing
+        End Using
+    End Sub
+
     ''' <summary>A dBase table of the fields named (all character fields of the widths given) with its rows.</summary>
     Private Shared Sub WriteDbf(ByVal path As String, ByVal fields As (Name As String, Width As Integer)(), ParamArray rows As String()())
         Dim recordLength = 1 + fields.Sum(Function(f) f.Width)

@@ -39,6 +39,20 @@ Public Class SetupTests
         Return wait
     End Function
 
+    ''' <summary>Presses the button of the next message box as the user would, and keeps its caption in <paramref name="captions"/>.</summary>
+    Private Shared Function AnswerMessageBox(ByVal captions As List(Of String)) As Timer
+        Dim answer As New Timer With {.Interval = 50}
+        AddHandler answer.Tick, Sub()
+                                    Dim box = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(f) f.GetType().Name.Contains("MessageBox"))
+                                    If box Is Nothing Then Return
+                                    answer.Stop()
+                                    captions.Add(box.Text)
+                                    box.Controls.OfType(Of Button)().First().PerformClick()
+                                End Sub
+        answer.Start()
+        Return answer
+    End Function
+
     ''' <summary>The list once the dialog's background load has bound it (20 seconds at most).</summary>
     Private Shared Function Loaded(ByVal list As ComboBox) As ComboBox
         Dim waited = Stopwatch.StartNew()
@@ -134,6 +148,20 @@ Public Class SetupTests
             Assert.Equal(accountId, saved.RevenueAccountID)
             Assert.Equal("Negative", saved.IsNegativeText)
             Assert.False(saved.AffectsCash)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub AdjustmentTypeEditorWhoseListsFailToLoadSaysSoAndCannotSave()
+        SelectFreshDatabase()
+        TestDatabase.Execute("DROP TABLE PaymentTypes")
+        Dim shown As New List(Of String)
+
+        Using editor As New BrateNo.Forms.ReceiptingAndPayments.EditAdjustmentType(True, New BrateNo.Common.POCO.ReceiptAdjustmentType()), answer = AnswerMessageBox(shown)
+            editor.Show()
+            RegistrationsTests.WaitFor(Function() shown.Any())
+            Assert.Equal({"Adjustment Type"}, shown)
+            Assert.False(Find(Of Button)(editor, "ButtonOk").Enabled)
         End Using
     End Sub
 
@@ -426,6 +454,36 @@ Public Class SetupTests
         End Using
 
         Assert.Equal("ACME TITLE", TestDatabase.Scalar("SELECT SelectionName FROM Customers WHERE Name = 'ACME TITLE' AND City = 'Fargo'"))
+    End Sub
+
+    <Fact>
+    Public Sub CustomerListTakesAddOnceItsListIsLoaded()
+        SelectFreshDatabase()
+        modMain.CurrentUser = BrateNo.CurrentUserInfo.Login("admin", "admin")
+        Using list As New BrateNo.Forms.Customers.CustomersList
+            list.Show()
+            Dim add = Find(Of Button)(list, "ButtonAddCustomer")
+            ' Pressed while the background load still runs.
+            add.PerformClick()
+            RegistrationsTests.WaitFor(Function() add.Enabled)
+            Assert.NotNull(Find(Of DevExpress.XtraGrid.GridControl)(list, "GridControlCustomers").DataSource)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub CustomerListWhoseLoadFailsSaysSoAndOffersNoAddOrGroups()
+        SelectFreshDatabase()
+        modMain.CurrentUser = BrateNo.CurrentUserInfo.Login("admin", "admin")
+        TestDatabase.Execute("DROP TABLE Customers")
+        Dim shown As New List(Of String)
+
+        Using list As New BrateNo.Forms.Customers.CustomersList, answer = AnswerMessageBox(shown)
+            list.Show()
+            RegistrationsTests.WaitFor(Function() shown.Any())
+            Assert.Equal({"Customers"}, shown)
+            Assert.False(Find(Of Button)(list, "ButtonAddCustomer").Enabled)
+            Assert.False(Find(Of Button)(list, "ButtonManageGroups").Enabled)
+        End Using
     End Sub
 
     <Fact>

@@ -20,10 +20,11 @@ Namespace BrateNo
 
         Public Sub RegisterClient()
             Try
+                ' Removed first, so a second registration (or a retry) leaves one subscription each.
+                RemoveHandler NotificationEventManager.ERecordingBroadcast, AddressOf receiveERecording
+                RemoveHandler NotificationEventManager.BroadcastReceived, AddressOf receiveBroadcast
                 AddHandler NotificationEventManager.ERecordingBroadcast, AddressOf receiveERecording
                 AddHandler NotificationEventManager.BroadcastReceived, AddressOf receiveBroadcast
-                ' Each elapse of the timer reruns this whole method.
-                AddHandler _rconnectionAttemptTimer.Elapsed, Sub() RegisterClient()
 
                 Dim optionProvider As New OptionsProvider
                 Dim port As Integer = optionProvider.GetValueFromOptions(Of Integer)(Services.NotificationServerPort)
@@ -83,6 +84,9 @@ Namespace BrateNo
         End Sub
 
         Public Sub New()
+            ' Each elapse of the timer reruns the whole of RegisterClient; the handler is added
+            ' once here, so registrations do not multiply it.
+            AddHandler _rconnectionAttemptTimer.Elapsed, Sub() RegisterClient()
             ' The host must be up before RegisterClient, because registration sends _hostAddress
             ' to the server.
             StartHost()

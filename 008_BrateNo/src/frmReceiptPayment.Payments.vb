@@ -196,9 +196,9 @@ Partial Public Class frmReceiptPayment
             Dim isValid As Boolean = True
 
             Dim proofValue As Decimal
-            ' The first character, the currency symbol from Format "Currency", is dropped; only a
-            ' label that parses to a non-zero value raises the warning.
-            If Decimal.TryParse(lblProof.Text.Substring(1), proofValue) AndAlso proofValue <> 0 Then
+            ' The label holds Format "Currency" text, read back with its symbol, sign or
+            ' parentheses; only a label that parses to a non-zero value raises the warning.
+            If Decimal.TryParse(lblProof.Text, System.Globalization.NumberStyles.Currency, System.Globalization.CultureInfo.CurrentCulture, proofValue) AndAlso proofValue <> 0 Then
                 warnList.AddWarning("Payments should equal charges. Proof must be zero.", True, -1)
                 isValid = False
             End If

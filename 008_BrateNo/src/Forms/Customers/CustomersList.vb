@@ -32,7 +32,9 @@ Public Class CustomersList
         AddHandler _dataLoadingBackgroundWorker.DoWork, AddressOf _FormLoadingBackgroundWorker_DoWork
         AddHandler _dataLoadingBackgroundWorker.RunWorkerCompleted,
             AddressOf _FormLoadingBackgroundWorker_RunWorkerCompleted
-        ' The grid and group combo are filled in RunWorkerCompleted, not in the constructor.
+        ' The grid and group combo are filled in RunWorkerCompleted, not in the constructor. Add
+        ' waits there for the edit info the load brings.
+        ButtonAddCustomer.Enabled = False
         _dataLoadingBackgroundWorker.RunWorkerAsync()
     End Sub
 #End Region 'Ctor
@@ -226,12 +228,17 @@ Public Class CustomersList
 #Region "Background Worker Events"
     Private Sub _FormLoadingBackgroundWorker_RunWorkerCompleted(sender As Object,
                                                               e As RunWorkerCompletedEventArgs)
-        Dim initializationInfo As CustomerListInitializationInfo = TryCast(e.Result, CustomerListInitializationInfo)
-        ' A failed DoWork leaves no result, so nothing below runs. _editCustomerInitializationInfo
-        ' is only assigned here, and the add and edit paths use it.
+        Dim initializationInfo As CustomerListInitializationInfo = If(e.Error Is Nothing, TryCast(e.Result, CustomerListInitializationInfo), Nothing)
+        ' A failed DoWork arrives in e.Error and leaves no result: it is shown, and Add and Manage
+        ' Groups stay off, as _editCustomerInitializationInfo is only assigned below.
+        If e.Error IsNot Nothing Then
+            MessageBox.Show(e.Error.Message, "Customers", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            ButtonManageGroups.Enabled = False
+        End If
         If Not initializationInfo Is Nothing Then
             'save for adding/editing a customer
             _editCustomerInitializationInfo = initializationInfo.EditCustomerInitializationInfo
+            ButtonAddCustomer.Enabled = True
 
             'Display the grid
             GridControlCustomers.DataSource = initializationInfo.Customers
@@ -270,12 +277,11 @@ Public Class CustomersList
                 _customerService.GetCustomerListInitializationInfo(CurrentUser.UserID)
             e.Result = initializationInfo
         Catch ex As Exception
-            ' The exception is not rethrown. _isLoading is cleared so the filter handlers are no
-            ' longer suppressed.
+            ' The exception is rethrown, so the completed handler receives it in e.Error and
+            ' reports it. _isLoading is cleared so the filter handlers are no longer suppressed.
             RemoveHandler _dataLoadingBackgroundWorker.DoWork, AddressOf _FormLoadingBackgroundWorker_DoWork
-            RemoveHandler _dataLoadingBackgroundWorker.RunWorkerCompleted,
-                AddressOf _FormLoadingBackgroundWorker_RunWorkerCompleted
             _isLoading = False
+            Throw
         End Try
     End Sub
 #End Region 'Background Worker Events

@@ -66,7 +66,14 @@ Public Class EditAdjustmentType
 
     Private Sub _initializationBackgroundWorker_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs)
         Dim initializationInfo As BrateNo.Common.POCO.InitializationInfo.EditReceiptAdjustmentTypeInitializationInfo
-        initializationInfo = TryCast(e.Result, BrateNo.Common.POCO.InitializationInfo.EditReceiptAdjustmentTypeInitializationInfo)
+        initializationInfo = If(e.Error Is Nothing, TryCast(e.Result, BrateNo.Common.POCO.InitializationInfo.EditReceiptAdjustmentTypeInitializationInfo), Nothing)
+
+        ' A failed load arrives in e.Error: it is shown, and OK stays off so that the empty lists
+        ' and fields are not saved.
+        If e.Error IsNot Nothing Then
+            MessageBox.Show(e.Error.Message, "Adjustment Type", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            ButtonOk.Enabled = False
+        End If
 
         If Not initializationInfo Is Nothing Then
             ComboBoxRevenueAccounts.DataSource = initializationInfo.RevenueAccounts
@@ -107,11 +114,11 @@ Public Class EditAdjustmentType
 
             e.Result = initializationInfo
         Catch ex As Exception
-            ' A failed load detaches the completed handler before it can run. No list is then
-            ' bound and the dialog opens with empty combos.
+            ' A failed load is passed on, so the completed handler receives it in e.Error and
+            ' reports it.
             _isLoading = False
             RemoveHandler _initializationBackgroundWorker.DoWork, AddressOf _initializationBackgroundWorker_DoWork
-            RemoveHandler _initializationBackgroundWorker.RunWorkerCompleted, AddressOf _initializationBackgroundWorker_RunWorkerCompleted
+            Throw
         End Try
     End Sub
 

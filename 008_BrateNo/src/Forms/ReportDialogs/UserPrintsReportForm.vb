@@ -182,7 +182,7 @@ Public Class UserPrintsReportForm
         ' runs.
         AppOptions.SetOptionByUser("rep_state_usrprnt", CurrentUser.UserID, oState, Nothing)
 
-        If PrintDateFromPicker.Text <> "" OrElse PrintDateToPicker.Text <> "" Then
+        If PrintDateFromPicker.Text <> "" AndAlso PrintDateToPicker.Text <> "" Then
             'Validate text contents for time fields
             If txtStartTime.Text = "" Then
                 ' Blank times default to the whole day: the start becomes midnight and the end
