@@ -382,16 +382,17 @@ Public Class ExportImportTests
 
     ''' <summary>
     ''' The two jobs meet: 003's Exporter writes two recorded documents as XML (on the program's
-    ''' own connection, handed over as the export window hands it) and as the plain text layout,
-    ''' and 007's Import reads the XML back into a fresh database: department, instruments,
-    ''' parties with their addresses, the legal with its city and subdivision, the relation and
-    ''' the page image.
+    ''' own connection, handed over as the export window hands it) and as the plain text layout (the
+    ''' legal has no custom values), and 007's Import reads the XML back into a fresh database:
+    ''' department, instruments, parties with their addresses, the legal with its city and
+    ''' subdivision, the relation and the page image.
     ''' </summary>
     <Fact>
     Public Sub ExportedDocumentsImportIntoAFreshDatabase()
         Dim folder = _NewFolder()
         _RecordTwoDocuments(folder)
         Dim exportRoot = Path.Combine(folder, "out")
+        Execute("UPDATE Legals SET Custom1 = NULL, Custom2 = NULL, Custom3 = NULL")
         Dim exporter As New BrateNo.Export.Exporter(modMain.DBConStr, modMain.SqlConnectionString, exportRoot) With {.ShouldIncludeExtendedFields = True}
         For Each docId In {101, 102}
             exporter.ExportDoc(docId, modMain.SharedConnection, "", Nothing, True)
@@ -404,6 +405,8 @@ Public Class ExportImportTests
         Dim textLines = File.ReadAllLines(Path.Combine(exportRoot, "Export", "IndexDocs.txt"))
         Assert.Equal({"""2024-000101""", """2024-000102"""}, textLines.Select(Function(l) l.Split(","c)(0)).OrderBy(Function(n) n).ToArray())
         Assert.Contains("""Warranty Deed"", 1, ""12"", ""345""", textLines.Single(Function(l) l.StartsWith("""2024-000101""")))
+        Assert.Equal({"""2024-000101"", ""3"", ""7"", ""139"", ""50"", ""12"", """", """", ""Fargo"", ""Original Townsite"", """", """""},
+                     File.ReadAllLines(Path.Combine(exportRoot, "Export", "IndexLegals.txt")))
 
         Dim freshDatabase = TestDatabase.Create()
         Dim importer As New BrateNo.Import.Importer(freshDatabase, Path.Combine(exportRoot, "Export")) With {.UserID = 1}
@@ -456,6 +459,21 @@ Public Class ExportImportTests
             Assert.Equal(exportPrivate, File.Exists(Path.Combine(target, "2024-000101-0001.tif")))
             Assert.Equal(exportPrivate, File.ReadAllText(Path.Combine(target, "2024-000101.xml")).Contains("<Image "))
         Next
+    End Sub
+
+    ''' <summary>An exporter given the connections and the export path copies a preloaded document's page.</summary>
+    <Fact>
+    Public Sub PreloadedExportByAnExporterGivenItsPathCopiesThePage()
+        Dim folder = _NewFolder()
+        _RecordTwoDocuments(folder)
+        Dim target = Path.Combine(folder, "out")
+        Dim result As New BrateNo.Common.POCO.DocumentExportResult With {.DocumentNumber = "2024-000101"}
+        result.Images.Add(New BrateNo.Common.POCO.DocumentImage With {.ImagePath = "Images\Recorder\2024\Mar\07\2024-000101-0001.tif", .FileName = "2024-000101-0001.tif", .PageNumber = 1})
+        Dim exporter As New BrateNo.Export.Exporter(modMain.DBConStr, modMain.SqlConnectionString, target)
+
+        exporter.ExportDocNew(result, target)
+
+        Assert.True(File.Exists(Path.Combine(target, "2024-000101-0001.tif")))
     End Sub
 
     ''' <summary>

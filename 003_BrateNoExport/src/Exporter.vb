@@ -54,7 +54,7 @@ Public Class Exporter
     Public Event PercentCompleteChanged(ByVal Total As Integer, ByVal Complete As Integer, ByVal Percent As Integer)
 
     ''' <summary>
-    ''' Only the constructor that takes efConnection sets ResourcePath. ExportDocNew needs
+    ''' The constructors that take efConnection set ResourcePath. ExportDocNew needs
     ''' ResourcePath to locate image files.
     ''' </summary>
     Public Sub New()
@@ -68,6 +68,7 @@ Public Class Exporter
         Me.ConnectionString = ConnectionString
         Me.ExportPath = ExportPath
         Me.EntityFrameworkConnectionString = efConnection
+        _SetResourcePath()
     End Sub
 
     Public Sub Export(ByVal StartDate As Date, ByVal EndDate As Date)
@@ -1300,9 +1301,9 @@ Public Class Exporter
             city2 = (reader("CityName") & "")
             surveyName = (reader("SurveyName") & "")
             abstractNumber = (reader("AbstractNumber") & "")
-            custom1 = reader("Custom1")
-            custom2 = reader("Custom2")
-            custom3 = reader("Custom3")
+            custom1 = (reader("Custom1") & "")
+            custom2 = (reader("Custom2") & "")
+            custom3 = (reader("Custom3") & "")
 
             legals.Append("""" & docNumber & """")
             legals.Append(", """ & block & """")
