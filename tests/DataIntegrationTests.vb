@@ -406,6 +406,59 @@ Public Class DataIntegrationTests
     End Sub
 
     <Fact>
+    Public Sub ReceiptCreationSkipsANegativeChargeForADocumentNotInTheDepartment()
+        Dim run = NewImport(DataIntegrationWizardStep1Choice.CreateReceipsFromDocuments, DataIntegrationWizardStep2Choice.CreateReceiptData, {DataIntegrationWizardMelriBexFields.DocumentNumber, DataIntegrationWizardMelriBexFields.ChargeAmount},
+                            "DOCNO,CHARGE", "2024-000101,25.00", "2024-000999,-10.00")
+        ' The field tables give the document number no column type and Charge Total no table (the wizard's receipt
+        ' mapping is not among the files): the number is read as text, the charge column into the receipt item's total.
+        run.WizardData.MappedFieldSettings.MappedFields(0).MappedMelriBexField.DataType = "varchar"
+        Dim chargeTotal = New DataIntegrationService(run.ConnectionString, run.WizardData).GetMelriBexField(DataIntegrationWizardMelriBexFields.ChargeTotal)
+        chargeTotal.TableName = "ReceiptItems"
+        chargeTotal.PropertyFieldName = "ChargeTotal"
+        chargeTotal.DataType = "money"
+        run.WizardData.MappedFieldSettings.MappedFields.Add(New DataIntegrationWizardMappedField("CHARGE") With {.FieldIndex = 1, .MappedMelriBexField = chargeTotal})
+        Using context As New BrateNoDataContext(run.ConnectionString)
+            context.DocumentEntities.Add(New DocumentEntity With {.DocumentNumber = "2024-000101", .DepartmentId = 1, .DateRecorded = New Date(2024, 3, 4)})
+            context.SaveChanges()
+        End Using
+
+        Call New DataIntegrationService(run.ConnectionString, run.WizardData).ProcessCreateReceiptsFromDocuments(ImportArgs(run))
+
+        Using context As New BrateNoDataContext(run.ConnectionString)
+            Assert.Equal({"CO2024-000101"}, context.ReceiptEntities.Select(Function(r) r.ReceiptNumber).ToArray())
+        End Using
+        Assert.Contains("Number of receipts with a document that does not exist in MelriBex: 1", OutputText(run, "create_receipts_create_summary"))
+    End Sub
+
+    <Fact>
+    Public Sub InstrumentSubdivisionAndCustomerImportsListOrSkipALineMissingAMappedColumn()
+        Dim analysis = NewImport(DataIntegrationWizardStep1Choice.InstrumentImport, DataIntegrationWizardStep2Choice.AnalyzeInstrumentImport, {DataIntegrationWizardMelriBexFields.InstrumentCode, DataIntegrationWizardMelriBexFields.InstrumentName},
+                                 "CODE,NAME", "LN,LIEN", "PL")
+        Call New DataIntegrationService(analysis.ConnectionString, analysis.WizardData).ProcessInstrumentImportFile(ImportArgs(analysis))
+        Assert.Contains("lines with missing fields (does not match 1st row):" & Environment.NewLine & "    PL", OutputText(analysis, "instrument_import_analyze_lines_with_incorrect_field_count"))
+
+        Dim instruments = NewImport(DataIntegrationWizardStep1Choice.InstrumentImport, DataIntegrationWizardStep2Choice.CreateInstruments, {DataIntegrationWizardMelriBexFields.InstrumentCode, DataIntegrationWizardMelriBexFields.InstrumentName},
+                                    "CODE,NAME", "LN,LIEN", "PL")
+        Call New DataIntegrationService(instruments.ConnectionString, instruments.WizardData).ProcessInstrumentImportFile(ImportArgs(instruments))
+        Dim subdivisions = NewImport(DataIntegrationWizardStep1Choice.SubdivisionsImport, DataIntegrationWizardStep2Choice.ImportCityData, {DataIntegrationWizardMelriBexFields.Subdivision_Id, DataIntegrationWizardMelriBexFields.Subdivision_Name},
+                                     "ID,NAME", "7,Oak Park", "8")
+        Call New DataIntegrationService(subdivisions.ConnectionString, subdivisions.WizardData).ProcessSubdivisionImportFile(ImportArgs(subdivisions))
+        Dim customers = NewImport(DataIntegrationWizardStep1Choice.CustomerImport, DataIntegrationWizardStep2Choice.ImportCustomers, {DataIntegrationWizardMelriBexFields.CustomerName, DataIntegrationWizardMelriBexFields.CustomerPhone},
+                                  "NAME,PHONE", "Acme Title,555-0100", "Bob Law")
+        Call New DataIntegrationService(customers.ConnectionString, customers.WizardData).ProcessCustomerImportFile(ImportArgs(customers))
+
+        Using context As New BrateNoDataContext(instruments.ConnectionString)
+            Assert.Equal({"DEED", "LIEN", "MORTGAGE"}, context.InstrumentEntities.OrderBy(Function(i) i.Name).Select(Function(i) i.Name).ToArray())
+        End Using
+        Using context As New BrateNoDataContext(subdivisions.ConnectionString)
+            Assert.Equal({7}, context.SubdivisionEntities.Select(Function(s) s.SubdivisionId).ToArray())
+        End Using
+        Using context As New BrateNoDataContext(customers.ConnectionString)
+            Assert.Equal({"ACME TITLE"}, context.CustomerEntities.Select(Function(c) c.Name).ToArray())
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub DataAndImagesCreateTheDocumentsAndAttachTheirPages()
         Dim run = NewRun(DataIntegrationWizardStep2Choice.Create, "500,SMITH JOHN,JONES MARY,DEED")
         run.WizardData.Step1Choice = DataIntegrationWizardStep1Choice.ImportImagesNewDocumentsAndImagesAttachedToExistingDocuments

@@ -262,7 +262,7 @@ Partial Public Class DataIntegrationProcessor
                 receiptItemEntity.DocumentId = CInt(lookedUpDocumentId)
                 documentEntity.DocumentId = CInt(lookedUpDocumentId)
             Else
-                If receiptItemEntity.ChargeTotal IsNot Nothing AndAlso CDec(receiptItemEntity.ChargeTotal) > 0 Then
+                If receiptItemEntity.ChargeTotal IsNot Nothing AndAlso CDec(receiptItemEntity.ChargeTotal) <> 0 Then
                     mainDocumentObject.WasOrWillBeAdded = False
                     mainDocumentObject.DocumentNumberNotFoundInMelriBex = True
                 End If

@@ -168,6 +168,12 @@ Partial Public Class DataIntegrationProcessor
         ' used as given.
         lineParts = currentLine.Split(If(_wizardData.SharedSettingsPage1.DataFileDelimiter.Equals("vbtab", StringComparison.OrdinalIgnoreCase), vbTab, _wizardData.SharedSettingsPage1.DataFileDelimiter))
 
+        ' A line that lacks a mapped column is listed as missing fields and goes no further.
+        If _wizardData.MappedFieldSettings.MappedFields.Any(Function(item) Not item.MappedMelriBexField Is Nothing AndAlso item.MappedMelriBexField.Field <> DataIntegrationWizardMelriBexFields.None AndAlso item.FieldIndex >= lineParts.Length) Then
+            results.LinesWithMissingFields.Add(currentLine)
+            Return String.Empty
+        End If
+
         If _expectedFieldCount = 0 Then
             _expectedFieldCount = lineParts.Length
         End If

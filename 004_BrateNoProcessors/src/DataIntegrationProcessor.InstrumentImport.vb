@@ -263,6 +263,12 @@ Partial Public Class DataIntegrationProcessor
 																				vbTab,
 																				_wizardData.SharedSettingsPage1.DataFileDelimiter)))
 
+		' A line that lacks a mapped column is listed as missing fields and goes no further.
+		If _wizardData.MappedFieldSettings.MappedFields.Any(Function(item) item.MappedMelriBexField IsNot Nothing AndAlso item.MappedMelriBexField.Field <> DataIntegrationWizardMelriBexFields.None AndAlso item.FieldIndex >= fields.Length) Then
+			results.LinesWithMissingFields.Add(currentLine)
+			Return String.Empty
+		End If
+
 		If _expectedFieldCount = 0 Then _expectedFieldCount = fields.Length
 		Dim fieldCount As Integer = _expectedFieldCount 'the first row's field count, kept for the run as a template to compare against
 

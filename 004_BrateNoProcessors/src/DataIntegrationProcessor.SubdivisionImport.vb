@@ -115,6 +115,11 @@ Partial Public Class DataIntegrationProcessor
         ' first character alone.
         Dim lineParts() As String = currentLine.Split(CChar(If(_wizardData.SharedSettingsPage1.DataFileDelimiter.Equals("vbtab", StringComparison.OrdinalIgnoreCase),
                                                           vbTab, _wizardData.SharedSettingsPage1.DataFileDelimiter)))
+        ' A line that lacks a mapped column is listed as missing fields and goes no further.
+        If _wizardData.MappedFieldSettings.MappedFields.Any(Function(item) item.MappedMelriBexField IsNot Nothing AndAlso item.MappedMelriBexField.Field <> DataIntegrationWizardMelriBexFields.None AndAlso item.FieldIndex >= lineParts.Length) Then
+            results.LinesWithMissingFields.Add(currentLine)
+            Return checkForUniqueness
+        End If
         If _expectedFieldCount = 0 Then
             _expectedFieldCount = lineParts.Length
         End If
