@@ -216,16 +216,21 @@ Public Class BatchScanTests
             Dim show = Application.OpenForms.OfType(Of BrateNo.frmSlideshow)().Single()
             Application.DoEvents()
             Assert.Equal("2026-000040 Page 1 (1/2)", Member(Of Control)(show, "txtPage").Text)
+            ' A redaction drawn on the page (the Redact tool, then a drag on the image); on page 1 deleted again.
+            Dim viewer = Member(Of Control)(show, "imgMain")
+            Dim redact = Sub()
+                             show.SetImageMode(BrateNo.ImageMode.AnnRedact)
+                             For Each mouse In {"OnMouseDown", "OnMouseMove", "OnMouseUp"}
+                                 Dim offset = If(mouse = "OnMouseDown", -20, 20)
+                                 DocumentIndexTests.Raise(viewer, mouse, New MouseEventArgs(MouseButtons.Left, 1, viewer.ClientSize.Width \ 2 + offset, viewer.ClientSize.Height \ 2 + offset, 0))
+                             Next
+                         End Sub
+            redact()
+            DocumentIndexTests.Raise(viewer, "OnKeyDown", New KeyEventArgs(Keys.Delete))
             show.LoadNextPage()
             Assert.Equal("2026-000040 Page 2 (2/2)", Member(Of Control)(show, "txtPage").Text)
             show.Rotate(90)
-            ' A redaction drawn on the page (the Redact tool, then a drag on the image).
-            show.SetImageMode(BrateNo.ImageMode.AnnRedact)
-            Dim viewer = Member(Of Control)(show, "imgMain")
-            For Each mouse In {"OnMouseDown", "OnMouseMove", "OnMouseUp"}
-                Dim offset = If(mouse = "OnMouseDown", -20, 20)
-                DocumentIndexTests.Raise(viewer, mouse, New MouseEventArgs(MouseButtons.Left, 1, viewer.ClientSize.Width \ 2 + offset, viewer.ClientSize.Height \ 2 + offset, 0))
-            Next
+            redact()
             show.Close()
 
             AnswerOK("Batch Scanning")
@@ -233,11 +238,15 @@ Public Class BatchScanTests
             modMain.MainForm = Nothing
         End Using
 
-        ' The scanner's blank letter page, turned right, is stored landscape with the redaction burnt in.
-        Dim stored = Path.Combine(_resourceFolder, "Images", "Recording", "2026", "Mar", "02", "2026-000040-0002.tif")
-        Using page As New Bitmap(stored)
+        ' The scanner's blank letter page, turned right, is stored landscape with the redaction burnt in;
+        ' page 1 without the one deleted.
+        Dim stored = Path.Combine(_resourceFolder, "Images", "Recording", "2026", "Mar", "02", "2026-000040-000{0}.tif")
+        Using page As New Bitmap(String.Format(stored, 2))
             Assert.True(page.Width > page.Height)
             Assert.Equal(Color.Black.ToArgb(), page.GetPixel(page.Width \ 2, page.Height \ 2).ToArgb())
+        End Using
+        Using page As New Bitmap(String.Format(stored, 1))
+            Assert.Equal(Color.White.ToArgb(), page.GetPixel(page.Width \ 2, page.Height \ 2).ToArgb())
         End Using
     End Sub
 

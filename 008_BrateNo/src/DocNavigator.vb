@@ -30,7 +30,8 @@ Public Class DocNavigator
 
     ''' <summary>
     ''' Returns the found DocID. Returns -1 when the current document has no primary instrument, or
-    ''' when sorting by book and page and it lacks either one.
+    ''' when sorting by book and page and it lacks either one, or when stepping to the previous or
+    ''' next by number and it has no number, or by record date and it has no number or record date.
     ''' </summary>
     Public Function GetDocIDButHurry(currentDocID As Integer, direction As DocNavigationDirection, sort As DocNavigationSort) As Integer
 
@@ -67,6 +68,14 @@ Public Class DocNavigator
                 cnn.Close()
                 Return -1
             End If
+            ' Stepping by record date or by number likewise needs the current document's value(s).
+            If (direction = DocNavigationDirection.Previous Or direction = DocNavigationDirection.Next) _
+               AndAlso (sort = DocNavigationSort.RecordDate Or sort = DocNavigationSort.DocNumber) _
+               AndAlso (docQuery.Single.Doc.DocNumber Is Nothing _
+                        Or (sort = DocNavigationSort.RecordDate AndAlso docQuery.Single.Doc.RecordDateTime Is Nothing)) Then
+                cnn.Close()
+                Return -1
+            End If
 
             ssql = "SELECT TOP 1 Documents.DocID FROM Documents"
             sWhere = "WHERE Documents.DepartmentID = @deptID"
@@ -92,7 +101,7 @@ Public Class DocNavigator
 
                     Select Case direction
                         Case DocNavigationDirection.First
-                            sOrder = "ORDER BY RecordDateTime ASC, DocNumber ASC"
+                            sOrder = "ORDER BY RecordDateTime ASC, RIGHT('00000000000000000000' + RTRIM(DocNumber), 20) ASC"
                         Case DocNavigationDirection.Previous
                             ' Rows sharing the current timestamp are separated by document number,
                             ' so documents recorded at the same moment are stepped through one by
@@ -103,14 +112,14 @@ Public Class DocNavigator
                             ' order: "42" becomes eighteen zeros then "42", which sorts before
                             ' "100" padded the same way.
                             command.Parameters.AddWithValue("@paddedDocNum", docQuery.First.Doc.DocNumber.Trim.PadLeft(20, "0"c))
-                            sOrder = "ORDER BY RecordDateTime DESC, DocNumber DESC"
+                            sOrder = "ORDER BY RecordDateTime DESC, RIGHT('00000000000000000000' + RTRIM(DocNumber), 20) DESC"
                         Case DocNavigationDirection.Next
                             sWhere = sWhere + " AND ((RecordDateTime > @recDateTime) OR (RecordDateTime = @recDateTime AND RIGHT('00000000000000000000' + RTRIM(DocNumber), 20) > @paddedDocNum))"
                             command.Parameters.AddWithValue("@recDateTime", docQuery.First.Doc.RecordDateTime.Value)
                             command.Parameters.AddWithValue("@paddedDocNum", docQuery.First.Doc.DocNumber.Trim.PadLeft(20, "0"c))
-                            sOrder = "ORDER BY RecordDateTime ASC, DocNumber ASC"
+                            sOrder = "ORDER BY RecordDateTime ASC, RIGHT('00000000000000000000' + RTRIM(DocNumber), 20) ASC"
                         Case DocNavigationDirection.Last
-                            sOrder = "ORDER BY RecordDateTime DESC, DocNumber DESC"
+                            sOrder = "ORDER BY RecordDateTime DESC, RIGHT('00000000000000000000' + RTRIM(DocNumber), 20) DESC"
                     End Select
 
                 Case DocNavigationSort.DocNumber

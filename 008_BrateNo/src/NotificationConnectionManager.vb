@@ -60,6 +60,7 @@ Namespace BrateNo
             Try
                 'we need to remove subscribers for event while we refresh...
                 RemoveHandler NotificationEventManager.ERecordingBroadcast, AddressOf receiveERecording
+                RemoveHandler NotificationEventManager.BroadcastReceived, AddressOf receiveBroadcast
 
                 Using fact As New ChannelFactory(Of INotifierServer)
                     fact.Endpoint.Binding = ServiceBindings.TCPBindings
@@ -104,9 +105,9 @@ Namespace BrateNo
                 _notificationHost.AddServiceEndpoint(GetType(INotifierService), tcpBinding, _hostAddress)
                 _notificationHost.Open()
             Catch ex As Exception
-                ' Failures are silent until _reconnectAttempts reaches 4. Then the failure is
-                ' logged and the retry timer stops.
-                If _reconnectAttempts > 3 Then
+                ' Failures are silent only while a reconnection is under way and _reconnectAttempts
+                ' is below 4. Otherwise the failure is logged and the retry timer stops.
+                If _reconnectAttempts > 3 OrElse Not _serviceIsFaulted Then
                     NotificationLogManager.LogEvent("Attempts to host the Notify service have been stopped, use the manual start process. Error: {0}", ex.Message)
                     stopReconnectionProcess()
                 End If

@@ -490,7 +490,7 @@ Public Class frmSlideshow
             Call TogglePlay()
         End If
 
-        Call Deskew()
+        Call Rescan()
         Call LoadImage(_currentPage)
     End Sub
 
@@ -604,6 +604,7 @@ Public Class frmSlideshow
                         Exit Sub
                     End If
                     imgMain.Annotations.ActiveAnnotation.Remove()
+                    SaveWithAnnotations()
                 End If
         End Select
     End Sub

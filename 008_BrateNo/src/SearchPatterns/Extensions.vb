@@ -2,7 +2,7 @@ Namespace BrateNo.SearchPatterns
 Public Module Extensions
 #Region "AdditionalCharacterType"
     ''' <summary>
-    ''' Values other than Hyphen and Revers give an empty string, so adding them to text adds
+    ''' Values other than Dash and Percent give an empty string, so adding them to text adds
     ''' nothing.
     ''' </summary>
     Public Function ToString(additionalCharacter As AdditionalCharacterType) As String

@@ -138,16 +138,6 @@ Partial Public Class POAForm
         Dim balanceDataRow As DataRow
         Dim transaction As OleDbTransaction = Nothing
 
-        'check for Option to use poa number sequence
-        If AppOptions.GetOption("use_poa_sequence") = "yes" Then
-            ' The same option chosen here must be the one incremented below, or the next refund
-            ' reuses this number.
-            receiptNumber = CInt(Val(AppOptions.GetOption("next_poa_number")))
-        Else
-            receiptNumber = CInt(Val(AppOptions.GetOption("next_receipt_number")))
-        End If
-        If receiptNumber = 0 Then receiptNumber = 1
-
         ' If the picked date plus the typed time does not parse, the current local time is used
         ' instead, in the format chosen by use_long_time_format.
         poaDate = PoaDatePicker.Date.Value.ToShortDateString & " " & txtPOATime.Text
@@ -169,6 +159,16 @@ Partial Public Class POAForm
         Try
 
         transaction = con.BeginTransaction
+
+        'check for Option to use poa number sequence
+        If AppOptions.GetOption("use_poa_sequence") = "yes" Then
+            ' The same option chosen here must be the one incremented below, or the next refund
+            ' reuses this number.
+            receiptNumber = CInt(Val(AppOptions.GetOption("next_poa_number")))
+        Else
+            receiptNumber = CInt(Val(AppOptions.GetOption("next_receipt_number")))
+        End If
+        If receiptNumber = 0 Then receiptNumber = 1
 
         strSql = "INSERT INTO Receipts ([CashDrawerID], [UserID], [ReceiptNumber], [ReceiptDateTime], [CustomerID], [CustomerName], [CustomerAdd1], [CustomerAdd2], [CustomerCity], " &
             "[CustomerState], [CustomerZip], [Memo], [Type]) VALUES (" & CashDrawerId & ", " & CurrentUser.UserID & ", " & receiptNumber & ", <DT>" & poaDate &

@@ -119,17 +119,6 @@ Partial Public Class POAForm
                 Next
             End If
         Else
-            ' Get latest receipt number. Do this as late as possible
-            ' to allow multiple terminals to create receipts simultaneously.
-            If AppOptions.GetOption("use_poa_sequence") = "yes" Then
-                ' Read outside the transaction. It is written back as receiptNumber + 1 only for a
-                ' new receipt, after the charges are saved and before the commit.
-                receiptNumber = Val(AppOptions.GetOption("next_poa_number"))
-            Else
-                receiptNumber = Val(AppOptions.GetOption("next_receipt_number"))
-            End If
-            If receiptNumber = 0 Then receiptNumber = 1
-
             ' Create Receipt Entry
             ID = _selectedCustomerId
 
@@ -137,6 +126,17 @@ Partial Public Class POAForm
             cn.ConnectionString = DBConStr
             cn.Open()
             Transaction = cn.BeginTransaction
+            ' Get latest receipt number. Do this as late as possible
+            ' to allow multiple terminals to create receipts simultaneously.
+            If AppOptions.GetOption("use_poa_sequence") = "yes" Then
+                ' Read once the transaction has begun, as the receipt window does. It is written back
+                ' as receiptNumber + 1 only for a new receipt, after the charges are saved and before
+                ' the commit.
+                receiptNumber = Val(AppOptions.GetOption("next_poa_number"))
+            Else
+                receiptNumber = Val(AppOptions.GetOption("next_receipt_number"))
+            End If
+            If receiptNumber = 0 Then receiptNumber = 1
             SelectCommand = "INSERT INTO Receipts " & _
                 "([CashDrawerID], [UserID], [ReceiptNumber], [ReceiptDateTime], " & _
                 "[CustomerID], [CustomerName], [CustomerAdd1], [CustomerAdd2], " & _
