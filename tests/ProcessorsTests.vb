@@ -553,4 +553,58 @@ Public Class ProcessorsTests
         Assert.Equal({"SMITH JOHN", "JONES MARY"}, found.Parties.Select(Function(party) party.PartyName))
     End Sub
 
+    <Fact>
+    Public Sub AnApiSearchByDocumentNumberReturnsThatDocumentOnly()
+        Dim connectionString = TestDatabase.Create()
+        Dim documentIds = {"2024-17", "2024-18"}.Select(Function(number) AddDocument(connectionString, number)).ToList()
+        Using context As New BrateNoDataContext(connectionString)
+            Dim deed As New InstrumentEntity With {.Name = "Deed", .Code = "DEED"}
+            context.InstrumentEntities.Add(deed)
+            context.SaveChanges()
+            context.DocumentInstrumentEntities.AddRange(documentIds.Select(Function(id) New DocumentInstrumentEntity With {.DocumentId = id, .InstrumentId = deed.InstrumentId, .IsPrimary = True}))
+            context.SaveChanges()
+        End Using
+
+        Dim result = New MelriBexcessor(connectionString).GetDocumentsForAPISearch(
+            "<xmlSearchRequest><query><searchFilters><Filter name=""DOCNUMBER"">2024-17</Filter></searchFilters></query></xmlSearchRequest>", False, "admin")
+
+        Assert.Equal({"2024-17"}, result.DocumentSet.Document.Select(Function(document) document.documenttitle))
+    End Sub
+
+    <Fact>
+    Public Sub AnSvqKeptFromThePurgeLeavesTheReceiptOfAnAssociatedSvqItCouldNotProcess()
+        Dim connectionString = TestDatabase.Create()
+        Dim kept = AddDocument(connectionString, "2024-000071")
+        Dim associated = AddDocument(connectionString, "2024-000072")
+        Dim receipt As New ReceiptEntity With {.ReceiptNumber = "1041", .Type = "Receipt", .CustomerName = "WALK IN", .ReceiptDateTime = Now, .CreateDateTime = Now, .LastModDateTime = Now, .CashDrawerId = 0, .UserId = 1}
+        Using context As New BrateNoDataContext(connectionString)
+            context.ReceiptEntities.Add(receipt)
+            context.SaveChanges()
+        End Using
+        Dim associatedSvq As New SVQRemovalItem With {.DocumentID = associated, .ReceiptID = receipt.ReceiptId}
+        Dim args As New Common.Arguments.RecycleSVQArgs With {.RemovalItem = New SVQRemovalItem With {.DocumentID = kept, .ExcludedFromPurge = True},
+                                                             .UserId = 1, .Username = "admin", .MachineName = "FRONT-DESK"}
+        args.ExportArgs.ResourcePath = IO.Path.GetTempPath()
+        args.AssociatedSVQs.Add(associatedSvq)
+
+        Assert.True(New MelriBexcessor(connectionString).RecycleSVQ(args).WasSuccessful)
+
+        Assert.True(associatedSvq.ExcludedFromPurge)
+        Assert.False(New ReceiptProcessor(connectionString).GetReceiptById(receipt.ReceiptId).Void)
+    End Sub
+
+    <Fact>
+    Public Sub AnEncryptedOptionReadWithoutBase64DecodingIsStillDecrypted()
+        Dim connectionString = TestDatabase.Create()
+        Dim utilities As New UtilitiesProcessor(connectionString)
+        Using context As New BrateNoDataContext(connectionString)
+            context.OptionEntities.Add(New OptionEntity With {.OptionKey = "email_pass", .Workstation = "",
+                                                              .OptionValue = utilities.EncryptString(Convert.ToBase64String(Text.Encoding.UTF8.GetBytes("secret")))})
+            context.SaveChanges()
+        End Using
+
+        Assert.Equal("secret", utilities.GetOption(New Common.Criteria.OptionCriteria("email_pass")))
+        Assert.Equal("c2VjcmV0", utilities.GetOption(New Common.Criteria.OptionCriteria("email_pass") With {.BypassBase64DecodingOfEncryptedOption = True}))
+    End Sub
+
 End Class

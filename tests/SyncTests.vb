@@ -91,6 +91,16 @@ Public Class SyncTests
     End Sub
 
     <Fact>
+    Public Sub AChangedDocumentTheQueueCannotSaveFailsTheRunInsteadOfBeingDroppedUnseen()
+        Dim connectionString = TestDatabase.Create()
+        AddDocument(connectionString, Nothing, LastSync.AddDays(2), Nothing)
+        Dim service As New RecordSyncQueueService(connectionString)
+
+        Assert.Throws(Of InvalidOperationException)(Sub() service.PopulateRecordSyncQueue(New iDocExportCriteria With {.LastSyncDateTime = LastSync, .BatchId = 1}))
+        Assert.Empty(service.GetListOfSyncDocumentQueueItems(1, True))
+    End Sub
+
+    <Fact>
     Public Sub HistoricalIndexListingsChangedSinceTheLastSyncAreQueuedWithTheirChangedImages()
         Dim connectionString = TestDatabase.Create()
         Dim changed, unchanged As HistoricalIndexListingEntity

@@ -281,8 +281,9 @@ Partial Public Class MelriBexcessor
                     Dim departmentName As String = departmentDal.GetDepartmentNameByDocumentId(args.RemovalItem.DocumentID, dbContext)
                     Dim documentNumber As String = _documentDal.Value.GetDocumentNumberForDocumentID(args.RemovalItem.DocumentID)
                     ' ToList takes this snapshot now, before the loop below sets
-                    ' ExcludedFromPurge on any item. Distinct makes sure a receipt shared by
-                    ' several items is voided only once.
+                    ' ExcludedFromPurge on any item; that loop takes back out the receipt of
+                    ' each item it excludes. Distinct makes sure a receipt shared by several
+                    ' items is voided only once.
                     Dim printedReceiptIDs As List(Of Integer) =
                         args.AssociatedSVQs.Where(Function(svq) Not svq.ExcludedFromPurge AndAlso svq.ReceiptID.HasValue).Select(Function(svq) svq.ReceiptID.Value).Distinct.ToList
 
@@ -302,6 +303,7 @@ Partial Public Class MelriBexcessor
                             ElseIf Not svq.ExcludedFromPurge Then
                                 svq.ExcludedFromPurge = True
                                 svq.ExclusionReasons = "Associated receipt cannot voided"
+                                printedReceiptIDs.Remove(svq.ReceiptID.GetValueOrDefault())
                             End If
                         Next
                     Else

@@ -121,7 +121,10 @@ Partial Public Class MelriBexcessor
             sizeNode = "Data/Size"
             rotationNode = "Data/Rotation"
         End If
-        _BurnRedactions(graphics:=g, xmpXmlDocument:=por, redactionRootNode:=redactionRootNode, locationNode:=locationNode, sizeNode:=sizeNode, rotationNode:=rotationNode)
+        ' With no creator tool, or a version below 1, there are no known redactions to burn.
+        If redactionRootNode <> String.Empty Then
+            _BurnRedactions(graphics:=g, xmpXmlDocument:=por, redactionRootNode:=redactionRootNode, locationNode:=locationNode, sizeNode:=sizeNode, rotationNode:=rotationNode)
+        End If
         ' The Graphics is released before the conversion so every fill has reached the bitmap.
         End Using
         Return burnedBitmap.ToBitonal
@@ -209,13 +212,14 @@ Partial Public Class MelriBexcessor
         Dim xdoc As XDocument = XDocument.Parse(xmlSearchCriteria)
         ' Both passes get every searchFilters element anywhere in the document. Single filters run
         ' first, so a RECORDINGDATE range overrides a single RECORDINGDATE begin date. The input
-        ' must be well-formed XML or XDocument.Parse throws.
+        ' must be well-formed XML or XDocument.Parse throws. Each filter narrows the search: the
+        ' criteria join filters by AND or OR only.
         Dim filters As List(Of XElement) = xdoc.Descendants("searchFilters").ToList()
 
         'If there were any single filters (string or datetime) then go ahead and parse them
-        _BuildSingleCriteriaFromXMLSearchCriteria(searchCriteria, filters, SearchOperators.Equal)
+        _BuildSingleCriteriaFromXMLSearchCriteria(searchCriteria, filters, SearchOperators.OperatorAnd)
         'If there were any range filters (dates or otherwise) then parse them
-        _BuildRangeCriteriaFromXMLSearchCriteria(searchCriteria, filters, SearchOperators.Equal)
+        _BuildRangeCriteriaFromXMLSearchCriteria(searchCriteria, filters, SearchOperators.OperatorAnd)
 
 
         ' This is the same instance that was written back through the ByRef parameter.

@@ -302,7 +302,8 @@ Public Class RecordSyncQueueProcessor
 
     ''' <summary>
     ''' Historical index IDs go to the queue in batches of 1,000. Unlike the document path,
-    ''' errors from a batch are caught here and stop the remaining batches.
+    ''' errors from a batch are caught here and stop the remaining batches; the errors caught
+    ''' reach the caller at the end.
     ''' </summary>
     Sub PopulateHistoricalIndexSyncQueue(iDocExportCriteria As iDocExportCriteria)
         Dim results As New iDocExportResults()
@@ -337,6 +338,9 @@ Public Class RecordSyncQueueProcessor
                 End Try
             End While
             WriteEventLog("Done loading HistoricalIndexRecordSyncQueue table with updated Historical Index records...", EventLogEntryType.Information, iDocExportCriteria.EnableLogging)
+        End If
+        If results.Errors.Any Then
+            Throw New InvalidOperationException(String.Join(Environment.NewLine, results.Errors))
         End If
 
     End Sub
@@ -395,6 +399,10 @@ Public Class RecordSyncQueueProcessor
             End Try
         End If
         WriteEventLog("Done saving to RecordSyncQueue...", EventLogEntryType.Information, iDocExportCriteria.EnableLogging)
+        ' The errors the batches caught reach the caller here, after every step has run.
+        If results.Errors.Any Then
+            Throw New InvalidOperationException(String.Join(Environment.NewLine, results.Errors))
+        End If
 
     End Sub
 

@@ -481,8 +481,8 @@ Public Class UtilitiesProcessor
   Public Function GetOption(criteria As OptionCriteria) As String
     Dim optionValue As String = _optionsDal.Value.GetOptionValue(criteria)
 
-    If Not criteria.BypassBase64DecodingOfEncryptedOption AndAlso System.Enum.IsDefined(GetType(EncryptedOptions), criteria.OptionKey) Then
-      optionValue = _DecryptString(optionValue)
+    If System.Enum.IsDefined(GetType(EncryptedOptions), criteria.OptionKey) Then
+      optionValue = _DecryptString(optionValue, criteria.BypassBase64DecodingOfEncryptedOption)
     End If
 
     If String.IsNullOrWhiteSpace(optionValue) AndAlso Not String.IsNullOrWhiteSpace(criteria.DefaultStringValue) Then
@@ -1295,9 +1295,13 @@ Public Class UtilitiesProcessor
   Private Function _IsInternetConnected() As Boolean
     Dim isConnected As Boolean
 
-    If My.Computer.Network.Ping("www.Google.com") Then
-      isConnected = True
-    End If
+    Try
+      If My.Computer.Network.Ping("www.Google.com") Then
+        isConnected = True
+      End If
+    Catch ex As Exception
+      ' With no network or no name resolution Ping throws instead of returning False.
+    End Try
 
     Return isConnected
   End Function
