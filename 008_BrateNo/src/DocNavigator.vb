@@ -72,7 +72,7 @@ Public Class DocNavigator
             If (direction = DocNavigationDirection.Previous Or direction = DocNavigationDirection.Next) _
                AndAlso (sort = DocNavigationSort.RecordDate Or sort = DocNavigationSort.DocNumber) _
                AndAlso (docQuery.Single.Doc.DocNumber Is Nothing _
-                        Or (sort = DocNavigationSort.RecordDate AndAlso docQuery.Single.Doc.RecordDateTime Is Nothing)) Then
+                        OrElse (sort = DocNavigationSort.RecordDate AndAlso docQuery.Single.Doc.RecordDateTime Is Nothing)) Then
                 cnn.Close()
                 Return -1
             End If
